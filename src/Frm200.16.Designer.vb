@@ -1,0 +1,777 @@
+Partial Class Frm200
+    Inherits System.Windows.Forms.Form
+
+    'OBSERVACAO: o procedimento a seguir é exigido pelo Windows Form Designer
+    'Pode ser modificado usando o Windows Form Designer. 
+    'Não o modifique usando o editor de códigos.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.MainMenu1 = New System.Windows.Forms.MainMenu(Me.components)
+        Me.Menu_Cadastro = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Folha = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Folha_NovaFolha = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Folha_NovaFolha_Complementar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Folha_Temporario = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Folha_Ativa = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Folha_Lacrar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Folha_Reabrir_Lacrada = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Folha_Reabrir_Calculada = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Folha_Autenticacao = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Inclusao = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Alteracao = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_RegistroInicial = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas_Funcoes = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas_CentroCusto = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas_LocalTrabalho = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas_Periculosidade = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas_Insalubridade = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas_RiscoVida = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas_FaixaSalarial = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas_AgenteNocivo = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas_Adiantamento = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas_Aposentadoria = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas_Banco = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas_ContratoExperiencia = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas_DataAdmissaoEspecial = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas_Endereco = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas_Filial = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas_Horario = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas_HorasTrabMes = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas_PlanoSaude = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas_PlanoSaude_Novos_Mantendo = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas_PlanoSaude_Novos_Parando = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas_PlanoSaude_Parar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas_PlanoSaude_Listagem = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas_HorasTrabSemana = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas_Sindicato = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas_TipoSalario = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas_ValeTransporte = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas_esOCIAL = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas_eSocial_Tabela01_Categoria = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Mudancas_eSocial_Tabela01_Matricula_Especial = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Multiplas_Mudancas = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Consulta = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Funcionarios_Sagres = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Dependentes = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Dependentes_INCLUIR = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Dependentes_Pensionista = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Dependente_Pensionista_Registrar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Dependente_Pensionista_Cancelar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Dependentes_Vacinacao = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Dependentes_Lista = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Dependentes_PlanoSaude = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Dependentes_PlanoSaude_Registrar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Dependentes_PlanoSaude_Cancelar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Dependentes_PlanoSaude_Listagem = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Pensao = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Pensao_Incluir = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Pensao_Alterar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Pensao_Alterando_Formula = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Pensao_Cancelando = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Pensao_Dependente = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Pensao_Formulas = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Pensao_Listagem = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_CI = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_CI_Cadastro = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_CI_Movimento = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_CI_OutrasFontes = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_CI_RPA = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Verbas = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Verbas_Cadastramento = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Verbas_Desativando = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Verbas_Reativando = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Verbas_Listagem = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Verbas_Complemento = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Verbas_INFO = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_TabAuxiliares = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_TabAuxiliares_Filial = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_TabAuxiliares_CentroCusto = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_TabAuxiliares_Funcao = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_TabAuxiliares_Horarios = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_TabAuxiliares_LocalTrab = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_TabAuxiliares_Sindicatos = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_TabAuxiliares_Feriados = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_TabAuxiliares_Mensagens = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_TabAuxiliares_Mensagens_Incluir = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_TabAuxiliares_Mensagens_Interromper = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_TabAuxiliares_Mensagens_Listagem = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_TabAuxiliares_Bairros = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_TabAuxiliares_Cidades = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_TabAuxiliares_FaixasSalariais = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_TabAuxiliares_IntegracaoContabil = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_TabAuxiliares_Justificativas = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_TabAuxiliares_MotivoSalarios = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_TabAuxiliares_BancoPagador = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_TabAuxiliares_Responsavel_Sefip = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_TabAuxiliares_PlanoSaude = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_TabAuxiliares_Tomador = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_TabAuxiliares_ValeT = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Usuarios = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Usuarios_Usuarios = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Usuarios_GrupoUsu = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Certificado = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Empresas = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Empresas_Alterar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Empresas_Incluir = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Empresas_Desativar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Empresas_Listagem = New System.Windows.Forms.MenuItem()
+        Me.Menu_Cadastro_Empresas_Excluir = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_FERIAS = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_FERIAS_INFORMANDO = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_FERIAS_AVISO = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_FERIAS_MOV = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_FERIAS_MOV_Inclusao = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_FERIAS_MOV_Alteracao = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_FERIAS_CALCULO = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_FERIAS_RECIBO = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_FERIAS_RELATORIOS = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_FERIAS_RELATORIOS_ListaFerias = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_FERIAS_RELATORIOS_Vencidas = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_FERIAS_RELATORIOS_Provisao = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_FERIAS_RELATORIOS_Extrato = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_FERIAS_RELATORIOS_Escalonamento = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_FERIAS_RELATORIOS_TotalDias = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_FERIAS_AJUSTES = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_FERIAS_AJUSTES_FERIAS_ANTIGAS = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_FERIAS_AJUSTES_FERIAS_ANTIGAS_EXCLUINDO = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_FERIAS_AJUSTES_PERIODO_AQUISITIVO = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_FERIAS_Adiantamento = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_FERIAS_Adiantamento_Informar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_FERIAS_Adiantamento_Cancelar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_FERIAS_Adiantamento_Listagem = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_FERIAS_CANCELANDO = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_FERIAS_Autenticacao = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Afasta = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Afasta_Afasta_Retorno = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Afasta_Afasta = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Afasta_Retorno = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Afasta_Listagem = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Afasta_Cancelando = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Afasta_AlteraData = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Afasta_Trocar_P3_P1 = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Rescisao = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Rescisao_AvisoPrevio = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Rescisao_AvisoPrevio_Registro = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Rescisao_AvisoPrevio_Cancelar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Rescisao_AvisoPrevio_Emissao = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Rescisao_Informar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Rescisao_Calcular = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Rescisao_Cancelar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Rescisao_Imprimir = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Rescisao_Complementar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Rescisao_Complementar_Informar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Rescisao_Complementar_Apagar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Rescisao_Complementar_Imprimir = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Rescisao_Complementar_Listagem = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Rescisao_TQ_TH = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Rescisao_SeguroDesemprego = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Rescisao_GRRF = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Rescisao_Autenticacao = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Rescisao_INFO = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Rescisao_Simulacao = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Rescisao_SeguroDesemprego_WEB = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Rescisao_HomologNet = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Salarios = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Salarios_Individual = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Salarios_Grupo = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Salarios_Valor_Valor = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Salarios_CBO = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Salarios_FichaReg = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Salarios_Listagem = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Salarios_Guardar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Salarios_Voltar_Guardados = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Cipa = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Cipa_Informar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Cipa_Cancelar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Cipa_Listagem = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Faltas = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Faltas_Informar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Faltas_Cancelar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Faltas_Cancelar_Apagar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Faltas_Cancelar_Justificar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Faltas_Listagem = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Advertencias = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Advertencias_Informar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Advertencias_Cancelar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Advertencias_Listagem = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Advertencias_Imprimir1 = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Suspensoes = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Suspensoes_Informar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Suspensoes_Cancelar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Suspensoes_Listagem = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Suspensao_Imprimir1 = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_CONDICOES = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Condicoes_Incluir = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Condicoes_Finalizar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Condicoes_Excluir = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Condicoes_Listagem = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_ASO = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_ASO_Incluir = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_ASO_Excluir = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_ASO_Lista_Exames = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_ASO_Lista_Vencimentos = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Texto = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Texto_Inclusao = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Texto_Alteracao = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Texto_Exclusao = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Texto_Copiar_para_Novo = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Texto_Imprimir = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Diversos = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Diversos_TrocarMatricula = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Estabilidade = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Estabilidade_Incluir = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Estabilidade_Finalizar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Estabilidade_Excluir = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Estabilidade_Listagem = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Esocial_Processos = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Esocial_Processos_Incluir = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Esocial_Processos_Alterar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Esocial_Processos_Excluir = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Esocial_Processos_Listagem = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Esocial_Processos_Trabalhistas = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Esocial_Processos_Trabalhistas_Incluir = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_AdicionalTempoServico = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_AdicionalTempoServico_Registro = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_AdicionalTempoServico_Formula = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Trab_Intermitente = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Trab_Intermitente_Registro = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Trab_Intermitente_Listagem = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Agente_Nocivo = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_AG_Nocivo_Incluir = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_AG_Nocivo_Fechar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_AG_Nocivo_Excluir = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_AG_Nocivo_Listagem = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_NF_SEFIP = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_PPP = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_PPP_LocalTrabalho = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_PPP_Responsavel_Tecnico = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_EPI = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_EPI_Cadastro = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_EPI_Registro = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_EPI_Registro_Registro = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_EPI_Registro_Cancelamento = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_EPI_Registro_Retorno = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_EPI_Registro_Recibo = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_EPI_Relatorios = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_EPI_Relatorios_EPI_por_Funcionário = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Treina = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Treina_Cursos = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Treina_Treina = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Relatorios = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Selecao = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Selecao_Limpar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Selecao_Selecao = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_TunelTempo = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_TunelTempo_HOJE = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_TunelTempo_Ir_para_Data = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_VT_Valores = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_Transferencia = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_RotinasAnuais = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_RotinasAnuais_DIRF = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_RotinasAnuais_RAIS = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_RotinasAnuais_RAIS_Gravacao = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_RotinasAnuais_RAIS_MultaRescisoria = New System.Windows.Forms.MenuItem()
+        Me.Menu_Eventuais_RotinasAnuais_Ficha_IRRF = New System.Windows.Forms.MenuItem()
+        Me.Menu_Movimento = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_Inclusao = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_Alteracao = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_Transferencia = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_OutrasFontes = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_Gerador = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_NF_Tomador = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_NF_Tomador_Inclusao_Valor = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_NF_Tomador_ValorCompensar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_NF_Tomador_Listagem = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_NF_Tomador_Importar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_13Adianta = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_13Adianta_Informar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_13Adianta_Cancelar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_13Adianta_Listagem = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_DissidioDiferenca = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_Importar_PIS = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_Importar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_Importar_Importar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_Importar_Cancelar_Ultima = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_Importar_Layout = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_ImportarEspecial = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_ImportarEspecial_MadisRefeitorio = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_ImportarEspecial_EscalaMP = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_ImportarEspecial_Comissao = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_ImportarEspecial_PontoPalas2021 = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_ImportarEspecial_PontoMais = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_ImportarEspecial_Coral_CI_Lojas = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_ImportarEspecial_HBR = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_ImportarEspecial_PE_Cesta = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_Diversos = New System.Windows.Forms.MenuItem()
+        Me.Menu_Mov_Diversos_Troca_9_29 = New System.Windows.Forms.MenuItem()
+        Me.Menu_MovFixo = New System.Windows.Forms.MenuItem()
+        Me.Menu_MovFixo_Inclusao = New System.Windows.Forms.MenuItem()
+        Me.Menu_MovFixo_Exclusao = New System.Windows.Forms.MenuItem()
+        Me.Menu_MovFixo_Interromper = New System.Windows.Forms.MenuItem()
+        Me.Menu_MovFixo_Interromper_Interromper = New System.Windows.Forms.MenuItem()
+        Me.Menu_MovFixo_Interromper_Cancelar = New System.Windows.Forms.MenuItem()
+        Me.Menu_MovFixo_Valor = New System.Windows.Forms.MenuItem()
+        Me.Menu_MovFixo_Listagem = New System.Windows.Forms.MenuItem()
+        Me.Menu_Calculo = New System.Windows.Forms.MenuItem()
+        Me.Menu_Calculo_Adiantamento = New System.Windows.Forms.MenuItem()
+        Me.Menu_Calculo_Adiantamento_DataHora = New System.Windows.Forms.MenuItem()
+        Me.Menu_Calculo_Adiantamento_Calcular = New System.Windows.Forms.MenuItem()
+        Me.Menu_Calculo_Adiantamento_Apagar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Calculo_Adiantamento_Lacrar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Calculo_Adiantamento_Deslacrar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Calculo_Adiantamento_Listagem = New System.Windows.Forms.MenuItem()
+        Me.Menu_Calculo_Adiantamento_Recibo = New System.Windows.Forms.MenuItem()
+        Me.Menu_Calculo_Adiantamento_Alterar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Calculo_Adiantamento_Autenticar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Calculo_Calculo = New System.Windows.Forms.MenuItem()
+        Me.Menu_Calculo_Visualiza = New System.Windows.Forms.MenuItem()
+        Me.Menu_Calculo_Calculo_1Reg = New System.Windows.Forms.MenuItem()
+        Me.Menu_Calculo_DataPG = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_FolhaMes = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_FolhaMes_Folha = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_FolhaMes_Resumo = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_FolhaMes_ContraCheque = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_FolhaMes_ContraCheque_Terminal = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_FolhaMes_Liquido = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_FolhaMes_nVerba = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_FolhaMes_DARF = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_FolhaMes_DARF_PIS = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_FolhaMes_DARF_IRRF = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_FolhaMes_ContraCheque_Email = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_FolhaMes_Gerenciais = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_FolhaMes_Gerenciais_Mapa01 = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_FolhaMes_Gerenciais_Movimentacao_Interna = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_FolhaMes_ReciboPensionista = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_FolhaMes_Outros = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_FolhaMes_Outros_ContaCorrente = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_FolhaMes_Outros_ContaCorrente_Mapa = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_FolhaMes_Outros_ContaCorrente_Extrato = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_GeraR = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_GeraR_Relatorio = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_GeraR_Arquivo = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_FF = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_ListaFuncionario = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_ListaSituacoes = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_ListaCadastros = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_Cadastros_Enderecos = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_Cadastros_VT = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_Eventuais = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_Eventuais_Admitidos_na_Folha = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_Eventuais_Demitidos_na_Folha = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_Eventuais_ResumoAnual = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_Eventuais_Transferidos = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_Eventuais_Admitidos_Demitidos_Ferias_na_Folha = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_Eventuais_ContratoExperiencia = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_Eventuais_Ferias_Covid19 = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_Eventuais_Movimentacao = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_Eventuais_Movimentacao_Filial_CC_LT = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_Formularios = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_Formularios_NIS = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_Formularios_FichaApontamento = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_Formularios_DeclaracaoDependentesIRRF = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_Etiquetas = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_Etiquetas_CTPS = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_Etiquetas_CartaoPonto_Ferias = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_Etiquetas_CartaoPonto_Salario = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_Etiquetas_CTPS_AvisoPrevio = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_Etiquetas_CTPS_Gorjeta = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_Etiquetas_CartaoPonto = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_Etiquetas_Especiais = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_Formularios_SalarioFamilia_TermoResponsabilidade = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_Formularios_ValeTransporte_Solicitacao = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_Provisoes = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_Provisao_Ferias = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_Provisao13 = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_FichaRegistro = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_LOG = New System.Windows.Forms.MenuItem()
+        Me.Menu_Relatorios_MEMORIA = New System.Windows.Forms.MenuItem()
+        Me.Menu_Conexoes = New System.Windows.Forms.MenuItem()
+        Me.Menu_Conexoes_BANCOS = New System.Windows.Forms.MenuItem()
+        Me.Menu_Conexoes_BANCOS_Credito = New System.Windows.Forms.MenuItem()
+        Me.Menu_Conexoes_FGTSINSS = New System.Windows.Forms.MenuItem()
+        Me.Menu_Conexoes_FGTSINSS_SEFIP = New System.Windows.Forms.MenuItem()
+        Me.Menu_Conexoes_FGTSINSS_GPS = New System.Windows.Forms.MenuItem()
+        Me.Menu_Conexoes_CAGED = New System.Windows.Forms.MenuItem()
+        Me.Menu_Conexoes_ESPECIAIS = New System.Windows.Forms.MenuItem()
+        Me.Menu_Conexoes_ESPECIAIS_SagresPE = New System.Windows.Forms.MenuItem()
+        Me.Menu_Conexoes_ESPECIAIS_ArgosFin = New System.Windows.Forms.MenuItem()
+        Me.Menu_Conexoes_ESPECIAIS_SIOPE = New System.Windows.Forms.MenuItem()
+        Me.Menu_Conexoes_ESPECIAIS_SODEXO = New System.Windows.Forms.MenuItem()
+        Me.Menu_Conexoes_ESPECIAIS_MEGA_FALTAS = New System.Windows.Forms.MenuItem()
+        Me.Menu_Conexoes_ESPECIAIS_MEGA_EXPORTACAO = New System.Windows.Forms.MenuItem()
+        Me.Menu_Conexoes_ESPECIAIS_MEGA_Demissoes = New System.Windows.Forms.MenuItem()
+        Me.Menu_Conexoes_ESPECIAIS_MEGA_Afastamentos = New System.Windows.Forms.MenuItem()
+        Me.Menu_Conexoes_ESPECIAIS_Mentore = New System.Windows.Forms.MenuItem()
+        Me.Menu_Conexoes_ESPECIAIS_Mentore_Cadastro = New System.Windows.Forms.MenuItem()
+        Me.Menu_Conexoes_ESPECIAIS_Quality = New System.Windows.Forms.MenuItem()
+        Me.Menu_Conexoes_ESPECIAIS_VR = New System.Windows.Forms.MenuItem()
+        Me.Menu_Conexoes_ESPECIAIS_PALAS_CAD = New System.Windows.Forms.MenuItem()
+        Me.Menu_Conexoes_ESPECIAIS_INDEXMED = New System.Windows.Forms.MenuItem()
+        Me.Menu_Conexoes_Contabil = New System.Windows.Forms.MenuItem()
+        Me.Menu_Conexoes_MANAD = New System.Windows.Forms.MenuItem()
+        Me.Menu_Conexoes_NIS = New System.Windows.Forms.MenuItem()
+        Me.Menu_Conexoes_VT_Pedido = New System.Windows.Forms.MenuItem()
+        Me.Menu_Conexoes_VT_Pedido_Recife = New System.Windows.Forms.MenuItem()
+        Me.Menu_Verificacoes = New System.Windows.Forms.MenuItem()
+        Me.Menu_Verificacoes_Qtd_Estagio_Deficiente = New System.Windows.Forms.MenuItem()
+        Me.Menu_Verificacoes_Totais_Folha = New System.Windows.Forms.MenuItem()
+        Me.Menu_Verificacoes_Bases_INSS_FGTS = New System.Windows.Forms.MenuItem()
+        Me.Menu_Verificacoes_AvisosImportantes = New System.Windows.Forms.MenuItem()
+        Me.Menu_Verificacoes_Ajustes_Diversos = New System.Windows.Forms.MenuItem()
+        Me.Menu_Diversos = New System.Windows.Forms.MenuItem()
+        Me.Menu_Diversos_Parametros = New System.Windows.Forms.MenuItem()
+        Me.Menu_Diversos_Limpeza = New System.Windows.Forms.MenuItem()
+        Me.Menu_Diversos_Limpeza_Funcionario = New System.Windows.Forms.MenuItem()
+        Me.Menu_Diversos_Limpeza_Empresa = New System.Windows.Forms.MenuItem()
+        Me.Menu_Diversos_Limpeza_Folha = New System.Windows.Forms.MenuItem()
+        Me.Menu_Diversos_Limpeza_Eventos = New System.Windows.Forms.MenuItem()
+        Me.Menu_Diversos_Limpeza_Folha_Afastamentos = New System.Windows.Forms.MenuItem()
+        Me.Menu_Diversos_Limpeza_Eventos_CC = New System.Windows.Forms.MenuItem()
+        Me.Menu_Diversos_Limpeza_Eventos_Funcoes = New System.Windows.Forms.MenuItem()
+        Me.Menu_Diversos_Limpeza_Eventos_LT = New System.Windows.Forms.MenuItem()
+        Me.Menu_Diversos_Limpeza_Folha_Salarios = New System.Windows.Forms.MenuItem()
+        Me.Menu_Diversos_Copia = New System.Windows.Forms.MenuItem()
+        Me.Menu_Diversos_Desfazer = New System.Windows.Forms.MenuItem()
+        Me.Menu_Diversos_Especiais = New System.Windows.Forms.MenuItem()
+        Me.Menu_Diversos_Liberacoes = New System.Windows.Forms.MenuItem()
+        Me.Menu_Diversos_CamposNulos = New System.Windows.Forms.MenuItem()
+        Me.Menu_Diversos_Especiais_Nome_Cliente_Lannelor = New System.Windows.Forms.MenuItem()
+        Me.Menu_Diversos_Especiais_Importar_CodigoDefinitivo = New System.Windows.Forms.MenuItem()
+        Me.Menu_Diversos_Especiais_Regravar_Tomador = New System.Windows.Forms.MenuItem()
+        Me.Menu_Diversos_Especiais_Exclusivo = New System.Windows.Forms.MenuItem()
+        Me.Menu_Diversos_Especiais_Exclusivo_SenhaLiberacao = New System.Windows.Forms.MenuItem()
+        Me.Menu_Diversos_Especiais_Exclusivo_LeituraCodigoCompra = New System.Windows.Forms.MenuItem()
+        Me.Menu_Diversos__Especiais_Suporte = New System.Windows.Forms.MenuItem()
+        Me.Menu_Diversos__Especiais_Suporte_Lacrar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Diversos_Comprar = New System.Windows.Forms.MenuItem()
+        Me.Menu_Diversos_Especial = New System.Windows.Forms.MenuItem()
+        Me.Menu_eSocial = New System.Windows.Forms.MenuItem()
+        Me.Menu_eSocial_Testes_Anteriores = New System.Windows.Forms.MenuItem()
+        Me.Menu_eSocial_Testes_Anteriores_Limpar_no_eSocial = New System.Windows.Forms.MenuItem()
+        Me.Menu_eSocial_Testes_Anteriores_Qualificacao = New System.Windows.Forms.MenuItem()
+        Me.Menu_eSocial_Testes_Anteriores_Recomecar_Base_Lannelor = New System.Windows.Forms.MenuItem()
+        Me.Menu_eSocial_Testes_Anteriores_Teste_Caixa = New System.Windows.Forms.MenuItem()
+        Me.Menu_eSocial_Testes_Anteriores_Teste_Ajustes = New System.Windows.Forms.MenuItem()
+        Me.Menu_eSocial_Testes_Anteriores_Teste_Ajustes_Datas1 = New System.Windows.Forms.MenuItem()
+        Me.Menu_eSocial_Testes_Anteriores_Teste_Ajustes_Dependentes_CPF = New System.Windows.Forms.MenuItem()
+        Me.Menu_eSocial_Testes_Anteriores_Teste_Correcoes = New System.Windows.Forms.MenuItem()
+        Me.Menu_eSocial_Testes_Anteriores_Teste_Correcoes_CPF_Dependentes = New System.Windows.Forms.MenuItem()
+        Me.Menu_eSocial_Testes_Anteriores_Teste_Correcoes_Enderecos = New System.Windows.Forms.MenuItem()
+        Me.Menu_eSocial_Testes_Anteriores_Teste_Correcoes_Verbas = New System.Windows.Forms.MenuItem()
+        Me.Menu_eSocial_Testes_Anteriores_Teste_Correcoes_HorarioDIA = New System.Windows.Forms.MenuItem()
+        Me.Menu_eSocial_Testes_Anteriores_Gera1050_TabeSocial = New System.Windows.Forms.MenuItem()
+        Me.Menu_eSocial_Testes_Anteriores_Teste_Gera_S1200 = New System.Windows.Forms.MenuItem()
+        Me.Menu_eSocial_Testes_Anteriores_Teste_Gera_S1200_CI = New System.Windows.Forms.MenuItem()
+        Me.MenuItem2 = New System.Windows.Forms.MenuItem()
+        Me.Menu_Saida = New System.Windows.Forms.MenuItem()
+        Me.LBLFolhaAtual = New System.Windows.Forms.Label()
+        Me.LBLEmpresa = New System.Windows.Forms.Label()
+        Me.LBLMENSAG = New System.Windows.Forms.Label()
+        Me.LBLVersao = New System.Windows.Forms.Label()
+        Me.LBLOperacao = New System.Windows.Forms.Label()
+        Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
+        Me.lblNavega = New System.Windows.Forms.Label()
+        Me.lblDataBase = New System.Windows.Forms.Label()
+        Me.cmdProv = New System.Windows.Forms.Button()
+        Me.PBar1 = New System.Windows.Forms.ProgressBar()
+        Me.lblContador = New System.Windows.Forms.Label()
+        Me.gp200 = New System.Windows.Forms.GroupBox()
+        Me.lblCodigoLannelor = New System.Windows.Forms.Label()
+        Me.lblBackup2 = New System.Windows.Forms.Label()
+        Me.lblBackup1 = New System.Windows.Forms.Label()
+        Me.lblLimite = New System.Windows.Forms.Label()
+        Me.lblContador2 = New System.Windows.Forms.Label()
+        Me.LBLFolhaAtual_Situacao = New System.Windows.Forms.Label()
+        Me.PBar2 = New System.Windows.Forms.ProgressBar()
+        Me.cmdHelp = New System.Windows.Forms.Button()
+        Me.ListINFO = New System.Windows.Forms.ListBox()
+        Me.cmdEmpresas = New System.Windows.Forms.Button()
+        Me.cmdSaida = New System.Windows.Forms.Button()
+        Me.cmdAjudaPorTexto = New System.Windows.Forms.Button()
+        Me.lblCopia10 = New System.Windows.Forms.Label()
+        Me.cmdTeamViewer = New System.Windows.Forms.Button()
+        Me.cmdVideo = New System.Windows.Forms.Button()
+        Me.lblTela = New System.Windows.Forms.Label()
+        Me.lblFast = New System.Windows.Forms.Label()
+        Me.lblAvisoProv1 = New System.Windows.Forms.Label()
+        Me.lblAvisoProv2 = New System.Windows.Forms.Label()
+        Me.lblOutroMes = New System.Windows.Forms.Label()
+        Me.txtProv = New System.Windows.Forms.TextBox()
+        Me.Timer2 = New System.Windows.Forms.Timer(Me.components)
+        Me.lblTunelTempo1 = New System.Windows.Forms.Label()
+        Me.lblTunelTempo2 = New System.Windows.Forms.Label()
+        Me.Timer3 = New System.Windows.Forms.Timer(Me.components)
+        Me.Link_Garvelor = New System.Windows.Forms.LinkLabel()
+        Me.LinkCodigoCliente = New System.Windows.Forms.LinkLabel()
+        Me.LinkVideo = New System.Windows.Forms.LinkLabel()
+        Me.gbMenu_Cad_Funcionario = New System.Windows.Forms.GroupBox()
+        Me.cmdMenu_1_2_1 = New System.Windows.Forms.Button()
+        Me.cmdMenu_6_R = New System.Windows.Forms.Button()
+        Me.gbMenu_Cad_Folha = New System.Windows.Forms.GroupBox()
+        Me.cmdMenu_1_1_1 = New System.Windows.Forms.Button()
+        Me.cmdMenu_1_1_4 = New System.Windows.Forms.Button()
+        Me.cmdMenu_1_1_7 = New System.Windows.Forms.Button()
+        Me.gbMenu = New System.Windows.Forms.GroupBox()
+        Me.lblANO = New System.Windows.Forms.Label()
+        Me.cmdDEZEMBRO = New System.Windows.Forms.Button()
+        Me.gb_Avisos = New System.Windows.Forms.GroupBox()
+        Me.lbleSocial_Pendencias = New System.Windows.Forms.Label()
+        Me.lblContratosHoje = New System.Windows.Forms.Label()
+        Me.cmdAvisosI = New System.Windows.Forms.Button()
+        Me.cmdNOVEMBRO = New System.Windows.Forms.Button()
+        Me.gbMenu_Relatorio = New System.Windows.Forms.GroupBox()
+        Me.cmdMenu_6_2_1 = New System.Windows.Forms.Button()
+        Me.cmdMenu_6_1_1 = New System.Windows.Forms.Button()
+        Me.cmdMenu_6_1_2 = New System.Windows.Forms.Button()
+        Me.cmdMenu_6_1_3 = New System.Windows.Forms.Button()
+        Me.cmdOUTUBRO = New System.Windows.Forms.Button()
+        Me.Button6 = New System.Windows.Forms.Button()
+        Me.cmdSETEMBRO = New System.Windows.Forms.Button()
+        Me.Button3 = New System.Windows.Forms.Button()
+        Me.cmdAGOSTO = New System.Windows.Forms.Button()
+        Me.cmdJULHO = New System.Windows.Forms.Button()
+        Me.Button1 = New System.Windows.Forms.Button()
+        Me.cmdJUNHO = New System.Windows.Forms.Button()
+        Me.gb_eSocial = New System.Windows.Forms.GroupBox()
+        Me.cmdeSocial200 = New System.Windows.Forms.Button()
+        Me.cmdMAIO = New System.Windows.Forms.Button()
+        Me.cmdABRIL = New System.Windows.Forms.Button()
+        Me.gbMenu_Mov = New System.Windows.Forms.GroupBox()
+        Me.cmdMenu_3_2 = New System.Windows.Forms.Button()
+        Me.cmdMenu_3_1 = New System.Windows.Forms.Button()
+        Me.cmdMARCO = New System.Windows.Forms.Button()
+        Me.cmdMenu_9_3 = New System.Windows.Forms.Button()
+        Me.cmdFEVEREIRO = New System.Windows.Forms.Button()
+        Me.gbMenu_Calculo = New System.Windows.Forms.GroupBox()
+        Me.cmdMenu_5_3 = New System.Windows.Forms.Button()
+        Me.cmdMenu_5_2 = New System.Windows.Forms.Button()
+        Me.cmdJANEIRO = New System.Windows.Forms.Button()
+        Me.cmdTeste16 = New System.Windows.Forms.Button()
+        Me.cmd_Suporte = New System.Windows.Forms.Button()
+        Me.lblAvisoProv3 = New System.Windows.Forms.Label()
+        Me.chkMenuCovid = New System.Windows.Forms.CheckBox()
+        Me.gb_Covid = New System.Windows.Forms.GroupBox()
+        Me.cmdBEM_Ferias2012_F13 = New System.Windows.Forms.Button()
+        Me.gb_Covid2 = New System.Windows.Forms.GroupBox()
+        Me.cmdBEM = New System.Windows.Forms.Button()
+        Me.cmdBEM_Ferias_Perda = New System.Windows.Forms.Button()
+        Me.cmdBEM_ListaFerias202012 = New System.Windows.Forms.Button()
+        Me.cmdBEM_Interromper = New System.Windows.Forms.Button()
+        Me.cmdBEM_Listagem = New System.Windows.Forms.Button()
+        Me.cmdBEM_Cancela = New System.Windows.Forms.Button()
+        Me.cmdBEM1 = New System.Windows.Forms.Button()
+        Me.cmdBEM_Ferias = New System.Windows.Forms.Button()
+        Me.cmdBEM2 = New System.Windows.Forms.Button()
+        Me.chkMenuBotoes = New System.Windows.Forms.CheckBox()
+        Me.gb_Extra = New System.Windows.Forms.GroupBox()
+        Me.Button8 = New System.Windows.Forms.Button()
+        Me.cmdInvisivel = New System.Windows.Forms.Button()
+        Me.Button7 = New System.Windows.Forms.Button()
+        Me.cmdCEP = New System.Windows.Forms.Button()
+        Me.cmdCopia10_Verifica = New System.Windows.Forms.Button()
+        Me.Button2 = New System.Windows.Forms.Button()
+        Me.cmdImportacao = New System.Windows.Forms.Button()
+        Me.cmdLimpaCopias = New System.Windows.Forms.Button()
+        Me.cmdVendas = New System.Windows.Forms.Button()
+        Me.cmdNF = New System.Windows.Forms.Button()
+        Me.cmdCopiaNova = New System.Windows.Forms.Button()
+        Me.cmdemail = New System.Windows.Forms.Button()
+        Me.cmdAmazon = New System.Windows.Forms.Button()
+        Me.cmdCopia10Teste = New System.Windows.Forms.Button()
+        Me.cmdCopia10 = New System.Windows.Forms.Button()
+        Me.cmdSMV_Senha = New System.Windows.Forms.Button()
+        Me.lblAguarde = New System.Windows.Forms.Label()
+        Me.Menu_Eventuais_Esocial_Gravacao_CargaInicial = New System.Windows.Forms.MenuItem()
+        Me.Menu_eSocial_Gerenciamento_Pendencias_Remessa = New System.Windows.Forms.MenuItem()
+        Me.Button5 = New System.Windows.Forms.Button()
+        Me.cmdINSS_2020 = New System.Windows.Forms.Button()
+        Me.LinkFAP = New System.Windows.Forms.LinkLabel()
+        Me.cmdExcel = New System.Windows.Forms.Button()
+        Me.cmdGarvelor_HelpDesk = New System.Windows.Forms.Button()
+        Me.cmdCodigoCliente = New System.Windows.Forms.Button()
+        Me.cmdComprar = New System.Windows.Forms.Button()
+        Me.pbLogo = New System.Windows.Forms.PictureBox()
+        Me.cmdMenu = New System.Windows.Forms.Button()
+        Me.Button9 = New System.Windows.Forms.Button()
+        Me.gb_Suporte = New System.Windows.Forms.GroupBox()
+        Me.cmdVoltar = New System.Windows.Forms.Button()
+        Me.chkSuporte = New System.Windows.Forms.CheckBox()
+        Me.cmdINSS2024 = New System.Windows.Forms.Button()
+        Me.cmdMSG = New System.Windows.Forms.Button()
+        Me.cmdCoral = New System.Windows.Forms.Button()
+        Me.gp200.SuspendLayout()
+        Me.gbMenu_Cad_Funcionario.SuspendLayout()
+        Me.gbMenu_Cad_Folha.SuspendLayout()
+        Me.gbMenu.SuspendLayout()
+        Me.gb_Avisos.SuspendLayout()
+        Me.gbMenu_Relatorio.SuspendLayout()
+        Me.gb_eSocial.SuspendLayout()
+        Me.gbMenu_Mov.SuspendLayout()
+        Me.gbMenu_Calculo.SuspendLayout()
+        Me.gb_Covid.SuspendLayout()
+        Me.gb_Covid2.SuspendLayout()
+        Me.gb_Extra.SuspendLayout()
+        CType(Me.pbLogo, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.gb_Suporte.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'MainMenu1
+        '
+        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.Menu_Cadastro, Me.Menu_Eventuais, Me.Menu_Movimento, Me.Menu_MovFixo, Me.Menu_Calculo, Me.Menu_Relatorios, Me.Menu_Conexoes, Me.Menu_Verificacoes, Me.Menu_Diversos, Me.Menu_eSocial, Me.Menu_Saida})
+        '
+        'Menu_Cadastro
+        '
+        Me.Menu_Cadastro.Index = 0
+        Me.Menu_Cadastro.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.Menu_Cadastro_Folha, Me.Menu_Cadastro_Funcionarios, Me.Menu_Cadastro_Dependentes, Me.Menu_Cadastro_Pensao, Me.Menu_Cadastro_CI, Me.Menu_Cadastro_Verbas, Me.Menu_Cadastro_TabAuxiliares, Me.Menu_Cadastro_Usuarios, Me.Menu_Cadastro_Certificado, Me.Menu_Cadastro_Empresas})
+        Me.Menu_Cadastro.RadioCheck = True
+        Me.Menu_Cadastro.Text = "&1- Cadastro"
+        '
+        'Menu_Cadastro_Folha
+        '
+        Me.Menu_Cadastro_Folha.Index = 0
+        Me.Menu_Cadastro_Folha.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.Menu_Cadastro_Folha_NovaFolha, Me.Menu_Cadastro_Folha_NovaFolha_Complementar, Me.Menu_Cadastro_Folha_Temporario, Me.Menu_Cadastro_Folha_Ativa, Me.Menu_Cadastro_Folha_Lacrar, Me.Menu_Cadastro_Folha_Reabrir_Lacrada, Me.Menu_Cadastro_Folha_Reabrir_Calculada, Me.Menu_Cadastro_Folha_Autenticacao})
+        Me.Menu_Cadastro_Folha.Text = "1- Mês/Ano da Folha"
+        '
+        'Menu_Cadastro_Folha_NovaFolha
+        '
+        Me.Menu_Cadastro_Folha_NovaFolha.Index = 0
+        Me.Menu_Cadastro_Folha_NovaFolha.Text = "1- Registrar NOVA FOLHA - Normal ou 13o.Salário"
+        '
+        'Menu_Cadastro_Folha_NovaFolha_Complementar
+        '
+        Me.Menu_Cadastro_Folha_NovaFolha_Complementar.Index = 1
+        Me.Menu_Cadastro_Folha_NovaFolha_Complementar.Text = "2- Registrar NOVA FOLHA - Complementar"
+        '
+        'Menu_Cadastro_Folha_Temporario
+        '
+        Me.Menu_Cadastro_Folha_Temporario.Index = 2
+        Me.Menu_Cadastro_Folha_Temporario.Text = "3- Alterar para Outra Folha Apenas Neste Computador (Temporariamente)"
+        '
+        'Menu_Cadastro_Folha_Ativa
+        '
+        Me.Menu_Cadastro_Folha_Ativa.Index = 3
+        Me.Menu_Cadastro_Folha_Ativa.Text = "4- Alterar para Outra Folha em Todos os Computadores "
+        '
+        'Menu_Cadastro_Folha_Lacrar
+        '
+        Me.Menu_Cadastro_Folha_Lacrar.Index = 4
+        Me.Menu_Cadastro_Folha_Lacrar.Text = "5- Fechar esta Folha"
+        '
+        'Menu_Cadastro_Folha_Reabrir_Lacrada
+        '
+        Me.Menu_Cadastro_Folha_Reabrir_Lacrada.Index = 5
+        Me.Menu_Cadastro_Folha_Reabrir_Lacrada.Text = "6- Reabrir esta Folha se já estiver Fechada"
+        '
+        'Menu_Cadastro_Folha_Reabrir_Calculada
+        '
+        Me.Menu_Cadastro_Folha_Reabrir_Calculada.Index = 6
+        Me.Menu_Cadastro_Folha_Reabrir_Calculada.Text = "7- Reabrir esta Folha se estiver Apenas Calculada"
+        '
+        'Menu_Cadastro_Folha_Autenticacao
+        '
+        Me.Menu_Cadastro_Folha_Autenticacao.Index = 7
+        Me.Menu_Cadastro_Folha_Autenticacao.Text = "8- Autenticação desta Folha"
+        '
+        'Menu_Cadastro_Funcionarios
+        '
+        Me.Menu_Cadastro_Funcionarios.Index = 1
+        Me.Menu_Cadastro_Funcionarios.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.Menu_Cadastro_Funcionarios_Inclusao, Me.Menu_Cadastro_Funcionarios_Alteracao, Me.Menu_Cadastro_Funcionarios_RegistroInicial, Me.Menu_Cadastro_Funcionarios_Mudancas, Me.Menu_Cadastro_Funcionarios_Consulta, Me.Menu_Cadastro_Funcionarios_Sagres})
+        Me.Menu_Cadastro_Funcionarios.Text = "2- Funcionários"
+        '
+        'Menu_Cadastro_Funcionarios_Inclusao
+        '
+        Me.Menu_Cadastro_Funcionarios_Inclusao.Index = 0
+        Me.Menu_Cadastro_Funcionarios_Inclusao.Text = "1- Inclusão"
+        '
+        'Menu_Cadastro_Funcionarios_Alteracao
+        '
+        Me.Menu_Cadastro_Funcionarios_Alteracao.Index = 1
+        Me.Menu_Cadastro_Funcionarios_Alteracao.Text = "2- Alteração"
+        '
+        'Menu_Cadastro_Funcionarios_RegistroInicial
+        '
+        Me.Menu_Cadastro_Funcionarios_RegistroInicial.Index = 2
+        Me.Menu_Cadastro_Funcionarios_RegistroInicial.Text = "3- Registro Inicial"
+        Me.Menu_Cadastro_Funcionarios_RegistroInicial.Visible = False
+        '
+        'Menu_Cadastro_Funcionarios_Mudancas
+        '
+        Me.Menu_Cadastro_Funcionarios_Mudancas.Index = 3
+        Me.Menu_Cadastro_Funcionarios_Mudancas.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.Menu_Cadastro_Funcionarios_Mudancas_Funcoes, Me.Menu_Cadastro_Funcionarios_Mudancas_CentroCusto, Me.Menu_Cadastro_Funcionarios_Mudancas_LocalTrabalho, Me.Menu_Cadastro_Funcionarios_Mudancas_Periculosidade, Me.Menu_Cadastro_Funcionarios_Mudancas_Insalubridade, Me.Menu_Cadastro_Funcionarios_Mudancas_RiscoVida, Me.Menu_Cadastro_Funcionarios_Mudancas_FaixaSalarial, Me.Menu_Cadastro_Funcionarios_Mudancas_AgenteNocivo, Me.Menu_Cadastro_Funcionarios_Mudancas_Adiantamento, Me.Menu_Cadastro_Funcionarios_Mudancas_Aposentadoria, Me.Menu_Cadastro_Funcionarios_Mudancas_Banco, Me.Menu_Cadastro_Funcionarios_Mudancas_ContratoExperiencia, Me.Menu_Cadastro_Funcionarios_Mudancas_DataAdmissaoEspecial, Me.Menu_Cadastro_Funcionarios_Mudancas_Endereco, Me.Menu_Cadastro_Funcionarios_Mudancas_Filial, Me.Menu_Cadastro_Funcionarios_Mudancas_Horario, Me.Menu_Cadastro_Funcionarios_Mudancas_HorasTrabMes, Me.Menu_Cadastro_Funcionarios_Mudancas_PlanoSaude, Me.Menu_Cadastro_Funcionarios_Mudancas_HorasTrabSemana, Me.Menu_Cadastro_Funcionarios_Mudancas_Sindicato, Me.Menu_Cadastro_Funcionarios_Mudancas_TipoSalario, Me.Menu_Cadastro_Funcionarios_Mudancas_ValeTransporte, Me.Menu_Cadastro_Funcionarios_Mudancas_esOCIAL, Me.Menu_Cadastro_Funcionarios_Multiplas_Mudancas})
+        Me.Menu_Cadastro_Funcionarios_Mudancas.Text = "4- Mudanças"
+        '
+        'Menu_Cadastro_Funcionarios_Mudancas_Funcoes
+        '
+        Me.Menu_Cadastro_Funcionarios_Mudancas_Funcoes.Index = 0
+        Me.Menu_Cadastro_Funcionarios_Mudancas_Funcoes.Text = "1- Funções"
+        '
+        'Menu_Cadastro_Funcionarios_Mudancas_CentroCusto
+        '
+        Me.Menu_Cadastro_Funcionarios_Mudancas_CentroCusto.Index = 1
+        Me.Menu_Cadastro_Funcionarios_Mudancas_CentroCusto.Text = "2- Centro de Custo"
+        '
+        'Menu_Cadastro_Funcionarios_Mudancas_LocalTrabalho
+        '
+        Me.Menu_Cadastro_Funcionarios_Mudancas_LocalTrabalho.Index = 2
+        Me.Menu_Cadastro_Funcionarios_Mudancas_LocalTrabalho.Text = "3- Local de Trabalho"
+        '
+        'Menu_Cadastro_Funcionarios_Mudancas_Periculosidade
+        '
+        Me.Menu_Cadastro_Funcionarios_Mudancas_Periculosidade.Index = 3
+        Me.Menu_Cadastro_Funcionarios_Mudancas_Periculosidade.Text = "4- Periculosidade"
+        '
+        'Menu_Cadastro_Funcionarios_Mudancas_Insalubridade
+        '
+        Me.Menu_Cadastro_Funcionarios_Mudancas_Insalubridade.Index = 4
+        Me.Menu_Cadastro_Funcionarios_Mudancas_Insalubridade.Text = "5- Insalubridade"
+        '
+        'Menu_Cadastro_Funcionarios_Mudancas_RiscoVida
+        '
+        Me.Menu_Cadastro_Funcionarios_Mudancas_RiscoVida.Index = 5
+        Me.Menu_Cadastro_Funcionarios_Mudancas_RiscoVida.Text = "6- Risco de Vida"
+        '
+        'Menu_Cadastro_Funcionarios_Mudancas_FaixaSalarial
+        '
+        Me.Menu_Cadastro_Funcionarios_Mudancas_FaixaSalarial.Index = 6
+        Me.Menu_Cadastro_Funcionarios_Mudancas_FaixaSalarial.Text = "7- Faixa Salarial"
+        '
+        'Menu_Cadastro_Funcionarios_Mudancas_AgenteNocivo
+        '
+        Me.Menu_Cadastro_Funcionarios_Mudancas_AgenteNocivo.Index = 7
+        Me.Menu_Cadastro_Funcionarios_Mudancas_AgenteNocivo.Text = "8- Agente Nocivo"
+        '
+        'Menu_Cadastro_Funcionarios_Mudancas_Adiantamento
+        '
+        Me.Menu_Cadastro_Funcionarios_Mudancas_Adiantamento.Index = 8
+        Me.Menu_Cadastro_Funcionarios_Mudancas_Adiantamento.Text = "9- Adiantamento"
+        '
+        'Menu_Cadastro_Funcionarios_Mudancas_Aposentadoria
+        '
+        Me.Menu_Cadastro_Funcionarios_Mudancas_Aposentadoria.Index = 9
+        Me.Menu_Cadastro_Funcionarios_Mudancas_Aposentadoria.Text = "A- Aposentadoria (Registro)"
+        '
+        'Menu_Cadastro_Funcionarios_Mudancas_Banco
+        '
+        Me.Menu_Cadastro_Funcionarios_Mudancas_Banco.Index = 10
+        Me.Menu_Cadastro_Funcionarios_Mudancas_Banco.Text = "B- Banco: Conta Crédito"
+        '
+        'Menu_Cadastro_Funcionarios_Mudancas_ContratoExperiencia
+        '
+        Me.Menu_Cadastro_Funcionarios_Mudancas_ContratoExperiencia.Index = 11
+        Me.Menu_Cadastro_Funcionarios_Mudancas_ContratoExperiencia.Text = "C- Contrato de Experiencia"
+        '
+        'Menu_Cadastro_Funcionarios_Mudancas_DataAdmissaoEspecial
+        '
+        Me.Menu_Cadastro_Funcionarios_Mudancas_DataAdmissaoEspecial.Index = 12
+        Me.Menu_Cadastro_Funcionarios_Mudancas_DataAdmissaoEspecial.Text = "D- Data Admissao Especial"
+        InitializeComponentPart2()
+        InitializeComponentPart3()
+        InitializeComponentPart4()
+        InitializeComponentPart5()
+    End Sub
+End Class

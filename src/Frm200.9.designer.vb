@@ -1,0 +1,49 @@
+Partial Class Frm200
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Menu_Movimento As MenuItem
+    Friend WithEvents Menu_MovFixo As MenuItem
+    Friend WithEvents Menu_Calculo As MenuItem
+    Friend WithEvents Menu_Relatorios As MenuItem
+    Friend WithEvents Menu_Conexoes As MenuItem
+    Friend WithEvents Menu_Diversos As MenuItem
+    Friend WithEvents Menu_Cadastro_CI As MenuItem
+    Friend WithEvents Menu_Cadastro_TabAuxiliares As MenuItem
+    Friend WithEvents Menu_Cadastro_TabAuxiliares_Filial As MenuItem
+    Friend WithEvents Menu_Cadastro_TabAuxiliares_CentroCusto As MenuItem
+    Friend WithEvents Menu_Cadastro_TabAuxiliares_Feriados As MenuItem
+    Friend WithEvents Menu_Cadastro As MenuItem
+    Friend WithEvents Menu_Eventuais As MenuItem
+    Friend WithEvents Menu_Cadastro_Pensao_Formulas As MenuItem
+    Friend WithEvents Menu_Cadastro_Pensao_Alterando_Formula As MenuItem
+    Friend WithEvents Menu_Cadastro_Pensao_Cancelando As MenuItem
+    Friend WithEvents Menu_Cadastro_Dependentes_Lista As MenuItem
+    Friend WithEvents cmdProv As System.Windows.Forms.Button
+    Friend WithEvents PBar1 As System.Windows.Forms.ProgressBar
+    Friend WithEvents lblContador As System.Windows.Forms.Label
+    Friend WithEvents Menu_Eventuais_FERIAS As MenuItem
+    Friend WithEvents Menu_Eventuais_FERIAS_INFORMANDO As MenuItem
+    Friend WithEvents Menu_Cadastro_Folha_Temporario As MenuItem
+    Friend WithEvents Menu_Cadastro_Folha_Ativa As MenuItem
+    Friend WithEvents Menu_Eventuais_FERIAS_AVISO As MenuItem
+    Friend WithEvents Menu_Cadastro_Funcionarios_Mudancas_RiscoVida As MenuItem
+    Friend WithEvents Menu_Eventuais_Afasta As MenuItem
+    Friend WithEvents Menu_Eventuais_Rescisao As MenuItem
+    Friend WithEvents Menu_Eventuais_Salarios As MenuItem
+    Friend WithEvents Menu_Eventuais_Salarios_Individual As MenuItem
+    Friend WithEvents Menu_Eventuais_Salarios_Grupo As MenuItem
+    Friend WithEvents Menu_Eventuais_Salarios_Valor_Valor As MenuItem
+    Friend WithEvents Menu_Eventuais_Salarios_CBO As MenuItem
+    Friend WithEvents Menu_Eventuais_Salarios_FichaReg As MenuItem
+    Friend WithEvents Menu_Eventuais_Salarios_Listagem As MenuItem
+    Friend WithEvents Menu_Eventuais_Salarios_Guardar As MenuItem
+    Friend WithEvents Menu_Eventuais_Salarios_Voltar_Guardados As MenuItem
+    Friend WithEvents Menu_Eventuais_Afasta_Afasta_Retorno As MenuItem
+    Friend WithEvents Menu_Eventuais_Afasta_Afasta As MenuItem
+    Friend WithEvents Menu_Eventuais_Afasta_Retorno As MenuItem
+    Friend WithEvents Menu_Eventuais_Afasta_Listagem As MenuItem
+    Friend WithEvents Menu_Mov_Inclusao As MenuItem
+    Friend WithEvents Menu_Mov_Alteracao As MenuItem
+    Friend WithEvents Menu_Mov_Transferencia As MenuItem
+    Friend WithEvents Menu_Diversos_Especiais As MenuItem
+End Class

@@ -1,0 +1,49 @@
+Partial Class Frm200
+	Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Menu_Cadastro_Empresas_Desativar As System.Windows.Forms.MenuItem
+    Friend WithEvents Menu_Eventuais_Esocial_Processos_Incluir As System.Windows.Forms.MenuItem
+    Friend WithEvents cmdCodigoCliente As System.Windows.Forms.Button
+    Friend WithEvents LinkCodigoCliente As System.Windows.Forms.LinkLabel
+    Friend WithEvents Menu_Eventuais_Esocial_Processos_Alterar As System.Windows.Forms.MenuItem
+    Friend WithEvents Menu_Eventuais_Esocial_Processos_Excluir As System.Windows.Forms.MenuItem
+    Friend WithEvents Menu_Eventuais_Esocial_Processos_Listagem As System.Windows.Forms.MenuItem
+    Friend WithEvents Menu_Mov_Importar As System.Windows.Forms.MenuItem
+    Friend WithEvents Menu_Mov_Importar_Importar As System.Windows.Forms.MenuItem
+    Friend WithEvents Menu_Mov_Importar_Cancelar_Ultima As System.Windows.Forms.MenuItem
+    Friend WithEvents Menu_Mov_Importar_Layout As System.Windows.Forms.MenuItem
+    Friend WithEvents Menu_Eventuais_Estabilidade As System.Windows.Forms.MenuItem
+    Friend WithEvents Menu_Eventuais_Estabilidade_Incluir As System.Windows.Forms.MenuItem
+    Friend WithEvents Menu_Eventuais_Estabilidade_Finalizar As System.Windows.Forms.MenuItem
+    Friend WithEvents Menu_Eventuais_Estabilidade_Excluir As System.Windows.Forms.MenuItem
+    Friend WithEvents Menu_Eventuais_Estabilidade_Listagem As System.Windows.Forms.MenuItem
+    Friend WithEvents LinkVideo As System.Windows.Forms.LinkLabel
+    Friend WithEvents Menu_Conexoes_VT_Pedido As System.Windows.Forms.MenuItem
+    Friend WithEvents Menu_Conexoes_VT_Pedido_Recife As System.Windows.Forms.MenuItem
+    Friend WithEvents Menu_Eventuais_Texto_Copiar_para_Novo As System.Windows.Forms.MenuItem
+    Friend WithEvents cmdMenu_6_R As System.Windows.Forms.Button
+    Friend WithEvents gbMenu_Cad_Funcionario As System.Windows.Forms.GroupBox
+    Friend WithEvents cmdMenu_1_2_1 As System.Windows.Forms.Button
+    Friend WithEvents gbMenu_Cad_Folha As System.Windows.Forms.GroupBox
+    Friend WithEvents cmdMenu_1_1_1 As System.Windows.Forms.Button
+    Friend WithEvents cmdMenu_1_1_4 As System.Windows.Forms.Button
+    Friend WithEvents cmdMenu_1_1_7 As System.Windows.Forms.Button
+    Friend WithEvents gbMenu As System.Windows.Forms.GroupBox
+    Friend WithEvents chkMenuBotoes As System.Windows.Forms.CheckBox
+    Friend WithEvents gbMenu_Calculo As System.Windows.Forms.GroupBox
+    Friend WithEvents cmdMenu_5_3 As System.Windows.Forms.Button
+    Friend WithEvents cmdMenu_5_2 As System.Windows.Forms.Button
+    Friend WithEvents gbMenu_Relatorio As System.Windows.Forms.GroupBox
+    Friend WithEvents cmdMenu_6_1_1 As System.Windows.Forms.Button
+    Friend WithEvents cmdMenu_6_1_2 As System.Windows.Forms.Button
+    Friend WithEvents cmdMenu_6_1_3 As System.Windows.Forms.Button
+    Friend WithEvents cmdMenu_9_3 As System.Windows.Forms.Button
+    Friend WithEvents gbMenu_Mov As System.Windows.Forms.GroupBox
+    Friend WithEvents cmdMenu_3_2 As System.Windows.Forms.Button
+    Friend WithEvents cmdMenu_3_1 As System.Windows.Forms.Button
+    Friend WithEvents cmdMenu_6_2_1 As System.Windows.Forms.Button
+    Friend WithEvents Menu_Cadastro_TabAuxiliares_IntegracaoContabil As System.Windows.Forms.MenuItem
+    Friend WithEvents Menu_Diversos_Limpeza_Eventos As System.Windows.Forms.MenuItem
+    Friend WithEvents Menu_Diversos_Limpeza_Folha_Afastamentos As System.Windows.Forms.MenuItem
+    Friend WithEvents Menu_Conexoes_Contabil As System.Windows.Forms.MenuItem
+End Class

@@ -1,0 +1,4 @@
+Partial Class Frm300
+    Inherits System.Windows.Forms.Form
+
+End Class

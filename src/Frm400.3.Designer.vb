@@ -1,0 +1,4 @@
+Partial Class Frm400
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class FrmRegSel
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,16 @@
+Module SR_Zip
+
+    Public Sub Zipar()
+
+        Dim Caminho_Winrar As String
+
+        Dir()
+        Caminho_Winrar = "C:\Lannelor\Programa\Lannelor\bin\winrar c:\lannelor\arquivos\copia1\Arquivo c:\lannelor\arquivos\copia1\*.accdb"
+
+        ' Shell starts the compressor without waiting, so archiving continues after return.
+        Shell(Caminho_Winrar, vbMinimizedFocus)
+
+    End Sub
+
+
+End Module
