@@ -4,6 +4,7 @@ Partial Class Frm200
     Friend WithEvents Menu_Cadastro_Empresas_Desativar As System.Windows.Forms.MenuItem
     Friend WithEvents Menu_Eventuais_Esocial_Processos_Incluir As System.Windows.Forms.MenuItem
     Friend WithEvents cmdCodigoCliente As System.Windows.Forms.Button
+    Friend WithEvents cmdSMV_Senha As System.Windows.Forms.Button
     Friend WithEvents LinkCodigoCliente As System.Windows.Forms.LinkLabel
     Friend WithEvents Menu_Eventuais_Esocial_Processos_Alterar As System.Windows.Forms.MenuItem
     Friend WithEvents Menu_Eventuais_Esocial_Processos_Excluir As System.Windows.Forms.MenuItem

@@ -7,7 +7,7 @@ Imports Microsoft.VisualBasic.FileIO.FileSystem
 Imports System.Drawing.Printing
 Imports System.Security.Cryptography
 
-Module SR_EvitaDUP
+Partial Module SR_EvitaDUP
     Sub EvitaDUP_Imprimir_QTD_do_TABMOV()
         ' Pushes the routine name on LocalPro; every exit path must pop it again.
         ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_EvitaDUP: EvitaDUP_Imprimir_QTD_do_TABMOV"

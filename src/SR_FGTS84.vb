@@ -1,4 +1,4 @@
-Module SR_FGTS84
+Partial Module SR_FGTS84
     ''' <summary>
     ''' Short caps the count at 32767 records; VB raises OverflowException beyond it.
     ''' </summary>

@@ -1,4 +1,4 @@
-Module SR_Gravacao
+Partial Module SR_Gravacao
 
     Public Sub Gravacao_MELDETRA_MEGA()
 

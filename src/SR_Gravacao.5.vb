@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Module SR_Gravacao
+Partial Module SR_Gravacao
 	
     Public Sub Gravacao_Funcionario_Endereco()
         '    ******************************************************************

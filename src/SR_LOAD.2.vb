@@ -1,4 +1,4 @@
-Module SR_LOAD
+Partial Module SR_LOAD
 
     Sub Unload_Menu_Principal()
 

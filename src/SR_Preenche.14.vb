@@ -1,4 +1,4 @@
-Module SR_Preenche
+Partial Module SR_Preenche
     Public Sub Preenche_FrmGrupoUSU_ListMENU()
         ELLocal = ELLocal + 1
         LocalPro(ELLocal) = "SR_Preenche = Preenche_FrmGrupoUSU_ListMENU"

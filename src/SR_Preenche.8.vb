@@ -1,4 +1,4 @@
-Module SR_Preenche
+Partial Module SR_Preenche
 
     ''' <summary>
     ''' Fills the employer eSocial screen from the newest registry record of type 101, since rows

@@ -1,6 +1,6 @@
 Imports System.Xml
 
-Module SR_eSocial_2022
+Partial Module SR_eSocial_2022
 
     Sub Gravacao_eSocial_2022_s2501()
 

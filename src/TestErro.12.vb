@@ -1,4 +1,4 @@
-Module TestErro
+Partial Module TestErro
 
     ''' <summary>
     ''' Lists active dependents whose birth date is zero, or who are 12 or older with no CPF.
