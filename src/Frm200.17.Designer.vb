@@ -1236,16 +1236,16 @@ Partial Class Frm200
         Me.Timer3.Enabled = True
         Me.Timer3.Interval = 1000
         '
-        'Link_Brazip
+        'Link_Garvelor
         '
-        Me.Link_Brazip.AutoSize = True
-        Me.Link_Brazip.Location = New System.Drawing.Point(221, 869)
-        Me.Link_Brazip.Name = "Link_Brazip"
-        Me.Link_Brazip.Size = New System.Drawing.Size(309, 17)
-        Me.Link_Brazip.TabIndex = 53
-        Me.Link_Brazip.TabStop = True
-        Me.Link_Brazip.Text = "http://suporte.example/central.php"
-        Me.Link_Brazip.Visible = False
+        Me.Link_Garvelor.AutoSize = True
+        Me.Link_Garvelor.Location = New System.Drawing.Point(221, 869)
+        Me.Link_Garvelor.Name = "Link_Garvelor"
+        Me.Link_Garvelor.Size = New System.Drawing.Size(309, 17)
+        Me.Link_Garvelor.TabIndex = 53
+        Me.Link_Garvelor.TabStop = True
+        Me.Link_Garvelor.Text = "http://suporte.example/central.php"
+        Me.Link_Garvelor.Visible = False
         '
         'LinkCodigoCliente
         '

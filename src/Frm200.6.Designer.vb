@@ -3,7 +3,7 @@ Partial Class Frm200
 
     Friend WithEvents chkMenuCovid As System.Windows.Forms.CheckBox
     Friend WithEvents gb_Covid2 As System.Windows.Forms.GroupBox
-    Friend WithEvents Menu_Conexoes_ESPECIAIS_LANTETOR_CAD As System.Windows.Forms.MenuItem
+    Friend WithEvents Menu_Conexoes_ESPECIAIS_PALAS_CAD As System.Windows.Forms.MenuItem
     Friend WithEvents Menu_Relatorios_Eventuais_Movimentacao As MenuItem
     Friend WithEvents Menu_Mov_13Adianta As MenuItem
     Friend WithEvents Menu_Mov_13Adianta_Informar As MenuItem
@@ -19,7 +19,7 @@ Partial Class Frm200
     Friend WithEvents Menu_Conexoes_ESPECIAIS_MEGA_Afastamentos As MenuItem
     Friend WithEvents Menu_Eventuais_Trab_Intermitente_Listagem As MenuItem
     Friend WithEvents Menu_Cadastro_Dependentes_PlanoSaude_Listagem As MenuItem
-    Friend WithEvents Menu_Mov_ImportarEspecial_PontoLantetor2021 As MenuItem
+    Friend WithEvents Menu_Mov_ImportarEspecial_PontoPalas2021 As MenuItem
     Friend WithEvents Menu_Mov_ImportarEspecial_PontoMais As MenuItem
     Friend WithEvents Menu_Mov_ImportarEspecial_Coral_CI_Lojas As MenuItem
     Friend WithEvents Menu_Eventuais_Agente_Nocivo As MenuItem

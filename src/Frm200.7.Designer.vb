@@ -14,6 +14,9 @@ Partial Class Frm200
         End If
         MyBase.Dispose(disposing)
     End Sub
+
+    'Exigido pelo Windows Form Designer
+    Private components As System.ComponentModel.IContainer
     Friend WithEvents PrintDoc1 As System.Drawing.Printing.PrintDocument
     Friend WithEvents PrintDoc3 As System.Drawing.Printing.PrintDocument
     Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu

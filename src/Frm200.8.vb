@@ -104,7 +104,7 @@ Partial Public Class Frm200
     End Sub
 
     Private Sub cmdComprar_Click(sender As Object, e As EventArgs) Handles cmdComprar.Click
-        EvitaDUP_Menu_Comprar()
+        EvitaDUP_Comprar_Licenca()
     End Sub
 
     Private Sub Menu_Cadastro_Folha_Select(sender As Object, e As EventArgs) Handles Menu_Cadastro_Folha.Select

@@ -76,6 +76,9 @@ Module SR_Implanta
         Frm200_Unload = 1
         Call Unload_Menu_Principal()
         If Resposta = vbYes Then
+            p1 = 1111
+            Frm000x.Visible = 0
+            Frm000ux.Visible = 0
             Frm200x = New Frm200()
             Frm001x.Hide()
             Frm200x.Enabled = False
@@ -83,6 +86,7 @@ Module SR_Implanta
             Opcao = "CAD_EMPRESA_INCLUIR"
             If Tela_TipoX = 0 Then Tela_TipoX = 1024 'P/ MACETE ABAIXO NÃO CAUSAR ERRO - SE NÃO HOUVE LEITURA DA TAB_SCREEN ATÉ AQUI - LEITURA OCORRE DEPOIS.
             If Tela_TipoY = 0 Then Tela_TipoY = 800
+            Call BANCODADOS_CONEXAO_NNN_2022()
             Call Verifica_Qtd_Filial_CC_LT_Sindicato_Horario()
             FrmEmpRespx.txtDataInicio.Text = "01012000"
             FrmEmpx.Show()
