@@ -66,7 +66,7 @@ Partial Module SR_Menu
         Else
             If Opcao = "CAD_FUNCIONARIO_ALT" Then
                 wwsNew(1) = "Menu: ??? Pendencia"
-                Call MSGBOX_ROTINA("A Alteração será Registada como Evento", "0040")
+                Call MSGBOX_ROTINA("0040", "A Alteração será Registada como Evento")
 
             Else
                 If mPara1(1) = "S" Then

@@ -192,7 +192,7 @@ Partial Module SR_Print
         ' saving.
         Do Until 1 = 2
 
-            If Not File.Exists(wwsNew(1)) Then
+            If Not System.IO.File.Exists(wwsNew(1)) Then
                 k = k + 1
                 If k >= 10 Then
                     MSGBOX_ROTINA("0102", "ERRO - Arquivo PDF NÃO Encontrado" & vbCrLf & wwsNew(1))

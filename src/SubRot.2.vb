@@ -346,19 +346,19 @@ Fim_Hora_Hora_para_Decimal:
         okAmazon = 0
         ' okAmazon records which path matched, 1 to 4, and stays 0 when none does. wwsNew(1) keeps
         ' the last path tried.
-        If File.Exists(wwsNew(1)) Then
+        If System.IO.File.Exists(wwsNew(1)) Then
             okAmazon = 1
         Else
             wwsNew(1) = "C:\Arquivos de Programa (x86)\Amazon\AWSCLI\aws.exe"
-            If File.Exists(wwsNew(1)) Then
+            If System.IO.File.Exists(wwsNew(1)) Then
                 okAmazon = 2
             Else
                 wwsNew(1) = "C:\Program Files\Amazon\AWSCLI\aws.exe"
-                If File.Exists(wwsNew(1)) Then
+                If System.IO.File.Exists(wwsNew(1)) Then
                     okAmazon = 3
                 Else
                     wwsNew(1) = "C:\Lannelor\Programa\Lannelor\bin"
-                    If File.Exists(wwsNew(1)) Then
+                    If System.IO.File.Exists(wwsNew(1)) Then
                         okAmazon = 4
                     End If
                 End If

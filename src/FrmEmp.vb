@@ -1,0 +1,72 @@
+''' <summary>
+''' Company registration hub. Each menu item opens the screen of one part of the company data;
+''' those screens disable this form while open and fill its lists when they come back. Gravar
+''' checks the parts and writes the company.
+''' </summary>
+Public Class FrmEmp
+
+    Private Sub Menu_Empresas_DadosIniciais_Click(sender As Object, e As EventArgs) Handles Menu_Empresas_DadosIniciais.Click
+        FrmEmpx.Enabled = False
+        FrmEmpDadosIniciaisx.Show()
+        FrmEmpDadosIniciaisx.Focus()
+    End Sub
+
+    Private Sub Menu_Empresas_Endereco_Click(sender As Object, e As EventArgs) Handles Menu_Empresas_Endereco.Click
+        ' The address screen sends the address back here while Opcao starts with "CAD_EMPRESA".
+        FrmEnderecox.Show()
+        FrmEnderecox.txtCEP.Focus()
+    End Sub
+
+    Private Sub Menu_Empresas_ESocial_Click(sender As Object, e As EventArgs) Handles Menu_Empresas_ESocial.Click
+        FrmEmpx.Enabled = False
+        FrmEmpESocialx.Show()
+        FrmEmpESocialx.Focus()
+    End Sub
+
+    Private Sub Menu_Empresas_Responsavel_Click(sender As Object, e As EventArgs) Handles Menu_Empresas_Responsavel.Click
+        FrmEmpx.Enabled = False
+        FrmEmpRespx.Show()
+        FrmEmpRespx.Focus()
+    End Sub
+
+    Private Sub Menu_Empresas_INSS_Click(sender As Object, e As EventArgs) Handles Menu_Empresas_INSS.Click
+        FrmEmpx.Enabled = False
+        FrmEmpINSS2x.Show()
+        FrmEmpINSS2x.Focus()
+    End Sub
+
+    Private Sub cmdGravar_Click(sender As Object, e As EventArgs) Handles cmdGravar.Click
+        ' Both part checks must pass before the company is written.
+        Teste_Erro_FrmEmpDadosIniciais(999)
+        If ERRO = "E" Then Exit Sub
+        Teste_Erro_FrmEmpESocial(999)
+        If ERRO = "E" Then Exit Sub
+
+        Gravacao_TabEMPRESAS()
+        If ERRO = "E" Then Exit Sub
+
+        cmdGravar.Visible = False
+        FrmEmpx.Hide()
+        Frm200x.Enabled = True
+        Load_Frm200()
+        Frm200x.Show()
+        Frm200x.Focus()
+    End Sub
+
+    Private Sub cmdVoltar_Click(sender As Object, e As EventArgs) Handles cmdVoltar.Click
+        cmdGravar.Visible = False
+        FrmEmpx.Hide()
+        Frm200x.Enabled = True
+        Load_Frm200()
+        Frm200x.Show()
+        Frm200x.Focus()
+        wwTimer1x = ""
+        Timer1x = 0
+    End Sub
+
+    Private Sub cmdSaida_Click(sender As Object, e As EventArgs) Handles cmdSaida.Click
+        ' Shown only while the first company is being registered: leaving ends the program.
+        End
+    End Sub
+
+End Class

@@ -1,0 +1,587 @@
+Partial Module SR_LOAD
+
+    ' Linhas montadas por LOAD_FrmLIST antes de irem para a lista da tela.
+    Private mLoadLista As New List(Of String)
+
+    ''' <summary>
+    ''' Prepara a tela de escolha FrmListx a partir de mParaForm: (1) posição horizontal ("*" ou
+    ''' "CENTRO" centraliza, número = Left), (2) largura, (3) topo, (4) altura ("*" mantém o tamanho
+    ''' da tela), (11) título da janela, (12) título da lista, (20) o que listar, (41) "LISTSELE"
+    ''' para a lista com marcação (ListSele) ou a lista simples (ListList), (80) "1" quando só um
+    ''' item pode ser marcado. A lista é montada conforme mParaForm(20) com os dados das bases;
+    ''' com mParaForm(20) vazio a lista fica limpa para o chamador preencher, ou recebe os registros
+    ''' já lidos em xTabREG. ERRO fica "E" quando não há nada para escolher.
+    ''' </summary>
+    Public Sub LOAD_FrmLIST()
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_LOAD = LOAD_FrmLIST"
+
+        ERRO = ""
+        Dim wTipo As String = RTrim(mParaForm(20))
+        Dim wSele As Boolean = (mParaForm(41) = "LISTSELE")
+
+        '----- Aparência da tela
+        If RTrim(mParaForm(11)) <> "" Then FrmListx.Text = mParaForm(11) Else FrmListx.Text = "Lannelor"
+        FrmListx.lblLIST.Text = mParaForm(12)
+        FrmListx.ListSele.Visible = wSele
+        FrmListx.ListList.Visible = Not wSele
+        If Not wSele Then
+            FrmListx.ListList.Location = FrmListx.ListSele.Location
+            FrmListx.ListList.Size = FrmListx.ListSele.Size
+        End If
+        ' Só um item: os botões de marcar todos e desmarcar não se aplicam.
+        FrmListx.cmdTodos.Visible = (wSele And mParaForm(80) <> "1")
+        FrmListx.cmdDesmarcar.Visible = (wSele And mParaForm(80) <> "1")
+        FrmListx.chkCLA.Visible = (Mid(wTipo, 1, 6) = "VERBAS" Or wTipo = "ESOCIAL=03" Or wTipo = "ESOCIAL=3")
+        FrmListx.chkCascata.Visible = (wTipo = "CC" And InStr(mPara1(12), ".") > 0 And mParaForm(80) <> "1")
+
+        If Val(mParaForm(2)) > 0 Then FrmListx.Width = Val(mParaForm(2))
+        If Val(mParaForm(4)) > 0 Then FrmListx.Height = Val(mParaForm(4))
+        If Val(mParaForm(1)) > 0 Then
+            FrmListx.Left = Val(mParaForm(1))
+        Else
+            FrmListx.Left = (Screen.PrimaryScreen.WorkingArea.Width - FrmListx.Width) / 2
+            If FrmListx.Left < 0 Then FrmListx.Left = 0
+        End If
+        If RTrim(mParaForm(3)) <> "*" And RTrim(mParaForm(3)) <> "" And Mid(mParaForm(3), 1, 1) <> "*" Then FrmListx.Top = Val(mParaForm(3))
+        ' A lista e a barra de botões acompanham o tamanho escolhido.
+        FrmListx.gbBarra.Top = FrmListx.ClientSize.Height - FrmListx.gbBarra.Height - 4
+        FrmListx.ListSele.Height = FrmListx.gbBarra.Top - FrmListx.ListSele.Top - 4
+        FrmListx.ListList.Height = FrmListx.ListSele.Height
+        FrmListx.ListSele.Width = FrmListx.ClientSize.Width - (FrmListx.ListSele.Left * 2)
+        FrmListx.ListList.Width = FrmListx.ListSele.Width
+
+        '----- Conteúdo
+        mLoadLista.Clear()
+        If wTipo = "*" Or wTipo = "" Then
+            ' O chamador monta a lista, ou os registros já lidos em xTabREG são mostrados.
+            FrmListx.ListSele.Items.Clear()
+            FrmListx.ListList.Items.Clear()
+            If wTipo = "*" Or Opcao = "EVENTUAIS_ESTABILIDADE_FINALIZAR" Or Opcao = "EVENTUAIS_ESTABILIDADE_EXCLUIR" Then
+                LFL_Registros_TabREG()
+            Else
+                ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
+                Exit Sub
+            End If
+        ElseIf wTipo = "CLASSIFICACAO" Then
+            ' Preenche_Frm400_ListCLA monta as classificações logo depois.
+        Else
+            LFL_Monta(wTipo)
+        End If
+
+        Dim wLista As ListBox = FrmListx.ListList
+        If wSele Then wLista = FrmListx.ListSele
+        wLista.BeginUpdate()
+        wLista.Items.Clear()
+        For Each wLinha As String In mLoadLista
+            wLista.Items.Add(wLinha)
+        Next
+        wLista.EndUpdate()
+        wLista.SelectedIndex = -1
+
+        If mLoadLista.Count = 0 And wTipo <> "CLASSIFICACAO" Then
+            ERRO = "E"
+            MSGBOX_ROTINA("0500", RTrim(mParaForm(12)))
+        End If
+
+        Timer1x = 0
+        ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>
+    ''' Acrescenta as linhas de uma matriz já carregada (índices 1 até wQtd) à lista.
+    ''' </summary>
+    Private Sub LFL_Matriz(ByVal wMatriz() As String, ByVal wQtd As Integer)
+        For z9 As Integer = 1 To wQtd
+            If RTrim(wMatriz(z9)) <> "" Then mLoadLista.Add(wMatriz(z9))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Acrescenta os itens fixos "código - descrição" à lista.
+    ''' </summary>
+    Private Sub LFL_Itens(ByVal ParamArray wItens() As String)
+        For Each wItem As String In wItens
+            mLoadLista.Add(wItem)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Texto do campo da linha, vazio quando nulo.
+    ''' </summary>
+    Private Function LFL_Campo(ByVal wRow As System.Data.DataRow, ByVal wCampo As String) As String
+        If wRow.Table.Columns.Contains(wCampo) = False Then Return ""
+        If wRow.IsNull(wCampo) Then Return ""
+        Return CStr(wRow(wCampo))
+    End Function
+
+    ''' <summary>
+    ''' Linha com o texto até a coluna 200 e a chave (acesso com 8 dígitos) a partir da 201, como
+    ''' nas listas que a tela de escolha devolve pelo acesso.
+    ''' </summary>
+    Private Function LFL_ComChave(ByVal wTexto As String, ByVal wChave As Object) As String
+        wTexto = RTrim(wTexto)
+        If Len(wTexto) > 200 Then wTexto = Mid(wTexto, 1, 200)
+        Call ZeroAntes(wChave, 8)
+        Return wTexto & Space(200 - Len(wTexto)) & CampoZero
+    End Function
+
+    ''' <summary>
+    ''' Data AAAAMMDD como DD/MM/AAAA (vazio para data zerada).
+    ''' </summary>
+    Private Function LFL_Data(ByVal wData As String) As String
+        If Val(wData) = 0 Then Return Space(10)
+        Call BarraData(Mid(wData, 1, 8), "I")
+        Return wd
+    End Function
+
+    ''' <summary>
+    ''' Nome do funcionário pelo registro, lido na segunda tabela do cadastro para não mexer no
+    ''' xTabCAD do chamador.
+    ''' </summary>
+    Private Function LFL_NomeFuncionario(ByVal wRegistro As Long) As String
+        Dim wn As Short = nTabCAD
+        Dim wSQL As String = SQLTEXTO
+        nTabCAD = 2
+        Call ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = " & Str(wRegistro), "tabcad", "FOLHAnnn")
+        nTabCAD = wn
+        SQLTEXTO = wSQL
+        If xTabCAD2.Rows.Count = 0 Then Return ""
+        Return RTrim(LFL_Campo(xTabCAD2.Rows(0), "nome"))
+    End Function
+
+    ''' <summary>
+    ''' Os registros de xTabREG (lidos pelo chamador): registro, nome, datas e a chave do registro.
+    ''' </summary>
+    Private Sub LFL_Registros_TabREG()
+        For z9 As Integer = 0 To xTabREG.Rows.Count - 1
+            Dim wRow As System.Data.DataRow = xTabREG.Rows(z9)
+            Dim wReg As Long = Val(LFL_Campo(wRow, "registro"))
+            Call ZeroAntes(wReg, 6)
+            Dim wLinha As String = CampoZero & " - " & Mid(LFL_NomeFuncionario(wReg), 1, 35)
+            wLinha = wLinha & Space(45 - Len(wLinha)) & LFL_Data(LFL_Campo(wRow, "data1i"))
+            If Val(LFL_Campo(wRow, "data1f")) > 0 Then wLinha = wLinha & " a " & LFL_Data(LFL_Campo(wRow, "data1f"))
+            wLinha = wLinha & "  " & RTrim(LFL_Campo(wRow, "comentario"))
+            mLoadLista.Add(LFL_ComChave(wLinha, LFL_Campo(wRow, "acesso")))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Linhas de uma tabela da tabtab (tabela TabTab): acesso, " - " e nome.
+    ''' </summary>
+    Private Sub LFL_TabTab(ByVal wTabela As Short, ByVal wSituacao As String)
+        Dim wTab As Short = TabTab
+        TabTab = wTabela : Acesso_TABTAB = 0
+        Call Leitura_TABTAB(wSituacao, "nome")
+        For z9 As Integer = 0 To xTabTab.Rows.Count - 1
+            xRow_TABTAB = xTabTab.Rows(z9)
+            Call ZeroAntes(xRow_TABTAB("acesso"), 6)
+            mLoadLista.Add(CampoZero & " - " & RTrim(LFL_Campo(xRow_TABTAB, "nome")))
+        Next
+        TabTab = wTab
+    End Sub
+
+    ''' <summary>
+    ''' Linhas de uma tabela própria da lannelorx (tabtabx): código, " - " e nome.
+    ''' </summary>
+    Private Sub LFL_TabTabX(ByVal wTabela As Short)
+        Dim wTab As Short = TabTab
+        TabTab = wTabela : Acesso_TABTAB = 0
+        Call Leitura_TabTABx("", "", "codigo")
+        For z9 As Integer = 0 To xTabTabx.Rows.Count - 1
+            xRow_TABTABx = xTabTabx.Rows(z9)
+            If LFL_Campo(xRow_TABTABx, "situacao") = "D" Then Continue For
+            mLoadLista.Add(RTrim(LFL_Campo(xRow_TABTABx, "codigo")) & " - " & RTrim(LFL_Campo(xRow_TABTABx, "nome")))
+        Next
+        TabTab = wTab
+    End Sub
+
+    ''' <summary>
+    ''' Monta as linhas da lista para cada tipo de mParaForm(20).
+    ''' </summary>
+    Private Sub LFL_Monta(ByVal wTipo As String)
+
+        ' Tabelas do eSocial: "ESOCIAL=nn".
+        If Mid(wTipo, 1, 8) = "ESOCIAL=" Then
+            TabEsocial = Val(Mid(wTipo, 9))
+            If ELeSocial(TabEsocial) = 0 Then Preenche_Matriz_eSocial(TabEsocial)
+            For z9 As Integer = 1 To ELeSocial(TabEsocial)
+                mLoadLista.Add(mEsocial(TabEsocial, z9))
+            Next
+            Exit Sub
+        End If
+
+        ' "ANOS=9999-aaaa": do ano atual até o ano aaaa.
+        If Mid(wTipo, 1, 5) = "ANOS=" Then
+            Dim wAnoF As Integer = Val(Mid(HojeInvertido, 1, 4))
+            If Val(Mid(wTipo, 6, 4)) <> 9999 Then wAnoF = Val(Mid(wTipo, 6, 4))
+            For wAno As Integer = wAnoF To Val(Mid(wTipo, 11, 4)) Step -1
+                mLoadLista.Add(CStr(wAno))
+            Next
+            Exit Sub
+        End If
+
+        Select Case wTipo
+
+            Case "CC"
+                If Opcao = "CAD_CC_REA" Then Preenche_Matriz_CC("DESATIVADOS", "codigo") Else Preenche_Matriz_CC("ATIVOS", "codigo")
+                LFL_Matriz(mCC, ELcc)
+
+            Case "LT"
+                Preenche_Matriz_LT()
+                LFL_Matriz(mLT, ELLT)
+
+            Case "FILIAL", "FILIAIS"
+                Preenche_Matriz_Filial("")
+                LFL_Matriz(mFilial, ELFilial)
+
+            Case "CI"
+                If ELCI = 0 Then Preenche_Matriz_CI("ATIVO")
+                LFL_Matriz(mCI, ELCI)
+
+            Case "CIM"
+                If ELCI = 0 Then Preenche_Matriz_CI("ATIVO")
+                If Opcao = "CI_MOV_OUTRA_EXC" Then
+                    Preenche_Matriz_CIM("ATIVO", "OUTRAS", 0, "registro, datamov", "N")
+                ElseIf Opcao = "CI_MOV_EXC" Then
+                    Preenche_Matriz_CIM("ATIVO", "NORMAL", 0, "registro, datamov", "N")
+                Else
+                    Preenche_Matriz_CIM("ATIVO", "", 0, "registro, datamov", "N")
+                End If
+                LFL_Matriz(mselCIm, ELselCIM)
+
+            Case "TOMADOR"
+                Preenche_Matriz_Tomador("ATIVOS")
+                LFL_Matriz(mTOMA, ELToma)
+
+            Case "SINDICATOS"
+                Acesso_TabSIND = 0
+                Preenche_Matriz_TabSind("ATIVOS")
+                LFL_Matriz(mSindicatos, ElSind)
+
+            Case "FUNCOES", "LINHA=37"
+                Preenche_Matriz_Funcoes("ATIVOS")
+                LFL_Matriz(mFUNCAO, ELFuncao)
+
+            Case "HORARIO"
+                Preenche_Matriz_Hora("ATIVOS")
+                LFL_Matriz(mHora, ELHora)
+
+            Case "TABTAB", "tabtab"
+                If Opcao = "TABTAB_REA" Then
+                    Preenche_Matriz_TABTAB("DESATIVADOS", "S", "N", "nome", "nome")
+                Else
+                    Preenche_Matriz_TABTAB("ATIVOS", "S", "N", "nome", "nome")
+                End If
+                LFL_Matriz(mselTABTAB, ELtabtab)
+
+            Case "CIDADES"
+                Preenche_Matriz_Cidades()
+                LFL_Matriz(mCidades, ELCidades)
+
+            Case "PLANO_SAUDE"
+                LFL_TabTab(22, "A")
+
+            Case "TEXTOS_CONTRATOS"
+                LFL_TabTab(200, "A")
+
+            Case "GERADOR_RELATORIOS"
+                LFL_TabTab(110, "")
+
+            Case "MOTIVO_AUMENTO"
+                LFL_TabTab(3, "A")
+
+            Case "MOV_COMPLEMENTO"
+                Dim wTab As Short = TabTab
+                TabTab = 8
+                Preenche_Matriz_TABTAB("A", "N", "", "nome", "codigo")
+                TabTab = wTab
+                LFL_Matriz(mselTABTAB, ELtabtab)
+
+            Case "MOTIVO_DEMISSAO"
+                LFL_TabTabX(508)
+
+            Case "VINCULOS"
+                LFL_TabTabX(509)
+
+            Case "MENU"
+                If ELtabtabx_514_Menu = 0 Then Preenche_Matriz_TabTabX(514)
+                For z9 As Integer = 1 To ELtabtabx_514_Menu
+                    mLoadLista.Add(Mid(mTABTABx_514_Menu(z9), 13))
+                Next
+
+            Case "ESOCIAL_100_LAYOUT"
+                TabEsocial = 100
+                If ELeSocial(100) = 0 Then Preenche_Matriz_eSocial(100)
+                For z9 As Integer = 1 To ELeSocial(100)
+                    mLoadLista.Add(mEsocial(100, z9))
+                Next
+
+            Case "ESOCIAL_121_LAYOUT"
+                TabEsocial = 121
+                If ELeSocial(121) = 0 Then Preenche_Matriz_eSocial(121)
+                For z9 As Integer = 1 To ELeSocial(121)
+                    mLoadLista.Add(mEsocial(121, z9))
+                Next
+
+            Case "AGENTENOCIVO"
+                TabEsocial = 7
+                If ELeSocial(7) = 0 Then Preenche_Matriz_eSocial(7)
+                For z9 As Integer = 1 To ELeSocial(7)
+                    mLoadLista.Add(mEsocial(7, z9))
+                Next
+
+            Case "AFASTA_MOTIVOS"
+                Preenche_Matriz_Afasta_Motivos()
+                LFL_Matriz(mWW, ELww)
+
+            Case "VERBAS"
+                Call Preenche_ListVERBAS(ww1s)
+                LFL_Matriz(mWW, ELww)
+
+            Case "BANCO_PAGADOR"
+                If ELBanco = 0 Then Preenche_Matriz_Bancos()
+                For z9 As Integer = 1 To UBound(mBancos)
+                    If RTrim(mBancos(z9)) <> "" Then mLoadLista.Add(Mid(mBancos(z9), 1, 3) & " - " & RTrim(Mid(mBancos(z9), 4)))
+                Next
+
+            Case "DEPENDENTES"
+                Call Leitura_TabDEP(0, Acesso_TabCAD, "nome")
+                For z9 As Integer = 0 To xTabDEP.Rows.Count - 1
+                    xRow_DEP = xTabDEP.Rows(z9)
+                    If LFL_Campo(xRow_DEP, "situacao") = "D" Then Continue For
+                    Call ZeroAntes(xRow_DEP("acesso"), 6)
+                    mLoadLista.Add(CampoZero & " - " & RTrim(LFL_Campo(xRow_DEP, "nome")) & "  " & LFL_Data(LFL_Campo(xRow_DEP, "datanasc")))
+                Next
+
+            Case "PENSIONISTA"
+                Preenche_Matriz_TabPensao(0)
+                LFL_Matriz(mselPENSAO, ElselPENSAO)
+
+            Case "EMPRESAS"
+                Call Leitura_TabEmpresas(0, "codigo")
+                For z9 As Integer = 0 To xTabEmpresas.Rows.Count - 1
+                    Dim wRow As System.Data.DataRow = xTabEmpresas.Rows(z9)
+                    If LFL_Campo(wRow, "situacao") = "D" Then Continue For
+                    Call ZeroAntes(Val(LFL_Campo(wRow, "codigo")), 6)
+                    mLoadLista.Add(CampoZero & " - " & RTrim(LFL_Campo(wRow, "razaosocial")) & "  CNPJ " & RTrim(LFL_Campo(wRow, "cnpj")))
+                Next
+
+            Case "FOLHAS", "MESES", "ADIANTA"
+                Call Leitura_TabFolhas(0, "", 0, "folha DESC, folhatipo, folhaseq", "")
+                Dim wUltima As String = ""
+                For z9 As Integer = 0 To xTabFolhas.Rows.Count - 1
+                    xRow_Folha = xTabFolhas.Rows(z9)
+                    Dim wFolha As Long = Val(LFL_Campo(xRow_Folha, "folha"))
+                    Dim wFTipo As String = LFL_Campo(xRow_Folha, "folhatipo")
+                    If wTipo = "ADIANTA" And (wFolha <> FolhaUSU Or wFTipo <> "A") Then Continue For
+                    If wTipo = "MESES" Then
+                        If CStr(wFolha) = wUltima Then Continue For
+                        wUltima = CStr(wFolha)
+                        Call ZeroAntes(wFolha, 6)
+                        mLoadLista.Add(Mid(CampoZero, 5, 2) & "/" & Mid(CampoZero, 1, 4))
+                        Continue For
+                    End If
+                    Call ZeroAntes(wFolha, 6)
+                    Dim wLinha As String = Mid(CampoZero, 5, 2) & "/" & Mid(CampoZero, 1, 4) & "  Tipo " & wFTipo
+                    wLinha = wLinha & "  Seq " & LFL_Campo(xRow_Folha, "folhaseq") & "  Situação " & LFL_Campo(xRow_Folha, "situacao")
+                    mLoadLista.Add(LFL_ComChave(wLinha, LFL_Campo(xRow_Folha, "acesso")))
+                Next
+
+            Case "USUARIOS"
+                Call Leitura_TABUSU("", "nome")
+                For z9 As Integer = 0 To xTabUSU.Rows.Count - 1
+                    xRow_USU = xTabUSU.Rows(z9)
+                    Call ZeroAntes(Val(LFL_Campo(xRow_USU, "acesso")), 6)
+                    mLoadLista.Add(CampoZero & " - " & RTrim(LFL_Campo(xRow_USU, "nome")))
+                Next
+
+            Case "GRUPO_USUARIOS"
+                Call Leitura_TABGRUPOUSU("A", "nome")
+                For z9 As Integer = 0 To xTabGusu.Rows.Count - 1
+                    xRow_gUSU = xTabGusu.Rows(z9)
+                    Call ZeroAntes(Val(LFL_Campo(xRow_gUSU, "acesso")), 6)
+                    mLoadLista.Add(CampoZero & " - " & RTrim(LFL_Campo(xRow_gUSU, "nome")))
+                Next
+
+            Case "CONTACONTABIL"
+                Call Leitura_TabREG("0", "104", "", "", "", "", "", "", "", "", "", "", "campotxt24")
+                For z9 As Integer = 0 To xTabREG.Rows.Count - 1
+                    xRow_REG = xTabREG.Rows(z9)
+                    Dim wLinha As String = RTrim(LFL_Campo(xRow_REG, "campotxt24")) & "  " & RTrim(Mid(LFL_Campo(xRow_REG, "comentario"), 1, 40))
+                    mLoadLista.Add(LFL_ComChave(wLinha, LFL_Campo(xRow_REG, "acesso")))
+                Next
+
+            Case "OUTRAS_FONTES"
+                Call Preenche_FrmOutrasFontas_ListOutrasFontes(Acesso_TabCAD, "A")
+                LFL_Matriz(mselOutrasFontes, ELselOutrasFontes)
+
+            Case "AFASTAMENTOS_1REG"
+                Call Leitura_TabREG(Acesso_TabCAD, 6, 0, "", "", "", "", "", "", "", "", "", "data1i DESC")
+                LFL_Registros_TabREG()
+
+            Case "FERIAS_AJUSTE"
+                Call Leitura_TabREG(Acesso_TabCAD, 2, 0, "", "", "", "", "", "", "", "", "", "data1i DESC")
+                LFL_Registros_TabREG()
+
+            Case "eSocial_Processos"
+                Call Leitura_TabREG("0", "102", "", "", "", "", "", "", "", "", "", "", "data1i")
+                For z9 As Integer = 0 To xTabREG.Rows.Count - 1
+                    xRow_REG = xTabREG.Rows(z9)
+                    If Val(LFL_Campo(xRow_REG, "data1f")) > 0 Then Continue For
+                    Dim wLinha As String = RTrim(LFL_Campo(xRow_REG, "campotxt24")) & "  " & LFL_Data(LFL_Campo(xRow_REG, "data1i")) & "  " & RTrim(LFL_Campo(xRow_REG, "comentario"))
+                    mLoadLista.Add(LFL_ComChave(wLinha, LFL_Campo(xRow_REG, "acesso")))
+                Next
+
+            Case "FAIXASAL"
+                ' Faixas salariais: tabreg op1 4, código em campotxt16, nome em campotxt24 e o
+                ' valor em ref1.
+                Call Leitura_TabREG("0", "4", "1", "", "", "", "", "", "", "", "", "", "campotxt16")
+                For z9 As Integer = 0 To xTabREG.Rows.Count - 1
+                    xRow_REG = xTabREG.Rows(z9)
+                    Call PONTUA(Val(LFL_Campo(xRow_REG, "ref1")), 2)
+                    Dim wLinha As String = RTrim(LFL_Campo(xRow_REG, "campotxt16")) & " - " & RTrim(LFL_Campo(xRow_REG, "campotxt24")) & "  R$ " & wwsNew(1)
+                    mLoadLista.Add(LFL_ComChave(wLinha, LFL_Campo(xRow_REG, "acesso")))
+                Next
+
+            Case "VIDEOS"
+                Dim wPasta As String = "C:\Lannelor\Magic Briefcase\Lannelor\Videos"
+                If System.IO.Directory.Exists(wPasta) Then
+                    For Each wArquivo As String In System.IO.Directory.GetFiles(wPasta, "*.mp4")
+                        mLoadLista.Add(System.IO.Path.GetFileNameWithoutExtension(wArquivo))
+                    Next
+                End If
+
+            Case "GERAR_CAMPOS", "FILTRO"
+                ' As colunas do cadastro de funcionários que o gerador de relatórios pode usar.
+                Dim wn As Short = nTabCAD
+                Dim wSQL As String = SQLTEXTO
+                nTabCAD = 2
+                Call ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = 0", "tabcad", "FOLHAnnn")
+                nTabCAD = wn
+                SQLTEXTO = wSQL
+                For Each wColuna As System.Data.DataColumn In xTabCAD2.Columns
+                    mLoadLista.Add(UCase(wColuna.ColumnName))
+                Next
+
+            Case "FrmES2500_AGENTE_NOCIVO_MES"
+                For Each wItem As Object In FrmES2500X.ListMesaMes.Items
+                    mLoadLista.Add(CStr(wItem))
+                Next
+
+            Case "DESFAZER"
+                LFL_Itens("1 - SALÁRIOS: desfazer aumentos de salário gravados nesta folha")
+
+            Case "QUALITY-TIPO"
+                LFL_Itens("1 - FOLHA", "2 - FÉRIAS", "3 - RESCISÃO")
+
+            Case "ESPACO_ENTRE_LINHAS"
+                LFL_Itens("0 - SEM ESPAÇO entre as Linhas", "1 - UMA linha em branco entre os Registros", "2 - DUAS linhas em branco entre os Registros", "3 - Linha TRACEJADA entre os Registros")
+
+            Case "MEMORIA"
+                LFL_Itens("0 - SEM Memória de Cálculo", "1 - COM Memória de Cálculo", "2 - Memória de Cálculo DETALHADA")
+
+            Case "FGTS_MODALIDADE"
+                LFL_Itens("  - Recolhimento ao FGTS e Declaração à Previdência", "1 - Declaração ao FGTS e à Previdência", "9 - Confirmação de Informações anteriores - Recolhimento/Declaração ao FGTS e Declaração à Previdência")
+
+            Case "FGTS_INDICADOR_RECOLHIMENTO_FGTS"
+                LFL_Itens("1 - GRF no prazo", "2 - GRF em atraso", "3 - GRF em atraso - Ação Fiscal", "5 - Individualização", "6 - Individualização - Ação Fiscal", "  - Não recolhe FGTS")
+
+            Case "FGTS_INDICADOR_RECOLHIMENTO_INSS"
+                LFL_Itens("1 - GPS no prazo", "2 - GPS em atraso", "3 - Não gera GPS")
+
+            Case "SITUACAO"
+                LFL_Itens("A - Apenas os Ativos + Afastados", "D - Apenas os Demitidos", "T - Todos")
+
+            Case "TIPO_FOLHA", "LINHA=442"
+                LFL_Itens("N - Folha Normal", "F - Férias", "R - Rescisão", "1 - Rescisão do Mês", "2 - Rescisão Complementar")
+
+            Case "PORTE EMPRESA"
+                LFL_Itens("1 - Microempresa", "2 - Empresa de Pequeno Porte", "3 - Empresa de Porte Normal")
+
+            Case "MENSAGENS_QUANDO"
+                LFL_Itens("1 - Em todas as Folhas", "2 - Apenas na Folha Atual", "3 - Apenas nas Férias", "4 - Apenas no 13º Salário")
+
+            Case "LIQUIDO"
+                LFL_Itens("1 - Líquido da Folha", "2 - Líquido do Adiantamento", "3 - Líquido das Férias", "4 - Líquido do 13º Salário", "5 - Líquido da Rescisão")
+
+            Case "TOTAIS"
+                LFL_Itens("01 - Total de Proventos", "02 - Total de Descontos", "03 - Líquido", "04 - Base do INSS", "05 - Base do FGTS", "06 - Valor do FGTS", "07 - Base do IRRF")
+
+            Case "SODEXO-TIPO-PEDIDO"
+                LFL_Itens("1 - Pedido Normal", "2 - Pedido Complementar")
+
+            Case "SALARIOS_GRUPO_ADMISSAO_ANO"
+                LFL_Itens("1 - Aumento Integral", "2 - Aumento Proporcional aos Meses Trabalhados", "3 - Sem Aumento")
+
+            Case "AVISO_PREVIO=QUEM"
+                LFL_Itens("1 - Empresa", "2 - Funcionário", "3 - Acordo entre as Partes (art. 484-A da CLT)")
+
+            Case "TIPOSALARIO"
+                LFL_Itens("M - Mensalista", "H - Horista", "D - Diarista", "S - Semanalista", "Q - Quinzenalista", "T - Tarefeiro", "C - Comissionista")
+
+            Case "HORASTRAB"
+                For wHoras As Integer = 220 To 1 Step -1
+                    mLoadLista.Add(CStr(wHoras))
+                Next
+
+            Case "HORASTRAB_SEMANAL"
+                For wHoras As Integer = 44 To 1 Step -1
+                    mLoadLista.Add(CStr(wHoras))
+                Next
+
+            Case "ESTABILIDADE"
+                LFL_Itens("1 - Acidente de Trabalho", "2 - Mandato Sindical", "3 - Mandato Cooperativa", "4 - Mandato CIPA", "5 - Gestante", "6 - Serviço Militar", "7 - Convenção Coletiva", "8 - Candidato a CIPA", "9 - Candidato Sindical", "10 - Outros")
+
+            Case "COOPERATIVA"
+                LFL_Itens("0 - Não é Cooperativa", "1 - Cooperativa de Trabalho", "2 - Cooperativa de Produção", "3 - Outras Cooperativas")
+
+            Case "TABELA29_INSS", "TABELA29_IRRF"
+                TabEsocial = 29
+                If ELeSocial(29) = 0 Then Preenche_Matriz_eSocial(29)
+                For z9 As Integer = 1 To ELeSocial(29)
+                    mLoadLista.Add(mEsocial(29, z9))
+                Next
+
+            Case "ES2500_TIPOCONTRATO"
+                LFL_Itens("1 - Trabalhador com vínculo formalizado, sem alteração nas datas de admissão e de desligamento",
+                          "2 - Trabalhador com vínculo formalizado, com alteração na data de admissão",
+                          "3 - Trabalhador com vínculo formalizado, com inclusão ou alteração de data de desligamento",
+                          "4 - Trabalhador com vínculo formalizado, com alteração na data de admissão e inclusão ou alteração de data de desligamento",
+                          "5 - Empregado com reconhecimento de vínculo",
+                          "6 - Trabalhador sem vínculo de emprego/estatutário (TSVE), sem reconhecimento de vínculo empregatício",
+                          "7 - Trabalhador com vínculo de emprego formalizado em período anterior ao eSocial",
+                          "8 - Responsabilidade indireta",
+                          "9 - Trabalhador cujos contratos foram unificados (unicidade contratual)")
+
+            Case "FrmES2500_FormaPagto"
+                LFL_Itens("1 - por HORA", "2 - por DIA", "3 - por SEMANA", "4 - por QUINZENA", "5 - por MÊS", "6 - por TAREFA", "7 - Não aplicável")
+
+            Case "FrmES2500_DIRETOR_MOTIVO"
+                TabEsocial = 19
+                If ELeSocial(19) = 0 Then Preenche_Matriz_eSocial(19)
+                For z9 As Integer = 1 To ELeSocial(19)
+                    mLoadLista.Add(mEsocial(19, z9))
+                Next
+
+            Case Else
+                ' Outros tipos (por exemplo o número da opção, como VERBA_9): os lançamentos do
+                ' movimento desta folha da verba com o número do tipo, quando houver.
+                Dim wVerba As Integer = Val(Mid(wTipo, InStr(wTipo, "_") + 1))
+                If wVerba > 0 Then
+                    Call Leitura_TABMOV(0, 0, 0, FolhaUSU, FolhaUSU, wVerba, FolhaUSU_Tipo, 0, "", -1, "registro")
+                    For z9 As Integer = 0 To xTabMOV.Rows.Count - 1
+                        xRow_MOV = xTabMOV.Rows(z9)
+                        Dim wReg As Long = Val(LFL_Campo(xRow_MOV, "registro"))
+                        Call ZeroAntes(wReg, 6)
+                        Dim wLinha As String = CampoZero & " - " & Mid(LFL_NomeFuncionario(wReg), 1, 35)
+                        Call PONTUA(Val(LFL_Campo(xRow_MOV, "valor")), 2)
+                        wLinha = wLinha & Space(45 - Len(wLinha)) & Space(12 - Len(Mid(wwsNew(1), 1, 12))) & Mid(wwsNew(1), 1, 12)
+                        mLoadLista.Add(LFL_ComChave(wLinha, LFL_Campo(xRow_MOV, "acesso")))
+                    Next
+                End If
+
+        End Select
+
+    End Sub
+
+End Module

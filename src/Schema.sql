@@ -1,0 +1,718 @@
+-- Lannelor: the tables of every base, as plain SQL for SQLite (the stand-in for the Access files).
+-- SR_BancoDados_2022 reads this file from the program's folder. Each base file (the company base
+-- F<client>_<company>.ACCDB, FOLHAFIX_<client>.ACCDB, LANNELORX.ACCDB and the others the code names)
+-- gets every table below; the CREATEs run each time a base file is first opened by the program, so a
+-- table added here also reaches the files that exist already.
+-- Tables and columns are those the code names in its SQL and reads from its rows. Text columns compare
+-- without regard to case (COLLATE NOCASE), as Access did. Dates are text "yyyymmdd", with "0" for none,
+-- as the code writes them. acesso, where the code uses it, is the automatic key.
+-- Statements end with ";" at the end of a line.
+
+CREATE TABLE IF NOT EXISTS tabbanco (
+    banco_nome TEXT COLLATE NOCASE DEFAULT '',
+    banco_numero INTEGER DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS tabcad (
+    situacao TEXT COLLATE NOCASE DEFAULT '',
+    registro INTEGER DEFAULT 0,
+    empresa INTEGER DEFAULT 0,
+    filial TEXT COLLATE NOCASE DEFAULT '',
+    filialw TEXT COLLATE NOCASE DEFAULT '',
+    nome TEXT COLLATE NOCASE DEFAULT '',
+    nomeresumido TEXT COLLATE NOCASE DEFAULT '',
+    tiposal TEXT COLLATE NOCASE DEFAULT '',
+    tiposalw TEXT COLLATE NOCASE DEFAULT '',
+    localtrabalho TEXT COLLATE NOCASE DEFAULT '',
+    localtrabalhow TEXT COLLATE NOCASE DEFAULT '',
+    centrocusto TEXT COLLATE NOCASE DEFAULT '',
+    centrocustow TEXT COLLATE NOCASE DEFAULT '',
+    funcao INTEGER DEFAULT 0,
+    funcaow INTEGER DEFAULT 0,
+    salario DOUBLE DEFAULT 0,
+    salariow DOUBLE DEFAULT 0,
+    faixasal INTEGER DEFAULT 0,
+    faixasalw INTEGER DEFAULT 0,
+    periculosidade DOUBLE DEFAULT 0,
+    periculosidadew DOUBLE DEFAULT 0,
+    insalubridade DOUBLE DEFAULT 0,
+    insalubridadew DOUBLE DEFAULT 0,
+    riscovida INTEGER DEFAULT 0,
+    riscovidaw INTEGER DEFAULT 0,
+    datanascimento TEXT COLLATE NOCASE DEFAULT '0',
+    dataadmissao TEXT COLLATE NOCASE DEFAULT '0',
+    dataats TEXT COLLATE NOCASE DEFAULT '0',
+    datademissao TEXT COLLATE NOCASE DEFAULT '0',
+    folhademissao INTEGER DEFAULT 0,
+    motivodemissao INTEGER DEFAULT 0,
+    dataavisoprevio TEXT COLLATE NOCASE DEFAULT '0',
+    codigosaque INTEGER DEFAULT 0,
+    vinculo INTEGER DEFAULT 0,
+    ultfolhacalculada INTEGER DEFAULT 0,
+    selecao TEXT COLLATE NOCASE DEFAULT '',
+    indicacao TEXT COLLATE NOCASE DEFAULT '',
+    ctps_numero TEXT COLLATE NOCASE DEFAULT '',
+    ctps_serie TEXT COLLATE NOCASE DEFAULT '',
+    ctps_data TEXT COLLATE NOCASE DEFAULT '0',
+    ctps_uf TEXT COLLATE NOCASE DEFAULT '',
+    grauinstrucao TEXT COLLATE NOCASE DEFAULT '',
+    nacionalidade INTEGER DEFAULT 0,
+    anochegada INTEGER DEFAULT 0,
+    emprego1 TEXT COLLATE NOCASE DEFAULT '',
+    cpf TEXT COLLATE NOCASE DEFAULT '',
+    pis TEXT COLLATE NOCASE DEFAULT '',
+    pis_data TEXT COLLATE NOCASE DEFAULT '0',
+    id_num TEXT COLLATE NOCASE DEFAULT '',
+    id_orgao TEXT COLLATE NOCASE DEFAULT '',
+    id_data TEXT COLLATE NOCASE DEFAULT '0',
+    sindicato INTEGER DEFAULT 0,
+    sindicatow INTEGER DEFAULT 0,
+    nomemae TEXT COLLATE NOCASE DEFAULT '',
+    nomepai TEXT COLLATE NOCASE DEFAULT '',
+    contsindical TEXT COLLATE NOCASE DEFAULT '',
+    id_sindical INTEGER DEFAULT 0,
+    sexo TEXT COLLATE NOCASE DEFAULT '',
+    raca TEXT COLLATE NOCASE DEFAULT '',
+    deficiente INTEGER DEFAULT 0,
+    estadocivil TEXT COLLATE NOCASE DEFAULT '',
+    peradianta DOUBLE DEFAULT 0,
+    peradiantaw DOUBLE DEFAULT 0,
+    tituloeleitor TEXT COLLATE NOCASE DEFAULT '',
+    cidadenasc TEXT COLLATE NOCASE DEFAULT '',
+    estadonasc TEXT COLLATE NOCASE DEFAULT '',
+    sangue TEXT COLLATE NOCASE DEFAULT '',
+    pat TEXT COLLATE NOCASE DEFAULT '',
+    reservista_numero TEXT COLLATE NOCASE DEFAULT '',
+    reservista_cat INTEGER DEFAULT 0,
+    habmotor_numero TEXT COLLATE NOCASE DEFAULT '',
+    habmotor_data TEXT COLLATE NOCASE DEFAULT '0',
+    habprofissional TEXT COLLATE NOCASE DEFAULT '',
+    horastrab DOUBLE DEFAULT 0,
+    horastrabw DOUBLE DEFAULT 0,
+    horastrabsemana DOUBLE DEFAULT 0,
+    horastrabsemanaw DOUBLE DEFAULT 0,
+    horario INTEGER DEFAULT 0,
+    horariow INTEGER DEFAULT 0,
+    tomador_cnpj TEXT COLLATE NOCASE DEFAULT '',
+    tomador_cnpj_tipo TEXT COLLATE NOCASE DEFAULT '',
+    tomadorw_cnpj TEXT COLLATE NOCASE DEFAULT '',
+    tomadorw_cnpj_tipo TEXT COLLATE NOCASE DEFAULT '',
+    banco_numero TEXT COLLATE NOCASE DEFAULT '',
+    banco_agencia TEXT COLLATE NOCASE DEFAULT '',
+    banco_agenciadv TEXT COLLATE NOCASE DEFAULT '',
+    banco_tipoconta TEXT COLLATE NOCASE DEFAULT '',
+    banco_conta TEXT COLLATE NOCASE DEFAULT '',
+    banco_contadac TEXT COLLATE NOCASE DEFAULT '',
+    banco_contac2 TEXT COLLATE NOCASE DEFAULT '',
+    banco_numerow TEXT COLLATE NOCASE DEFAULT '',
+    banco_agenciaw TEXT COLLATE NOCASE DEFAULT '',
+    banco_agenciadvw TEXT COLLATE NOCASE DEFAULT '',
+    banco_tipocontaw TEXT COLLATE NOCASE DEFAULT '',
+    banco_contaw TEXT COLLATE NOCASE DEFAULT '',
+    banco_contadacw TEXT COLLATE NOCASE DEFAULT '',
+    banco_contac2w TEXT COLLATE NOCASE DEFAULT '',
+    esocial_tab01_categoria INTEGER DEFAULT 0,
+    esocial_tab01_categoriaw INTEGER DEFAULT 0,
+    agentenocivo TEXT COLLATE NOCASE DEFAULT '',
+    agentenocivow TEXT COLLATE NOCASE DEFAULT '',
+    datatransf TEXT COLLATE NOCASE DEFAULT '0',
+    empresatransf INTEGER DEFAULT 0,
+    registrotransf INTEGER DEFAULT 0,
+    work1s TEXT COLLATE NOCASE DEFAULT '',
+    esocial_lote INTEGER DEFAULT 0,
+    esocial_recibo TEXT COLLATE NOCASE DEFAULT '',
+    work1n INTEGER DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS tabcalculo (
+    empresa INTEGER DEFAULT 0,
+    folha INTEGER DEFAULT 0,
+    situacao TEXT COLLATE NOCASE DEFAULT '',
+    datalacre TEXT COLLATE NOCASE DEFAULT '0',
+    horalacre TEXT COLLATE NOCASE DEFAULT '0',
+    datacalculo TEXT COLLATE NOCASE DEFAULT '0',
+    horacalculo TEXT COLLATE NOCASE DEFAULT '0',
+    qtdcalculo INTEGER DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS tabcc (
+    situacao TEXT COLLATE NOCASE DEFAULT '',
+    empresa INTEGER DEFAULT 0,
+    codigo TEXT COLLATE NOCASE DEFAULT '',
+    nome TEXT COLLATE NOCASE DEFAULT '',
+    tomador TEXT COLLATE NOCASE DEFAULT '',
+    esocial_tablotacao TEXT COLLATE NOCASE DEFAULT '',
+    gps_identificador TEXT COLLATE NOCASE DEFAULT '',
+    cnpj_contratante TEXT COLLATE NOCASE DEFAULT '',
+    cnpj_proprietario TEXT COLLATE NOCASE DEFAULT '',
+    esocial_tabrisco TEXT COLLATE NOCASE DEFAULT '',
+    esocial_lote INTEGER DEFAULT 0,
+    esocial_recibo TEXT COLLATE NOCASE DEFAULT '',
+    gps_cod_pg INTEGER DEFAULT 0,
+    familiacc INTEGER DEFAULT 0,
+    cnpj TEXT COLLATE NOCASE DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS tabci (
+    acesso INTEGER PRIMARY KEY AUTOINCREMENT,
+    empresa INTEGER DEFAULT 0,
+    situacao TEXT COLLATE NOCASE DEFAULT '',
+    nome TEXT COLLATE NOCASE DEFAULT '',
+    cpf TEXT COLLATE NOCASE DEFAULT '',
+    nit_pis TEXT COLLATE NOCASE DEFAULT '',
+    tipoinscpis_nit TEXT COLLATE NOCASE DEFAULT '',
+    cim TEXT COLLATE NOCASE DEFAULT '',
+    categoria TEXT COLLATE NOCASE DEFAULT '',
+    depir INTEGER DEFAULT 0,
+    cbo TEXT COLLATE NOCASE DEFAULT '',
+    centrocusto TEXT COLLATE NOCASE DEFAULT '',
+    filial TEXT COLLATE NOCASE DEFAULT '',
+    filialw TEXT COLLATE NOCASE DEFAULT '',
+    datacadastro TEXT COLLATE NOCASE DEFAULT '0',
+    datanascimento TEXT COLLATE NOCASE DEFAULT '0',
+    sexo TEXT COLLATE NOCASE DEFAULT '',
+    grauinstrucao TEXT COLLATE NOCASE DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS tabcim (
+    acesso INTEGER PRIMARY KEY AUTOINCREMENT,
+    situacao TEXT COLLATE NOCASE DEFAULT '',
+    registro INTEGER DEFAULT 0,
+    folha INTEGER DEFAULT 0,
+    datamov TEXT COLLATE NOCASE DEFAULT '0',
+    valor DOUBLE DEFAULT 0,
+    valoriss DOUBLE DEFAULT 0,
+    valorpensao DOUBLE DEFAULT 0,
+    valorinss DOUBLE DEFAULT 0,
+    valorir DOUBLE DEFAULT 0,
+    historico TEXT COLLATE NOCASE DEFAULT '',
+    usuario INTEGER DEFAULT 0,
+    cnpj TEXT COLLATE NOCASE DEFAULT '',
+    centrocusto TEXT COLLATE NOCASE DEFAULT '',
+    filial TEXT COLLATE NOCASE DEFAULT '',
+    cpf TEXT COLLATE NOCASE DEFAULT '',
+    empresa INTEGER DEFAULT 0,
+    os INTEGER DEFAULT 0,
+    categoria INTEGER DEFAULT 0,
+    codigo1 INTEGER DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS tabcli_nf (
+    cnpj_cpf TEXT COLLATE NOCASE DEFAULT '',
+    codcli INTEGER DEFAULT 0,
+    descricao_complementar TEXT COLLATE NOCASE DEFAULT '',
+    descricao_padrao TEXT COLLATE NOCASE DEFAULT '',
+    dia_vencimento INTEGER DEFAULT 0,
+    email TEXT COLLATE NOCASE DEFAULT '',
+    servico_valor DOUBLE DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS tabcli_vendas (
+    codigocliente INTEGER DEFAULT 0,
+    nome TEXT COLLATE NOCASE DEFAULT '',
+    pedido INTEGER DEFAULT 0,
+    datacompra TEXT COLLATE NOCASE DEFAULT '0',
+    qtdempresas INTEGER DEFAULT 0,
+    qtdfuncionarios INTEGER DEFAULT 0,
+    valor DOUBLE DEFAULT 0,
+    mesanofinal TEXT COLLATE NOCASE DEFAULT '',
+    copia10 TEXT COLLATE NOCASE DEFAULT '',
+    mesescomprados INTEGER DEFAULT 0,
+    valor_mes DOUBLE DEFAULT 0,
+    consultasano INTEGER DEFAULT 0,
+    consultastotais INTEGER DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS tabclientes (
+    acessos_qtd INTEGER DEFAULT 0,
+    cliente_codigo INTEGER DEFAULT 0,
+    cliente_nome TEXT COLLATE NOCASE DEFAULT '',
+    controle INTEGER DEFAULT 0,
+    data_ultimo_acesso TEXT COLLATE NOCASE DEFAULT '0',
+    data_ultimo_bk TEXT COLLATE NOCASE DEFAULT '0',
+    datacad TEXT COLLATE NOCASE DEFAULT '0',
+    datafinal TEXT COLLATE NOCASE DEFAULT '0',
+    empresas_qtd INTEGER DEFAULT 0,
+    funcionarios_qtd INTEGER DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS tabdep (
+    acesso INTEGER PRIMARY KEY AUTOINCREMENT,
+    situacao TEXT COLLATE NOCASE DEFAULT '',
+    registro INTEGER DEFAULT 0,
+    nome TEXT COLLATE NOCASE DEFAULT '',
+    datanasc TEXT COLLATE NOCASE DEFAULT '0',
+    dataentrega TEXT COLLATE NOCASE DEFAULT '0',
+    relacao INTEGER DEFAULT 0,
+    cartorio TEXT COLLATE NOCASE DEFAULT '',
+    numregistro TEXT COLLATE NOCASE DEFAULT '',
+    livro TEXT COLLATE NOCASE DEFAULT '',
+    folha TEXT COLLATE NOCASE DEFAULT '',
+    sexo TEXT COLLATE NOCASE DEFAULT '',
+    descir TEXT COLLATE NOCASE DEFAULT '',
+    descsf TEXT COLLATE NOCASE DEFAULT '',
+    especial TEXT COLLATE NOCASE DEFAULT '',
+    datainclusao TEXT COLLATE NOCASE DEFAULT '0',
+    horainclusao TEXT COLLATE NOCASE DEFAULT '0',
+    cpf TEXT COLLATE NOCASE DEFAULT '',
+    id_num TEXT COLLATE NOCASE DEFAULT '',
+    empresa INTEGER DEFAULT 0,
+    pensionista INTEGER DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS tabempresas (
+    codigo INTEGER DEFAULT 0,
+    razaosocial TEXT COLLATE NOCASE DEFAULT '',
+    nomefantasia TEXT COLLATE NOCASE DEFAULT '',
+    cnpj_tipo TEXT COLLATE NOCASE DEFAULT '',
+    cnpj TEXT COLLATE NOCASE DEFAULT '',
+    endereco TEXT COLLATE NOCASE DEFAULT '',
+    numero TEXT COLLATE NOCASE DEFAULT '',
+    complemento TEXT COLLATE NOCASE DEFAULT '',
+    cep TEXT COLLATE NOCASE DEFAULT '',
+    estado TEXT COLLATE NOCASE DEFAULT '',
+    cidade INTEGER DEFAULT 0,
+    bairro INTEGER DEFAULT 0,
+    ddd TEXT COLLATE NOCASE DEFAULT '',
+    fax TEXT COLLATE NOCASE DEFAULT '',
+    telefone TEXT COLLATE NOCASE DEFAULT '',
+    folhaatual INTEGER DEFAULT 0,
+    folhatipo TEXT COLLATE NOCASE DEFAULT '',
+    folhaseq INTEGER DEFAULT 0,
+    qtdatual INTEGER DEFAULT 0,
+    controle INTEGER DEFAULT 0,
+    os INTEGER DEFAULT 0,
+    adianta_calculado_numero INTEGER DEFAULT 0,
+    adianta_calculado_data TEXT COLLATE NOCASE DEFAULT '0',
+    adianta_calculado_hora TEXT COLLATE NOCASE DEFAULT '0',
+    peradicnot DOUBLE DEFAULT 0,
+    perferias3 DOUBLE DEFAULT 0,
+    perabono DOUBLE DEFAULT 0,
+    gps_fpas INTEGER DEFAULT 0,
+    gps_fpasper DOUBLE DEFAULT 0,
+    gps_saleduc DOUBLE DEFAULT 0,
+    gps_incra DOUBLE DEFAULT 0,
+    gps_senai DOUBLE DEFAULT 0,
+    gps_sesi DOUBLE DEFAULT 0,
+    gps_senac DOUBLE DEFAULT 0,
+    gps_sesc DOUBLE DEFAULT 0,
+    gps_sebrae DOUBLE DEFAULT 0,
+    gps_dpc DOUBLE DEFAULT 0,
+    gps_faer DOUBLE DEFAULT 0,
+    gps_senar DOUBLE DEFAULT 0,
+    gps_sest DOUBLE DEFAULT 0,
+    gps_senat DOUBLE DEFAULT 0,
+    gps_sesco DOUBLE DEFAULT 0,
+    gps_cod_pg INTEGER DEFAULT 0,
+    risco DOUBLE DEFAULT 0,
+    simples TEXT COLLATE NOCASE DEFAULT '',
+    cnae TEXT COLLATE NOCASE DEFAULT '',
+    fap_codigo INTEGER DEFAULT 0,
+    gps_filantropia DOUBLE DEFAULT 0,
+    valor_arredondar_fol DOUBLE DEFAULT 0,
+    valor_arredondar_fer DOUBLE DEFAULT 0,
+    valor_arredondar_adq DOUBLE DEFAULT 0,
+    peradianta DOUBLE DEFAULT 0,
+    pervalet DOUBLE DEFAULT 0,
+    esocial_tab08_classetrib TEXT COLLATE NOCASE DEFAULT '',
+    per13a DOUBLE DEFAULT 0,
+    rais_cod_municipio TEXT COLLATE NOCASE DEFAULT '',
+    pat TEXT COLLATE NOCASE DEFAULT '',
+    micro_peq TEXT COLLATE NOCASE DEFAULT '',
+    iss DOUBLE DEFAULT 0,
+    pis DOUBLE DEFAULT 0,
+    dissidio_mes INTEGER DEFAULT 0,
+    especieempresa TEXT COLLATE NOCASE DEFAULT '',
+    ferias13a TEXT COLLATE NOCASE DEFAULT '',
+    esocial_recibo TEXT COLLATE NOCASE DEFAULT '',
+    lannelornet TEXT COLLATE NOCASE DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS tabesocial (
+    acesso INTEGER PRIMARY KEY AUTOINCREMENT,
+    codigo1 INTEGER DEFAULT 0,
+    codigo2 TEXT COLLATE NOCASE DEFAULT '',
+    datacad TEXT COLLATE NOCASE DEFAULT '0',
+    flag1 TEXT COLLATE NOCASE DEFAULT '',
+    folha INTEGER DEFAULT 0,
+    folhatipo TEXT COLLATE NOCASE DEFAULT '',
+    horacad TEXT COLLATE NOCASE DEFAULT '0',
+    id TEXT COLLATE NOCASE DEFAULT '',
+    id_origem TEXT COLLATE NOCASE DEFAULT '',
+    layout TEXT COLLATE NOCASE DEFAULT '',
+    lote INTEGER DEFAULT 0,
+    resultado TEXT COLLATE NOCASE DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS tabfilial (
+    acesso INTEGER PRIMARY KEY AUTOINCREMENT,
+    situacao TEXT COLLATE NOCASE DEFAULT '',
+    empresa INTEGER DEFAULT 0,
+    cnpj TEXT COLLATE NOCASE DEFAULT '',
+    nome TEXT COLLATE NOCASE DEFAULT '',
+    endereco TEXT COLLATE NOCASE DEFAULT '',
+    numero TEXT COLLATE NOCASE DEFAULT '',
+    complemento TEXT COLLATE NOCASE DEFAULT '',
+    bairro INTEGER DEFAULT 0,
+    cidade INTEGER DEFAULT 0,
+    estado TEXT COLLATE NOCASE DEFAULT '',
+    cep TEXT COLLATE NOCASE DEFAULT '',
+    esocial_recibo TEXT COLLATE NOCASE DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS tabfix (
+    acesso INTEGER PRIMARY KEY AUTOINCREMENT,
+    centrocusto TEXT COLLATE NOCASE DEFAULT '',
+    dataadmissao1 TEXT COLLATE NOCASE DEFAULT '0',
+    dataadmissao2 TEXT COLLATE NOCASE DEFAULT '0',
+    datanascimento1 TEXT COLLATE NOCASE DEFAULT '0',
+    datanascimento2 TEXT COLLATE NOCASE DEFAULT '0',
+    filial TEXT COLLATE NOCASE DEFAULT '',
+    folhaf INTEGER DEFAULT 0,
+    folhai INTEGER DEFAULT 0,
+    folhaparada INTEGER DEFAULT 0,
+    funcao INTEGER DEFAULT 0,
+    idade1 INTEGER DEFAULT 0,
+    idade2 INTEGER DEFAULT 0,
+    localtrabalho INTEGER DEFAULT 0,
+    lote INTEGER DEFAULT 0,
+    na_rescisao TEXT COLLATE NOCASE DEFAULT '',
+    nas_ferias TEXT COLLATE NOCASE DEFAULT '',
+    no_mes_admissao TEXT COLLATE NOCASE DEFAULT '',
+    parcelas_before INTEGER DEFAULT 0,
+    qtd DOUBLE DEFAULT 0,
+    registro INTEGER DEFAULT 0,
+    salariobase1 DOUBLE DEFAULT 0,
+    salariobase2 DOUBLE DEFAULT 0,
+    se_afastado TEXT COLLATE NOCASE DEFAULT '',
+    sindicato INTEGER DEFAULT 0,
+    situacao TEXT COLLATE NOCASE DEFAULT '',
+    temposervico1 INTEGER DEFAULT 0,
+    temposervico2 INTEGER DEFAULT 0,
+    valor DOUBLE DEFAULT 0,
+    verba INTEGER DEFAULT 0,
+    vinculo INTEGER DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS tabfolhas (
+    acesso INTEGER PRIMARY KEY AUTOINCREMENT,
+    autenticacao TEXT COLLATE NOCASE DEFAULT '',
+    calculo_qtd INTEGER DEFAULT 0,
+    folha INTEGER DEFAULT 0,
+    folhaseq INTEGER DEFAULT 0,
+    folhatipo TEXT COLLATE NOCASE DEFAULT '',
+    lacre_data TEXT COLLATE NOCASE DEFAULT '0',
+    lacre_hora TEXT COLLATE NOCASE DEFAULT '0',
+    lacre_numero INTEGER DEFAULT 0,
+    situacao TEXT COLLATE NOCASE DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS tabfuncao (
+    acesso INTEGER PRIMARY KEY AUTOINCREMENT,
+    situacao TEXT COLLATE NOCASE DEFAULT '',
+    empresa INTEGER DEFAULT 0,
+    nome TEXT COLLATE NOCASE DEFAULT '',
+    cbo TEXT COLLATE NOCASE DEFAULT '',
+    salario DOUBLE DEFAULT 0,
+    marcador INTEGER DEFAULT 0,
+    requisitos TEXT COLLATE NOCASE DEFAULT '',
+    atividades TEXT COLLATE NOCASE DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS tabgrupousu (
+    acesso INTEGER PRIMARY KEY AUTOINCREMENT,
+    menu_codigo TEXT COLLATE NOCASE DEFAULT '',
+    nome TEXT COLLATE NOCASE DEFAULT '',
+    situacao TEXT COLLATE NOCASE DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS tabhorario (
+    acesso INTEGER PRIMARY KEY AUTOINCREMENT,
+    horario INTEGER DEFAULT 0,
+    nome TEXT COLLATE NOCASE DEFAULT '',
+    situacao TEXT COLLATE NOCASE DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS tablog (
+    acesso INTEGER PRIMARY KEY AUTOINCREMENT,
+    datausu TEXT COLLATE NOCASE DEFAULT '0',
+    folha INTEGER DEFAULT 0,
+    horausu TEXT COLLATE NOCASE DEFAULT '0',
+    menu TEXT COLLATE NOCASE DEFAULT '',
+    registro INTEGER DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS tablt (
+    codigo TEXT COLLATE NOCASE DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS tabmemo (
+    registro INTEGER DEFAULT 0,
+    folha INTEGER DEFAULT 0,
+    folhaseq INTEGER DEFAULT 0,
+    menu TEXT COLLATE NOCASE DEFAULT '',
+    linha INTEGER DEFAULT 0,
+    texto01 TEXT COLLATE NOCASE DEFAULT '',
+    texto02 TEXT COLLATE NOCASE DEFAULT '',
+    texto03 TEXT COLLATE NOCASE DEFAULT '',
+    texto04 TEXT COLLATE NOCASE DEFAULT '',
+    texto05 TEXT COLLATE NOCASE DEFAULT '',
+    texto06 TEXT COLLATE NOCASE DEFAULT '',
+    texto07 TEXT COLLATE NOCASE DEFAULT '',
+    texto08 TEXT COLLATE NOCASE DEFAULT '',
+    texto09 TEXT COLLATE NOCASE DEFAULT '',
+    texto10 TEXT COLLATE NOCASE DEFAULT '',
+    texto11 TEXT COLLATE NOCASE DEFAULT '',
+    texto12 TEXT COLLATE NOCASE DEFAULT '',
+    texto13 TEXT COLLATE NOCASE DEFAULT '',
+    texto14 TEXT COLLATE NOCASE DEFAULT '',
+    texto15 TEXT COLLATE NOCASE DEFAULT '',
+    texto16 TEXT COLLATE NOCASE DEFAULT '',
+    texto17 TEXT COLLATE NOCASE DEFAULT '',
+    texto18 TEXT COLLATE NOCASE DEFAULT '',
+    texto19 TEXT COLLATE NOCASE DEFAULT '',
+    texto20 TEXT COLLATE NOCASE DEFAULT '',
+    texto21 TEXT COLLATE NOCASE DEFAULT '',
+    texto22 TEXT COLLATE NOCASE DEFAULT '',
+    texto23 TEXT COLLATE NOCASE DEFAULT '',
+    texto24 TEXT COLLATE NOCASE DEFAULT '',
+    texto25 TEXT COLLATE NOCASE DEFAULT '',
+    texto26 TEXT COLLATE NOCASE DEFAULT '',
+    texto27 TEXT COLLATE NOCASE DEFAULT '',
+    texto28 TEXT COLLATE NOCASE DEFAULT '',
+    texto29 TEXT COLLATE NOCASE DEFAULT '',
+    texto30 TEXT COLLATE NOCASE DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS tabmov (
+    acesso INTEGER PRIMARY KEY AUTOINCREMENT,
+    empresa INTEGER DEFAULT 0,
+    situacao TEXT COLLATE NOCASE DEFAULT '',
+    registro INTEGER DEFAULT 0,
+    folha INTEGER DEFAULT 0,
+    verba INTEGER DEFAULT 0,
+    folhatipo TEXT COLLATE NOCASE DEFAULT '',
+    folhaseq INTEGER DEFAULT 0,
+    complemento INTEGER DEFAULT 0,
+    qtd DOUBLE DEFAULT 0,
+    valor DOUBLE DEFAULT 0,
+    lote INTEGER DEFAULT 0,
+    origem TEXT COLLATE NOCASE DEFAULT '',
+    usuario INTEGER DEFAULT 0,
+    os INTEGER DEFAULT 0,
+    controle INTEGER DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS tabparat (
+    codigo INTEGER DEFAULT 0,
+    descricao TEXT COLLATE NOCASE DEFAULT '',
+    empresa INTEGER DEFAULT 0,
+    nivel INTEGER DEFAULT 0,
+    resposta TEXT COLLATE NOCASE DEFAULT '',
+    tamanhomaxresposta INTEGER DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS tabpensao (
+    acesso INTEGER PRIMARY KEY AUTOINCREMENT,
+    centrocusto TEXT COLLATE NOCASE DEFAULT '',
+    cpf TEXT COLLATE NOCASE DEFAULT '',
+    datafinal TEXT COLLATE NOCASE DEFAULT '0',
+    datainicial TEXT COLLATE NOCASE DEFAULT '0',
+    datanascimento TEXT COLLATE NOCASE DEFAULT '0',
+    formula TEXT COLLATE NOCASE DEFAULT '',
+    nome TEXT COLLATE NOCASE DEFAULT '',
+    pensionista_codigo INTEGER DEFAULT 0,
+    perdesconto DOUBLE DEFAULT 0,
+    qtdsm DOUBLE DEFAULT 0,
+    registro INTEGER DEFAULT 0,
+    relacionamento TEXT COLLATE NOCASE DEFAULT '',
+    valorfixo DOUBLE DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS tabreg (
+    acesso INTEGER PRIMARY KEY AUTOINCREMENT,
+    datagravacao TEXT COLLATE NOCASE DEFAULT '0',
+    horagravacao TEXT COLLATE NOCASE DEFAULT '0',
+    usuario INTEGER DEFAULT 0,
+    registro INTEGER DEFAULT 0,
+    folha INTEGER DEFAULT 0,
+    op1 INTEGER DEFAULT 0,
+    op2 INTEGER DEFAULT 0,
+    data1i TEXT COLLATE NOCASE DEFAULT '0',
+    data1f TEXT COLLATE NOCASE DEFAULT '0',
+    data2i TEXT COLLATE NOCASE DEFAULT '0',
+    data2f TEXT COLLATE NOCASE DEFAULT '0',
+    ref1 DOUBLE DEFAULT 0,
+    ref2 DOUBLE DEFAULT 0,
+    ref3 DOUBLE DEFAULT 0,
+    campotxt16 TEXT COLLATE NOCASE DEFAULT '',
+    campotxt24 TEXT COLLATE NOCASE DEFAULT '',
+    motivo INTEGER DEFAULT 0,
+    os INTEGER DEFAULT 0,
+    comentario TEXT COLLATE NOCASE DEFAULT '',
+    empresa INTEGER DEFAULT 0,
+    esocial_lote INTEGER DEFAULT 0,
+    esocial_recibo TEXT COLLATE NOCASE DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS tabresp (
+    acesso INTEGER PRIMARY KEY AUTOINCREMENT
+);
+
+CREATE TABLE IF NOT EXISTS tabsind (
+    acesso INTEGER PRIMARY KEY AUTOINCREMENT,
+    bairro INTEGER DEFAULT 0,
+    cidade INTEGER DEFAULT 0,
+    cnpj TEXT COLLATE NOCASE DEFAULT '',
+    codigo TEXT COLLATE NOCASE DEFAULT '',
+    complemento TEXT COLLATE NOCASE DEFAULT '',
+    dias_aviso_previo INTEGER DEFAULT 0,
+    dissidio_mes INTEGER DEFAULT 0,
+    empresa INTEGER DEFAULT 0,
+    endereco TEXT COLLATE NOCASE DEFAULT '',
+    nome TEXT COLLATE NOCASE DEFAULT '',
+    numero TEXT COLLATE NOCASE DEFAULT '',
+    peradianta DOUBLE DEFAULT 0,
+    peradicnot DOUBLE DEFAULT 0,
+    pervalet DOUBLE DEFAULT 0,
+    situacao TEXT COLLATE NOCASE DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS tabtab (
+    acesso INTEGER PRIMARY KEY AUTOINCREMENT,
+    situacao TEXT COLLATE NOCASE DEFAULT '',
+    tabela INTEGER DEFAULT 0,
+    codigo TEXT COLLATE NOCASE DEFAULT '',
+    nome TEXT COLLATE NOCASE DEFAULT '',
+    textomemo TEXT COLLATE NOCASE DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS tabtabx (
+    acesso INTEGER PRIMARY KEY AUTOINCREMENT,
+    situacao TEXT COLLATE NOCASE DEFAULT '',
+    tabela INTEGER DEFAULT 0,
+    codigo TEXT COLLATE NOCASE DEFAULT '',
+    nome TEXT COLLATE NOCASE DEFAULT '',
+    textomemo TEXT COLLATE NOCASE DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS tabtoma (
+    situacao TEXT COLLATE NOCASE DEFAULT '',
+    empresa INTEGER DEFAULT 0,
+    cnpj TEXT COLLATE NOCASE DEFAULT '',
+    cnpj_tipo TEXT COLLATE NOCASE DEFAULT '',
+    nome TEXT COLLATE NOCASE DEFAULT '',
+    cep TEXT COLLATE NOCASE DEFAULT '',
+    cidade INTEGER DEFAULT 0,
+    complemento TEXT COLLATE NOCASE DEFAULT '',
+    endereco TEXT COLLATE NOCASE DEFAULT '',
+    estado TEXT COLLATE NOCASE DEFAULT '',
+    numero TEXT COLLATE NOCASE DEFAULT '',
+    observacoes TEXT COLLATE NOCASE DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS tabtotal (
+    empresa INTEGER DEFAULT 0,
+    registro INTEGER DEFAULT 0,
+    folha INTEGER DEFAULT 0,
+    folhatipo TEXT COLLATE NOCASE DEFAULT '',
+    folhaseq INTEGER DEFAULT 0,
+    vinculo INTEGER DEFAULT 0,
+    funcao INTEGER DEFAULT 0,
+    centrocusto TEXT COLLATE NOCASE DEFAULT '',
+    filial TEXT COLLATE NOCASE DEFAULT '',
+    tomador TEXT COLLATE NOCASE DEFAULT '',
+    agentenocivo TEXT COLLATE NOCASE DEFAULT '',
+    flag TEXT COLLATE NOCASE DEFAULT '',
+    valor_proventos DOUBLE DEFAULT 0,
+    valor_descontos DOUBLE DEFAULT 0,
+    valor_liquido DOUBLE DEFAULT 0,
+    valor_base_inss1 DOUBLE DEFAULT 0,
+    valor_base_inss2 DOUBLE DEFAULT 0,
+    valor_base_fgts DOUBLE DEFAULT 0,
+    valor_base_fgts_acidente DOUBLE DEFAULT 0,
+    valor_fgts DOUBLE DEFAULT 0,
+    valor_base_irrf DOUBLE DEFAULT 0,
+    valor_dep_irrf DOUBLE DEFAULT 0,
+    qtd_dep_irrf INTEGER DEFAULT 0,
+    valor_irrf DOUBLE DEFAULT 0,
+    valor_inss_retido DOUBLE DEFAULT 0,
+    valor_salario DOUBLE DEFAULT 0,
+    valor_salario_base DOUBLE DEFAULT 0,
+    valor01 DOUBLE DEFAULT 0,
+    valor02 DOUBLE DEFAULT 0,
+    valor03 DOUBLE DEFAULT 0,
+    valor04 DOUBLE DEFAULT 0,
+    valor05 DOUBLE DEFAULT 0,
+    valor06 DOUBLE DEFAULT 0,
+    valor07 DOUBLE DEFAULT 0,
+    valor08 DOUBLE DEFAULT 0,
+    valor09 DOUBLE DEFAULT 0,
+    lacre_numero INTEGER DEFAULT 0,
+    pagamento_data TEXT COLLATE NOCASE DEFAULT '0',
+    autenticacao TEXT COLLATE NOCASE DEFAULT '',
+    esocial_recibo TEXT COLLATE NOCASE DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS tabusu (
+    cnpj TEXT COLLATE NOCASE DEFAULT '',
+    nome TEXT COLLATE NOCASE DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS tabusuario (
+    acesso INTEGER PRIMARY KEY AUTOINCREMENT,
+    grupo INTEGER DEFAULT 0,
+    login TEXT COLLATE NOCASE DEFAULT '',
+    nome TEXT COLLATE NOCASE DEFAULT '',
+    senha TEXT COLLATE NOCASE DEFAULT '',
+    situacao TEXT COLLATE NOCASE DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS tabvendas (
+    codigocliente INTEGER DEFAULT 0,
+    nome TEXT COLLATE NOCASE DEFAULT '',
+    pedido INTEGER DEFAULT 0,
+    datacompra TEXT COLLATE NOCASE DEFAULT '0',
+    qtdempresas INTEGER DEFAULT 0,
+    qtdfuncionarios INTEGER DEFAULT 0,
+    valor DOUBLE DEFAULT 0,
+    mesanofinal TEXT COLLATE NOCASE DEFAULT '',
+    copia10 TEXT COLLATE NOCASE DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS tabverba (
+    nomec TEXT COLLATE NOCASE DEFAULT '',
+    nomer TEXT COLLATE NOCASE DEFAULT '',
+    sinal TEXT COLLATE NOCASE DEFAULT '',
+    unidade TEXT COLLATE NOCASE DEFAULT '',
+    incidencia TEXT COLLATE NOCASE DEFAULT '',
+    empresa INTEGER DEFAULT 0,
+    ferias TEXT COLLATE NOCASE DEFAULT '',
+    rescisao TEXT COLLATE NOCASE DEFAULT '',
+    [13sal] TEXT COLLATE NOCASE DEFAULT '',
+    [13sala] TEXT COLLATE NOCASE DEFAULT '',
+    receita TEXT COLLATE NOCASE DEFAULT '',
+    indicadort TEXT COLLATE NOCASE DEFAULT '',
+    codigo INTEGER DEFAULT 0,
+    alteracao TEXT COLLATE NOCASE DEFAULT '',
+    situacao TEXT COLLATE NOCASE DEFAULT '',
+    formula TEXT COLLATE NOCASE DEFAULT '',
+    verbasbase TEXT COLLATE NOCASE DEFAULT '',
+    percentual DOUBLE DEFAULT 0,
+    familia INTEGER DEFAULT 0,
+    esocial_tab03 TEXT COLLATE NOCASE DEFAULT '',
+    codigoantigo INTEGER DEFAULT 0
+);
+
+-- ===================================================================================================
+-- SEEDS: plain INSERTs, run once, when a base file is created. A line "-- BASE: <name>" sends the
+-- INSERTs after it to that kind of base only: FOLHAnnn (the company bases), folhafix, lannelorx, or the
+-- name of another base ("VENDAS-COPIA10", "NF10"); "-- BASE: *" sends them to every base.
+-- ===================================================================================================
+
+-- BASE: lannelorx
+-- The unregistered install, client 999999 (Frm000's client code; FrmTexto's SENHA999999 turns this row
+-- into the client's own number). No licence: no final date, no control number.
+INSERT INTO tabclientes (cliente_codigo, cliente_nome, controle, datafinal, empresas_qtd, funcionarios_qtd) VALUES (999999, 'LANNELOR NAO REGISTRADO', 0, '0', 0, 0);
+
+-- BASE: *
