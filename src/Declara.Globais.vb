@@ -448,6 +448,17 @@ Partial Module Declara
         End Set
     End Property
 
+    ' FrmEnderecoCEP is the address form: its own code shows and hides itself as FrmEnderecox.
+    Private _FrmEnderecox As FrmEnderecoCEP
+    Public Property FrmEnderecox As FrmEnderecoCEP
+        Get
+            Return Form_Instancia(_FrmEnderecox)
+        End Get
+        Set(value As FrmEnderecoCEP)
+            _FrmEnderecox = value
+        End Set
+    End Property
+
     Private _FrmEPICadx As FrmEPICad
     Public Property FrmEPICadx As FrmEPICad
         Get
@@ -758,6 +769,16 @@ Partial Module Declara
         End Set
     End Property
 
+    Private _FrmMSGx As FrmMSG
+    Public Property FrmMSGx As FrmMSG
+        Get
+            Return Form_Instancia(_FrmMSGx)
+        End Get
+        Set(value As FrmMSG)
+            _FrmMSGx = value
+        End Set
+    End Property
+
     Private _FrmNF1x As FrmNF1
     Public Property FrmNF1x As FrmNF1
         Get
@@ -815,6 +836,16 @@ Partial Module Declara
         End Get
         Set(value As FrmPPPResp)
             _FrmPPPRespx = value
+        End Set
+    End Property
+
+    Private _FrmPRINTx As FrmPRINT
+    Public Property FrmPRINTx As FrmPRINT
+        Get
+            Return Form_Instancia(_FrmPRINTx)
+        End Get
+        Set(value As FrmPRINT)
+            _FrmPRINTx = value
         End Set
     End Property
 

@@ -30,8 +30,11 @@ Partial Public Class FrmMSG
         If e.KeyCode = Keys.Escape Then Responder(0)
     End Sub
 
-    ' O foco vai para o primeiro botão visível, para o Enter responder.
-    Private Sub FrmMSG_Shown(sender As Object, e As EventArgs) Handles Me.Shown, Me.VisibleChanged
+    ' O foco vai para o primeiro botão visível, para o Enter responder. No Mono, o ShowDialog
+    ' depois do Show/Hide de Load_FrmMSG toma a própria caixa como dona e a desabilita.
+    Private Sub FrmMSG_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+        If Not Me.Visible Then Exit Sub
+        Me.Enabled = True
         For Each wBotao As Button In {cmdOK, cmdSIM, cmdNAO, cmd4, cmd5}
             If wBotao.Visible Then wBotao.Focus() : Exit For
         Next

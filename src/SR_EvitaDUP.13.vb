@@ -264,7 +264,7 @@ Partial Module SR_EvitaDUP
                         End If
 
                         If Opcao = "RELATO_FOLHA" Then z1 = 1 : Call Imprimir_Relato_Folha()
-                        If Opcao = "RELATO_RESUMO" Then z1 = 1 : Call Imprimir_Relato_Resumo("TODOS", "TODOS", 0, "TODOS")
+                        If Opcao = "RELATO_RESUMO" Then z1 = 1 : Call Imprimir_Resuminho_eSocial("TODOS", "TODOS", 0, "TODOS")
 
                         Call ZeroAntes(xRow_EMP!codigo, 4)
                         Empresa_Codigo = CampoZero

@@ -149,8 +149,7 @@ CREATE TABLE IF NOT EXISTS tabcc (
     esocial_lote INTEGER DEFAULT 0,
     esocial_recibo TEXT COLLATE NOCASE DEFAULT '',
     gps_cod_pg INTEGER DEFAULT 0,
-    familiacc INTEGER DEFAULT 0,
-    cnpj TEXT COLLATE NOCASE DEFAULT ''
+    familiacc INTEGER DEFAULT 0
 );
 
 CREATE TABLE IF NOT EXISTS tabci (
@@ -171,7 +170,8 @@ CREATE TABLE IF NOT EXISTS tabci (
     datacadastro TEXT COLLATE NOCASE DEFAULT '0',
     datanascimento TEXT COLLATE NOCASE DEFAULT '0',
     sexo TEXT COLLATE NOCASE DEFAULT '',
-    grauinstrucao TEXT COLLATE NOCASE DEFAULT ''
+    grauinstrucao TEXT COLLATE NOCASE DEFAULT '',
+    flag TEXT COLLATE NOCASE DEFAULT ''
 );
 
 CREATE TABLE IF NOT EXISTS tabcim (
@@ -193,8 +193,7 @@ CREATE TABLE IF NOT EXISTS tabcim (
     cpf TEXT COLLATE NOCASE DEFAULT '',
     empresa INTEGER DEFAULT 0,
     os INTEGER DEFAULT 0,
-    categoria INTEGER DEFAULT 0,
-    codigo1 INTEGER DEFAULT 0
+    categoria INTEGER DEFAULT 0
 );
 
 CREATE TABLE IF NOT EXISTS tabcli_nf (
@@ -315,7 +314,7 @@ CREATE TABLE IF NOT EXISTS tabempresas (
     peradianta DOUBLE DEFAULT 0,
     pervalet DOUBLE DEFAULT 0,
     esocial_tab08_classetrib TEXT COLLATE NOCASE DEFAULT '',
-    per13a DOUBLE DEFAULT 0,
+    per13a TEXT COLLATE NOCASE DEFAULT '',
     rais_cod_municipio TEXT COLLATE NOCASE DEFAULT '',
     pat TEXT COLLATE NOCASE DEFAULT '',
     micro_peq TEXT COLLATE NOCASE DEFAULT '',
