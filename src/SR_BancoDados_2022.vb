@@ -13,6 +13,20 @@ Partial Module SR_BancoDados_2022
     ' ("FOLHANNN", "FOLHAFIX", "LANNELORX" or the name of another base), which FECHAR closes by.
     Private BD_Conexoes As New Dictionary(Of String, Mono.Data.Sqlite.SqliteConnection)
     Private BD_Tipos As New Dictionary(Of String, String)
+    Private BD_Comparacao_Registrada As Boolean = False
+
+    ''' <summary>
+    ''' Text comparison as Access made it, for the NOCASE columns of the schema: without regard to
+    ''' case (accented letters included) and without regard to trailing spaces, so that
+    ''' codigo = 'ABC' + Space(13) finds 'ABC' (Leitura_TabCC and Leitura_TABTAB pad their codes).
+    ''' </summary>
+    <Mono.Data.Sqlite.SqliteFunction(Name:="NOCASE", FuncType:=Mono.Data.Sqlite.FunctionType.Collation)>
+    Public Class BANCODADOS_Texto_Access
+        Inherits Mono.Data.Sqlite.SqliteFunction
+        Public Overrides Function Compare(param1 As String, param2 As String) As Integer
+            Return String.Compare(RTrim(param1), RTrim(param2), System.Globalization.CultureInfo.InvariantCulture, System.Globalization.CompareOptions.IgnoreCase)
+        End Function
+    End Class
 
     ''' <summary>
     ''' Reads SQLTEXTO into the global DataTable that Declara keeps for wTABELA (xTabREG for tabreg ...).
@@ -133,6 +147,10 @@ Partial Module SR_BancoDados_2022
         Dim wConexao As Mono.Data.Sqlite.SqliteConnection = Nothing
         If BD_Conexoes.TryGetValue(wArquivo, wConexao) Then Return wConexao
 
+        If Not BD_Comparacao_Registrada Then
+            Mono.Data.Sqlite.SqliteFunction.RegisterFunction(GetType(BANCODADOS_Texto_Access))
+            BD_Comparacao_Registrada = True
+        End If
         Dim wNova As Boolean = Not System.IO.File.Exists(wArquivo) OrElse New System.IO.FileInfo(wArquivo).Length = 0
         wConexao = New Mono.Data.Sqlite.SqliteConnection("Data Source=" & wArquivo & ";Version=3")
         wConexao.Open()
@@ -187,10 +205,16 @@ Partial Module SR_BancoDados_2022
     End Sub
 
     ' The Access SQL of the callers, changed only where SQLite cannot run it: a column whose name
-    ' starts with a digit (tabverba's 13sal, 13sala) goes between brackets. Quoted text is kept.
+    ' starts with a digit (tabverba's 13sal, 13sala) goes between brackets, and a number written
+    ' against the next word (Str(FolhaUSU) & "AND verba ...") gets its space. Quoted text is kept.
     Private Function BANCODADOS_SQL_SQLite(SQLTEXTO As String) As String
         Return System.Text.RegularExpressions.Regex.Replace(SQLTEXTO, "('[^']*')|(""[^""]*"")|(?<![\w\[.])(\d+(?![eE]\d)[A-Za-z_]\w*)",
-            Function(m As System.Text.RegularExpressions.Match) If(m.Groups(3).Success, "[" & m.Value & "]", m.Value))
+            Function(m As System.Text.RegularExpressions.Match)
+                If Not m.Groups(3).Success Then Return m.Value
+                Dim wJunto As System.Text.RegularExpressions.Match = System.Text.RegularExpressions.Regex.Match(m.Value, "^(\d+)(AND|OR|ORDER|WHERE|GROUP)$", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+                If wJunto.Success Then Return wJunto.Groups(1).Value & " " & wJunto.Groups(2).Value
+                Return "[" & m.Value & "]"
+            End Function)
     End Function
 
     Private Sub BANCODADOS_Erro(ex As Exception, SQLTEXTO As String)
@@ -278,6 +302,8 @@ Partial Module SR_BancoDados_2022
             Case "tabfilial" : Declara.xTabFilial = wDados
             Case "tabfuncao" : Declara.xtabFuncao = wDados
             Case "tabgrupousu" : Declara.xTabGusu = wDados
+            Case "tabhelpcampo" : Declara.xTabHelpCampo = wDados
+            Case "tabhelpmenu" : Declara.xTabHelpMenu = wDados
             Case "tabhorario" : Declara.xTabHora = wDados
             Case "tablog" : Declara.xTabLOG = wDados
             Case "tablt" : Declara.xTabLT = wDados

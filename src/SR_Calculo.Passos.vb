@@ -1,4 +1,4 @@
-Partial Module SR_Calculo
+﻿Partial Module SR_Calculo
 
     ' Schedule code of the ESCALA (shift) schedule: the table 60 row whose codigo is 999999,
     ' sent in the eSocial contract events (s2200_horContratual_2022).
@@ -413,6 +413,16 @@ Final_Localiza:
         ww1(0) = wTotal
 
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>
+    ''' Credit (ww1(101)) for the months still left of the current licence when a bigger one is
+    ''' bought. The program holds no price list of the licence packages (tabclientes keeps only the
+    ''' quantities and the final date), so no credit can be valued: the purchase check refuses it
+    ''' and the new licence is priced in full.
+    ''' </summary>
+    Public Sub Calculo_Preco()
+        ww1(101) = 0
     End Sub
 
 End Module

@@ -52,16 +52,15 @@ Partial Module SR_LOAD
 
         '----- Conteúdo
         mLoadLista.Clear()
-        If wTipo = "*" Or wTipo = "" Then
-            ' O chamador monta a lista, ou os registros já lidos em xTabREG são mostrados.
-            FrmListx.ListSele.Items.Clear()
-            FrmListx.ListList.Items.Clear()
-            If wTipo = "*" Or Opcao = "EVENTUAIS_ESTABILIDADE_FINALIZAR" Or Opcao = "EVENTUAIS_ESTABILIDADE_EXCLUIR" Then
-                LFL_Registros_TabREG()
-            Else
-                ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
-                Exit Sub
-            End If
+        If wTipo = "*" Or (wTipo = "" And (Opcao = "EVENTUAIS_ESTABILIDADE_FINALIZAR" Or Opcao = "EVENTUAIS_ESTABILIDADE_EXCLUIR")) Then
+            ' Os registros que o chamador acabou de ler em xTabREG.
+            LFL_Registros_TabREG()
+        ElseIf wTipo = "" Then
+            ' O chamador monta a lista: a lista com marcação começa vazia (ele acrescenta depois);
+            ' a lista simples já vem preenchida por ele.
+            If wSele Then FrmListx.ListSele.Items.Clear()
+            ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
+            Exit Sub
         ElseIf wTipo = "CLASSIFICACAO" Then
             ' Preenche_Frm400_ListCLA monta as classificações logo depois.
         Else
@@ -109,6 +108,7 @@ Partial Module SR_LOAD
     ''' Texto do campo da linha, vazio quando nulo.
     ''' </summary>
     Private Function LFL_Campo(ByVal wRow As System.Data.DataRow, ByVal wCampo As String) As String
+        If wRow Is Nothing Then Return ""
         If wRow.Table.Columns.Contains(wCampo) = False Then Return ""
         If wRow.IsNull(wCampo) Then Return ""
         Return CStr(wRow(wCampo))
@@ -582,6 +582,204 @@ Partial Module SR_LOAD
 
         End Select
 
+    End Sub
+
+    ' Evita que a troca das listas da tela de arquivos, que dispara a seleção, recarregue a tela
+    ' enquanto ela está sendo montada.
+    Private mLoadFile_Ativo As Boolean = False
+
+    ''' <summary>
+    ''' Prepara a tela de escolha de arquivo no caminho wCaminho: as unidades (ListDrive), as pastas
+    ''' do caminho, relativas à unidade (ListDir), o título (mParaForm(11)) e o caminho em
+    ''' TxtArquivo. A lista de arquivos é montada por FrmFile_Pesquisa_Arquivos.
+    ''' </summary>
+    Public Sub LOAD_FrmFILE(ByVal wCaminho As String)
+        If mLoadFile_Ativo Then Exit Sub
+        mLoadFile_Ativo = True
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_LOAD = LOAD_FrmFILE"
+
+        If RTrim(mParaForm(11)) <> "" Then
+            FrmFilex.Text = "Lannelor - " & RTrim(mParaForm(11))
+            FrmFilex.lblMotivo.Text = RTrim(mParaForm(11))
+        End If
+
+        If FrmFilex.ListDrive.Items.Count = 0 Then
+            For Each wUnidade As System.IO.DriveInfo In System.IO.DriveInfo.GetDrives()
+                FrmFilex.ListDrive.Items.Add(wUnidade.Name)
+            Next
+        End If
+
+        ' A unidade do caminho é a escolhida na lista ou, sem escolha, a raiz do caminho.
+        Dim wUnidadeAtual As String = FrmFilex.ListDrive.Text
+        If wUnidadeAtual = "" Or Mid(wCaminho, 1, Len(wUnidadeAtual)) <> wUnidadeAtual Then wUnidadeAtual = System.IO.Path.GetPathRoot(wCaminho)
+
+        FrmFilex.ListDir.Items.Clear()
+        FrmFilex.ListFiles.Items.Clear()
+        If wCaminho <> "" AndAlso System.IO.Directory.Exists(wCaminho) Then
+            Try
+                For Each wPasta As String In System.IO.Directory.GetDirectories(wCaminho)
+                    FrmFilex.ListDir.Items.Add(Mid(wPasta, Len(wUnidadeAtual) + 1))
+                Next
+            Catch ex As UnauthorizedAccessException
+                FrmFilex.lblMotivo.Text = "Sem acesso à pasta " & wCaminho
+            End Try
+        End If
+
+        FrmFilex.TxtArquivo.Text = wCaminho
+
+        ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
+        mLoadFile_Ativo = False
+    End Sub
+
+    ''' <summary>
+    ''' Prepara a tela de fórmulas: no cadastro de fórmulas de pensão (menu 1-F) a lista traz as
+    ''' fórmulas gravadas (tabtab 99); vindo do gerador de relatórios (GERAR_FORMULA) traz as
+    ''' colunas já escolhidas para o relatório, que a fórmula pode usar.
+    ''' </summary>
+    Public Sub LOAD_FrmFormula1()
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_LOAD = LOAD_FrmFormula1"
+
+        FrmFormula1x.ListFormula.Items.Clear()
+        If Opcao1(ELop) = "GERAR_FORMULA" Then
+            FrmFormula1x.Text = "Lannelor - Gerador de Relatórios: Fórmula com as Colunas"
+            For Each wItem As Object In FrmGeraRx.ListCampos.Items
+                FrmFormula1x.ListFormula.Items.Add(CStr(wItem))
+            Next
+            FrmFormula1x.cmdGravar.Visible = True
+        Else
+            FrmFormula1x.Text = "Lannelor - Cadastro de Fórmulas de Pensão"
+            Dim wTab As Short = TabTab
+            TabTab = 99 : Acesso_TABTAB = 0
+            Call Leitura_TABTAB("", "acesso")
+            For z9 As Integer = 0 To xTabTab.Rows.Count - 1
+                xRow_TABTAB = xTabTab.Rows(z9)
+                Call ZeroAntes(xRow_TABTAB("acesso"), 6)
+                FrmFormula1x.ListFormula.Items.Add(CampoZero & " - " & RTrim(LFL_Campo(xRow_TABTAB, "nome")) & "  " & RTrim(LFL_Campo(xRow_TABTAB, "textomemo")))
+            Next
+            TabTab = wTab
+        End If
+        FrmFormula1x.gbForm.Visible = True
+        FrmFormula1x.Show()
+        FrmFormula1x.Focus()
+
+        ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>
+    ''' Prepara a escolha do funcionário (FrmFun1x): caixa e lista de nomes vazias, nenhum
+    ''' funcionário escolhido, e o botão de seleção de vários funcionários quando mParaForm(151) é
+    ''' "S".
+    ''' </summary>
+    Public Sub LOAD_FrmFun1()
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_LOAD = LOAD_FrmFun1"
+
+        Acesso_TabCAD = 0
+        ELselREG = 0
+        FrmFun1x.TxtRegistro.Text = ""
+        FrmFun1x.ListRegistro.Items.Clear()
+        FrmFun1x.ListRegistro.Visible = False
+        FrmFun1x.cmdSele.Visible = (mParaForm(151) = "S")
+        FrmFun1x.cmdVoltar.Visible = True
+        FrmFun1x.Left = (Screen.PrimaryScreen.WorkingArea.Width - FrmFun1x.Width) / 2
+        If FrmFun1x.Left < 0 Then FrmFun1x.Left = 0
+
+        ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>
+    ''' Prepara a tela de mudanças do funcionário (FrmFun5x) para a operação em Opcao: centralizada,
+    ''' com a área de dados e o botão de gravar à vista e o aviso escondido. Nas faltas a lista de
+    ''' dados recebe as datas informadas.
+    ''' </summary>
+    Public Sub LOAD_FrmFun5()
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_LOAD = LOAD_FrmFun5"
+
+        FrmFun5x.Left = (Screen.PrimaryScreen.WorkingArea.Width - FrmFun5x.Width) / 2
+        If FrmFun5x.Left < 0 Then FrmFun5x.Left = 0
+        FrmFun5x.gbForm.Visible = True
+        FrmFun5x.cmdGravar.Visible = True
+        FrmFun5x.cmdVoltar.Visible = True
+        FrmFun5x.lblAviso.Visible = False
+        FrmFun5x.ListREG.Visible = True
+        FrmFun5x.lblListREG.Visible = True
+        If Opcao = "EVENTOS_FALTAS_INFORMAR" Then
+            FrmFun5x.Text = "Lannelor - Lançamento de FALTAS"
+            FrmFun5x.lblListREG.Text = "Funcionário para Lançamento de FALTAS"
+            FrmFun5x.lblListDados.Text = "Datas das Faltas"
+            FrmFun5x.lblListDados.Visible = True
+            FrmFun5x.ListDados.Visible = True
+            FrmFun5x.ListDados.Items.Clear()
+        End If
+
+        ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>
+    ''' Abre a tela da pensão para a operação em Opcao (inclusão, alteração, alteração da fórmula
+    ''' ou cancelamento): título, campos liberados conforme a operação e a lista de bancos.
+    ''' </summary>
+    Public Sub LOAD_FrmPensao()
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_LOAD = LOAD_FrmPensao"
+
+        Call Preenche_ListBancos_Pensao()
+        Select Case Opcao
+            Case "CAD_PEN_INC" : FrmPensaox.Text = "Lannelor - Pensão: INCLUSÃO de Pensionista"
+            Case "CAD_PEN_ALT" : FrmPensaox.Text = "Lannelor - Pensão: ALTERAÇÃO da Pensionista"
+            Case "CAD_PEN_ALT_FORMULA" : FrmPensaox.Text = "Lannelor - Pensão: ALTERAÇÃO da Fórmula"
+            Case "CAD_PEN_CANCELA" : FrmPensaox.Text = "Lannelor - Pensão: CANCELAMENTO"
+        End Select
+        ' No cancelamento só a data final é informada.
+        Dim wEdita As Boolean = (Opcao <> "CAD_PEN_CANCELA")
+        FrmPensaox.txtPensao_Nome.Enabled = wEdita
+        FrmPensaox.txtPensao_CPF.Enabled = wEdita
+        FrmPensaox.txtPensao_DataInicio.Enabled = wEdita
+        FrmPensaox.txtPensao_DataNascimento.Enabled = wEdita
+        FrmPensaox.txtPensao_Desconto.Enabled = wEdita
+        FrmPensaox.txtPensao_ValorFixo.Enabled = wEdita
+        FrmPensaox.txtPensao_Qtd_SM.Enabled = wEdita
+        FrmPensaox.ListFormula.Enabled = wEdita
+        FrmPensaox.gbBanco.Enabled = wEdita
+        FrmPensaox.txtPensao_DataFinal.Enabled = True
+        FrmPensaox.gbForm.Visible = True
+        FrmPensaox.cmdGravar.Visible = True
+        FrmPensaox.Show()
+        FrmPensaox.Visible = True
+        FrmPensaox.Focus()
+
+        ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>
+    ''' Prepara a tela de texto (FrmTextox) com mParaForm: (1) posição horizontal, (2) largura,
+    ''' (3) topo, (11) título da janela e (12) o texto acima da caixa; a caixa fica vazia.
+    ''' </summary>
+    Public Sub LOAD_FrmTEXTO()
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_LOAD = LOAD_FrmTEXTO"
+
+        FrmTextox.Text = mParaForm(11)
+        FrmTextox.lblTexto.Text = mParaForm(12)
+        FrmTextox.lblTexto.Visible = True
+        FrmTextox.txtTexto.Text = ""
+        FrmTextox.Calendar1.Visible = False
+        If Val(mParaForm(2)) > 0 Then FrmTextox.Width = Val(mParaForm(2))
+        If Val(mParaForm(1)) > 0 Then
+            FrmTextox.Left = Val(mParaForm(1))
+        Else
+            FrmTextox.Left = (Screen.PrimaryScreen.WorkingArea.Width - FrmTextox.Width) / 2
+        End If
+        If Val(mParaForm(3)) > 0 Then FrmTextox.Top = Val(mParaForm(3))
+        FrmTextox.lblTexto.Left = 50
+        FrmTextox.txtTexto.Left = 50
+        FrmTextox.cmdVoltar.Left = 50
+        If FrmTextox.Width > 100 Then
+            FrmTextox.lblTexto.Width = FrmTextox.Width - 100
+            FrmTextox.txtTexto.Width = FrmTextox.Width - 100
+            FrmTextox.cmdVoltar.Width = FrmTextox.Width - 100
+        End If
+        FrmTextox.Show()
+        FrmTextox.txtTexto.Focus()
+
+        ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
 End Module

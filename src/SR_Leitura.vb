@@ -594,7 +594,7 @@ Module SR_Leitura
         If Declara.ELLocal < 0 Then Declara.ELLocal = 0
     End Sub
 
-    Public Sub Leitura_TABSIND(wAcesso As Int32, wClassifica As String)
+    Public Sub Leitura_TABSIND(wAcesso As Int32, Optional wClassifica As String = "")
         Declara.ELLocal = Declara.ELLocal + 1
         Declara.LocalPro(Declara.ELLocal) = "LEITURA = Leitura_TABSIND"
 
@@ -1593,7 +1593,7 @@ Module SR_Leitura
         If Declara.ELLocal < 0 Then Declara.ELLocal = 0
     End Sub
 
-    Public Sub Leitura_TabREG(wReg As String, wOp1 As String, wOp2 As String, wdata1i1 As String, wdata1i2 As String, wdata1f1 As String, wdata1f2 As String, wdata2i1 As String, wdata2i2 As String, wdata2f1 As String, wdata2f2 As String, wTXT16 As String, wClassifica As String)
+    Public Sub Leitura_TabREG(wReg As String, wOp1 As String, Optional wOp2 As String = "", Optional wdata1i1 As String = "", Optional wdata1i2 As String = "", Optional wdata1f1 As String = "", Optional wdata1f2 As String = "", Optional wdata2i1 As String = "", Optional wdata2i2 As String = "", Optional wdata2f1 As String = "", Optional wdata2f2 As String = "", Optional wTXT16 As String = "", Optional wClassifica As String = "")
         Declara.ELLocal = Declara.ELLocal + 1
         Declara.LocalPro(Declara.ELLocal) = "LEITURA = Leitura_TabREG"
 

@@ -8,6 +8,7 @@ Partial Module SR_Preenche
     ''' Texto de um campo da linha lida, vazio quando o campo é nulo.
     ''' </summary>
     Private Function Preenche_Campo(ByVal wRow As System.Data.DataRow, ByVal wCampo As String) As String
+        If wRow Is Nothing Then Return ""
         If wRow.Table.Columns.Contains(wCampo) = False Then Return ""
         If wRow.IsNull(wCampo) Then Return ""
         Return CStr(wRow(wCampo))
@@ -37,14 +38,12 @@ Partial Module SR_Preenche
         Call Leitura_TABTAB("", "nome")
 
         ELCidades = 0
-        If ERRO <> "E" Then
-            For z9 As Integer = 0 To xTabTab.Rows.Count - 1
-                xRow_TABTAB = xTabTab.Rows(z9)
-                Call ZeroAntes(xRow_TABTAB("acesso"), 6)
-                ELCidades = ELCidades + 1
-                mCidades(ELCidades) = CampoZero & " - " & Preenche_Ajusta(Preenche_Campo(xRow_TABTAB, "nome"), 30) & " " & Preenche_Ajusta(Preenche_Campo(xRow_TABTAB, "codigo"), 7) & " " & Preenche_Campo(xRow_TABTAB, "situacao")
-            Next
-        End If
+        For z9 As Integer = 0 To xTabTab.Rows.Count - 1
+            xRow_TABTAB = xTabTab.Rows(z9)
+            Call ZeroAntes(xRow_TABTAB("acesso"), 6)
+            ELCidades = ELCidades + 1
+            mCidades(ELCidades) = CampoZero & " - " & Preenche_Ajusta(Preenche_Campo(xRow_TABTAB, "nome"), 30) & " " & Preenche_Ajusta(Preenche_Campo(xRow_TABTAB, "codigo"), 7) & " " & Preenche_Campo(xRow_TABTAB, "situacao")
+        Next
 
         TabTab = wTab : Acesso_TABTAB = wAcesso
 
@@ -66,14 +65,12 @@ Partial Module SR_Preenche
         Call Leitura_TABTAB("", "nome")
 
         ELBairros = 0
-        If ERRO <> "E" Then
-            For z9 As Integer = 0 To xTabTab.Rows.Count - 1
-                xRow_TABTAB = xTabTab.Rows(z9)
-                Call ZeroAntes(xRow_TABTAB("acesso"), 6)
-                ELBairros = ELBairros + 1
-                mBairros(ELBairros) = CampoZero & " - " & Preenche_Ajusta(Preenche_Campo(xRow_TABTAB, "nome"), 30) & " " & Preenche_Ajusta(Preenche_Campo(xRow_TABTAB, "codigo"), 6)
-            Next
-        End If
+        For z9 As Integer = 0 To xTabTab.Rows.Count - 1
+            xRow_TABTAB = xTabTab.Rows(z9)
+            Call ZeroAntes(xRow_TABTAB("acesso"), 6)
+            ELBairros = ELBairros + 1
+            mBairros(ELBairros) = CampoZero & " - " & Preenche_Ajusta(Preenche_Campo(xRow_TABTAB, "nome"), 30) & " " & Preenche_Ajusta(Preenche_Campo(xRow_TABTAB, "codigo"), 6)
+        Next
 
         TabTab = wTab : Acesso_TABTAB = wAcesso : Acesso_TABTAB_Cidade = wCidade
 
@@ -82,7 +79,8 @@ Partial Module SR_Preenche
 
     ''' <summary>
     ''' Bancos (tabbanco) indexados pelo próprio número do banco: colunas 1-3 o número e 4-33 o
-    ''' nome. ELBanco fica com a quantidade de bancos lidos.
+    ''' nome, e os tipos de conta de cada banco em mBancoTipoConta. ELBanco fica com a quantidade
+    ''' de bancos lidos.
     ''' </summary>
     Public Sub Preenche_Matriz_Bancos()
         ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_Preenche = Preenche_Matriz_Bancos"
@@ -90,17 +88,20 @@ Partial Module SR_Preenche
         Call Leitura_TABBANCO(0)
 
         ELBanco = 0
-        If ERRO <> "E" Then
-            For z9 As Integer = 0 To xTabBanco.Rows.Count - 1
-                xRow_Banco = xTabBanco.Rows(z9)
-                Dim wNumero As Integer = Val(Preenche_Campo(xRow_Banco, "banco_numero"))
-                If wNumero > 0 And wNumero <= UBound(mBancos) Then
-                    Call ZeroAntes(wNumero, 3)
-                    mBancos(wNumero) = CampoZero & Preenche_Ajusta(Preenche_Campo(xRow_Banco, "banco_nome"), 30)
-                    ELBanco = ELBanco + 1
+        For z9 As Integer = 0 To xTabBanco.Rows.Count - 1
+            xRow_Banco = xTabBanco.Rows(z9)
+            Dim wNumero As Integer = Val(Preenche_Campo(xRow_Banco, "banco_numero"))
+            If wNumero > 0 And wNumero <= UBound(mBancos) Then
+                Call ZeroAntes(wNumero, 3)
+                mBancos(wNumero) = CampoZero & Preenche_Ajusta(Preenche_Campo(xRow_Banco, "banco_nome"), 30)
+                ' Tipos de conta aceitos: 1 corrente, 2 salário, 3 poupança e, na Caixa (104),
+                ' 4 conta Caixa Fácil.
+                If wNumero <= UBound(mBancoTipoConta) Then
+                    If wNumero = 104 Then mBancoTipoConta(wNumero) = "1234" Else mBancoTipoConta(wNumero) = "123"
                 End If
-            Next
-        End If
+                ELBanco = ELBanco + 1
+            End If
+        Next
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
@@ -115,15 +116,13 @@ Partial Module SR_Preenche
         Call Leitura_TabCC(Preenche_Situacao(wSituacao), "", wClassifica)
 
         ELcc = 0 : ELselCC = 0
-        If ERRO <> "E" Then
-            For z9 As Integer = 0 To xTabCC.Rows.Count - 1
-                xRow_CC = xTabCC.Rows(z9)
-                ELcc = ELcc + 1
-                mCC(ELcc) = Preenche_Ajusta(Preenche_Campo(xRow_CC, "codigo"), 16) & " - " & RTrim(Preenche_Campo(xRow_CC, "nome"))
-                ELselCC = ELselCC + 1
-                mselCC(ELselCC) = mCC(ELcc)
-            Next
-        End If
+        For z9 As Integer = 0 To xTabCC.Rows.Count - 1
+            xRow_CC = xTabCC.Rows(z9)
+            ELcc = ELcc + 1
+            mCC(ELcc) = Preenche_Ajusta(Preenche_Campo(xRow_CC, "codigo"), 16) & " - " & RTrim(Preenche_Campo(xRow_CC, "nome"))
+            ELselCC = ELselCC + 1
+            mselCC(ELselCC) = mCC(ELcc)
+        Next
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
@@ -138,16 +137,14 @@ Partial Module SR_Preenche
         Call Leitura_TabCC(Preenche_Situacao(wSituacao), "", wClassifica)
 
         ELcc = 0
-        If ERRO <> "E" Then
-            For z9 As Integer = 0 To xTabCC.Rows.Count - 1
-                xRow_CC = xTabCC.Rows(z9)
-                ELcc = ELcc + 1
-                w1s = RTrim(Preenche_Campo(xRow_CC, "tomador"))
-                If w1s = "0" Then w1s = ""
-                If w1s <> "" Then w1s = "Tomador: " & w1s
-                mCCTomador(ELcc) = Preenche_Ajusta(Preenche_Campo(xRow_CC, "codigo"), 16) & " - " & Preenche_Ajusta(Preenche_Campo(xRow_CC, "nome"), 40) & " " & w1s
-            Next
-        End If
+        For z9 As Integer = 0 To xTabCC.Rows.Count - 1
+            xRow_CC = xTabCC.Rows(z9)
+            ELcc = ELcc + 1
+            w1s = RTrim(Preenche_Campo(xRow_CC, "tomador"))
+            If w1s = "0" Then w1s = ""
+            If w1s <> "" Then w1s = "Tomador: " & w1s
+            mCCTomador(ELcc) = Preenche_Ajusta(Preenche_Campo(xRow_CC, "codigo"), 16) & " - " & Preenche_Ajusta(Preenche_Campo(xRow_CC, "nome"), 40) & " " & w1s
+        Next
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
@@ -178,14 +175,12 @@ Partial Module SR_Preenche
         Call ACCESS_DATASET(SQLTEXTO, "tabci", "folhafix")
 
         ELCI = 0
-        If ERRO <> "E" Then
-            For z9 As Integer = 0 To xtabci.Rows.Count - 1
-                xRow_CI = xtabci.Rows(z9)
-                Call ZeroAntes(xRow_CI("acesso"), 6)
-                ELCI = ELCI + 1
-                mCI(ELCI) = CampoZero & " - " & Preenche_Ajusta(Preenche_Campo(xRow_CI, "nome"), 40) & " " & Preenche_Ajusta(Preenche_Campo(xRow_CI, "cpf"), 11) & " " & Preenche_Campo(xRow_CI, "categoria")
-            Next
-        End If
+        For z9 As Integer = 0 To xtabci.Rows.Count - 1
+            xRow_CI = xtabci.Rows(z9)
+            Call ZeroAntes(xRow_CI("acesso"), 6)
+            ELCI = ELCI + 1
+            mCI(ELCI) = CampoZero & " - " & Preenche_Ajusta(Preenche_Campo(xRow_CI, "nome"), 40) & " " & Preenche_Ajusta(Preenche_Campo(xRow_CI, "cpf"), 11) & " " & Preenche_Campo(xRow_CI, "categoria")
+        Next
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
@@ -209,29 +204,27 @@ Partial Module SR_Preenche
         Call ACCESS_DATASET(SQLTEXTO, "tabcim", "FOLHAnnn")
 
         ELselCIM = 0
-        If ERRO <> "E" Then
-            For z9 As Integer = 0 To xtabcim.Rows.Count - 1
-                xRow_CIm = xtabcim.Rows(z9)
-                Call ZeroAntes(xRow_CIm("registro"), 6)
-                Dim wLinha As String = CampoZero
-                w1s = Preenche_Campo(xRow_CIm, "datamov")
-                wLinha = wLinha & Preenche_Ajusta(Mid(w1s, 7, 2) & Mid(w1s, 5, 2) & Mid(w1s, 1, 4), 8)
-                Call PONTUA(Val(Preenche_Campo(xRow_CIm, "valor")), 2)
-                wLinha = wLinha & Space(14 - Len(Mid(wwsNew(1), 1, 14))) & Mid(wwsNew(1), 1, 14) & "  "
-                Call ZeroAntes(xRow_CIm("acesso"), 8)
-                wLinha = wLinha & CampoZero & " "
-                Dim wNome As String = ""
-                For z8 As Integer = 1 To ELCI
-                    If Val(Mid(mCI(z8), 1, 6)) = Val(Preenche_Campo(xRow_CIm, "registro")) Then
-                        wNome = Mid(mCI(z8), 10, 40)
-                        Exit For
-                    End If
-                Next
-                wLinha = wLinha & Preenche_Ajusta(wNome, 40) & " " & RTrim(Preenche_Campo(xRow_CIm, "historico"))
-                ELselCIM = ELselCIM + 1
-                mselCIm(ELselCIM) = wLinha
+        For z9 As Integer = 0 To xtabcim.Rows.Count - 1
+            xRow_CIm = xtabcim.Rows(z9)
+            Call ZeroAntes(xRow_CIm("registro"), 6)
+            Dim wLinha As String = CampoZero
+            w1s = Preenche_Campo(xRow_CIm, "datamov")
+            wLinha = wLinha & Preenche_Ajusta(Mid(w1s, 7, 2) & Mid(w1s, 5, 2) & Mid(w1s, 1, 4), 8)
+            Call PONTUA(Val(Preenche_Campo(xRow_CIm, "valor")), 2)
+            wLinha = wLinha & Space(14 - Len(Mid(wwsNew(1), 1, 14))) & Mid(wwsNew(1), 1, 14) & "  "
+            Call ZeroAntes(xRow_CIm("acesso"), 8)
+            wLinha = wLinha & CampoZero & " "
+            Dim wNome As String = ""
+            For z8 As Integer = 1 To ELCI
+                If Val(Mid(mCI(z8), 1, 6)) = Val(Preenche_Campo(xRow_CIm, "registro")) Then
+                    wNome = Mid(mCI(z8), 10, 40)
+                    Exit For
+                End If
             Next
-        End If
+            wLinha = wLinha & Preenche_Ajusta(wNome, 40) & " " & RTrim(Preenche_Campo(xRow_CIm, "historico"))
+            ELselCIM = ELselCIM + 1
+            mselCIm(ELselCIM) = wLinha
+        Next
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
@@ -311,23 +304,21 @@ Partial Module SR_Preenche
         Call ACCESS_DATASET(SQLTEXTO, "tabfolhas", "FOLHAnnn")
 
         ELselFOLHAS = 0
-        If ERRO <> "E" Then
-            For z9 As Integer = 0 To xTabFolhas.Rows.Count - 1
-                xRow_Folha = xTabFolhas.Rows(z9)
-                w1s = Preenche_Campo(xRow_Folha, "folhatipo")
-                If UCase(wCom13) = "NAO" And (w1s = "1" Or w1s = "2") Then Continue For
-                Call ZeroAntes(xRow_Folha("folha"), 6)
-                Dim wLinha As String = CampoZero & Preenche_Ajusta(Preenche_Campo(xRow_Folha, "situacao"), 1)
-                Call ZeroAntes(Val(Preenche_Campo(xRow_Folha, "folhaseq")), 2)
-                wLinha = wLinha & CampoZero & Preenche_Ajusta(w1s, 1)
-                If UCase(wLayout) <> "SIMPLES" Then
-                    Call BarraData_FolhaMesAno(xRow_Folha("folha"))
-                    wLinha = wLinha & " - " & wd
-                End If
-                ELselFOLHAS = ELselFOLHAS + 1
-                mselFOLHAS(ELselFOLHAS) = wLinha
-            Next
-        End If
+        For z9 As Integer = 0 To xTabFolhas.Rows.Count - 1
+            xRow_Folha = xTabFolhas.Rows(z9)
+            w1s = Preenche_Campo(xRow_Folha, "folhatipo")
+            If UCase(wCom13) = "NAO" And (w1s = "1" Or w1s = "2") Then Continue For
+            Call ZeroAntes(xRow_Folha("folha"), 6)
+            Dim wLinha As String = CampoZero & Preenche_Ajusta(Preenche_Campo(xRow_Folha, "situacao"), 1)
+            Call ZeroAntes(Val(Preenche_Campo(xRow_Folha, "folhaseq")), 2)
+            wLinha = wLinha & CampoZero & Preenche_Ajusta(w1s, 1)
+            If UCase(wLayout) <> "SIMPLES" Then
+                Call BarraData_FolhaMesAno(xRow_Folha("folha"))
+                wLinha = wLinha & " - " & wd
+            End If
+            ELselFOLHAS = ELselFOLHAS + 1
+            mselFOLHAS(ELselFOLHAS) = wLinha
+        Next
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
@@ -347,16 +338,14 @@ Partial Module SR_Preenche
         Call ACCESS_DATASET(SQLTEXTO, "tabfuncao", "folhafix")
 
         ELFuncao = 0
-        If ERRO <> "E" Then
-            For z9 As Integer = 0 To xtabFuncao.Rows.Count - 1
-                xRow_Funcao = xtabFuncao.Rows(z9)
-                Call ZeroAntes(xRow_Funcao("acesso"), 6)
-                ELFuncao = ELFuncao + 1
-                mFUNCAO(ELFuncao) = CampoZero & " - " & Preenche_Ajusta(Preenche_Campo(xRow_Funcao, "nome"), 25) & Preenche_Ajusta(Preenche_Campo(xRow_Funcao, "cbo"), 6)
-                Dim wAcesso As Integer = Val(Preenche_Campo(xRow_Funcao, "acesso"))
-                If wAcesso > 0 And wAcesso <= UBound(Funcao50) Then Funcao50(wAcesso) = RTrim(Preenche_Campo(xRow_Funcao, "nome"))
-            Next
-        End If
+        For z9 As Integer = 0 To xtabFuncao.Rows.Count - 1
+            xRow_Funcao = xtabFuncao.Rows(z9)
+            Call ZeroAntes(xRow_Funcao("acesso"), 6)
+            ELFuncao = ELFuncao + 1
+            mFUNCAO(ELFuncao) = CampoZero & " - " & Preenche_Ajusta(Preenche_Campo(xRow_Funcao, "nome"), 25) & Preenche_Ajusta(Preenche_Campo(xRow_Funcao, "cbo"), 6)
+            Dim wAcesso As Integer = Val(Preenche_Campo(xRow_Funcao, "acesso"))
+            If wAcesso > 0 And wAcesso <= UBound(Funcao50) Then Funcao50(wAcesso) = RTrim(Preenche_Campo(xRow_Funcao, "nome"))
+        Next
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
@@ -379,17 +368,15 @@ Partial Module SR_Preenche
             mHora(z8) = ""
         Next
         ELHora = 0
-        If ERRO <> "E" Then
-            For z9 As Integer = 0 To xTabHora.Rows.Count - 1
-                xRow_Hora = xTabHora.Rows(z9)
-                Dim wAcesso As Integer = Val(Preenche_Campo(xRow_Hora, "acesso"))
-                If wAcesso > 0 And wAcesso <= UBound(mHora) Then
-                    Call ZeroAntes(wAcesso, 6)
-                    mHora(wAcesso) = CampoZero & " - " & Preenche_Ajusta(Preenche_Campo(xRow_Hora, "nome"), 40) & Preenche_Campo(xRow_Hora, "situacao")
-                    If wAcesso > ELHora Then ELHora = wAcesso
-                End If
-            Next
-        End If
+        For z9 As Integer = 0 To xTabHora.Rows.Count - 1
+            xRow_Hora = xTabHora.Rows(z9)
+            Dim wAcesso As Integer = Val(Preenche_Campo(xRow_Hora, "acesso"))
+            If wAcesso > 0 And wAcesso <= UBound(mHora) Then
+                Call ZeroAntes(wAcesso, 6)
+                mHora(wAcesso) = CampoZero & " - " & Preenche_Ajusta(Preenche_Campo(xRow_Hora, "nome"), 40) & Preenche_Campo(xRow_Hora, "situacao")
+                If wAcesso > ELHora Then ELHora = wAcesso
+            End If
+        Next
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
@@ -440,13 +427,11 @@ Partial Module SR_Preenche
         Call ACCESS_DATASET(SQLTEXTO, "tabcad", "FOLHAnnn")
 
         ELCAD = 0
-        If ERRO <> "E" Then
-            For z9 As Integer = 0 To xTabCAD2.Rows.Count - 1
-                xRow_CAD2 = xTabCAD2.Rows(z9)
-                ELCAD = ELCAD + 1
-                mRegCAD(ELCAD) = Preenche_Linha_RegCAD(wCampos)
-            Next
-        End If
+        For z9 As Integer = 0 To xTabCAD2.Rows.Count - 1
+            xRow_CAD2 = xTabCAD2.Rows(z9)
+            ELCAD = ELCAD + 1
+            mRegCAD(ELCAD) = Preenche_Linha_RegCAD(wCampos)
+        Next
 
         nTabCAD = wnTabCAD
         SQLTEXTO = wSQL
@@ -468,13 +453,11 @@ Partial Module SR_Preenche
         Call ACCESS_DATASET(SQLTEXTO, "tabcad", "FOLHAnnn")
 
         ELCAD = 0
-        If ERRO <> "E" Then
-            For z9 As Integer = 0 To xTabCAD2.Rows.Count - 1
-                xRow_CAD2 = xTabCAD2.Rows(z9)
-                ELCAD = ELCAD + 1
-                mRegCAD(ELCAD) = Preenche_Linha_RegCAD("102154158")
-            Next
-        End If
+        For z9 As Integer = 0 To xTabCAD2.Rows.Count - 1
+            xRow_CAD2 = xTabCAD2.Rows(z9)
+            ELCAD = ELCAD + 1
+            mRegCAD(ELCAD) = Preenche_Linha_RegCAD("102154158")
+        Next
 
         nTabCAD = wnTabCAD
         SQLTEXTO = wSQL
@@ -496,38 +479,36 @@ Partial Module SR_Preenche
         If RTrim(wCampo) = "" Then wCampo = "nome"
 
         ELtabtab = 0
-        If ERRO <> "E" Then
-            For z9 As Integer = 0 To xTabTab.Rows.Count - 1
-                xRow_TABTAB = xTabTab.Rows(z9)
-                If UCase(wComAcesso) = "S" Then
-                    Call ZeroAntes(xRow_TABTAB("acesso"), 6)
+        For z9 As Integer = 0 To xTabTab.Rows.Count - 1
+            xRow_TABTAB = xTabTab.Rows(z9)
+            If UCase(wComAcesso) = "S" Then
+                Call ZeroAntes(xRow_TABTAB("acesso"), 6)
+            Else
+                Call ZeroAntes(Val(Preenche_Campo(xRow_TABTAB, "codigo")), 6)
+            End If
+            Dim wLinha As String = CampoZero & " - "
+            w1s = Preenche_Campo(xRow_TABTAB, wCampo)
+            If TabTab = 6 Then
+                If Mid(w1s, 1, 4) = "9999" Then
+                    wLinha = wLinha & Mid(w1s, 7, 2) & "/" & Mid(w1s, 5, 2) & "      "
                 Else
-                    Call ZeroAntes(Val(Preenche_Campo(xRow_TABTAB, "codigo")), 6)
+                    Call BarraData(Mid(w1s, 1, 8), "I")
+                    wLinha = wLinha & wd
                 End If
-                Dim wLinha As String = CampoZero & " - "
-                w1s = Preenche_Campo(xRow_TABTAB, wCampo)
-                If TabTab = 6 Then
-                    If Mid(w1s, 1, 4) = "9999" Then
-                        wLinha = wLinha & Mid(w1s, 7, 2) & "/" & Mid(w1s, 5, 2) & "      "
-                    Else
-                        Call BarraData(Mid(w1s, 1, 8), "I")
-                        wLinha = wLinha & wd
-                    End If
-                    If Val(Mid(w1s, 10, 6)) > 0 Then
-                        Acesso_Cidade1 = Val(Mid(w1s, 10, 6))
-                        Call Leitura_Unica_Encontra_CIDADE()
-                        If ELselCidade > 0 Then wLinha = wLinha & "   " & RTrim(Mid(mCidades(ELselCidade), 10, 30))
-                    Else
-                        wLinha = wLinha & "   TODAS AS CIDADES"
-                    End If
+                If Val(Mid(w1s, 10, 6)) > 0 Then
+                    Acesso_Cidade1 = Val(Mid(w1s, 10, 6))
+                    Call Leitura_Unica_Encontra_CIDADE()
+                    If ELselCidade > 0 Then wLinha = wLinha & "   " & RTrim(Mid(mCidades(ELselCidade), 10, 30))
                 Else
-                    wLinha = wLinha & RTrim(w1s)
+                    wLinha = wLinha & "   TODAS AS CIDADES"
                 End If
-                If UCase(wComCodigo) = "S" Then wLinha = Preenche_Ajusta(wLinha, 60) & RTrim(Preenche_Campo(xRow_TABTAB, "codigo"))
-                ELtabtab = ELtabtab + 1
-                mselTABTAB(ELtabtab) = wLinha
-            Next
-        End If
+            Else
+                wLinha = wLinha & RTrim(w1s)
+            End If
+            If UCase(wComCodigo) = "S" Then wLinha = Preenche_Ajusta(wLinha, 60) & RTrim(Preenche_Campo(xRow_TABTAB, "codigo"))
+            ELtabtab = ELtabtab + 1
+            mselTABTAB(ELtabtab) = wLinha
+        Next
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
@@ -551,24 +532,22 @@ Partial Module SR_Preenche
         Else
             ELtabtabx = 0
         End If
-        If ERRO <> "E" Then
-            For z9 As Integer = 0 To xTabTabx.Rows.Count - 1
-                xRow_TABTABx = xTabTabx.Rows(z9)
-                If TabTab = 514 Then
-                    Call ZeroAntes(xRow_TABTABx("acesso"), 6)
-                    w1s = CampoZero
-                    Call ZeroAntes(Val(Preenche_Campo(xRow_TABTABx, "codigo")), 6)
-                    ELtabtabx_514_Menu = ELtabtabx_514_Menu + 1
-                    mTABTABx_514_Menu(ELtabtabx_514_Menu) = w1s & CampoZero & RTrim(Preenche_Campo(xRow_TABTABx, "nome"))
-                Else
-                    Call ZeroAntes(Val(Preenche_Campo(xRow_TABTABx, "codigo")), 2)
-                    w1s = CampoZero
-                    Call ZeroAntes(Val(Preenche_Campo(xRow_TABTABx, "textomemo")), 2)
-                    ELtabtabx = ELtabtabx + 1
-                    mTABTABx(ELtabtabx) = w1s & "-" & CampoZero & " - " & RTrim(Preenche_Campo(xRow_TABTABx, "nome"))
-                End If
-            Next
-        End If
+        For z9 As Integer = 0 To xTabTabx.Rows.Count - 1
+            xRow_TABTABx = xTabTabx.Rows(z9)
+            If TabTab = 514 Then
+                Call ZeroAntes(xRow_TABTABx("acesso"), 6)
+                w1s = CampoZero
+                Call ZeroAntes(Val(Preenche_Campo(xRow_TABTABx, "codigo")), 6)
+                ELtabtabx_514_Menu = ELtabtabx_514_Menu + 1
+                mTABTABx_514_Menu(ELtabtabx_514_Menu) = w1s & CampoZero & RTrim(Preenche_Campo(xRow_TABTABx, "nome"))
+            Else
+                Call ZeroAntes(Val(Preenche_Campo(xRow_TABTABx, "codigo")), 2)
+                w1s = CampoZero
+                Call ZeroAntes(Val(Preenche_Campo(xRow_TABTABx, "textomemo")), 2)
+                ELtabtabx = ELtabtabx + 1
+                mTABTABx(ELtabtabx) = w1s & "-" & CampoZero & " - " & RTrim(Preenche_Campo(xRow_TABTABx, "nome"))
+            End If
+        Next
 
         TabTab = wTab : Acesso_TABTAB = wAcesso
 
@@ -593,14 +572,12 @@ Partial Module SR_Preenche
         End If
 
         ELeSocial(wTabela) = 0
-        If ERRO <> "E" Then
-            For z9 As Integer = 0 To xTabTabx.Rows.Count - 1
-                xRow_TABTABx = xTabTabx.Rows(z9)
-                If Preenche_Campo(xRow_TABTABx, "situacao") = "D" Then Continue For
-                ELeSocial(wTabela) = ELeSocial(wTabela) + 1
-                mEsocial(wTabela, ELeSocial(wTabela)) = RTrim(Preenche_Campo(xRow_TABTABx, "codigo")) & " - " & RTrim(Preenche_Campo(xRow_TABTABx, "nome"))
-            Next
-        End If
+        For z9 As Integer = 0 To xTabTabx.Rows.Count - 1
+            xRow_TABTABx = xTabTabx.Rows(z9)
+            If Preenche_Campo(xRow_TABTABx, "situacao") = "D" Then Continue For
+            ELeSocial(wTabela) = ELeSocial(wTabela) + 1
+            mEsocial(wTabela, ELeSocial(wTabela)) = RTrim(Preenche_Campo(xRow_TABTABx, "codigo")) & " - " & RTrim(Preenche_Campo(xRow_TABTABx, "nome"))
+        Next
 
         TabTab = wTab : Acesso_TABTAB = wAcesso
 

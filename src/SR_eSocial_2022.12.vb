@@ -143,7 +143,7 @@ Partial Module SR_eSocial_2022
                 ww1s = "%." & eSocial_Ambiente & ".%"
                 SQLTEXTO = "SELECT * FROM tabesocial WHERE layout = '2298' and codigo1 = " & Str(xRow_CAD("registro")) & " and resultado LIKE '" & ww1s & "' order by resultado DESC"
 
-                ACCESS_DATASET(SQLTEXTO, "tabesocial")
+                ACCESS_DATASET(SQLTEXTO, "tabesocial", "FOLHAnnn")
 
                 If xTabeSocial2.Rows.Count > 0 Then
                     '*** pode ter dois recibos se o arquivo foi enviado por Lote
@@ -245,7 +245,7 @@ Partial Module SR_eSocial_2022
         If controle_exclusao > 0 Then
             For z1 = 1 To controle_exclusao
                 SQLTEXTO = "DELETE FROM tabesocial WHERE acesso = " & Str(mExclusao(z1))
-                ACCESS_DATASET(SQLTEXTO, "tabesocial")
+                ACCESS_DATASET(SQLTEXTO, "tabesocial", "FOLHAnnn")
             Next
         End If
 

@@ -3,9 +3,11 @@
 -- F<client>_<company>.ACCDB, FOLHAFIX_<client>.ACCDB, LANNELORX.ACCDB and the others the code names)
 -- gets every table below; the CREATEs run each time a base file is first opened by the program, so a
 -- table added here also reaches the files that exist already.
--- Tables and columns are those the code names in its SQL and reads from its rows. Text columns compare
--- without regard to case (COLLATE NOCASE), as Access did. Dates are text "yyyymmdd", with "0" for none,
--- as the code writes them. acesso, where the code uses it, is the automatic key.
+-- Tables and columns are those the code names in its SQL and reads from its rows. Text columns are
+-- COLLATE NOCASE, which SR_BancoDados_2022 makes compare as Access did: without regard to case or to
+-- trailing spaces. Numbers the code compares or sums are INTEGER (codes, keys, months) or DOUBLE
+-- (values, quantities, rates). Dates are text "yyyymmdd", with "0" for none, as the code writes them.
+-- acesso, where the code uses it, is the automatic key.
 -- Statements end with ";" at the end of a line.
 
 CREATE TABLE IF NOT EXISTS tabbanco (
@@ -311,7 +313,7 @@ CREATE TABLE IF NOT EXISTS tabempresas (
     valor_arredondar_fol DOUBLE DEFAULT 0,
     valor_arredondar_fer DOUBLE DEFAULT 0,
     valor_arredondar_adq DOUBLE DEFAULT 0,
-    peradianta DOUBLE DEFAULT 0,
+    peradianta TEXT COLLATE NOCASE DEFAULT '',
     pervalet DOUBLE DEFAULT 0,
     esocial_tab08_classetrib TEXT COLLATE NOCASE DEFAULT '',
     per13a TEXT COLLATE NOCASE DEFAULT '',
@@ -329,18 +331,18 @@ CREATE TABLE IF NOT EXISTS tabempresas (
 
 CREATE TABLE IF NOT EXISTS tabesocial (
     acesso INTEGER PRIMARY KEY AUTOINCREMENT,
-    codigo1 INTEGER DEFAULT 0,
-    codigo2 TEXT COLLATE NOCASE DEFAULT '',
-    datacad TEXT COLLATE NOCASE DEFAULT '0',
-    flag1 TEXT COLLATE NOCASE DEFAULT '',
-    folha INTEGER DEFAULT 0,
-    folhatipo TEXT COLLATE NOCASE DEFAULT '',
-    horacad TEXT COLLATE NOCASE DEFAULT '0',
     id TEXT COLLATE NOCASE DEFAULT '',
     id_origem TEXT COLLATE NOCASE DEFAULT '',
     layout TEXT COLLATE NOCASE DEFAULT '',
-    lote INTEGER DEFAULT 0,
-    resultado TEXT COLLATE NOCASE DEFAULT ''
+    codigo1 INTEGER DEFAULT 0,
+    codigo2 TEXT COLLATE NOCASE DEFAULT '',
+    resultado TEXT COLLATE NOCASE DEFAULT '',
+    flag1 TEXT COLLATE NOCASE DEFAULT '',
+    folha INTEGER DEFAULT 0,
+    folhatipo TEXT COLLATE NOCASE DEFAULT '',
+    datacad TEXT COLLATE NOCASE DEFAULT '0',
+    horacad TEXT COLLATE NOCASE DEFAULT '0',
+    lote INTEGER DEFAULT 0
 );
 
 CREATE TABLE IF NOT EXISTS tabfilial (
@@ -395,15 +397,15 @@ CREATE TABLE IF NOT EXISTS tabfix (
 
 CREATE TABLE IF NOT EXISTS tabfolhas (
     acesso INTEGER PRIMARY KEY AUTOINCREMENT,
-    autenticacao TEXT COLLATE NOCASE DEFAULT '',
-    calculo_qtd INTEGER DEFAULT 0,
     folha INTEGER DEFAULT 0,
-    folhaseq INTEGER DEFAULT 0,
     folhatipo TEXT COLLATE NOCASE DEFAULT '',
+    folhaseq INTEGER DEFAULT 0,
+    situacao TEXT COLLATE NOCASE DEFAULT '',
+    calculo_qtd INTEGER DEFAULT 0,
+    lacre_numero INTEGER DEFAULT 0,
     lacre_data TEXT COLLATE NOCASE DEFAULT '0',
     lacre_hora TEXT COLLATE NOCASE DEFAULT '0',
-    lacre_numero INTEGER DEFAULT 0,
-    situacao TEXT COLLATE NOCASE DEFAULT ''
+    autenticacao TEXT COLLATE NOCASE DEFAULT ''
 );
 
 CREATE TABLE IF NOT EXISTS tabfuncao (
@@ -420,9 +422,21 @@ CREATE TABLE IF NOT EXISTS tabfuncao (
 
 CREATE TABLE IF NOT EXISTS tabgrupousu (
     acesso INTEGER PRIMARY KEY AUTOINCREMENT,
-    menu_codigo TEXT COLLATE NOCASE DEFAULT '',
+    situacao TEXT COLLATE NOCASE DEFAULT '',
     nome TEXT COLLATE NOCASE DEFAULT '',
-    situacao TEXT COLLATE NOCASE DEFAULT ''
+    menu_codigo TEXT COLLATE NOCASE DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS tabhelpcampo (
+    codigo TEXT COLLATE NOCASE DEFAULT '',
+    sequencia INTEGER DEFAULT 0,
+    texto TEXT COLLATE NOCASE DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS tabhelpmenu (
+    linha INTEGER DEFAULT 0,
+    menu TEXT COLLATE NOCASE DEFAULT '',
+    texto TEXT COLLATE NOCASE DEFAULT ''
 );
 
 CREATE TABLE IF NOT EXISTS tabhorario (
@@ -435,10 +449,12 @@ CREATE TABLE IF NOT EXISTS tabhorario (
 CREATE TABLE IF NOT EXISTS tablog (
     acesso INTEGER PRIMARY KEY AUTOINCREMENT,
     datausu TEXT COLLATE NOCASE DEFAULT '0',
-    folha INTEGER DEFAULT 0,
     horausu TEXT COLLATE NOCASE DEFAULT '0',
+    usuario INTEGER DEFAULT 0,
+    registro INTEGER DEFAULT 0,
+    folha INTEGER DEFAULT 0,
     menu TEXT COLLATE NOCASE DEFAULT '',
-    registro INTEGER DEFAULT 0
+    historico TEXT COLLATE NOCASE DEFAULT ''
 );
 
 CREATE TABLE IF NOT EXISTS tablt (
@@ -513,19 +529,24 @@ CREATE TABLE IF NOT EXISTS tabparat (
 
 CREATE TABLE IF NOT EXISTS tabpensao (
     acesso INTEGER PRIMARY KEY AUTOINCREMENT,
-    centrocusto TEXT COLLATE NOCASE DEFAULT '',
-    cpf TEXT COLLATE NOCASE DEFAULT '',
-    datafinal TEXT COLLATE NOCASE DEFAULT '0',
-    datainicial TEXT COLLATE NOCASE DEFAULT '0',
-    datanascimento TEXT COLLATE NOCASE DEFAULT '0',
-    formula TEXT COLLATE NOCASE DEFAULT '',
-    nome TEXT COLLATE NOCASE DEFAULT '',
-    pensionista_codigo INTEGER DEFAULT 0,
-    perdesconto DOUBLE DEFAULT 0,
-    qtdsm DOUBLE DEFAULT 0,
     registro INTEGER DEFAULT 0,
+    pensionista_codigo INTEGER DEFAULT 0,
+    nome TEXT COLLATE NOCASE DEFAULT '',
+    cpf TEXT COLLATE NOCASE DEFAULT '',
+    datanascimento TEXT COLLATE NOCASE DEFAULT '0',
+    datainicial TEXT COLLATE NOCASE DEFAULT '0',
+    datafinal TEXT COLLATE NOCASE DEFAULT '0',
+    formula TEXT COLLATE NOCASE DEFAULT '',
+    valorfixo DOUBLE DEFAULT 0,
+    qtdsm DOUBLE DEFAULT 0,
+    perdesconto DOUBLE DEFAULT 0,
     relacionamento TEXT COLLATE NOCASE DEFAULT '',
-    valorfixo DOUBLE DEFAULT 0
+    centrocusto TEXT COLLATE NOCASE DEFAULT '',
+    [13sal] TEXT COLLATE NOCASE DEFAULT '',
+    agencia TEXT COLLATE NOCASE DEFAULT '',
+    banco TEXT COLLATE NOCASE DEFAULT '',
+    conta TEXT COLLATE NOCASE DEFAULT '',
+    ferias TEXT COLLATE NOCASE DEFAULT ''
 );
 
 CREATE TABLE IF NOT EXISTS tabreg (
@@ -555,7 +576,21 @@ CREATE TABLE IF NOT EXISTS tabreg (
 );
 
 CREATE TABLE IF NOT EXISTS tabresp (
-    acesso INTEGER PRIMARY KEY AUTOINCREMENT
+    tipo TEXT COLLATE NOCASE DEFAULT '',
+    cnpj TEXT COLLATE NOCASE DEFAULT '',
+    nome TEXT COLLATE NOCASE DEFAULT '',
+    contato TEXT COLLATE NOCASE DEFAULT '',
+    endereco TEXT COLLATE NOCASE DEFAULT '',
+    numero TEXT COLLATE NOCASE DEFAULT '',
+    complemento TEXT COLLATE NOCASE DEFAULT '',
+    bairro TEXT COLLATE NOCASE DEFAULT '',
+    cidade TEXT COLLATE NOCASE DEFAULT '',
+    estado TEXT COLLATE NOCASE DEFAULT '',
+    cep TEXT COLLATE NOCASE DEFAULT '',
+    ddd TEXT COLLATE NOCASE DEFAULT '',
+    fone TEXT COLLATE NOCASE DEFAULT '',
+    email TEXT COLLATE NOCASE DEFAULT '',
+    cnpj_tipo TEXT COLLATE NOCASE DEFAULT ''
 );
 
 CREATE TABLE IF NOT EXISTS tabsind (
@@ -601,6 +636,7 @@ CREATE TABLE IF NOT EXISTS tabtoma (
     cnpj TEXT COLLATE NOCASE DEFAULT '',
     cnpj_tipo TEXT COLLATE NOCASE DEFAULT '',
     nome TEXT COLLATE NOCASE DEFAULT '',
+    bairro INTEGER DEFAULT 0,
     cep TEXT COLLATE NOCASE DEFAULT '',
     cidade INTEGER DEFAULT 0,
     complemento TEXT COLLATE NOCASE DEFAULT '',

@@ -1,0 +1,326 @@
+Partial Module SR_Preenche
+
+    ''' <summary>
+    ''' Liga uma linha de opção da tela de preferências (Frm400x): a caixa chk4nn com a letra ou o
+    ''' número da linha e o texto, o rótulo lbl4nna com o texto e o valor atual em lbl4nnb.
+    ''' </summary>
+    Private Sub P400_Linha(ByVal wLinha As Integer, ByVal wTexto As String, ByVal wValor As String)
+        Dim wChk() As System.Windows.Forms.Control = Frm400x.Controls.Find("chk" & CStr(wLinha), True)
+        Dim wLblA() As System.Windows.Forms.Control = Frm400x.Controls.Find("lbl" & CStr(wLinha) & "a", True)
+        Dim wLblB() As System.Windows.Forms.Control = Frm400x.Controls.Find("lbl" & CStr(wLinha) & "b", True)
+        If wChk.Length > 0 Then
+            DirectCast(wChk(0), CheckBox).Checked = False
+            If wLinha < 430 Then wChk(0).Text = CStr(wLinha - 400) & "- " & wTexto
+            wChk(0).Enabled = True
+            wChk(0).Visible = True
+        End If
+        If wLblA.Length > 0 Then
+            wLblA(0).Text = wTexto & ":"
+            wLblA(0).Visible = True
+        End If
+        If wLblB.Length > 0 Then
+            wLblB(0).Text = wValor
+            wLblB(0).Visible = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' As linhas 401 a 404 (classificação, um funcionário, vários funcionários e período) ficam
+    ''' à vista; a classificação só vale para as listagens (wClassifica True).
+    ''' </summary>
+    Private Sub P400_Padrao(ByVal wClassifica As Boolean, ByVal wFuncionarios As Boolean, ByVal wPeriodo As Boolean)
+        Frm400x.chk401.Visible = True : Frm400x.lbl401a.Visible = True : Frm400x.lbl401b.Visible = True
+        Frm400x.chk402.Visible = True : Frm400x.lbl402a.Visible = True : Frm400x.lbl402b.Visible = True
+        Frm400x.chk403.Visible = True : Frm400x.lbl403a.Visible = True : Frm400x.lbl403b.Visible = True
+        Frm400x.chk404.Visible = True : Frm400x.lbl404a.Visible = True : Frm400x.lbl404b.Visible = True
+        If wClassifica Then
+            Dim wCla As Integer = Val(mPara1(401))
+            If wCla < 1 Or wCla > UBound(mCLA) Then wCla = 1
+            If RTrim(mCLA(wCla)) <> "" Then Frm400x.lbl401b.Text = mCLA(wCla) Else Frm400x.lbl401b.Text = "Numérica"
+        Else
+            Frm400x.chk401.Enabled = False
+            Frm400x.lbl401b.Text = "NÃO SE APLICA"
+        End If
+        Frm400x.chk402.Enabled = wFuncionarios
+        Frm400x.chk403.Enabled = wFuncionarios
+        If Not wFuncionarios Then
+            Frm400x.lbl402b.Text = "NÃO SE APLICA"
+            Frm400x.lbl403b.Text = "NÃO SE APLICA"
+        End If
+        Frm400x.chk404.Enabled = wPeriodo
+        If Not wPeriodo Then Frm400x.lbl404b.Text = FolhaUSU_DataI_Barras & " a " & FolhaUSU_DataF_Barras
+    End Sub
+
+    ''' <summary>
+    ''' Prepara a tela de preferências do relatório ou da rotina escolhida no menu (Opcao): limpa a
+    ''' tela, põe o título (wwTimer2x e o menu em wwTimer3x), liga as linhas padrão (classificação,
+    ''' funcionários e período) e as linhas próprias da operação com o texto e o valor inicial que os
+    ''' cliques das caixas depois alteram. Para as operações sem linhas próprias ficam só as linhas
+    ''' padrão.
+    ''' </summary>
+    Public Sub Preenche_Frm400()
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_Preenche = Preenche_Frm400"
+
+        Call Limpa_Frm400()
+
+        w1s = RTrim(wwTimer2x)
+        If w1s = "" Then w1s = "Preferências"
+        Frm400x.Text = "Lannelor - " & w1s
+        If RTrim(wwTimer3x) <> "" Then Frm400x.Text = Frm400x.Text & "   (Menu " & RTrim(wwTimer3x) & ")"
+        Frm400x.lblAviso.Text = ""
+        Frm400x.lblAviso2.Text = ""
+        Frm400x.chkTodasEmpresas.Visible = (QtdEmpresas_Ativas > 1)
+
+        Dim wMes As String = Mid(FolhaUSU_DataI_Barras, 4, 7)
+
+        Select Case Opcao
+
+            '----- Listagens de cadastro e eventuais
+            Case "CAD_CI_LISTA"
+                P400_Padrao(True, False, False)
+                P400_Linha(405, "Incluir os Desativados", "NÃO")
+            Case "CAD_DEP_LISTA"
+                P400_Padrao(True, True, False)
+                P400_Linha(405, "Incluir os Desativados", "NÃO")
+                P400_Linha(406, "Apenas Dependentes para o IRRF", "NÃO")
+                P400_Linha(408, "Idade Mínima do Dependente", "Sem Considerar")
+                P400_Linha(409, "Idade Máxima do Dependente", "Sem Considerar")
+            Case "CAD_OUTRASFONTES_LISTAGEM"
+                P400_Padrao(True, True, False)
+                P400_Linha(405, "Apenas as Ativas", "INCLUIR TODOS - Mesmo os já desativados")
+            Case "CI_MOV_OUTRA_LISTA"
+                P400_Padrao(True, False, False)
+                P400_Linha(406, "Pular Página", "NÃO")
+            Case "CI_RPA"
+                P400_Padrao(False, False, False)
+                P400_Linha(405, "Contribuinte Individual", "000000 - TODOS")
+            Case "EPI_CANCELAR_ENTREGA", "EVENTOS_ATS", "EVENTOS_ESOCIAL_PROCESSOS_LISTAGEM", "EVENTUAIS_ESTABILIDADE_LISTAGEM",
+                 "LISTAGEM_EVENTUAIS_ADMITIDOS_DEMITIDOS_FERIAS", "LISTAGEM_EVENTUAIS_TRANSFERIDOS"
+                P400_Padrao(True, True, True)
+            Case "EPI_RELATORIO_FUNCIONARIO"
+                P400_Padrao(True, True, True)
+                P400_Linha(405, "Incluir EPIs já Devolvidos", "SIM")
+            Case "LISTAGEM_EVENTUAIS_MOVIMENTACAO_FILIAL_CC_LT"
+                P400_Padrao(True, True, True)
+                P400_Linha(405, "Movimentação de", "1 - Funções")
+            Case "LISTAGEM_EVENTUAIS_ADMITIDOS"
+                P400_Padrao(True, True, True)
+                P400_Linha(405, "Incluir os Demitidos", "NÃO")
+                P400_Linha(406, "Mostrar o Salário", "NÃO")
+                P400_Linha(407, "Pular Página por Centro de Custo", "NÃO")
+            Case "LISTAGEM_EVENTUAIS_DEMITIDOS"
+                P400_Padrao(True, True, True)
+            Case "LISTAGEM_FUNCIONARIOS"
+                P400_Padrao(True, True, False)
+                P400_Linha(405, "Espaço entre as Linhas", "0 - SEM ESPAÇO entre as Linhas")
+                P400_Linha(406, "Situação dos Funcionários", "A - Apenas os Ativos + Afastados")
+                P400_Linha(407, "Vínculos", "TODOS")
+                P400_Linha(408, "Centros de Custo", "TODOS")
+                P400_Linha(409, "Locais de Trabalho", "TODOS")
+            Case "LISTAGEM_FUNCIONARIOS_ENDERECOS"
+                P400_Padrao(True, True, False)
+                P400_Linha(405, "Espaço entre as Linhas", "0 - SEM ESPAÇO entre as Linhas")
+                P400_Linha(406, "Situação dos Funcionários", "A - Apenas os Ativos + Afastados")
+            Case "LISTAGEM_FUNCIONARIOS_VT"
+                P400_Padrao(True, True, False)
+                P400_Linha(405, "Espaço entre as Linhas", "0 - SEM ESPAÇO entre as Linhas")
+            Case "PLANOSAUDE_LISTA_DESCONTOS"
+                P400_Padrao(True, True, False)
+                P400_Linha(405, "Período dos Descontos", "MENSAL")
+            Case "RELATO_CONTRATO_EXPERIENCIA"
+                P400_Padrao(True, True, True)
+                P400_Linha(405, "Apenas os Contratos que Vencem no Período", "NÃO")
+            Case "RELATO_FICHAREGISTRO"
+                P400_Padrao(True, True, False)
+                P400_Linha(405, "Imprimir a Foto", "NÃO")
+                P400_Linha(406, "Incluir o Histórico de Salários", "NÃO")
+                P400_Linha(407, "Incluir os Dependentes", "NÃO")
+                P400_Linha(408, "Incluir as Férias", "NÃO")
+                P400_Linha(409, "Incluir os Afastamentos", "NÃO")
+
+            '----- Eventos
+            Case "EVENTOS_AFASTA_LISTAGEM"
+                P400_Padrao(True, True, True)
+                P400_Linha(405, "Apenas quem Continua Afastado", "NÃO  (Mesmo os que JÁ RETORNARAM serão Listados)")
+                P400_Linha(406, "Todos os Registros de Afastamento", "NÃO  (Mostrar Apenas o Último)")
+                P400_Linha(407, "Mostrar os Dias de Afastamento", "NÃO")
+                P400_Linha(408, "Todos os Funcionários", "NÃO")
+            Case "EVENTOS_SALARIOS_LISTAGEM"
+                P400_Padrao(True, True, True)
+                P400_Linha(405, "Apenas o Salário Atual", "NÃO  (Serão listados todos os salários dos funcionários)")
+            Case "EVENTOS_SALARIOS_GRUPO"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Limite Inferior do Salário Atual", "")
+                P400_Linha(406, "Limite Superior do Salário Atual", "")
+                P400_Linha(407, "Data do Aumento do Salário", "")
+                P400_Linha(408, "Arredondamento", "0 - NÃO ARREDONDAR")
+                P400_Linha(409, "Admitidos no Período", "1 - Aumento Integral")
+                P400_Linha(410, "Percentual do Aumento", "")
+            Case "EVENTOS_TRANSFERENCIA"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Empresa Destino", "")
+                P400_Linha(406, "Data da Transferência", "")
+                P400_Linha(407, "Matrícula na Empresa Destino", "")
+            Case "MOV_DISSIDIO_DIF"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Verba do Dissídio", "")
+                P400_Linha(406, "Folha Inicial do Dissídio", "")
+                P400_Linha(407, "Verba para a Diferença", "")
+                P400_Linha(408, "Reajuste Maior no Mês Seguinte", "2 - Calcular NORMAL como os outros Funcionários")
+                P400_Linha(409, "Gravar a Diferença", "Apenas Emissão do Relatório com o Cálculo da Diferença")
+            Case "DESFAZER"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "O que Desfazer", "000000 - TODOS")
+            Case "CALC_ADIANTA_APAGAR"
+                P400_Padrao(False, True, False)
+                P400_Linha(406, "Apagar também os Digitados Manualmente", "NÃO - NÃO Apagar os adiantamentos digitados manualmente")
+
+            '----- Relatórios da folha
+            Case "RELATO_CONTRACHEQUE"
+                P400_Padrao(True, True, False)
+                P400_Linha(405, "Folha", Mid(Frm200x.LBLFolhaAtual.Text, 15, 50))
+                P400_Linha(407, "Imprimir Mensagens", "SIM")
+                P400_Linha(408, "Duas Vias", "NÃO")
+                P400_Linha(409, "Pular os Zerados", "NÃO")
+                P400_Linha(410, "Modelo 2016", "NÃO")
+            Case "RELATO_DARF_PIS"
+                P400_Padrao(False, False, False)
+                P400_Linha(405, "Todas as Empresas", "Apenas esta Empresa")
+            Case "NIS_CAIXA"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "CPF do Responsável pela Informação", "")
+                P400_Linha(406, "Local do Arquivo para NIS da CAIXA", "C:\001\")
+
+            '----- Conexões e arquivos
+            Case "FGTS_SEFIP"
+                P400_Padrao(False, True, False)
+                If ELfgts_CodRec = 0 Then Preenche_Matriz_CodigoRecolhimento()
+                P400_Linha(405, "Mês/Ano do SEFIP", wMes)
+                P400_Linha(406, "Modalidade", "  - Recolhimento ao FGTS e Declaração à Previdência")
+                P400_Linha(407, "Indicador de Recolhimento do FGTS", "1 - GRF no prazo")
+                P400_Linha(408, "Data do Pagamento do FGTS", "")
+                P400_Linha(409, "Indicador de Recolhimento da Previdência", "1 - GPS no prazo")
+                P400_Linha(411, "Código de Recolhimento", mFGTS_CodRec(1))
+            Case "RESCISAO_GRRF"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Data do Pagamento", "")
+                P400_Linha(406, "Código de Recolhimento", "")
+                P400_Linha(407, "Listar para Conferência", "NÃO")
+                P400_Linha(408, "Saldo do FGTS para a Multa", "")
+                P400_Linha(409, "Todas as Empresas", "NÃO")
+            Case "CAGED"
+                P400_Padrao(False, True, True)
+                P400_Linha(405, "Todas as Empresas", "NÃO - Apenas está Empresa")
+                P400_Linha(406, "Qtd Funcionários no Início deste Mês", "Calculada pelo Lannelor")
+                P400_Linha(407, "Local do Arquivo para o CAGED", "C:\001\")
+                P400_Linha(408, "Data do Arquivo", Hoje_com_Barras)
+                P400_Linha(409, "Listagem para Conferência", "NÃO")
+            Case "BANCO_CREDITO"
+                P400_Padrao(True, True, False)
+                P400_Linha(405, "Banco Pagador", "")
+                P400_Linha(406, "Data do Crédito", "")
+                P400_Linha(407, "Local do Arquivo de Crédito", "C:\001\")
+                P400_Linha(408, "Número da Remessa", "")
+                P400_Linha(409, "Líquido a Creditar", "1 - Líquido da Folha")
+            Case "GRAVACAO_SODEXO"
+                P400_Padrao(False, True, False)
+                P400_Linha(406, "SODEXO - Data da Entrega", "")
+                P400_Linha(407, "SODEXO - Data do Crédito", "")
+                P400_Linha(408, "Código Cliente", "")
+                P400_Linha(409, "SODEXO - Tipo do Pedido", "1 - Pedido Normal")
+            Case "GRAVACAO_SAGRES"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Incluir os Demitidos", "NÃO")
+                P400_Linha(406, "Incluir os Afastados", "NÃO")
+                P400_Linha(407, "Incluir os Contribuintes Individuais", "NÃO")
+                P400_Linha(408, "Listagem para Conferência", "NÃO")
+                P400_Linha(409, "Todas as Empresas", "NÃO")
+            Case "GRAVACAO_SIOPE", "GRAVACAO_GESTORFIN"
+                P400_Padrao(False, True, False)
+                P400_Linha(406, "Listagem para Conferência", "NÃO")
+            Case "QUALITY-FOLHA", "QUALITY-FERIAS", "QUALITY-RESCISAO"
+                P400_Padrao(False, True, False)
+            Case "MOV_IMP_LAYOUT"
+                P400_Padrao(False, False, False)
+                P400_Linha(406, "Posição do Campo Empresa", "")
+                P400_Linha(407, "Posição do Campo Registro", "10")
+                P400_Linha(408, "Posição do Campo Verba", "")
+                P400_Linha(409, "Posição do Campo Valor", "")
+            Case "MOV_IMPESP_COMISSAO"
+                P400_Padrao(False, False, False)
+                P400_Linha(405, "Arquivo para Importar", "** Localizar Manualmente")
+            Case "MOV_IMPESP_ESCALA_MP", "MOV_IMPESP_MADISREFEITORIO"
+                P400_Padrao(False, False, False)
+                P400_Linha(405, "Arquivo para Importar", "** Localizar Manualmente")
+                P400_Linha(406, "Gravação", "Listagem para Verificação")
+            Case "PONTO_HBR"
+                P400_Padrao(False, False, False)
+                P400_Linha(405, "Arquivo para Importar", "** Localizar Manualmente")
+                P400_Linha(406, "Gravação", "Apenas Listagem - SEM GRAVAR")
+
+            '----- eSocial
+            Case "ESOCIAL_CONFERENCIA"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Registros", "TODOS")
+            Case "ESOCIAL_LISTAGEM_REMESSAS"
+                P400_Padrao(False, True, True)
+                Frm400x.lbl404b.Text = ""
+                P400_Linha(405, "Layout do eSocial", "0000 = TODOS")
+                P400_Linha(406, "Situação da Remessa", "0000 = TODOS")
+                P400_Linha(407, "Folha da Remessa", "")
+            Case "ESOCIAL_EXCLUSAO_MANUAL_REMESSA"
+                P400_Padrao(False, True, True)
+                Frm400x.lbl404b.Text = ""
+                P400_Linha(405, "Layout do eSocial", "0000 = TODOS")
+            Case "ESOCIAL_INCLUSAO_MANUAL_REMESSA"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Layout do eSocial", "0000 = TODOS")
+                P400_Linha(407, "Tipo do Registro", "I = INCLUSÃO")
+                P400_Linha(408, "Férias ou Afastamentos", "")
+                P400_Linha(409, "Afastamento: Saída ou Retorno", "")
+            Case "ESOCIAL_REGISTROS_REMESSAS_1LAYOUT"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Layout do eSocial", "2240 - Agente Nocivo")
+                P400_Linha(406, "Remessas", "TODAS")
+            Case "EVENTOS_ESOCIAL_EMPRESA_ALTERAR"
+                P400_Padrao(False, False, False)
+                P400_Linha(405, "Mês/Ano da ALTERAÇÃO no eSocial", "")
+            Case "EVENTOS_ESOCIAL_NAO_PERIODICOS"
+                P400_Padrao(False, True, False)
+                P400_Linha(406, "Tipo de Trabalhador", "Funcionário")
+                P400_Linha(407, "Layout do eSocial", "0000 = TODOS")
+                P400_Linha(408, "Férias ou Afastamentos", "")
+                P400_Linha(409, "Afastamento: Saída ou Retorno", "")
+            Case "EVENTOS_ESOCIAL_NAO_PERIODICOS_1005"
+                P400_Padrao(False, False, False)
+                P400_Linha(405, "Mês/Ano da ALTERAÇÃO no eSocial", "")
+                P400_Linha(408, "Informação do FAP", "SIM - Vamos mandar a informação do FAP")
+
+            Case Else
+                P400_Padrao(True, True, True)
+
+        End Select
+
+        ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>
+    ''' Trava (Enabled = False) as caixas de opção da tela de preferências que estão à vista, para
+    ''' que a escolha já feita não seja mudada; as escondidas ficam como estão.
+    ''' </summary>
+    Public Sub Preenche_Frm400_chk_Desable_Visible()
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_Preenche = Preenche_Frm400_chk_Desable_Visible"
+
+        P400_Trava(Frm400x)
+
+        ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    Private Sub P400_Trava(ByVal wContainer As System.Windows.Forms.Control)
+        For Each wCtrl As System.Windows.Forms.Control In wContainer.Controls
+            If TypeOf wCtrl Is CheckBox AndAlso Mid(wCtrl.Name, 1, 4) = "chk4" AndAlso wCtrl.Visible Then wCtrl.Enabled = False
+            If wCtrl.HasChildren Then P400_Trava(wCtrl)
+        Next
+    End Sub
+
+End Module
