@@ -803,4 +803,561 @@ SAI_Rotina:
 
 #End Region
 
+#Region "2 - Eventuais"
+
+    Private Sub Menu_Eventuais_AG_Nocivo_Incluir_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_AG_Nocivo_Incluir.Click
+        ' 2-L-1: the environmental conditions (s2240) of a workplace: exposure date, place,
+        ' harmful agents (table 24) and the responsible professional.
+        Call Ordem_Servico()
+        If Not Menus_Liberado("EVENTUAIS_LT_AG_NOC_INCLUIR", "2-L-1", "Agentes Nocivos - Local de Trabalho") Then Exit Sub
+        FrmES2240x.txtDataI.Text = ""
+        FrmES2240x.txt_DescLocal.Text = ""
+        FrmES2240x.txtAgNoc.Text = ""
+        FrmES2240x.ListAgNoc.Items.Clear()
+        FrmES2240x.Show()
+        FrmES2240x.txtDataI.Focus()
+    End Sub
+
+    Private Sub Menu_Eventuais_AG_Nocivo_Fechar_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_AG_Nocivo_Fechar.Click
+        Call Ordem_Servico()
+        Call Menus_Frm400("EVENTUAIS_LT_AG_NOC_FECHAR", "2-L-2", "Agentes Nocivos - Fechar")
+    End Sub
+
+    Private Sub Menu_Eventuais_AG_Nocivo_Excluir_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_AG_Nocivo_Excluir.Click
+        ' 2-L-3: no exclusion of the workplace agents exists in this version; the program's notice
+        ' for options not available is shown.
+        If Not Menus_Liberado("EVENTUAIS_LT_AG_NOC_EXCLUIR", "2-L-3", "") Then Exit Sub
+        Call MSGBOX_ROTINA("0999", "")
+    End Sub
+
+    Private Sub Menu_Eventuais_AG_Nocivo_Listagem_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_AG_Nocivo_Listagem.Click
+        Call Menus_Frm400("EVENTUAIS_LT_AG_NOC_LISTAGEM", "2-L-5", "Agentes Nocivos - Listagem")
+    End Sub
+
+    Private Sub Menu_Eventuais_ASO_Incluir_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_ASO_Incluir.Click
+        ' 2-A-1: there is no ASO entry screen in this version; the program's notice for options not
+        ' available is shown.
+        If Not Menus_Liberado("EVENTUAIS_ESOCIAL_ASO_INCLUIR", "2-A-1", "") Then Exit Sub
+        Call MSGBOX_ROTINA("0999", "")
+    End Sub
+
+    Private Sub Menu_Eventuais_ASO_Excluir_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_ASO_Excluir.Click
+        ' 2-A-3: the ASO records (TABREG 106) are listed; the marked ones are deleted when FrmList
+        ' returns.
+        Call Ordem_Servico()
+        If Not Menus_Liberado("EVENTUAIS_ESOCIAL_ASO_EXCLUIR", "2-A-3", "ASO - Excluir") Then Exit Sub
+        Call Menus_FrmList_TabREG("SELECT * FROM tabreg WHERE op1 = 106 ORDER BY registro, data1i", "Escolher ASO(s) para EXCLUIR", "ASO REGISTRADOS", False)
+    End Sub
+
+    Private Sub Menu_Eventuais_ASO_Lista_Exames_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_ASO_Lista_Exames.Click
+        Call Menus_Frm400("EVENTOS_ESOCIAL_ASO_LISTAGEM", "2-A-4", "ASO - Listagem dos Exames")
+    End Sub
+
+    Private Sub Menu_Eventuais_ASO_Lista_Vencimentos_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_ASO_Lista_Vencimentos.Click
+        Call Menus_Frm400("EVENTOS_ESOCIAL_ASO_LISTAGEM_VENCIMENTO", "2-A-5", "ASO - Listagem dos Vencimentos")
+    End Sub
+
+    Private Sub Menu_Eventuais_AdicionalTempoServico_Registro_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_AdicionalTempoServico_Registro.Click
+        Call Rotina_Menu_Frm200_Eventuais_AdicionalTempoServico_2A_Click()
+    End Sub
+
+    Private Sub Menu_Eventuais_AdicionalTempoServico_Formula_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_AdicionalTempoServico_Formula.Click
+        ' The base of the time-of-service bonus is a formula of the formula screen (menu 1-F, as the
+        ' message of 2-?-1 tells the user).
+        Call Rotina_Menu_Frm200_Cadastro_Pensao_Formulas_146()
+    End Sub
+
+    Private Sub Menu_Eventuais_Advertencias_Informar_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Advertencias_Informar.Click
+        ' 2-7-1: the date and the reason of the warning go in FrmFun5; the employees come from the
+        ' selection.
+        Call Ordem_Servico()
+        If Not Menus_Liberado("EVENTOS_ADVERTENCIAS_INFORMAR", "2-7-1", "Advertências") Then Exit Sub
+        Call Menus_FrmFun5_Eventos("Advertências", "Funcionários ADVERTIDOS", "", "")
+        FrmFun5x.lblData1.Text = "Data da Advertência"
+        FrmFun5x.lblData1.Visible = True
+        FrmFun5x.lblData2.Visible = True
+        FrmFun5x.cmdOutra_Data.Visible = True
+        FrmFun5x.lblTXTNova.Text = "Motivo da Advertência"
+        FrmFun5x.lblListDados.Visible = False
+        FrmFun5x.ListDados.Visible = False
+        FrmFun5x.cmdGravar.Visible = True
+        Call Menus_FrmRegSel("para ADVERTÊNCIA")
+    End Sub
+
+    Private Sub Menu_Eventuais_Advertencias_Cancelar_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Advertencias_Cancelar.Click
+        Call Ordem_Servico()
+        If Not Menus_Liberado("EVENTOS_ADVERTENCIAS_CANCELAR", "2-7-2", "Advertências - Cancelar") Then Exit Sub
+        Call Menus_FrmList_TabREG("SELECT * FROM tabreg WHERE op1 = 22 ORDER BY registro, data1i", "Escolher Advertência(s) para CANCELAR", "ADVERTÊNCIAS REGISTRADAS", False)
+    End Sub
+
+    Private Sub Menu_Eventuais_Advertencias_Listagem_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Advertencias_Listagem.Click
+        Call Menus_Frm400("EVENTOS_ADVERTENCIAS_LISTAGEM", "2-7-3", "Advertências - Listagem")
+    End Sub
+
+    Private Sub Menu_Eventuais_Advertencias_Imprimir1_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Advertencias_Imprimir1.Click
+        ' 2-7-4: one warning is chosen and its letter is printed by Imprimir_Advertencia.
+        If Not Menus_Liberado("EVENTOS_ADVERTENCIAS_IMPRIMIR", "2-7-4", "Advertências - Imprimir") Then Exit Sub
+        Call Menus_FrmList_TabREG("SELECT * FROM tabreg WHERE op1 = 22 ORDER BY data1i DESC, registro", "Escolher a Advertência para IMPRIMIR", "ADVERTÊNCIAS REGISTRADAS", True)
+    End Sub
+
+    Private Sub Menu_Eventuais_Afasta_AlteraData_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Afasta_AlteraData.Click
+        Call Menus_FrmFun1("AFASTA_DATARETORNO", "2-2-6", "Escolher FUNCIONÁRIO para ALTERAR a DATA DE RETORNO do Afastamento")
+    End Sub
+
+    Private Sub Menu_Eventuais_Condicoes_Incluir_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Condicoes_Incluir.Click
+        ' 2-9-1: the differentiated working condition (date, intensity) in FrmCondTrab.
+        Call Ordem_Servico()
+        If Not Menus_Liberado("EVENTUAIS_ESOCIAL_CONDICAO_DIFERENCIADA", "2-9-1", "Condições Diferenciadas de Trabalho") Then Exit Sub
+        FrmCondTrabx.lblData2.Text = "Clique para Informar a Data"
+        FrmCondTrabx.txtIntensidade.Text = ""
+        FrmCondTrabx.Show()
+        FrmCondTrabx.Focus()
+    End Sub
+
+    Private Sub Menu_Eventuais_Condicoes_Finalizar_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Condicoes_Finalizar.Click
+        ' 2-9-2: the open conditions (TABREG 105) are listed with the key at column 101, as FrmTexto
+        ' reads it when the final date is typed.
+        Dim wLinhas As New List(Of String)
+        Call Ordem_Servico()
+        If Not Menus_Liberado("EVENTUAIS_ESOCIAL_CONDICAO_DIFERENCIADA_FINALIZAR", "2-9-2", "Condições Diferenciadas - Finalizar") Then Exit Sub
+        nTabREG = 0
+        Call ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 105 AND (data1f = '0' OR data1f = '') ORDER BY registro, data1i", "tabreg", "FOLHAnnn")
+        For z1 = 0 To xTabREG.Rows.Count - 1
+            xRow_REG = xTabREG.Rows(z1)
+            Call ZeroAntes(xRow_REG("registro"), 6)
+            w1s = CampoZero & " - " & Mid(Menus_Nome(xRow_REG("registro")), 1, 40)
+            Call BarraData(xRow_REG("data1i"), "I")
+            w1s = Mid(w1s & Space(50), 1, 50) & wd & "  " & RTrim(xRow_REG("comentario") & "")
+            w1s = Mid(w1s & Space(100), 1, 100)
+            Call ZeroAntes(xRow_REG("acesso"), 8)
+            wLinhas.Add(w1s & CampoZero)
+        Next
+        Call Menus_FrmList_Linhas(wLinhas, "Escolher Condição(ões) Diferenciada(s) para FINALIZAR", "CONDIÇÕES DIFERENCIADAS EM ABERTO", False)
+    End Sub
+
+    Private Sub Menu_Eventuais_Condicoes_Excluir_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Condicoes_Excluir.Click
+        Call Ordem_Servico()
+        If Not Menus_Liberado("EVENTUAIS_ESOCIAL_CONDICAO_DIFERENCIADA_EXCLUIR", "2-9-3", "Condições Diferenciadas - Excluir") Then Exit Sub
+        Call Menus_FrmList_TabREG("SELECT * FROM tabreg WHERE op1 = 105 ORDER BY registro, data1i", "Escolher Condição(ões) Diferenciada(s) para EXCLUIR", "CONDIÇÕES DIFERENCIADAS", False)
+    End Sub
+
+    Private Sub Menu_Eventuais_Condicoes_Listagem_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Condicoes_Listagem.Click
+        Call Menus_Frm400("EVENTUAIS_ESOCIAL_CONDICAO_DIFERENCIADA_LISTAGEM", "2-9-4", "Condições Diferenciadas - Listagem")
+    End Sub
+
+    Private Sub Menu_Eventuais_FERIAS_AJUSTES_FERIAS_ANTIGAS_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_FERIAS_AJUSTES_FERIAS_ANTIGAS.Click
+        Call Menus_FrmFun1("AJUSTE_FERIAS_ANTIGAS", "2-1-7-1", "Escolher FUNCIONÁRIO para INCLUIR FÉRIAS ANTIGAS")
+    End Sub
+
+    Private Sub Menu_Eventuais_FERIAS_AJUSTES_FERIAS_ANTIGAS_EXCLUINDO_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_FERIAS_AJUSTES_FERIAS_ANTIGAS_EXCLUINDO.Click
+        Call Menus_FrmFun1("AJUSTE_FERIAS_ANTIGAS_EXCLUINDO", "2-1-7-2", "Escolher FUNCIONÁRIO para EXCLUIR FÉRIAS ANTIGAS")
+    End Sub
+
+    Private Sub Menu_Eventuais_FERIAS_AJUSTES_PERIODO_AQUISITIVO_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_FERIAS_AJUSTES_PERIODO_AQUISITIVO.Click
+        Call Menus_FrmFun1("AJUSTE_FERIAS_PAQ", "2-1-7-3", "Escolher FUNCIONÁRIO para AJUSTAR o PERÍODO AQUISITIVO")
+    End Sub
+
+    Private Sub Menu_Eventuais_FERIAS_Adiantamento_Informar_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_FERIAS_Adiantamento_Informar.Click
+        Call Menus_FrmFun1("EVENTOS_FERIAS_ADIANTA_INFORMAR", "2-1-8-1", "Escolher FUNCIONÁRIO para ADIANTAMENTO por Conta das FÉRIAS")
+    End Sub
+
+    Private Sub Menu_Eventuais_FERIAS_Adiantamento_Cancelar_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_FERIAS_Adiantamento_Cancelar.Click
+        ' 2-1-8-2: one line per advance (the instalment with ref1 = 0); the advance chosen goes
+        ' with all its instalments (same employee and OS) when FrmList returns.
+        Call Ordem_Servico()
+        If Not Menus_Liberado("EVENTOS_FERIAS_ADIANTA_CANCELAR", "2-1-8-2", "Adiantamento Férias - Cancelar") Then Exit Sub
+        Call Menus_FrmList_TabREG("SELECT * FROM tabreg WHERE op1 = 201 AND ref1 = 0 ORDER BY registro, datagravacao", "Escolher Adiantamento por Conta de Férias para CANCELAR", "ADIANTAMENTOS POR CONTA DE FÉRIAS", False)
+    End Sub
+
+    Private Sub Menu_Eventuais_FERIAS_Adiantamento_Listagem_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_FERIAS_Adiantamento_Listagem.Click
+        Call Menus_Frm400("EVENTOS_FERIAS_ADIANTA_LISTAGEM", "2-1-8-3", "Adiantamento Férias - Listagem")
+    End Sub
+
+    Private Sub Menu_Eventuais_FERIAS_Autenticacao_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_FERIAS_Autenticacao.Click
+        Opcao = "FERIAS_AUTENTICAR"
+        Timer3x = 1
+        wwTimer3x = "2-1-A"
+        Call Rotina_Menu_Frm200_Cadastro_Folha_Autenticar()
+    End Sub
+
+    Private Sub Menu_Eventuais_FERIAS_CANCELANDO_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_FERIAS_CANCELANDO.Click
+        ' 2-1-9: the vacations (TABREG 3) that end in this payroll or later are listed; the one
+        ' chosen is deleted when FrmList returns.
+        Call Ordem_Servico()
+        If Not Menus_Liberado("FERIAS_CANCELAR", "2-1-9", "Cancelando umas Férias") Then Exit Sub
+        Call Menus_FrmList_TabREG("SELECT * FROM tabreg WHERE op1 = 3 AND data1f >= '" & FolhaUSU_DataI & "' ORDER BY registro, data1i", "Escolher as FÉRIAS para CANCELAR", "FÉRIAS INFORMADAS", True)
+    End Sub
+
+    Private Sub Menu_Eventuais_FERIAS_MOV_Inclusao_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_FERIAS_MOV_Inclusao.Click
+        ' 2-1-3-1: as 3-1, for the extra movement of the vacation.
+        If Not Menus_Liberado("MOV_INC_FERIAS", "2-1-3-1", "INCLUINDO") Then Exit Sub
+        mParaForm(151) = "S"
+        FrmMovIx.Text = "Lannelor:  Inclusão de Movimento Extra de FÉRIAS"
+        FrmMovIx.lblAviso.Text = ""
+        FrmMovIx.lblAviso.Visible = False
+        FrmMovIx.chkComplemento.Visible = True
+        FrmMovIx.lblMOV_Complemento.Visible = True
+        If RTrim(mVerbas(1)) = "" Then Call Preenche_Matriz_TabVERBA()
+        Call LOAD_FrmFun1()
+        Call Unload_Menu_Principal()
+        Resposta = 10000
+        BotaoVOLTAR = "FRM200"
+        FrmFun1x.lblMotivo.Text = "Escolher FUNCIONÁRIO para INCLUIR MOVIMENTO EXTRA das FÉRIAS"
+        FrmFun1x.Show()
+        FrmFun1x.TxtRegistro.Focus()
+    End Sub
+
+    Private Sub Menu_Eventuais_FERIAS_MOV_Alteracao_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_FERIAS_MOV_Alteracao.Click
+        ' 2-1-3-2: as 3-2, for the extra movement of the vacation.
+        FrmMovAx.lblAviso.Text = ""
+        FrmMovAx.lblAviso.Visible = False
+        If Not Menus_Liberado("MOV_ALT_FERIAS", "2-1-3-2", "ALTERANDO") Then Exit Sub
+        mParaForm(151) = "S"
+        If RTrim(mVerbas(1)) = "" Then Call Preenche_Matriz_TabVERBA()
+        FrmMovIx.lblAviso.Visible = False
+        Call LOAD_FrmFun1()
+        Call Unload_Menu_Principal()
+        FrmMovAx.Show()
+        FrmMovAx.Focus()
+    End Sub
+
+    Private Sub Menu_Eventuais_FERIAS_RECIBO_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_FERIAS_RECIBO.Click
+        ELselREG = 0
+        Call Menus_Frm400("RELATO_CONTRACHEQUE_FERIAS", "2-1-5", "Recibo de Férias")
+    End Sub
+
+    Private Sub Menu_Eventuais_FERIAS_RELATORIOS_ListaFerias_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_FERIAS_RELATORIOS_ListaFerias.Click
+        Call Menus_Frm400("FERIAS_RELATO_LISTA", "2-1-6-1", "Relação dos Funcionários em Férias")
+    End Sub
+
+    Private Sub Menu_Eventuais_FERIAS_RELATORIOS_Vencidas_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_FERIAS_RELATORIOS_Vencidas.Click
+        Call Menus_Frm400("FERIAS_RELATO_VENCIDAS", "2-1-6-2", "Férias Vencidas")
+    End Sub
+
+    Private Sub Menu_Eventuais_FERIAS_RELATORIOS_Provisao_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_FERIAS_RELATORIOS_Provisao.Click
+        Call Menus_Frm400("RELATO_PROVISAO_FERIAS", "2-1-6-3", "Provisão de Férias")
+    End Sub
+
+    Private Sub Menu_Eventuais_FERIAS_RELATORIOS_Extrato_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_FERIAS_RELATORIOS_Extrato.Click
+        Call Menus_Frm400("FERIAS_RELATO_EXTRATO", "2-1-6-4", "Extrato de Férias")
+    End Sub
+
+    Private Sub Menu_Eventuais_FERIAS_RELATORIOS_Escalonamento_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_FERIAS_RELATORIOS_Escalonamento.Click
+        Call Menus_Frm400("FERIAS_RELATO_ESCALONAMENTO", "2-1-6-5", "Escalonamento de Férias")
+    End Sub
+
+    Private Sub Menu_Eventuais_FERIAS_RELATORIOS_TotalDias_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_FERIAS_RELATORIOS_TotalDias.Click
+        Call Menus_Frm400("FERIAS_RELATO_TOTALDIAS", "2-1-6-6", "Férias: Total de Dias")
+    End Sub
+
+    Private Sub Menu_Eventuais_Faltas_Informar_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Faltas_Informar.Click
+        Call Menus_FrmFun1("EVENTOS_FALTAS_INFORMAR", "2-6-1", "Escolher FUNCIONÁRIO para INFORMAR FALTAS")
+    End Sub
+
+    Private Sub Menu_Eventuais_Faltas_Cancelar_Apagar_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Faltas_Cancelar_Apagar.Click
+        ' 2-6-2-1: the absences of the employees selected go to FrmFun5's ListDados, and Gravar
+        ' deletes them (or, when from an earlier payroll, closes them).
+        Call Ordem_Servico()
+        If Not Menus_Liberado("EVENTOS_FALTAS_CANCELAR_APAGAR", "2-6-2-1", "Faltas - Apagar") Then Exit Sub
+        Call Menus_FrmFun5_Eventos("Apagar FALTAS lançadas", "Funcionários", "", "")
+        FrmFun5x.lblListDados.Text = "Faltas a APAGAR  (retire da lista com <DELETE>)"
+        Call Menus_FrmRegSel("para APAGAR FALTAS")
+    End Sub
+
+    Private Sub Menu_Eventuais_Faltas_Cancelar_Justificar_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Faltas_Cancelar_Justificar.Click
+        ' 2-6-2-2: as 2-6-2-1; the reason of the justification (table 10) goes to lblNova2.
+        Call Ordem_Servico()
+        If Not Menus_Liberado("EVENTOS_FALTAS_CANCELAR_JUSTIFICAR", "2-6-2-2", "Faltas - Justificar") Then Exit Sub
+        Call Menus_FrmFun5_Eventos("Justificar FALTAS lançadas", "Funcionários", "Justificativa", "&Escolher a Justificativa")
+        FrmFun5x.lblNova2.Text = "*** Escolha a Justificativa"
+        FrmFun5x.lblListDados.Text = "Faltas a JUSTIFICAR  (retire da lista com <DELETE>)"
+        Call Menus_FrmRegSel("para JUSTIFICAR FALTAS")
+    End Sub
+
+    Private Sub Menu_Eventuais_Faltas_Listagem_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Faltas_Listagem.Click
+        Call Menus_Frm400("EVENTOS_FALTAS_LISTAGEM", "2-6-3", "Listagem das Faltas")
+    End Sub
+
+    Private Sub Menu_Eventuais_NF_SEFIP_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_NF_SEFIP.Click
+        ' 2-N: the invoices of the service takers that go to the SEFIP are the ones of menu 3-6-1.
+        Call Rotina_Menu_Frm200_NF_Tomador_Movimento()
+    End Sub
+
+    Private Sub Menu_Eventuais_PPP_LocalTrabalho_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_PPP_LocalTrabalho.Click
+        ' 2-P-1: the PPP data of the workplaces; FrmPPPCAD's own menu includes them.
+        If Not Menus_Liberado("PPP_LOCALTRABALHO", "2-P-1", "PPP - Local de Trabalho") Then Exit Sub
+        Call Unload_Menu_Principal()
+        FrmPPPCADx.Show()
+        FrmPPPCADx.Focus()
+    End Sub
+
+    Private Sub Menu_Eventuais_PPP_Responsavel_Tecnico_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_PPP_Responsavel_Tecnico.Click
+        If Not Menus_Liberado("PPP_RESPONSAVEL", "2-P-2", "PPP - Responsável Técnico") Then Exit Sub
+        Call Unload_Menu_Principal()
+        FrmPPPRespx.Show()
+        FrmPPPRespx.Focus()
+    End Sub
+
+    Private Sub Menu_Eventuais_Relatorios_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Relatorios.Click
+        ' 2-R-3: the training records have no report in this version; the program's notice for
+        ' options not available is shown.
+        If Not Menus_Liberado("TREINA_RELATORIOS", "2-R-3", "") Then Exit Sub
+        Call MSGBOX_ROTINA("0999", "")
+    End Sub
+
+    Private Sub Menu_Eventuais_Treina_Treina_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Treina_Treina.Click
+        ' 2-R-2: no registration of trainings per employee exists in this version.
+        If Not Menus_Liberado("TREINA_TREINA", "2-R-2", "") Then Exit Sub
+        Call MSGBOX_ROTINA("0999", "")
+    End Sub
+
+    Private Sub Menu_Eventuais_Rescisao_Autenticacao_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Rescisao_Autenticacao.Click
+        Opcao = "RESCISAO_AUTENTICAR"
+        Timer3x = 1
+        wwTimer3x = "2-3-A"
+        Call Rotina_Menu_Frm200_Cadastro_Folha_Autenticar()
+    End Sub
+
+    Private Sub Menu_Eventuais_Rescisao_Complementar_Apagar_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Rescisao_Complementar_Apagar.Click
+        Call Menus_FrmFun1("RESCISAO_COMPLEMENTAR_APAGAR", "2-3-6-2", "Escolher FUNCIONÁRIO para APAGAR a RESCISÃO COMPLEMENTAR")
+    End Sub
+
+    Private Sub Menu_Eventuais_Rescisao_Complementar_Imprimir_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Rescisao_Complementar_Imprimir.Click
+        Call Menus_FrmFun1("RESCISAO_COMPLEMENTAR_IMPRIMIR", "2-3-6-3", "Escolher FUNCIONÁRIO para IMPRIMIR a RESCISÃO COMPLEMENTAR")
+    End Sub
+
+    Private Sub Menu_Eventuais_Rescisao_Complementar_Listagem_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Rescisao_Complementar_Listagem.Click
+        Call Menus_Frm400("RESCISAO_COMPLEMENTAR_LISTAGEM", "2-3-6-4", "Rescisões Complementares - Listagem")
+    End Sub
+
+    Private Sub Menu_Eventuais_Rescisao_GRRF_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Rescisao_GRRF.Click
+        Call Rotina_Menu_Frm200_Eventuais_Rescisao_GRRF()
+    End Sub
+
+    Private Sub Menu_Eventuais_Rescisao_HomologNet_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Rescisao_HomologNet.Click
+        Call Menus_Frm400("RESCISAO_HOMOLOGNET", "2-3-H", "HomologNet")
+    End Sub
+
+    Private Sub Menu_Eventuais_Rescisao_INFO_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Rescisao_INFO.Click
+        Call Ordem_Servico()
+        Call Menus_Frm400("RESCISAO_INFO", "2-3-I", "Rescisão: Informação Adicional")
+    End Sub
+
+    Private Sub Menu_Eventuais_Rescisao_TQ_TH_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Rescisao_TQ_TH.Click
+        Call Menus_Frm400("RESCISAO_TQ_TH", "2-3-7", "Termo de Quitação / Homologação")
+    End Sub
+
+    Private Sub Menu_Eventuais_RotinasAnuais_DIRF_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_RotinasAnuais_DIRF.Click
+        Call Menus_Frm400("ROTINA_ANUAL_DIRF", "2-Z-1", "DIRF")
+    End Sub
+
+    Private Sub Menu_Eventuais_RotinasAnuais_Ficha_IRRF_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_RotinasAnuais_Ficha_IRRF.Click
+        Call Menus_Frm400("RELATO_FF_IRRF", "2-Z-3", "Ficha Anual do IRRF")
+    End Sub
+
+    Private Sub Menu_Eventuais_RotinasAnuais_RAIS_Gravacao_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_RotinasAnuais_RAIS_Gravacao.Click
+        Call Menus_Frm400("ROTINA_ANUAL_RAIS", "2-Z-2-1", "RAIS - Gravação do Arquivo")
+    End Sub
+
+    Private Sub Menu_Eventuais_RotinasAnuais_RAIS_MultaRescisoria_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_RotinasAnuais_RAIS_MultaRescisoria.Click
+        Call Menus_Frm400("RAIS_MULTARESCISORIA", "2-Z-2-2", "RAIS - Multa Rescisória")
+    End Sub
+
+    Private Sub Menu_Eventuais_Salarios_CBO_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Salarios_CBO.Click
+        Call Ordem_Servico()
+        ELselREG = 0
+        Call Menus_Frm400("EVENTOS_SALARIOS_CBO", "2-4-4", "Alteração de Salários pela CBO")
+    End Sub
+
+    Private Sub Menu_Eventuais_Salarios_Guardar_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Salarios_Guardar.Click
+        ' 2-4-7 (hidden): no store of the current salaries exists apart from the time tunnel's,
+        ' which other options overwrite; the notice for options not available is shown.
+        If Not Menus_Liberado("SALARIOS_GUARDAR", "2-4-7", "") Then Exit Sub
+        Call MSGBOX_ROTINA("0999", "")
+    End Sub
+
+    Private Sub Menu_Eventuais_Salarios_Voltar_Guardados_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Salarios_Voltar_Guardados.Click
+        If Not Menus_Liberado("SALARIOS_VOLTAR", "2-4-8", "") Then Exit Sub
+        Call MSGBOX_ROTINA("0999", "")
+    End Sub
+
+    Private Sub Menu_Eventuais_Selecao_Limpar_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Selecao_Limpar.Click
+        ' 2-S-1: every selection kept for the next operations is emptied.
+        If Not Menus_Liberado("SELECAO_LIMPAR", "2-S-1", "Limpar Seleções") Then Exit Sub
+        ELselREG = 0
+        ELselCC = 0
+        ELselLT = 0
+        ELselFilial = 0
+        ELselFuncao = 0
+        ELselVINC = 0
+        ELselVerbas = 0
+        ELselCI = 0
+        FrmRegSelx.ListRegs.Items.Clear()
+        Call MSGBOX_ROTINA("0090", "Todas as Seleções foram LIMPAS")
+    End Sub
+
+    Private Sub Menu_Eventuais_Selecao_Selecao_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Selecao_Selecao.Click
+        ' 2-S-2: the employees chosen stay in mselREG for the next reports and operations.
+        If Not Menus_Liberado("SELECAO_FUNCIONARIOS", "2-S-2", "Seleção de Funcionários") Then Exit Sub
+        mParaForm(333) = ""
+        Call Unload_Menu_Principal()
+        Call Menus_FrmRegSel("para as PRÓXIMAS OPERAÇÕES")
+    End Sub
+
+    Private Sub Menu_Eventuais_Suspensoes_Informar_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Suspensoes_Informar.Click
+        ' 2-8-1: start date and days (or return date) and the reason in FrmFun5; employees from the
+        ' selection.
+        Call Ordem_Servico()
+        If Not Menus_Liberado("EVENTOS_SUSPENSOES_INFORMAR", "2-8-1", "Suspensões") Then Exit Sub
+        Call Menus_FrmFun5_Eventos("Suspensões", "Funcionários SUSPENSOS", "", "")
+        FrmFun5x.lblData1.Text = "Início da Suspensão"
+        FrmFun5x.lblData1.Visible = True
+        FrmFun5x.lblData2.Visible = True
+        FrmFun5x.cmdOutra_Data.Visible = True
+        FrmFun5x.lblData12.Text = "Qtd Dias"
+        FrmFun5x.lblData12.Visible = True
+        FrmFun5x.lblData22.Visible = True
+        FrmFun5x.cmdOutra_Data2.Visible = True
+        FrmFun5x.lblTXTNova.Text = "Motivo da Suspensão"
+        FrmFun5x.lblListDados.Visible = False
+        FrmFun5x.ListDados.Visible = False
+        FrmFun5x.cmdGravar.Visible = True
+        Call Menus_FrmRegSel("para SUSPENSÃO")
+    End Sub
+
+    Private Sub Menu_Eventuais_Suspensoes_Cancelar_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Suspensoes_Cancelar.Click
+        Call Ordem_Servico()
+        If Not Menus_Liberado("EVENTOS_SUSPENSOES_CANCELAR", "2-8-2", "Suspensões - Cancelar") Then Exit Sub
+        Call Menus_FrmList_TabREG("SELECT * FROM tabreg WHERE op1 = 23 ORDER BY registro, data1i", "Escolher Suspensão(ões) para CANCELAR", "SUSPENSÕES REGISTRADAS", False)
+    End Sub
+
+    Private Sub Menu_Eventuais_Suspensoes_Listagem_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Suspensoes_Listagem.Click
+        Call Menus_Frm400("EVENTOS_SUSPENSOES_LISTAGEM", "2-8-3", "Listagem das Suspensões")
+    End Sub
+
+    Private Sub Menu_Eventuais_Suspensao_Imprimir1_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Suspensao_Imprimir1.Click
+        ' 2-8-4: there is no suspension letter in this version; the notice for options not
+        ' available is shown.
+        If Not Menus_Liberado("EVENTOS_SUSPENSOES_IMPRIMIR", "2-8-4", "") Then Exit Sub
+        Call MSGBOX_ROTINA("0999", "")
+    End Sub
+
+    Private Sub Menu_Eventuais_Texto_Inclusao_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Texto_Inclusao.Click
+        ' 2-C-1: a new text (table 200 of folhafix: the title row has nome 000000, each line has
+        ' its number) gets the next code and opens in FrmTexto1 to receive its lines.
+        Dim wCodigo As Integer = 0
+        Call Ordem_Servico()
+        If Not Menus_Liberado("CAD_TEXTOS_INC", "2-C-1", "Novo Contrato/Texto") Then Exit Sub
+        nTABTAB = 0
+        Call ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = '200' ORDER BY codigo DESC", "tabtab", "folhafix")
+        If xTabTab.Rows.Count > 0 Then wCodigo = Val(xTabTab.Rows(0)("codigo"))
+        Call ZeroAntes(wCodigo + 1, 6)
+        w1s = CampoZero
+        SQLTEXTO = "INSERT INTO tabtab (situacao, tabela, codigo, nome, textomemo) VALUES ('A','200','" & w1s & "','000000','Texto/Contrato " & w1s & "')"
+        Call Gravacao_BANCODADOS(SQLTEXTO, "tabtab", "folhafix")
+        Call Gravacao_LOG(wwTimer3x, 0, "Novo Texto/Contrato: " & w1s)
+        FrmTexto1x.Text = "Lannelor:  NOVO TEXTO ou CONTRATO"
+        FrmTexto1x.ListTexto.Items.Clear()
+        FrmTexto1x.lblLinha2.Text = w1s & " - Texto/Contrato " & w1s
+        Call Unload_Menu_Principal()
+        Call EvitaDUP_FrmTexto1_Entrada()
+        FrmTexto1x.txtLinha.Focus()
+    End Sub
+
+    Private Sub Menu_Eventuais_Texto_Alteracao_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Texto_Alteracao.Click
+        Call Ordem_Servico()
+        If Not Menus_Liberado("CAD_TEXTOS_ALT", "2-C-2", "Alterar Contrato/Texto") Then Exit Sub
+        Call Menus_FrmList_Textos("Escolher o TEXTO/CONTRATO para ALTERAR")
+    End Sub
+
+    Private Sub Menu_Eventuais_Texto_Exclusao_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Texto_Exclusao.Click
+        Call Ordem_Servico()
+        If Not Menus_Liberado("CAD_TEXTOS_EXC", "2-C-3", "Excluir Contrato/Texto") Then Exit Sub
+        Call Menus_FrmList_Textos("Escolher o TEXTO/CONTRATO para EXCLUIR")
+    End Sub
+
+    Private Sub Menu_Eventuais_Texto_Copiar_para_Novo_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Texto_Copiar_para_Novo.Click
+        Call Ordem_Servico()
+        If Not Menus_Liberado("CAD_TEXTOS_COPIAR", "2-C-7", "Copiar Contrato/Texto") Then Exit Sub
+        Call Menus_FrmList_Textos("Escolher o TEXTO/CONTRATO que será COPIADO para um NOVO")
+    End Sub
+
+    Private Sub Menu_Eventuais_Texto_Imprimir_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Texto_Imprimir.Click
+        ELselREG = 0
+        Call Menus_Frm400("CAD_TEXTOS_IMP", "2-C-9", "Imprimir Contrato/Texto")
+    End Sub
+
+    ''' <summary>
+    ''' The texts of table 200 (one line per title row, "code - title"), for the Opcao set.
+    ''' </summary>
+    Private Sub Menus_FrmList_Textos(ByVal wTitulo As String)
+        Dim wLinhas As New List(Of String)
+        nTABTAB = 0
+        Call ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = '200' AND nome = '000000' AND situacao = 'A' ORDER BY codigo", "tabtab", "folhafix")
+        For z1 = 0 To xTabTab.Rows.Count - 1
+            wLinhas.Add(Menus_Linha(RTrim(xTabTab.Rows(z1)("codigo")) & " - " & RTrim(xTabTab.Rows(z1)("textomemo") & ""), Val(xTabTab.Rows(z1)("codigo"))))
+        Next
+        Call Menus_FrmList_Linhas(wLinhas, wTitulo, "TEXTOS E CONTRATOS", True)
+    End Sub
+
+    Private Sub Menu_Eventuais_Trab_Intermitente_Registro_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Trab_Intermitente_Registro.Click
+        ' 2-I-1: the intermittent work calls have no record in this version; the notice for
+        ' options not available is shown.
+        If Not Menus_Liberado("INTERMITENTE_REGISTRO", "2-I-1", "") Then Exit Sub
+        Call MSGBOX_ROTINA("0999", "")
+    End Sub
+
+    Private Sub Menu_Eventuais_Trab_Intermitente_Listagem_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Trab_Intermitente_Listagem.Click
+        If Not Menus_Liberado("INTERMITENTE_LISTAGEM", "2-I-5", "") Then Exit Sub
+        Call MSGBOX_ROTINA("0999", "")
+    End Sub
+
+    Private Sub Menu_Eventuais_TunelTempo_HOJE_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_TunelTempo_HOJE.Click
+        ' 2-T-1: back from the time tunnel: today is today again and the register keeps its
+        ' present values.
+        If Not Menus_Liberado("TUNEL_HOJE", "2-T-1", "Túnel do Tempo: HOJE") Then Exit Sub
+        lblTunelTempo1.Visible = False
+        lblTunelTempo2.Visible = False
+        HojeBaseI = HojeInvertido
+        HojeBase_com_Barras = Hoje_com_Barras
+        HojeBase = Mid(HojeInvertido, 7, 2) & Mid(HojeInvertido, 5, 2) & Mid(HojeInvertido, 1, 4)
+        Call Gravacao_TuneldoTempo_HOJE("")
+        Call Gravacao_LOG(wwTimer3x, 0, "Túnel do Tempo: volta para HOJE " & Hoje_com_Barras)
+        Call MSGBOX_ROTINA("0090", "Túnel do Tempo: de volta para HOJE " & Hoje_com_Barras)
+    End Sub
+
+    Private Sub Menu_Eventuais_TunelTempo_Ir_para_Data_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_TunelTempo_Ir_para_Data.Click
+        ' 2-T-2: the date of the tunnel is asked in FrmTexto (TUNEL_DATA), with the last day of this
+        ' payroll offered.
+        If Not Menus_Liberado("TUNEL_DATA", "2-T-2", "Túnel do Tempo") Then Exit Sub
+        mParaForm(1) = "*"
+        mParaForm(2) = "*"
+        mParaForm(3) = "*"
+        mParaForm(4) = "*"
+        mParaForm(11) = "Túnel do Tempo: Data (DDMMAAAA)"
+        mParaForm(101) = "Data Final desta Folha"
+        mParaForm(103) = 8
+        mParaForm(20) = "DATA1"
+        Call Configura_FrmTexto(0)
+        FrmTextox.txtTexto.Text = Mid(FolhaUSU_DataF, 7, 2) & Mid(FolhaUSU_DataF, 5, 2) & Mid(FolhaUSU_DataF, 1, 4)
+    End Sub
+
+    Private Sub Menu_Eventuais_VT_Valores_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_VT_Valores.Click
+        Call Rotina_Menu_Frm200_Eventuais_ValeT_Valor_2V()
+    End Sub
+
+    ''' <summary>
+    ''' Name of an employee (read into xTabCAD2, so xRow_CAD is kept).
+    ''' </summary>
+    Private Function Menus_Nome(ByVal wRegistro As Long) As String
+        Dim wn As Short = nTabCAD
+        nTabCAD = 2
+        Call ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = " & Str(wRegistro), "tabcad", "FOLHAnnn")
+        nTabCAD = wn
+        If xTabCAD2.Rows.Count = 0 Then Return ""
+        Return RTrim(xTabCAD2.Rows(0)("nome") & "")
+    End Function
+
+#End Region
+
 End Class

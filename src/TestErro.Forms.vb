@@ -303,7 +303,7 @@ Partial Module TestErro
     End Sub
 
     '----------------------------------------------------------------------------------------------
-    ' Contribuinte Individual: remuneração em outra empresa (FrmCImx)
+    ' Contribuinte Individual: remuneração em outra empresa (FrmCiOx)
     '----------------------------------------------------------------------------------------------
     Public Sub Teste_Erro_FrmCiO(ByVal TesteNumero As Integer)
         Dim wAnterior As String = TestErro_Inicio()
@@ -313,17 +313,17 @@ Partial Module TestErro
 
         For I = wI To wF
             If I = 1 Then
-                Digito_CNPJ(FrmCImx.txtCNPJ.Text, "SIM")
-                If ERRO = "E" Then FrmCImx.txtCNPJ.Focus() : Exit For
+                Digito_CNPJ(FrmCiOx.txtCNPJ.Text, "SIM")
+                If ERRO = "E" Then FrmCiOx.txtCNPJ.Focus() : Exit For
             End If
             If I = 2 Then
-                If TestErro_Valor(FrmCImx.txtValor) <= 0 Then ERRO = "E" : MSGBOX_ROTINA("1011", "Valor da Remuneração") : FrmCImx.txtValor.Focus() : Exit For
+                If TestErro_Valor(FrmCiOx.txtValor) <= 0 Then ERRO = "E" : MSGBOX_ROTINA("1011", "Valor da Remuneração") : FrmCiOx.txtValor.Focus() : Exit For
             End If
             If I = 3 Then
-                If TestErro_Valor(FrmCImx.txtINSS) > TestErro_Valor(FrmCImx.txtValor) Then ERRO = "E" : MSGBOX_ROTINA("2200", "INSS MAIOR que a Remuneração") : FrmCImx.txtINSS.Focus() : Exit For
+                If TestErro_Valor(FrmCiOx.txtINSS) > TestErro_Valor(FrmCiOx.txtValor) Then ERRO = "E" : MSGBOX_ROTINA("2200", "INSS MAIOR que a Remuneração") : FrmCiOx.txtINSS.Focus() : Exit For
             End If
             If I = 4 Then
-                If TestErro_Valor(FrmCImx.txtIRRF) > TestErro_Valor(FrmCImx.txtValor) Then ERRO = "E" : MSGBOX_ROTINA("2200", "IRRF MAIOR que a Remuneração") : FrmCImx.txtIRRF.Focus() : Exit For
+                If TestErro_Valor(FrmCiOx.txtIRRF) > TestErro_Valor(FrmCiOx.txtValor) Then ERRO = "E" : MSGBOX_ROTINA("2200", "IRRF MAIOR que a Remuneração") : FrmCiOx.txtIRRF.Focus() : Exit For
             End If
         Next
 

@@ -48,9 +48,10 @@ Module EsocialStub
         Dim corpo As XElement = pedido.Root.Elements().First(Function(e) e.Name.LocalName = "Body")
         Dim operacao As XElement = corpo.Elements().First()
         Dim conteudo As XElement = operacao.Elements().First().Elements().First()
+        Dim cliente As String = " (no client certificate)"
         Dim cert As X509Certificate2 = ctx.Request.GetClientCertificate()
-        Console.WriteLine(DateTime.Now.ToString("HH:mm:ss") & " " & operacao.Name.LocalName & " " & ctx.Request.Url.AbsolutePath &
-                          If(cert Is Nothing, " (no client certificate)", " client=" & cert.Subject))
+        If cert IsNot Nothing AndAlso cert.Handle <> IntPtr.Zero Then cliente = " client=" & cert.Subject
+        Console.WriteLine(DateTime.Now.ToString("HH:mm:ss") & " " & operacao.Name.LocalName & " " & ctx.Request.Url.AbsolutePath & cliente)
 
         Dim resposta As XElement
         If operacao.Name.LocalName = "EnviarLoteEventos" Then
