@@ -585,6 +585,7 @@ Partial Class Frm200
         Me.cmdCopia10Teste = New System.Windows.Forms.Button()
         Me.cmdCopia10 = New System.Windows.Forms.Button()
         Me.cmdSMV_Senha = New System.Windows.Forms.Button()
+        Me.cmdDRARITIA_Senha = New System.Windows.Forms.Button()
         Me.lblAguarde = New System.Windows.Forms.Label()
         Me.Menu_Eventuais_Esocial_Gravacao_CargaInicial = New System.Windows.Forms.MenuItem()
         Me.Menu_eSocial_Gerenciamento_Pendencias_Remessa = New System.Windows.Forms.MenuItem()

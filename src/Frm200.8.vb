@@ -131,7 +131,7 @@ Partial Public Class Frm200
     Private Sub Menu_Cadastro_Usuarios_Select(sender As Object, e As EventArgs) Handles Menu_Cadastro_Usuarios.Select
     End Sub
 
-    Private Sub LinkVideo_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)
+    Private Sub LinkVideo_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkVideo.LinkClicked
         LinkVideo.LinkVisited = True
         Process.Start(LinkVideo.Text)
     End Sub

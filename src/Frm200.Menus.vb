@@ -1086,9 +1086,14 @@ SAI_Rotina:
     Private Sub Menu_Eventuais_PPP_LocalTrabalho_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_PPP_LocalTrabalho.Click
         ' 2-P-1: the PPP data of the workplaces; FrmPPPCAD's own menu includes them.
         If Not Menus_Liberado("PPP_LOCALTRABALHO", "2-P-1", "PPP - Local de Trabalho") Then Exit Sub
+        Dim wTela As FrmPPPCAD = Nothing
+        For Each wForm As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms
+            If TypeOf wForm Is FrmPPPCAD Then wTela = DirectCast(wForm, FrmPPPCAD) : Exit For
+        Next
+        If wTela Is Nothing Then wTela = New FrmPPPCAD
         Call Unload_Menu_Principal()
-        FrmPPPCADx.Show()
-        FrmPPPCADx.Focus()
+        wTela.Show()
+        wTela.Focus()
     End Sub
 
     Private Sub Menu_Eventuais_PPP_Responsavel_Tecnico_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_PPP_Responsavel_Tecnico.Click
@@ -1357,6 +1362,1294 @@ SAI_Rotina:
         If xTabCAD2.Rows.Count = 0 Then Return ""
         Return RTrim(xTabCAD2.Rows(0)("nome") & "")
     End Function
+
+#End Region
+
+#Region "3 - Movimento, 4 - Mov Fixo e 5 - Cálculo"
+
+    Private Sub Menu_Mov_Inclusao_Click(sender As Object, e As EventArgs) Handles Menu_Mov_Inclusao.Click
+        If Flag(2) = 0 Then
+            Call MSGBOX_ROTINA("1998", "")
+            Exit Sub
+        End If
+        Call Rotina_Menu_Menu_Mov_Inclusao()
+    End Sub
+
+    Private Sub Menu_Mov_Transferencia_Click(sender As Object, e As EventArgs) Handles Menu_Mov_Transferencia.Click
+        ' 3-3: movement of another payroll (or verba) copied into this one; Frm400 asks for the
+        ' origin payroll, the verbas and the factor.
+        Call Ordem_Servico()
+        ELselREG = 0
+        Call Menus_Frm400("MOV_TRANSFERENCIA", "3-3", "Transferência de Movimento")
+    End Sub
+
+    Private Sub Menu_Mov_OutrasFontes_Click(sender As Object, e As EventArgs) Handles Menu_Mov_OutrasFontes.Click
+        Call Rotina_Menu_Frm200_Movimento_OutrasFontes()
+    End Sub
+
+    Private Sub Menu_Mov_Gerador_Click(sender As Object, e As EventArgs) Handles Menu_Mov_Gerador.Click
+        ' 3-5 (hidden): there is no movement generator in this version; the notice for options not
+        ' available is shown.
+        If Not Menus_Liberado("MOV_GERADOR", "3-5", "") Then Exit Sub
+        Call MSGBOX_ROTINA("0999", "")
+    End Sub
+
+    Private Sub Menu_Mov_NF_Tomador_Inclusao_Valor_Click(sender As Object, e As EventArgs) Handles Menu_Mov_NF_Tomador_Inclusao_Valor.Click
+        Call Rotina_Menu_Frm200_NF_Tomador_Movimento()
+    End Sub
+
+    Private Sub Menu_Mov_NF_Tomador_ValorCompensar_Click(sender As Object, e As EventArgs) Handles Menu_Mov_NF_Tomador_ValorCompensar.Click
+        Call Rotina_Menu_Frm200_NF_Tomador_ValorCompensar()
+    End Sub
+
+    Private Sub Menu_Mov_NF_Tomador_Listagem_Click(sender As Object, e As EventArgs) Handles Menu_Mov_NF_Tomador_Listagem.Click
+        Call Menus_Frm400("NF_TOMADOR_LISTAGEM", "3-6-5", "NF de Tomadores - Listagem")
+    End Sub
+
+    Private Sub Menu_Mov_NF_Tomador_Importar_Click(sender As Object, e As EventArgs) Handles Menu_Mov_NF_Tomador_Importar.Click
+        Call Ordem_Servico()
+        Call Menus_Frm400("MOV_IMP_NF_PREFEITURA", "3-6-6", "NF de Tomadores - Importar da Prefeitura")
+    End Sub
+
+    Private Sub Menu_Mov_13Adianta_Informar_Click(sender As Object, e As EventArgs) Handles Menu_Mov_13Adianta_Informar.Click
+        Call Menus_FrmFun1("EVENTOS_13SAL_ADIANTA_INFORMAR", "3-7-1", "Escolher FUNCIONÁRIO para ADIANTAMENTO por Conta do 13o SALÁRIO")
+    End Sub
+
+    Private Sub Menu_Mov_13Adianta_Cancelar_Click(sender As Object, e As EventArgs) Handles Menu_Mov_13Adianta_Cancelar.Click
+        ' 3-7-2: as 2-1-8-2, for the advances on the 13th salary (TABREG 202).
+        Call Ordem_Servico()
+        If Not Menus_Liberado("EVENTOS_13SAL_ADIANTA_CANCELAR", "3-7-2", "Adiantamento 13o - Cancelar") Then Exit Sub
+        Call Menus_FrmList_TabREG("SELECT * FROM tabreg WHERE op1 = 202 AND ref1 = 0 ORDER BY registro, datagravacao", "Escolher Adiantamento por Conta do 13o Salário para CANCELAR", "ADIANTAMENTOS POR CONTA DO 13o SALÁRIO", False)
+    End Sub
+
+    Private Sub Menu_Mov_13Adianta_Listagem_Click(sender As Object, e As EventArgs) Handles Menu_Mov_13Adianta_Listagem.Click
+        Call Menus_Frm400("EVENTOS_13S_ADIANTA_LISTAGEM", "3-7-3", "Adiantamento 13o - Listagem")
+    End Sub
+
+    Private Sub Menu_Mov_ImportarEspecial_Comissao_Click(sender As Object, e As EventArgs) Handles Menu_Mov_ImportarEspecial_Comissao.Click
+        Call Rotina_Menu_Frm200_Movimento_ImportarEspecial_Comissao()
+    End Sub
+
+    Private Sub Menu_Mov_ImportarEspecial_PontoPalas2021_Click(sender As Object, e As EventArgs) Handles Menu_Mov_ImportarEspecial_PontoPalas2021.Click
+        Call Ordem_Servico()
+        Call Menus_Frm400("PONTO_PALAS_2021", "3-E-4", "Importar Ponto Palas 2021")
+    End Sub
+
+    Private Sub Menu_Mov_ImportarEspecial_PontoMais_Click(sender As Object, e As EventArgs) Handles Menu_Mov_ImportarEspecial_PontoMais.Click
+        Call Ordem_Servico()
+        Call Menus_Frm400("PONTOMAIS", "3-E-5", "Importar PontoMais")
+    End Sub
+
+    Private Sub Menu_Mov_ImportarEspecial_Coral_CI_Lojas_Click(sender As Object, e As EventArgs) Handles Menu_Mov_ImportarEspecial_Coral_CI_Lojas.Click
+        Call Ordem_Servico()
+        Call Menus_Frm400("CORAL_CI_IMPORT", "3-E-6", "Importar Movimento de CI")
+    End Sub
+
+    Private Sub Menu_Mov_ImportarEspecial_PE_Cesta_Click(sender As Object, e As EventArgs) Handles Menu_Mov_ImportarEspecial_PE_Cesta.Click
+        Call Ordem_Servico()
+        Call Menus_Frm400("PE_CESTA", "3-E-8", "PE - Cesta Básica")
+    End Sub
+
+    Private Sub Menu_MovFixo_Inclusao_Click(sender As Object, e As EventArgs) Handles Menu_MovFixo_Inclusao.Click
+        ' 4-1: the fixed movement screen with its lists (centres, roles, places, unions, bonds) and
+        ' the first month of this payroll.
+        Call Ordem_Servico()
+        If Not Menus_Liberado("MOV_FIXO_INCLUSAO", "4-1", "Movimento Fixo: Inclusão") Then Exit Sub
+        If RTrim(mVerbas(1)) = "" Then Call Preenche_Matriz_TabVERBA()
+        Call Limpa_FrmMFixo()
+        Call Limpa_FrmMFixo_Vinculos()
+        Call Preenche_FrmMFIXO_Inicial()
+        FrmMFixox.ListREG.Items.Clear()
+        FrmMFixox.ListMovFixo.Items.Clear()
+        FrmMFixox.txtFolhaInicio.Text = Mid(FolhaUSU_DataI, 5, 2) & "/" & Mid(FolhaUSU_DataI, 1, 4)
+        Call Unload_Menu_Principal()
+        FrmMFixox.Visible = True
+        FrmMFixox.Enabled = True
+        FrmMFixox.Show()
+        FrmMFixox.Focus()
+    End Sub
+
+    Private Sub Menu_MovFixo_Exclusao_Click(sender As Object, e As EventArgs) Handles Menu_MovFixo_Exclusao.Click
+        Call Menus_FrmFun1("MOV_FIXO_EXCLUSAO", "4-2", "Escolher FUNCIONÁRIO para EXCLUIR MOVIMENTO FIXO")
+    End Sub
+
+    Private Sub Menu_MovFixo_Interromper_Interromper_Click(sender As Object, e As EventArgs) Handles Menu_MovFixo_Interromper_Interromper.Click
+        Call Ordem_Servico()
+        ELselREG = 0
+        Call Menus_Frm400("MOV_FIXO_INTERROMPER", "4-3-1", "Movimento Fixo: Interromper")
+    End Sub
+
+    ''' <summary>
+    ''' 4-3-2: the fixed movements interrupted (folhaparada filled) are listed; the marked ones go
+    ''' on again when FrmList returns.
+    ''' </summary>
+    Private Sub Menu_MovFixo_Interromper_Cancelar_Click(sender As Object, e As EventArgs) Handles Menu_MovFixo_Interromper_Cancelar.Click
+        Dim wLinhas As New List(Of String)
+        Call Ordem_Servico()
+        If Not Menus_Liberado("MOV_FIXO_INTERROMPER_CANCELAR", "4-3-2", "Movimento Fixo: Cancelar Interrupção") Then Exit Sub
+        Call ACCESS_DATASET("SELECT * FROM tabfix WHERE folhaparada > 0 ORDER BY registro, verba", "tabfix", "FOLHAnnn")
+        For z1 = 0 To xTabFIX.Rows.Count - 1
+            xRow_FIX = xTabFIX.Rows(z1)
+            Call ZeroAntes(xRow_FIX("registro"), 8)
+            w1s = CampoZero
+            If Val(xRow_FIX("registro")) > 0 Then w1s = w1s & " - " & Mid(Menus_Nome(xRow_FIX("registro")), 1, 30)
+            Call ZeroAntes(xRow_FIX("verba"), 4)
+            w1s = Mid(w1s & Space(45), 1, 45) & "Verba " & CampoZero
+            Call PONTUA(xRow_FIX("valor"), 2)
+            w1s = w1s & "  Valor " & wwsNew(1) & "  Parada em " & Mid(Str(xRow_FIX("folhaparada")), 6, 2) & "/" & Mid(Str(xRow_FIX("folhaparada")), 2, 4)
+            wLinhas.Add(Menus_Linha(w1s, xRow_FIX("acesso")))
+        Next
+        Call Menus_FrmList_Linhas(wLinhas, "Escolher Movimento(s) Fixo(s) para CANCELAR a Interrupção", "MOVIMENTOS FIXOS INTERROMPIDOS", False)
+    End Sub
+
+    Private Sub Menu_MovFixo_Valor_Click(sender As Object, e As EventArgs) Handles Menu_MovFixo_Valor.Click
+        Call Ordem_Servico()
+        ELselREG = 0
+        Call Menus_Frm400("MOV_FIXO_VALOR", "4-4", "Movimento Fixo: Alterar Valor")
+    End Sub
+
+    Private Sub Menu_MovFixo_Listagem_Click(sender As Object, e As EventArgs) Handles Menu_MovFixo_Listagem.Click
+        Call Menus_Frm400("MOV_FIXO_LISTAGEM", "4-5", "Movimento Fixo: Listagem")
+    End Sub
+
+    Private Sub Menu_Calculo_Adiantamento_DataHora_Click(sender As Object, e As EventArgs) Handles Menu_Calculo_Adiantamento_DataHora.Click
+        ' 5-1-1: the last advance calculated in this company (number, date and time kept in
+        ' tabempresas by the calculation).
+        If Not Menus_Liberado("CALC_ADIANTA_INFO", "5-1-1", "Adiantamentos Calculados") Then Exit Sub
+        Call Leitura_TabEmpresas(Val(Empresa_Codigo), "codigo")
+        If xTabEmpresas.Rows.Count = 0 Then Exit Sub
+        xRow_EMP = xTabEmpresas.Rows(0)
+        If Val(xRow_EMP("adianta_calculado_numero")) = 0 Then
+            Call MSGBOX_ROTINA("0500", "ADIANTAMENTO CALCULADO nesta Empresa")
+            Exit Sub
+        End If
+        Call BarraData(xRow_EMP("adianta_calculado_data"), "I")
+        w1s = RTrim(xRow_EMP("adianta_calculado_hora"))
+        MsgBox("Último Adiantamento Calculado:  " & Str(xRow_EMP("adianta_calculado_numero")) & vbLf & vbLf & "Calculado em " & wd & " às " & Mid(w1s, 1, 2) & ":" & Mid(w1s, 3, 2), MsgBoxStyle.Information, "Mensagem 10460:  ADIANTAMENTOS CALCULADOS")
+    End Sub
+
+    Private Sub Menu_Calculo_Adiantamento_Calcular_Click(sender As Object, e As EventArgs) Handles Menu_Calculo_Adiantamento_Calcular.Click
+        Call Ordem_Servico()
+        ELselREG = 0
+        Call Menus_Frm400("CALC_ADIANTA_CALCULAR", "5-1-2", "Cálculo do Adiantamento")
+    End Sub
+
+    Private Sub Menu_Calculo_Adiantamento_Lacrar_Click(sender As Object, e As EventArgs) Handles Menu_Calculo_Adiantamento_Lacrar.Click
+        ' 5-1-4: advances have no seal of their own in this version (only the authentication of
+        ' 5-1-A); the notice for options not available is shown.
+        If Not Menus_Liberado("CALC_ADIANTA_LACRAR", "5-1-4", "") Then Exit Sub
+        Call MSGBOX_ROTINA("0999", "")
+    End Sub
+
+    Private Sub Menu_Calculo_Adiantamento_Deslacrar_Click(sender As Object, e As EventArgs) Handles Menu_Calculo_Adiantamento_Deslacrar.Click
+        If Not Menus_Liberado("CALC_ADIANTA_DESLACRAR", "5-1-5", "") Then Exit Sub
+        Call MSGBOX_ROTINA("0999", "")
+    End Sub
+
+    Private Sub Menu_Calculo_Adiantamento_Listagem_Click(sender As Object, e As EventArgs) Handles Menu_Calculo_Adiantamento_Listagem.Click
+        Call Menus_Frm400("CALC_ADIANTA_LISTA", "5-1-6", "Listagem do Adiantamento")
+    End Sub
+
+    Private Sub Menu_Calculo_Adiantamento_Recibo_Click(sender As Object, e As EventArgs) Handles Menu_Calculo_Adiantamento_Recibo.Click
+        ELselREG = 0
+        Call Menus_Frm400("CALC_ADIANTA_RECIBO", "5-1-7", "Recibo do Adiantamento")
+    End Sub
+
+    Private Sub Menu_Calculo_Adiantamento_Alterar_Click(sender As Object, e As EventArgs) Handles Menu_Calculo_Adiantamento_Alterar.Click
+        ' 5-1-8: an advance is movement of this payroll (verbas 161 onwards); it is altered in the
+        ' movement screen of 3-2.
+        Call Rotina_Menu_Menu_Mov_Alteracao()
+    End Sub
+
+    Private Sub Menu_Calculo_Adiantamento_Autenticar_Click(sender As Object, e As EventArgs) Handles Menu_Calculo_Adiantamento_Autenticar.Click
+        Opcao = "ADIANTA_AUTENTICAR"
+        Timer3x = 1
+        wwTimer3x = "5-1-A"
+        Call Rotina_Menu_Frm200_Cadastro_Folha_Autenticar()
+    End Sub
+
+    Private Sub Menu_Calculo_Calculo_Click(sender As Object, e As EventArgs) Handles Menu_Calculo_Calculo.Click
+        If Flag(2) = 0 Then
+            Call MSGBOX_ROTINA("1998", "")
+            Exit Sub
+        End If
+        Call Rotina_Menu_Frm200_Calculo_Calculo_52()
+    End Sub
+
+    Private Sub Menu_Calculo_Visualiza_Click(sender As Object, e As EventArgs) Handles Menu_Calculo_Visualiza.Click
+        If Flag(2) = 0 Then
+            Call MSGBOX_ROTINA("1998", "")
+            Exit Sub
+        End If
+        Call Rotina_Menu_Frm200_Calculo_Visualiza_53()
+    End Sub
+
+    Private Sub Menu_Calculo_Calculo_1Reg_Click(sender As Object, e As EventArgs) Handles Menu_Calculo_Calculo_1Reg.Click
+        ' 5-4: FrmFun1 calculates the employee chosen and shows the calculation (FrmCalcV).
+        If Flag(2) = 0 Then
+            Call MSGBOX_ROTINA("1998", "")
+            Exit Sub
+        End If
+        If FolhaUSU_Situacao = "L" Then
+            Call MSGBOX_ROTINA("1103", "ESTA FOLHA JÁ ESTA FECHADA.  Reabrir pelo Menu: 1-1-6")
+            Exit Sub
+        End If
+        Call Menus_FrmFun1("CALCULO_FOLHA", "5-4", "Escolher FUNCIONÁRIO para CALCULAR")
+    End Sub
+
+    Private Sub Menu_Calculo_DataPG_Click(sender As Object, e As EventArgs) Handles Menu_Calculo_DataPG.Click
+        ' 5-5: the payment date of this payroll, typed in FrmTexto (DATA_PG_FOLHA).
+        If Not Menus_Liberado("DATA_PG_FOLHA", "5-5", "Data do Pagamento") Then Exit Sub
+        mParaForm(1) = "*"
+        mParaForm(2) = "*"
+        mParaForm(3) = "*"
+        mParaForm(4) = "*"
+        mParaForm(11) = "Data do Pagamento desta Folha (DDMMAAAA)"
+        mParaForm(101) = "Data do Pagamento"
+        mParaForm(103) = 8
+        mParaForm(20) = "DATA1"
+        Call Configura_FrmTexto(0)
+    End Sub
+
+#End Region
+
+#Region "6 - Relatórios"
+
+    Private Sub Menu_Relatorios_FolhaMes_Folha_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_FolhaMes_Folha.Click
+        Call EvitaDUP_Menu_Relatorios_FolhaMes_Folha_611()
+    End Sub
+
+    Private Sub Menu_Relatorios_FolhaMes_Resumo_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_FolhaMes_Resumo.Click
+        Call EvitaDUP_Menu_Relatorios_FolhaMes_Resumo_612()
+    End Sub
+
+    Private Sub Menu_Relatorios_FolhaMes_ContraCheque_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_FolhaMes_ContraCheque.Click
+        Call EvitaDUP_Menu_Relatorios_FolhaMes_ContraCheque_613()
+    End Sub
+
+    Private Sub Menu_Relatorios_FolhaMes_ContraCheque_Email_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_FolhaMes_ContraCheque_Email.Click
+        ' 6-1-E: the payslips as in 6-1-3, each sent by e-mail (Frm400's eMail button).
+        Call EvitaDUP_Menu_Relatorios_FolhaMes_ContraCheque_613()
+        If ERRO = "E" Then Exit Sub
+        wwTimer3x = "6-1-E"
+        Frm400x.cmdeMail.Visible = True
+        Frm400x.cmdeMail.Enabled = True
+    End Sub
+
+    Private Sub Menu_Relatorios_FolhaMes_ContraCheque_Terminal_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_FolhaMes_ContraCheque_Terminal.Click
+        ELselREG = 0
+        Call Menus_Frm400("RELATO_CONTRACHEQUE_TERMINAL", "6-1-T", "Contracheque - Terminal de AutoAtendimento")
+    End Sub
+
+    Private Sub Menu_Relatorios_FolhaMes_Liquido_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_FolhaMes_Liquido.Click
+        Call Menus_Frm400("RELATO_LIQUIDOS", "6-1-4", "Relação dos Líquidos")
+    End Sub
+
+    Private Sub Menu_Relatorios_FolhaMes_nVerba_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_FolhaMes_nVerba.Click
+        Call Menus_Frm400("RELATO_nVERBAS", "6-1-5", "Relação de n Verbas")
+    End Sub
+
+    Private Sub Menu_Relatorios_FolhaMes_DARF_IRRF_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_FolhaMes_DARF_IRRF.Click
+        Call Menus_Frm400("RELATO_DARF_SALARIO", "6-1-D-I", "Emissão DARF IRRF")
+    End Sub
+
+    Private Sub Menu_Relatorios_FolhaMes_Gerenciais_Mapa01_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_FolhaMes_Gerenciais_Mapa01.Click
+        Call Menus_Frm400("RELATO_GERENCIAL_MAPA_CUSTO", "6-1-G-1", "Mapa Custo da Folha")
+    End Sub
+
+    Private Sub Menu_Relatorios_FolhaMes_Gerenciais_Movimentacao_Interna_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_FolhaMes_Gerenciais_Movimentacao_Interna.Click
+        Call Menus_Frm400("RELATO_GERENCIAL_MOV_INTERNA", "6-1-G-2", "Relação da Movimentação Interna")
+    End Sub
+
+    Private Sub Menu_Relatorios_FolhaMes_Outros_ContaCorrente_Mapa_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_FolhaMes_Outros_ContaCorrente_Mapa.Click
+        Call Menus_Frm400("RELATO_CONTACORRENTE_MAPA", "6-1-9-1-1", "Conta Corrente: Mapa Analítico")
+    End Sub
+
+    Private Sub Menu_Relatorios_FolhaMes_Outros_ContaCorrente_Extrato_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_FolhaMes_Outros_ContaCorrente_Extrato.Click
+        Call Menus_Frm400("RELATO_CONTACORRENTE_EXTRATO", "6-1-9-1-2", "Conta Corrente: Extrato")
+    End Sub
+
+    Private Sub Menu_Relatorios_FolhaMes_ReciboPensionista_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_FolhaMes_ReciboPensionista.Click
+        Call Menus_Frm400("RELATO_RECIBO_PENSAO", "6-1-P", "Pensionistas: Listagem ou Recibo")
+    End Sub
+
+    Private Sub Menu_Relatorios_GeraR_Relatorio_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_GeraR_Relatorio.Click
+        If Flag(2) = 0 Then
+            Call MSGBOX_ROTINA("1998", "")
+            Exit Sub
+        End If
+        Frm001x.SendToBack()
+        Call Rotina_Menu_Frm200_Menu_Relatorios_GeraR_Relatorio()
+    End Sub
+
+    ''' <summary>
+    ''' 6-2-2: the report generator (FrmGeraR) in its file mode: the same choices of fields,
+    ''' filters and totals, written to a text file (GERADOR_ARQUIVOS).
+    ''' </summary>
+    Private Sub Menu_Relatorios_GeraR_Arquivo_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_GeraR_Arquivo.Click
+        If Flag(2) = 0 Then
+            Call MSGBOX_ROTINA("1998", "")
+            Exit Sub
+        End If
+        Frm001x.SendToBack()
+        Call Rotina_Menu_Frm200_Menu_Relatorios_GeraR_Relatorio()
+        If ERRO = "E" Then Exit Sub
+        Opcao = "GERADOR_ARQUIVOS"
+        Timer2x = 1
+        wwTimer2x = "GERADOR DE ARQUIVO"
+        Timer3x = 1
+        wwTimer3x = "6-2-2"
+        FrmGeraRx.Text = "Lannelor:  Gerador de ARQUIVO"
+    End Sub
+
+    Private Sub Menu_Relatorios_FF_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_FF.Click
+        Call Menus_Frm400("RELATO_FF", "6-3", "Ficha Financeira")
+    End Sub
+
+    Private Sub Menu_Relatorios_ListaFuncionario_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_ListaFuncionario.Click
+        Call Rotina_Menu_Frm200_Relatorios_ListaFuncionarios_64()
+    End Sub
+
+    Private Sub Menu_Relatorios_ListaSituacoes_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_ListaSituacoes.Click
+        Call Menus_Frm400("LISTAGEM_INS_PER_RISCO", "6-5", "Listagens de Insalubridade/Periculosidade/Risco")
+    End Sub
+
+    Private Sub Menu_Relatorios_Cadastros_Enderecos_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_Cadastros_Enderecos.Click
+        Call Rotina_Menu_Frm200_Relatorios_Cadastros_Enderecos_6CE()
+    End Sub
+
+    Private Sub Menu_Relatorios_Cadastros_VT_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_Cadastros_VT.Click
+        Call Rotina_Menu_Frm200_Relatorios_Cadastros_VT_6CV()
+    End Sub
+
+    Private Sub Menu_Relatorios_Eventuais_Admitidos_na_Folha_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_Eventuais_Admitidos_na_Folha.Click
+        Call Rotina_Menu_Frm200_Relatorios_Eventuais_Admitidos_na_Folha()
+    End Sub
+
+    Private Sub Menu_Relatorios_Eventuais_Demitidos_na_Folha_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_Eventuais_Demitidos_na_Folha.Click
+        Call Rotina_Menu_Frm200_Relatorios_Eventuais_Demitidos_na_Folha()
+    End Sub
+
+    Private Sub Menu_Relatorios_Eventuais_ResumoAnual_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_Eventuais_ResumoAnual.Click
+        Call Menus_Frm400("RELATO_RESUMO_ANUAL", "6-E-3", "Resumo Anual")
+    End Sub
+
+    Private Sub Menu_Relatorios_Eventuais_Transferidos_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_Eventuais_Transferidos.Click
+        Call Rotina_Menu_Frm200_Relatorios_Eventuais_Transferidos()
+    End Sub
+
+    Private Sub Menu_Relatorios_Eventuais_Admitidos_Demitidos_Ferias_na_Folha_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_Eventuais_Admitidos_Demitidos_Ferias_na_Folha.Click
+        Call Rotina_Menu_Frm200_Relatorios_Eventuais_Admitidos_Demitidos_Ferias_na_Folha()
+    End Sub
+
+    Private Sub Menu_Relatorios_Eventuais_ContratoExperiencia_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_Eventuais_ContratoExperiencia.Click
+        Call EvitaDUP_Menu_Menu_Relatorios_Eventuais_ContratoExperiencia()
+    End Sub
+
+    Private Sub Menu_Relatorios_Eventuais_Ferias_Covid19_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_Eventuais_Ferias_Covid19.Click
+        ' 6-E-7: the list of 1/3 of vacations of 12/2021 of the suspensions/reductions (Covid 19).
+        Call Menus_Frm400("BEM_LISTAGEM", "6-E-7", "1/3 Férias (Covid19) 12/2021")
+    End Sub
+
+    Private Sub Menu_Relatorios_Eventuais_Movimentacao_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_Eventuais_Movimentacao.Click
+        Call Menus_Frm400("LISTAGEM_EVENTUAIS_MOVIMENTACAO", "6-E-8", "Movimentação (Função/CC etc)")
+    End Sub
+
+    Private Sub Menu_Relatorios_FichaRegistro_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_FichaRegistro.Click
+        If Flag(2) = 0 Then
+            Call MSGBOX_ROTINA("1998", "")
+            Exit Sub
+        End If
+        Call Rotina_Menu_Frm200_Relatorio_FichaRegistro()
+    End Sub
+
+    Private Sub Menu_Relatorios_Formularios_NIS_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_Formularios_NIS.Click
+        Call Menus_Frm400("RELATO_FORMULARIO_NIS", "6-F-1", "Cadastro NIS (PIS)")
+    End Sub
+
+    Private Sub Menu_Relatorios_Formularios_FichaApontamento_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_Formularios_FichaApontamento.Click
+        Call Menus_Frm400("RELATO_FORMULARIO_FICHAAPONTAMENTO", "6-F-A", "Ficha de Apontamento de Presença")
+    End Sub
+
+    Private Sub Menu_Relatorios_Formularios_DeclaracaoDependentesIRRF_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_Formularios_DeclaracaoDependentesIRRF.Click
+        Call Menus_Frm400("RELATO_FORMULARIO_DEPENDENTES_IRRF", "6-F-D", "Declaração de Dependentes para IRRF")
+    End Sub
+
+    Private Sub Menu_Relatorios_Formularios_SalarioFamilia_TermoResponsabilidade_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_Formularios_SalarioFamilia_TermoResponsabilidade.Click
+        Call Menus_Frm400("RELATO_FORMULARIO_SALARIOFAMILIA", "6-F-F", "Salário Família - Termo de Responsabilidade")
+    End Sub
+
+    Private Sub Menu_Relatorios_Formularios_ValeTransporte_Solicitacao_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_Formularios_ValeTransporte_Solicitacao.Click
+        Call Menus_Frm400("RELATO_FORMULARIO_VALETRANSPORTE", "6-F-V", "Vale Transporte - Solicitação")
+    End Sub
+
+    Private Sub Menu_Relatorios_Etiquetas_CartaoPonto_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_Etiquetas_CartaoPonto.Click
+        Call Menus_Frm400("RELATO_FORMULARIO_ETIQUETA_CARTAOPONTO", "6-F-E-P", "Etiquetas: Cartão de Ponto")
+    End Sub
+
+    Private Sub Menu_Relatorios_Etiquetas_CartaoPonto_Salario_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_Etiquetas_CartaoPonto_Salario.Click
+        Call Menus_Frm400("RELATO_FORMULARIO_ETIQUETA_CTPS_SALARIO", "6-F-E-C-S", "Etiquetas CTPS: Salário")
+    End Sub
+
+    Private Sub Menu_Relatorios_Etiquetas_CartaoPonto_Ferias_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_Etiquetas_CartaoPonto_Ferias.Click
+        Call Menus_Frm400("RELATO_FORMULARIO_ETIQUETA_CTPS_FERIAS", "6-F-E-C-F", "Etiquetas CTPS: Férias")
+    End Sub
+
+    Private Sub Menu_Relatorios_Etiquetas_CTPS_AvisoPrevio_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_Etiquetas_CTPS_AvisoPrevio.Click
+        Call Menus_Frm400("RELATO_FORMULARIO_ETIQUETA_CTPS_AVISOPREVIO", "6-F-E-C-A", "Etiquetas CTPS: Aviso Prévio")
+    End Sub
+
+    Private Sub Menu_Relatorios_Etiquetas_CTPS_Gorjeta_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_Etiquetas_CTPS_Gorjeta.Click
+        Call Menus_Frm400("RELATO_FORMULARIO_ETIQUETA_CTPS_GORJETA", "6-F-E-C-G", "Etiquetas CTPS: Gorjeta")
+    End Sub
+
+    Private Sub Menu_Relatorios_Etiquetas_Especiais_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_Etiquetas_Especiais.Click
+        ' 6-F-E-E: the special label is the time card label of client 430 (MELDETRA).
+        Call Menus_Frm400("RELATO_FORMULARIO_ETIQUETA_ESPECIAL", "6-F-E-E", "Etiquetas Especiais")
+    End Sub
+
+    Private Sub Menu_Relatorios_LOG_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_LOG.Click
+        Call Menus_Frm400("RELATO_LOG", "6-L", "LOG - Registros da Utilização")
+    End Sub
+
+    Private Sub Menu_Relatorios_MEMORIA_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_MEMORIA.Click
+        Call Menus_Frm400("RELATO_MEMO", "6-M", "Memória de Cálculo")
+    End Sub
+
+    Private Sub Menu_Relatorios_Provisao_Ferias_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_Provisao_Ferias.Click
+        Call Menus_Frm400("RELATO_PROVISAO_FERIAS", "6-P-1", "Provisão de Férias")
+    End Sub
+
+    Private Sub Menu_Relatorios_Provisao13_Click(sender As Object, e As EventArgs) Handles Menu_Relatorios_Provisao13.Click
+        Call Menus_Frm400("RELATO_PROVISAO_13SAL", "6-P-2", "Provisão do 13o. Salário")
+    End Sub
+
+#End Region
+
+#Region "7 - Conexões, 8 - Verificações, 9 - Diversos, E - eSocial e Saída"
+
+    Private Sub Menu_Conexoes_BANCOS_Credito_Click(sender As Object, e As EventArgs) Handles Menu_Conexoes_BANCOS_Credito.Click
+        Call Rotina_Menu_Frm200_Conexoes_BANCOS_Credito_711_Click()
+    End Sub
+
+    Private Sub Menu_Conexoes_FGTSINSS_SEFIP_Click(sender As Object, e As EventArgs) Handles Menu_Conexoes_FGTSINSS_SEFIP.Click
+        Call Rotina_Menu_Frm200_Conexoes_FGTSINSS_SEFIP_721()
+    End Sub
+
+    Private Sub Menu_Conexoes_FGTSINSS_GPS_Click(sender As Object, e As EventArgs) Handles Menu_Conexoes_FGTSINSS_GPS.Click
+        ' 7-2-2 (hidden): the GPS is no longer printed by the program (the contributions go by the
+        ' DCTFWeb); the notice for options not available is shown.
+        If Not Menus_Liberado("RELATO_GPS", "7-2-2", "") Then Exit Sub
+        Call MSGBOX_ROTINA("0999", "")
+    End Sub
+
+    Private Sub Menu_Conexoes_CAGED_Click(sender As Object, e As EventArgs) Handles Menu_Conexoes_CAGED.Click
+        Call Rotina_Menu_Frm200_Conexoes_CAGED_73_Click()
+    End Sub
+
+    Private Sub Menu_Conexoes_Contabil_Click(sender As Object, e As EventArgs) Handles Menu_Conexoes_Contabil.Click
+        If RTrim(mPara1(7)) = "*" Or RTrim(mPara1(7)) = "N" Or RTrim(mPara1(7)) = "" Then
+            MsgBox("Parâmetro 007 não informa o seu fornecedor do Sistema Contábil", vbInformation, "Mensagem 10250:  Menu 7-I - Linha 007")
+            Exit Sub
+        End If
+        Call Menus_Frm400("CONEXAO_INTEGRACAO_CONTABIL", "7-I", "Integração Contábil")
+    End Sub
+
+    Private Sub Menu_Conexoes_MANAD_Click(sender As Object, e As EventArgs) Handles Menu_Conexoes_MANAD.Click
+        Call Menus_Frm400("MANAD", "7-M", "MANAD")
+    End Sub
+
+    Private Sub Menu_Conexoes_VT_Pedido_Recife_Click(sender As Object, e As EventArgs) Handles Menu_Conexoes_VT_Pedido_Recife.Click
+        Call Menus_Frm400("VT_PEDIDO_RECIFE", "7-V-R", "Vale Transporte - Pedido Recife (VEM)")
+    End Sub
+
+    Private Sub Menu_Conexoes_ESPECIAIS_SagresPE_Click(sender As Object, e As EventArgs) Handles Menu_Conexoes_ESPECIAIS_SagresPE.Click
+        Call Rotina_Menu_Frm200_Conexao_Especiais_Sagres()
+    End Sub
+
+    Private Sub Menu_Conexoes_ESPECIAIS_ArgosFin_Click(sender As Object, e As EventArgs) Handles Menu_Conexoes_ESPECIAIS_ArgosFin.Click
+        Call Rotina_Menu_Frm200_Conexao_Especiais_GestorFin()
+    End Sub
+
+    Private Sub Menu_Conexoes_ESPECIAIS_SIOPE_Click(sender As Object, e As EventArgs) Handles Menu_Conexoes_ESPECIAIS_SIOPE.Click
+        Call Rotina_Menu_Frm200_Conexao_SIOPE()
+    End Sub
+
+    Private Sub Menu_Conexoes_ESPECIAIS_SODEXO_Click(sender As Object, e As EventArgs) Handles Menu_Conexoes_ESPECIAIS_SODEXO.Click
+        Call Rotina_Menu_Frm200_Conexao_SODEXO()
+    End Sub
+
+    Private Sub Menu_Conexoes_ESPECIAIS_MEGA_FALTAS_Click(sender As Object, e As EventArgs) Handles Menu_Conexoes_ESPECIAIS_MEGA_FALTAS.Click
+        ' 7-9-5: the absences typed in the MEGA system of client 430 are imported.
+        Call Ordem_Servico()
+        If Not Menus_Liberado("MEGA_FALTAS", "7-9-5", "Mega Agricola - Importar Faltas") Then Exit Sub
+        Call Especial_000430_MELDETRA_FALTAS_Importa_Agricola()
+    End Sub
+
+    Private Sub Menu_Conexoes_ESPECIAIS_MEGA_EXPORTACAO_Click(sender As Object, e As EventArgs) Handles Menu_Conexoes_ESPECIAIS_MEGA_EXPORTACAO.Click
+        Call Menus_Frm400("MEGA_FERIAS", "7-9-6", "Mega - Exportação Férias")
+    End Sub
+
+    Private Sub Menu_Conexoes_ESPECIAIS_MEGA_Demissoes_Click(sender As Object, e As EventArgs) Handles Menu_Conexoes_ESPECIAIS_MEGA_Demissoes.Click
+        Call Menus_Frm400("MEGA_RESCISAO", "7-9-7", "Mega - Exportar Rescisões")
+    End Sub
+
+    Private Sub Menu_Conexoes_ESPECIAIS_MEGA_Afastamentos_Click(sender As Object, e As EventArgs) Handles Menu_Conexoes_ESPECIAIS_MEGA_Afastamentos.Click
+        Call Menus_Frm400("MEGA_AFASTAMENTOS", "7-9-8", "Mega - Exportar Afastamentos")
+    End Sub
+
+    Private Sub Menu_Conexoes_ESPECIAIS_Mentore_Cadastro_Click(sender As Object, e As EventArgs) Handles Menu_Conexoes_ESPECIAIS_Mentore_Cadastro.Click
+        Call Menus_Frm400("MENTORE_CADASTRO", "7-9-B-1", "Banco Mentore - Cadastro de Funcionários")
+    End Sub
+
+    Private Sub Menu_Conexoes_ESPECIAIS_INDEXMED_Click(sender As Object, e As EventArgs) Handles Menu_Conexoes_ESPECIAIS_INDEXMED.Click
+        Call Menus_Frm400("INDEXMED", "7-9-I", "IndexMed")
+    End Sub
+
+    Private Sub Menu_Conexoes_ESPECIAIS_PALAS_CAD_Click(sender As Object, e As EventArgs) Handles Menu_Conexoes_ESPECIAIS_PALAS_CAD.Click
+        Call Menus_Frm400("PALAS_CADASTRO", "7-9-P", "Palas - Cadastro")
+    End Sub
+
+    Private Sub Menu_Conexoes_ESPECIAIS_Quality_Click(sender As Object, e As EventArgs) Handles Menu_Conexoes_ESPECIAIS_Quality.Click
+        Call Menus_Frm400("QUALITY", "7-9-Q", "Quality Financeiro")
+    End Sub
+
+    Private Sub Menu_Conexoes_ESPECIAIS_VR_Click(sender As Object, e As EventArgs) Handles Menu_Conexoes_ESPECIAIS_VR.Click
+        Call Menus_Frm400("VR", "7-9-V", "VR ou Comprocard")
+    End Sub
+
+    Private Sub Menu_Verificacoes_Qtd_Estagio_Deficiente_Click(sender As Object, e As EventArgs) Handles Menu_Verificacoes_Qtd_Estagio_Deficiente.Click
+        Call Rotina_Menu_Frm200_Verificacoes_Qtd_Estagio_Deficiente_81()
+    End Sub
+
+    Private Sub Menu_Verificacoes_Totais_Folha_Click(sender As Object, e As EventArgs) Handles Menu_Verificacoes_Totais_Folha.Click
+        Call Rotina_Menu_Frm200_Verificacoes_Totais_Folha_82()
+    End Sub
+
+    Private Sub Menu_Verificacoes_Bases_INSS_FGTS_Click(sender As Object, e As EventArgs) Handles Menu_Verificacoes_Bases_INSS_FGTS.Click
+        Call Rotina_Menu_Frm200_Verificacoes_Compara_Bases_INSS_FGTS()
+    End Sub
+
+    ''' <summary>
+    ''' 8-4: the important notices of this payroll (contracts ending, eSocial pending, the
+    ''' version's notes) in the help list of the main screen.
+    ''' </summary>
+    Private Sub Menu_Verificacoes_AvisosImportantes_Click(sender As Object, e As EventArgs) Handles Menu_Verificacoes_AvisosImportantes.Click
+        If Not Menus_Liberado("AVISOS_IMPORTANTES", "8-4", "Avisos Importantes") Then Exit Sub
+        Call Menus_Avisos_Importantes()
+    End Sub
+
+    Private Sub Menu_Verificacoes_Ajustes_Diversos_Click(sender As Object, e As EventArgs) Handles Menu_Verificacoes_Ajustes_Diversos.Click
+        ' 8-9: the checks of null fields of the register, which also correct them.
+        If Not Menus_Liberado("VERIFICA_AJUSTES_DIVERSOS", "8-9", "Ajustes Diversos") Then Exit Sub
+        Call Verifica_Campos_Nulos()
+    End Sub
+
+    Private Sub Menu_Diversos_Parametros_Click(sender As Object, e As EventArgs) Handles Menu_Diversos_Parametros.Click
+        ' 9-1: the company's parameters (tabparat) in FrmPara.
+        If Not Menus_Liberado("PARAMETROS", "9-1", "Parâmetros") Then Exit Sub
+        Call Preenche_Frmpara_ListPara()
+        Call Unload_Menu_Principal()
+        FrmParax.Show()
+        FrmParax.Focus()
+    End Sub
+
+    Private Sub Menu_Diversos_Limpeza_Funcionario_Click(sender As Object, e As EventArgs) Handles Menu_Diversos_Limpeza_Funcionario.Click
+        Call Menus_Limpeza("DIVERSOS_LIMPEZA_FUNCIONARIO", "9-2-1", "LIMPAR FUNCIONÁRIO (registros de eventos antigos)")
+    End Sub
+
+    Private Sub Menu_Diversos_Limpeza_Empresa_Click(sender As Object, e As EventArgs) Handles Menu_Diversos_Limpeza_Empresa.Click
+        If Not Menus_Liberado("DIVERSOS_LIMPEZA_EMPRESA", "9-2-2", "Limpar Empresa") Then Exit Sub
+        Call MSGBOX_ROTINA("0999", "")
+    End Sub
+
+    Private Sub Menu_Diversos_Limpeza_Folha_Click(sender As Object, e As EventArgs) Handles Menu_Diversos_Limpeza_Folha.Click
+        If Not Menus_Liberado("DIVERSOS_LIMPEZA_FOLHA", "9-2-3", "Limpar Folha") Then Exit Sub
+        Call MSGBOX_ROTINA("0999", "")
+    End Sub
+
+    Private Sub Menu_Diversos_Limpeza_Eventos_CC_Click(sender As Object, e As EventArgs) Handles Menu_Diversos_Limpeza_Eventos_CC.Click
+        Call Menus_Limpeza("DIVERSOS_LIMPEZA_EVENTOS_CC", "9-2-4-C", "LIMPAR REGISTROS DE CENTRO DE CUSTO")
+    End Sub
+
+    Private Sub Menu_Diversos_Limpeza_Eventos_Funcoes_Click(sender As Object, e As EventArgs) Handles Menu_Diversos_Limpeza_Eventos_Funcoes.Click
+        Call Menus_Limpeza("DIVERSOS_LIMPEZA_EVENTOS_FUNCOES", "9-2-4-F", "LIMPAR REGISTROS DE FUNÇÕES")
+    End Sub
+
+    ''' <summary>
+    ''' The cleanings of 9-2: the employees are chosen in FrmRegSel and the records go when the
+    ''' selection is confirmed.
+    ''' </summary>
+    Private Sub Menus_Limpeza(ByVal wOpcao As String, ByVal wNavega As String, ByVal wOperacao As String)
+        Opcao = wOpcao
+        Call Ordem_Servico()
+        If Not Menus_Liberado(wOpcao, wNavega, "") Then Exit Sub
+        Call Menus_FrmRegSel("para " & wOperacao)
+    End Sub
+
+    Private Sub Menu_Diversos_Copia_Click(sender As Object, e As EventArgs) Handles Menu_Diversos_Copia.Click
+        Timer3x = 1
+        wwTimer3x = "9-3"
+        Call GrupoUsuario_Menu_Liberado()
+        If ERRO = "E" Then Exit Sub
+        Call Rotina_Menu_Menu_Diversos_Copia()
+    End Sub
+
+    Private Sub Menu_Diversos_Comprar_Click(sender As Object, e As EventArgs) Handles Menu_Diversos_Comprar.Click
+        ' 9-C: the licence in force and the prices to hire it; nothing here makes a key.
+        Timer3x = 1
+        wwTimer3x = "9-C"
+        Call EvitaDUP_Comprar_Licenca()
+    End Sub
+
+    Private Sub Menu_Diversos_Especiais_Exclusivo_SenhaLiberacao_Click(sender As Object, e As EventArgs) Handles Menu_Diversos_Especiais_Exclusivo_SenhaLiberacao.Click
+        Call EvitaDUP_Menu_Diversos_Especiais_Exclusivo_SenhaLiberacao()
+    End Sub
+
+    ''' <summary>
+    ''' 9-9-1: the release password the client received is typed in FrmTexto; the decoder refuses
+    ''' every key in this build, so the licence stays as it is.
+    ''' </summary>
+    Private Sub Menu_Diversos_Liberacoes_Click(sender As Object, e As EventArgs) Handles Menu_Diversos_Liberacoes.Click
+        If Not Menus_Liberado("SENHA_LIBERACAO=SENHA_CLIENTE", "9-9-1", "Liberando o Lannelor") Then Exit Sub
+        mParaForm(1) = "*"
+        mParaForm(2) = 300
+        mParaForm(3) = "*"
+        mParaForm(4) = "*"
+        mParaForm(103) = 16
+        mParaForm(11) = "Senha de Liberação do Lannelor"
+        mParaForm(101) = mParaForm(11)
+        mParaForm(20) = "CAMPO1"
+        Call Configura_FrmTexto(0)
+    End Sub
+
+    Private Sub Menu_Diversos_CamposNulos_Click(sender As Object, e As EventArgs) Handles Menu_Diversos_CamposNulos.Click
+        If Not Menus_Liberado("VERIFICA_CAMPOS_NULOS", "9-9-2", "Verificação de Campos Nulos") Then Exit Sub
+        Call Verifica_Campos_Nulos()
+    End Sub
+
+    Private Sub Menu_Diversos_Especiais_Nome_Cliente_Lannelor_Click(sender As Object, e As EventArgs) Handles Menu_Diversos_Especiais_Nome_Cliente_Lannelor.Click
+        If Not Menus_Liberado("NOME_CLIENTE_LANNELOR", "9-9-3", "Nome do Cliente Lannelor") Then Exit Sub
+        mParaForm(1) = "*"
+        mParaForm(2) = "*"
+        mParaForm(3) = "*"
+        mParaForm(4) = "*"
+        mParaForm(103) = 60
+        mParaForm(11) = "Nome do Cliente no Lannelor"
+        mParaForm(101) = mParaForm(11)
+        mParaForm(20) = "CAMPO1"
+        Call Configura_FrmTexto(0)
+    End Sub
+
+    ''' <summary>
+    ''' 9-9-4: the definitive client code changes the client of the licence; it is given only by
+    ''' the support, so this build refuses it here.
+    ''' </summary>
+    Private Sub Menu_Diversos_Especiais_Importar_CodigoDefinitivo_Click(sender As Object, e As EventArgs) Handles Menu_Diversos_Especiais_Importar_CodigoDefinitivo.Click
+        If Not Menus_Liberado("SENHA999999", "9-9-4", "Código Definitivo do Cliente") Then Exit Sub
+        MsgBox("O Código Definitivo do Cliente é registrado apenas pelo nosso Suporte" & vbLf & vbLf & "Entre em contato com o Suporte do Lannelor", MsgBoxStyle.Information, "Mensagem 10359:  CÓDIGO DEFINITIVO")
+    End Sub
+
+    Private Sub Menu_Diversos_Especiais_Regravar_Tomador_Click(sender As Object, e As EventArgs) Handles Menu_Diversos_Especiais_Regravar_Tomador.Click
+        ' 9-9-5: the service takers of the register are written again (TABCAD), as the SEFIP does
+        ' before its file.
+        If Not Menus_Liberado("REGRAVAR_TOMADOR", "9-9-5", "Regravando os Tomadores") Then Exit Sub
+        Call Ordem_Servico()
+        Call EvitaDUP_Grava_Tomadores_TABCAD()
+        Call Gravacao_LOG(wwTimer3x, 0, "Regravando os Tomadores")
+        Call MSGBOX_ROTINA("0090", "Tomadores Regravados")
+    End Sub
+
+    Private Sub Menu_Diversos__Especiais_Suporte_Lacrar_Click(sender As Object, e As EventArgs) Handles Menu_Diversos__Especiais_Suporte_Lacrar.Click
+        ' 9-9-S-1: sealing a payroll that was not calculated needs the support's code (FrmTexto,
+        ' SENHA_LACRAR_EXTRA).
+        If Not Menus_Liberado("SENHA_LACRAR_EXTRA", "9-9-S-1", "Lacrar Folha Aberta") Then Exit Sub
+        mParaForm(1) = "*"
+        mParaForm(2) = "*"
+        mParaForm(3) = "*"
+        mParaForm(4) = "*"
+        mParaForm(103) = 4
+        mParaForm(11) = "Código do Suporte para Lacrar esta Folha"
+        mParaForm(101) = mParaForm(11)
+        mParaForm(20) = "CAMPO1"
+        Call Configura_FrmTexto(0)
+    End Sub
+
+    Private Sub Menu_Diversos_Especial_Click(sender As Object, e As EventArgs) Handles Menu_Diversos_Especial.Click
+        ' 9-E: the client routines run only with the support (the two support machines).
+        If Computador_Gartenor = 0 And Computador_Calnedex = 0 Then
+            MsgBox("DESCULPE:  LOCAL RESTRITO", MsgBoxStyle.Critical, "DESCULPE:  LOCAL RESTRITO")
+            Exit Sub
+        End If
+        If Not Menus_Liberado("SUPORTE", "9-E", "Especial Cliente") Then Exit Sub
+        Call Preenche_Frm400()
+        Call Unload_Menu_Principal()
+        Frm400x.Show()
+        Frm400x.Focus()
+    End Sub
+
+    Private Sub Menu_eSocial_Testes_Anteriores_Teste_Gera_S1200_Click(sender As Object, e As EventArgs) Handles Menu_eSocial_Testes_Anteriores_Teste_Gera_S1200.Click
+        Call SR_EvitaDUP.EvitaDUP_Menu_eSocial_Remessas_PERIODICOS_s1200()
+    End Sub
+
+    Private Sub Menu_eSocial_Testes_Anteriores_Teste_Gera_S1200_CI_Click(sender As Object, e As EventArgs) Handles Menu_eSocial_Testes_Anteriores_Teste_Gera_S1200_CI.Click
+        Call SR_EvitaDUP.EvitaDUP_Menu_eSocial_Remessas_PERIODICOS_s1200_CI()
+    End Sub
+
+    Private Sub Menu_eSocial_Testes_Anteriores_Teste_Correcoes_Enderecos_Click(sender As Object, e As EventArgs) Handles Menu_eSocial_Testes_Anteriores_Teste_Correcoes_Enderecos.Click
+        If Not Menus_Liberado("ESOCIAL_TESTE", "E-X-C-E", "eSocial: Correção de Endereços") Then Exit Sub
+        Call Menus_eSocial_Teste_Inicio("Endereços dos Funcionários")
+        Call eSocial_Teste_Inicial_014_Endereço_Funcionário()
+        Call Menus_eSocial_Teste_Fim()
+    End Sub
+
+    Private Sub Menu_eSocial_Testes_Anteriores_Teste_Correcoes_Verbas_Click(sender As Object, e As EventArgs) Handles Menu_eSocial_Testes_Anteriores_Teste_Correcoes_Verbas.Click
+        If Not Menus_Liberado("ESOCIAL_TESTE", "E-X-C-V", "eSocial: Verbas com Código menor que 1000") Then Exit Sub
+        Call Menus_eSocial_Teste_Inicio("Verbas - Código eSocial")
+        Call eSocial_Teste_Inicial_015_Verbas()
+        Call Menus_eSocial_Teste_Fim()
+    End Sub
+
+    Private Sub Menu_eSocial_Testes_Anteriores_Teste_Correcoes_CPF_Dependentes_Click(sender As Object, e As EventArgs) Handles Menu_eSocial_Testes_Anteriores_Teste_Correcoes_CPF_Dependentes.Click
+        If Not Menus_Liberado("ESOCIAL_TESTE", "E-X-C-D", "eSocial: CPF dos Dependentes") Then Exit Sub
+        Call Menus_eSocial_Teste_Inicio("CPF dos Dependentes")
+        Call eSocial_Teste_Inicial_080_Dependentes("I")
+        Call Menus_eSocial_Teste_Fim()
+    End Sub
+
+    Private Sub Menu_eSocial_Testes_Anteriores_Teste_Ajustes_Dependentes_CPF_Click(sender As Object, e As EventArgs) Handles Menu_eSocial_Testes_Anteriores_Teste_Ajustes_Dependentes_CPF.Click
+        If Not Menus_Liberado("ESOCIAL_TESTE", "E-X-A-2", "eSocial: Dependentes sem CPF") Then Exit Sub
+        Call Menus_eSocial_Teste_Inicio("Dependentes sem CPF")
+        Call eSocial_Teste_Inicial_080_Dependentes("I")
+        Call Menus_eSocial_Teste_Fim()
+    End Sub
+
+    Private Sub Menu_eSocial_Testes_Anteriores_Teste_Ajustes_Datas1_Click(sender As Object, e As EventArgs) Handles Menu_eSocial_Testes_Anteriores_Teste_Ajustes_Datas1.Click
+        If Not Menus_Liberado("ESOCIAL_TESTE", "E-X-A-1", "eSocial: Datas do RG e CTPS") Then Exit Sub
+        Call Menus_eSocial_Teste_Inicio("Datas do RG e da CTPS")
+        Call eSocial_Teste_Inicial_101_Cadastro_Funcionario_DataRG("I")
+        Call Menus_eSocial_Teste_Fim()
+    End Sub
+
+    Private Sub Menu_eSocial_Testes_Anteriores_Teste_Correcoes_HorarioDIA_Click(sender As Object, e As EventArgs) Handles Menu_eSocial_Testes_Anteriores_Teste_Correcoes_HorarioDIA.Click
+        If Not Menus_Liberado("ESOCIAL_TESTE", "E-X-C-H", "eSocial: Novo Horário") Then Exit Sub
+        Call EvitaDUP_eSocial_Gera_Horario_DIA()
+    End Sub
+
+    Private Sub Menu_eSocial_Testes_Anteriores_Gera1050_TabeSocial_Click(sender As Object, e As EventArgs) Handles Menu_eSocial_Testes_Anteriores_Gera1050_TabeSocial.Click
+        ' E-X-C-5: the S1050 table (working hours) is no longer sent (layout S-1.1); the notice for
+        ' options not available is shown.
+        If Not Menus_Liberado("ESOCIAL_TESTE", "E-X-C-5", "") Then Exit Sub
+        Call MSGBOX_ROTINA("0999", "")
+    End Sub
+
+    Private Sub Menu_eSocial_Testes_Anteriores_Limpar_no_eSocial_Click(sender As Object, e As EventArgs) Handles Menu_eSocial_Testes_Anteriores_Limpar_no_eSocial.Click
+        If Not Menus_Liberado("ESOCIAL_TESTE", "E-X-L", "") Then Exit Sub
+        Call MSGBOX_ROTINA("0999", "")
+    End Sub
+
+    Private Sub Menu_eSocial_Testes_Anteriores_Qualificacao_Click(sender As Object, e As EventArgs) Handles Menu_eSocial_Testes_Anteriores_Qualificacao.Click
+        ' E-X-Q: the cadastral qualification checks of the employees (address, neighbourhood, city
+        ' of birth, trainees) in one list.
+        If Not Menus_Liberado("ESOCIAL_TESTE", "E-X-Q", "eSocial: Qualificação Cadastral") Then Exit Sub
+        Call Menus_eSocial_Teste_Inicio("Qualificação Cadastral dos Funcionários")
+        Call eSocial_Teste_Inicial_030_Funcionario("I")
+        Call eSocial_Teste_Inicial_102_Cadastro_Funcionario_Bairro("I")
+        Call eSocial_Teste_Inicial_103_CidadeNascimento_comCorrecao("I")
+        Call eSocial_Teste_Inicial_104_Estagiarios("I")
+        Call Menus_eSocial_Teste_Fim()
+    End Sub
+
+    Private Sub Menu_eSocial_Testes_Anteriores_Recomecar_Base_Lannelor_Click(sender As Object, e As EventArgs) Handles Menu_eSocial_Testes_Anteriores_Recomecar_Base_Lannelor.Click
+        If Not Menus_Liberado("ESOCIAL_TESTE", "E-X-R", "") Then Exit Sub
+        Call MSGBOX_ROTINA("0999", "")
+    End Sub
+
+    Private Sub Menu_eSocial_Testes_Anteriores_Teste_Caixa_Click(sender As Object, e As EventArgs) Handles Menu_eSocial_Testes_Anteriores_Teste_Caixa.Click
+        ' E-X-T: the data of the NIS file for the Caixa (menu 7-N) are checked by the same screen.
+        Call Menus_Frm400("NIS_CAIXA", "E-X-T", "NIS - Teste dos Dados para Caixa")
+    End Sub
+
+    ''' <summary>
+    ''' The eSocial tests of the E-X menu write their findings in mLinhas ("I" mode); these two open
+    ''' and close that listing on the print screen.
+    ''' </summary>
+    Private Sub Menus_eSocial_Teste_Inicio(ByVal wTitulo As String)
+        Cabec0 = 0
+        Cabec1 = "eSocial - Testes: " & wTitulo & " - " & RTrim(LBLEmpresa.Text)
+        Cabec2 = "*"
+        Cabec3 = "*"
+        ELmLinhas = 0
+        Linha_Atual_Pagina = 999
+        Pagina = 0
+        ERRO = ""
+    End Sub
+
+    Private Sub Menus_eSocial_Teste_Fim()
+        ERRO = ""
+        Call Preenche_FrmPrint(0, 0, "", "", "", "", "")
+        FrmPRINTx.Text = "Lannelor - " & Cabec1
+    End Sub
+
+    Private Sub Menu_Saida_Click(sender As Object, e As EventArgs) Handles Menu_Saida.Click
+        ' S: the same exit as the Saída button (question 0020, bases closed).
+        Call MSGBOX_ROTINA("0020", "")
+        If Resposta = vbYes Then
+            Call BANCODADOS_FECHAR_2022("S", "S", "S")
+            End
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The important notices in the help list of the menu screen: the state of the payroll, the
+    ''' experience contracts that end, the eSocial pending and the licence limit.
+    ''' </summary>
+    Private Sub Menus_Avisos_Importantes()
+        ListINFO.Items.Clear()
+        ListINFO.Items.Add("AVISOS IMPORTANTES - " & RTrim(LBLFolhaAtual.Text))
+        ListINFO.Items.Add("")
+        ListINFO.Items.Add(RTrim(LBLFolhaAtual_Situacao.Text))
+        ListINFO.Items.Add(RTrim(lblContratosHoje.Text))
+        ListINFO.Items.Add(RTrim(lbleSocial_Pendencias.Text))
+        ListINFO.Items.Add(RTrim(lblLimite.Text))
+        If lblTunelTempo1.Visible Then ListINFO.Items.Add("Túnel do Tempo LIGADO: " & RTrim(lblTunelTempo2.Text))
+        ListINFO.Visible = True
+        ListINFO.Refresh()
+    End Sub
+
+#End Region
+
+#Region "Botões e rótulos da tela principal"
+
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        ' "Pesquisa em XML": the XML of the eSocial remittances are searched by the Frm400 of
+        ' Localiza XML.
+        Call Menus_Frm400("ESOCIAL_LOCALIZAR_XML", "E-G-9-L", "Localiza XML")
+    End Sub
+
+    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
+        ' "email de Erro": the routines now open (the LocalPro trace) go to the support by e-mail.
+        EL = 0
+        EL += 1 : mWW(EL) = "Cliente Lannelor: " & F10Cliente & "   Empresa: " & RTrim(LBLEmpresa.Text)
+        EL += 1 : mWW(EL) = "Folha: " & RTrim(LBLFolhaAtual.Text) & "   Versão: " & Versao_Prog
+        EL += 1 : mWW(EL) = "Menu: " & RTrim(wwTimer3x) & "   Opcao: " & Opcao
+        EL += 1 : mWW(EL) = ""
+        For z = 1 To ELLocal
+            EL += 1 : mWW(EL) = Str(z) & " - " & LocalPro(z)
+        Next
+        Call eMail_Envio("Lannelor - Erro no Cliente " & F10Cliente, "suporte@atualizacao-sistema.example")
+        If ERRO <> "E" Then Call MSGBOX_ROTINA("0090", "e-mail de Erro enviado para o Suporte")
+    End Sub
+
+    Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
+        ' "XML-Format": an XML file is written again indented, beside the original (_formatado).
+        Dim wDialogo As New OpenFileDialog
+        wDialogo.Filter = "Arquivos XML (*.xml)|*.xml"
+        wDialogo.InitialDirectory = eSocial_Path
+        If wDialogo.ShowDialog() <> DialogResult.OK Then Exit Sub
+        Try
+            Dim wXML As System.Xml.Linq.XDocument = System.Xml.Linq.XDocument.Load(wDialogo.FileName)
+            w1s = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(wDialogo.FileName), System.IO.Path.GetFileNameWithoutExtension(wDialogo.FileName) & "_formatado.xml")
+            wXML.Save(w1s, System.Xml.Linq.SaveOptions.None)
+            Call MSGBOX_ROTINA("0091", w1s)
+        Catch ex As Exception
+            MsgBox("XML com Erro:" & vbLf & vbLf & ex.Message, MsgBoxStyle.Critical, "Lannelor:  XML-Format")
+        End Try
+    End Sub
+
+    Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
+        ' "XML-Arquivos": the XML files of the eSocial folder, newest first, on the print screen.
+        Dim wArquivos As New List(Of System.IO.FileInfo)
+        If RTrim(eSocial_Path) = "" Or Not System.IO.Directory.Exists(eSocial_Path) Then
+            wwsNew(1) = eSocial_Path
+            Call MSGBOX_ROTINA("0032", "Pasta dos XML do eSocial")
+            Exit Sub
+        End If
+        For Each wNome As String In System.IO.Directory.GetFiles(eSocial_Path, "*.xml")
+            wArquivos.Add(New System.IO.FileInfo(wNome))
+        Next
+        wArquivos.Sort(Function(a, b) b.LastWriteTime.CompareTo(a.LastWriteTime))
+        Cabec0 = 0
+        Cabec1 = "Arquivos XML do eSocial em " & eSocial_Path
+        Cabec2 = "DATA       HORA      TAMANHO  ARQUIVO"
+        Cabec3 = "*"
+        ELmLinhas = 0
+        Linha_Atual_Pagina = 999
+        Pagina = 0
+        For Each wArq As System.IO.FileInfo In wArquivos
+            Call Nova_Linha()
+            mLinhas(ELmLinhas) = Format(wArq.LastWriteTime, "dd/MM/yyyy HH:mm") & Space(10 - Len(CStr(wArq.Length))) & CStr(wArq.Length) & "  " & wArq.Name
+        Next
+        Call Nova_Linha()
+        mLinhas(ELmLinhas) = Space(10) & ">>  Total de Arquivos: " & Str(wArquivos.Count)
+        Call Preenche_FrmPrint(0, 0, "", "", "", "", "")
+        FrmPRINTx.Text = "Lannelor - Arquivos XML do eSocial"
+    End Sub
+
+    Private Sub Button9_Click(sender As Object, e As EventArgs) Handles Button9.Click
+        ' "Teste Gravar Excel": the active employees (registration, name, admission, salary) in a
+        ' spreadsheet saved in C:\Lannelor\ARQUIVOS.
+        Dim XL As Object = CreateObject("Excel.Application")
+        Dim WBK As Object = XL.Workbooks.Add()
+        Dim WSH As Object = WBK.Worksheets(1)
+        Dim wLinha As Integer = 1
+        WSH.Cells(1, 1).Value = "REGISTRO"
+        WSH.Cells(1, 2).Value = "NOME"
+        WSH.Cells(1, 3).Value = "ADMISSAO"
+        WSH.Cells(1, 4).Value = "SALARIO"
+        SQLTEXTO = "SELECT * FROM tabcad WHERE situacao <> 'D' ORDER BY registro"
+        Call Leitura_TABCAD()
+        For z1 = 0 To xTabCAD.Rows.Count - 1
+            wLinha += 1
+            WSH.Cells(wLinha, 1).Value = xTabCAD.Rows(z1)("registro")
+            WSH.Cells(wLinha, 2).Value = RTrim(xTabCAD.Rows(z1)("nome"))
+            Call BarraData(xTabCAD.Rows(z1)("dataadmissao"), "I")
+            WSH.Cells(wLinha, 3).Value = wd
+            WSH.Cells(wLinha, 4).Value = xTabCAD.Rows(z1)("salario") / 100
+        Next
+        w1s = "C:\Lannelor\ARQUIVOS\Teste_Excel_" & HojeInvertido & ".xls"
+        WBK.SaveAs(w1s)
+        WBK.Close()
+        XL.Quit()
+        Call MSGBOX_ROTINA("0091", w1s)
+    End Sub
+
+    Private Sub chkMenuCovid_CheckedChanged(sender As Object, e As EventArgs) Handles chkMenuCovid.CheckedChanged
+        ' The Covid 19 options (BEM: suspensions and reductions of 2020/2021) show while checked.
+        gb_Covid.Visible = chkMenuCovid.Checked
+        gb_Covid2.Visible = chkMenuCovid.Checked
+    End Sub
+
+    Private Sub chkSuporte_CheckedChanged(sender As Object, e As EventArgs) Handles chkSuporte.CheckedChanged
+        gb_Suporte.Visible = chkSuporte.Checked
+        If chkSuporte.Checked Then cmd_Suporte.Focus()
+    End Sub
+
+    Private Sub cmd_Suporte_Click(sender As Object, e As EventArgs) Handles cmd_Suporte.Click
+        ' "Preciso de SUPORTE": the problem is written in Frm400 (line of the text) and sent to the
+        ' support when Iniciar runs.
+        Call Menus_Frm400("SUPORTE", "S-1", "Preciso de SUPORTE")
+    End Sub
+
+    Private Sub cmdVoltar_Click(sender As Object, e As EventArgs) Handles cmdVoltar.Click
+        ' "9-Voltar" of the support box.
+        chkSuporte.Checked = False
+        gb_Suporte.Visible = False
+    End Sub
+
+    Private Sub cmdAjudaPorTexto_Click(sender As Object, e As EventArgs) Handles cmdAjudaPorTexto.Click
+        ' "Dúvidas? Leia Texto": the help texts of the program's folder; the one chosen opens.
+        Dim wLinhas As New List(Of String)
+        Dim wPasta As String = "C:\Lannelor\Magic Briefcase\Lannelor\Textos"
+        Opcao = "AJUDA_TEXTO"
+        If System.IO.Directory.Exists(wPasta) Then
+            For Each wArquivo As String In System.IO.Directory.GetFiles(wPasta)
+                wLinhas.Add(Menus_Linha(System.IO.Path.GetFileName(wArquivo), 0))
+            Next
+        End If
+        Call Menus_FrmList_Linhas(wLinhas, "Textos de Ajuda", "Escolha o Texto para Ler", True)
+    End Sub
+
+    Private Sub cmdAvisosI_Click(sender As Object, e As EventArgs) Handles cmdAvisosI.Click
+        Call Menu_Verificacoes_AvisosImportantes_Click(sender, e)
+    End Sub
+
+    Private Sub cmdAmazon_Click(sender As Object, e As EventArgs) Handles cmdAmazon.Click
+        ' "Amazon S3": the security copy, which goes to the client's bucket by the aws program.
+        Timer3x = 1
+        wwTimer3x = "9-3"
+        Call Rotina_Menu_Menu_Diversos_Copia()
+    End Sub
+
+    Private Sub cmdBEM_Click(sender As Object, e As EventArgs) Handles cmdBEM.Click
+        ' "NOVA Suspensão ou Redução" (BEM, Covid 19).
+        Call Ordem_Servico()
+        ELselREG = 0
+        Call Menus_Frm400("GRAVA_BEM", "C-1", "BEM: Nova Suspensão ou Redução")
+    End Sub
+
+    Private Sub cmdBEM1_Click(sender As Object, e As EventArgs) Handles cmdBEM1.Click
+        ' "REDUÇÃO Salário/Carga Horária": Frm400 of the BEM with the reduction type chosen.
+        Call Ordem_Servico()
+        ELselREG = 0
+        Call Menus_Frm400("GRAVA_BEM", "C-2", "BEM: Redução de Salário/Carga Horária")
+        If ERRO = "E" Then Exit Sub
+        Frm400x.chk405.Checked = False
+        Frm400x.lbl405b.Text = "1 = Redução da Carga Horária"
+    End Sub
+
+    Private Sub cmdBEM2_Click(sender As Object, e As EventArgs) Handles cmdBEM2.Click
+        ' "SUSPENSÃO Contrato": Frm400 of the BEM with the suspension type chosen.
+        Call Ordem_Servico()
+        ELselREG = 0
+        Call Menus_Frm400("GRAVA_BEM", "C-3", "BEM: Suspensão do Contrato")
+        If ERRO = "E" Then Exit Sub
+        Frm400x.chk405.Checked = True
+        Frm400x.lbl405b.Text = "0 = Suspensão do Contrato"
+        Frm400x.chk407.Checked = False
+    End Sub
+
+    Private Sub cmdBEM_Cancela_Click(sender As Object, e As EventArgs) Handles cmdBEM_Cancela.Click
+        ' "CANCELAR (Apagar)": the reductions (TABREG 19) and suspensions (6, campotxt16 X) of
+        ' this payroll are listed; the marked ones are deleted when FrmList returns.
+        Call Ordem_Servico()
+        If Not Menus_Liberado("BEM_CANCELAR", "C-4", "BEM: Cancelar") Then Exit Sub
+        Call Menus_FrmList_TabREG("SELECT * FROM tabreg WHERE (op1 = 19 OR (op1 = 6 AND campotxt16 = 'X')) AND folha = " & Str(FolhaUSU) & " ORDER BY registro, data1i", "Escolher Suspensão(ões)/Redução(ões) para CANCELAR", "SUSPENSÕES E REDUÇÕES DESTA FOLHA", False)
+    End Sub
+
+    Private Sub cmdBEM_Interromper_Click(sender As Object, e As EventArgs) Handles cmdBEM_Interromper.Click
+        ' "INTERROMPER": the date of the interruption in FrmTexto (GRAVA_BEM4), which then lists the
+        ' suspensions and reductions read here; the marked ones end on that date.
+        Call Ordem_Servico()
+        If Not Menus_Liberado("GRAVA_BEM4", "C-5", "BEM: Interromper") Then Exit Sub
+        nTabREG = 0
+        Call ACCESS_DATASET("SELECT * FROM tabreg WHERE (op1 = 19 OR (op1 = 6 AND campotxt16 = 'X')) AND (data1f = '0' OR data1f >= '" & FolhaUSU_DataI & "') ORDER BY registro, data1i", "tabreg", "FOLHAnnn")
+        If xTabREG.Rows.Count = 0 Then
+            Call MSGBOX_ROTINA("0500", "SUSPENSÕES/REDUÇÕES EM ANDAMENTO")
+            Exit Sub
+        End If
+        mParaForm(1) = "*"
+        mParaForm(2) = "*"
+        mParaForm(3) = "*"
+        mParaForm(4) = "*"
+        mParaForm(11) = "Data da Interrupção (DDMMAAAA)"
+        mParaForm(101) = mParaForm(11)
+        mParaForm(103) = 8
+        mParaForm(20) = "DATA1"
+        Call Configura_FrmTexto(0)
+    End Sub
+
+    Private Sub cmdBEM_Ferias_Click(sender As Object, e As EventArgs) Handles cmdBEM_Ferias.Click
+        ' "Verifica 1/3 Férias para 12/2020": the list of the 1/3 of vacations of the suspensions.
+        Call Menus_Frm400("BEM_LISTAGEM", "C-6", "BEM: Verifica 1/3 Férias")
+    End Sub
+
+    Private Sub cmdBEM_Ferias2012_F13_Click(sender As Object, e As EventArgs) Handles cmdBEM_Ferias2012_F13.Click
+        ' "TRANSFERE 1/3 Férias para Folha 13": the transfer of movement between payrolls (3-3).
+        Call Menu_Mov_Transferencia_Click(sender, e)
+    End Sub
+
+    Private Sub cmdBEM_Ferias_Perda_Click(sender As Object, e As EventArgs) Handles cmdBEM_Ferias_Perda.Click
+        Call Ordem_Servico()
+        Call Menus_Frm400("COVID_PERDA_FERIAS", "C-8", "Perda de Férias por Suspensão Covid")
+    End Sub
+
+    Private Sub cmdBEM_ListaFerias202012_Click(sender As Object, e As EventArgs) Handles cmdBEM_ListaFerias202012.Click
+        Call Menus_Frm400("BEM_LISTAGEM", "C-9", "BEM: Listagem 1/3 Férias 12/2020")
+    End Sub
+
+    Private Sub cmdBEM_Listagem_Click(sender As Object, e As EventArgs) Handles cmdBEM_Listagem.Click
+        Call Menus_Frm400("BEM_LISTAGEM", "C-L", "BEM: Listagem Redução/Suspensão")
+    End Sub
+
+    Private Sub cmdCEP_Click(sender As Object, e As EventArgs) Handles cmdCEP.Click
+        ' "CEP": the address screen, which looks the CEP up.
+        FrmEnderecox.Show()
+        FrmEnderecox.txtCEP.Focus()
+    End Sub
+
+    Private Sub cmdCopia10_Click(sender As Object, e As EventArgs) Handles cmdCopia10.Click
+        ' "Copia10": the bases of this client compressed in the frozen copies folder.
+        Timer3x = 1
+        wwTimer3x = "9-3"
+        Call Gravacao_COPIA_SEGURANCA()
+        If ERRO <> "E" Then Call MSGBOX_ROTINA("0091", "C:\Lannelor\ARQUIVOS\COPIA\CONGELADA\" & F10Cliente & "\" & wwsNew(202))
+    End Sub
+
+    Private Sub cmdCopia10Teste_Click(sender As Object, e As EventArgs) Handles cmdCopia10Teste.Click
+        ' "Copia10 = TESTE": the compressor run on the copy folder (copia1).
+        Call Zipar()
+    End Sub
+
+    Private Sub cmdCopia10_Verifica_Click(sender As Object, e As EventArgs) Handles cmdCopia10_Verifica.Click
+        ' "Copia10 - Verifica": the copies kept for this client, newest first.
+        Dim wPasta As String = "C:\Lannelor\ARQUIVOS\COPIA\CONGELADA\" & F10Cliente & "\"
+        Dim wArquivos As New List(Of System.IO.FileInfo)
+        If Not System.IO.Directory.Exists(wPasta) Then
+            wwsNew(1) = wPasta
+            Call MSGBOX_ROTINA("0032", "Cópias de Segurança")
+            Exit Sub
+        End If
+        For Each wNome As String In System.IO.Directory.GetFiles(wPasta, "*.zip")
+            wArquivos.Add(New System.IO.FileInfo(wNome))
+        Next
+        wArquivos.Sort(Function(a, b) b.LastWriteTime.CompareTo(a.LastWriteTime))
+        Cabec0 = 0
+        Cabec1 = "Cópias de Segurança em " & wPasta
+        Cabec2 = "DATA       HORA        TAMANHO  ARQUIVO"
+        Cabec3 = "*"
+        ELmLinhas = 0
+        Linha_Atual_Pagina = 999
+        Pagina = 0
+        For Each wArq As System.IO.FileInfo In wArquivos
+            Call Nova_Linha()
+            mLinhas(ELmLinhas) = Format(wArq.LastWriteTime, "dd/MM/yyyy HH:mm") & Space(12 - Len(CStr(wArq.Length))) & CStr(wArq.Length) & "  " & wArq.Name
+        Next
+        Call Nova_Linha()
+        mLinhas(ELmLinhas) = Space(10) & ">>  Total de Cópias: " & Str(wArquivos.Count)
+        Call Preenche_FrmPrint(0, 0, "", "", "", "", "")
+        FrmPRINTx.Text = "Lannelor - Cópias de Segurança"
+    End Sub
+
+    Private Sub cmdCopiaNova_Click(sender As Object, e As EventArgs) Handles cmdCopiaNova.Click
+        ' "Copia10 - Nova - Controle": a new copy, and its date goes to the client's control of the
+        ' last copy (shown in lblBackup2).
+        Timer3x = 1
+        wwTimer3x = "9-3"
+        Call Gravacao_COPIA_SEGURANCA()
+        If ERRO = "E" Then Exit Sub
+        SQLTEXTO = "UPDATE tabclientes SET data_ultimo_bk = '" & HojeInvertido & "' WHERE cliente_codigo = " & Str(F10CliN)
+        Call Gravacao_BANCODADOS(SQLTEXTO, "tabclientes", "lannelorx")
+        Call BarraData(HojeInvertido, "I")
+        lblBackup2.Text = wd
+        Call MSGBOX_ROTINA("0091", "C:\Lannelor\ARQUIVOS\COPIA\CONGELADA\" & F10Cliente & "\" & wwsNew(202))
+    End Sub
+
+    Private Sub cmdLimpaCopias_Click(sender As Object, e As EventArgs) Handles cmdLimpaCopias.Click
+        ' "Limpa Cópias": only the 10 newest copies of the client are kept.
+        Dim wPasta As String = "C:\Lannelor\ARQUIVOS\COPIA\CONGELADA\" & F10Cliente & "\"
+        Dim wArquivos As New List(Of System.IO.FileInfo)
+        If Not System.IO.Directory.Exists(wPasta) Then Exit Sub
+        For Each wNome As String In System.IO.Directory.GetFiles(wPasta, "*.zip")
+            wArquivos.Add(New System.IO.FileInfo(wNome))
+        Next
+        If wArquivos.Count <= 10 Then
+            Call MSGBOX_ROTINA("0090", "Existem apenas " & Str(wArquivos.Count) & " Cópias - Nenhuma Apagada")
+            Exit Sub
+        End If
+        wArquivos.Sort(Function(a, b) b.LastWriteTime.CompareTo(a.LastWriteTime))
+        Call MSGBOX_ROTINA("1022", Str(wArquivos.Count - 10) & " Cópias de Segurança mais Antigas")
+        If Resposta <> vbYes Then Exit Sub
+        For z1 = 10 To wArquivos.Count - 1
+            wArquivos(z1).Delete()
+        Next
+        Call Gravacao_LOG("9-3", 0, "Cópias de Segurança apagadas: " & Str(wArquivos.Count - 10))
+    End Sub
+
+    Private Sub cmdCoral_Click(sender As Object, e As EventArgs) Handles cmdCoral.Click
+        ' "Coral - Relatório Planos de Saúde": the health plan list of 1-2-4-P-9.
+        Call Menus_Frm400("FUNCIONARIOS_PLANOSAUDE_LISTAGEM", "1-2-4-P-9", "Relatório Planos de Saúde")
+    End Sub
+
+    Private Sub cmdDRARITIA_Senha_Click(sender As Object, e As EventArgs) Handles cmdDRARITIA_Senha.Click
+        ' "SENHA": the release password screen of 9-9-E-1; no key is made in this build.
+        Call EvitaDUP_Menu_Diversos_Especiais_Exclusivo_SenhaLiberacao()
+    End Sub
+
+    Private Sub cmdemail_Click(sender As Object, e As EventArgs) Handles cmdemail.Click
+        ' "Teste de email": the test message through the local relay.
+        Call Page_Load2(sender, e)
+        Call MSGBOX_ROTINA("0090", "e-mail de Teste enviado")
+    End Sub
+
+    Private Sub cmdeSocial200_Click(sender As Object, e As EventArgs) Handles cmdeSocial200.Click
+        ' The eSocial control panel (Frm300): remittances, lists and management.
+        If Flag(2) = 0 Then
+            Call MSGBOX_ROTINA("1998", "")
+            Exit Sub
+        End If
+        If Not Menus_Liberado("ESOCIAL_PAINEL", "E", "eSocial - Painel de Controle") Then Exit Sub
+        Call Unload_Menu_Principal()
+        Frm300x.Show()
+        Frm300x.Focus()
+    End Sub
+
+    Private Sub cmdExcel_Click(sender As Object, e As EventArgs) Handles cmdExcel.Click
+        ' "Teste Leitura Excel": a spreadsheet of time records read as the Palas import does.
+        Dim wDialogo As New OpenFileDialog
+        wDialogo.Filter = "Planilhas (*.xls;*.xlsx)|*.xls;*.xlsx"
+        If wDialogo.ShowDialog() <> DialogResult.OK Then Exit Sub
+        Opcao = "PONTO_PALAS_2021"
+        Frm400x.lbl405b.Text = wDialogo.FileName
+        Frm400x.chk406.Checked = False
+        Call Leitura_Excel1(1)
+    End Sub
+
+    Private Sub cmdHelp_Click(sender As Object, e As EventArgs) Handles cmdHelp.Click
+        ' "?": the help of the option in use.
+        Call Preenche_Help_MENU()
+        FrmHelpx.Show()
+        FrmHelpx.Focus()
+    End Sub
+
+    Private Sub cmdImportacao_Click(sender As Object, e As EventArgs) Handles cmdImportacao.Click
+        ' "Importar Cliente Novo": the employees of a new client's file go into the register.
+        Call MSGBOX_ROTINA("1040", "Importar os Funcionários do Cliente Novo para esta Empresa")
+        If Resposta <> vbYes Then Exit Sub
+        Call Ordem_Servico()
+        Call Rotina_Importacao_TABCAD()
+    End Sub
+
+    Private Sub cmdINSS2024_Click(sender As Object, e As EventArgs) Handles cmdINSS2024.Click
+        ' Hidden: the adjustment verbas of INSS 2023/2024 are not part of this version.
+        Call MSGBOX_ROTINA("0999", "")
+    End Sub
+
+    Private Sub cmdINSS_2020_Click(sender As Object, e As EventArgs) Handles cmdINSS_2020.Click
+        ' Hidden: the 2019/2020 INSS comparison is not part of this version.
+        Call MSGBOX_ROTINA("0999", "")
+    End Sub
+
+    Private Sub cmdInvisivel_Click(sender As Object, e As EventArgs) Handles cmdInvisivel.Click
+        ' "Invisivel": hides the extra (support) buttons.
+        gb_Extra.Visible = False
+    End Sub
+
+    Private Sub cmdMSG_Click(sender As Object, e As EventArgs) Handles cmdMSG.Click
+        ' "Form Mensagem": the program's message window with a test message.
+        Call MSGBOX_ROTINA("0090", "Teste da Tela de Mensagens")
+    End Sub
+
+    Private Sub cmdNF_Click(sender As Object, e As EventArgs) Handles cmdNF.Click
+        ' "NF": the invoices of the Lannelor clients.
+        Opcao = "NF"
+        FrmNF1x.Visible = True
+        FrmNF1x.txtCliente.Focus()
+    End Sub
+
+    Private Sub cmdTeste16_Click(sender As Object, e As EventArgs) Handles cmdTeste16.Click
+        ' "Teste Rotinas": every eSocial test of the register in one list.
+        Call Menus_eSocial_Teste_Inicio("Testes do Cadastro")
+        Call eSocial_Teste_Inicial_014_Endereço_Funcionário()
+        Call eSocial_Teste_Inicial_015_Verbas()
+        Call eSocial_Teste_Inicial_030_Funcionario("I")
+        Call eSocial_Teste_Inicial_080_Dependentes("I")
+        Call eSocial_Teste_Inicial_101_Cadastro_Funcionario_DataRG("I")
+        Call eSocial_Teste_Inicial_102_Cadastro_Funcionario_Bairro("I")
+        Call eSocial_Teste_Inicial_103_CidadeNascimento_comCorrecao("I")
+        Call eSocial_Teste_Inicial_104_Estagiarios("I")
+        Call Menus_eSocial_Teste_Fim()
+    End Sub
+
+    Private Sub cmdVendas_Click(sender As Object, e As EventArgs) Handles cmdVendas.Click
+        ' "Registro de VENDA".
+        FrmVendasx.Show()
+        FrmVendasx.Focus()
+    End Sub
+
+    Private Sub lblContratosHoje_Click(sender As Object, e As EventArgs) Handles lblContratosHoje.Click
+        ' The experience contracts that end: the report of 6-E-6.
+        Call EvitaDUP_Menu_Menu_Relatorios_Eventuais_ContratoExperiencia()
+    End Sub
+
+    Private Sub lbleSocial_Pendencias_Click(sender As Object, e As EventArgs) Handles lbleSocial_Pendencias.Click
+        ' The eSocial pending: the list of the position of the remittances.
+        Call EvitaDUP_Menu_eSocial_Gerenciamento_Pendencias_Remessa()
+    End Sub
+
+    Private Sub Menu_eSocial_Gerenciamento_Pendencias_Remessa_Click(sender As Object, e As EventArgs) Handles Menu_eSocial_Gerenciamento_Pendencias_Remessa.Click
+        Call EvitaDUP_Menu_eSocial_Gerenciamento_Pendencias_Remessa()
+    End Sub
+
+    Private Sub LinkFAP_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkFAP.LinkClicked
+        LinkFAP.LinkVisited = True
+        Process.Start(LinkFAP.Text)
+    End Sub
+
+    Private Sub Link_Garvelor_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles Link_Garvelor.LinkClicked
+        Link_Garvelor.LinkVisited = True
+        Process.Start(Link_Garvelor.Text)
+    End Sub
 
 #End Region
 

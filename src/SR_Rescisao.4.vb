@@ -67,7 +67,7 @@ Partial Module SR_Rescisao
 
         w1 = 30
 
-        If xRow_CAD("motivodemissao") = 20 And Mid(xRow_REG("campotxt16"), 1, 1) <> "T" Then
+        If xRow_CAD("motivodemissao") = 20 AndAlso Mid(xRow_REG("campotxt16"), 1, 1) <> "T" Then
 
             w1 = 15
         Else

@@ -5,7 +5,7 @@ Partial Module SR_eMail
     ''' corpo (em HTML quando as linhas já trazem &lt;BR&gt;, senão texto de largura fixa).  O
     ''' servidor vem das configurações do programa (appSettings eMail_Servidor, eMail_Porta,
     ''' eMail_Usuario, eMail_Senha, eMail_Remetente e eMail_SSL).  Um envio que falha avisa e deixa
-    ''' ERRO = "E".
+    ''' ERRO = "E".  Sem configuração: localhost, porta 2575 (a de Page_Load).
     ''' </summary>
     Public Sub eMail_Envio(ByVal wAssunto As String, ByVal wDestino As String)
         ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_eMail = eMail_Envio"
@@ -21,7 +21,7 @@ Partial Module SR_eMail
         Dim z As Integer
 
         If wServidor = "" Then wServidor = "localhost"
-        If wPorta = 0 Then wPorta = 25
+        If wPorta = 0 Then wPorta = 2575
         If wRemetente = "" Then wRemetente = IIf(wUsuario.Contains("@"), wUsuario, "lannelor@localhost")
 
         For z = 1 To EL

@@ -31,6 +31,8 @@ Module SR_eMail
         If F10CliN = 698 Then
             EnvBB = "587"
         End If
+        ' The setting eMail_Servidor (app.config) names the server when present.
+        EnvBB = If(System.Configuration.ConfigurationManager.AppSettings("eMail_Servidor"), EnvBB)
 
         ' The subject stays empty unless FolhaUSU_Tipo is N, A or 1.
         Dim GMAssunto As String = ""

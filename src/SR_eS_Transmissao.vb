@@ -105,7 +105,7 @@ Module SR_eS_Transmissao
         ' carrega a chave privada
         CertificadoRSACryptoServiceProvider = CType(objCertificado.PrivateKey, System.Security.Cryptography.RSACryptoServiceProvider)
         ' disponibiliza
-        wsc0003.ClientCredentials.ClientCertificate.Certificate.PrivateKey = CType(CertificadoRSACryptoServiceProvider, System.Security.Cryptography.AsymmetricAlgorithm)
+        If wsc0003.ClientCredentials.ClientCertificate.Certificate.PrivateKey IsNot CertificadoRSACryptoServiceProvider Then wsc0003.ClientCredentials.ClientCertificate.Certificate.PrivateKey = CType(CertificadoRSACryptoServiceProvider, System.Security.Cryptography.AsymmetricAlgorithm)
 
         ' código para confiar no certificado
         '      ' certificado confiável para consumir dados do WebService
@@ -208,7 +208,7 @@ Module SR_eS_Transmissao
             ' carrega a chave privada
             CertificadoRSACryptoServiceProvider = CType(objCertificado.PrivateKey, System.Security.Cryptography.RSACryptoServiceProvider)
             ' disponibiliza
-            wse0002.ClientCredentials.ClientCertificate.Certificate.PrivateKey = CType(CertificadoRSACryptoServiceProvider, System.Security.Cryptography.AsymmetricAlgorithm)
+            If wse0002.ClientCredentials.ClientCertificate.Certificate.PrivateKey IsNot CertificadoRSACryptoServiceProvider Then wse0002.ClientCredentials.ClientCertificate.Certificate.PrivateKey = CType(CertificadoRSACryptoServiceProvider, System.Security.Cryptography.AsymmetricAlgorithm)
 
             eTry = 6050
 

@@ -70,7 +70,7 @@ Partial Module SR_eSocial_2022
         Dim writer As New XmlTextWriter(Arquivo, Nothing)
 
         wwsNew(1) = "2501"
-        SR_eSocial.eSocial_XML_Cabecalho_EnviarLoteEventos(writer, "2")
+        SR_eSocial_2022.eSocial_XML_Cabecalho_EnviarLoteEventos(writer, "2")
 
         If ELselREG > 0 Then
             q = ELselREG
@@ -140,7 +140,7 @@ Partial Module SR_eSocial_2022
                 Contador_2501 = Contador_2501 + 1
 
                 ' @id tem que ter somente 36 digitos alfanumericos
-                SR_eSocial.eSocial_Gerador_ID(Contador_2501)
+                SR_eSocial_2022.eSocial_Gerador_ID(Contador_2501)
                 ' The same ID goes on both the evento wrapper and evtContProc, and it is saved in
                 ' mWW below to match the receipt later.
                 writer.WriteAttributeString("Id", eSocial_ID)

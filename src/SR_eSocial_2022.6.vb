@@ -47,7 +47,7 @@ Partial Module SR_eSocial_2022
         ' to the file even when no event follows, which is why an empty result is deleted below.
         Dim xw As New XmlTextWriter(Declara.Arquivo, Nothing)
 
-        SR_eSocial.eSocial_XML_Cabecalho_EnviarLoteEventos(xw, "3")
+        SR_eSocial_2022.eSocial_XML_Cabecalho_EnviarLoteEventos(xw, "3")
 
         Dim nl As Short = xTabeSocial.Rows.Count - 1
         n = 0
@@ -241,7 +241,7 @@ Partial Module SR_eSocial_2022
 
         Dim xw As New XmlTextWriter(Declara.Arquivo, Nothing)
 
-        SR_eSocial.eSocial_XML_Cabecalho_EnviarLoteEventos(xw, "3")
+        SR_eSocial_2022.eSocial_XML_Cabecalho_EnviarLoteEventos(xw, "3")
 
         '***********************************************
         'S-1298 - Reabertura dos Eventos Periodicos
@@ -349,7 +349,7 @@ Partial Module SR_eSocial_2022
 
         Dim xw As New XmlTextWriter(Declara.Arquivo, Nothing)
         Declara.eTry = 6600
-        SR_eSocial.eSocial_XML_Cabecalho_EnviarLoteEventos(xw, "3")
+        SR_eSocial_2022.eSocial_XML_Cabecalho_EnviarLoteEventos(xw, "3")
 
         '***********************************************
         'S-1299 - Fechamento dos Eventos Periodicos

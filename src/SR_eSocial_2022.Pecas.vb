@@ -404,7 +404,7 @@ Partial Module SR_eSocial_2022
     ''' <summary>
     ''' itensRemun do movimento do funcionário já lido em xTabMOV (por verba): da folha atual
     ''' (13o. só na folha de 13o.; rescisão vai no s2299). Código da rubrica = verba + folha
-    ''' (-FOL, -FER, -13S). ww0: ww1(0) = itens gravados, ww1(1) = itens da verba 0150.
+    ''' (-FOL, -FER, -13S). ww1(0) = itens gravados, ww1(1) = itens da verba 0150.
     ''' </summary>
     Public Sub Gravacao_eSocial_S1200_itensRemun(ByVal w As System.Xml.XmlWriter)
         ELLocal += 1 : LocalPro(ELLocal) = "SR_eSocial_2022: Gravacao_eSocial_S1200_itensRemun"
@@ -556,13 +556,19 @@ Partial Module SR_eSocial_2022
         End If
         w.WriteElementString("horNoturno", "N")
 
-        TabTab = 60
-        Acesso_TABTAB = xRow_CAD("horariow")
-        Call Leitura_TABTAB("", "")
-        If xTabTab.Rows.Count > 0 Then
-            xRow_TABTAB = xTabTab.Rows(0)
-            Call Troca_Cedilha_Acento(Trim(xRow_TABTAB("nome")))
-            If wwsNew(1) <> "" Then w.WriteElementString("dscJorn", Mid(wwsNew(1), 1, 999))
+        If Val(xRow_CAD("horariow")) > 0 Then
+            Dim wGuardaTabTab As Integer = TabTab
+            Dim wGuardaAcesso As Integer = Acesso_TABTAB
+            TabTab = 60
+            Acesso_TABTAB = xRow_CAD("horariow")
+            Call Leitura_TABTAB("", "")
+            If xTabTab.Rows.Count > 0 Then
+                xRow_TABTAB = xTabTab.Rows(0)
+                Call Troca_Cedilha_Acento(Trim(xRow_TABTAB("nome")))
+                If wwsNew(1) <> "" Then w.WriteElementString("dscJorn", wwsNew(1))
+            End If
+            TabTab = wGuardaTabTab
+            Acesso_TABTAB = wGuardaAcesso
         End If
         w.WriteEndElement()
 

@@ -25,8 +25,8 @@ CREATE TABLE IF NOT EXISTS tabcad (
     nomeresumido TEXT COLLATE NOCASE DEFAULT '',
     tiposal TEXT COLLATE NOCASE DEFAULT '',
     tiposalw TEXT COLLATE NOCASE DEFAULT '',
-    localtrabalho TEXT COLLATE NOCASE DEFAULT '',
-    localtrabalhow TEXT COLLATE NOCASE DEFAULT '',
+    localtrabalho INTEGER DEFAULT 0,
+    localtrabalhow INTEGER DEFAULT 0,
     centrocusto TEXT COLLATE NOCASE DEFAULT '',
     centrocustow TEXT COLLATE NOCASE DEFAULT '',
     funcao INTEGER DEFAULT 0,
@@ -647,6 +647,7 @@ CREATE TABLE IF NOT EXISTS tabtoma (
 );
 
 CREATE TABLE IF NOT EXISTS tabtotal (
+    acesso INTEGER PRIMARY KEY AUTOINCREMENT,
     empresa INTEGER DEFAULT 0,
     registro INTEGER DEFAULT 0,
     folha INTEGER DEFAULT 0,

@@ -16,6 +16,9 @@ import os
 import socketserver
 import ssl
 import threading
+import warnings
+
+warnings.filterwarnings("ignore", category=DeprecationWarning)
 
 _lock = threading.Lock()
 _count = [0]
@@ -30,7 +33,7 @@ def save_message(folder, sender, recipients, data):
         f.write(data)
     msg = email.message_from_bytes(data, policy=email.policy.default)
     for n, part in enumerate(msg.iter_attachments(), 1):
-        fname = os.path.basename(part.get_filename() or "anexo%d" % n)
+        fname = (part.get_filename() or "anexo%d" % n).replace("\\", "/").split("/")[-1]
         os.makedirs(path + ".d", exist_ok=True)
         with open(os.path.join(path + ".d", fname), "wb") as f:
             f.write(part.get_payload(decode=True) or b"")
@@ -135,6 +138,10 @@ def main():
     srv.tls_context = None
     if a.cert and a.key:
         srv.tls_context = ssl.SSLContext(ssl.PROTOCOL_TLS_SERVER)
+        # Mono's SmtpClient asks for TLS 1.0 (SslProtocols.Default), which OpenSSL 3 refuses unless
+        # the security level is lowered.
+        srv.tls_context.minimum_version = ssl.TLSVersion.TLSv1
+        srv.tls_context.set_ciphers("DEFAULT:@SECLEVEL=0")
         srv.tls_context.load_cert_chain(a.cert, a.key)
     print("smtp receiver on %s:%d, storing in %s" % (a.host, a.port, srv.folder), flush=True)
     srv.serve_forever()

@@ -16,7 +16,7 @@ tls=()
 if command -v openssl >/dev/null; then
   if [ ! -f "$dir/.tls/cert.pem" ]; then
     mkdir -p "$dir/.tls"
-    openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj /CN=localhost \
+    openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/O=Lannelor SMTP stand-in/CN=localhost" \
       -addext "subjectAltName=DNS:localhost,IP:127.0.0.1" \
       -keyout "$dir/.tls/key.pem" -out "$dir/.tls/cert.pem" 2>/dev/null
     command -v cert-sync >/dev/null && cert-sync --quiet --user "$dir/.tls/cert.pem" >/dev/null 2>&1

@@ -37,6 +37,9 @@ Public Module Ambiente
                 For Each wForm As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form).ToArray()
                     If Not wForm.Visible Or Not wForm.Modal Or wFila.Count = 0 Then Continue For
                     Dim wTextos As String = String.Join(" ", wForm.Controls.Cast(Of System.Windows.Forms.Control).Where(Function(c) Not TypeOf c Is System.Windows.Forms.Button).Select(Function(c) c.Text))
+                    ' Mono's MessageBox draws its text itself and keeps it in msgbox_text.
+                    Dim wCampo = wForm.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                    If wCampo IsNot Nothing Then wTextos = CStr(wCampo.GetValue(wForm))
                     Mensagens.Add(wForm.Text & ": " & wTextos)
                     Dim wQuer As String = wFila.Dequeue()
                     Dim wBotao = wForm.Controls.Cast(Of System.Windows.Forms.Control).OfType(Of System.Windows.Forms.Button).FirstOrDefault(Function(b) b.Visible And Botao_Confere(b.Text, wQuer))

@@ -1,0 +1,60 @@
+''' <summary>The shared rules of SubRot: dates, check digits, formatting, and the message box.</summary>
+Public Class SubRotTestes
+
+    Public Sub New()
+        Call Novo_Ambiente()
+    End Sub
+
+    <Fact>
+    Public Sub Datas_barras_soma_em_ano_bissexto_e_data_impossivel()
+        Call SubRot.BarraData("20240305", "I")
+        Assert.Equal("05/03/2024", Declara.wd)
+        Call SubRot.Data_Xdias_Data("20240228", 1, "I")
+        Assert.Equal("20240229", Declara.wd)
+        Call SubRot.Data_Xdias_Data("20230228", 1, "I")
+        Assert.Equal("20230301", Declara.wd)
+        ' Days between two dates through Data_Juliana, as Frm200's expiry check counts them.
+        Call SubRot.Data_Juliana("20240301", "I") : Dim wFim As Double = Declara.ww1(0)
+        Call SubRot.Data_Juliana("20240201", "I")
+        Assert.Equal(29.0, wFim - Declara.ww1(0))
+        Declara.ERRO = ""
+        Call SubRot.Data_Teste("30022024", "")
+        Assert.Equal("E", Declara.ERRO)
+    End Sub
+
+    <Theory>
+    <InlineData("CPF", "529.982.247-25", "")>
+    <InlineData("CPF", "529.982.247-24", "E")>
+    <InlineData("CPF", "111.111.111-11", "E")>
+    <InlineData("CNPJ", "11.222.333/0001-81", "")>
+    <InlineData("CNPJ", "11.222.333/0001-80", "E")>
+    <InlineData("PIS", "120.45630.01-5", "")>
+    <InlineData("PIS", "120.45630.01-4", "E")>
+    Public Sub Digitos_verificadores(wTipo As String, wNumero As String, wErro As String)
+        Select Case wTipo
+            Case "CPF" : Call SubRot.Digito_CPF(wNumero, "N")
+            Case "CNPJ" : Call SubRot.Digito_CNPJ(wNumero, "N")
+            Case Else : Call SubRot.Digito_PIS(wNumero, "N")
+        End Select
+        Assert.Equal(wErro, Declara.ERRO)
+    End Sub
+
+    <Fact>
+    Public Sub ZeroAntes_e_PONTUA_como_os_chamadores_leem()
+        Call SubRot.ZeroAntes(7, 4)
+        Assert.Equal("0007", Declara.CampoZero)
+        ' Values are integer cents: 123456 with 2 decimals is R$ 1.234,56.
+        Call SubRot.PONTUA(123456, 2)
+        Assert.Equal("1.234,56", Declara.wwsNew(1))
+    End Sub
+
+    <Theory>
+    <InlineData("Sim", 6)>
+    <InlineData("Não", 7)>
+    Public Sub Mensagem_de_saida_devolve_a_resposta(wClique As String, wResposta As Integer)
+        Using Responder(wClique)
+            Call SubRot.MSGBOX_ROTINA("0020", "")
+        End Using
+        Assert.Equal(wResposta, CInt(Declara.Resposta))
+    End Sub
+End Class
