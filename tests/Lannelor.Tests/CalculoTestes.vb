@@ -113,6 +113,8 @@ Public Class CalculoTestes
     <Fact>
     Public Sub Rescisao_calculada_e_gravada()
         Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20240315', dataavisoprevio = '20240315', motivodemissao = 11 WHERE registro = 1", "tabcad", "FOLHAnnn")
+        ' The notice record (tabreg 9/1) of the notice emission: "I" = indemnified.
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, campotxt16) VALUES (1, 202403, 9, 1, '20240315', 'I')", "tabreg", "FOLHAnnn")
         ' Menu 2-3-3 lists those dismissed in this payroll; Enter on one calculates, Gravar saves.
         Call SR_EvitaDUP.EvitaDUP_Menu_Eventuais_Rescisao_Calcular()
         Dim wForm = Declara.FrmRescisaox
