@@ -9,6 +9,7 @@ Public Class InicioTestes
     Public Sub Codigo_de_cliente_desconhecido_e_recusado_e_o_registrado_abre_o_usuario()
         Dim wLogin As New Frm000
         Declara.Frm000ux = New Frm000u
+        wLogin.Show()
         wLogin.TxtLogin.Text = "123"
         Using Responder("OK")
             wLogin.cmdOK.PerformClick()
@@ -26,6 +27,7 @@ Public Class InicioTestes
     <Fact>
     Public Sub Usuario_errado_e_recusado_e_o_certo_numa_instalacao_nova_vai_para_a_primeira_empresa()
         Dim wUsuario As New Frm000u
+        wUsuario.Show()
         wUsuario.txtUsuario.Text = "admin"
         wUsuario.txtSenha.Text = "errada"
         Using Responder("OK")

@@ -1,0 +1,72 @@
+''' <summary>
+''' The pay slips (6-1-3) and the payroll summary (6-1-2) of the calculated payroll of
+''' Folha_de_Teste, printed by FrmPRINT to the PDF printer (cups-pdf, the default printer, writing
+''' into the folder of LANNELOR_PDF, /tmp/pdf when unset) and read back with pdftotext.
+''' </summary>
+Public Class RelatoriosTestes
+
+    Public Sub New()
+        Call Empresa_com_Dois_Funcionarios()
+        Using Responder("OK", "OK", "OK")
+            Call Calcular_Folha()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ContraCheques_impressos_com_nomes_verbas_e_liquidos()
+        Call SR_EvitaDUP.EvitaDUP_Menu_Relatorios_FolhaMes_ContraCheque_613()
+        Dim wTexto As String = Imprimir_em_PDF()
+        For Each wEsperado In {"ANA SOUZA", "BRUNO LIMA", "SALARIO", "INSS", "IRRF", "RISCO DE VIDA",
+                               "5.000,00", "518,81", "335,15", "4.146,04", "1.933,33", "200,00", "170,81", "1.962,52"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Resumo_da_folha_impresso_com_os_totais()
+        Call SR_EvitaDUP.EvitaDUP_Menu_Relatorios_FolhaMes_Resumo_612()
+        Dim wTexto As String = Imprimir_em_PDF()
+        ' Totals of the two employees: salary 5.000,00 + 1.933,33, INSS 518,81 + 170,81,
+        ' IRRF 335,15, net 4.146,04 + 1.962,52.
+        For Each wEsperado In {"PADARIA EXEMPLO", "SALARIO", "RISCO DE VIDA", "INSS", "IRRF",
+                               "200,00", "689,62", "335,15", "6.108,56"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+    End Sub
+
+    ' What Frm400's start does for these reports (the all-companies routine fills the print
+    ' window), then the Imprimir button of FrmPRINT; returns the text of the PDF that comes out.
+    Private Function Imprimir_em_PDF() As String
+        Dim wPasta As String = Environment.GetEnvironmentVariable("LANNELOR_PDF")
+        If String.IsNullOrEmpty(wPasta) Then wPasta = "/tmp/pdf"
+        Dim wAntes As New HashSet(Of String)(IO.Directory.GetFiles(wPasta, "*.pdf"))
+
+        Using Responder("OK", "OK", "OK")
+            Call SR_EvitaDUP.EvitaDUP_Todas_Empresas()
+        End Using
+        Declara.FrmPRINTx.Show()
+        Using Responder("OK")
+            Declara.FrmPRINTx.cmdImprimir.PerformClick()
+        End Using
+        Declara.FrmPRINTx.Hide()
+
+        ' cups-pdf writes the file a moment after the job is sent.
+        Dim wArquivo As String = Nothing
+        For wEspera As Integer = 1 To 120
+            wArquivo = IO.Directory.GetFiles(wPasta, "*.pdf").Where(Function(f) Not wAntes.Contains(f)).FirstOrDefault()
+            If wArquivo IsNot Nothing AndAlso New IO.FileInfo(wArquivo).Length > 0 Then
+                Threading.Thread.Sleep(1000)
+                Exit For
+            End If
+            Threading.Thread.Sleep(500)
+        Next
+        Assert.True(wArquivo IsNot Nothing, "No PDF in " & wPasta & " " & String.Join(" | ", Mensagens))
+
+        Dim wProcesso As New Diagnostics.Process()
+        wProcesso.StartInfo = New Diagnostics.ProcessStartInfo("pdftotext", "-layout """ & wArquivo & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        wProcesso.Start()
+        Dim wTexto As String = wProcesso.StandardOutput.ReadToEnd()
+        wProcesso.WaitForExit()
+        Return wTexto
+    End Function
+End Class
