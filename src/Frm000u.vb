@@ -32,6 +32,7 @@ Public Class Frm000u
         If xTabEmpresas.Rows.Count = 0 Then
             Empresa_Codigo = "0001"
             NomeBaseFOLHA = "F" & F10Cliente & "_" & Empresa_Codigo
+            Implantando = 1
             Call Implantando_01_Cidades()
             Exit Sub
         End If

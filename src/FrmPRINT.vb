@@ -9,6 +9,7 @@ Partial Public Class FrmPRINT
 
     Private wProximaLinha As Integer
     Private wPaginaImpressa As Integer
+    Private wFonteFator As Single = 1
 
     Private Sub cmdImprimir_Click(sender As Object, e As EventArgs) Handles cmdImprimir.Click
         Try
@@ -34,6 +35,17 @@ Partial Public Class FrmPRINT
 
     Private Sub PrintDoc1_PrintPage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDoc1.PrintPage
         Dim g As Graphics = e.Graphics
+        ' Mono (libgdiplus on cairo) places printed text in points whatever PageUnit says and draws
+        ' a font of n points at n x (screen dpi / 72): the page is drawn in points scaled to 1/100
+        ' of an inch, and the font sizes are corrected to match.
+        wFonteFator = 1
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            g.PageUnit = GraphicsUnit.Point
+            g.ScaleTransform(0.72F, 0.72F)
+            Using wBmp As New Bitmap(1, 1), wTela As Graphics = Graphics.FromImage(wBmp)
+                wFonteFator = CSng(100 / wTela.DpiY)
+            End Using
+        End If
         wPaginaImpressa += 1
         If wPaginaImpressa = 1 Then Desenho_Posicionado(g)
 
@@ -63,7 +75,7 @@ Partial Public Class FrmPRINT
             If Mid(wControle, 10, 1) = "B" Then wEstilo = FontStyle.Bold
             Dim wCor As String = UCase(Trim(Mid(wControle, 3, 7)))
 
-            Using wFonte As New Font(FontFamily.GenericMonospace, wFonteTam, wEstilo), wPincel As New SolidBrush(Cor_Impressao(wCor))
+            Using wFonte As New Font(FontFamily.GenericMonospace, wFonteTam * wFonteFator, wEstilo), wPincel As New SolidBrush(Cor_Impressao(wCor))
                 If Mid(wControle, 11, 7) = "TXT 001" Then
                     g.DrawString(RTrim(Mid(wTexto, 1, 200)), wFonte, wPincel, CSng(Val(Mid(wControle, 31, 5))), CSng(Val(Mid(wControle, 36, 5))))
                 Else
@@ -104,7 +116,7 @@ Partial Public Class FrmPRINT
         For i As Integer = 1 To Print_TXT
             Dim wTamanho As Single = mPrtFonteTAM(i)
             If wTamanho <= 0 Then wTamanho = 8
-            Using wFonte As New Font(FontFamily.GenericSansSerif, wTamanho), wPincel As New SolidBrush(Cor_Impressao(UCase(Trim(mPrtColor(i) & ""))))
+            Using wFonte As New Font(FontFamily.GenericSansSerif, wTamanho * wFonteFator), wPincel As New SolidBrush(Cor_Impressao(UCase(Trim(mPrtColor(i) & ""))))
                 Dim wTexto As String = mPrtTexto(i) & ""
                 If UCase(mPrtSentido(i) & "") = "V" Then
                     Dim wEstado As Drawing2D.GraphicsState = g.Save()

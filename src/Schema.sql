@@ -750,12 +750,19 @@ CREATE TABLE IF NOT EXISTS tabverba (
 -- The unregistered install, client 999999 (Frm000's client code; FrmTexto's SENHA999999 turns this row
 -- into the client's own number). No licence: no final date, no control number.
 INSERT INTO tabclientes (cliente_codigo, cliente_nome, controle, datafinal, empresas_qtd, funcionarios_qtd) VALUES (999999, 'LANNELOR NAO REGISTRADO', 0, '0', 0, 0);
+-- The version of each base that Frm200's load compares with Versao_DB (32): tabtabx acesso 999999 in
+-- lannelorx, tabtab tabela 999 in folhafix, and the newest tabreg op1 999 of the company base.
+INSERT INTO tabtabx (acesso, situacao, tabela, codigo, nome) VALUES (999999, 'A', 0, '32', 'VERSAO DA BASE');
 
 -- BASE: folhafix
 -- The first user of a fresh install (Frm000u: login ADMIN, password ADMIN) in a group that may open
 -- every menu (menu_codigo 9999, GrupoUsuario_Menu_Liberado).
 INSERT INTO tabgrupousu (acesso, situacao, nome, menu_codigo) VALUES (1, 'A', 'ADMINISTRADORES', '9999');
 INSERT INTO tabusuario (acesso, grupo, login, nome, senha, situacao) VALUES (1, 1, 'ADMIN', 'ADMINISTRADOR', 'ADMIN', 'A');
+INSERT INTO tabtab (situacao, tabela, codigo, nome) VALUES ('A', 999, '32', 'VERSAO DA BASE');
+
+-- BASE: FOLHAnnn
+INSERT INTO tabreg (registro, op1, op2, datagravacao, horagravacao) VALUES (0, 999, 32, '20240224', '0000');
 
 -- =================================================================================================
 -- Seed of the payroll calculation (helper calc): the verbas (tabverba, base folhafix) whose codes the

@@ -7,10 +7,12 @@ Public Module Folha_de_Teste
 
     Public Sub Empresa_com_Dois_Funcionarios()
         Call Novo_Ambiente()
-        Gravar("INSERT INTO tabempresas (codigo, razaosocial, nomefantasia, cnpj, folhaatual, folhatipo, folhaseq) VALUES (1, 'PADARIA EXEMPLO LTDA', 'PADARIA EXEMPLO', '11222333000181', 202403, 'N', 1)", "tabempresas", "folhafix")
+        Gravar("INSERT INTO tabempresas (codigo, razaosocial, nomefantasia, cnpj_tipo, cnpj, folhaatual, folhatipo, folhaseq) VALUES (1, 'PADARIA EXEMPLO LTDA', 'PADARIA EXEMPLO', '1', '11222333000181', 202403, 'N', 1)", "tabempresas", "folhafix")
         Gravar("INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao) VALUES (202403, 'N', 1, 'X')", "tabfolhas", "FOLHAnnn")
-        Gravar("INSERT INTO tabcad (situacao, registro, empresa, nome, tiposalw, salariow, horastrabw, horariow, vinculo, datanascimento, dataadmissao, cpf) VALUES ('A', 1, 1, 'ANA SOUZA', 'M', 500000, 220, 1, 10, '19900510', '20200106', '52998224725')", "tabcad", "FOLHAnnn")
-        Gravar("INSERT INTO tabcad (situacao, registro, empresa, nome, tiposalw, salariow, horastrabw, horariow, vinculo, datanascimento, dataadmissao, cpf) VALUES ('A', 2, 1, 'BRUNO LIMA', 'M', 200000, 220, 1, 10, '19950220', '20230801', '11144477735')", "tabcad", "FOLHAnnn")
+        Gravar("INSERT INTO tabfuncao (acesso, situacao, nome, cbo) VALUES (1, 'A', 'GERENTE', '142105')", "tabfuncao", "folhafix")
+        Gravar("INSERT INTO tabfuncao (acesso, situacao, nome, cbo) VALUES (2, 'A', 'PADEIRO', '848305')", "tabfuncao", "folhafix")
+        Gravar("INSERT INTO tabcad (situacao, registro, empresa, nome, funcao, funcaow, tiposalw, salariow, horastrabw, horariow, vinculo, datanascimento, dataadmissao, cpf) VALUES ('A', 1, 1, 'ANA SOUZA', 1, 1, 'M', 500000, 220, 1, 10, '19900510', '20200106', '52998224725')", "tabcad", "FOLHAnnn")
+        Gravar("INSERT INTO tabcad (situacao, registro, empresa, nome, funcao, funcaow, tiposalw, salariow, horastrabw, horariow, vinculo, datanascimento, dataadmissao, cpf) VALUES ('A', 2, 1, 'BRUNO LIMA', 2, 2, 'M', 200000, 220, 1, 10, '19950220', '20230801', '11144477735')", "tabcad", "FOLHAnnn")
         Gravar("INSERT INTO tabfix (situacao, registro, verba, valor, qtd, folhai, folhaf, centrocusto, filial, nas_ferias, na_rescisao, no_mes_admissao, se_afastado, datanascimento1, datanascimento2, dataadmissao1, dataadmissao2, idade2, temposervico2) VALUES ('A', 2, 32, 20000, 0, 202401, 999999, '0', '0', '1', 'S', 'S', 'N', '11111111', '99999999', '11111111', '99999999', 999, 999)", "tabfix", "FOLHAnnn")
         Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f) VALUES (2, 202403, 21, 1, '20240312', '20240312')", "tabreg", "FOLHAnnn")
 

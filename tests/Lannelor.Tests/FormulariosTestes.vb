@@ -14,23 +14,23 @@ Public Class FormulariosTestes
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each wForm As Form In Application.OpenForms.Cast(Of Form).ToArray()
+        For Each wForm As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form).ToArray()
             wForm.Close()
         Next
         Declara.Frm200x.Dispose()
     End Sub
 
     Public Shared Function Formularios() As IEnumerable(Of Object())
-        Return GetType(Frm200).Assembly.GetTypes().Where(Function(t) GetType(Form).IsAssignableFrom(t) AndAlso Not t.IsAbstract) _
+        Return GetType(Frm200).Assembly.GetTypes().Where(Function(t) GetType(System.Windows.Forms.Form).IsAssignableFrom(t) AndAlso Not t.IsAbstract) _
             .OrderBy(Function(t) t.Name).Select(Function(t) New Object() {t.FullName})
     End Function
 
     <Theory, MemberData(NameOf(Formularios))>
     Public Sub Cada_formulario_abre_e_fecha(wNome As String)
-        Dim wForm As Form = Activator.CreateInstance(GetType(Frm200).Assembly.GetType(wNome))
+        Dim wForm As System.Windows.Forms.Form = Activator.CreateInstance(GetType(Frm200).Assembly.GetType(wNome))
         Using Responder("OK", "OK", "OK")
             If Not TypeOf wForm Is Frm200 Then wForm.Show()
-            Application.DoEvents()
+            System.Windows.Forms.Application.DoEvents()
         End Using
         wForm.Close()
         wForm.Dispose()
@@ -101,12 +101,12 @@ Public Class FormulariosTestes
         Assert.True(wTela.Visible)
         Assert.True(Declara.FrmListx.Visible)
         ' The month after the last monthly payroll (the type-1 one of May does not count), with
-        ' the tables of April 2024 (amounts in cents in Preenche_INSS_IRRF).
+        ' the tables of April 2024 (amounts in cents in Preenche_INSS_IRRF: the first band starts at one cent).
         Assert.Equal(" 2024 / 04 = Abril", wTela.lblFolha2.Text)
         Assert.Equal("1.412,00", wTela.lblSM2.Text)
         Assert.Equal("01/04/2024 a 30/04/2024", wTela.lblPerFaltas2.Text)
         Assert.Equal(4, wTela.ListINSS.Items.Count)
-        Assert.Equal("R$      1,00 a  1.412,00 =  7,50%", wTela.ListINSS.Items(0))
+        Assert.Equal("R$      0,01 a  1.412,00 =  7,50%", wTela.ListINSS.Items(0))
         Assert.Equal("R$  4.000,04 a  7.786,02 = 14,00%", wTela.ListINSS.Items(3))
         Assert.Equal(1, wTela.ListSF.Items.Count)
         Assert.Equal(5, wTela.ListIRRF.Items.Count)

@@ -163,22 +163,22 @@ Public Class GravacoesTestes
     Public Sub Responsavel_SEFIP_gravado_pela_tela_volta_da_tabresp()
         Call Empresa()
         Dim wTela As FrmResp = Declara.FrmRespx
-        Dim wEnd As FrmEnderecoCEP = Declara.FrmEnderecox
+        Dim wEnder As FrmEnderecoCEP = Declara.FrmEnderecox
         wTela.chkCNPJ.Checked = True
         wTela.chkCEI.Checked = False
         wTela.txtCNPJ.Text = "11.444.777/0001-61"
         wTela.txtNome.Text = "ESCRITÓRIO CONTÁBIL ALFA"
         wTela.txtContato.Text = "CARLOS"
-        wEnd.txtEndereco.Text = "AV PAULISTA"
-        wEnd.txtNumero.Text = "1000"
-        wEnd.txtComplemento.Text = "SALA 5"
-        wEnd.lblBairro1.Text = "000002 - CENTRO"
-        wEnd.lblCidade1.Text = "000001 - SÃO PAULO"
-        wEnd.txtUF.Text = "SP"
-        wEnd.txtCEP.Text = "01310-100"
-        wEnd.txtDDD.Text = "11"
-        wEnd.txtFoneFixo.Text = "32221111"
-        wEnd.txteMail.Text = "alfa@contabil.com.br"
+        wEnder.txtEndereco.Text = "AV PAULISTA"
+        wEnder.txtNumero.Text = "1000"
+        wEnder.txtComplemento.Text = "SALA 5"
+        wEnder.lblBairro1.Text = "000002 - CENTRO"
+        wEnder.lblCidade1.Text = "000001 - SÃO PAULO"
+        wEnder.txtUF.Text = "SP"
+        wEnder.txtCEP.Text = "01310-100"
+        wEnder.txtDDD.Text = "11"
+        wEnder.txtFoneFixo.Text = "32221111"
+        wEnder.txteMail.Text = "alfa@contabil.com.br"
 
         Using Responder("OK")
             wTela.cmdGravar.PerformClick()

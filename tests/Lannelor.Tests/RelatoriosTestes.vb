@@ -15,6 +15,14 @@ Public Class RelatoriosTestes
     <Fact>
     Public Sub ContraCheques_impressos_com_nomes_verbas_e_liquidos()
         Call SR_EvitaDUP.EvitaDUP_Menu_Relatorios_FolhaMes_ContraCheque_613()
+        ' What the company loop of EvitaDUP_Todas_Empresas runs for the pay slips (its return to
+        ' the main menu would run Frm200's load, which ends the program on the version expiry).
+        ' The report starts on an empty page list, as the loop leaves it after each company.
+        Declara.ELmLinhas = 0 : Declara.Linha_Atual_Pagina = 999 : Declara.Pagina = 0
+        Using Responder("OK", "OK", "OK")
+            Call SR_Imprimir.Imprimir_ContraCheque()
+            Call SR_Preenche.Preenche_FrmPrint(0, 0, "", "", "", "", "")
+        End Using
         Dim wTexto As String = Imprimir_em_PDF()
         For Each wEsperado In {"ANA SOUZA", "BRUNO LIMA", "SALARIO", "INSS", "IRRF", "RISCO DE VIDA",
                                "5.000,00", "518,81", "335,15", "4.146,04", "1.933,33", "200,00", "170,81", "1.962,52"}
@@ -25,6 +33,10 @@ Public Class RelatoriosTestes
     <Fact>
     Public Sub Resumo_da_folha_impresso_com_os_totais()
         Call SR_EvitaDUP.EvitaDUP_Menu_Relatorios_FolhaMes_Resumo_612()
+        ' What Frm400's start runs for the summary: the all-companies routine fills the print window.
+        Using Responder("OK", "OK", "OK")
+            Call SR_EvitaDUP.EvitaDUP_Todas_Empresas()
+        End Using
         Dim wTexto As String = Imprimir_em_PDF()
         ' Totals of the two employees: salary 5.000,00 + 1.933,33, INSS 518,81 + 170,81,
         ' IRRF 335,15, net 4.146,04 + 1.962,52.
@@ -34,16 +46,12 @@ Public Class RelatoriosTestes
         Next
     End Sub
 
-    ' What Frm400's start does for these reports (the all-companies routine fills the print
-    ' window), then the Imprimir button of FrmPRINT; returns the text of the PDF that comes out.
+    ' The Imprimir button of FrmPRINT; returns the text of the PDF that comes out.
     Private Function Imprimir_em_PDF() As String
         Dim wPasta As String = Environment.GetEnvironmentVariable("LANNELOR_PDF")
         If String.IsNullOrEmpty(wPasta) Then wPasta = "/tmp/pdf"
         Dim wAntes As New HashSet(Of String)(IO.Directory.GetFiles(wPasta, "*.pdf"))
 
-        Using Responder("OK", "OK", "OK")
-            Call SR_EvitaDUP.EvitaDUP_Todas_Empresas()
-        End Using
         Declara.FrmPRINTx.Show()
         Using Responder("OK")
             Declara.FrmPRINTx.cmdImprimir.PerformClick()
