@@ -1955,7 +1955,10 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_Diversos_Limpeza_Funcionario_Click(sender As Object, e As EventArgs) Handles Menu_Diversos_Limpeza_Funcionario.Click
-        Call Menus_Limpeza("DIVERSOS_LIMPEZA_FUNCIONARIO", "9-2-1", "LIMPAR FUNCIONÁRIO (registros de eventos antigos)")
+        ' 9-2-1: no routine says which records of an employee are "old" enough to go, so nothing is
+        ' deleted here (the 9-2-4 cleanings remove each kind of event).
+        If Not Menus_Liberado("DIVERSOS_LIMPEZA_FUNCIONARIO", "9-2-1", "Limpar Funcionário") Then Exit Sub
+        Call MSGBOX_ROTINA("0999", "")
     End Sub
 
     Private Sub Menu_Diversos_Limpeza_Empresa_Click(sender As Object, e As EventArgs) Handles Menu_Diversos_Limpeza_Empresa.Click

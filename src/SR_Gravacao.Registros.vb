@@ -437,14 +437,14 @@ Partial Module SR_Gravacao
     End Sub
 
     '----------------------------------------------------------------------------------------------
-    ' Cópia de segurança: as bases (Base_Local*.ACCDB) compactadas em
+    ' Cópia de segurança: as bases (Base_Local\*.ACCDB) compactadas em
     ' C:\Lannelor\ARQUIVOS\COPIA\CONGELADA\<cliente>\; o nome do arquivo fica em wwsNew(202).
     '----------------------------------------------------------------------------------------------
     Public Sub Gravacao_COPIA_SEGURANCA()
         ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_COPIA_SEGURANCA"
 
         Dim wDestino As String = "C:\Lannelor\ARQUIVOS\COPIA\CONGELADA\" & F10Cliente & "\"
-        Dim wModelo As String = System.IO.Path.GetFullPath(Base_Local & "X.ACCDB")
+        Dim wModelo As String = System.IO.Path.GetFullPath(Base_Local & "\X.ACCDB")
         Dim wPasta As String = System.IO.Path.GetDirectoryName(wModelo)
         Dim wPrefixo As String = System.IO.Path.GetFileName(wModelo)
         Dim wArquivoZip As String

@@ -220,7 +220,7 @@ TemDesbloqueio:
 
                 Pausa(1)
                 wwsNew(200) = "C:\Lannelor\ARQUIVOS\COPIA\CONGELADA\" & F10Cliente & "\"
-                ChDir(wwsNew(200))
+                If System.IO.Directory.Exists(wwsNew(200)) Then ChDir(wwsNew(200))
                 wwsNew(201) = wwsNew(202)
 
                 wwsNew(1) = "AWS S3 CP " & wwsNew(200) & " s3://copia-backup.example/2022/" & wwsNew(202)

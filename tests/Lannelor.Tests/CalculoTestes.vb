@@ -38,6 +38,9 @@ Public Module Folha_de_Teste
         Declara.Acesso_TabCAD_Calculo1 = 0
         Declara.ELEmpresas = 0
         Call SR_EvitaDUP.EvitaDUP_Todas_Empresas()
+        ' The menu's return to the main menu (Load_Frm200, whose Frm200 load ends the program on
+        ' the version expiry) empties the page list.
+        Declara.ELmLinhas = 0
     End Sub
 
     Public Sub Gravar(wSQL As String, wTabela As String, wBase As String)
@@ -47,12 +50,12 @@ Public Module Folha_de_Teste
 
     ''' <summary>verba -> valor (cents) of the tabmov rows of one employee and payroll type.</summary>
     Public Function Verbas(wRegistro As Integer, wTipo As String) As Dictionary(Of Integer, Long)
-        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabmov WHERE registro = " & wRegistro & " AND folha = 202403 AND folhatipo = '" & wTipo & "'", "tabmov", "FOLHAnnn")
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabmov WHERE registro = " & wRegistro & " AND folha = " & Declara.FolhaUSU & " AND folhatipo = '" & wTipo & "'", "tabmov", "FOLHAnnn")
         Return Declara.xTabMOV.Rows.Cast(Of DataRow).GroupBy(Function(r) CInt(r("verba"))).ToDictionary(Function(g) g.Key, Function(g) g.Sum(Function(r) CLng(r("valor"))))
     End Function
 
     Public Function Total(wRegistro As Integer, wTipo As String) As DataRow
-        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabtotal WHERE registro = " & wRegistro & " AND folha = 202403 AND folhatipo = '" & wTipo & "'", "tabtotal", "FOLHAnnn")
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabtotal WHERE registro = " & wRegistro & " AND folha = " & Declara.FolhaUSU & " AND folhatipo = '" & wTipo & "'", "tabtotal", "FOLHAnnn")
         Assert.Equal(1, Declara.xTabTOTAL.Rows.Count)
         Return Declara.xTabTOTAL.Rows(0)
     End Function
@@ -109,14 +112,45 @@ Public Class CalculoTestes
         Assert.Equal(3, Verbas(1, "N").Count)
     End Sub
 
-    ' ANA dismissed without cause on 15/03/2024 with the notice indemnified: salary balance 15/30,
-    ' notice 30 days + 12 (4 full years x 3), 13th salary 3/12 + 1/12 on the notice, vacation
-    ' proportional 2/12 (06/01/2024 to 15/03/2024) + 1/12 on the notice, and a third of it.
+    ' The brackets of the payroll's month, for ANA's salary: above the INSS ceiling of 7.786,02
+    ' (the 14% slice stops there: 530,03) and IRRF 27,5% - 896,00 on 10.000,00 - 908,85; January
+    ' 2024 (IRRF 22,5% - 651,73 and the simplified deduction of 528,00: 4.472,00); the minimum
+    ' wage, first INSS band only and no IRRF.
+    <Theory>
+    <InlineData(202403, 1000000, 90885, 160406)>
+    <InlineData(202401, 500000, 51881, 35447)>
+    <InlineData(202403, 141200, 10590, 0)>
+    Public Sub INSS_e_IRRF_pelas_faixas_do_mes(wFolha As Integer, wSalario As Long, wINSS As Long, wIRRF As Long)
+        Gravar("UPDATE tabcad SET salariow = " & wSalario & " WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Gravar("UPDATE tabfolhas SET folha = " & wFolha, "tabfolhas", "FOLHAnnn")
+        Gravar("UPDATE tabempresas SET folhaatual = " & wFolha, "tabempresas", "folhafix")
+        Declara.FolhaUSU = wFolha
+        Call SR_Preenche.Preenche_LBLFOLHA()
+        Using Responder("OK", "OK", "OK")
+            Call Calcular_Folha()
+        End Using
+        Dim wAna = Verbas(1, "N")
+        Assert.Equal(wSalario, wAna(1))
+        Assert.Equal(wINSS, wAna(101))
+        Assert.Equal(wIRRF, If(wAna.ContainsKey(120), wAna(120), 0L))
+        Assert.Equal(CDbl(wSalario - wINSS - wIRRF), CDbl(Total(1, "N")("valor_liquido")))
+    End Sub
+
+    ' ANA (admitted 06/01/2020, vacations of the first three periods taken) dismissed without
+    ' cause on 15/03/2024, the notice indemnified: salary balance 15/30 (10), notice 30 days (61)
+    ' + 12 for 4 full years (69), 13th salary 3/12 (12) + 1/12 on the notice (13), the fourth
+    ' period of vacations due (43), 2/12 proportional (49) + 1/12 on the notice (44) and a third of
+    ' them (42); INSS on the balance 105,90 + 1.088,00 x 9% = 203,82 (101) and, apart, on the 13th
+    ' 1.666,67: 105,90 + 254,67 x 9% = 128,82 (104); the IRRF base 2.296,18 is exempt.
     <Fact>
     Public Sub Rescisao_calculada_e_gravada()
         Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20240315', dataavisoprevio = '20240315', motivodemissao = 11 WHERE registro = 1", "tabcad", "FOLHAnnn")
         ' The notice record (tabreg 9/1) of the notice emission: "I" = indemnified.
         Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, campotxt16) VALUES (1, 202403, 9, 1, '20240315', 'I')", "tabreg", "FOLHAnnn")
+        For Each wAno In {2021, 2022, 2023}
+            Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f) VALUES (1, 3, 1, '" & wAno & "0701', '" & wAno & "0730')", "tabreg", "FOLHAnnn")
+        Next
+
         ' Menu 2-3-3 lists those dismissed in this payroll; Enter on one calculates, Gravar saves.
         Call SR_EvitaDUP.EvitaDUP_Menu_Eventuais_Rescisao_Calcular()
         Dim wForm = Declara.FrmRescisaox
@@ -130,16 +164,16 @@ Public Class CalculoTestes
         Using Responder("OK", "OK", "OK")
             wForm.cmdGravar.PerformClick()
         End Using
-
-        Dim wResc = Verbas(1, "R")
-        Assert.Equal(250000L, wResc(10))
-        Assert.Equal(500000L, wResc(61))
-        Assert.Equal(200000L, wResc(69))
-        Assert.Equal(125000L, wResc(12))
-        Assert.Equal(41667L, wResc(13))
-        Dim wTot = Total(1, "R")
-        Assert.Equal(CDbl(wTot("valor_proventos")) - CDbl(wTot("valor_descontos")), CDbl(wTot("valor_liquido")))
         wForm.Close()
-        Assert.Equal(CDbl(wResc.Where(Function(v) v.Key = 101 Or v.Key = 104).Sum(Function(v) v.Value)), CDbl(wTot("valor_inss_retido")))
+
+        Dim wEsperado As New Dictionary(Of Integer, Long) From {
+            {10, 250000}, {61, 500000}, {69, 200000}, {12, 125000}, {13, 41667}, {43, 500000},
+            {49, 83333}, {44, 41667}, {42, 208333}, {101, 20382}, {104, 12882}}
+        Assert.Equal(wEsperado.OrderBy(Function(v) v.Key), Verbas(1, "R").OrderBy(Function(v) v.Key))
+        Dim wTot = Total(1, "R")
+        Assert.Equal(1950000.0, CDbl(wTot("valor_proventos")))
+        Assert.Equal(33264.0, CDbl(wTot("valor_descontos")))
+        Assert.Equal(1916736.0, CDbl(wTot("valor_liquido")))
+        Assert.Equal(33264.0, CDbl(wTot("valor_inss_retido")))
     End Sub
 End Class

@@ -34,6 +34,7 @@ Public Class FormulariosTestes
         End Using
         wForm.Close()
         wForm.Dispose()
+        Assert.Empty(Mensagens)
     End Sub
 
     <Theory>
@@ -55,6 +56,39 @@ Public Class FormulariosTestes
         Else
             Assert.Single(Mensagens)
         End If
+    End Sub
+
+    <Fact>
+    Public Sub Imagens_de_My_Resources_existem()
+        Dim wModulo As Type = GetType(Frm200).Assembly.GetType("Lannelor.My.Resources.Resources")
+        Dim wFaltam = wModulo.GetProperties(Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public) _
+            .Where(Function(p) p.PropertyType Is GetType(System.Drawing.Bitmap)) _
+            .Where(Function(p) p.GetValue(Nothing) Is Nothing).Select(Function(p) p.Name)
+        Assert.Empty(wFaltam)
+    End Sub
+
+    <Fact>
+    Public Sub Centro_de_custo_incluido_na_tela_vai_para_a_base_e_a_tela_se_limpa()
+        Call SR_BancoDados_2022.Gravacao_BANCODADOS("INSERT INTO tabcc (situacao, codigo, nome) VALUES ('A', 'ADM', 'Administração')", "tabcc", "FOLHAnnn")
+        Declara.mPara1(2) = "S" : Declara.mPara1(4) = "N"
+        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_CentroCusto.PerformClick()
+        Dim wTela As FrmCC = Declara.FrmCCx
+        wTela.Menu_CC_INC.PerformClick()
+        Assert.True(wTela.gbForm.Visible)
+        wTela.txtCodigo.Text = "OBRA1"
+        wTela.txtNome.Text = "Obra Centro"
+        wTela.lblEsocial_Tab10_TipoLotacao2.Text = "01 - Classificação da atividade econômica"
+        Using Responder("OK", "OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Empty(Mensagens)
+        Call SR_Leitura.Leitura_TabCC("", "OBRA1", "")
+        Assert.Equal("Obra Centro", Declara.xTabCC.Rows(0)("nome"))
+        Assert.Equal("01", Declara.xTabCC.Rows(0)("esocial_tablotacao"))
+        ' Limpa_FrmCC empties the fields and the list is read again from the base.
+        Assert.Equal("", wTela.txtCodigo.Text)
+        Assert.Equal("", wTela.txtNome.Text)
+        Assert.Equal({"ADM              - Administração", "OBRA1            - Obra Centro"}, wTela.ListCC.Items.Cast(Of String).ToArray())
     End Sub
 
     <Theory>

@@ -1,8 +1,15 @@
 ''' <summary>The files and records the jobs write: SEFIP, DIRF and the SEFIP/DIRF responsible.</summary>
 Public Class GravacoesTestes
+    Implements IDisposable
 
     Public Sub New()
         Call Novo_Ambiente()
+        ' The user and group the login leaves, and the menu window (not shown: its Load is the licence check).
+        Call SR_Leitura.Leitura_TABUSU("A", "acesso")
+        Declara.xRow_USU = Declara.xTabUSU.Rows(0)
+        Call SR_Leitura.Leitura_TABGRUPOUSU("", "")
+        Declara.xRow_gUSU = Declara.xTabGusu.Rows(0)
+        Declara.Frm200x = New Frm200
         Declara.ELCidades = 0
         Declara.ELBairros = 0
         Declara.mPara1(1) = "N"
@@ -10,6 +17,13 @@ Public Class GravacoesTestes
         Declara.ELselREG = 0
         Declara.ELselCC = 0
         Declara.ElselEMP = 0
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each wForm As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form).ToArray()
+            wForm.Close()
+        Next
+        Declara.Frm200x.Dispose()
     End Sub
 
     Private Shared Sub Grava(wSQL As String, wBase As String)
@@ -20,11 +34,11 @@ Public Class GravacoesTestes
     ' Padaria (FPAS 515, terceiros 0115 = sal.educação 1 + INCRA 2 + SENAC 16 + SESC 32 + SEBRAE 64),
     ' São Paulo / Centro, folha aberta 03/2024.
     Private Sub Empresa()
-        Grava("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (1, 1, 'A', '3550308', 'SÃO PAULO')", "folhafix")
-        Grava("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (2, 2, 'A', '000001', 'CENTRO')", "folhafix")
+        Grava("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SÃO PAULO')", "folhafix")
+        Grava("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (902, 2, 'A', '000901', 'CENTRO')", "folhafix")
         Grava("INSERT INTO tabempresas (codigo, razaosocial, nomefantasia, cnpj_tipo, cnpj, endereco, numero, complemento, cep, estado, cidade, bairro, ddd, telefone, folhaatual, folhatipo, folhaseq, " &
               "gps_fpas, gps_saleduc, gps_incra, gps_senac, gps_sesc, gps_sebrae, gps_cod_pg, risco, simples, cnae) VALUES (1, 'PADARIA BOA VISTA LTDA', 'PADARIA', '1', '11222333000181', 'RUA DAS FLORES', '100', '', " &
-              "'01001000', 'SP', 1, 2, '11', '33334444', 202403, 'N', 1, 515, 2.5, 0.2, 1, 1.5, 0.6, 2100, 2, '1', '1091102')", "folhafix")
+              "'01001000', 'SP', 901, 902, '11', '33334444', 202403, 'N', 1, 515, 2.5, 0.2, 1, 1.5, 0.6, 2100, 2, '1', '1091102')", "folhafix")
         Call SR_Leitura.Leitura_TabEmpresas(1, "")
         Declara.xRow_EMP = Declara.xTabEmpresas.Rows(0)
         Declara.Empresa_Atual = "0001 - PADARIA"
@@ -51,6 +65,10 @@ Public Class GravacoesTestes
         ' Bases do FGTS da folha 03/2024 (centavos): José 3.000,00 e Maria 1.550,00
         Grava("INSERT INTO tabtotal (registro, folha, folhatipo, folhaseq, valor_base_fgts, valor_base_inss2) VALUES (1, 202403, 'N', 1, 300000, 300000)", "FOLHAnnn")
         Grava("INSERT INTO tabtotal (registro, folha, folhatipo, folhaseq, valor_base_fgts, valor_base_inss2) VALUES (2, 202403, 'N', 1, 155000, 155000)", "FOLHAnnn")
+        ' Ana, demitida sem justa causa em 15/03/2024: rescisão com base 1.500,00 e 13o de 500,00
+        Grava("INSERT INTO tabcad (situacao, registro, nome, funcaow, datanascimento, dataadmissao, datademissao, motivodemissao, vinculo, ctps_numero, ctps_serie, cpf, pis, datatransf, work1n) VALUES " &
+              "('D', 3, 'ANA LIMA', 1, '19950101', '20220601', '20240315', 11, 10, '5555555', '00056', '52998224725', '11000000001', '0', 0)", "FOLHAnnn")
+        Grava("INSERT INTO tabtotal (registro, folha, folhatipo, folhaseq, valor_base_fgts, valor_base_inss2, valor05) VALUES (3, 202403, 'R', 1, 150000, 150000, 50000)", "FOLHAnnn")
         Declara.FGTS_Competencia = "202403"
         Dim wTela As Frm400 = Declara.Frm400x
         wTela.lbl405b.Text = "03/2024"
@@ -69,7 +87,7 @@ Public Class GravacoesTestes
         End Using
 
         Dim wLinhas() As String = IO.File.ReadAllLines("C:\001\SEFIP.RE")
-        Assert.Equal(5, wLinhas.Length)
+        Assert.Equal(7, wLinhas.Length)
         For Each wLinha As String In wLinhas
             Assert.Equal(360, wLinha.Length)
             Assert.Equal("*", Campo(wLinha, 360, 360))
@@ -101,19 +119,28 @@ Public Class GravacoesTestes
         Assert.Equal("N1091102N", Campo(r, 206, 214))
         Assert.Equal("20" & "0" & "1" & "515" & "0115" & "2100" & "00000", Campo(r, 215, 234))
         Assert.Equal(New String("0"c, 60), Campo(r, 235, 294))
-        ' 30: trabalhadores em ordem de PIS (Maria 109..., José 123...)
+        ' 30: trabalhadores em ordem de PIS (Maria 109..., Ana 110..., José 123...)
         r = wLinhas(2)
         Assert.Equal("30111222333000181" & Space(15) & "10987654321" & "10012024" & "01", Campo(r, 1, 53))
         Assert.Equal("MARIA SOUZA".PadRight(70), Campo(r, 54, 123))
         Assert.Equal("000000000155000", Campo(r, 168, 182))
+        ' Ana: 30 com o 13o da rescisão e 32 da rescisão sem justa causa (I1, FGTS já pela GRRF)
         r = wLinhas(3)
+        Assert.Equal("30111222333000181" & Space(15) & "11000000001" & "01062022" & "01", Campo(r, 1, 53))
+        Assert.Equal("000000000150000" & "000000000050000", Campo(r, 168, 197))
+        Assert.Equal(New String("0"c, 30) & "000000000050000" & New String("0"c, 15), Campo(r, 202, 261))
+        r = wLinhas(4)
+        Assert.Equal("32111222333000181" & Space(15) & "11000000001" & "01062022" & "01", Campo(r, 1, 53))
+        Assert.Equal("ANA LIMA".PadRight(70), Campo(r, 54, 123))
+        Assert.Equal("I1" & "15032024" & "S" & Space(225) & "*", Campo(r, 124, 360))
+        r = wLinhas(5)
         Assert.Equal("30111222333000181" & Space(15) & "12345678901" & "15012020" & "01", Campo(r, 1, 53))
         Assert.Equal("JOSE DA SILVA".PadRight(70), Campo(r, 54, 123))
         Assert.Equal("00000000001" & "1234567" & "00012" & "15012020" & "20051990" & "08483", Campo(r, 124, 167))
         Assert.Equal("000000000300000" & New String("0"c, 15) & Space(4), Campo(r, 168, 201))
         Assert.Equal(New String("0"c, 60) & Space(98), Campo(r, 202, 359))
         ' 90: totalizador
-        Assert.Equal("90" & New String("9"c, 51) & Space(306) & "*", wLinhas(4))
+        Assert.Equal("90" & New String("9"c, 51) & Space(306) & "*", wLinhas(6))
     End Sub
 
     <Fact>
@@ -154,7 +181,7 @@ Public Class GravacoesTestes
             "BPFDEC|12345678909|JOSE DA SILVA||N|N|",
             "RTRT|||300000||||||||||275000|",
             "RTPO|||30000||||||||||25000|",
-            "RTIRF|||15000||||||||||",
+            "RTIRF|||15000|||||||||||",
             "FIMDirf|"}, wLinhas)
         Assert.Equal(1, Declara.Qtd_Qtd)
     End Sub
@@ -162,7 +189,13 @@ Public Class GravacoesTestes
     <Fact>
     Public Sub Responsavel_SEFIP_gravado_pela_tela_volta_da_tabresp()
         Call Empresa()
+        ' Menu 1-7-R: "Sim" to the question opens the form.
+        Using Responder("Sim")
+            Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Responsavel_Sefip.PerformClick()
+        End Using
         Dim wTela As FrmResp = Declara.FrmRespx
+        Assert.True(wTela.Visible)
+        Mensagens.Clear()
         Dim wEnder As FrmEnderecoCEP = Declara.FrmEnderecox
         wTela.chkCNPJ.Checked = True
         wTela.chkCEI.Checked = False
@@ -172,8 +205,8 @@ Public Class GravacoesTestes
         wEnder.txtEndereco.Text = "AV PAULISTA"
         wEnder.txtNumero.Text = "1000"
         wEnder.txtComplemento.Text = "SALA 5"
-        wEnder.lblBairro1.Text = "000002 - CENTRO"
-        wEnder.lblCidade1.Text = "000001 - SÃO PAULO"
+        wEnder.lblBairro1.Text = "000902 - CENTRO"
+        wEnder.lblCidade1.Text = "000901 - SÃO PAULO"
         wEnder.txtUF.Text = "SP"
         wEnder.txtCEP.Text = "01310-100"
         wEnder.txtDDD.Text = "11"

@@ -17,14 +17,13 @@ Public Class RelatoriosTestes
         Call SR_EvitaDUP.EvitaDUP_Menu_Relatorios_FolhaMes_ContraCheque_613()
         ' What the company loop of EvitaDUP_Todas_Empresas runs for the pay slips (its return to
         ' the main menu would run Frm200's load, which ends the program on the version expiry).
-        ' The report starts on an empty page list, as the loop leaves it after each company.
-        Declara.ELmLinhas = 0 : Declara.Linha_Atual_Pagina = 999 : Declara.Pagina = 0
         Using Responder("OK", "OK", "OK")
             Call SR_Imprimir.Imprimir_ContraCheque()
             Call SR_Preenche.Preenche_FrmPrint(0, 0, "", "", "", "", "")
         End Using
         Dim wTexto As String = Imprimir_em_PDF()
-        For Each wEsperado In {"ANA SOUZA", "BRUNO LIMA", "SALARIO", "INSS", "IRRF", "RISCO DE VIDA",
+        Assert.DoesNotContain("MEMÓRIA DE CÁLCULO", wTexto)
+        For Each wEsperado In {"CONTRACHEQUE - Março / 2024", "ANA SOUZA", "BRUNO LIMA", "SALARIO", "INSS", "IRRF", "RISCO DE VIDA",
                                "5.000,00", "518,81", "335,15", "4.146,04", "1.933,33", "200,00", "170,81", "1.962,52"}
             Assert.Contains(wEsperado, wTexto)
         Next
@@ -38,10 +37,11 @@ Public Class RelatoriosTestes
             Call SR_EvitaDUP.EvitaDUP_Todas_Empresas()
         End Using
         Dim wTexto As String = Imprimir_em_PDF()
-        ' Totals of the two employees: salary 5.000,00 + 1.933,33, INSS 518,81 + 170,81,
-        ' IRRF 335,15, net 4.146,04 + 1.962,52.
-        For Each wEsperado In {"PADARIA EXEMPLO", "SALARIO", "RISCO DE VIDA", "INSS", "IRRF",
-                               "200,00", "689,62", "335,15", "6.108,56"}
+        ' Totals by verba of the two employees: earnings 5.000,00 + 1.933,33 + 200,00, INSS
+        ' 518,81 + 170,81, IRRF 335,15, net 4.146,04 + 1.962,52.
+        Assert.DoesNotContain("MEMÓRIA DE CÁLCULO", wTexto)
+        For Each wEsperado In {"PADARIA EXEMPLO", "RESUMO - 2024 Mes Março", "SALARIO MES", "SALARIO PROPORCIONAL", "RISCO DE VIDA", "INSS", "IRRF",
+                               "5.000,00", "1.933,33", "200,00", "7.133,33", "689,62", "335,15", "6.108,56"}
             Assert.Contains(wEsperado, wTexto)
         Next
     End Sub

@@ -1,11 +1,25 @@
 ''' <summary>The checks run before a save: a good record passes, a bad one leaves ERRO = "E".</summary>
 Public Class VerificacoesTestes
+    Implements IDisposable
 
     Public Sub New()
         Call Novo_Ambiente()
+        ' The user and group the login leaves, and the menu window (not shown: its Load is the licence check).
+        Call SR_Leitura.Leitura_TABUSU("A", "acesso")
+        Declara.xRow_USU = Declara.xTabUSU.Rows(0)
+        Call SR_Leitura.Leitura_TABGRUPOUSU("", "")
+        Declara.xRow_gUSU = Declara.xTabGusu.Rows(0)
+        Declara.Frm200x = New Frm200
         Declara.FolhaUSU = 202403
         Declara.FolhaUSU_DataI = "20240301"
         Declara.FolhaUSU_DataF = "20240331"
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each wForm As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form).ToArray()
+            wForm.Close()
+        Next
+        Declara.Frm200x.Dispose()
     End Sub
 
     Private Function Conta(wSQL As String, wTabela As String) As Integer
@@ -15,8 +29,12 @@ Public Class VerificacoesTestes
 
     <Fact>
     Public Sub Centro_de_custo_sem_codigo_e_recusado_e_o_completo_e_gravado()
-        Declara.Opcao = "CAD_CC_INC"
+        ' Menu 1-7-3 opens the form; its menu Incluir prepares the inclusion.
+        Declara.mPara1(2) = "S"
+        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_CentroCusto.PerformClick()
         Dim wTela As FrmCC = Declara.FrmCCx
+        wTela.Menu_CC_INC.PerformClick()
+        Assert.Equal("CAD_CC_INC", Declara.Opcao)
         wTela.txtCodigo.Text = ""
         wTela.txtNome.Text = "ADMINISTRACAO"
         wTela.lblEsocial_Tab10_TipoLotacao2.Text = "01 - Classificação da atividade econômica"

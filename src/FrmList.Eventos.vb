@@ -1,0 +1,385 @@
+''' <summary>
+''' FrmList's timer: when the list was confirmed (Resposta 10501, set by Confirmar or by Enter)
+''' the choice goes back to the screen that opened the list: a line of Frm400, the new value of
+''' FrmFun5, the filters of FrmRegSel, the companies of a job, or the records an operation of the
+''' menu acts on (the list lines carry the record key from column 201).
+''' </summary>
+Partial Public Class FrmList
+
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
+        If Resposta <> 10501 Then Exit Sub
+        Resposta = 0
+
+        ELLocal += 1 : LocalPro(ELLocal) = "FrmList: Timer1 " & Opcao & " " & Opcao1(ELop)
+
+        Dim wItens As New List(Of String)
+        Dim wPasso As String = Opcao1(ELop)
+
+        ' The lines chosen: the ticked ones of the check list, or the selected one of the list.
+        If mParaForm(41) = "LISTSELE" Then
+            For Each wItem As Object In ListSele.CheckedItems
+                wItens.Add(wItem.ToString())
+            Next
+        ElseIf ListList.SelectedIndex <> -1 Then
+            wItens.Add(ListList.Items(ListList.SelectedIndex).ToString())
+        End If
+        If wItens.Count = 0 Then GoTo SAI_Rotina
+
+        '----- Operações do menu que agem sobre os registros escolhidos
+        Select Case Opcao
+            Case "CAD_DEP_PENSAO_CANCELAR"
+                For Each wItem As String In wItens
+                    SQLTEXTO = "UPDATE tabdep SET pensionista = 0 WHERE acesso = " & Str(Lista_Chave(wItem))
+                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabdep", "FOLHAnnn")
+                    Call Gravacao_LOG(wwTimer3x, Val(Mid(wItem, 1, 8)), "Vínculo Dependente x Pensionista Cancelado: " & RTrim(Mid(wItem, 1, 60)))
+                Next
+                Call Lista_Fim("Vínculo(s) com Pensionista CANCELADO(S): " & Str(wItens.Count))
+                GoTo SAI_Rotina
+
+            Case "CAD_DEP_PLANOSAUDE_CANCELAR"
+                For Each wItem As String In wItens
+                    SQLTEXTO = "UPDATE tabreg SET data1f = '" & HojeInvertido & "', os = " & Str(nOS) & " WHERE acesso = " & Str(Lista_Chave(wItem))
+                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn")
+                    Call Gravacao_LOG(wwTimer3x, Val(Mid(wItem, 1, 8)), "Plano de Saúde de Dependente Encerrado em " & Hoje_com_Barras)
+                Next
+                Call Lista_Fim("Vínculo(s) com Plano de Saúde CANCELADO(S): " & Str(wItens.Count))
+                GoTo SAI_Rotina
+
+            Case "CAD_MENSAGENS_INTERROMPER"
+                For Each wItem As String In wItens
+                    Acesso_TabREG = Lista_Chave(wItem)
+                    Call Gravacao_TabREG_Mensagem_Interromper()
+                Next
+                Call Lista_Fim("Mensagem(ns) do Contracheque INTERROMPIDA(S)")
+                GoTo SAI_Rotina
+
+            Case "EVENTUAIS_ESOCIAL_ASO_EXCLUIR", "EVENTUAIS_ESOCIAL_CONDICAO_DIFERENCIADA_EXCLUIR", "EVENTOS_ADVERTENCIAS_CANCELAR",
+                 "EVENTOS_SUSPENSOES_CANCELAR", "BEM_CANCELAR", "EVENTUAIS_ESTABILIDADE_EXCLUIR", "FERIAS_CANCELAR"
+                Call MSGBOX_ROTINA("1022", Str(wItens.Count) & " Registro(s)")
+                If Resposta <> vbYes Then GoTo SAI_Rotina
+                For Each wItem As String In wItens
+                    SQLTEXTO = "DELETE FROM tabreg WHERE acesso = " & Str(Lista_Chave(wItem))
+                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn")
+                    Call Gravacao_LOG(wwTimer3x, Val(Mid(wItem, 1, 6)), "Excluído: " & RTrim(Mid(wItem, 1, 120)))
+                Next
+                If Opcao = "FERIAS_CANCELAR" Then
+                    Call Lista_Fim("Férias CANCELADAS.  Recalcule a Folha dos Funcionários")
+                Else
+                    Call Lista_Fim("Registro(s) EXCLUÍDO(S): " & Str(wItens.Count))
+                End If
+                GoTo SAI_Rotina
+
+            Case "EVENTOS_FERIAS_ADIANTA_CANCELAR", "EVENTOS_13SAL_ADIANTA_CANCELAR"
+                ' The advance goes with all its instalments: same employee, type and OS.
+                Call MSGBOX_ROTINA("1022", Str(wItens.Count) & " Adiantamento(s)")
+                If Resposta <> vbYes Then GoTo SAI_Rotina
+                For Each wItem As String In wItens
+                    nTabREG = 0
+                    Call ACCESS_DATASET("SELECT * FROM tabreg WHERE acesso = " & Str(Lista_Chave(wItem)), "tabreg", "FOLHAnnn")
+                    If xTabREG.Rows.Count > 0 Then
+                        xRow_REG = xTabREG.Rows(0)
+                        SQLTEXTO = "DELETE FROM tabreg WHERE registro = " & Str(xRow_REG("registro")) & " AND op1 = " & Str(xRow_REG("op1")) & " AND os = " & Str(xRow_REG("os"))
+                        Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn")
+                        Call Gravacao_LOG(wwTimer3x, xRow_REG("registro"), "Adiantamento Cancelado: " & RTrim(Mid(wItem, 1, 120)))
+                    End If
+                Next
+                Call Lista_Fim("Adiantamento(s) CANCELADO(S): " & Str(wItens.Count))
+                GoTo SAI_Rotina
+
+            Case "EVENTOS_ADVERTENCIAS_IMPRIMIR"
+                nTabREG = 0
+                Call ACCESS_DATASET("SELECT * FROM tabreg WHERE acesso = " & Str(Lista_Chave(wItens(0))), "tabreg", "FOLHAnnn")
+                If xTabREG.Rows.Count > 0 Then
+                    Dim wTexto As String = RTrim(xTabREG.Rows(0)("comentario") & "")
+                    Call BarraData(xTabREG.Rows(0)("data1i"), "I")
+                    FrmListx.Hide()
+                    Call Imprimir_Advertencia(wd, wTexto)
+                End If
+                GoTo SAI_Rotina
+
+            Case "EVENTUAIS_ESOCIAL_CONDICAO_DIFERENCIADA_FINALIZAR", "EVENTUAIS_ESTABILIDADE_FINALIZAR"
+                ' The final date is typed in FrmTexto, which finishes the lines ticked here.
+                FrmListx.Hide()
+                mParaForm(1) = "*"
+                mParaForm(2) = "*"
+                mParaForm(3) = "*"
+                mParaForm(4) = "*"
+                mParaForm(11) = "Data Final (DDMMAAAA)"
+                mParaForm(101) = mParaForm(11)
+                mParaForm(103) = 8
+                mParaForm(20) = "DATA1"
+                Call Configura_FrmTexto(0)
+                GoTo SAI_Rotina
+
+            Case "GRAVA_BEM4"
+                ' The suspensions and reductions ticked end on the date typed before the list.
+                Call Texto_Numero(Frm400x.lbl408b.Text)
+                w1s = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
+                For Each wItem As String In wItens
+                    SQLTEXTO = "UPDATE tabreg SET data1f = '" & w1s & "' WHERE acesso = " & Str(Lista_Chave(wItem))
+                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn")
+                    Call Gravacao_LOG(wwTimer3x, Val(Mid(wItem, 1, 6)), "Suspensão/Redução Interrompida em " & Frm400x.lbl408b.Text)
+                Next
+                Call Lista_Fim("Suspensão(ões)/Redução(ões) INTERROMPIDA(S): " & Str(wItens.Count))
+                GoTo SAI_Rotina
+
+            Case "MOV_FIXO_INTERROMPER_CANCELAR"
+                For Each wItem As String In wItens
+                    SQLTEXTO = "UPDATE tabfix SET folhaparada = 0 WHERE acesso = " & Str(Lista_Chave(wItem))
+                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabfix", "FOLHAnnn")
+                    Call Gravacao_LOG(wwTimer3x, Val(Mid(wItem, 1, 8)), "Cancelada a Interrupção do Movimento Fixo: " & RTrim(Mid(wItem, 1, 120)))
+                Next
+                Call Lista_Fim("Interrupção CANCELADA: " & Str(wItens.Count) & " Movimento(s) Fixo(s)")
+                GoTo SAI_Rotina
+
+            Case "ESOCIAL_LISTA_ESPERA_EXCLUSAO"
+                Call MSGBOX_ROTINA("1022", Str(wItens.Count) & " Registro(s) da Lista de Espera")
+                If Resposta <> vbYes Then GoTo SAI_Rotina
+                For Each wItem As String In wItens
+                    SQLTEXTO = "DELETE FROM tabesocial WHERE acesso = " & Str(Lista_Chave(wItem))
+                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabesocial", "FOLHAnnn")
+                Next
+                Call Gravacao_LOG(wwTimer3x, 0, "Lista de Espera do eSocial: " & Str(wItens.Count) & " registro(s) excluído(s)")
+                Call Lista_Fim("Registro(s) EXCLUÍDO(S) da Lista de Espera: " & Str(wItens.Count))
+                GoTo SAI_Rotina
+
+            Case "VERBA_9"
+                ' The entries of verba 9 ticked become verba 29.
+                For Each wItem As String In wItens
+                    SQLTEXTO = "UPDATE tabmov SET verba = 29 WHERE acesso = " & Str(Lista_Chave(wItem))
+                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabmov", "FOLHAnnn")
+                    Call Gravacao_LOG("3-X-1", Val(Mid(wItem, 1, 6)), "Verba 0009 trocada para 0029: " & RTrim(Mid(wItem, 1, 80)))
+                Next
+                If ELop > 0 And Opcao1(ELop) = "VERBA_9" Then ELop -= 1
+                Call Lista_Fim("Verba 0009 trocada para 0029 em " & Str(wItens.Count) & " Lançamento(s)")
+                GoTo SAI_Rotina
+
+            Case "CAD_TEXTOS_ALT"
+                ' The lines of the text go to FrmTexto1 to be changed and recorded.
+                w1s = Trim(Mid(wItens(0), 1, 6))
+                nTABTAB = 0
+                Call ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = '200' AND codigo = '" & w1s & "' AND nome <> '000000' ORDER BY nome", "tabtab", "folhafix")
+                FrmTexto1x.ListTexto.Items.Clear()
+                For z1 = 0 To xTabTab.Rows.Count - 1
+                    FrmTexto1x.ListTexto.Items.Add(RTrim(xTabTab.Rows(z1)("textomemo") & ""))
+                Next
+                FrmTexto1x.Text = "Lannelor:  ALTERAR TEXTO ou CONTRATO"
+                FrmTexto1x.lblLinha2.Text = RTrim(Mid(wItens(0), 1, 200))
+                FrmListx.Hide()
+                Call EvitaDUP_FrmTexto1_Entrada()
+                GoTo SAI_Rotina
+
+            Case "CAD_TEXTOS_EXC"
+                w1s = Trim(Mid(wItens(0), 1, 6))
+                Call MSGBOX_ROTINA("1022", "TEXTO/CONTRATO " & RTrim(Mid(wItens(0), 1, 80)))
+                If Resposta <> vbYes Then GoTo SAI_Rotina
+                SQLTEXTO = "DELETE FROM tabtab WHERE tabela = '200' AND codigo = '" & w1s & "'"
+                Call Gravacao_BANCODADOS(SQLTEXTO, "tabtab", "folhafix")
+                Call Gravacao_LOG(wwTimer3x, 0, "Texto/Contrato Excluído: " & RTrim(Mid(wItens(0), 1, 80)))
+                Call Lista_Fim("Texto/Contrato EXCLUÍDO")
+                GoTo SAI_Rotina
+
+            Case "CAD_TEXTOS_COPIAR"
+                ' The text chosen (title and lines) is written again with the next code.
+                Dim wOrigem As String = Trim(Mid(wItens(0), 1, 6))
+                Dim wCodigo As Integer = 0
+                nTABTAB = 0
+                Call ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = '200' ORDER BY codigo DESC", "tabtab", "folhafix")
+                If xTabTab.Rows.Count > 0 Then wCodigo = Val(xTabTab.Rows(0)("codigo"))
+                Call ZeroAntes(wCodigo + 1, 6)
+                Dim wNovo As String = CampoZero
+                Call ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = '200' AND codigo = '" & wOrigem & "' ORDER BY nome", "tabtab", "folhafix")
+                For z1 = 0 To xTabTab.Rows.Count - 1
+                    w1s = RTrim(xTabTab.Rows(z1)("textomemo") & "")
+                    If RTrim(xTabTab.Rows(z1)("nome")) = "000000" Then w1s = "Cópia de " & w1s
+                    SQLTEXTO = "INSERT INTO tabtab (situacao, tabela, codigo, nome, textomemo) VALUES ('A','200','" & wNovo & "','" & RTrim(xTabTab.Rows(z1)("nome")) & "','" & Replace(w1s, "'", "''") & "')"
+                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabtab", "folhafix")
+                Next
+                Call Gravacao_LOG(wwTimer3x, 0, "Texto/Contrato " & wOrigem & " copiado para " & wNovo)
+                Call Lista_Fim("Novo Texto " & wNovo & " Gravado Igual ao Selecionado")
+                GoTo SAI_Rotina
+
+            Case "AJUDA_TEXTO"
+                FrmListx.Hide()
+                w1s = "C:\Lannelor\Magic Briefcase\Lannelor\Textos\" & RTrim(Mid(wItens(0), 1, 200))
+                If System.IO.File.Exists(w1s) Then Process.Start(w1s) Else Call MSGBOX_ROTINA("0033", w1s)
+                GoTo SAI_Rotina
+
+            Case "VIDEOS"
+                FrmListx.Hide()
+                w1s = "C:\Lannelor\Magic Briefcase\Lannelor\Videos\" & RTrim(wItens(0)) & ".mp4"
+                If System.IO.File.Exists(w1s) Then Process.Start(w1s) Else Call MSGBOX_ROTINA("0025", "")
+                Call Load_Frm200()
+                GoTo SAI_Rotina
+        End Select
+
+        '----- Listas abertas por outras telas: o valor volta para quem pediu
+        If wPasso = "TODAS_EMPRESAS" Or wPasso = "CAGED_EMPRESAS" Then
+            ELEmpresas = 0
+            For Each wItem As String In wItens
+                ELEmpresas += 1
+                mEmpresas(ELEmpresas) = Val(Mid(wItem, 1, 4))
+            Next
+            If wPasso = "CAGED_EMPRESAS" Then Frm400x.lbl405b.Text = "SIM - " & Str(ELEmpresas) & " Empresa(s)"
+            ELop -= 1
+            Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
+        If wPasso = "FRM400_CLASSIFICA" Then
+            Frm400x.lbl401b.Text = RTrim(wItens(0))
+            ELop -= 1
+            Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
+        If Mid(wPasso, 1, 6) = "LINHA=" Or Mid(wPasso, 1, 12) = "FRM400=LINHA" Then
+            ' A line of Frm400: the item chosen (or how many), and the selections of the lists
+            ' that the routines read by code.
+            Dim nLinha As Integer = Val(Mid(wPasso, InStr(wPasso, "=") + 1).Replace("LINHA", ""))
+            Dim wLbl() As Control = Frm400x.Controls.Find("lbl" & CStr(400 + nLinha) & "b", True)
+            Call Lista_Selecoes(wItens)
+            If wLbl.Length > 0 Then
+                If wItens.Count = 1 Then
+                    wLbl(0).Text = RTrim(Mid(wItens(0), 1, 200))
+                Else
+                    wLbl(0).Text = Str(wItens.Count) & " Selecionados"
+                End If
+            End If
+            ELop -= 1
+            Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
+        If Mid(wPasso, 1, 8) = "FRMFUN5_" Then
+            ' The new value of the change (code first), which FrmFun5's Gravar reads.
+            FrmFun5x.lblNova2.Text = RTrim(Mid(wItens(0), 1, 200))
+            FrmFun5x.lblNova2.Visible = True
+            FrmFun5x.cmdGravar.Visible = True
+            ELop -= 1
+            FrmListx.Hide()
+            FrmFun5x.Show()
+            FrmFun5x.Focus()
+            GoTo SAI_Rotina
+        End If
+
+        If Mid(wPasso, 1, 10) = "FRMREGSEL_" Then
+            ' A filter of the employee selection: the list of employees is filled again.
+            Call Lista_Selecoes(wItens)
+            FrmRegSel_Altera = 1
+            ELop -= 1
+            FrmListx.Hide()
+            Call Preenche_FrmRegSel()
+            FrmRegSelx.Show()
+            FrmRegSelx.ListRegs.Focus()
+            GoTo SAI_Rotina
+        End If
+
+        If wPasso = "DEPENDENTE" Then
+            ' Dependents linked to the pensioner (FrmFun1's alimony flow).
+            For Each wItem As String In wItens
+                FrmPensaoDEPx.ListDEP.Items.Add(wItem)
+            Next
+            ELop -= 1
+            FrmListx.Hide()
+            FrmPensaoDEPx.Visible = True
+            FrmPensaoDEPx.txtData.Focus()
+            GoTo SAI_Rotina
+        End If
+
+        If wPasso = "PENSIONISTA" Then
+            ' The pensioner chosen, then the employee's dependents for the link.
+            Acesso_TabPensao = Val(Mid(wItens(0), 1, 8))
+            FrmPensaoDEPx.lblPensionista2.Text = RTrim(Mid(wItens(0), 1, 80))
+            ELop -= 1
+            FrmListx.Hide()
+            Call Preenche_Matriz_TabDEP(Acesso_TabCAD, "ATIVOS", "999999", "N")
+            FrmPensaoDEPx.ListDEP.Items.Clear()
+            For z1 = 1 To ELselDEP
+                FrmPensaoDEPx.ListDEP.Items.Add(mselDEP(z1))
+            Next
+            FrmPensaoDEPx.Visible = True
+            FrmPensaoDEPx.txtData.Focus()
+            GoTo SAI_Rotina
+        End If
+
+        If wPasso = "CIDADE_PARA_BAIRRO" Then
+            ' The city of the neighbourhoods (Cadastro de Bairros): FrmTabTab's Gravar writes it as
+            ' the code of each neighbourhood included now.
+            Acesso_TABTAB_Cidade = Val(Mid(wItens(0), 1, 6))
+            Opcao1(ELop) = ""
+            ELop -= 1
+            FrmListx.Hide()
+            TabTab = 2
+            Call EvitaDUP_Menu_FrmTab_Incluir()
+            FrmTABTABx.lblMensag.Text = "Cidade: " & RTrim(Mid(wItens(0), 1, 200))
+            GoTo SAI_Rotina
+        End If
+
+        If wPasso = "CALCULO_VISUALIZA" Then
+            ' The payroll chosen for the payslip or for viewing the calculation.
+            Frm400x.lbl405b.Text = RTrim(Mid(wItens(0), 1, 200))
+            ELop -= 1
+            Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
+SAI_Rotina:
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>
+    ''' The record key of a list line (8 digits from column 201).
+    ''' </summary>
+    Private Function Lista_Chave(ByVal wLinha As String) As Long
+        Return CLng(Val(Mid(wLinha, 201, 8)))
+    End Function
+
+    ''' <summary>
+    ''' End of an operation of the menu: the list closes, the result is shown and the main menu
+    ''' comes back.
+    ''' </summary>
+    Private Sub Lista_Fim(ByVal wTexto As String)
+        ListSele.Items.Clear()
+        FrmListx.Hide()
+        Call MSGBOX_ROTINA("0090", wTexto)
+        Call Load_Frm200()
+        Frm200x.Show()
+        Frm200x.Focus()
+    End Sub
+
+    Private Sub Lista_Volta_Frm400()
+        FrmListx.Hide()
+        Frm400x.Show()
+        Frm400x.Focus()
+    End Sub
+
+    ''' <summary>
+    ''' The selections the routines read by code, for the lists of cost centres, workplaces,
+    ''' roles, branches, verbas and contributors.
+    ''' </summary>
+    Private Sub Lista_Selecoes(ByVal wItens As List(Of String))
+        Dim n As Short = 0
+        Select Case mParaForm(20)
+            Case "CC"
+                For Each wItem As String In wItens : n += 1 : mselCC(n) = Mid(wItem, 1, 16) : Next
+                ELselCC = n
+            Case "LT"
+                For Each wItem As String In wItens : n += 1 : mselLT(n) = Mid(wItem, 1, 6) : Next
+                ELselLT = n
+            Case "FUNCOES"
+                For Each wItem As String In wItens : n += 1 : mselFuncao(n) = Mid(wItem, 1, 6) : Next
+                ELselFuncao = n
+            Case "FILIAL", "FILIAIS"
+                For Each wItem As String In wItens : n += 1 : mselFILIAL(n) = Mid(wItem, 1, 6) : Next
+                ELselFilial = n
+            Case "VERBAS"
+                For Each wItem As String In wItens : n += 1 : mselVERBA(n) = CInt(Val(Mid(wItem, 1, 4))) : Next
+                ELselVerbas = n
+            Case "CI"
+                For Each wItem As String In wItens : n += 1 : mselCI(n) = Mid(wItem, 1, 6) : Next
+                ELselCI = n
+        End Select
+    End Sub
+
+End Class
