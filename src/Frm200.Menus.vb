@@ -1065,10 +1065,11 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_Eventuais_Faltas_Cancelar_Justificar_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Faltas_Cancelar_Justificar.Click
-        ' 2-6-2-2: as 2-6-2-1; the reason of the justification (table 10) goes to lblNova2.
+        ' 2-6-2-2: as 2-6-2-1; the reason of the justification (table 10) is chosen right after the
+        ' selection (FrmRegSel) and goes to lblNova2.
         Call Ordem_Servico()
         If Not Menus_Liberado("EVENTOS_FALTAS_CANCELAR_JUSTIFICAR", "2-6-2-2", "Faltas - Justificar") Then Exit Sub
-        Call Menus_FrmFun5_Eventos("Justificar FALTAS lançadas", "Funcionários", "Justificativa", "&Escolher a Justificativa")
+        Call Menus_FrmFun5_Eventos("Justificar FALTAS lançadas", "Funcionários", "Justificativa", "")
         FrmFun5x.lblNova2.Text = "*** Escolha a Justificativa"
         FrmFun5x.lblListDados.Text = "Faltas a JUSTIFICAR  (retire da lista com <DELETE>)"
         Call Menus_FrmRegSel("para JUSTIFICAR FALTAS")

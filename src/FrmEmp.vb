@@ -6,6 +6,14 @@
 Public Class FrmEmp
 
     Private Sub Menu_Empresas_DadosIniciais_Click(sender As Object, e As EventArgs) Handles Menu_Empresas_DadosIniciais.Click
+        ' The months of the dissídio, as the change of a company fills them (Gravacao reads the
+        ' first two characters of the one chosen).
+        If FrmEmpDadosIniciaisx.ListMes.Items.Count = 0 Then
+            For z = 1 To 12
+                Call ZeroAntes(z, 2)
+                FrmEmpDadosIniciaisx.ListMes.Items.Add(CampoZero & " - " & MesesNomes(z))
+            Next
+        End If
         FrmEmpx.Enabled = False
         FrmEmpDadosIniciaisx.Show()
         FrmEmpDadosIniciaisx.Focus()

@@ -81,7 +81,7 @@ Partial Public Class FrmFun5
     ''' Lista de escolha das justificativas de faltas ativas; a volta (FRMFUN5_JUSTIFICATIVA) põe a
     ''' escolhida em lblNova2 (acesso com 6 dígitos no início, lido pela gravação).
     ''' </summary>
-    Private Sub Fun5_Justificativas()
+    Friend Sub Fun5_Justificativas()
 
         TabTab = 10
         mParaForm(1) = "*" : mParaForm(2) = "*" : mParaForm(3) = "*" : mParaForm(4) = "*"

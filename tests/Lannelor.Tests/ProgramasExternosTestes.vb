@@ -95,7 +95,7 @@ Public Class ProgramasExternosTestes
         Assert.True(IO.File.Exists(wCopia), wCopia & " " & String.Join(" | ", Mensagens))
         Assert.Equal(wBase, Desempacota(wCopia, "F999999_0001.ACCDB"))
         Dim wNuvem As String = IO.Path.Combine(wPasta, "S3", "copia-backup.example", "2016", Declara.wwsNew(202))
-        Assert.True(IO.File.Exists(wNuvem), IO.File.ReadAllText("stubs.log"))
+        Assert.True(IO.File.Exists(wNuvem), Registro_Stubs())
         Assert.Equal(IO.File.ReadAllBytes(wCopia), IO.File.ReadAllBytes(wNuvem))
     End Sub
 
@@ -113,7 +113,7 @@ Public Class ProgramasExternosTestes
             If IO.File.Exists(wArquivo) Then Exit For
             Threading.Thread.Sleep(100)
         Next
-        Assert.True(IO.File.Exists(wArquivo), IO.File.ReadAllText("stubs.log"))
+        Assert.True(IO.File.Exists(wArquivo), Registro_Stubs())
         Assert.Equal(IO.File.ReadAllBytes(Declara.Base_Local & "\F999999_0001.ACCDB"), Desempacota(wArquivo, "F999999_0001.ACCDB"))
     End Sub
 
@@ -127,6 +127,12 @@ Public Class ProgramasExternosTestes
         Loop
         Assert.True(wPasta IsNot Nothing, "stubs/ and scripts/ not found above the test assembly")
         Return wPasta
+    End Function
+
+    ' What the stand-ins recorded (stubs.log of the working folder), for the failure messages.
+    Private Shared Function Registro_Stubs() As String
+        If Not IO.File.Exists("stubs.log") Then Return "(no stubs.log)"
+        Return IO.File.ReadAllText("stubs.log")
     End Function
 
     Private Shared Sub Executar(wPrograma As String, wArgumentos As String)
