@@ -532,6 +532,31 @@ SAI_Rotina:
     End Sub
 
     ''' <summary>
+    ''' 1-2-3 "Registro Inicial" (hidden in the menu): no screen or routine of the program does an
+    ''' initial registration apart from the inclusion (1-2-1), so only the rights are checked.
+    ''' </summary>
+    Private Sub Menu_Cadastro_Funcionarios_RegistroInicial_Click(sender As Object, e As EventArgs) Handles Menu_Cadastro_Funcionarios_RegistroInicial.Click
+        If Not Menus_Liberado("CAD_FUNCIONARIO_REGISTRO_INICIAL", "1-2-3", "Registro Inicial") Then Exit Sub
+        Call MSGBOX_ROTINA("0999", "")
+    End Sub
+
+    ''' <summary>
+    ''' "Carga da Empresa" of the eSocial (item outside the menus): the same company event (layout
+    ''' 0) that Frm300's cmdeSocial_1000 sends.
+    ''' </summary>
+    Private Sub Menu_Eventuais_Esocial_Gravacao_CargaInicial_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Esocial_Gravacao_CargaInicial.Click
+        If Flag(2) = 0 Then
+            Call MSGBOX_ROTINA("1998", "")
+            Exit Sub
+        End If
+        If Not Menus_Liberado("EVENTOS_ESOCIAL_EMPRESA", "E-1", "eSocial: Carga da Empresa") Then Exit Sub
+        eSocial_Layout1 = 0
+        ELmLinhas = 0
+        Call SR_eS_Gravacao.Gravacao_eSocial_XML_NAO_Periodicos()
+        Call Load_Frm200()
+    End Sub
+
+    ''' <summary>
     ''' 1-2-5: the employee screens in consultation; FrmFun1 keeps the record from being altered
     ''' when Opcao is CAD_FUNCIONARIO_CON.
     ''' </summary>

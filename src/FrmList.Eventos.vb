@@ -316,6 +316,23 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        If wPasso = "ENDERECO_CIDADE" Or wPasso = "ENDERECO_BAIRRO" Then
+            ' The city or neighbourhood of the address screen (the labels keep "code - name"; a
+            ' new city asks for its neighbourhood again).
+            If wPasso = "ENDERECO_CIDADE" Then
+                FrmEnderecox.lblCidade1.Text = RTrim(Mid(wItens(0), 1, 200))
+                FrmEnderecox.lblBairro1.Text = "Clique AQUI para Escolher o Bairro"
+            Else
+                FrmEnderecox.lblBairro1.Text = RTrim(Mid(wItens(0), 1, 200))
+            End If
+            Opcao1(ELop) = ""
+            ELop -= 1
+            FrmListx.Hide()
+            FrmEnderecox.Show()
+            FrmEnderecox.Focus()
+            GoTo SAI_Rotina
+        End If
+
         If wPasso = "CALCULO_VISUALIZA" Then
             ' The payroll chosen for the payslip or for viewing the calculation.
             Frm400x.lbl405b.Text = RTrim(Mid(wItens(0), 1, 200))

@@ -445,11 +445,8 @@ Partial Module SR_Preenche
             FrmEmpx.ListDadosI.Items.Add("Razão Social: " & RTrim(.txtNome.Text))
             FrmEmpx.ListDadosI.Items.Add("Nome Fantasia: " & RTrim(.txtNomeFantasia.Text))
             FrmEmpx.ListDadosI.Items.Add("CNAE: " & RTrim(.txtCNAE.Text) & "    Data de Abertura: " & RTrim(.txtDataAbertura.Text))
-            w1s = ""
-            For z9 As Integer = 0 To .ListMes.Items.Count - 1
-                If .ListMes.GetItemChecked(z9) Then w1s = CStr(.ListMes.Items(z9))
-            Next
-            FrmEmpx.ListDadosI.Items.Add("Mês do Dissídio: " & w1s)
+            ' The month chosen (selected), as Teste_Erro_FrmEmpDadosIniciais and Gravacao_TabEMPRESAS read it.
+            FrmEmpx.ListDadosI.Items.Add("Mês do Dissídio: " & RTrim(.ListMes.Text))
             w1s = ""
             If .chkSimples.Checked Then w1s = w1s & "SIMPLES  "
             If .chkMEI.Checked Then w1s = w1s & "MEI  "
