@@ -2125,6 +2125,12 @@ SAI_Rotina:
         Call SR_EvitaDUP.EvitaDUP_Menu_eSocial_Remessas_PERIODICOS_s1200_CI()
     End Sub
 
+    Private Sub MenuItem2_Click(sender As Object, e As EventArgs) Handles MenuItem2.Click
+        ' "Gerar S1010 exceto Recibo OK": the S-1010 batch of Frm300's remessa, through Frm400.
+        eSocial_Layout1 = 1010
+        Call Menus_Frm400("EVENTOS_ESOCIAL_NAO_PERIODICOS", "E-X-V", "eSocial: S1010")
+    End Sub
+
     Private Sub Menu_eSocial_Testes_Anteriores_Teste_Correcoes_Enderecos_Click(sender As Object, e As EventArgs) Handles Menu_eSocial_Testes_Anteriores_Teste_Correcoes_Enderecos.Click
         If Not Menus_Liberado("ESOCIAL_TESTE", "E-X-C-E", "eSocial: Correção de Endereços") Then Exit Sub
         Call Menus_eSocial_Teste_Inicio("Endereços dos Funcionários")

@@ -333,6 +333,23 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        If Mid(wPasso, 1, 15) = "EMPRESA_ESOCIAL" Then
+            ' The eSocial data of the company (FrmEmpESocial): the line chosen ("codigo - nome") goes
+            ' to the label of its table, which Gravacao_TabEMPRESAS reads by position.
+            Dim wRotulo As Label = Nothing
+            If mParaForm(20) = "ESOCIAL=08" Then wRotulo = FrmEmpESocialx.lblEsocial_Tab08_ClassTrib2
+            If mParaForm(20) = "ESOCIAL=90" Then wRotulo = FrmEmpESocialx.lblEsocial_Tabela_Natureza_Juridica2
+            If mParaForm(20) = "ESOCIAL=98" Then wRotulo = FrmEmpESocialx.lblIndDesoneracao2
+            If mParaForm(20) = "ESOCIAL=105" Then wRotulo = FrmEmpESocialx.lblIndAprendiz
+            If wRotulo IsNot Nothing Then wRotulo.Text = RTrim(Mid(wItens(0), 1, 200))
+            Opcao1(ELop) = ""
+            ELop -= 1
+            FrmListx.Hide()
+            FrmEmpESocialx.Show()
+            FrmEmpESocialx.Focus()
+            GoTo SAI_Rotina
+        End If
+
         If wPasso = "CALCULO_VISUALIZA" Then
             ' The payroll chosen for the payslip or for viewing the calculation.
             Frm400x.lbl405b.Text = RTrim(Mid(wItens(0), 1, 200))

@@ -177,6 +177,11 @@ Partial Module SR_Print
 
         Endereco_Monta(Mid(wComentario, 1, 40), Mid(wComentario, 41, 6), Mid(wComentario, 47, 20), Mid(wComentario, 67, 6),
                        Mid(wComentario, 73, 6), Mid(wComentario, 79, 8), Mid(wComentario, 87, 2), wModo)
+        ' For the eSocial writers: the street type (the first word of the street) and the city's
+        ' 7-digit code (columns 41-47 of mCidades).
+        wwsNew(92) = Split(wwsNew(91) & " ", " ")(0)
+        wwsNew(95) = ""
+        If ELselCidade > 0 Then wwsNew(95) = Trim(Mid(mCidades(ELselCidade), 41, 7))
 
         wwsNew(10) = Trim(Mid(wComentario, 89, 2)) & Trim(Mid(wComentario, 91, 8))
         If Trim(Mid(wComentario, 91, 8)) = "" Then wwsNew(10) = Trim(Mid(wComentario, 89, 2)) & Trim(Mid(wComentario, 99, 9))

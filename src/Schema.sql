@@ -832,3 +832,51 @@ INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa,
 INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (284, 'PENSAO ALIMENTICIA 4', 'PENSAO ALIMENT 4', '-', 'V', 'NSNNN', 0, 'NAO', 'SIM', 'NAO', 'NAO', 'NNSNNNNNNN', 'NNNNNNNNNNNNNNNNNNN', '0', 'A', '*', '*', 0, 0, '9213', 0);
 INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (285, 'PENSAO ALIMENTICIA 5', 'PENSAO ALIMENT 5', '-', 'V', 'NSNNN', 0, 'NAO', 'SIM', 'NAO', 'NAO', 'NNSNNNNNNN', 'NNNNNNNNNNNNNNNNNNN', '0', 'A', '*', '*', 0, 0, '9213', 0);
 INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (9605, 'BASE FGTS REDUZIDA (FOLHAS 13 ANTERIOR)', 'BASE FGTS REDUZIDA', '*', 'V', 'NNNNN', 0, 'NAO', 'NAO', 'NAO', 'NAO', 'NNNNNNNNNN', 'NNNNNNNNNNNNNNNNNNN', '0', 'A', '*', '*', 0, 0, '0', 0);
+
+-- =================================================================================================
+-- eSocial tables that the first company must choose from (FrmEmpESocial; Teste_Erro_FrmEmpESocial refuses
+-- the company while either label still says "Clique"): tabtabx tabela 600 + n, read by
+-- Preenche_Matriz_eSocial(n) as "codigo - nome". Tabela 08: classificacao tributaria (2 digits, campotxt16
+-- pos 1-2); tabela 90: natureza juridica (5 characters, campotxt16 pos 4-8).
+-- =================================================================================================
+
+-- BASE: lannelorx
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 608, '01', 'EMPRESA DO SIMPLES NACIONAL COM TRIBUTACAO PREVIDENCIARIA SUBSTITUIDA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 608, '02', 'EMPRESA DO SIMPLES NACIONAL COM TRIBUTACAO PREVIDENCIARIA NAO SUBSTITUIDA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 608, '03', 'EMPRESA DO SIMPLES NACIONAL COM TRIBUTACAO PREVIDENCIARIA SUBSTITUIDA E NAO SUBSTITUIDA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 608, '04', 'MEI - MICRO EMPREENDEDOR INDIVIDUAL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 608, '06', 'AGROINDUSTRIA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 608, '07', 'PRODUTOR RURAL PESSOA JURIDICA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 608, '08', 'CONSORCIO SIMPLIFICADO DE PRODUTORES RURAIS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 608, '09', 'ORGAO GESTOR DE MAO DE OBRA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 608, '10', 'ENTIDADE SINDICAL A QUE SE REFERE A LEI 12.023/2009');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 608, '11', 'ASSOCIACAO DESPORTIVA QUE MANTEM CLUBE DE FUTEBOL PROFISSIONAL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 608, '13', 'BANCO, CAIXA ECONOMICA, SOCIEDADE DE CREDITO, FINANCIAMENTO E INVESTIMENTO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 608, '14', 'SINDICATOS EM GERAL, EXCETO O DO CODIGO 10');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 608, '21', 'PESSOA FISICA, EXCETO SEGURADO ESPECIAL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 608, '22', 'SEGURADO ESPECIAL, INCLUSIVE QUANDO FOR EMPREGADOR DOMESTICO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 608, '60', 'MISSAO DIPLOMATICA OU REPARTICAO CONSULAR DE CARREIRA ESTRANGEIRA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 608, '70', 'EMPRESA DE QUE TRATA O DECRETO 5.436/2005');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 608, '80', 'ENTIDADE BENEFICENTE/ISENTA DE COTAS PATRONAIS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 608, '85', 'ADMINISTRACAO DIRETA, AUTARQUIAS E FUNDACOES PUBLICAS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 608, '99', 'PESSOAS JURIDICAS EM GERAL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '201-1', 'EMPRESA PUBLICA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '203-8', 'SOCIEDADE DE ECONOMIA MISTA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '204-6', 'SOCIEDADE ANONIMA ABERTA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '205-4', 'SOCIEDADE ANONIMA FECHADA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '206-2', 'SOCIEDADE EMPRESARIA LIMITADA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '207-0', 'SOCIEDADE EMPRESARIA EM NOME COLETIVO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '208-9', 'SOCIEDADE EMPRESARIA EM COMANDITA SIMPLES');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '209-7', 'SOCIEDADE EMPRESARIA EM COMANDITA POR ACOES');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '212-7', 'SOCIEDADE EM CONTA DE PARTICIPACAO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '213-5', 'EMPRESARIO (INDIVIDUAL)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '214-3', 'COOPERATIVA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '215-1', 'CONSORCIO DE SOCIEDADES');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '216-0', 'GRUPO DE SOCIEDADES');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '223-2', 'SOCIEDADE SIMPLES PURA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '224-0', 'SOCIEDADE SIMPLES LIMITADA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '225-9', 'SOCIEDADE SIMPLES EM NOME COLETIVO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '226-7', 'SOCIEDADE SIMPLES EM COMANDITA SIMPLES');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '232-1', 'SOCIEDADE UNIPESSOAL DE ADVOCACIA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '306-9', 'FUNDACAO PRIVADA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '399-9', 'ASSOCIACAO PRIVADA');

@@ -19,22 +19,31 @@ PASS=lannelor
 mkdir -p "$DIR"
 cd "$DIR"
 
+# Run again with the same folder, it reuses the certificates made there (while valid for a day
+# more) and only puts them back in the stores, so the stores don't gather new ones.
 # 1. Employer certificate, into CurrentUser\My (with its key).
+if ! openssl x509 -in empregador.crt -noout -checkend 86400 >/dev/null 2>&1 || [ ! -f empregador.pfx ]; then
 openssl req -x509 -newkey rsa:2048 -sha256 -days 730 -nodes -keyout empregador.key -out empregador.crt \
     -subj "/C=BR/O=ICP-Brasil/OU=Teste/CN=EMPRESA TESTE LTDA:$CNPJ" 2>/dev/null
 openssl pkcs12 -export -in empregador.crt -inkey empregador.key -out empregador.pfx -passout pass:$PASS \
     -keypbe PBE-SHA1-3DES -certpbe PBE-SHA1-3DES -macalg sha1   # the algorithms mono reads
+fi
 certmgr -add -c -p $PASS My empregador.pfx >/dev/null
 SERIAL=$(openssl x509 -in empregador.crt -noout -serial | cut -d= -f2)
 NOME=$(openssl x509 -in empregador.crt -noout -subject -nameopt RFC2253 | sed 's/^subject=//')
 
 # 2. Server certificate for the HttpListener of the stand-in, trusted by the client.
+if ! openssl x509 -in servidor.crt -noout -checkend 86400 >/dev/null 2>&1 || [ ! -f servidor.key ]; then
 openssl req -x509 -newkey rsa:2048 -sha256 -days 730 -nodes -keyout servidor.key -out servidor.crt \
     -subj "/CN=127.0.0.1" -addext "subjectAltName=IP:127.0.0.1,DNS:localhost" 2>/dev/null
+fi
 LISTENER="$HOME/.config/.mono/httplistener"
 mkdir -p "$LISTENER"
 openssl x509 -in servidor.crt -outform DER -out "$LISTENER/$PORT.cer"
 openssl rsa -in servidor.key -outform PVK -pvk-none -out "$LISTENER/$PORT.pvk" 2>/dev/null
+# cert-sync makes the user's trust the given list; for a changed certificate its BTLS store adds the
+# new file and then removes the old one of the same name (the subject hash): remove it first.
+rm -f "$HOME/.config/.mono/new-certs/Trust/$(openssl x509 -in servidor.crt -noout -subject_hash).0"
 cert-sync --quiet --user servidor.crt
 
 CERTIFICADO=$(printf "%-100.100s%-48s" "$NOME" "$SERIAL")
