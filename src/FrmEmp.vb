@@ -55,6 +55,18 @@ Public Class FrmEmp
 
         cmdGravar.Visible = False
         FrmEmpx.Hide()
+        If Implantando > 0 Then
+            ' The first company becomes the open one, as the login opens it (Frm000u), and its
+            ' first payroll month is chosen (Preenche_LBLFOLHA) before the main menu comes up.
+            Call Leitura_TabEmpresas(Val(Empresa_Codigo), "codigo")
+            xRow_EMP = xTabEmpresas.Rows(0)
+            Empresa_Atual = Empresa_Codigo & " - " & RTrim(xRow_EMP("nomefantasia"))
+            FolhaUSU = Val(xRow_EMP("folhaatual"))
+            FolhaUSU_Tipo = xRow_EMP("folhatipo")
+            FolhaUSU_SEQ = xRow_EMP("folhaseq")
+            Call Preenche_LBLFOLHA()
+            Exit Sub
+        End If
         Frm200x.Enabled = True
         Load_Frm200()
         Frm200x.Show()

@@ -143,6 +143,15 @@ Partial Public Class FrmList
                 Call Lista_Fim("Registro(s) EXCLUÍDO(S) da Lista de Espera: " & Str(wItens.Count))
                 GoTo SAI_Rotina
 
+            Case "CAD_FOLHA_NOVOMES"
+                ' The month of the new payroll (MM/AAAA): FrmFolha takes it with its tables, and
+                ' EvitaDUP_Todas_Empresas creates it in the open company, then the main menu.
+                Call Preenche_FrmFolha(Mid(wItens(0), 4, 4) & Mid(wItens(0), 1, 2))
+                FrmListx.Hide()
+                ELEmpresas = 0
+                Call EvitaDUP_Todas_Empresas()
+                GoTo SAI_Rotina
+
             Case "VERBA_9"
                 ' The entries of verba 9 ticked become verba 29.
                 For Each wItem As String In wItens

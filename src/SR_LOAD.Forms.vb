@@ -367,6 +367,15 @@ Partial Module SR_LOAD
                 Next
 
             Case "FOLHAS", "MESES", "ADIANTA"
+                If wTipo = "MESES" And Opcao = "CAD_FOLHA_NOVOMES" Then
+                    ' A new payroll (the first one of a new company too): the month after the
+                    ' current one and the 24 before it, newest first, as MM/AAAA.
+                    Dim wMes As Date = DateSerial(Val(Mid(HojeInvertido, 1, 4)), Val(Mid(HojeInvertido, 5, 2)) + 1, 1)
+                    For z9 As Integer = 0 To 24
+                        mLoadLista.Add(wMes.AddMonths(-z9).ToString("MM") & "/" & wMes.AddMonths(-z9).ToString("yyyy"))
+                    Next
+                    Exit Select
+                End If
                 Call Leitura_TabFolhas(0, "", 0, "folha DESC, folhatipo, folhaseq", "")
                 Dim wUltima As String = ""
                 For z9 As Integer = 0 To xTabFolhas.Rows.Count - 1

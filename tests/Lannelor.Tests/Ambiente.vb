@@ -50,6 +50,26 @@ Public Module Ambiente
         Return wTimer
     End Function
 
+    ' The folder holding stubs/ and scripts/, from the test assembly's folder upwards.
+    Public Function Raiz() As String
+        Dim wPasta As String = AppDomain.CurrentDomain.BaseDirectory
+        Do Until wPasta Is Nothing OrElse IO.File.Exists(IO.Path.Combine(wPasta, "scripts", "layout.sh"))
+            wPasta = IO.Path.GetDirectoryName(wPasta)
+        Loop
+        Assert.True(wPasta IsNot Nothing, "stubs/ and scripts/ not found above the test assembly")
+        Return wPasta
+    End Function
+
+    ' The configuration the program's ConfigurationManager.AppSettings reads: Mono builds AppSettings
+    ' anew at each read from this loaded configuration (ClientConfigurationSystem.cfg), so settings
+    ' added to it (the stand-ins' addresses) are what the program reads.
+    Public Function Configuracao() As Object
+        Dim wGerente As Type = Type.GetType("System.Configuration.ConfigurationManager, System.Configuration, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b03f5f7f11d50a3a")
+        Call wGerente.GetProperty("AppSettings").GetValue(Nothing) ' loads the configuration on first use
+        Dim wSistema As Object = wGerente.GetField("configSystem", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+        Return wSistema.GetType().GetField("cfg", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(wSistema)
+    End Function
+
     Private Function Botao_Confere(wTexto As String, wQuer As String) As Boolean
         Dim t As String = UCase(Replace(wTexto, "&", ""))
         Select Case UCase(wQuer)

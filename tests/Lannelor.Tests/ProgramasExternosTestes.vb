@@ -119,16 +119,6 @@ Public Class ProgramasExternosTestes
 
     ' ---- the stand-ins ----
 
-    ' The folder holding stubs/ and scripts/, from the test assembly's folder upwards.
-    Private Shared Function Raiz() As String
-        Dim wPasta As String = AppDomain.CurrentDomain.BaseDirectory
-        Do Until wPasta Is Nothing OrElse IO.File.Exists(IO.Path.Combine(wPasta, "scripts", "layout.sh"))
-            wPasta = IO.Path.GetDirectoryName(wPasta)
-        Loop
-        Assert.True(wPasta IsNot Nothing, "stubs/ and scripts/ not found above the test assembly")
-        Return wPasta
-    End Function
-
     ' What the stand-ins recorded (stubs.log of the working folder), for the failure messages.
     Private Shared Function Registro_Stubs() As String
         If Not IO.File.Exists("stubs.log") Then Return "(no stubs.log)"
@@ -174,16 +164,6 @@ Public Class ProgramasExternosTestes
             wConfig.AppSettings.Settings.Remove(wChave)
         Next
     End Sub
-
-    ' The configuration the program's ConfigurationManager.AppSettings reads: Mono builds AppSettings
-    ' anew at each read from this loaded configuration (ClientConfigurationSystem.cfg), so settings
-    ' added to it are what the program reads.
-    Private Shared Function Configuracao() As Object
-        Dim wGerente As Type = Type.GetType("System.Configuration.ConfigurationManager, System.Configuration, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b03f5f7f11d50a3a")
-        Call wGerente.GetProperty("AppSettings").GetValue(Nothing) ' loads the configuration on first use
-        Dim wSistema As Object = wGerente.GetField("configSystem", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
-        Return wSistema.GetType().GetField("cfg", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(wSistema)
-    End Function
 
     ' A message as stored by the receiver: its headers and its body, decoded when sent in base64.
     Private Shared Function Mensagem_Texto(wArquivo As String) As String
