@@ -21,8 +21,8 @@ Public Class Frm000
         F10CliN = Val(TxtLogin.Text)
         Call ZeroAntes(F10CliN, 6)
         F10Cliente = CampoZero
-        SQLTEXTO = "SELECT * FROM tabclientes WHERE cliente_codigo = " & Str(F10CliN)
-        Call ACCESS_DATASET(SQLTEXTO, "tabclientes", "lannelorx")
+        SQLTEXTO = "SELECT * FROM tabclientes WHERE cliente_codigo = ?"
+        Call ACCESS_DATASET(SQLTEXTO, "tabclientes", "lannelorx", F10CliN)
         If xTabCLI.Rows.Count = 0 Then
             MsgBox("Código de Cliente NÃO encontrado:  " & TxtLogin.Text, MsgBoxStyle.Critical, "ERRO 10001: Lannelor")
             TxtLogin.Focus()

@@ -32,14 +32,14 @@ Partial Module SR_BancoDados_2022
     ''' Reads SQLTEXTO into the global DataTable that Declara keeps for wTABELA (xTabREG for tabreg ...).
     ''' A numbered base ("FOLHAnnn2") fills the numbered table (xTabCAD2); otherwise the table's nTab
     ''' global (nTabREG = 6 fills xTabREG6). UPDATE, INSERT and DELETE sent this way are executed and
-    ''' leave the tables already read as they were.
+    ''' leave the tables already read as they were. wValores are the values of the "?" of SQLTEXTO, in order.
     ''' </summary>
-    Public Sub Leitura_BANCODADOS_2022(SQLTEXTO As String, wTABELA As String, wBASE As String)
+    Public Sub Leitura_BANCODADOS_2022(SQLTEXTO As String, wTABELA As String, wBASE As String, ParamArray wValores() As Object)
         Declara.ELLocal = Declara.ELLocal + 1
         Declara.LocalPro(Declara.ELLocal) = "BANCODADOS = Leitura_BANCODADOS_2022"
 
         If UCase(Mid(LTrim(SQLTEXTO), 1, 6)) <> "SELECT" Then
-            Call Gravacao_BANCODADOS(SQLTEXTO, wTABELA, wBASE)
+            Call Gravacao_BANCODADOS(SQLTEXTO, wTABELA, wBASE, wValores)
         Else
             ' The rows go to the DataTable of the table the SELECT reads (FrmVendas reads
             ' tabclientes under the name TabCLI_Vendas and then uses xTabCLI).
@@ -48,6 +48,7 @@ Partial Module SR_BancoDados_2022
             Dim wDados As New DataTable(LCase(wTABELA))
             Try
                 Using wAdaptador As New Mono.Data.Sqlite.SqliteDataAdapter(BANCODADOS_SQL_SQLite(SQLTEXTO), BANCODADOS_Conexao(wBASE))
+                    Call BANCODADOS_Valores(wAdaptador.SelectCommand, wValores)
                     wAdaptador.Fill(wDados)
                 End Using
             Catch ex As Exception
@@ -61,14 +62,16 @@ Partial Module SR_BancoDados_2022
     End Sub
 
     ''' <summary>
-    ''' Executes the INSERT, UPDATE or DELETE the caller built. A failure leaves ERRO = "E".
+    ''' Executes the INSERT, UPDATE or DELETE the caller built, with wValores for its "?" in order.
+    ''' A failure leaves ERRO = "E".
     ''' </summary>
-    Public Sub Gravacao_BANCODADOS(SQLTEXTO As String, wTABELA As String, wBASE As String)
+    Public Sub Gravacao_BANCODADOS(SQLTEXTO As String, wTABELA As String, wBASE As String, ParamArray wValores() As Object)
         Declara.ELLocal = Declara.ELLocal + 1
         Declara.LocalPro(Declara.ELLocal) = "BANCODADOS = Gravacao_BANCODADOS"
 
         Try
             Using wComando As New Mono.Data.Sqlite.SqliteCommand(BANCODADOS_SQL_SQLite(SQLTEXTO), BANCODADOS_Conexao(wBASE))
+                Call BANCODADOS_Valores(wComando, wValores)
                 wComando.ExecuteNonQuery()
             End Using
         Catch ex As Exception
@@ -216,6 +219,13 @@ Partial Module SR_BancoDados_2022
                 Return "[" & m.Value & "]"
             End Function)
     End Function
+
+    Private Sub BANCODADOS_Valores(wComando As Mono.Data.Sqlite.SqliteCommand, wValores() As Object)
+        If wValores Is Nothing Then Exit Sub
+        For Each wValor As Object In wValores
+            wComando.Parameters.Add(New Mono.Data.Sqlite.SqliteParameter With {.Value = If(wValor, DBNull.Value)})
+        Next
+    End Sub
 
     Private Sub BANCODADOS_Erro(ex As Exception, SQLTEXTO As String)
         Declara.ERRO = "E"

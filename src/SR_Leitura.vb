@@ -8,8 +8,8 @@ Module SR_Leitura
         SR_BancoDados_2022.Leitura_BANCODADOS_2022(SQLTEXTO, wTABELA, wBASE)
     End Sub
 
-    Public Sub ACCESS_DATASET(SQLTEXTO As String, wTABELA As String, wBASE As String)
-        SR_BancoDados_2022.Leitura_BANCODADOS_2022(SQLTEXTO, wTABELA, wBASE)
+    Public Sub ACCESS_DATASET(SQLTEXTO As String, wTABELA As String, wBASE As String, ParamArray wValores() As Object)
+        SR_BancoDados_2022.Leitura_BANCODADOS_2022(SQLTEXTO, wTABELA, wBASE, wValores)
     End Sub
 
     Public Sub Leitura_TabCC(wSituacao As String, wCC As String, wClassifica As String)

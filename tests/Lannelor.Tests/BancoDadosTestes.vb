@@ -28,6 +28,13 @@ Public Class BancoDadosTestes
     End Sub
 
     <Fact>
+    Public Sub Valores_como_parametros_vao_e_voltam_sem_mexer_no_SQL()
+        Call SR_BancoDados_2022.Gravacao_BANCODADOS("INSERT INTO tabcc (situacao, codigo, nome) VALUES (?, ?, ?)", "tabcc", "FOLHAnnn", "A", "D'AGUA", "Caixa d'água")
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcc WHERE codigo = ?", "tabcc", "FOLHAnnn", "d'agua")
+        Assert.Equal("Caixa d'água", Declara.xTabCC.Rows(0)("nome"))
+    End Sub
+
+    <Fact>
     Public Sub Base_nova_nasce_do_esquema_com_o_cliente_nao_registrado()
         Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabclientes", "tabclientes", "lannelorx")
         Assert.Equal(1, Declara.xTabCLI.Rows.Count)
