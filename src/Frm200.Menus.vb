@@ -159,9 +159,9 @@ Partial Public Class Frm200
     ''' FrmList with the TABREG rows read by wSQL (registro, name, dates and comment; key from
     ''' column 201), for the Opcao already set; the choice comes back through FrmList.Timer1.
     ''' </summary>
-    Private Sub Menus_FrmList_TabREG(ByVal wSQL As String, ByVal wTitulo As String, ByVal wLista As String, ByVal wUm As Boolean)
+    Private Sub Menus_FrmList_TabREG(ByVal wSQL As String, ByVal wTitulo As String, ByVal wLista As String, ByVal wUm As Boolean, ParamArray wValores() As Object)
         nTabREG = 0
-        Call ACCESS_DATASET(wSQL, "tabreg", "FOLHAnnn")
+        Call ACCESS_DATASET(wSQL, "tabreg", "FOLHAnnn", wValores)
         If xTabREG.Rows.Count = 0 Then
             Call MSGBOX_ROTINA("0500", wLista)
             Exit Sub
@@ -307,8 +307,8 @@ SAI_Rotina:
         Dim wLinhas As New List(Of String)
         If Not Menus_Liberado("CAD_DEP_PLANOSAUDE_CANCELAR", "1-3-5-2", "Plano de Saúde: Cancelar Vínculo de Dependentes") Then Exit Sub
         Call Ordem_Servico()
-        SQLTEXTO = "SELECT * FROM tabreg WHERE op1 = 33 AND (data1f = '0' OR data1f = '' OR data1f >= '" & HojeInvertido & "') ORDER BY registro, data1i"
-        Call ACCESS_DATASET(SQLTEXTO, "tabreg", "FOLHAnnn")
+        SQLTEXTO = "SELECT * FROM tabreg WHERE op1 = 33 AND (data1f = '0' OR data1f = '' OR data1f >= ?) ORDER BY registro, data1i"
+        Call ACCESS_DATASET(SQLTEXTO, "tabreg", "FOLHAnnn", HojeInvertido)
         For z1 = 0 To xTabREG.Rows.Count - 1
             xRow_REG = xTabREG.Rows(z1)
             Call ZeroAntes(xRow_REG("registro"), 8)
@@ -450,8 +450,8 @@ SAI_Rotina:
         Resposta = MsgBox("EXCLUIR DEFINITIVAMENTE a Empresa " & RTrim(LBLEmpresa.Text) & "?", vbYesNo + vbCritical + vbDefaultButton2, "Mensagem 10301 - CONFIRME NOVAMENTE COM CUIDADO")
         If Resposta <> vbYes Then Exit Sub
 
-        SQLTEXTO = "DELETE FROM tabempresas WHERE codigo = " & Str(Val(Empresa_Codigo))
-        Call Gravacao_BANCODADOS(SQLTEXTO, "tabempresas", "folhafix")
+        SQLTEXTO = "DELETE FROM tabempresas WHERE codigo = ?"
+        Call Gravacao_BANCODADOS(SQLTEXTO, "tabempresas", "folhafix", Val(Empresa_Codigo))
         Call Gravacao_LOG(wwTimer3x, 0, "Empresa Excluída: " & Empresa_Codigo & " - " & RTrim(LBLEmpresa.Text))
         Call MSGBOX_ROTINA("9990", "")
         Call BANCODADOS_FECHAR_2022("S", "S", "S")
@@ -1010,7 +1010,7 @@ SAI_Rotina:
         ' chosen is deleted when FrmList returns.
         Call Ordem_Servico()
         If Not Menus_Liberado("FERIAS_CANCELAR", "2-1-9", "Cancelando umas Férias") Then Exit Sub
-        Call Menus_FrmList_TabREG("SELECT * FROM tabreg WHERE op1 = 3 AND data1f >= '" & FolhaUSU_DataI & "' ORDER BY registro, data1i", "Escolher as FÉRIAS para CANCELAR", "FÉRIAS INFORMADAS", True)
+        Call Menus_FrmList_TabREG("SELECT * FROM tabreg WHERE op1 = 3 AND data1f >= ? ORDER BY registro, data1i", "Escolher as FÉRIAS para CANCELAR", "FÉRIAS INFORMADAS", True, FolhaUSU_DataI)
     End Sub
 
     Private Sub Menu_Eventuais_FERIAS_MOV_Inclusao_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_FERIAS_MOV_Inclusao.Click
@@ -1284,8 +1284,8 @@ SAI_Rotina:
         If xTabTab.Rows.Count > 0 Then wCodigo = Val(xTabTab.Rows(0)("codigo"))
         Call ZeroAntes(wCodigo + 1, 6)
         w1s = CampoZero
-        SQLTEXTO = "INSERT INTO tabtab (situacao, tabela, codigo, nome, textomemo) VALUES ('A','200','" & w1s & "','000000','Texto/Contrato " & w1s & "')"
-        Call Gravacao_BANCODADOS(SQLTEXTO, "tabtab", "folhafix")
+        SQLTEXTO = "INSERT INTO tabtab (situacao, tabela, codigo, nome, textomemo) VALUES ('A','200',?,'000000',?)"
+        Call Gravacao_BANCODADOS(SQLTEXTO, "tabtab", "folhafix", w1s, "Texto/Contrato " & w1s)
         Call Gravacao_LOG(wwTimer3x, 0, "Novo Texto/Contrato: " & w1s)
         FrmTexto1x.Text = "Lannelor:  NOVO TEXTO ou CONTRATO"
         FrmTexto1x.ListTexto.Items.Clear()
@@ -1383,7 +1383,7 @@ SAI_Rotina:
     Private Function Menus_Nome(ByVal wRegistro As Long) As String
         Dim wn As Short = nTabCAD
         nTabCAD = 2
-        Call ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = " & Str(wRegistro), "tabcad", "FOLHAnnn")
+        Call ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = ?", "tabcad", "FOLHAnnn", wRegistro)
         nTabCAD = wn
         If xTabCAD2.Rows.Count = 0 Then Return ""
         Return RTrim(xTabCAD2.Rows(0)("nome") & "")
@@ -2084,6 +2084,8 @@ SAI_Rotina:
         ' before its file.
         If Not Menus_Liberado("REGRAVAR_TOMADOR", "9-9-5", "Regravando os Tomadores") Then Exit Sub
         Call Ordem_Servico()
+        ' The routine reads tabcad again with the caller's SQLTEXTO, as the SEFIP leaves it.
+        SQLTEXTO = "SELECT * FROM tabcad"
         Call EvitaDUP_Grava_Tomadores_TABCAD()
         Call Gravacao_LOG(wwTimer3x, 0, "Regravando os Tomadores")
         Call MSGBOX_ROTINA("0090", "Tomadores Regravados")
@@ -2429,7 +2431,7 @@ SAI_Rotina:
         ' this payroll are listed; the marked ones are deleted when FrmList returns.
         Call Ordem_Servico()
         If Not Menus_Liberado("BEM_CANCELAR", "C-4", "BEM: Cancelar") Then Exit Sub
-        Call Menus_FrmList_TabREG("SELECT * FROM tabreg WHERE (op1 = 19 OR (op1 = 6 AND campotxt16 = 'X')) AND folha = " & Str(FolhaUSU) & " ORDER BY registro, data1i", "Escolher Suspensão(ões)/Redução(ões) para CANCELAR", "SUSPENSÕES E REDUÇÕES DESTA FOLHA", False)
+        Call Menus_FrmList_TabREG("SELECT * FROM tabreg WHERE (op1 = 19 OR (op1 = 6 AND campotxt16 = 'X')) AND folha = ? ORDER BY registro, data1i", "Escolher Suspensão(ões)/Redução(ões) para CANCELAR", "SUSPENSÕES E REDUÇÕES DESTA FOLHA", False, FolhaUSU)
     End Sub
 
     Private Sub cmdBEM_Interromper_Click(sender As Object, e As EventArgs) Handles cmdBEM_Interromper.Click
@@ -2438,7 +2440,7 @@ SAI_Rotina:
         Call Ordem_Servico()
         If Not Menus_Liberado("GRAVA_BEM4", "C-5", "BEM: Interromper") Then Exit Sub
         nTabREG = 0
-        Call ACCESS_DATASET("SELECT * FROM tabreg WHERE (op1 = 19 OR (op1 = 6 AND campotxt16 = 'X')) AND (data1f = '0' OR data1f >= '" & FolhaUSU_DataI & "') ORDER BY registro, data1i", "tabreg", "FOLHAnnn")
+        Call ACCESS_DATASET("SELECT * FROM tabreg WHERE (op1 = 19 OR (op1 = 6 AND campotxt16 = 'X')) AND (data1f = '0' OR data1f >= ?) ORDER BY registro, data1i", "tabreg", "FOLHAnnn", FolhaUSU_DataI)
         If xTabREG.Rows.Count = 0 Then
             Call MSGBOX_ROTINA("0500", "SUSPENSÕES/REDUÇÕES EM ANDAMENTO")
             Exit Sub
@@ -2533,8 +2535,8 @@ SAI_Rotina:
         wwTimer3x = "9-3"
         Call Gravacao_COPIA_SEGURANCA()
         If ERRO = "E" Then Exit Sub
-        SQLTEXTO = "UPDATE tabclientes SET data_ultimo_bk = '" & HojeInvertido & "' WHERE cliente_codigo = " & Str(F10CliN)
-        Call Gravacao_BANCODADOS(SQLTEXTO, "tabclientes", "lannelorx")
+        SQLTEXTO = "UPDATE tabclientes SET data_ultimo_bk = ? WHERE cliente_codigo = ?"
+        Call Gravacao_BANCODADOS(SQLTEXTO, "tabclientes", "lannelorx", HojeInvertido, F10CliN)
         Call BarraData(HojeInvertido, "I")
         lblBackup2.Text = wd
         Call MSGBOX_ROTINA("0091", "C:\Lannelor\ARQUIVOS\COPIA\CONGELADA\" & F10Cliente & "\" & wwsNew(202))

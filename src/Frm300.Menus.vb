@@ -115,8 +115,8 @@ Partial Public Class Frm300
         Call Ordem_Servico()
         Call SR_eSocial_2022.eSocial_Leitura_Tabreg_op1_101()
         nTABeSocial = 0
-        SQLTEXTO = "SELECT * FROM tabesocial WHERE lote = 0 AND resultado NOT LIKE '_." & Replace(eSocial_Ambiente, "'", "''") & ".%' ORDER BY layout, acesso"
-        Call ACCESS_DATASET(SQLTEXTO, "tabesocial", "FOLHAnnn")
+        SQLTEXTO = "SELECT * FROM tabesocial WHERE lote = 0 AND resultado NOT LIKE ? ORDER BY layout, acesso"
+        Call ACCESS_DATASET(SQLTEXTO, "tabesocial", "FOLHAnnn", "_." & eSocial_Ambiente & ".%")
         FrmListx.ListSele.Items.Clear()
         mParaForm(1) = "CENTRO"
         mParaForm(2) = "800"

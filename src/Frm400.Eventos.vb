@@ -419,7 +419,7 @@ Partial Public Class Frm400
         Pagina = 0
 
         nTabREG = 0
-        Call ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = " & Str(wOp1) & " AND data1i <= '" & wDataF & "' AND (data1i >= '" & wDataI & "' OR data1f = '0' OR data1f >= '" & wDataI & "') ORDER BY registro, data1i", "tabreg", "FOLHAnnn")
+        Call ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = ? AND data1i <= ? AND (data1i >= ? OR data1f = '0' OR data1f >= ?) ORDER BY registro, data1i", "tabreg", "FOLHAnnn", wOp1, wDataF, wDataI, wDataI)
         wTabREG = xTabREG
         For z1 = 0 To wTabREG.Rows.Count - 1
             xRow_REG = wTabREG.Rows(z1)
@@ -457,7 +457,7 @@ Partial Public Class Frm400
     Private Function Frm400_Nome(ByVal wRegistro As Long) As String
         Dim wn As Short = nTabCAD
         nTabCAD = 2
-        Call ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = " & Str(wRegistro), "tabcad", "FOLHAnnn")
+        Call ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = ?", "tabcad", "FOLHAnnn", wRegistro)
         nTabCAD = wn
         If xTabCAD2.Rows.Count = 0 Then Return ""
         Return RTrim(xTabCAD2.Rows(0)("nome") & "")

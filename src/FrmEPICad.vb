@@ -92,8 +92,8 @@ Public Class FrmEPICad
         ZeroAntes(Val(txtMeses.Text), 4)
         wwsNew(1) = wwsNew(1) & CampoZero
         SQLTEXTO = "INSERT INTO tabtab (situacao, tabela, codigo, nome, textomemo) " &
-            "VALUES ('A','444','" & Replace(RTrim(txtCA.Text), "'", "''") & "','" & wwsNew(1) & "','" & Replace(RTrim(txtEPI.Text), "'", "''") & "')"
-        Gravacao_BANCODADOS(SQLTEXTO, "tabtab", "folhafix")
+            "VALUES ('A','444',?,?,?)"
+        Gravacao_BANCODADOS(SQLTEXTO, "tabtab", "folhafix", RTrim(txtCA.Text), wwsNew(1), RTrim(txtEPI.Text))
         Gravacao_LOG(wwTimer3x, 0, "Inclusão de EPI: CA " & RTrim(txtCA.Text) & " - " & RTrim(txtEPI.Text))
 
         txtEPI.Text = "" : txtCA.Text = "" : txtDataFabric.Text = "" : txtMeses.Text = ""

@@ -58,6 +58,8 @@ Partial Class FrmFolha
         '
         Me.chkTipoN.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chkTipoN.AutoSize = True
+        Me.chkTipoN.Checked = True
+        Me.chkTipoN.CheckState = System.Windows.Forms.CheckState.Checked
         Me.chkTipoN.Location = New System.Drawing.Point(460, 12)
         Me.chkTipoN.Name = "chkTipoN"
         Me.chkTipoN.Size = New System.Drawing.Size(140, 17)

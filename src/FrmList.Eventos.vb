@@ -29,8 +29,8 @@ Partial Public Class FrmList
         Select Case Opcao
             Case "CAD_DEP_PENSAO_CANCELAR"
                 For Each wItem As String In wItens
-                    SQLTEXTO = "UPDATE tabdep SET pensionista = 0 WHERE acesso = " & Str(Lista_Chave(wItem))
-                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabdep", "FOLHAnnn")
+                    SQLTEXTO = "UPDATE tabdep SET pensionista = 0 WHERE acesso = ?"
+                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabdep", "FOLHAnnn", Lista_Chave(wItem))
                     Call Gravacao_LOG(wwTimer3x, Val(Mid(wItem, 1, 8)), "Vínculo Dependente x Pensionista Cancelado: " & RTrim(Mid(wItem, 1, 60)))
                 Next
                 Call Lista_Fim("Vínculo(s) com Pensionista CANCELADO(S): " & Str(wItens.Count))
@@ -38,8 +38,8 @@ Partial Public Class FrmList
 
             Case "CAD_DEP_PLANOSAUDE_CANCELAR"
                 For Each wItem As String In wItens
-                    SQLTEXTO = "UPDATE tabreg SET data1f = '" & HojeInvertido & "', os = " & Str(nOS) & " WHERE acesso = " & Str(Lista_Chave(wItem))
-                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn")
+                    SQLTEXTO = "UPDATE tabreg SET data1f = ?, os = ? WHERE acesso = ?"
+                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", HojeInvertido, nOS, Lista_Chave(wItem))
                     Call Gravacao_LOG(wwTimer3x, Val(Mid(wItem, 1, 8)), "Plano de Saúde de Dependente Encerrado em " & Hoje_com_Barras)
                 Next
                 Call Lista_Fim("Vínculo(s) com Plano de Saúde CANCELADO(S): " & Str(wItens.Count))
@@ -58,8 +58,8 @@ Partial Public Class FrmList
                 Call MSGBOX_ROTINA("1022", Str(wItens.Count) & " Registro(s)")
                 If Resposta <> vbYes Then GoTo SAI_Rotina
                 For Each wItem As String In wItens
-                    SQLTEXTO = "DELETE FROM tabreg WHERE acesso = " & Str(Lista_Chave(wItem))
-                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn")
+                    SQLTEXTO = "DELETE FROM tabreg WHERE acesso = ?"
+                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", Lista_Chave(wItem))
                     Call Gravacao_LOG(wwTimer3x, Val(Mid(wItem, 1, 6)), "Excluído: " & RTrim(Mid(wItem, 1, 120)))
                 Next
                 If Opcao = "FERIAS_CANCELAR" Then
@@ -75,11 +75,11 @@ Partial Public Class FrmList
                 If Resposta <> vbYes Then GoTo SAI_Rotina
                 For Each wItem As String In wItens
                     nTabREG = 0
-                    Call ACCESS_DATASET("SELECT * FROM tabreg WHERE acesso = " & Str(Lista_Chave(wItem)), "tabreg", "FOLHAnnn")
+                    Call ACCESS_DATASET("SELECT * FROM tabreg WHERE acesso = ?", "tabreg", "FOLHAnnn", Lista_Chave(wItem))
                     If xTabREG.Rows.Count > 0 Then
                         xRow_REG = xTabREG.Rows(0)
-                        SQLTEXTO = "DELETE FROM tabreg WHERE registro = " & Str(xRow_REG("registro")) & " AND op1 = " & Str(xRow_REG("op1")) & " AND os = " & Str(xRow_REG("os"))
-                        Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn")
+                        SQLTEXTO = "DELETE FROM tabreg WHERE registro = ? AND op1 = ? AND os = ?"
+                        Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", xRow_REG("registro"), xRow_REG("op1"), xRow_REG("os"))
                         Call Gravacao_LOG(wwTimer3x, xRow_REG("registro"), "Adiantamento Cancelado: " & RTrim(Mid(wItem, 1, 120)))
                     End If
                 Next
@@ -88,7 +88,7 @@ Partial Public Class FrmList
 
             Case "EVENTOS_ADVERTENCIAS_IMPRIMIR"
                 nTabREG = 0
-                Call ACCESS_DATASET("SELECT * FROM tabreg WHERE acesso = " & Str(Lista_Chave(wItens(0))), "tabreg", "FOLHAnnn")
+                Call ACCESS_DATASET("SELECT * FROM tabreg WHERE acesso = ?", "tabreg", "FOLHAnnn", Lista_Chave(wItens(0)))
                 If xTabREG.Rows.Count > 0 Then
                     Dim wTexto As String = RTrim(xTabREG.Rows(0)("comentario") & "")
                     Call BarraData(xTabREG.Rows(0)("data1i"), "I")
@@ -116,8 +116,8 @@ Partial Public Class FrmList
                 Call Texto_Numero(Frm400x.lbl408b.Text)
                 w1s = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
                 For Each wItem As String In wItens
-                    SQLTEXTO = "UPDATE tabreg SET data1f = '" & w1s & "' WHERE acesso = " & Str(Lista_Chave(wItem))
-                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn")
+                    SQLTEXTO = "UPDATE tabreg SET data1f = ? WHERE acesso = ?"
+                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", w1s, Lista_Chave(wItem))
                     Call Gravacao_LOG(wwTimer3x, Val(Mid(wItem, 1, 6)), "Suspensão/Redução Interrompida em " & Frm400x.lbl408b.Text)
                 Next
                 Call Lista_Fim("Suspensão(ões)/Redução(ões) INTERROMPIDA(S): " & Str(wItens.Count))
@@ -125,8 +125,8 @@ Partial Public Class FrmList
 
             Case "MOV_FIXO_INTERROMPER_CANCELAR"
                 For Each wItem As String In wItens
-                    SQLTEXTO = "UPDATE tabfix SET folhaparada = 0 WHERE acesso = " & Str(Lista_Chave(wItem))
-                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabfix", "FOLHAnnn")
+                    SQLTEXTO = "UPDATE tabfix SET folhaparada = 0 WHERE acesso = ?"
+                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabfix", "FOLHAnnn", Lista_Chave(wItem))
                     Call Gravacao_LOG(wwTimer3x, Val(Mid(wItem, 1, 8)), "Cancelada a Interrupção do Movimento Fixo: " & RTrim(Mid(wItem, 1, 120)))
                 Next
                 Call Lista_Fim("Interrupção CANCELADA: " & Str(wItens.Count) & " Movimento(s) Fixo(s)")
@@ -136,8 +136,8 @@ Partial Public Class FrmList
                 Call MSGBOX_ROTINA("1022", Str(wItens.Count) & " Registro(s) da Lista de Espera")
                 If Resposta <> vbYes Then GoTo SAI_Rotina
                 For Each wItem As String In wItens
-                    SQLTEXTO = "DELETE FROM tabesocial WHERE acesso = " & Str(Lista_Chave(wItem))
-                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabesocial", "FOLHAnnn")
+                    SQLTEXTO = "DELETE FROM tabesocial WHERE acesso = ?"
+                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabesocial", "FOLHAnnn", Lista_Chave(wItem))
                 Next
                 Call Gravacao_LOG(wwTimer3x, 0, "Lista de Espera do eSocial: " & Str(wItens.Count) & " registro(s) excluído(s)")
                 Call Lista_Fim("Registro(s) EXCLUÍDO(S) da Lista de Espera: " & Str(wItens.Count))
@@ -155,8 +155,8 @@ Partial Public Class FrmList
             Case "VERBA_9"
                 ' The entries of verba 9 ticked become verba 29.
                 For Each wItem As String In wItens
-                    SQLTEXTO = "UPDATE tabmov SET verba = 29 WHERE acesso = " & Str(Lista_Chave(wItem))
-                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabmov", "FOLHAnnn")
+                    SQLTEXTO = "UPDATE tabmov SET verba = 29 WHERE acesso = ?"
+                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabmov", "FOLHAnnn", Lista_Chave(wItem))
                     Call Gravacao_LOG("3-X-1", Val(Mid(wItem, 1, 6)), "Verba 0009 trocada para 0029: " & RTrim(Mid(wItem, 1, 80)))
                 Next
                 If ELop > 0 And Opcao1(ELop) = "VERBA_9" Then ELop -= 1
@@ -167,7 +167,7 @@ Partial Public Class FrmList
                 ' The lines of the text go to FrmTexto1 to be changed and recorded.
                 w1s = Trim(Mid(wItens(0), 1, 6))
                 nTABTAB = 0
-                Call ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = '200' AND codigo = '" & w1s & "' AND nome <> '000000' ORDER BY nome", "tabtab", "folhafix")
+                Call ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = '200' AND codigo = ? AND nome <> '000000' ORDER BY nome", "tabtab", "folhafix", w1s)
                 FrmTexto1x.ListTexto.Items.Clear()
                 For z1 = 0 To xTabTab.Rows.Count - 1
                     FrmTexto1x.ListTexto.Items.Add(RTrim(xTabTab.Rows(z1)("textomemo") & ""))
@@ -182,8 +182,8 @@ Partial Public Class FrmList
                 w1s = Trim(Mid(wItens(0), 1, 6))
                 Call MSGBOX_ROTINA("1022", "TEXTO/CONTRATO " & RTrim(Mid(wItens(0), 1, 80)))
                 If Resposta <> vbYes Then GoTo SAI_Rotina
-                SQLTEXTO = "DELETE FROM tabtab WHERE tabela = '200' AND codigo = '" & w1s & "'"
-                Call Gravacao_BANCODADOS(SQLTEXTO, "tabtab", "folhafix")
+                SQLTEXTO = "DELETE FROM tabtab WHERE tabela = '200' AND codigo = ?"
+                Call Gravacao_BANCODADOS(SQLTEXTO, "tabtab", "folhafix", w1s)
                 Call Gravacao_LOG(wwTimer3x, 0, "Texto/Contrato Excluído: " & RTrim(Mid(wItens(0), 1, 80)))
                 Call Lista_Fim("Texto/Contrato EXCLUÍDO")
                 GoTo SAI_Rotina
@@ -197,12 +197,12 @@ Partial Public Class FrmList
                 If xTabTab.Rows.Count > 0 Then wCodigo = Val(xTabTab.Rows(0)("codigo"))
                 Call ZeroAntes(wCodigo + 1, 6)
                 Dim wNovo As String = CampoZero
-                Call ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = '200' AND codigo = '" & wOrigem & "' ORDER BY nome", "tabtab", "folhafix")
+                Call ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = '200' AND codigo = ? ORDER BY nome", "tabtab", "folhafix", wOrigem)
                 For z1 = 0 To xTabTab.Rows.Count - 1
                     w1s = RTrim(xTabTab.Rows(z1)("textomemo") & "")
                     If RTrim(xTabTab.Rows(z1)("nome")) = "000000" Then w1s = "Cópia de " & w1s
-                    SQLTEXTO = "INSERT INTO tabtab (situacao, tabela, codigo, nome, textomemo) VALUES ('A','200','" & wNovo & "','" & RTrim(xTabTab.Rows(z1)("nome")) & "','" & Replace(w1s, "'", "''") & "')"
-                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabtab", "folhafix")
+                    SQLTEXTO = "INSERT INTO tabtab (situacao, tabela, codigo, nome, textomemo) VALUES ('A','200',?,?,?)"
+                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabtab", "folhafix", wNovo, RTrim(xTabTab.Rows(z1)("nome")), w1s)
                 Next
                 Call Gravacao_LOG(wwTimer3x, 0, "Texto/Contrato " & wOrigem & " copiado para " & wNovo)
                 Call Lista_Fim("Novo Texto " & wNovo & " Gravado Igual ao Selecionado")

@@ -74,8 +74,8 @@ Final_cmdMostrar:
         Resposta = MsgBox("Excluir os " & Str(ListChkMOV.CheckedItems.Count) & " Movimentos marcados?", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, "Lannelor:  Alteração de Movimento")
         If Resposta <> vbYes Then Exit Sub
         For Each wItem As Object In ListChkMOV.CheckedItems
-            SQLTEXTO = "DELETE FROM tabmov WHERE acesso = " & Str(Val(Mid(wItem.ToString, 201, 10)))
-            Gravacao_BANCODADOS(SQLTEXTO, "tabmov", "FOLHAnnn")
+            SQLTEXTO = "DELETE FROM tabmov WHERE acesso = ?"
+            Gravacao_BANCODADOS(SQLTEXTO, "tabmov", "FOLHAnnn", Val(Mid(wItem.ToString, 201, 10)))
             Gravacao_LOG(wwTimer3x, mselREG(1), "Exclusão de Movimento: " & RTrim(Mid(wItem.ToString, 1, 120)))
         Next
         Call cmdMostrar_Click(sender, e)
@@ -93,8 +93,8 @@ Final_cmdMostrar:
         End If
         ' valor gravado em centavos, como na inclusão do movimento
         For Each wItem As Object In ListChkMOV.CheckedItems
-            SQLTEXTO = "UPDATE tabmov SET valor = " & CampoNumero & " WHERE acesso = " & Str(Val(Mid(wItem.ToString, 201, 10)))
-            Gravacao_BANCODADOS(SQLTEXTO, "tabmov", "FOLHAnnn")
+            SQLTEXTO = "UPDATE tabmov SET valor = ? WHERE acesso = ?"
+            Gravacao_BANCODADOS(SQLTEXTO, "tabmov", "FOLHAnnn", Val(CampoNumero), Val(Mid(wItem.ToString, 201, 10)))
             Gravacao_LOG(wwTimer3x, mselREG(1), "Alteração de Valor do Movimento para " & lblMOV_Valor.Text & ": " & RTrim(Mid(wItem.ToString, 1, 120)))
         Next
         Call cmdMostrar_Click(sender, e)

@@ -676,8 +676,8 @@ SAI_cmdSelecao:
         Call Pbar1_Prepara(ELselREG)
         For z9 As Integer = 1 To ELselREG
             Call Pbar1_Rotina()
-            SQLTEXTO = "DELETE FROM tabreg WHERE registro = " & Str(mselREG(z9)) & " AND " & wFiltro
-            Call ACCESS_DATASET(SQLTEXTO, "tabreg", "FOLHAnnn")
+            SQLTEXTO = "DELETE FROM tabreg WHERE registro = ? AND " & wFiltro
+            Call ACCESS_DATASET(SQLTEXTO, "tabreg", "FOLHAnnn", mselREG(z9))
             Call Gravacao_LOG(wwTimer3x, mselREG(z9), "Limpeza: " & wNome)
         Next
         Call Frm200_Mensagem2()

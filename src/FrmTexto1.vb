@@ -91,13 +91,13 @@ Public Class FrmTexto1
         ZeroAntes(Val(wTexto), 6)
         wTexto = CampoZero
 
-        SQLTEXTO = "DELETE FROM tabtab WHERE tabela = '200' AND codigo = '" & wTexto & "' AND nome <> '000000'"
-        Gravacao_BANCODADOS(SQLTEXTO, "tabtab", "folhafix")
+        SQLTEXTO = "DELETE FROM tabtab WHERE tabela = '200' AND codigo = ? AND nome <> '000000'"
+        Gravacao_BANCODADOS(SQLTEXTO, "tabtab", "folhafix", wTexto)
         For nLinha = 0 To ListTexto.Items.Count - 1
             ZeroAntes(nLinha + 1, 5)
             SQLTEXTO = "INSERT INTO tabtab (situacao, tabela, codigo, nome, textomemo) " &
-                "VALUES ('A','200','" & wTexto & "','" & CampoZero & "','" & Replace(ListTexto.Items(nLinha).ToString, "'", "''") & "')"
-            Gravacao_BANCODADOS(SQLTEXTO, "tabtab", "folhafix")
+                "VALUES ('A','200',?,?,?)"
+            Gravacao_BANCODADOS(SQLTEXTO, "tabtab", "folhafix", wTexto, CampoZero, ListTexto.Items(nLinha).ToString)
         Next nLinha
         Gravacao_LOG(wwTimer3x, 0, "Texto/Contrato Gravado: " & RTrim(lblLinha2.Text))
         MsgBox("Texto " & RTrim(lblLinha2.Text) & " Gravado", MsgBoxStyle.Information, "Lannelor:  Textos e Contratos")

@@ -25,8 +25,8 @@ Public Class FrmToma
         Dim CNPJ As String = RTrim(Mid(ListToma.Text, 1, 14))
         If Mid(CNPJ, 13, 2) = " -" Then CNPJ = Mid(CNPJ, 1, 12)
 
-        SQLTEXTO = "SELECT * FROM tabtoma WHERE cnpj = '" & Replace(CNPJ, "'", "''") & "'"
-        ACCESS_DATASET(SQLTEXTO, "tabtoma", "folhafix")
+        SQLTEXTO = "SELECT * FROM tabtoma WHERE cnpj = ?"
+        ACCESS_DATASET(SQLTEXTO, "tabtoma", "folhafix", CNPJ)
         If xTabTOMA.Rows.Count = 0 Then GoTo Final_Tomador_Escolhido
         xRow_TOMA = xTabTOMA.Rows(0)
 
@@ -83,8 +83,8 @@ Final_Tomador_Escolhido:
                 Exit Sub
             End If
             txtCNPJ.Text = CampoNumero
-            SQLTEXTO = "SELECT * FROM tabtoma WHERE cnpj = '" & CampoNumero & "'"
-            ACCESS_DATASET(SQLTEXTO, "tabtoma", "folhafix")
+            SQLTEXTO = "SELECT * FROM tabtoma WHERE cnpj = ?"
+            ACCESS_DATASET(SQLTEXTO, "tabtoma", "folhafix", CampoNumero)
             If xTabTOMA.Rows.Count > 0 Then
                 MsgBox("Tomador " & CampoNumero & " já Cadastrado", MsgBoxStyle.Information, "Lannelor:  Cadastro de Tomadores")
                 txtCNPJ.Focus()
@@ -140,22 +140,18 @@ Final_Tomador_Escolhido:
         wwsNew(1) = IIf(Len(wCNPJ) = 14, "1", "2")
 
         If wTomaAlterando = False Then
-            SQLTEXTO = "INSERT INTO tabtoma (situacao, empresa, cnpj, cnpj_tipo, nome) VALUES ('A', " & Str(Val(Empresa_Codigo)) & ", '" & wCNPJ & "', '" & wwsNew(1) & "', '" & Replace(RTrim(txtNome.Text), "'", "''") & "')"
-            Gravacao_BANCODADOS(SQLTEXTO, "tabtoma", "folhafix")
+            SQLTEXTO = "INSERT INTO tabtoma (situacao, empresa, cnpj, cnpj_tipo, nome) VALUES ('A', ?, ?, ?, ?)"
+            Gravacao_BANCODADOS(SQLTEXTO, "tabtoma", "folhafix", Val(Empresa_Codigo), wCNPJ, wwsNew(1), RTrim(txtNome.Text))
         Else
-            SQLTEXTO = "UPDATE tabtoma SET nome = '" & Replace(RTrim(txtNome.Text), "'", "''") & "' WHERE cnpj = '" & wCNPJ & "'"
-            Gravacao_BANCODADOS(SQLTEXTO, "tabtoma", "folhafix")
+            SQLTEXTO = "UPDATE tabtoma SET nome = ? WHERE cnpj = ?"
+            Gravacao_BANCODADOS(SQLTEXTO, "tabtoma", "folhafix", RTrim(txtNome.Text), wCNPJ)
         End If
         If wEndereco = True Then
             Texto_Numero(FrmEnderecox.txtCEP.Text)
-            SQLTEXTO = "UPDATE tabtoma SET endereco = '" & Replace(RTrim(FrmEnderecox.txtEndereco.Text), "'", "''") & "'" &
-                ", numero = '" & Replace(RTrim(FrmEnderecox.txtNumero.Text), "'", "''") & "'" &
-                ", complemento = '" & Replace(RTrim(FrmEnderecox.txtComplemento.Text), "'", "''") & "'" &
-                ", cidade = '" & RTrim(Mid(FrmEnderecox.lblCidade1.Text, 1, 6)) & "'" &
-                ", cep = '" & CampoNumero & "'" &
-                ", estado = '" & RTrim(FrmEnderecox.txtUF.Text) & "'" &
-                " WHERE cnpj = '" & wCNPJ & "'"
-            Gravacao_BANCODADOS(SQLTEXTO, "tabtoma", "folhafix")
+            SQLTEXTO = "UPDATE tabtoma SET endereco = ?, numero = ?, complemento = ?, cidade = ?, cep = ?, estado = ? WHERE cnpj = ?"
+            Gravacao_BANCODADOS(SQLTEXTO, "tabtoma", "folhafix", RTrim(FrmEnderecox.txtEndereco.Text), RTrim(FrmEnderecox.txtNumero.Text),
+                RTrim(FrmEnderecox.txtComplemento.Text), RTrim(Mid(FrmEnderecox.lblCidade1.Text, 1, 6)), CampoNumero,
+                RTrim(FrmEnderecox.txtUF.Text), wCNPJ)
         End If
         Gravacao_LOG(wwTimer3x, 0, IIf(wTomaAlterando, "Alteração", "Inclusão") & " de Tomador  " & wCNPJ & " - " & RTrim(txtNome.Text))
 

@@ -66,8 +66,8 @@ Public Class FrmVerba
         Else
             Exit Sub
         End If
-        SQLTEXTO = SQLTEXTO & " WHERE codigo = " & Str(Val(lblVerba_Numero2.Text))
-        Gravacao_BANCODADOS(SQLTEXTO, "tabverba", "folhafix")
+        SQLTEXTO = SQLTEXTO & " WHERE codigo = ?"
+        Gravacao_BANCODADOS(SQLTEXTO, "tabverba", "folhafix", Val(lblVerba_Numero2.Text))
         If ERRO = "E" Then Exit Sub
         Gravacao_LOG(wwTimer3x, 0, wwsNew(11) & lblVerba_Numero2.Text & " - " & RTrim(txtVerba_NomeC.Text))
         Volta_FrmVerba0()

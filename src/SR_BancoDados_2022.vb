@@ -220,10 +220,11 @@ Partial Module SR_BancoDados_2022
             End Function)
     End Function
 
+    ' A value left Nothing goes as "", as it did when the callers wrote it into the SQL text.
     Private Sub BANCODADOS_Valores(wComando As Mono.Data.Sqlite.SqliteCommand, wValores() As Object)
         If wValores Is Nothing Then Exit Sub
         For Each wValor As Object In wValores
-            wComando.Parameters.Add(New Mono.Data.Sqlite.SqliteParameter With {.Value = If(wValor, DBNull.Value)})
+            wComando.Parameters.Add(New Mono.Data.Sqlite.SqliteParameter With {.Value = If(wValor, "")})
         Next
     End Sub
 

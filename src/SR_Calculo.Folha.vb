@@ -57,13 +57,15 @@
 
         ' The list of registrations is kept apart, because several steps read tabcad again and
         ' overwrite xTabCAD.
+        Dim wValores As New List(Of Object)
         If wUmRegistro > 0 Then
-            SQLTEXTO = "SELECT * FROM tabcad WHERE registro = " & Str(wUmRegistro)
+            SQLTEXTO = "SELECT * FROM tabcad WHERE registro = ?"
+            wValores.Add(wUmRegistro)
         Else
             SQLTEXTO = "SELECT * FROM tabcad ORDER BY registro ASC"
         End If
         nTabCAD = 0
-        Call Leitura_TABCAD()
+        Call ACCESS_DATASET(SQLTEXTO, "tabcad", "FOLHAnnn", wValores.ToArray())
         ReDim mRegistros(xTabCAD.Rows.Count + 1)
         For iR = 0 To xTabCAD.Rows.Count - 1
             nRegs += 1
@@ -99,10 +101,10 @@
         ' leaves Acesso_TabCAD_Calculo1 at -1 and the payroll open (message 10389).
         If ERRO <> "E" And wUmRegistro = 0 And Acesso_TabCAD_Calculo1 = 0 Then
             SQLTEXTO = "UPDATE tabfolhas SET situacao = 'C', calculo_qtd = calculo_qtd + 1"
-            SQLTEXTO = SQLTEXTO & " WHERE folha = " & Str(FolhaUSU)
-            SQLTEXTO = SQLTEXTO & " AND folhatipo = '" & FolhaUSU_Tipo & "'"
-            SQLTEXTO = SQLTEXTO & " AND folhaseq = " & Str(FolhaUSU_SEQ)
-            Call Gravacao_BANCODADOS(SQLTEXTO, "tabfolhas", "FOLHAnnn")
+            SQLTEXTO = SQLTEXTO & " WHERE folha = ?"
+            SQLTEXTO = SQLTEXTO & " AND folhatipo = ?"
+            SQLTEXTO = SQLTEXTO & " AND folhaseq = ?"
+            Call Gravacao_BANCODADOS(SQLTEXTO, "tabfolhas", "FOLHAnnn", FolhaUSU, FolhaUSU_Tipo, FolhaUSU_SEQ)
             FolhaUSU_Situacao = "C"
         End If
 
@@ -825,37 +827,20 @@ Final_Pensao:
         SQLTEXTO = SQLTEXTO & ", valor_base_irrf, valor_dep_irrf, qtd_dep_irrf, valor_irrf, valor_inss_retido, valor_salario, valor_salario_base"
         SQLTEXTO = SQLTEXTO & ", valor01, valor02, valor03, valor04, valor05, valor06, valor07, valor08, valor09"
         SQLTEXTO = SQLTEXTO & ", lacre_numero, pagamento_data, autenticacao, esocial_recibo) VALUES ("
-        SQLTEXTO = SQLTEXTO & Str(Val(Empresa_Codigo))
-        SQLTEXTO = SQLTEXTO & "," & Str(Acesso_TabCAD)
-        SQLTEXTO = SQLTEXTO & "," & Str(FolhaUSU)
-        SQLTEXTO = SQLTEXTO & ",'" & FolhaUSU_Tipo & "'"
-        SQLTEXTO = SQLTEXTO & "," & Str(FolhaUSU_SEQ)
-        SQLTEXTO = SQLTEXTO & "," & Str(Val(Calculo_Folha_Campo(xRow_CAD, "vinculo")))
-        SQLTEXTO = SQLTEXTO & "," & Str(Val(Calculo_Folha_Campo(xRow_CAD, "funcaow")))
-        SQLTEXTO = SQLTEXTO & ",'" & Replace(Calculo_Folha_Campo(xRow_CAD, "centrocustow"), "'", "''") & "'"
-        SQLTEXTO = SQLTEXTO & ",'" & Replace(Calculo_Folha_Campo(xRow_CAD, "filialw"), "'", "''") & "'"
-        SQLTEXTO = SQLTEXTO & ",0"
-        SQLTEXTO = SQLTEXTO & "," & Str(Val(Calculo_Folha_Campo(xRow_CAD, "agentenocivow")))
-        SQLTEXTO = SQLTEXTO & ",'N'"
-        SQLTEXTO = SQLTEXTO & "," & Str(Valor_TotalProventos)
-        SQLTEXTO = SQLTEXTO & "," & Str(Valor_TotalDescontos)
-        SQLTEXTO = SQLTEXTO & "," & Str(Valor_Liquido)
-        SQLTEXTO = SQLTEXTO & "," & Str(Valor_Base_INSS_Limite)
-        SQLTEXTO = SQLTEXTO & "," & Str(Valor_Base_INSS_semLimite)
-        SQLTEXTO = SQLTEXTO & "," & Str(Valor_Base_FGTS)
-        SQLTEXTO = SQLTEXTO & "," & Str(Valor_Base_FGTS_Acidente)
-        SQLTEXTO = SQLTEXTO & "," & Str(Valor_FGTS)
-        SQLTEXTO = SQLTEXTO & "," & Str(Valor_Base_IRRF)
-        SQLTEXTO = SQLTEXTO & "," & Str(Valor_IRRF_Red_DEP)
-        SQLTEXTO = SQLTEXTO & "," & Str(QtdDepIRRF)
-        SQLTEXTO = SQLTEXTO & "," & Str(MMOVV(120, 0))
-        SQLTEXTO = SQLTEXTO & "," & Str(MMOVV(101, 0) + MMOVV(102, 0))
-        SQLTEXTO = SQLTEXTO & "," & Str(Valor_Salario_Mes)
-        SQLTEXTO = SQLTEXTO & "," & Str(Val(Calculo_Folha_Campo(xRow_CAD, "salariow")))
-        SQLTEXTO = SQLTEXTO & ",0,0,0,0," & Str(Valor_Base_FGTS_13R) & ",0,0,0"
-        SQLTEXTO = SQLTEXTO & "," & Str(Valor_Base_FGTS_Militar)
+        SQLTEXTO = SQLTEXTO & "?,?,?,?,?,?,?,?,?,0,?,'N'"
+        SQLTEXTO = SQLTEXTO & ",?,?,?,?,?,?,?,?,?,?,?,?,?,?,?"
+        SQLTEXTO = SQLTEXTO & ",0,0,0,0,?,0,0,0,?"
         SQLTEXTO = SQLTEXTO & ",0,'0','0','0')"
-        Call Gravacao_BANCODADOS(SQLTEXTO, "tabtotal", "FOLHAnnn")
+        ' agentenocivo is a text column: it gets the number written out, as the literal stored it.
+        Call Gravacao_BANCODADOS(SQLTEXTO, "tabtotal", "FOLHAnnn",
+            Val(Empresa_Codigo), Acesso_TabCAD, FolhaUSU, FolhaUSU_Tipo, FolhaUSU_SEQ,
+            Val(Calculo_Folha_Campo(xRow_CAD, "vinculo")), Val(Calculo_Folha_Campo(xRow_CAD, "funcaow")),
+            Calculo_Folha_Campo(xRow_CAD, "centrocustow"), Calculo_Folha_Campo(xRow_CAD, "filialw"),
+            LTrim(Str(Val(Calculo_Folha_Campo(xRow_CAD, "agentenocivow")))),
+            Valor_TotalProventos, Valor_TotalDescontos, Valor_Liquido, Valor_Base_INSS_Limite, Valor_Base_INSS_semLimite,
+            Valor_Base_FGTS, Valor_Base_FGTS_Acidente, Valor_FGTS, Valor_Base_IRRF, Valor_IRRF_Red_DEP, QtdDepIRRF,
+            MMOVV(120, 0), MMOVV(101, 0) + MMOVV(102, 0), Valor_Salario_Mes, Val(Calculo_Folha_Campo(xRow_CAD, "salariow")),
+            Valor_Base_FGTS_13R, Valor_Base_FGTS_Militar)
 
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
@@ -880,8 +865,8 @@ Final_Pensao:
         If FolhaUSU_Tipo = "1" Then wSEQ = 1313
         If FolhaUSU_Tipo = "A" Then wSEQ = 1311
 
-        SQLTEXTO = "DELETE FROM tabmemo WHERE registro = " & Str(wReg) & " AND folha = " & Str(FolhaUSU) & " AND folhaseq = " & Str(wSEQ) & " AND menu = '" & wMenu & "'"
-        Call Gravacao_BANCODADOS(SQLTEXTO, "tabmemo", "FOLHAnnn")
+        SQLTEXTO = "DELETE FROM tabmemo WHERE registro = ? AND folha = ? AND folhaseq = ? AND menu = ?"
+        Call Gravacao_BANCODADOS(SQLTEXTO, "tabmemo", "FOLHAnnn", wReg, FolhaUSU, wSEQ, wMenu)
 
         iL = 1
         Do While iL <= ELmLinhas
@@ -890,15 +875,17 @@ Final_Pensao:
             For iT = 1 To 30
                 SQLTEXTO = SQLTEXTO & ", texto" & Format(iT, "00")
             Next
-            SQLTEXTO = SQLTEXTO & ") VALUES (" & Str(wReg) & "," & Str(FolhaUSU) & "," & Str(wSEQ) & ",'" & wMenu & "'," & Str(wLinha)
+            SQLTEXTO = SQLTEXTO & ") VALUES (?,?,?,?,?"
+            Dim wValores As New List(Of Object) From {wReg, FolhaUSU, wSEQ, wMenu, wLinha}
             For iT = 1 To 30
                 wTexto = ""
                 If iL <= ELmLinhas Then wTexto = mLinhas(iL) & ""
-                SQLTEXTO = SQLTEXTO & ",'" & Replace(wTexto, "'", "''") & "'"
+                SQLTEXTO = SQLTEXTO & ",?"
+                wValores.Add(wTexto)
                 iL += 1
             Next
             SQLTEXTO = SQLTEXTO & ")"
-            Call Gravacao_BANCODADOS(SQLTEXTO, "tabmemo", "FOLHAnnn")
+            Call Gravacao_BANCODADOS(SQLTEXTO, "tabmemo", "FOLHAnnn", wValores.ToArray())
         Loop
 
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
@@ -917,11 +904,16 @@ Final_Pensao:
         Dim wLinha As String
 
         ELselCIM = 0
-        SQLTEXTO = "SELECT * FROM tabmov WHERE situacao = 'A' AND origem = 'F' AND lote > 0 AND folha < " & Str(FolhaUSU)
-        If Acesso_TabCAD_Calculo1 > 0 Then SQLTEXTO = SQLTEXTO & " AND registro = " & Str(Acesso_TabCAD_Calculo1)
+        Dim wValores As New List(Of Object)
+        SQLTEXTO = "SELECT * FROM tabmov WHERE situacao = 'A' AND origem = 'F' AND lote > 0 AND folha < ?"
+        wValores.Add(FolhaUSU)
+        If Acesso_TabCAD_Calculo1 > 0 Then
+            SQLTEXTO = SQLTEXTO & " AND registro = ?"
+            wValores.Add(Acesso_TabCAD_Calculo1)
+        End If
         SQLTEXTO = SQLTEXTO & " ORDER BY registro, verba"
         nTabMOV = 0
-        Call ACCESS_DATASET(SQLTEXTO, "tabmov", "FOLHAnnn")
+        Call ACCESS_DATASET(SQLTEXTO, "tabmov", "FOLHAnnn", wValores.ToArray())
 
         For iM = 0 To xTabMOV.Rows.Count - 1
             xRow_MOV = xTabMOV.Rows(iM)

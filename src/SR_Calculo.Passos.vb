@@ -368,8 +368,8 @@ Final_Localiza:
             For iR = 0 To xTabREG6.Rows.Count - 1
                 xRow_REG6 = xTabREG6.Rows(iR)
                 If Val(xRow_REG6("data1f")) = 0 Or RTrim(xRow_REG6("data1f")) >= FolhaUSU_DataI Then
-                    SQLTEXTO = "UPDATE tabreg SET ref1 = " & Str(Int(wSalarioNovo)) & " WHERE acesso = " & Str(xRow_REG6("acesso"))
-                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn")
+                    SQLTEXTO = "UPDATE tabreg SET ref1 = ? WHERE acesso = ?"
+                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", Int(wSalarioNovo), xRow_REG6("acesso"))
                 End If
             Next
         End If

@@ -118,8 +118,8 @@ Partial Module SR_EvitaDUP
 
         Call SR_eSocial_2022.eSocial_Leitura_Tabreg_op1_101()
         nTABeSocial = 2
-        SQLTEXTO = "SELECT * FROM tabesocial WHERE resultado NOT LIKE '_." & Replace(eSocial_Ambiente, "'", "''") & ".%' ORDER BY layout, codigo1"
-        Call ACCESS_DATASET(SQLTEXTO, "tabesocial", "FOLHAnnn")
+        SQLTEXTO = "SELECT * FROM tabesocial WHERE resultado NOT LIKE ? ORDER BY layout, codigo1"
+        Call ACCESS_DATASET(SQLTEXTO, "tabesocial", "FOLHAnnn", "_." & eSocial_Ambiente & ".%")
         nTABeSocial = 0
 
         Dim wLinhas As String = ""

@@ -9,9 +9,9 @@ Partial Module SR_Gravacao
         Return Format(Now, "HHmm")
     End Function
 
-    Private Function Registros_SQL(ByVal wTexto As Object) As String
+    Private Function Registros_Texto(ByVal wTexto As Object) As String
         If wTexto Is Nothing OrElse IsDBNull(wTexto) Then Return ""
-        Return Replace(CStr(wTexto), "'", "''")
+        Return CStr(wTexto)
     End Function
 
     Private Function Registros_Data_Invertida(ByVal wTexto As String) As String
@@ -26,10 +26,9 @@ Partial Module SR_Gravacao
     Public Sub Gravacao_LOG(ByVal wMenu As String, ByVal wRegistro As Object, ByVal wTexto As String)
         Dim wGuardaErro As String = ERRO
 
-        SQLTEXTO = "INSERT INTO tablog (datausu, horausu, usuario, registro, folha, menu, historico) VALUES ('" &
-                   HojeInvertido & "','" & Registros_Hora() & "'," & Str(AcessoFixo_TabUSU) & "," & Str(Val(wRegistro & "")) & "," &
-                   Str(FolhaUSU) & ",'" & Registros_SQL(wMenu) & "','" & Registros_SQL(wTexto) & "')"
-        Gravacao_BANCODADOS(SQLTEXTO, "tablog", "FOLHAnnn")
+        SQLTEXTO = "INSERT INTO tablog (datausu, horausu, usuario, registro, folha, menu, historico) VALUES (?,?,?,?,?,?,?)"
+        Gravacao_BANCODADOS(SQLTEXTO, "tablog", "FOLHAnnn", HojeInvertido, Registros_Hora(), AcessoFixo_TabUSU, Val(wRegistro & ""),
+                            FolhaUSU, Registros_Texto(wMenu), Registros_Texto(wTexto))
         ' O LOG não muda o resultado da operação que está sendo registrada.
         ERRO = wGuardaErro
     End Sub
@@ -49,13 +48,12 @@ Partial Module SR_Gravacao
         If FrmFolhax.chkTipo1.Checked = True Then wTipo = "1"
         If FrmFolhax.chkTipoA.Checked = True Then wTipo = "A"
 
-        SQLTEXTO = "INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao, calculo_qtd, lacre_numero, lacre_data, lacre_hora, autenticacao) VALUES (" &
-                   Str(wFolha) & ",'" & wTipo & "',1,'A',0,0,'0','0','0')"
-        Gravacao_BANCODADOS(SQLTEXTO, "tabfolhas", "FOLHAnnn")
+        SQLTEXTO = "INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao, calculo_qtd, lacre_numero, lacre_data, lacre_hora, autenticacao) VALUES (?,?,1,'A',0,0,'0','0','0')"
+        Gravacao_BANCODADOS(SQLTEXTO, "tabfolhas", "FOLHAnnn", wFolha, wTipo)
 
         If ERRO <> "E" Then
-            SQLTEXTO = "UPDATE tabempresas SET folhaatual = " & Str(wFolha) & " ,folhatipo = '" & wTipo & "' ,folhaseq = 1 WHERE codigo = " & Str(xRow_EMP("codigo"))
-            Gravacao_BANCODADOS(SQLTEXTO, "tabempresas", "folhafix")
+            SQLTEXTO = "UPDATE tabempresas SET folhaatual = ? ,folhatipo = ? ,folhaseq = 1 WHERE codigo = ?"
+            Gravacao_BANCODADOS(SQLTEXTO, "tabempresas", "folhafix", wFolha, wTipo, CLng(xRow_EMP("codigo")))
             Gravacao_LOG(wwTimer3x, 0, "Nova Folha " & Mid(CStr(wFolha), 5, 2) & "/" & Mid(CStr(wFolha), 1, 4) & " Tipo " & wTipo & " - Empresa " & Str(xRow_EMP("codigo")))
         End If
 
@@ -69,10 +67,9 @@ Partial Module SR_Gravacao
     Public Sub Gravacao_Data_Pagamento_Folha(ByVal wData As String)
         ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_Data_Pagamento_Folha"
 
-        SQLTEXTO = "UPDATE tabtotal SET pagamento_data = '" & Registros_SQL(wData) & "' WHERE folha = " & Str(FolhaUSU) &
-                   " AND folhatipo = '" & Registros_SQL(FolhaUSU_Tipo) & "' AND folhaseq = " & Str(FolhaUSU_SEQ)
+        SQLTEXTO = "UPDATE tabtotal SET pagamento_data = ? WHERE folha = ? AND folhatipo = ? AND folhaseq = ?"
         If Opcao <> "DATA_PG_FOLHA" Then SQLTEXTO = SQLTEXTO & " AND (pagamento_data IS NULL OR pagamento_data = '' OR pagamento_data = '0')"
-        Gravacao_BANCODADOS(SQLTEXTO, "tabtotal", "FOLHAnnn")
+        Gravacao_BANCODADOS(SQLTEXTO, "tabtotal", "FOLHAnnn", Registros_Texto(wData), FolhaUSU, Registros_Texto(FolhaUSU_Tipo), FolhaUSU_SEQ)
         If Opcao = "DATA_PG_FOLHA" Then Gravacao_LOG(wwTimer3x, 0, "Data do Pagamento da Folha: " & Mid(wData, 7, 2) & "/" & Mid(wData, 5, 2) & "/" & Mid(wData, 1, 4))
 
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
@@ -85,8 +82,8 @@ Partial Module SR_Gravacao
     Public Sub Gravacao_TabFolha_Calculo_Reabre()
         ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_TabFolha_Calculo_Reabre"
 
-        SQLTEXTO = "UPDATE tabfolhas SET situacao = 'A' WHERE acesso = " & Str(xRow_Folha("acesso"))
-        Gravacao_BANCODADOS(SQLTEXTO, "tabfolhas", "FOLHAnnn")
+        SQLTEXTO = "UPDATE tabfolhas SET situacao = 'A' WHERE acesso = ?"
+        Gravacao_BANCODADOS(SQLTEXTO, "tabfolhas", "FOLHAnnn", CLng(xRow_Folha("acesso")))
         If ERRO <> "E" Then FolhaUSU_Situacao = "A"
 
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
@@ -95,8 +92,8 @@ Partial Module SR_Gravacao
     Public Sub Gravacao_TabFolha_Lacrada_Reabre()
         ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_TabFolha_Lacrada_Reabre"
 
-        SQLTEXTO = "UPDATE tabfolhas SET situacao = 'A', lacre_numero = 0, lacre_data = '0', lacre_hora = '0', autenticacao = '0' WHERE acesso = " & Str(xRow_Folha("acesso"))
-        Gravacao_BANCODADOS(SQLTEXTO, "tabfolhas", "FOLHAnnn")
+        SQLTEXTO = "UPDATE tabfolhas SET situacao = 'A', lacre_numero = 0, lacre_data = '0', lacre_hora = '0', autenticacao = '0' WHERE acesso = ?"
+        Gravacao_BANCODADOS(SQLTEXTO, "tabfolhas", "FOLHAnnn", CLng(xRow_Folha("acesso")))
         If ERRO <> "E" Then FolhaUSU_Situacao = "A"
 
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
@@ -108,17 +105,21 @@ Partial Module SR_Gravacao
     Public Sub Gravacao_TabGrupoUSU()
         ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_TabGrupoUSU"
 
+        Dim wValores As New List(Of Object)
         If Opcao = "CAD_GRUPOUSU_INC" Then
-            SQLTEXTO = "INSERT INTO tabgrupousu (situacao, nome, menu_codigo) VALUES ('A','" & Registros_SQL(RTrim(FrmGrupoUSUx.txtNome.Text)) & "','" & Registros_SQL(wwsNew(1)) & "')"
+            SQLTEXTO = "INSERT INTO tabgrupousu (situacao, nome, menu_codigo) VALUES ('A',?,?)"
+            wValores.Add(Registros_Texto(RTrim(FrmGrupoUSUx.txtNome.Text))) : wValores.Add(Registros_Texto(wwsNew(1)))
             w1s = "Inclusão do Grupo de Usuários: "
         ElseIf Opcao = "CAD_GRUPOUSU_DES" Or Opcao = "CAD_GRUPOUSU_REA" Then
-            SQLTEXTO = "UPDATE tabgrupousu SET situacao = '" & IIf(Opcao = "CAD_GRUPOUSU_DES", "D", "A") & "' WHERE acesso = " & Str(Acesso_TabGrupoUSU)
+            SQLTEXTO = "UPDATE tabgrupousu SET situacao = ? WHERE acesso = ?"
+            wValores.Add(IIf(Opcao = "CAD_GRUPOUSU_DES", "D", "A")) : wValores.Add(Acesso_TabGrupoUSU)
             w1s = IIf(Opcao = "CAD_GRUPOUSU_DES", "Desativando", "Reativando") & " o Grupo de Usuários: "
         Else
-            SQLTEXTO = "UPDATE tabgrupousu SET nome = '" & Registros_SQL(RTrim(FrmGrupoUSUx.txtNome.Text)) & "', menu_codigo = '" & Registros_SQL(wwsNew(1)) & "' WHERE acesso = " & Str(Acesso_TabGrupoUSU)
+            SQLTEXTO = "UPDATE tabgrupousu SET nome = ?, menu_codigo = ? WHERE acesso = ?"
+            wValores.Add(Registros_Texto(RTrim(FrmGrupoUSUx.txtNome.Text))) : wValores.Add(Registros_Texto(wwsNew(1))) : wValores.Add(Acesso_TabGrupoUSU)
             w1s = "Alteração do Grupo de Usuários: "
         End If
-        Gravacao_BANCODADOS(SQLTEXTO, "tabgrupousu", "folhafix")
+        Gravacao_BANCODADOS(SQLTEXTO, "tabgrupousu", "folhafix", wValores.ToArray())
         If ERRO <> "E" Then Gravacao_LOG(wwTimer3x, 0, w1s & RTrim(FrmGrupoUSUx.txtNome.Text))
 
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
@@ -138,6 +139,7 @@ Partial Module SR_Gravacao
         Dim wFormula As String = ""
         Dim wRelacao As String = ""
         Dim wLogTexto As String
+        Dim wValores() As Object
         Dim z As Integer
 
         If wInicio = "" Then wInicio = FolhaUSU_DataI
@@ -159,19 +161,17 @@ Partial Module SR_Gravacao
             Else
                 wCodigo = 1000000 + CLng(xRow_CAD("registro"))
             End If
-            SQLTEXTO = "INSERT INTO tabpensao (registro, pensionista_codigo, nome, cpf, datanascimento, datainicial, datafinal, formula, valorfixo, qtdsm, perdesconto, relacionamento, centrocusto) VALUES (" &
-                       Str(xRow_CAD("registro")) & "," & Str(wCodigo) & ",'" & Registros_SQL(RTrim(FrmPensaox.txtPensao_Nome.Text)) & "','" & w1s & "','" & wNasc & "','" &
-                       wInicio & "','" & wFinal & "','" & Registros_SQL(wFormula) & "'," & Str(Val(w2s)) & "," & Str(Val(w3s)) & "," & Str(Val(w4s)) & ",'" & Registros_SQL(wRelacao) & "','" &
-                       Registros_SQL(xRow_CAD("centrocustow") & "") & "')"
+            SQLTEXTO = "INSERT INTO tabpensao (registro, pensionista_codigo, nome, cpf, datanascimento, datainicial, datafinal, formula, valorfixo, qtdsm, perdesconto, relacionamento, centrocusto) VALUES (?,?,?,?,?,?,?,?,?,?,?,?,?)"
+            wValores = {CLng(xRow_CAD("registro")), wCodigo, Registros_Texto(RTrim(FrmPensaox.txtPensao_Nome.Text)), w1s, wNasc, wInicio, wFinal, Registros_Texto(wFormula),
+                        Val(w2s), Val(w3s), Val(w4s), Registros_Texto(wRelacao), Registros_Texto(xRow_CAD("centrocustow") & "")}
             wLogTexto = "Inclusão de Pensionista: "
         Else
             wCodigo = Acesso_TabPensao
-            SQLTEXTO = "UPDATE tabpensao SET nome = '" & Registros_SQL(RTrim(FrmPensaox.txtPensao_Nome.Text)) & "', cpf = '" & w1s & "', datanascimento = '" & wNasc &
-                       "', datainicial = '" & wInicio & "', datafinal = '" & wFinal & "', formula = '" & Registros_SQL(wFormula) & "', valorfixo = " & Str(Val(w2s)) &
-                       ", qtdsm = " & Str(Val(w3s)) & ", perdesconto = " & Str(Val(w4s)) & ", relacionamento = '" & Registros_SQL(wRelacao) & "' WHERE pensionista_codigo = " & Str(wCodigo)
+            SQLTEXTO = "UPDATE tabpensao SET nome = ?, cpf = ?, datanascimento = ?, datainicial = ?, datafinal = ?, formula = ?, valorfixo = ?, qtdsm = ?, perdesconto = ?, relacionamento = ? WHERE pensionista_codigo = ?"
+            wValores = {Registros_Texto(RTrim(FrmPensaox.txtPensao_Nome.Text)), w1s, wNasc, wInicio, wFinal, Registros_Texto(wFormula), Val(w2s), Val(w3s), Val(w4s), Registros_Texto(wRelacao), wCodigo}
             wLogTexto = "Alteração de Pensionista: "
         End If
-        Gravacao_BANCODADOS(SQLTEXTO, "tabpensao", "FOLHAnnn")
+        Gravacao_BANCODADOS(SQLTEXTO, "tabpensao", "FOLHAnnn", wValores)
         If ERRO <> "E" Then Gravacao_LOG(wwTimer3x, xRow_CAD("registro"), wLogTexto & Str(wCodigo) & " - " & RTrim(FrmPensaox.txtPensao_Nome.Text))
 
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
@@ -189,8 +189,8 @@ Partial Module SR_Gravacao
         For z = 0 To FrmPensaoDEPx.ListDEP.Items.Count - 1
             wAcesso = Val(Mid(FrmPensaoDEPx.ListDEP.Items(z).ToString(), 1, 6))
             If wAcesso > 0 Then
-                SQLTEXTO = "UPDATE tabdep SET pensionista = " & Str(Acesso_TabPensao) & " WHERE acesso = " & Str(wAcesso)
-                Gravacao_BANCODADOS(SQLTEXTO, "tabdep", "FOLHAnnn")
+                SQLTEXTO = "UPDATE tabdep SET pensionista = ? WHERE acesso = ?"
+                Gravacao_BANCODADOS(SQLTEXTO, "tabdep", "FOLHAnnn", Acesso_TabPensao, wAcesso)
                 Gravacao_LOG(wwTimer3x, Val(FrmPensaoDEPx.lblREG2.Text), "Dependente " & RTrim(FrmPensaoDEPx.ListDEP.Items(z).ToString()) & " vinculado à Pensionista " & RTrim(FrmPensaoDEPx.lblPensionista2.Text) & " a partir de " & FrmPensaoDEPx.txtData.Text)
             End If
         Next
@@ -210,12 +210,11 @@ Partial Module SR_Gravacao
 
         SQLTEXTO = "DELETE FROM tabresp"
         Gravacao_BANCODADOS(SQLTEXTO, "tabresp", "folhafix")
-        SQLTEXTO = "INSERT INTO tabresp (tipo, cnpj, nome, contato, endereco, numero, complemento, bairro, cidade, estado, cep, ddd, fone, email) VALUES ('" &
-                   wTipo & "','" & w1s & "','" & Registros_SQL(RTrim(FrmRespx.txtNome.Text)) & "','" & Registros_SQL(RTrim(FrmRespx.txtContato.Text)) & "','" &
-                   Registros_SQL(RTrim(FrmEnderecox.txtEndereco.Text)) & "','" & Registros_SQL(RTrim(FrmEnderecox.txtNumero.Text)) & "','" & Registros_SQL(RTrim(FrmEnderecox.txtComplemento.Text)) & "','" &
-                   Registros_SQL(RTrim(Mid(FrmEnderecox.lblBairro1.Text, 10))) & "','" & Registros_SQL(RTrim(Mid(FrmEnderecox.lblCidade1.Text, 10))) & "','" & Registros_SQL(RTrim(FrmEnderecox.txtUF.Text)) & "','" &
-                   w2s & "','" & Registros_SQL(RTrim(FrmEnderecox.txtDDD.Text)) & "','" & Registros_SQL(RTrim(FrmEnderecox.txtFoneFixo.Text)) & "','" & Registros_SQL(RTrim(FrmEnderecox.txteMail.Text)) & "')"
-        Gravacao_BANCODADOS(SQLTEXTO, "tabresp", "folhafix")
+        SQLTEXTO = "INSERT INTO tabresp (tipo, cnpj, nome, contato, endereco, numero, complemento, bairro, cidade, estado, cep, ddd, fone, email) VALUES (?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
+        Gravacao_BANCODADOS(SQLTEXTO, "tabresp", "folhafix", wTipo, w1s, Registros_Texto(RTrim(FrmRespx.txtNome.Text)), Registros_Texto(RTrim(FrmRespx.txtContato.Text)),
+                            Registros_Texto(RTrim(FrmEnderecox.txtEndereco.Text)), Registros_Texto(RTrim(FrmEnderecox.txtNumero.Text)), Registros_Texto(RTrim(FrmEnderecox.txtComplemento.Text)),
+                            Registros_Texto(RTrim(Mid(FrmEnderecox.lblBairro1.Text, 10))), Registros_Texto(RTrim(Mid(FrmEnderecox.lblCidade1.Text, 10))), Registros_Texto(RTrim(FrmEnderecox.txtUF.Text)),
+                            w2s, Registros_Texto(RTrim(FrmEnderecox.txtDDD.Text)), Registros_Texto(RTrim(FrmEnderecox.txtFoneFixo.Text)), Registros_Texto(RTrim(FrmEnderecox.txteMail.Text)))
         If ERRO <> "E" Then
             Gravacao_LOG(wwTimer3x, 0, "Responsável SEFIP: " & FrmRespx.txtCNPJ.Text & " - " & RTrim(FrmRespx.txtNome.Text))
             FrmRespx.cmdExcluir.Visible = True
@@ -250,10 +249,10 @@ Partial Module SR_Gravacao
         Dim wRetorno As String = Registros_Data_Invertida(FrmAfastax.txtDataRetorno.Text)
 
         Timer3x = 1 : wwTimer3x = "2-2-3"
-        SQLTEXTO = "UPDATE tabreg SET data1f = '" & wRetorno & "', os = " & Str(nOS) & " WHERE registro = " & Str(wRegistro) &
-                   " AND op1 = 6 AND op2 < 100 AND (data1f = '0' OR data1f = '')"
-        If wAfasta <> "" Then SQLTEXTO = SQLTEXTO & " AND data1i = '" & wAfasta & "'"
-        Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn")
+        Dim wValores As New List(Of Object) From {wRetorno, nOS, wRegistro}
+        SQLTEXTO = "UPDATE tabreg SET data1f = ?, os = ? WHERE registro = ? AND op1 = 6 AND op2 < 100 AND (data1f = '0' OR data1f = '')"
+        If wAfasta <> "" Then SQLTEXTO = SQLTEXTO & " AND data1i = ?" : wValores.Add(wAfasta)
+        Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", wValores.ToArray())
 
         Gravacao_LOG(wwTimer3x, wRegistro, "Retorno do Afastamento de " & FrmAfastax.txtDataAfasta.Text & " em " & FrmAfastax.txtDataRetorno.Text & " motivo: " & RTrim(FrmAfastax.lblMotivo2.Text))
         Timer3x = 1 : wwTimer3x = "2-2-1"
@@ -280,11 +279,11 @@ Partial Module SR_Gravacao
         Texto_NumeroTotal(Frm400x.lbl407b.Text) : wNovo = Val(CampoNumero)
 
         If wVerba > 0 And wNovo > 0 Then
-            SQLTEXTO = "SELECT * FROM tabfix WHERE verba = " & Str(wVerba) & " AND valor = " & Str(wAtual) & " AND situacao = 'A' AND (folhaf >= " & Str(FolhaUSU) & " OR folhaf = 999999)"
-            ACCESS_DATASET(SQLTEXTO, "tabfix", "FOLHAnnn")
+            SQLTEXTO = "SELECT * FROM tabfix WHERE verba = ? AND valor = ? AND situacao = 'A' AND (folhaf >= ? OR folhaf = 999999)"
+            ACCESS_DATASET(SQLTEXTO, "tabfix", "FOLHAnnn", wVerba, wAtual, FolhaUSU)
             w1 = xTabFIX.Rows.Count
-            SQLTEXTO = "UPDATE tabfix SET valor = " & Str(wNovo) & " WHERE verba = " & Str(wVerba) & " AND valor = " & Str(wAtual) & " AND situacao = 'A' AND (folhaf >= " & Str(FolhaUSU) & " OR folhaf = 999999)"
-            Gravacao_BANCODADOS(SQLTEXTO, "tabfix", "FOLHAnnn")
+            SQLTEXTO = "UPDATE tabfix SET valor = ? WHERE verba = ? AND valor = ? AND situacao = 'A' AND (folhaf >= ? OR folhaf = 999999)"
+            Gravacao_BANCODADOS(SQLTEXTO, "tabfix", "FOLHAnnn", wNovo, wVerba, wAtual, FolhaUSU)
             Gravacao_LOG(wwTimer3x, 0, "Mov Fixo Verba " & Str(wVerba) & ": valor " & Frm400x.lbl406b.Text & " alterado para " & Frm400x.lbl407b.Text & " em" & Str(w1) & " registros")
         End If
 
@@ -305,12 +304,11 @@ Partial Module SR_Gravacao
 
         If wCodigo <> "" And wValor > 0 Then
             Data_Xdias_Data(FolhaUSU_DataI, -1, "I")
-            SQLTEXTO = "UPDATE tabreg SET data1f = '" & wd & "' WHERE op1 = 145 AND campotxt16 = '" & Registros_SQL(wCodigo) & "' AND (data1f = '0' OR data1f = '')"
-            Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn")
-            SQLTEXTO = "INSERT INTO tabreg (datagravacao, horagravacao, usuario, registro, folha, op1, op2, data1i, data1f, data2i, data2f, ref1, ref2, ref3, campotxt16, campotxt24, motivo, os, comentario, empresa, esocial_lote, esocial_recibo) VALUES ('" &
-                       HojeInvertido & "','" & Registros_Hora() & "'," & Str(AcessoFixo_TabUSU) & ",0," & Str(FolhaUSU) & ",145,1,'" & FolhaUSU_DataI & "','0','0','0'," & Str(wValor) & ",0,0,'" &
-                       Registros_SQL(wCodigo) & "','0',0," & Str(nOS) & ",'" & Registros_SQL(Frm400x.lbl405b.Text) & "'," & Str(Val(Empresa_Codigo)) & ",0,'0')"
-            Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn")
+            SQLTEXTO = "UPDATE tabreg SET data1f = ? WHERE op1 = 145 AND campotxt16 = ? AND (data1f = '0' OR data1f = '')"
+            Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", wd, Registros_Texto(wCodigo))
+            SQLTEXTO = "INSERT INTO tabreg (datagravacao, horagravacao, usuario, registro, folha, op1, op2, data1i, data1f, data2i, data2f, ref1, ref2, ref3, campotxt16, campotxt24, motivo, os, comentario, empresa, esocial_lote, esocial_recibo) VALUES (?,?,?,0,?,145,1,?,'0','0','0',?,0,0,?,'0',0,?,?,?,0,'0')"
+            Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", HojeInvertido, Registros_Hora(), AcessoFixo_TabUSU, FolhaUSU, FolhaUSU_DataI, wValor,
+                                Registros_Texto(wCodigo), nOS, Registros_Texto(Frm400x.lbl405b.Text), Val(Empresa_Codigo))
             Nova_Linha()
             mLinhas(ELmLinhas) = "Empresa " & Empresa_Codigo & "  Vale " & wCodigo & " - " & Mid(Frm400x.lbl405b.Text, 3) & "   Novo Valor R$ " & Frm400x.lbl406b.Text
             Gravacao_LOG(wwTimer3x, 0, "Vale Transporte " & wCodigo & ": novo valor R$ " & Frm400x.lbl406b.Text)
@@ -335,8 +333,8 @@ Partial Module SR_Gravacao
             Texto_NumeroTotal(Mid(FrmFunVTx.ListREG.Items(z).ToString(), 1, 8))
             wRegistro = Val(CampoNumero)
             If wRegistro > 0 Then
-                SQLTEXTO = "UPDATE tabreg SET data1f = '" & w1s & "', os = " & Str(nOS) & " WHERE registro = " & Str(wRegistro) & " AND op1 = 1 AND op2 = 145 AND (data1f = '0' OR data1f = '')"
-                Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn")
+                SQLTEXTO = "UPDATE tabreg SET data1f = ?, os = ? WHERE registro = ? AND op1 = 1 AND op2 = 145 AND (data1f = '0' OR data1f = '')"
+                Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", w1s, nOS, wRegistro)
                 Gravacao_LOG(wwTimer3x, wRegistro, "Vale Transporte interrompido a partir da Folha " & Mid(FolhaUSU_DataI, 5, 2) & "/" & Mid(FolhaUSU_DataI, 1, 4))
             End If
         Next
@@ -364,12 +362,11 @@ Partial Module SR_Gravacao
         Next
 
         If wHorario > 0 And wDias <> "" Then
-            SQLTEXTO = "DELETE FROM tabreg WHERE op1 = 1 AND op2 = 183 AND folha = " & Str(FolhaUSU) & " AND ref1 = " & Str(wHorario)
-            Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn")
-            SQLTEXTO = "INSERT INTO tabreg (datagravacao, horagravacao, usuario, registro, folha, op1, op2, data1i, data1f, data2i, data2f, ref1, ref2, ref3, campotxt16, campotxt24, motivo, os, comentario, empresa, esocial_lote, esocial_recibo) VALUES ('" &
-                       HojeInvertido & "','" & Registros_Hora() & "'," & Str(AcessoFixo_TabUSU) & ",0," & Str(FolhaUSU) & ",1,183,'" & FolhaUSU_DataI & "','" & FolhaUSU_DataF & "','0','0'," &
-                       Str(wHorario) & "," & Str(Len(wDias) / 2) & ",0,'0','0',0," & Str(nOS) & ",'" & wDias & "'," & Str(Val(Empresa_Codigo)) & ",0,'0')"
-            Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn")
+            SQLTEXTO = "DELETE FROM tabreg WHERE op1 = 1 AND op2 = 183 AND folha = ? AND ref1 = ?"
+            Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", FolhaUSU, wHorario)
+            SQLTEXTO = "INSERT INTO tabreg (datagravacao, horagravacao, usuario, registro, folha, op1, op2, data1i, data1f, data2i, data2f, ref1, ref2, ref3, campotxt16, campotxt24, motivo, os, comentario, empresa, esocial_lote, esocial_recibo) VALUES (?,?,?,0,?,1,183,?,?,'0','0',?,?,0,'0','0',0,?,?,?,0,'0')"
+            Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", HojeInvertido, Registros_Hora(), AcessoFixo_TabUSU, FolhaUSU, FolhaUSU_DataI, FolhaUSU_DataF,
+                                wHorario, Len(wDias) / 2, nOS, wDias, Val(Empresa_Codigo))
             Gravacao_LOG(wwTimer3x, 0, "Escala " & RTrim(Frm400x.lbl405b.Text) & ": dias trabalhados " & wDias)
         End If
 
@@ -394,11 +391,12 @@ Partial Module SR_Gravacao
             If xRow_TOTAL4("folhatipo") & "" = "N" Or xRow_TOTAL4("folhatipo") & "" = "R" Then
                 wSalario = Val(xRow_TOTAL4("valor_salario_base") & "")
                 If wSalario = 0 Then wSalario = Val(xRow_TOTAL4("valor_salario") & "")
-                SQLTEXTO = "UPDATE tabcad SET funcaow = " & Str(Val(xRow_TOTAL4("funcao") & "")) & ", centrocustow = '" & Registros_SQL(xRow_TOTAL4("centrocusto")) &
-                           "', filialw = '" & Registros_SQL(xRow_TOTAL4("filial")) & "', agentenocivow = '" & Registros_SQL(xRow_TOTAL4("agentenocivo")) & "'"
-                If wSalario > 0 Then SQLTEXTO = SQLTEXTO & ", salariow = " & Str(wSalario)
-                SQLTEXTO = SQLTEXTO & " WHERE registro = " & Str(xRow_TOTAL4("registro"))
-                Gravacao_BANCODADOS(SQLTEXTO, "tabcad", "FOLHAnnn")
+                Dim wValores As New List(Of Object) From {Val(xRow_TOTAL4("funcao") & ""), Registros_Texto(xRow_TOTAL4("centrocusto")),
+                                                          Registros_Texto(xRow_TOTAL4("filial")), Registros_Texto(xRow_TOTAL4("agentenocivo"))}
+                SQLTEXTO = "UPDATE tabcad SET funcaow = ?, centrocustow = ?, filialw = ?, agentenocivow = ?"
+                If wSalario > 0 Then SQLTEXTO = SQLTEXTO & ", salariow = ?" : wValores.Add(wSalario)
+                SQLTEXTO = SQLTEXTO & " WHERE registro = ?" : wValores.Add(CLng(xRow_TOTAL4("registro")))
+                Gravacao_BANCODADOS(SQLTEXTO, "tabcad", "FOLHAnnn", wValores.ToArray())
             End If
         Next
     End Sub
@@ -407,8 +405,9 @@ Partial Module SR_Gravacao
         ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_TuneldoTempo_HOJE"
 
         SQLTEXTO = "UPDATE tabcad SET funcaow = funcao, centrocustow = centrocusto, filialw = filial, salariow = salario, agentenocivow = agentenocivo"
-        If Val(wRegistro) > 0 Then SQLTEXTO = SQLTEXTO & " WHERE registro = " & Str(Val(wRegistro))
-        Gravacao_BANCODADOS(SQLTEXTO, "tabcad", "FOLHAnnn")
+        Dim wValores As New List(Of Object)
+        If Val(wRegistro) > 0 Then SQLTEXTO = SQLTEXTO & " WHERE registro = ?" : wValores.Add(Val(wRegistro))
+        Gravacao_BANCODADOS(SQLTEXTO, "tabcad", "FOLHAnnn", wValores.ToArray())
         ' Com o Túnel do Tempo ligado pelo menu, o cadastro volta para a data escolhida.
         If Val(wRegistro) = 0 And Frm200x.lblTunelTempo1.Visible = True And Val(HojeBaseI) > 0 Then
             TuneldoTempo_Aplica_Folha(Val(Mid(HojeBaseI, 1, 6)))
@@ -654,8 +653,9 @@ Partial Module SR_Gravacao
         If wPrimeira Then CAGED_RegistroA() : wSeqRegistro = 2
 
         ' Estabelecimento
-        SQLTEXTO = "SELECT * FROM tabcad WHERE dataadmissao < '" & FolhaUSU_DataI & "' AND (situacao <> 'D' OR datademissao >= '" & FolhaUSU_DataI & "') ORDER BY registro"
-        Leitura_TABCAD()
+        SQLTEXTO = "SELECT * FROM tabcad WHERE dataadmissao < ? AND (situacao <> 'D' OR datademissao >= ?) ORDER BY registro"
+        ' Como Leitura_TABCAD(), com os valores da SQL
+        ACCESS_DATASET(SQLTEXTO, "tabcad", IIf(Base_FolhaNNN2 = 0, "FOLHAnnn", "FOLHAnnn2"), FolhaUSU_DataI, FolhaUSU_DataI)
         wQtdDia1 = xTabCAD.Rows.Count
         If Val(Frm400x.lbl406b.Text) > 0 Then wQtdDia1 = Val(Frm400x.lbl406b.Text)
 
@@ -684,8 +684,8 @@ Partial Module SR_Gravacao
         FilePut(31, Caged_RegB, wSeqRegistro) : wSeqRegistro += 1
 
         ' Movimentações do mês: admissões e desligamentos
-        SQLTEXTO = "SELECT * FROM tabcad WHERE (dataadmissao >= '" & FolhaUSU_DataI & "' AND dataadmissao <= '" & FolhaUSU_DataF & "') OR (situacao = 'D' AND datademissao >= '" & FolhaUSU_DataI & "' AND datademissao <= '" & FolhaUSU_DataF & "') ORDER BY registro"
-        Leitura_TABCAD()
+        SQLTEXTO = "SELECT * FROM tabcad WHERE (dataadmissao >= ? AND dataadmissao <= ?) OR (situacao = 'D' AND datademissao >= ? AND datademissao <= ?) ORDER BY registro"
+        ACCESS_DATASET(SQLTEXTO, "tabcad", IIf(Base_FolhaNNN2 = 0, "FOLHAnnn", "FOLHAnnn2"), FolhaUSU_DataI, FolhaUSU_DataF, FolhaUSU_DataI, FolhaUSU_DataF)
         Leitura_TabFuncao(0)
         For z = 0 To xTabCAD.Rows.Count - 1
             xRow_CAD = xTabCAD.Rows(z)

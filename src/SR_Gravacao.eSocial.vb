@@ -10,11 +10,9 @@ Partial Module SR_Gravacao
         ELLocal += 1 : LocalPro(ELLocal) = "SR_Gravacao: Gravacao_TabeSocial"
 
         Dim wHora As String = Format(Now, "HHmm")
-        SQLTEXTO = "INSERT INTO tabesocial (id, id_origem, layout, codigo1, codigo2, resultado, flag1, folha, folhatipo, datacad, horacad, lote) VALUES ('" &
-            Replace(Trim(wID), "'", "''") & "','" & Replace(Trim(wIdOrigem), "'", "''") & "','" & Replace(Trim(CStr(wLayout)), "'", "''") & "'," &
-            Str(Val(CStr(wCodigo1))) & ",'" & Replace(Trim(CStr(wCodigo2)), "'", "''") & "','" & Replace(Trim(wResultado), "'", "''") & "','" &
-            Replace(Trim(wFlag1), "'", "''") & "'," & Str(FolhaUSU) & ",'" & Replace(FolhaUSU_Tipo, "'", "''") & "','" & HojeInvertido & "','" & wHora & "',0)"
-        Call Gravacao_BANCODADOS(SQLTEXTO, "tabesocial", "FOLHAnnn")
+        SQLTEXTO = "INSERT INTO tabesocial (id, id_origem, layout, codigo1, codigo2, resultado, flag1, folha, folhatipo, datacad, horacad, lote) VALUES (?,?,?,?,?,?,?,?,?,?,?,0)"
+        Call Gravacao_BANCODADOS(SQLTEXTO, "tabesocial", "FOLHAnnn", Trim(wID), Trim(wIdOrigem), Trim(CStr(wLayout)), Val(CStr(wCodigo1)), Trim(CStr(wCodigo2)),
+                                 Trim(wResultado), Trim(wFlag1), FolhaUSU, FolhaUSU_Tipo & "", HojeInvertido, wHora)
 
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub

@@ -142,7 +142,7 @@ Partial Module SR_LOAD
         Dim wn As Short = nTabCAD
         Dim wSQL As String = SQLTEXTO
         nTabCAD = 2
-        Call ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = " & Str(wRegistro), "tabcad", "FOLHAnnn")
+        Call ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = ?", "tabcad", "FOLHAnnn", wRegistro)
         nTabCAD = wn
         SQLTEXTO = wSQL
         If xTabCAD2.Rows.Count = 0 Then Return ""

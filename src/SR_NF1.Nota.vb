@@ -62,8 +62,8 @@ Module SR_NF1
         Texto_NumeroTotal(Mid(FrmNF1x.ListNF.Text, 11, 10))
         wValor = Val(CampoNumero)
 
-        SQLTEXTO = "SELECT * FROM TabCLI_Vendas WHERE CodigoCliente = " & Str(wCodCli)
-        ACCESS_DATASET(SQLTEXTO, "TabCLI_Vendas", "VENDAS-COPIA10")
+        SQLTEXTO = "SELECT * FROM TabCLI_Vendas WHERE CodigoCliente = ?"
+        ACCESS_DATASET(SQLTEXTO, "TabCLI_Vendas", "VENDAS-COPIA10", wCodCli)
         If Not xTabCli_Vendas Is Nothing AndAlso xTabCli_Vendas.Rows.Count > 0 Then wNome = xTabCli_Vendas.Rows(0)("nome") & ""
 
         NF_RPS = NF_RPS + 1

@@ -118,6 +118,7 @@ Partial Module SR_Preenche
                 mParaForm(3) = "*"
                 mParaForm(4) = "*"
                 mParaForm(20) = "MESES"
+                mParaForm(41) = "LISTSELE"
                 mParaForm(80) = "1"
                 mParaForm(82) = "0"
                 mParaForm(83) = "0"

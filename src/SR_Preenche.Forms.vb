@@ -52,8 +52,8 @@ Partial Module SR_Preenche
         Dim wSQL As String = SQLTEXTO
         Dim wErro As String = ERRO
         ERRO = ""
-        SQLTEXTO = "SELECT * FROM tabhelpmenu WHERE menu = '" & Replace(wwTimer3x, "'", "''") & "' ORDER BY linha"
-        Call ACCESS_DATASET(SQLTEXTO, "tabhelpmenu", "Lannelorx")
+        SQLTEXTO = "SELECT * FROM tabhelpmenu WHERE menu = ? ORDER BY linha"
+        Call ACCESS_DATASET(SQLTEXTO, "tabhelpmenu", "Lannelorx", wwTimer3x)
         SQLTEXTO = wSQL
         If ERRO <> "E" And xTabHelpMenu IsNot Nothing Then
             For z9 As Integer = 0 To xTabHelpMenu.Rows.Count - 1
@@ -176,7 +176,7 @@ Partial Module SR_Preenche
         ' Férias que começam no período escolhido (tabreg op1 3).
         Dim wFerias As New List(Of Long)
         If FrmRegSelx.chkSele_Ferias.Checked And wFerias1 <> "" Then
-            Call ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 3 AND data1i >= '" & wFerias1 & "' AND data1i <= '" & wFerias2 & "' ORDER BY registro", "tabreg", "FOLHAnnn")
+            Call ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 3 AND data1i >= ? AND data1i <= ? ORDER BY registro", "tabreg", "FOLHAnnn", wFerias1, wFerias2)
             For z9 As Integer = 0 To xTabREG.Rows.Count - 1
                 wFerias.Add(Val(Preenche_Campo(xTabREG.Rows(z9), "registro")))
             Next

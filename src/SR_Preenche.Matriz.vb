@@ -195,13 +195,18 @@ Partial Module SR_Preenche
     Public Sub Preenche_Matriz_CIM(ByVal wSituacao As String, ByVal wTipo As String, ByVal wAcessoCI As Long, ByVal wClassifica As String, ByVal wComDesativados As String)
         ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_Preenche = Preenche_Matriz_CIM"
 
-        SQLTEXTO = "SELECT * FROM tabcim WHERE folha = " & Str(FolhaUSU)
+        Dim wValores As New List(Of Object)
+        SQLTEXTO = "SELECT * FROM tabcim WHERE folha = ?"
+        wValores.Add(FolhaUSU)
         If UCase(wTipo) = "OUTRAS" Then SQLTEXTO = SQLTEXTO & " AND cnpj <> '0'"
         If UCase(wTipo) = "NORMAL" Then SQLTEXTO = SQLTEXTO & " AND cnpj = '0'"
-        If wAcessoCI > 0 Then SQLTEXTO = SQLTEXTO & " AND registro = " & Str(wAcessoCI)
+        If wAcessoCI > 0 Then
+            SQLTEXTO = SQLTEXTO & " AND registro = ?"
+            wValores.Add(wAcessoCI)
+        End If
         If Preenche_Situacao(wSituacao) = "A" Or UCase(wComDesativados) = "N" Then SQLTEXTO = SQLTEXTO & " AND situacao <> 'D'"
         If RTrim(wClassifica) <> "" Then SQLTEXTO = SQLTEXTO & " ORDER BY " & wClassifica
-        Call ACCESS_DATASET(SQLTEXTO, "tabcim", "FOLHAnnn")
+        Call ACCESS_DATASET(SQLTEXTO, "tabcim", "FOLHAnnn", wValores.ToArray())
 
         ELselCIM = 0
         For z9 As Integer = 0 To xtabcim.Rows.Count - 1
@@ -291,17 +296,21 @@ Partial Module SR_Preenche
         If Val(wFolhaI) = 0 Then wFolhaI = Str(wAno) & "01"
         If Val(wFolhaF) = 0 Then wFolhaF = Str(wAno) & "13"
 
-        SQLTEXTO = "SELECT * FROM tabfolhas WHERE folha >= " & Str(Val(wFolhaI)) & " AND folha <= " & Str(Val(wFolhaF))
+        Dim wValores As New List(Of Object)
+        SQLTEXTO = "SELECT * FROM tabfolhas WHERE folha >= ? AND folha <= ?"
+        wValores.Add(Val(wFolhaI))
+        wValores.Add(Val(wFolhaF))
         If RTrim(wSituacao) <> "" Then
             SQLTEXTO = SQLTEXTO & " AND ("
             For z8 As Integer = 1 To Len(RTrim(wSituacao))
                 If z8 > 1 Then SQLTEXTO = SQLTEXTO & " OR "
-                SQLTEXTO = SQLTEXTO & "situacao = '" & Mid(wSituacao, z8, 1) & "'"
+                SQLTEXTO = SQLTEXTO & "situacao = ?"
+                wValores.Add(Mid(wSituacao, z8, 1))
             Next
             SQLTEXTO = SQLTEXTO & ")"
         End If
         SQLTEXTO = SQLTEXTO & " ORDER BY folha, folhaseq"
-        Call ACCESS_DATASET(SQLTEXTO, "tabfolhas", "FOLHAnnn")
+        Call ACCESS_DATASET(SQLTEXTO, "tabfolhas", "FOLHAnnn", wValores.ToArray())
 
         ELselFOLHAS = 0
         For z9 As Integer = 0 To xTabFolhas.Rows.Count - 1
@@ -359,10 +368,14 @@ Partial Module SR_Preenche
         ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_Preenche = Preenche_Matriz_Hora"
 
         w1s = Preenche_Situacao(wSituacao)
+        Dim wValores As New List(Of Object)
         SQLTEXTO = "SELECT * FROM tabhorario"
-        If w1s <> "" Then SQLTEXTO = SQLTEXTO & " WHERE situacao = '" & w1s & "'"
+        If w1s <> "" Then
+            SQLTEXTO = SQLTEXTO & " WHERE situacao = ?"
+            wValores.Add(w1s)
+        End If
         SQLTEXTO = SQLTEXTO & " ORDER BY acesso"
-        Call ACCESS_DATASET(SQLTEXTO, "tabhorario", "folhafix")
+        Call ACCESS_DATASET(SQLTEXTO, "tabhorario", "folhafix", wValores.ToArray())
 
         For z8 As Integer = 1 To ELHora
             mHora(z8) = ""
@@ -449,8 +462,8 @@ Partial Module SR_Preenche
         Dim wnTabCAD As Short = nTabCAD
         Dim wSQL As String = SQLTEXTO
         nTabCAD = 2
-        SQLTEXTO = "SELECT * FROM tabcad WHERE dataadmissao <= '" & FolhaUSU_DataF & "' ORDER BY tomadorw_cnpj_tipo, tomadorw_cnpj, registro"
-        Call ACCESS_DATASET(SQLTEXTO, "tabcad", "FOLHAnnn")
+        SQLTEXTO = "SELECT * FROM tabcad WHERE dataadmissao <= ? ORDER BY tomadorw_cnpj_tipo, tomadorw_cnpj, registro"
+        Call ACCESS_DATASET(SQLTEXTO, "tabcad", "FOLHAnnn", FolhaUSU_DataF)
 
         ELCAD = 0
         For z9 As Integer = 0 To xTabCAD2.Rows.Count - 1

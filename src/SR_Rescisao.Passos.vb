@@ -371,20 +371,34 @@ Final_Rescisao:
         SQLTEXTO = SQLTEXTO & ", valor_base_irrf, valor_dep_irrf, qtd_dep_irrf, valor_irrf, valor_inss_retido, valor_salario, valor_salario_base"
         SQLTEXTO = SQLTEXTO & ", valor01, valor02, valor03, valor04, valor05, valor06, valor07, valor08, valor09"
         SQLTEXTO = SQLTEXTO & ", lacre_numero, pagamento_data, autenticacao, esocial_recibo) VALUES ("
-        SQLTEXTO = SQLTEXTO & Str(Val(Empresa_Codigo)) & "," & Str(Acesso_TabCAD) & "," & Str(FolhaUSU) & ",'R'," & Str(FolhaUSU_SEQ)
-        SQLTEXTO = SQLTEXTO & "," & Str(Val(Rescisao_Campo("vinculo"))) & "," & Str(Val(Rescisao_Campo("funcaow")))
-        SQLTEXTO = SQLTEXTO & ",'" & Replace(Rescisao_Campo("centrocustow"), "'", "''") & "','" & Replace(Rescisao_Campo("filialw"), "'", "''") & "',0"
-        SQLTEXTO = SQLTEXTO & "," & Str(Val(Rescisao_Campo("agentenocivow"))) & ",'N'"
-        SQLTEXTO = SQLTEXTO & "," & Str(RescTotalPROV) & "," & Str(RescTotalDESC) & "," & Str(RescLIQUIDO)
-        SQLTEXTO = SQLTEXTO & "," & Str(Valor_Base_INSS_Limite) & "," & Str(Valor_Base_INSS_semLimite)
-        SQLTEXTO = SQLTEXTO & "," & Str(Valor_Base_FGTS) & "," & Str(Valor_Base_FGTS_Acidente) & "," & Str(RescValorFGTS)
-        SQLTEXTO = SQLTEXTO & "," & Str(Valor_Base_IRRF) & "," & Str(Valor_IRRF_Red_DEP) & "," & Str(QtdDepIRRF)
-        SQLTEXTO = SQLTEXTO & "," & Str(MMOVV(120, 0) + MMOVV(122, 0)) & "," & Str(MMOVV(101, 0) + MMOVV(102, 0) + MMOVV(104, 0))
-        SQLTEXTO = SQLTEXTO & "," & Str(Valor_Salario_Mes) & "," & Str(Val(Rescisao_Campo("salariow")))
-        SQLTEXTO = SQLTEXTO & ",0,0," & Str(Valor_Base_INSS_semLimite_13R) & "," & Str(Valor_Base_INSS_Limite_13R) & "," & Str(Valor_Base_FGTS_13R)
-        SQLTEXTO = SQLTEXTO & ",0," & Str(Valor_Base_IRRF_13R) & ",0," & Str(Valor_Base_FGTS_Militar)
-        SQLTEXTO = SQLTEXTO & "," & Str(nOS) & ",'0','0','0')"
-        Call Gravacao_BANCODADOS(SQLTEXTO, "tabtotal", "FOLHAnnn")
+        SQLTEXTO = SQLTEXTO & "?,?,?,'R',?"
+        SQLTEXTO = SQLTEXTO & ",?,?"
+        SQLTEXTO = SQLTEXTO & ",?,?,0"
+        SQLTEXTO = SQLTEXTO & ",?,'N'"
+        SQLTEXTO = SQLTEXTO & ",?,?,?"
+        SQLTEXTO = SQLTEXTO & ",?,?"
+        SQLTEXTO = SQLTEXTO & ",?,?,?"
+        SQLTEXTO = SQLTEXTO & ",?,?,?"
+        SQLTEXTO = SQLTEXTO & ",?,?"
+        SQLTEXTO = SQLTEXTO & ",?,?"
+        SQLTEXTO = SQLTEXTO & ",0,0,?,?,?"
+        SQLTEXTO = SQLTEXTO & ",0,?,0,?"
+        SQLTEXTO = SQLTEXTO & ",?,'0','0','0')"
+        ' agentenocivo is a text column: it gets the number written out, as the literal stored it.
+        Call Gravacao_BANCODADOS(SQLTEXTO, "tabtotal", "FOLHAnnn",
+            Val(Empresa_Codigo), Acesso_TabCAD, FolhaUSU, FolhaUSU_SEQ,
+            Val(Rescisao_Campo("vinculo")), Val(Rescisao_Campo("funcaow")),
+            Rescisao_Campo("centrocustow"), Rescisao_Campo("filialw"),
+            LTrim(Str(Val(Rescisao_Campo("agentenocivow")))),
+            RescTotalPROV, RescTotalDESC, RescLIQUIDO,
+            Valor_Base_INSS_Limite, Valor_Base_INSS_semLimite,
+            Valor_Base_FGTS, Valor_Base_FGTS_Acidente, RescValorFGTS,
+            Valor_Base_IRRF, Valor_IRRF_Red_DEP, QtdDepIRRF,
+            MMOVV(120, 0) + MMOVV(122, 0), MMOVV(101, 0) + MMOVV(102, 0) + MMOVV(104, 0),
+            Valor_Salario_Mes, Val(Rescisao_Campo("salariow")),
+            Valor_Base_INSS_semLimite_13R, Valor_Base_INSS_Limite_13R, Valor_Base_FGTS_13R,
+            Valor_Base_IRRF_13R, Valor_Base_FGTS_Militar,
+            nOS)
 
         If Memo > 0 And ELmLinhas > 0 Then Call Calculo_Gravar_TabMemo(Acesso_TabCAD, "2-3-3")
 

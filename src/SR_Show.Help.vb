@@ -9,8 +9,8 @@ Partial Module SR_Show
         ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_Show = SR_HELP"
 
         Dim z As Integer
-        SQLTEXTO = "SELECT * FROM tabhelpcampo WHERE codigo = '" & Replace(Trim(LocalHelp & ""), "'", "''") & "' ORDER BY sequencia"
-        ACCESS_DATASET(SQLTEXTO, "tabhelpcampo", "lannelorx")
+        SQLTEXTO = "SELECT * FROM tabhelpcampo WHERE codigo = ? ORDER BY sequencia"
+        ACCESS_DATASET(SQLTEXTO, "tabhelpcampo", "lannelorx", Trim(LocalHelp & ""))
 
         FrmHelpx.ListHelp.Items.Clear()
         FrmHelpx.Text = "Lannelor - Ajuda"

@@ -44,10 +44,10 @@ Partial Module SR_Verifica
         Return CInt(DateDiff(DateInterval.Day, wI, wF)) + 1
     End Function
 
-    Private Sub Verifica_Le_TabREG9(ByVal wSQL As String)
+    Private Sub Verifica_Le_TabREG9(ByVal wSQL As String, ParamArray wValores() As Object)
         Dim wGuardaTab As Short = nTabREG
         nTabREG = 9
-        ACCESS_DATASET(wSQL, "tabreg", "FOLHAnnn")
+        ACCESS_DATASET(wSQL, "tabreg", "FOLHAnnn", wValores)
         nTabREG = wGuardaTab
         If xTabREG9 Is Nothing Then xTabREG9 = New System.Data.DataTable
     End Sub
@@ -84,10 +84,11 @@ Partial Module SR_Verifica
         QtdDiasAfastaTotal = 0 : QtdDiasAfastaAcidente = 0 : QtdDiasAfastaAtestado = 0
         QtdDiasAfastaLicenca = 0 : QtdDiasAfastaMater = 0 : QtdDiasAfastaMilitar = 0
 
-        SQLTEXTO = "SELECT * FROM tabreg WHERE op1 = 6 AND op2 < 100 AND data1i <= '" & wF & "'"
-        If Acesso_TabCAD > 0 Then SQLTEXTO = SQLTEXTO & " AND registro = " & Str(Acesso_TabCAD)
+        Dim wValores As New List(Of Object)
+        SQLTEXTO = "SELECT * FROM tabreg WHERE op1 = 6 AND op2 < 100 AND data1i <= ?" : wValores.Add(wF)
+        If Acesso_TabCAD > 0 Then SQLTEXTO = SQLTEXTO & " AND registro = ?" : wValores.Add(Acesso_TabCAD)
         SQLTEXTO = SQLTEXTO & " ORDER BY registro, data1i"
-        Verifica_Le_TabREG9(SQLTEXTO)
+        Verifica_Le_TabREG9(SQLTEXTO, wValores.ToArray())
 
         For z = 0 To xTabREG9.Rows.Count - 1
             wRowREG9 = xTabREG9.Rows(z)
@@ -153,10 +154,11 @@ Partial Module SR_Verifica
         ELFerias = 0 : ELselREG_FERIAS = 0 : QtdDiasFerias = 0
         wwsNew(81) = "FORA"
 
-        SQLTEXTO = "SELECT * FROM tabreg WHERE op1 = 3 AND data1i <= '" & wF & "' AND data1f >= '" & wI & "'"
-        If Acesso_TabCAD > 0 Then SQLTEXTO = SQLTEXTO & " AND registro = " & Str(Acesso_TabCAD)
+        Dim wValores As New List(Of Object)
+        SQLTEXTO = "SELECT * FROM tabreg WHERE op1 = 3 AND data1i <= ? AND data1f >= ?" : wValores.Add(wF) : wValores.Add(wI)
+        If Acesso_TabCAD > 0 Then SQLTEXTO = SQLTEXTO & " AND registro = ?" : wValores.Add(Acesso_TabCAD)
         SQLTEXTO = SQLTEXTO & " ORDER BY registro, data1i"
-        Verifica_Le_TabREG9(SQLTEXTO)
+        Verifica_Le_TabREG9(SQLTEXTO, wValores.ToArray())
 
         For z = 0 To xTabREG9.Rows.Count - 1
             wRowREG9 = xTabREG9.Rows(z)
@@ -196,10 +198,11 @@ Partial Module SR_Verifica
 
         ELselSUSPENSAO = 0 : QtdDiasSuspensao = 0
 
-        SQLTEXTO = "SELECT * FROM tabreg WHERE op1 = 23 AND data1i <= '" & wF & "'"
-        If Acesso_TabCAD > 0 Then SQLTEXTO = SQLTEXTO & " AND registro = " & Str(Acesso_TabCAD)
+        Dim wValores As New List(Of Object)
+        SQLTEXTO = "SELECT * FROM tabreg WHERE op1 = 23 AND data1i <= ?" : wValores.Add(wF)
+        If Acesso_TabCAD > 0 Then SQLTEXTO = SQLTEXTO & " AND registro = ?" : wValores.Add(Acesso_TabCAD)
         SQLTEXTO = SQLTEXTO & " ORDER BY registro, data1i"
-        Verifica_Le_TabREG9(SQLTEXTO)
+        Verifica_Le_TabREG9(SQLTEXTO, wValores.ToArray())
 
         For z = 0 To xTabREG9.Rows.Count - 1
             wRowREG9 = xTabREG9.Rows(z)
@@ -233,10 +236,11 @@ Partial Module SR_Verifica
 
         QtdDiasFaltas = 0 : QtdDiasFaltasJust = 0
 
-        SQLTEXTO = "SELECT * FROM tabreg WHERE op1 = 21 AND (op2 = 1 OR op2 = 2) AND data1i >= '" & wI & "' AND data1i <= '" & wF & "'"
-        If Acesso_TabCAD > 0 Then SQLTEXTO = SQLTEXTO & " AND registro = " & Str(Acesso_TabCAD)
+        Dim wValores As New List(Of Object)
+        SQLTEXTO = "SELECT * FROM tabreg WHERE op1 = 21 AND (op2 = 1 OR op2 = 2) AND data1i >= ? AND data1i <= ?" : wValores.Add(wI) : wValores.Add(wF)
+        If Acesso_TabCAD > 0 Then SQLTEXTO = SQLTEXTO & " AND registro = ?" : wValores.Add(Acesso_TabCAD)
         SQLTEXTO = SQLTEXTO & " ORDER BY registro, data1i"
-        Verifica_Le_TabREG9(SQLTEXTO)
+        Verifica_Le_TabREG9(SQLTEXTO, wValores.ToArray())
 
         For z = 0 To xTabREG9.Rows.Count - 1
             wRowREG9 = xTabREG9.Rows(z)
@@ -521,8 +525,8 @@ Partial Module SR_Verifica
         If wFolha = 0 Then wFolha = FolhaUSU
 
         Total = 0
-        SQLTEXTO = "SELECT * FROM tabreg WHERE op1 = 26 AND registro = " & Str(xRow_CAD("registro"))
-        Verifica_Le_TabREG9(SQLTEXTO)
+        SQLTEXTO = "SELECT * FROM tabreg WHERE op1 = 26 AND registro = ?"
+        Verifica_Le_TabREG9(SQLTEXTO, xRow_CAD("registro"))
         For z = 0 To xTabREG9.Rows.Count - 1
             wRowREG9 = xTabREG9.Rows(z)
             If Val(wRowREG9("data1i") & "") <= wFolha And Val(wRowREG9("data1f") & "") >= wFolha Then
@@ -543,8 +547,8 @@ Partial Module SR_Verifica
         Dim z As Integer
         ww1(0) = Val(xRow_CAD("salario") & "")
 
-        SQLTEXTO = "SELECT * FROM tabreg WHERE op1 = 19 AND registro = " & Str(xRow_CAD("registro")) & " AND data1i <= '" & FolhaUSU_DataF & "' ORDER BY data1i DESC"
-        Verifica_Le_TabREG9(SQLTEXTO)
+        SQLTEXTO = "SELECT * FROM tabreg WHERE op1 = 19 AND registro = ? AND data1i <= ? ORDER BY data1i DESC"
+        Verifica_Le_TabREG9(SQLTEXTO, xRow_CAD("registro"), FolhaUSU_DataF)
         For z = 0 To xTabREG9.Rows.Count - 1
             wRowREG9 = xTabREG9.Rows(z)
             If Val(wRowREG9("data1f") & "") = 0 Or (wRowREG9("data1f") & "") >= FolhaUSU_DataI Then
@@ -564,13 +568,14 @@ Partial Module SR_Verifica
         ELLocal += 1 : LocalPro(ELLocal) = "SR_Verifica: Verifica_eSocial_Remessa_Existe"
 
         Dim wGuarda As Short = nTABeSocial
-        SQLTEXTO = "SELECT * FROM tabesocial WHERE layout = '" & Replace(Trim(wLayout), "'", "''") & "' AND codigo1 = " & Str(wCodigo1)
-        If RTrim(wCodigo2) <> "" Then SQLTEXTO = SQLTEXTO & " AND codigo2 = '" & Replace(wCodigo2, "'", "''") & "'"
-        If RTrim(wFlag1) <> "" Then SQLTEXTO = SQLTEXTO & " AND flag1 = '" & Replace(wFlag1, "'", "''") & "'"
-        If wFolha > 0 Then SQLTEXTO = SQLTEXTO & " AND folha = " & Str(wFolha)
+        Dim wValores As New List(Of Object)
+        SQLTEXTO = "SELECT * FROM tabesocial WHERE layout = ? AND codigo1 = ?" : wValores.Add(Trim(wLayout)) : wValores.Add(wCodigo1)
+        If RTrim(wCodigo2) <> "" Then SQLTEXTO = SQLTEXTO & " AND codigo2 = ?" : wValores.Add(wCodigo2)
+        If RTrim(wFlag1) <> "" Then SQLTEXTO = SQLTEXTO & " AND flag1 = ?" : wValores.Add(wFlag1)
+        If wFolha > 0 Then SQLTEXTO = SQLTEXTO & " AND folha = ?" : wValores.Add(wFolha)
         If wPendente = 1 Then SQLTEXTO = SQLTEXTO & " AND (lote IS NULL OR lote = 0)"
         nTABeSocial = 9
-        ACCESS_DATASET(SQLTEXTO, "tabesocial", "FOLHAnnn")
+        ACCESS_DATASET(SQLTEXTO, "tabesocial", "FOLHAnnn", wValores.ToArray())
         nTABeSocial = wGuarda
 
         ww1(2) = 0
@@ -607,8 +612,8 @@ Partial Module SR_Verifica
         Dim wLimite As String = FolhaUSU_DataF
         Dim dIni As Date, dFim As Date
 
-        SQLTEXTO = "SELECT * FROM tabreg WHERE op1 = 3 AND registro = " & Str(xRow_CAD("registro")) & " ORDER BY data2f DESC"
-        Verifica_Le_TabREG9(SQLTEXTO)
+        SQLTEXTO = "SELECT * FROM tabreg WHERE op1 = 3 AND registro = ? ORDER BY data2f DESC"
+        Verifica_Le_TabREG9(SQLTEXTO, xRow_CAD("registro"))
         If xTabREG9.Rows.Count > 0 Then
             Dim wUlt As String = Verifica_Data_Inverte(xTabREG9.Rows(0)("data2f") & "", "I")
             If wUlt <> "" Then wIni = Verifica_Date_Para_Texto(Verifica_Data_Para_Date(wUlt).AddDays(1))
@@ -711,8 +716,8 @@ Partial Module SR_Verifica
         Next
 
         Leitura_TabTotal(0, FolhaUSU, FolhaUSU_SEQ, FolhaUSU_Tipo, "registro")
-        SQLTEXTO = "SELECT * FROM tabmov WHERE folha = " & Str(FolhaUSU) & " AND folhatipo = '" & FolhaUSU_Tipo & "' AND folhaseq = " & Str(FolhaUSU_SEQ) & " ORDER BY registro"
-        ACCESS_DATASET(SQLTEXTO, "tabmov", "FOLHAnnn")
+        SQLTEXTO = "SELECT * FROM tabmov WHERE folha = ? AND folhatipo = ? AND folhaseq = ? ORDER BY registro"
+        ACCESS_DATASET(SQLTEXTO, "tabmov", "FOLHAnnn", FolhaUSU, FolhaUSU_Tipo, FolhaUSU_SEQ)
 
         Pbar1_Prepara(xTabTOTAL.Rows.Count)
         For z = 0 To xTabTOTAL.Rows.Count - 1

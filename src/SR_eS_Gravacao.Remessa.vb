@@ -190,13 +190,16 @@ Saida:
         For z As Integer = 1 To ELww
             If wID = "" Or Trim(Mid(mWW(z), 51, 36)) = wID Then
                 Dim wAcesso As Long = Val(Mid(mWW(z), 101, 8))
-                SQLTEXTO = "UPDATE tabesocial SET lote = " & Str(eSocial_Lote_Remessa)
+                Dim wValores As New List(Of Object) From {eSocial_Lote_Remessa}
+                SQLTEXTO = "UPDATE tabesocial SET lote = ?"
                 If wTipo <> "" Then
                     w1s = Funcao_eSocial_Formata_Resposta_Erro_ou_Recibo_para_TabeSocial(eSocial_Ambiente, wTipo, wTexto)
-                    SQLTEXTO = SQLTEXTO & ", resultado = '" & Replace(w1s, "'", "''") & "'"
+                    SQLTEXTO = SQLTEXTO & ", resultado = ?"
+                    wValores.Add(w1s & "")
                 End If
-                SQLTEXTO = SQLTEXTO & " WHERE acesso = " & Str(wAcesso)
-                Call Gravacao_BANCODADOS(SQLTEXTO, "tabesocial", "FOLHAnnn")
+                SQLTEXTO = SQLTEXTO & " WHERE acesso = ?"
+                wValores.Add(wAcesso)
+                Call Gravacao_BANCODADOS(SQLTEXTO, "tabesocial", "FOLHAnnn", wValores.ToArray())
             End If
         Next
     End Sub

@@ -243,10 +243,10 @@ Partial Module SR_eSocial_2022
     Public Sub eSocial_Base_Lannelor_Zerada()
         ELLocal += 1 : LocalPro(ELLocal) = "SR_eSocial_2022: eSocial_Base_Lannelor_Zerada"
 
-        SQLTEXTO = "UPDATE tabesocial SET resultado = 'I=" & HojeInvertido & "', lote = 0 WHERE resultado LIKE '_.2.%'"
-        Call Gravacao_BANCODADOS(SQLTEXTO, "tabesocial", "FOLHAnnn")
-        SQLTEXTO = "UPDATE tabempresas SET esocial_recibo = '' WHERE codigo = " & Str(Val(Mid(Empresa_Atual, 1, 4))) & " AND esocial_recibo LIKE '_.2.%'"
-        Call Gravacao_BANCODADOS(SQLTEXTO, "tabempresas", "folhafix")
+        SQLTEXTO = "UPDATE tabesocial SET resultado = ?, lote = 0 WHERE resultado LIKE '_.2.%'"
+        Call Gravacao_BANCODADOS(SQLTEXTO, "tabesocial", "FOLHAnnn", "I=" & HojeInvertido)
+        SQLTEXTO = "UPDATE tabempresas SET esocial_recibo = '' WHERE codigo = ? AND esocial_recibo LIKE '_.2.%'"
+        Call Gravacao_BANCODADOS(SQLTEXTO, "tabempresas", "folhafix", Val(Mid(Empresa_Atual, 1, 4)))
 
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub

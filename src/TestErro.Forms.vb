@@ -205,8 +205,8 @@ Partial Module TestErro
                 If FrmGrupoUSUx.ListMenu.Items.Count = 0 Then ERRO = "E" : MSGBOX_ROTINA("1001", "Menu Liberado para o Grupo") : FrmGrupoUSUx.cmdMenu.Focus() : Exit For
             End If
             If I = 3 And Opcao = "CAD_GRUPOUSU_INC" Then
-                SQLTEXTO = "SELECT * FROM tabgrupousu WHERE nome = '" & Replace(Trim(FrmGrupoUSUx.txtNome.Text), "'", "''") & "'"
-                ACCESS_DATASET(SQLTEXTO, "tabgrupousu", "folhafix")
+                SQLTEXTO = "SELECT * FROM tabgrupousu WHERE nome = ?"
+                ACCESS_DATASET(SQLTEXTO, "tabgrupousu", "folhafix", Trim(FrmGrupoUSUx.txtNome.Text))
                 If xTabGusu.Rows.Count > 0 Then ERRO = "E" : MSGBOX_ROTINA("2200", "Grupo de Usuários JÁ CADASTRADO: " & Trim(FrmGrupoUSUx.txtNome.Text)) : FrmGrupoUSUx.txtNome.Focus() : Exit For
             End If
         Next
@@ -293,8 +293,8 @@ Partial Module TestErro
             End If
             If I = 9 And Opcao = "CAD_CI_CAD_INC" Then
                 Texto_NumeroTotal(FrmCIx.txtCPF.Text)
-                SQLTEXTO = "SELECT * FROM tabci WHERE cpf = '" & CampoNumero & "' AND situacao <> 'D'"
-                ACCESS_DATASET(SQLTEXTO, "tabci", "folhafix")
+                SQLTEXTO = "SELECT * FROM tabci WHERE cpf = ? AND situacao <> 'D'"
+                ACCESS_DATASET(SQLTEXTO, "tabci", "folhafix", CampoNumero)
                 If xtabci.Rows.Count > 0 Then ERRO = "E" : MSGBOX_ROTINA("2200", "CPF JÁ CADASTRADO para " & (xtabci.Rows(0)("nome") & "")) : FrmCIx.txtCPF.Focus() : Exit For
             End If
         Next
@@ -507,8 +507,8 @@ Partial Module TestErro
                 If TestErro_Valor(FrmFaixaSalx.txtFaixaSal_Valor) <= 0 Then ERRO = "E" : MSGBOX_ROTINA("1011", "Valor da Faixa Salarial") : FrmFaixaSalx.txtFaixaSal_Valor.Focus() : Exit For
             End If
             If I = 4 And Opcao = "FAIXASAL_CAD_INC" Then
-                SQLTEXTO = "SELECT * FROM tabreg WHERE op1 = 4 AND campotxt16 = '" & Replace(Trim(FrmFaixaSalx.txtFaixaSal_Codigo.Text), "'", "''") & "'"
-                ACCESS_DATASET(SQLTEXTO, "tabreg", "FOLHAnnn")
+                SQLTEXTO = "SELECT * FROM tabreg WHERE op1 = 4 AND campotxt16 = ?"
+                ACCESS_DATASET(SQLTEXTO, "tabreg", "FOLHAnnn", Trim(FrmFaixaSalx.txtFaixaSal_Codigo.Text))
                 If xTabREG.Rows.Count > 0 Then ERRO = "E" : MSGBOX_ROTINA("2200", "Faixa Salarial JÁ CADASTRADA: " & Trim(FrmFaixaSalx.txtFaixaSal_Codigo.Text)) : FrmFaixaSalx.txtFaixaSal_Codigo.Focus() : Exit For
             End If
         Next
@@ -542,9 +542,10 @@ Partial Module TestErro
                 If ERRO = "E" Then MSGBOX_ROTINA("2200", "Data do Feriado") : FrmFeriadox.txtData.Focus() : Exit For
             End If
             If I = 2 Then
-                SQLTEXTO = "SELECT * FROM tabtab WHERE tabela = 6 AND situacao = 'A' AND nome = '" & Replace(wwsNew(2), "'", "''") & "'"
-                If Opcao = "CAD_FERIADO_ALT" Then SQLTEXTO = SQLTEXTO & " AND acesso <> " & Str(Acesso_TABTAB)
-                ACCESS_DATASET(SQLTEXTO, "tabtab", "folhafix")
+                Dim wValores As New List(Of Object)
+                SQLTEXTO = "SELECT * FROM tabtab WHERE tabela = 6 AND situacao = 'A' AND nome = ?" : wValores.Add(wwsNew(2))
+                If Opcao = "CAD_FERIADO_ALT" Then SQLTEXTO = SQLTEXTO & " AND acesso <> ?" : wValores.Add(Acesso_TABTAB)
+                ACCESS_DATASET(SQLTEXTO, "tabtab", "folhafix", wValores.ToArray())
                 If xTabTab.Rows.Count > 0 Then ERRO = "E" : MSGBOX_ROTINA("2200", "Feriado JÁ CADASTRADO nesta Data e Cidade") : FrmFeriadox.txtData.Focus() : Exit For
             End If
         Next
@@ -701,8 +702,8 @@ Partial Module TestErro
                 If Mid(wCNPJ, 1, 8) <> Mid(CampoNumero.PadLeft(14, "0"c), 1, 8) Then ERRO = "E" : MSGBOX_ROTINA("2200", "CNPJ da Filial com RAIZ diferente da Empresa") : FrmFilialx.txtCNPJ.Focus() : Exit For
             End If
             If I = 2 And Opcao = "CAD_FILIAL_INC" Then
-                SQLTEXTO = "SELECT * FROM tabfilial WHERE cnpj = '" & Replace(Trim(FrmFilialx.txtCNPJ.Text), "'", "''") & "'"
-                ACCESS_DATASET(SQLTEXTO, "tabfilial", "FOLHAnnn")
+                SQLTEXTO = "SELECT * FROM tabfilial WHERE cnpj = ?"
+                ACCESS_DATASET(SQLTEXTO, "tabfilial", "FOLHAnnn", Trim(FrmFilialx.txtCNPJ.Text))
                 If xTabFilial.Rows.Count > 0 Then ERRO = "E" : MSGBOX_ROTINA("2200", "Filial JÁ CADASTRADA: " & FrmFilialx.txtCNPJ.Text) : FrmFilialx.txtCNPJ.Focus() : Exit For
             End If
             If I = 3 And Opcao <> "CAD_FILIAL_FAP" Then If TestErro_Vazio(FrmFilialx.txtNome, "Nome da Filial") Then Exit For
@@ -735,8 +736,8 @@ Partial Module TestErro
                 If Len(CampoNumero) <> 6 Then ERRO = "E" : MSGBOX_ROTINA("2200", "CBO (6 dígitos)") : FrmFuncaox.txtCBO.Focus() : Exit For
             End If
             If I = 3 And Opcao = "CAD_FUNCAO_INC" Then
-                SQLTEXTO = "SELECT * FROM tabfuncao WHERE nome = '" & Replace(Trim(FrmFuncaox.txtNome.Text), "'", "''") & "' AND situacao = 'A'"
-                ACCESS_DATASET(SQLTEXTO, "tabfuncao", "folhafix")
+                SQLTEXTO = "SELECT * FROM tabfuncao WHERE nome = ? AND situacao = 'A'"
+                ACCESS_DATASET(SQLTEXTO, "tabfuncao", "folhafix", Trim(FrmFuncaox.txtNome.Text))
                 If xtabFuncao.Rows.Count > 0 Then ERRO = "E" : MSGBOX_ROTINA("2200", "Função JÁ CADASTRADA: " & Trim(FrmFuncaox.txtNome.Text)) : FrmFuncaox.txtNome.Focus() : Exit For
             End If
         Next
@@ -1077,9 +1078,10 @@ Partial Module TestErro
                 If ERRO = "E" Then FrmTABTABx.txtCNPJ_CPF.Focus() : Exit For
             End If
             If I = 4 And Opcao = "TABTAB_INC" Then
-                SQLTEXTO = "SELECT * FROM tabtab WHERE tabela = " & Str(TabTab) & " AND situacao = 'A' AND nome = '" & Replace(Trim(FrmTABTABx.txtTAB2.Text), "'", "''") & "'"
-                If TabTab = 2 Then SQLTEXTO = SQLTEXTO & " AND codigo LIKE '" & Format(Acesso_TABTAB_Cidade, "000000") & "%'"
-                ACCESS_DATASET(SQLTEXTO, "tabtab", "folhafix")
+                Dim wValores As New List(Of Object)
+                SQLTEXTO = "SELECT * FROM tabtab WHERE tabela = ? AND situacao = 'A' AND nome = ?" : wValores.Add(TabTab) : wValores.Add(Trim(FrmTABTABx.txtTAB2.Text))
+                If TabTab = 2 Then SQLTEXTO = SQLTEXTO & " AND codigo LIKE ?" : wValores.Add(Format(Acesso_TABTAB_Cidade, "000000") & "%")
+                ACCESS_DATASET(SQLTEXTO, "tabtab", "folhafix", wValores.ToArray())
                 If xTabTab.Rows.Count > 0 Then ERRO = "E" : MSGBOX_ROTINA("2200", "JÁ CADASTRADO: " & Trim(FrmTABTABx.txtTAB2.Text)) : FrmTABTABx.txtTAB2.Focus() : Exit For
             End If
         Next
@@ -1250,10 +1252,10 @@ Partial Module TestErro
             If FrmListx.ListSele.GetItemCheckState(z) = CheckState.Checked Then
                 wQtd += 1
                 Dim wAcesso As Long = Val(Mid(FrmListx.ListSele.Items(z).ToString(), wColuna, 8))
-                SQLTEXTO = "SELECT * FROM tabreg WHERE acesso = " & Str(wAcesso)
+                SQLTEXTO = "SELECT * FROM tabreg WHERE acesso = ?"
                 Dim wGuardaTab As Short = nTabREG
                 nTabREG = 9
-                ACCESS_DATASET(SQLTEXTO, "tabreg", "FOLHAnnn")
+                ACCESS_DATASET(SQLTEXTO, "tabreg", "FOLHAnnn", wAcesso)
                 nTabREG = wGuardaTab
                 If xTabREG9.Rows.Count > 0 Then
                     If w2s < (xTabREG9.Rows(0)("data1i") & "") Then
