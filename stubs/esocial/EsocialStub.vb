@@ -67,6 +67,9 @@ Module EsocialStub
         Dim envelope As New XElement(soap + "Envelope", New XElement(soap + "Body",
             New XElement(ns + (operacao.Name.LocalName & "Response"), New XElement(ns + (operacao.Name.LocalName & "Result"), resposta))))
         Dim bytes As Byte() = New Text.UTF8Encoding(False).GetBytes(envelope.ToString(SaveOptions.DisableFormatting))
+        ' One request a connection: Mono's HttpListener over HTTPS now and then misses the second
+        ' request of a kept-alive connection, and the client then waits for its time-out.
+        ctx.Response.KeepAlive = False
         ctx.Response.ContentType = "text/xml; charset=utf-8"
         ctx.Response.ContentLength64 = bytes.Length
         ctx.Response.OutputStream.Write(bytes, 0, bytes.Length)
