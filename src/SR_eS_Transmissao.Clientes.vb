@@ -53,8 +53,8 @@ Partial Module SR_eS_Transmissao
 
     ''' <summary>
     ''' O endereço do web service. Com a chave eSocial_Servidor no app.config (por exemplo
-    ''' "https://127.0.0.1:8443/"), a chamada vai a esse servidor, com o host e o caminho escolhidos
-    ''' pelo código no caminho: https://127.0.0.1:8443/webservices.envio.esocial.gov.br/servicos/...
+    ''' "https://localhost:8443/"), a chamada vai a esse servidor, com o host e o caminho escolhidos
+    ''' pelo código no caminho: https://localhost:8443/webservices.envio.esocial.gov.br/servicos/...
     ''' </summary>
     Friend Function eSocial_Endereco_Servidor(ByVal wEndereco As System.ServiceModel.EndpointAddress) As System.ServiceModel.EndpointAddress
         Dim wServidor As String = System.Configuration.ConfigurationManager.AppSettings("eSocial_Servidor")
