@@ -1378,9 +1378,9 @@ SAI_Rotina:
     End Sub
 
     ''' <summary>
-    ''' Name of an employee (read into xTabCAD2, so xRow_CAD is kept).
+    ''' Name of an employee (read into xTabCAD2, so xRow_CAD is kept); Frm400's listing uses it too.
     ''' </summary>
-    Private Function Menus_Nome(ByVal wRegistro As Long) As String
+    Friend Shared Function Menus_Nome(ByVal wRegistro As Long) As String
         Dim wn As Short = nTabCAD
         nTabCAD = 2
         Call ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = ?", "tabcad", "FOLHAnnn", wRegistro)

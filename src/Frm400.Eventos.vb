@@ -430,7 +430,7 @@ Partial Public Class Frm400
             If Not wOK Then Continue For
             wQtd += 1
             Call ZeroAntes(xRow_REG("registro"), 8)
-            w1s = CampoZero & "  " & Mid(Frm400_Nome(xRow_REG("registro")) & Space(40), 1, 40) & "  "
+            w1s = CampoZero & "  " & Mid(Frm200.Menus_Nome(xRow_REG("registro")) & Space(40), 1, 40) & "  "
             Call BarraData(xRow_REG("data1i"), "I")
             w1s = w1s & wd & "  "
             If Val(xRow_REG("data1f")) > 0 Then
@@ -453,15 +453,6 @@ Partial Public Class Frm400
         Call Preenche_FrmPrint(0, 0, "", "", "", "", "")
         FrmPRINTx.Text = "Lannelor - Listagem de " & wTitulo
     End Sub
-
-    Private Function Frm400_Nome(ByVal wRegistro As Long) As String
-        Dim wn As Short = nTabCAD
-        nTabCAD = 2
-        Call ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = ?", "tabcad", "FOLHAnnn", wRegistro)
-        nTabCAD = wn
-        If xTabCAD2.Rows.Count = 0 Then Return ""
-        Return RTrim(xTabCAD2.Rows(0)("nome") & "")
-    End Function
 
     ''' <summary>
     ''' MANAD of the year: the opening block (0000, 0001, 0990), then block K (register, cost

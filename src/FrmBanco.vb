@@ -100,6 +100,13 @@ Public Class FrmBanco
         Gravacao_BANCO_Empresa_Funcionario()
         If ERRO = "E" Then Exit Sub
 
+        Volta_Frm200()
+    End Sub
+
+    ''' <summary>
+    ''' Clears the screen, leaves the bank choice (BANCO_PAGADOR) and goes back to the main screen.
+    ''' </summary>
+    Private Sub Volta_Frm200()
         Limpa_FrmBanco()
         If Opcao1(ELop) = "BANCO_PAGADOR" Then
             ELop = ELop - 1
@@ -162,15 +169,7 @@ Public Class FrmBanco
             Exit Sub
         End If
 
-        Limpa_FrmBanco()
-        If Opcao1(ELop) = "BANCO_PAGADOR" Then
-            ELop = ELop - 1
-            If ELop < 0 Then ELop = 0
-        End If
-        FrmBancox.Hide()
-        Load_Frm200()
-        Frm200x.Show()
-        Frm200x.Focus()
+        Volta_Frm200()
         wwTimer1x = ""
         Timer1x = 0
     End Sub

@@ -97,16 +97,6 @@ SAI_cmdSelecao:
     ' ---------------------------------------------------------------------------------------------
 
     ''' <summary>
-    ''' Valor de uma coluna da linha como texto ("" quando nulo ou quando a coluna não existe).
-    ''' </summary>
-    Private Function RegSel_Campo(ByVal wRow As System.Data.DataRow, ByVal wCampo As String) As String
-        If wRow Is Nothing Then Return ""
-        If Not wRow.Table.Columns.Contains(wCampo) Then Return ""
-        If IsDBNull(wRow(wCampo)) Then Return ""
-        Return CStr(wRow(wCampo))
-    End Function
-
-    ''' <summary>
     ''' Linha de 300 posições com registro, " - " e o nome (colunas 1 a 51 da lista da seleção).
     ''' </summary>
     Private Function RegSel_Linha_Base(ByVal wItem As String) As String
@@ -145,17 +135,17 @@ SAI_cmdSelecao:
         For z9 As Integer = 1 To ELselREG
             Call Leitura_TABCAD_1REG(mselREG(z9))
             If ERRO = "E" Then ERRO = "" : Continue For
-            Dim wNome As String = RTrim(RegSel_Campo(xRow_CAD, "nome"))
+            Dim wNome As String = RTrim(Preenche_Campo(xRow_CAD, "nome"))
             If Len(wNome) > 40 Then wNome = Mid(wNome, 1, 40)
             Call ZeroAntes(mselREG(z9), 8)
             Dim wReg As String = CampoZero
-            Call BarraData(RegSel_Campo(xRow_CAD, "dataadmissao"), "I")
+            Call BarraData(Preenche_Campo(xRow_CAD, "dataadmissao"), "I")
             Dim wAdm As String = wd
-            Call PONTUA(Val(RegSel_Campo(xRow_CAD, "salariow")), 2)
+            Call PONTUA(Val(Preenche_Campo(xRow_CAD, "salariow")), 2)
             If Len(wwsNew(1)) > 10 Then wwsNew(1) = Mid(wwsNew(1), 1, 10)
             Dim wUnidade As String = "por Mes"
-            If RegSel_Campo(xRow_CAD, "tiposalw") = "D" Then wUnidade = "por Dia"
-            If RegSel_Campo(xRow_CAD, "tiposalw") = "H" Then wUnidade = "por Hora"
+            If Preenche_Campo(xRow_CAD, "tiposalw") = "D" Then wUnidade = "por Dia"
+            If Preenche_Campo(xRow_CAD, "tiposalw") = "H" Then wUnidade = "por Hora"
             FrmMovIx.ListREGS.Items.Add(wReg & " - " & wNome & Space(41 - Len(wNome)) & wAdm & " R$" & Space(10 - Len(wwsNew(1))) & wwsNew(1) & " " & wUnidade)
         Next
 
@@ -170,7 +160,7 @@ SAI_cmdSelecao:
 
         If Opcao1(ELop) = "FRMMOVI_OUTRO_REG" Then
             ELop = ELop - 1 : If ELop < 0 Then ELop = 0
-            If xRow_Verba IsNot Nothing AndAlso RegSel_Campo(xRow_Verba, "unidade") = "V" Then
+            If xRow_Verba IsNot Nothing AndAlso Preenche_Campo(xRow_Verba, "unidade") = "V" Then
                 FrmMovIx.txtMOV_VALOR.Focus()
             Else
                 FrmMovIx.txtMOV_QTD.Focus()
@@ -188,7 +178,7 @@ SAI_cmdSelecao:
             Call Leitura_TABCAD_1REG(mselREG(z9))
             If ERRO = "E" Then ERRO = "" : Continue For
             Call ZeroAntes(mselREG(z9), 8)
-            FrmFunVTx.ListREG.Items.Add(CampoZero & " - " & RTrim(RegSel_Campo(xRow_CAD, "nome")))
+            FrmFunVTx.ListREG.Items.Add(CampoZero & " - " & RTrim(Preenche_Campo(xRow_CAD, "nome")))
         Next
         FrmFunVTx.lblListREG.Text = "Funcionários para Mudança de VALE TRANSPORTE:" & Str(FrmFunVTx.ListREG.Items.Count)
         FrmFunVTx.Show()
@@ -254,58 +244,58 @@ SAI_cmdSelecao:
 
             Select Case Opcao
                 Case "CAD_FUN_ALT_ADIANTA"
-                    Dim wValor As String = CStr(Val(RegSel_Campo(xRow_CAD, "peradianta")))
+                    Dim wValor As String = CStr(Val(Preenche_Campo(xRow_CAD, "peradianta")))
                     Call RegSel_Poe(wLinha, 60, Microsoft.VisualBasic.Right(Space(12) & wValor, 12))
                 Case "CAD_FUN_ALT_AGENTENOCIVO"
-                    Call RegSel_Poe(wLinha, 60, Mid(RegSel_Campo(xRow_CAD, "agentenocivo") & " ", 1, 1))
+                    Call RegSel_Poe(wLinha, 60, Mid(Preenche_Campo(xRow_CAD, "agentenocivo") & " ", 1, 1))
                 Case "CAD_FUN_ALT_CC"
-                    Call RegSel_Poe(wLinha, 62, Microsoft.VisualBasic.Left(RTrim(RegSel_Campo(xRow_CAD, "centrocusto")) & Space(16), 16))
+                    Call RegSel_Poe(wLinha, 62, Microsoft.VisualBasic.Left(RTrim(Preenche_Campo(xRow_CAD, "centrocusto")) & Space(16), 16))
                 Case "CAD_FUN_ALT_FAIXASAL"
-                    Call RegSel_Poe(wLinha, 66, Microsoft.VisualBasic.Left(RTrim(RegSel_Campo(xRow_CAD, "faixasal")) & Space(8), 8))
+                    Call RegSel_Poe(wLinha, 66, Microsoft.VisualBasic.Left(RTrim(Preenche_Campo(xRow_CAD, "faixasal")) & Space(8), 8))
                 Case "CAD_FUN_ALT_FILIAL"
-                    Call ZeroAntes(Val(RegSel_Campo(xRow_CAD, "filial")), 6)
+                    Call ZeroAntes(Val(Preenche_Campo(xRow_CAD, "filial")), 6)
                     Call RegSel_Poe(wLinha, 65, Mid(CampoZero, 1, 4) & "-" & Mid(CampoZero, 5, 2))
                 Case "CAD_FUN_ALT_FUNCAO"
-                    Call ZeroAntes(Val(RegSel_Campo(xRow_CAD, "funcao")), 6)
+                    Call ZeroAntes(Val(Preenche_Campo(xRow_CAD, "funcao")), 6)
                     Call RegSel_Poe(wLinha, 62, CampoZero)
                 Case "CAD_FUN_ALT_LT"
-                    Call ZeroAntes(Val(RegSel_Campo(xRow_CAD, "localtrabalho")), 6)
+                    Call ZeroAntes(Val(Preenche_Campo(xRow_CAD, "localtrabalho")), 6)
                     Call RegSel_Poe(wLinha, 62, CampoZero)
                 Case "CAD_FUN_ALT_HORARIO"
-                    Call ZeroAntes(Val(RegSel_Campo(xRow_CAD, "horario")), 6)
+                    Call ZeroAntes(Val(Preenche_Campo(xRow_CAD, "horario")), 6)
                     Call RegSel_Poe(wLinha, 64, CampoZero)
                 Case "CAD_FUN_ALT_HORASTRABMES"
-                    Call ZeroAntes(Val(RegSel_Campo(xRow_CAD, "horastrab")), 3)
+                    Call ZeroAntes(Val(Preenche_Campo(xRow_CAD, "horastrab")), 3)
                     Call RegSel_Poe(wLinha, 61, CampoZero)
                 Case "CAD_FUN_ALT_HORASTRABSEMANA"
-                    Call ZeroAntes(Val(RegSel_Campo(xRow_CAD, "horastrabsemana")), 2)
+                    Call ZeroAntes(Val(Preenche_Campo(xRow_CAD, "horastrabsemana")), 2)
                     Call RegSel_Poe(wLinha, 61, CampoZero)
                 Case "CAD_FUN_ALT_SINDICATO"
-                    Call ZeroAntes(Val(RegSel_Campo(xRow_CAD, "sindicato")), 6)
+                    Call ZeroAntes(Val(Preenche_Campo(xRow_CAD, "sindicato")), 6)
                     Call RegSel_Poe(wLinha, 64, CampoZero)
                 Case "CAD_FUN_ALT_TIPOSALARIO"
-                    Call RegSel_Poe(wLinha, 62, Mid(RegSel_Campo(xRow_CAD, "tiposal") & " ", 1, 1))
+                    Call RegSel_Poe(wLinha, 62, Mid(Preenche_Campo(xRow_CAD, "tiposal") & " ", 1, 1))
                 Case "CAD_FUN_ALT_CATEGORIA"
-                    Call ZeroAntes(Val(RegSel_Campo(xRow_CAD, "esocial_tab01_categoria")), 3)
+                    Call ZeroAntes(Val(Preenche_Campo(xRow_CAD, "esocial_tab01_categoria")), 3)
                     Call RegSel_Poe(wLinha, 201, CampoZero)
                 Case "CAD_FUN_ALT_INS"
-                    Call ZeroAntes(Val(RegSel_Campo(xRow_CAD, "insalubridade")), 5)
+                    Call ZeroAntes(Val(Preenche_Campo(xRow_CAD, "insalubridade")), 5)
                     Call RegSel_Poe(wLinha, 67, CampoZero)
                 Case "CAD_FUN_ALT_PER"
-                    Call ZeroAntes(Val(RegSel_Campo(xRow_CAD, "periculosidade")), 5)
+                    Call ZeroAntes(Val(Preenche_Campo(xRow_CAD, "periculosidade")), 5)
                     Call RegSel_Poe(wLinha, 67, CampoZero)
                 Case "CAD_FUN_ALT_RISCOVIDA"
-                    Call ZeroAntes(Val(RegSel_Campo(xRow_CAD, "riscovida")), 5)
+                    Call ZeroAntes(Val(Preenche_Campo(xRow_CAD, "riscovida")), 5)
                     Call RegSel_Poe(wLinha, 67, CampoZero)
                 Case "CAD_FUN_ALT_CONTRATOEXPERIENCIA"
                     ' Final atual do contrato (tabreg 1/167): a prorrogação (data2f) quando há.
                     Call Leitura_TabREG(CStr(mselREG(z9 + 1)), "1", "167", "", "", "", "", "", "", "", "", "", "data1i DESC")
                     If xTabREG.Rows.Count > 0 Then
                         xRow_REG = xTabREG.Rows(0)
-                        If Val(RegSel_Campo(xRow_REG, "ref2")) > 0 Then
-                            Call BarraData(RegSel_Campo(xRow_REG, "data2f"), "I")
+                        If Val(Preenche_Campo(xRow_REG, "ref2")) > 0 Then
+                            Call BarraData(Preenche_Campo(xRow_REG, "data2f"), "I")
                         Else
-                            Call BarraData(RegSel_Campo(xRow_REG, "data1f"), "I")
+                            Call BarraData(Preenche_Campo(xRow_REG, "data1f"), "I")
                         End If
                         Call RegSel_Poe(wLinha, 62, wd)
                     End If
@@ -341,13 +331,13 @@ SAI_cmdSelecao:
             Call Leitura_TabREG(CStr(mselREG(z9 + 1)), "32", "", "", "", "", "", "", "", "", "", "", "data1i")
             For z8 As Integer = 0 To xTabREG.Rows.Count - 1
                 xRow_REG = xTabREG.Rows(z8)
-                If Val(RegSel_Campo(xRow_REG, "data1f")) = 0 Then
+                If Val(Preenche_Campo(xRow_REG, "data1f")) = 0 Then
                     Dim wLinha As String = wBase
-                    Call ZeroAntes(Val(RegSel_Campo(xRow_REG, "op2")), 6)
+                    Call ZeroAntes(Val(Preenche_Campo(xRow_REG, "op2")), 6)
                     Call RegSel_Poe(wLinha, 51, CampoZero)
-                    Call BarraData(RegSel_Campo(xRow_REG, "data1i"), "I")
+                    Call BarraData(Preenche_Campo(xRow_REG, "data1i"), "I")
                     Call RegSel_Poe(wLinha, 60, "desde " & wd)
-                    Call ZeroAntes(Val(RegSel_Campo(xRow_REG, "acesso")), 8)
+                    Call ZeroAntes(Val(Preenche_Campo(xRow_REG, "acesso")), 8)
                     Call RegSel_Poe(wLinha, 108, CampoZero)
                     FrmFun5x.ListREG.Items.Add(wLinha)
                     wAchou = True
@@ -404,13 +394,13 @@ SAI_cmdSelecao:
             Call Leitura_TABCAD_1REG(mselREG(z9 + 1))
             If ERRO = "E" Then ERRO = "" : Continue For
             Dim wLinha As String = RegSel_Linha_Base(Mid(wItens(z9), 1, 50))
-            Call BarraData(RegSel_Campo(xRow_CAD, "dataavisoprevio"), "I")
+            Call BarraData(Preenche_Campo(xRow_CAD, "dataavisoprevio"), "I")
             Call RegSel_Poe(wLinha, 54, wd)
-            Call BarraData(RegSel_Campo(xRow_CAD, "datademissao"), "I")
+            Call BarraData(Preenche_Campo(xRow_CAD, "datademissao"), "I")
             Call RegSel_Poe(wLinha, 69, wd)
             FrmFun5x.ListREG.Items.Add(Microsoft.VisualBasic.Left(wLinha, 100))
-            If wMotivo = "" And Val(RegSel_Campo(xRow_CAD, "motivodemissao")) > 0 Then
-                Call ZeroAntes(Val(RegSel_Campo(xRow_CAD, "motivodemissao")), 2)
+            If wMotivo = "" And Val(Preenche_Campo(xRow_CAD, "motivodemissao")) > 0 Then
+                Call ZeroAntes(Val(Preenche_Campo(xRow_CAD, "motivodemissao")), 2)
                 wMotivo = CampoZero & " - Motivo registrado no Aviso Prévio"
             End If
         Next
@@ -473,20 +463,20 @@ SAI_cmdSelecao:
             Call Leitura_TabREG(CStr(mselREG(z9)), "21", "", "", "", "", "", "", "", "", "", "", "data1i")
             For z8 As Integer = 0 To xTabREG.Rows.Count - 1
                 xRow_REG = xTabREG.Rows(z8)
-                Dim wOp2 As Integer = Val(RegSel_Campo(xRow_REG, "op2"))
+                Dim wOp2 As Integer = Val(Preenche_Campo(xRow_REG, "op2"))
                 If wOp2 <> 1 And wOp2 <> 2 Then Continue For
                 If Opcao = "EVENTOS_FALTAS_CANCELAR_JUSTIFICAR" And wOp2 <> 1 Then Continue For
                 Dim wLinha As String = Space(100)
-                Call BarraData(RegSel_Campo(xRow_REG, "data1i"), "I")
+                Call BarraData(Preenche_Campo(xRow_REG, "data1i"), "I")
                 Call RegSel_Poe(wLinha, 1, wd)
-                If RegSel_Campo(xRow_REG, "data1i") < FolhaUSU_DataI Then Call RegSel_Poe(wLinha, 12, "*")
+                If Preenche_Campo(xRow_REG, "data1i") < FolhaUSU_DataI Then Call RegSel_Poe(wLinha, 12, "*")
                 If wOp2 = 2 Then Call RegSel_Poe(wLinha, 19, " - Jus")
                 Call ZeroAntes(mselREG(z9), 6)
                 Dim wNome As String = ""
                 Call Leitura_TABCAD_1REG(mselREG(z9))
-                If ERRO = "E" Then ERRO = "" Else wNome = RTrim(RegSel_Campo(xRow_CAD, "nome"))
+                If ERRO = "E" Then ERRO = "" Else wNome = RTrim(Preenche_Campo(xRow_CAD, "nome"))
                 Call RegSel_Poe(wLinha, 36, Microsoft.VisualBasic.Left(CampoZero & " - " & wNome & Space(51), 51))
-                Call ZeroAntes(Val(RegSel_Campo(xRow_REG, "acesso")), 8)
+                Call ZeroAntes(Val(Preenche_Campo(xRow_REG, "acesso")), 8)
                 Call RegSel_Poe(wLinha, 88, CampoZero)
                 FrmFun5x.ListDados.Items.Add(RTrim(wLinha))
             Next
@@ -529,8 +519,8 @@ SAI_cmdSelecao:
         Call Leitura_TABTAB("", "")
         For z9 As Integer = 0 To xTabTab.Rows.Count - 1
             xRow_TABTAB = xTabTab.Rows(z9)
-            If RegSel_Campo(xRow_TABTAB, "situacao") <> "A" Then Continue For
-            Dim wNome As String = RegSel_Campo(xRow_TABTAB, "nome")
+            If Preenche_Campo(xRow_TABTAB, "situacao") <> "A" Then Continue For
+            Dim wNome As String = Preenche_Campo(xRow_TABTAB, "nome")
             Dim wFabrica As String = Mid(wNome, 1, 8)
             Dim wMeses As Integer = Val(Mid(wNome, 9, 4))
             Dim wLinha As String = Space(208)
@@ -539,7 +529,7 @@ SAI_cmdSelecao:
                 Call Data_Xmeses_Data(wFabrica, wMeses, "I")
                 If Val(wd) > 0 And wd < HojeInvertido Then wVencido = True
             End If
-            Dim wTexto As String = "CA " & RTrim(RegSel_Campo(xRow_TABTAB, "codigo")) & " - " & RTrim(RegSel_Campo(xRow_TABTAB, "textomemo"))
+            Dim wTexto As String = "CA " & RTrim(Preenche_Campo(xRow_TABTAB, "codigo")) & " - " & RTrim(Preenche_Campo(xRow_TABTAB, "textomemo"))
             If wVencido Then wTexto = ">> V " & wTexto
             Call RegSel_Poe(wLinha, 1, Microsoft.VisualBasic.Left(wTexto, 66))
             Call BarraData(wFabrica, "I")
@@ -547,7 +537,7 @@ SAI_cmdSelecao:
             Call ZeroAntes(wMeses, 2)
             Call RegSel_Poe(wLinha, 80, "Meses:")
             Call RegSel_Poe(wLinha, 91, Microsoft.VisualBasic.Right(CampoZero, 2))
-            Call ZeroAntes(Val(RegSel_Campo(xRow_TABTAB, "acesso")), 8)
+            Call ZeroAntes(Val(Preenche_Campo(xRow_TABTAB, "acesso")), 8)
             Call RegSel_Poe(wLinha, 201, CampoZero)
             FrmFun5x.ListDados.Items.Add(wLinha)
         Next
@@ -590,26 +580,26 @@ SAI_cmdSelecao:
         For z9 As Integer = 1 To ELselREG
             Call Leitura_TABCAD_1REG(mselREG(z9))
             If ERRO = "E" Then ERRO = "" : Continue For
-            Dim wNome As String = RTrim(RegSel_Campo(xRow_CAD, "nome"))
+            Dim wNome As String = RTrim(Preenche_Campo(xRow_CAD, "nome"))
             Call Leitura_TabREG(CStr(mselREG(z9)), "250", "", "", "", "", "", "", "", "", "", "", "data1i")
             For z8 As Integer = 0 To xTabREG.Rows.Count - 1
                 xRow_REG = xTabREG.Rows(z8)
-                If Val(RegSel_Campo(xRow_REG, "data2f")) > 0 Then Continue For
+                If Val(Preenche_Campo(xRow_REG, "data2f")) > 0 Then Continue For
                 Dim wLinha As String = Space(115)
                 Call ZeroAntes(mselREG(z9), 6)
                 Call RegSel_Poe(wLinha, 1, Microsoft.VisualBasic.Left(CampoZero & " - " & wNome & Space(40), 40))
                 TabTab = 0
-                Acesso_TABTAB = Val(RegSel_Campo(xRow_REG, "ref1"))
+                Acesso_TABTAB = Val(Preenche_Campo(xRow_REG, "ref1"))
                 Dim wEPI As String = ""
                 If Acesso_TABTAB > 0 Then
                     Call Leitura_TABTAB("", "")
-                    If xTabTab.Rows.Count > 0 Then wEPI = "CA " & RTrim(RegSel_Campo(xTabTab.Rows(0), "codigo")) & " - " & RTrim(RegSel_Campo(xTabTab.Rows(0), "textomemo"))
+                    If xTabTab.Rows.Count > 0 Then wEPI = "CA " & RTrim(Preenche_Campo(xTabTab.Rows(0), "codigo")) & " - " & RTrim(Preenche_Campo(xTabTab.Rows(0), "textomemo"))
                 End If
                 Acesso_TABTAB = 0
                 Call RegSel_Poe(wLinha, 42, Microsoft.VisualBasic.Left(wEPI & Space(50), 50))
-                Call BarraData(RegSel_Campo(xRow_REG, "data1i"), "I")
+                Call BarraData(Preenche_Campo(xRow_REG, "data1i"), "I")
                 Call RegSel_Poe(wLinha, 94, wd)
-                Call ZeroAntes(Val(RegSel_Campo(xRow_REG, "acesso")), 8)
+                Call ZeroAntes(Val(Preenche_Campo(xRow_REG, "acesso")), 8)
                 Call RegSel_Poe(wLinha, 108, CampoZero)
                 FrmFun5x.ListREG.Items.Add(wLinha)
             Next
@@ -698,7 +688,7 @@ SAI_cmdSelecao:
             Exit Sub
         End If
         Call ZeroAntes(mselREG(1), 6)
-        FrmFerias1x.Text = "Lannelor:  Férias de " & CampoZero & " - " & RTrim(RegSel_Campo(xRow_CAD, "nome"))
+        FrmFerias1x.Text = "Lannelor:  Férias de " & CampoZero & " - " & RTrim(Preenche_Campo(xRow_CAD, "nome"))
         FrmFerias1x.txtFerias_DataI_Gozo.Text = ""
         FrmFerias1x.txtQtdDias.Text = ""
         FrmFerias1x.lblFerias_DataF_Gozo2.Text = ""

@@ -36,14 +36,7 @@ Partial Module SR_EvitaDUP
     ''' para os outros tipos).
     ''' </summary>
     Public Sub EvitaDUP_eSocial_XML_9991_IdeEmpregador(ByVal w As System.Xml.XmlWriter)
-        w.WriteStartElement("ideEmpregador")
-        w.WriteElementString("tpInsc", Trim(xRow_EMP("cnpj_tipo")))
-        If Trim(xRow_EMP("cnpj_tipo")) = "1" Then
-            w.WriteElementString("nrInsc", Mid(Trim(xRow_EMP("cnpj")), 1, 8))
-        Else
-            w.WriteElementString("nrInsc", Trim(xRow_EMP("cnpj")))
-        End If
-        w.WriteEndElement()
+        Call eSocial_ideEmpregador(w)
     End Sub
 
     ''' <summary>

@@ -39,13 +39,6 @@ Partial Module SR_FGTS84
         Return Mid(wD, 7, 2) & Mid(wD, 5, 2) & Mid(wD, 1, 4)
     End Function
 
-    Private Function SEFIP_Campo(ByVal wLinha As System.Data.DataRow, ByVal wColuna As String) As String
-        If wLinha Is Nothing Then Return ""
-        If Not wLinha.Table.Columns.Contains(wColuna) Then Return ""
-        If IsDBNull(wLinha(wColuna)) Then Return ""
-        Return CStr(wLinha(wColuna))
-    End Function
-
     '----------------------------------------------------------------------------------------------
     ' REG00: responsável pelo arquivo (tabresp; sem responsável cadastrado, a própria empresa) e
     ' os dados do recolhimento escolhidos no Frm400 (405 competência, 406 modalidade, 407
@@ -70,29 +63,29 @@ Partial Module SR_FGTS84
 
         Leitura_TabRESP()
         If QtdReg1_RESP > 0 Then
-            FGTS00.InscricaoTipo = SEFIP_Num(SEFIP_Campo(xRow_RESP, "tipo"), 1)
-            FGTS00.InscricaoNumero = SEFIP_Num(SEFIP_Campo(xRow_RESP, "cnpj"), 14)
-            FGTS00.RazaoSocialResponsavel = SEFIP_Alfa(SEFIP_Campo(xRow_RESP, "nome"), 30)
-            FGTS00.NomeContato = SEFIP_Alfa(SEFIP_Campo(xRow_RESP, "contato"), 20)
-            FGTS00.Endereco = SEFIP_Alfa(RTrim(SEFIP_Campo(xRow_RESP, "endereco")) & " " & RTrim(SEFIP_Campo(xRow_RESP, "numero")) & " " & RTrim(SEFIP_Campo(xRow_RESP, "complemento")), 50)
-            FGTS00.Bairro = SEFIP_Alfa(SEFIP_Campo(xRow_RESP, "bairro"), 20)
-            FGTS00.CEP = SEFIP_Num(SEFIP_Campo(xRow_RESP, "cep"), 8)
-            FGTS00.Cidade = SEFIP_Alfa(SEFIP_Campo(xRow_RESP, "cidade"), 20)
-            FGTS00.Estado = SEFIP_Alfa(SEFIP_Campo(xRow_RESP, "estado"), 2)
-            FGTS00.Telefone = SEFIP_Num(SEFIP_Campo(xRow_RESP, "ddd") & SEFIP_Campo(xRow_RESP, "fone"), 12)
-            FGTS00.eMail = Left(LCase(Trim(SEFIP_Campo(xRow_RESP, "email"))) & Space(60), 60)
+            FGTS00.InscricaoTipo = SEFIP_Num(Preenche_Campo(xRow_RESP, "tipo"), 1)
+            FGTS00.InscricaoNumero = SEFIP_Num(Preenche_Campo(xRow_RESP, "cnpj"), 14)
+            FGTS00.RazaoSocialResponsavel = SEFIP_Alfa(Preenche_Campo(xRow_RESP, "nome"), 30)
+            FGTS00.NomeContato = SEFIP_Alfa(Preenche_Campo(xRow_RESP, "contato"), 20)
+            FGTS00.Endereco = SEFIP_Alfa(RTrim(Preenche_Campo(xRow_RESP, "endereco")) & " " & RTrim(Preenche_Campo(xRow_RESP, "numero")) & " " & RTrim(Preenche_Campo(xRow_RESP, "complemento")), 50)
+            FGTS00.Bairro = SEFIP_Alfa(Preenche_Campo(xRow_RESP, "bairro"), 20)
+            FGTS00.CEP = SEFIP_Num(Preenche_Campo(xRow_RESP, "cep"), 8)
+            FGTS00.Cidade = SEFIP_Alfa(Preenche_Campo(xRow_RESP, "cidade"), 20)
+            FGTS00.Estado = SEFIP_Alfa(Preenche_Campo(xRow_RESP, "estado"), 2)
+            FGTS00.Telefone = SEFIP_Num(Preenche_Campo(xRow_RESP, "ddd") & Preenche_Campo(xRow_RESP, "fone"), 12)
+            FGTS00.eMail = Left(LCase(Trim(Preenche_Campo(xRow_RESP, "email"))) & Space(60), 60)
         Else
             Linha_Endereco_Empresa()
-            FGTS00.InscricaoTipo = SEFIP_Num(SEFIP_Campo(xRow_EMP, "cnpj_tipo"), 1)
-            FGTS00.InscricaoNumero = SEFIP_Num(SEFIP_Campo(xRow_EMP, "cnpj"), 14)
-            FGTS00.RazaoSocialResponsavel = SEFIP_Alfa(SEFIP_Campo(xRow_EMP, "razaosocial"), 30)
-            FGTS00.NomeContato = SEFIP_Alfa(SEFIP_Campo(xRow_EMP, "nomefantasia"), 20)
+            FGTS00.InscricaoTipo = SEFIP_Num(Preenche_Campo(xRow_EMP, "cnpj_tipo"), 1)
+            FGTS00.InscricaoNumero = SEFIP_Num(Preenche_Campo(xRow_EMP, "cnpj"), 14)
+            FGTS00.RazaoSocialResponsavel = SEFIP_Alfa(Preenche_Campo(xRow_EMP, "razaosocial"), 30)
+            FGTS00.NomeContato = SEFIP_Alfa(Preenche_Campo(xRow_EMP, "nomefantasia"), 20)
             FGTS00.Endereco = SEFIP_Alfa(RTrim(wwsNew(91)) & " " & RTrim(wwsNew(2)) & " " & RTrim(wwsNew(3)), 50)
             FGTS00.Bairro = SEFIP_Alfa(wwsNew(4), 20)
             FGTS00.CEP = SEFIP_Num(wwsNew(6), 8)
             FGTS00.Cidade = SEFIP_Alfa(wwsNew(5), 20)
             FGTS00.Estado = SEFIP_Alfa(wwsNew(7), 2)
-            FGTS00.Telefone = SEFIP_Num(SEFIP_Campo(xRow_EMP, "ddd") & SEFIP_Campo(xRow_EMP, "telefone"), 12)
+            FGTS00.Telefone = SEFIP_Num(Preenche_Campo(xRow_EMP, "ddd") & Preenche_Campo(xRow_EMP, "telefone"), 12)
             FGTS00.eMail = Space(60)
         End If
 
@@ -109,8 +102,8 @@ Partial Module SR_FGTS84
         If Len(CampoNumero) = 8 Then FGTS00.DataRecINSS = CampoNumero
         FGTS00.IndiceAtrasoINSS = Space(7)
         ' Fornecedor da folha = a própria empresa
-        FGTS00.InscricaoTipoCOMSIST = SEFIP_Num(SEFIP_Campo(xRow_EMP, "cnpj_tipo"), 1)
-        FGTS00.InscricaoNumeroCOMSIST = SEFIP_Num(SEFIP_Campo(xRow_EMP, "cnpj"), 14)
+        FGTS00.InscricaoTipoCOMSIST = SEFIP_Num(Preenche_Campo(xRow_EMP, "cnpj_tipo"), 1)
+        FGTS00.InscricaoNumeroCOMSIST = SEFIP_Num(Preenche_Campo(xRow_EMP, "cnpj"), 14)
         FGTS00.Brancos18 = Space(18)
         FGTS00.FimLinha = "*"
         FGTS00.Final = vbCrLf
@@ -126,12 +119,12 @@ Partial Module SR_FGTS84
     Public Sub Gravacao_SEFIP_REG10(ByVal wCNPJ As String)
         ELLocal += 1 : LocalPro(ELLocal) = "SR_FGTS84 = Gravacao_SEFIP_REG10"
 
-        Dim wRisco As Double = Val(SEFIP_Campo(xRow_EMP, "risco"))
+        Dim wRisco As Double = Val(Preenche_Campo(xRow_EMP, "risco"))
 
-        wSEFIP_InscricaoTipo = SEFIP_Num(SEFIP_Campo(xRow_EMP, "cnpj_tipo"), 1)
+        wSEFIP_InscricaoTipo = SEFIP_Num(Preenche_Campo(xRow_EMP, "cnpj_tipo"), 1)
         wSEFIP_InscricaoNumero = SEFIP_Num(wCNPJ, 14)
 
-        If SEFIP_Num(wCNPJ, 14) <> SEFIP_Num(SEFIP_Campo(xRow_EMP, "cnpj"), 14) And Not xRow_Filial Is Nothing Then
+        If SEFIP_Num(wCNPJ, 14) <> SEFIP_Num(Preenche_Campo(xRow_EMP, "cnpj"), 14) And Not xRow_Filial Is Nothing Then
             Linha_Endereco_Filial()
         Else
             Linha_Endereco_Empresa()
@@ -141,25 +134,25 @@ Partial Module SR_FGTS84
         FGTS10.InscricaoTipo = wSEFIP_InscricaoTipo
         FGTS10.InscricaoNumero = wSEFIP_InscricaoNumero
         FGTS10.Zeros36 = New String("0"c, 36)
-        FGTS10.RazaoSocial = SEFIP_Alfa(SEFIP_Campo(xRow_EMP, "razaosocial"), 40)
+        FGTS10.RazaoSocial = SEFIP_Alfa(Preenche_Campo(xRow_EMP, "razaosocial"), 40)
         FGTS10.Endereco = SEFIP_Alfa(RTrim(wwsNew(91)) & " " & RTrim(wwsNew(2)) & " " & RTrim(wwsNew(3)), 50)
         FGTS10.Bairro = SEFIP_Alfa(wwsNew(4), 20)
         FGTS10.CEP = SEFIP_Num(wwsNew(6), 8)
         FGTS10.Cidade = SEFIP_Alfa(wwsNew(5), 20)
         FGTS10.Estado = SEFIP_Alfa(wwsNew(7), 2)
-        FGTS10.Telefone = SEFIP_Num(SEFIP_Campo(xRow_EMP, "ddd") & SEFIP_Campo(xRow_EMP, "telefone"), 12)
+        FGTS10.Telefone = SEFIP_Num(Preenche_Campo(xRow_EMP, "ddd") & Preenche_Campo(xRow_EMP, "telefone"), 12)
         FGTS10.NovoEndereco = "N"
-        FGTS10.CNAE = SEFIP_Num(SEFIP_Campo(xRow_EMP, "cnae"), 7)
+        FGTS10.CNAE = SEFIP_Num(Preenche_Campo(xRow_EMP, "cnae"), 7)
         FGTS10.NovaCnae = "N"
         ' RAT com 1 decimal: 1% = 10, 2% = 20, 3% = 30
         FGTS10.AliquotaRAT = SEFIP_Num(CInt(wRisco * 10), 2)
         FGTS10.Centralizador = "0"
-        If Val(SEFIP_Campo(xRow_EMP, "simples")) = 2 Or Val(SEFIP_Campo(xRow_EMP, "simples")) = 3 Then FGTS10.Simples = "2" Else FGTS10.Simples = "1"
-        FGTS10.FPAS = SEFIP_Num(SEFIP_Campo(xRow_EMP, "gps_fpas"), 3)
+        If Val(Preenche_Campo(xRow_EMP, "simples")) = 2 Or Val(Preenche_Campo(xRow_EMP, "simples")) = 3 Then FGTS10.Simples = "2" Else FGTS10.Simples = "1"
+        FGTS10.FPAS = SEFIP_Num(Preenche_Campo(xRow_EMP, "gps_fpas"), 3)
         Calculo_Total_Terceiros()
         FGTS10.CodigoTerceiros = SEFIP_Num(Total_Terceiros_SEFIP, 4)
-        FGTS10.CodigoPagGPS = SEFIP_Num(SEFIP_Campo(xRow_EMP, "gps_cod_pg"), 4)
-        FGTS10.PercIsencaoFilantropia = SEFIP_Num(SEFIP_Campo(xRow_EMP, "gps_filantropia"), 5)
+        FGTS10.CodigoPagGPS = SEFIP_Num(Preenche_Campo(xRow_EMP, "gps_cod_pg"), 4)
+        FGTS10.PercIsencaoFilantropia = SEFIP_Num(Preenche_Campo(xRow_EMP, "gps_filantropia"), 5)
         FGTS10.SalFamilia_Valor = New String("0"c, 15)
         FGTS10.SalMater_Valor = New String("0"c, 15)
         FGTS10.Contribuicao13Sal_Valor = New String("0"c, 15)
@@ -186,7 +179,7 @@ Partial Module SR_FGTS84
 
         Dim wZeros15 As String = New String("0"c, 15)
         FGTS12.CodREG = "12"
-        FGTS12.InscricaoTipo = SEFIP_Num(SEFIP_Campo(xRow_EMP, "cnpj_tipo"), 1)
+        FGTS12.InscricaoTipo = SEFIP_Num(Preenche_Campo(xRow_EMP, "cnpj_tipo"), 1)
         FGTS12.InscricaoNumero = SEFIP_Num(wCNPJ, 14)
         FGTS12.Zeros36 = New String("0"c, 36)
         FGTS12.SalMaterMes13_Valor = SEFIP_Num(Total, 15)
@@ -230,20 +223,20 @@ Partial Module SR_FGTS84
         FGTS20.CodREG = "20"
         FGTS20.InscricaoTipo = wSEFIP_InscricaoTipo
         FGTS20.InscricaoNumero = wSEFIP_InscricaoNumero
-        FGTS20.Tomador_InscricaoTipo = SEFIP_Num(SEFIP_Campo(xRow_CAD, "tomadorw_cnpj_tipo"), 1)
-        FGTS20.Tomador_InscricaoNumero = SEFIP_Num(SEFIP_Campo(xRow_CAD, "tomadorw_cnpj"), 14)
+        FGTS20.Tomador_InscricaoTipo = SEFIP_Num(Preenche_Campo(xRow_CAD, "tomadorw_cnpj_tipo"), 1)
+        FGTS20.Tomador_InscricaoNumero = SEFIP_Num(Preenche_Campo(xRow_CAD, "tomadorw_cnpj"), 14)
         FGTS20.Zeros21 = New String("0"c, 21)
-        FGTS20.Tomador_Nome = SEFIP_Alfa(SEFIP_Campo(wToma, "nome"), 40)
-        FGTS20.Tomador_Endereco = SEFIP_Alfa(RTrim(SEFIP_Campo(wToma, "endereco")) & " " & RTrim(SEFIP_Campo(wToma, "numero")) & " " & RTrim(SEFIP_Campo(wToma, "complemento")), 50)
-        Acesso_Bairro1 = Val(SEFIP_Campo(wToma, "bairro")) : Leitura_Unica_Encontra_BAIRRO()
+        FGTS20.Tomador_Nome = SEFIP_Alfa(Preenche_Campo(wToma, "nome"), 40)
+        FGTS20.Tomador_Endereco = SEFIP_Alfa(RTrim(Preenche_Campo(wToma, "endereco")) & " " & RTrim(Preenche_Campo(wToma, "numero")) & " " & RTrim(Preenche_Campo(wToma, "complemento")), 50)
+        Acesso_Bairro1 = Val(Preenche_Campo(wToma, "bairro")) : Leitura_Unica_Encontra_BAIRRO()
         FGTS20.Tomador_Bairro = Space(20)
         If ELselBairro > 0 Then FGTS20.Tomador_Bairro = SEFIP_Alfa(Mid(mBairros(ELselBairro), 10), 20)
-        FGTS20.Tomador_CEP = SEFIP_Num(SEFIP_Campo(wToma, "cep"), 8)
-        Acesso_Cidade1 = Val(SEFIP_Campo(wToma, "cidade")) : Leitura_Unica_Encontra_CIDADE()
+        FGTS20.Tomador_CEP = SEFIP_Num(Preenche_Campo(wToma, "cep"), 8)
+        Acesso_Cidade1 = Val(Preenche_Campo(wToma, "cidade")) : Leitura_Unica_Encontra_CIDADE()
         FGTS20.Tomador_Cidade = Space(20)
         If ELselCidade > 0 Then FGTS20.Tomador_Cidade = SEFIP_Alfa(Mid(mCidades(ELselCidade), 10), 20)
-        FGTS20.Tomador_Estado = SEFIP_Alfa(SEFIP_Campo(wToma, "estado"), 2)
-        FGTS20.Tomador_CodigoPagGPS = SEFIP_Num(SEFIP_Campo(xRow_EMP, "gps_cod_pg"), 4)
+        FGTS20.Tomador_Estado = SEFIP_Alfa(Preenche_Campo(wToma, "estado"), 2)
+        FGTS20.Tomador_CodigoPagGPS = SEFIP_Num(Preenche_Campo(xRow_EMP, "gps_cod_pg"), 4)
         FGTS20.Tomador_SalFamilia_Valor = New String("0"c, 15)
         FGTS20.Tomador_INSS13_Valor = New String("0"c, 15)
         FGTS20.IndicadorNegativo = "0"
@@ -261,15 +254,15 @@ Partial Module SR_FGTS84
 
     ' Partes 1/123 dos REG30 e REG32 (inscrição, tomador, PIS, admissão, categoria, nome)
     Private Sub SEFIP_Trabalhador(ByRef wPIS As String, ByRef wAdmissao As String, ByRef wCategoria As String, ByRef wNome As String, ByRef wTomaTipo As String, ByRef wTomaNumero As String)
-        wPIS = SEFIP_Num(SEFIP_Campo(xRow_CAD, "pis"), 11)
-        wAdmissao = SEFIP_Data(SEFIP_Campo(xRow_CAD, "dataadmissao"))
+        wPIS = SEFIP_Num(Preenche_Campo(xRow_CAD, "pis"), 11)
+        wAdmissao = SEFIP_Data(Preenche_Campo(xRow_CAD, "dataadmissao"))
         EvitaDUP_Qual_Categoria()
         wCategoria = SEFIP_Num(wwsNew(1), 2)
-        wNome = SEFIP_Alfa(SEFIP_Campo(xRow_CAD, "nome"), 70)
+        wNome = SEFIP_Alfa(Preenche_Campo(xRow_CAD, "nome"), 70)
         wTomaTipo = " " : wTomaNumero = Space(14)
         If wREC = 135 Or wREC = 150 Or wREC = 155 Then
-            wTomaTipo = SEFIP_Num(SEFIP_Campo(xRow_CAD, "tomadorw_cnpj_tipo"), 1)
-            wTomaNumero = SEFIP_Num(SEFIP_Campo(xRow_CAD, "tomadorw_cnpj"), 14)
+            wTomaTipo = SEFIP_Num(Preenche_Campo(xRow_CAD, "tomadorw_cnpj_tipo"), 1)
+            wTomaNumero = SEFIP_Num(Preenche_Campo(xRow_CAD, "tomadorw_cnpj"), 14)
         End If
     End Sub
 
@@ -289,14 +282,14 @@ Partial Module SR_FGTS84
 
         If Not xtabFuncao Is Nothing Then
             For z = 0 To xtabFuncao.Rows.Count - 1
-                If Val(SEFIP_Campo(xtabFuncao.Rows(z), "acesso")) = Val(SEFIP_Campo(xRow_CAD, "funcaow")) Then
-                    wCBO = SEFIP_Num(SEFIP_Campo(xtabFuncao.Rows(z), "cbo"), 6)
+                If Val(Preenche_Campo(xtabFuncao.Rows(z), "acesso")) = Val(Preenche_Campo(xRow_CAD, "funcaow")) Then
+                    wCBO = SEFIP_Num(Preenche_Campo(xtabFuncao.Rows(z), "cbo"), 6)
                     Exit For
                 End If
             Next
         End If
         ' A base do 13o vai no mês da rescisão e na competência 13
-        If Mid(FGTS_Competencia, 5, 2) = "13" Or (SEFIP_Campo(xRow_CAD, "situacao") = "D" And Mid(SEFIP_Campo(xRow_CAD, "datademissao"), 1, 6) = Mid(FolhaUSU_DataF, 1, 6)) Then
+        If Mid(FGTS_Competencia, 5, 2) = "13" Or (Preenche_Campo(xRow_CAD, "situacao") = "D" And Mid(Preenche_Campo(xRow_CAD, "datademissao"), 1, 6) = Mid(FolhaUSU_DataF, 1, 6)) Then
             wBase13 = ValorBaseFGTS13
         End If
 
@@ -309,18 +302,18 @@ Partial Module SR_FGTS84
         FGTS30.Data_Admissao = wAdm
         FGTS30.Categoria = wCat
         FGTS30.Nome = wNome
-        FGTS30.Registro = SEFIP_Num(SEFIP_Campo(xRow_CAD, "registro"), 11)
-        FGTS30.CTPS_Numero = SEFIP_Num(SEFIP_Campo(xRow_CAD, "ctps_numero"), 7)
-        FGTS30.CTPS_Serie = SEFIP_Num(SEFIP_Campo(xRow_CAD, "ctps_serie"), 5)
+        FGTS30.Registro = SEFIP_Num(Preenche_Campo(xRow_CAD, "registro"), 11)
+        FGTS30.CTPS_Numero = SEFIP_Num(Preenche_Campo(xRow_CAD, "ctps_numero"), 7)
+        FGTS30.CTPS_Serie = SEFIP_Num(Preenche_Campo(xRow_CAD, "ctps_serie"), 5)
         FGTS30.Data_Opcao = wAdm
-        FGTS30.Data_Nascimento = SEFIP_Data(SEFIP_Campo(xRow_CAD, "datanascimento"))
+        FGTS30.Data_Nascimento = SEFIP_Data(Preenche_Campo(xRow_CAD, "datanascimento"))
         ' CBO 2002 (6 dígitos): o SEFIP leva "0" + a família (4 primeiros)
         FGTS30.CBO = "0" & Mid(wCBO & "0000", 1, 4)
         FGTS30.Valor_Remuneracao = SEFIP_Num(IIf(ValorBaseFGTS > 0, ValorBaseFGTS, 0), 15)
         FGTS30.Valor_Remuneracao13 = SEFIP_Num(IIf(ValorBaseFGTS13 > 0, ValorBaseFGTS13, 0), 15)
         FGTS30.Brancos2 = Space(2)
         FGTS30.Ocorrencia = Space(2)
-        If Val(SEFIP_Campo(xRow_CAD, "agentenocivow")) > 0 Then FGTS30.Ocorrencia = SEFIP_Num(SEFIP_Campo(xRow_CAD, "agentenocivow"), 2)
+        If Val(Preenche_Campo(xRow_CAD, "agentenocivow")) > 0 Then FGTS30.Ocorrencia = SEFIP_Num(Preenche_Campo(xRow_CAD, "agentenocivow"), 2)
         FGTS30.Valor_INSS_Retido_MultiplosVinculos = New String("0"c, 15)
         FGTS30.Valor_BaseINSSAfastados = SEFIP_Num(IIf(ValorBaseFGTSAcidente > 0, ValorBaseFGTSAcidente, 0), 15)
         FGTS30.Valor_BaseCalculo_Inss13 = SEFIP_Num(IIf(wBase13 > 0, wBase13, 0), 15)
@@ -344,20 +337,20 @@ Partial Module SR_FGTS84
         FGTS30.InscricaoTipo = wSEFIP_InscricaoTipo
         FGTS30.InscricaoNumero = wSEFIP_InscricaoNumero
         If UCase(mPara1(1)) = "S" And Val(wwsNew(30)) > 0 Then
-            FGTS30.InscricaoNumero = SEFIP_Num(Mid(SEFIP_Num(SEFIP_Campo(xRow_EMP, "cnpj"), 14), 1, 8) & SEFIP_Num(wwsNew(30), 6), 14)
+            FGTS30.InscricaoNumero = SEFIP_Num(Mid(SEFIP_Num(Preenche_Campo(xRow_EMP, "cnpj"), 14), 1, 8) & SEFIP_Num(wwsNew(30), 6), 14)
         End If
         FGTS30.Tomador_InscricaoTipo = " "
         FGTS30.Tomador_InscricaoNumero = Space(14)
-        FGTS30.PIS = SEFIP_Num(SEFIP_Campo(xRow_CI, "nit_pis"), 11)
+        FGTS30.PIS = SEFIP_Num(Preenche_Campo(xRow_CI, "nit_pis"), 11)
         FGTS30.Data_Admissao = Space(8)
-        FGTS30.Categoria = SEFIP_Num(SEFIP_Campo(xRow_CI, "categoria"), 2)
-        FGTS30.Nome = SEFIP_Alfa(SEFIP_Campo(xRow_CI, "nome"), 70)
-        FGTS30.Registro = SEFIP_Num(SEFIP_Campo(xRow_CI, "acesso"), 11)
+        FGTS30.Categoria = SEFIP_Num(Preenche_Campo(xRow_CI, "categoria"), 2)
+        FGTS30.Nome = SEFIP_Alfa(Preenche_Campo(xRow_CI, "nome"), 70)
+        FGTS30.Registro = SEFIP_Num(Preenche_Campo(xRow_CI, "acesso"), 11)
         FGTS30.CTPS_Numero = Space(7)
         FGTS30.CTPS_Serie = Space(5)
         FGTS30.Data_Opcao = Space(8)
         FGTS30.Data_Nascimento = Space(8)
-        FGTS30.CBO = "0" & Mid(SEFIP_Num(SEFIP_Campo(xRow_CI, "cbo"), 6), 1, 4)
+        FGTS30.CBO = "0" & Mid(SEFIP_Num(Preenche_Campo(xRow_CI, "cbo"), 6), 1, 4)
         FGTS30.Valor_Remuneracao = SEFIP_Num(IIf(ValorBaseFGTS > 0, ValorBaseFGTS, 0), 15)
         FGTS30.Valor_Remuneracao13 = New String("0"c, 15)
         FGTS30.Brancos2 = Space(2)
@@ -392,7 +385,7 @@ Partial Module SR_FGTS84
         SEFIP_Trabalhador(wPIS, wAdm, wCat, wNome, wTT, wTN)
 
         If Mid(wMov, 1, 1) = "D" Then
-            Select Case Val(SEFIP_Campo(xRow_CAD, "motivodemissao"))
+            Select Case Val(Preenche_Campo(xRow_CAD, "motivodemissao"))
                 Case 10 : wCodigo = "H"
                 Case 11, 14, 20 : wCodigo = "I1"
                 Case 17 : wCodigo = "I2"
@@ -408,7 +401,7 @@ Partial Module SR_FGTS84
                 Case 73, 74 : wCodigo = "U3"
                 Case Else : wCodigo = "L"
             End Select
-            wData = SEFIP_Data(SEFIP_Campo(xRow_CAD, "datademissao"))
+            wData = SEFIP_Data(Preenche_Campo(xRow_CAD, "datademissao"))
             ' Rescisões com FGTS rescisório: o recolhimento já foi feito pela GRRF
             If wCodigo = "I1" Or wCodigo = "I2" Or wCodigo = "I3" Or wCodigo = "I5" Or wCodigo = "L" Then wIndicador = "S"
         Else

@@ -610,14 +610,16 @@ Partial Module SR_Gravacao
     Private wCAGED_Mov As Integer
     Private wCAGED_Empresas As Integer
 
-    Private Function CAGED_Alfa(ByVal wTexto As Object, ByVal wTamanho As Integer) As String
+    ' Campos de colunas fixas dos arquivos texto (CAGED aqui, RPS em SR_NF1): texto em maiúsculas
+    ' sem acento completado com brancos; número só com os dígitos, com zeros à esquerda.
+    Friend Function Arquivo_Alfa(ByVal wTexto As Object, ByVal wTamanho As Integer) As String
         Dim wT As String = ""
         If Not (wTexto Is Nothing OrElse IsDBNull(wTexto)) Then wT = CStr(wTexto)
         Troca_Cedilha_Acento(UCase(Trim(wT)))
         Return Left(wwsNew(1) & Space(wTamanho), wTamanho)
     End Function
 
-    Private Function CAGED_Num(ByVal wValor As Object, ByVal wTamanho As Integer) As String
+    Friend Function Arquivo_Num(ByVal wValor As Object, ByVal wTamanho As Integer) As String
         Dim wT As String = ""
         If Not (wValor Is Nothing OrElse IsDBNull(wValor)) Then wT = CStr(wValor)
         Texto_NumeroTotal(wT)
@@ -627,7 +629,7 @@ Partial Module SR_Gravacao
     End Function
 
     Private Function CAGED_Data(ByVal wData As Object) As String
-        Dim wD As String = CAGED_Num(wData, 8)
+        Dim wD As String = Arquivo_Num(wData, 8)
         Return Mid(wD, 7, 2) & Mid(wD, 5, 2) & Mid(wD, 1, 4)
     End Function
 
@@ -663,21 +665,21 @@ Partial Module SR_Gravacao
         wCAGED_Seq += 1 : wCAGED_Empresas += 1
         Caged_RegB.TipoReg = "B"
         Caged_RegB.InscricaoTipo = IIf(xRow_EMP("cnpj_tipo") & "" = "2", "2", "1")
-        Caged_RegB.InscricaoNumero = CAGED_Num(xRow_EMP("cnpj"), 14)
-        Caged_RegB.Sequencia = CAGED_Num(wCAGED_Seq, 5)
+        Caged_RegB.InscricaoNumero = Arquivo_Num(xRow_EMP("cnpj"), 14)
+        Caged_RegB.Sequencia = Arquivo_Num(wCAGED_Seq, 5)
         Caged_RegB.Declara1 = "2"
         Caged_RegB.Alteracao = "1"
-        Caged_RegB.CEP = CAGED_Num(wwsNew(6), 8)
+        Caged_RegB.CEP = Arquivo_Num(wwsNew(6), 8)
         Caged_RegB.Brancos5 = Space(5)
-        Caged_RegB.Nome = CAGED_Alfa(xRow_EMP("razaosocial"), 40)
-        Caged_RegB.Endereco = CAGED_Alfa(wwsNew(91) & " " & wwsNew(2) & " " & wwsNew(3), 40)
-        Caged_RegB.Bairro = CAGED_Alfa(wwsNew(4), 20)
-        Caged_RegB.UF = CAGED_Alfa(wwsNew(7), 2)
-        Caged_RegB.TotalDIA1 = CAGED_Num(wQtdDia1, 5)
+        Caged_RegB.Nome = Arquivo_Alfa(xRow_EMP("razaosocial"), 40)
+        Caged_RegB.Endereco = Arquivo_Alfa(wwsNew(91) & " " & wwsNew(2) & " " & wwsNew(3), 40)
+        Caged_RegB.Bairro = Arquivo_Alfa(wwsNew(4), 20)
+        Caged_RegB.UF = Arquivo_Alfa(wwsNew(7), 2)
+        Caged_RegB.TotalDIA1 = Arquivo_Num(wQtdDia1, 5)
         Caged_RegB.Empresa_Porte = IIf(Val(xRow_EMP("simples") & "") = 3, "1", IIf(Val(xRow_EMP("simples") & "") = 2, "2", "3"))
-        Caged_RegB.CNAE = CAGED_Num(xRow_EMP("cnae"), 7)
-        Caged_RegB.DDD = CAGED_Num(xRow_EMP("ddd"), 4)
-        Caged_RegB.Telefone = CAGED_Num(xRow_EMP("telefone"), 8)
+        Caged_RegB.CNAE = Arquivo_Num(xRow_EMP("cnae"), 7)
+        Caged_RegB.DDD = Arquivo_Num(xRow_EMP("ddd"), 4)
+        Caged_RegB.Telefone = Arquivo_Num(xRow_EMP("telefone"), 8)
         Caged_RegB.email = Space(50)
         Caged_RegB.Brancos27 = Space(27)
         Caged_RegB.Final = vbCrLf
@@ -712,34 +714,34 @@ Partial Module SR_Gravacao
                 Caged_RegC.TipoReg = "C"
                 Caged_RegC.InscricaoTipo = Caged_RegB.InscricaoTipo
                 Caged_RegC.InscricaoNumero = Caged_RegB.InscricaoNumero
-                Caged_RegC.Sequencia = CAGED_Num(wCAGED_Seq, 5)
-                Caged_RegC.PIS = CAGED_Num(xRow_CAD("pis"), 11)
+                Caged_RegC.Sequencia = Arquivo_Num(wCAGED_Seq, 5)
+                Caged_RegC.PIS = Arquivo_Num(xRow_CAD("pis"), 11)
                 Caged_RegC.Sexo = IIf(UCase(xRow_CAD("sexo") & "") = "F", "2", "1")
                 Caged_RegC.Data_Nascimento = CAGED_Data(xRow_CAD("datanascimento"))
-                Caged_RegC.Grau_Instrucao = CAGED_Num(xRow_CAD("grauinstrucao"), 2)
+                Caged_RegC.Grau_Instrucao = Arquivo_Num(xRow_CAD("grauinstrucao"), 2)
                 Caged_RegC.Brancos4 = Space(4)
-                Caged_RegC.Remuneracao = CAGED_Num(CLng(Val(xRow_CAD("salario") & "")), 8)
-                Caged_RegC.HorasTrab = CAGED_Num(xRow_CAD("horastrabsemanaw"), 2)
+                Caged_RegC.Remuneracao = Arquivo_Num(CLng(Val(xRow_CAD("salario") & "")), 8)
+                Caged_RegC.HorasTrab = Arquivo_Num(xRow_CAD("horastrabsemanaw"), 2)
                 Caged_RegC.DataAdmissao = CAGED_Data(xRow_CAD("dataadmissao"))
                 Caged_RegC.TipoMov = wTipoMov
-                Caged_RegC.DiaDesligamento = IIf(wVez = 2, Mid(CAGED_Num(xRow_CAD("datademissao"), 8), 7, 2), Space(2))
-                Caged_RegC.Nome = CAGED_Alfa(xRow_CAD("nome"), 40)
-                Caged_RegC.CTPS = CAGED_Num(xRow_CAD("ctps_numero"), 8) & CAGED_Num(xRow_CAD("ctps_serie"), 4)
+                Caged_RegC.DiaDesligamento = IIf(wVez = 2, Mid(Arquivo_Num(xRow_CAD("datademissao"), 8), 7, 2), Space(2))
+                Caged_RegC.Nome = Arquivo_Alfa(xRow_CAD("nome"), 40)
+                Caged_RegC.CTPS = Arquivo_Num(xRow_CAD("ctps_numero"), 8) & Arquivo_Num(xRow_CAD("ctps_serie"), 4)
                 Caged_RegC.Atualizacao = " "
                 Caged_RegC.Competencia = Space(6)
-                Caged_RegC.Raca = CAGED_Num(xRow_CAD("raca"), 1)
+                Caged_RegC.Raca = Arquivo_Num(xRow_CAD("raca"), 1)
                 Caged_RegC.Deficiente = IIf(Val(xRow_CAD("deficiente") & "") > 0, "1", "2")
                 Caged_RegC.CBO = "000000"
                 If Not xtabFuncao Is Nothing Then
                     For Each wFuncao As System.Data.DataRow In xtabFuncao.Rows
-                        If Val(wFuncao("acesso") & "") = Val(xRow_CAD("funcaow") & "") Then Caged_RegC.CBO = CAGED_Num(wFuncao("cbo"), 6) : Exit For
+                        If Val(wFuncao("acesso") & "") = Val(xRow_CAD("funcaow") & "") Then Caged_RegC.CBO = Arquivo_Num(wFuncao("cbo"), 6) : Exit For
                     Next
                 End If
                 EvitaDUP_Qual_Categoria()
                 Caged_RegC.MenorAprendiz = IIf(wwsNew(1) = "07", "1", "2")
-                Caged_RegC.CTPS_UF = CAGED_Alfa(xRow_CAD("ctps_uf"), 2)
-                Caged_RegC.TipoDeficiencia = IIf(Val(xRow_CAD("deficiente") & "") > 0, CAGED_Num(xRow_CAD("deficiente"), 1), " ")
-                Caged_RegC.CPF = CAGED_Num(xRow_CAD("cpf"), 11)
+                Caged_RegC.CTPS_UF = Arquivo_Alfa(xRow_CAD("ctps_uf"), 2)
+                Caged_RegC.TipoDeficiencia = IIf(Val(xRow_CAD("deficiente") & "") > 0, Arquivo_Num(xRow_CAD("deficiente"), 1), " ")
+                Caged_RegC.CPF = Arquivo_Num(xRow_CAD("cpf"), 11)
                 Caged_RegC.CEP = New String("0"c, 8)
                 Caged_RegC.ExameMedico_Codigo = Space(17)
                 Caged_RegC.ExameMedico_Data = Space(8)
@@ -782,17 +784,17 @@ Partial Module SR_Gravacao
         Caged_RegA.Alteracao = "1"
         Caged_RegA.Sequencia = "00001"
         Caged_RegA.InscricaoTipo = IIf(xRow_EMP("cnpj_tipo") & "" = "2", "2", "1")
-        Caged_RegA.InscricaoNumero = CAGED_Num(xRow_EMP("cnpj"), 14)
-        Caged_RegA.Nome = CAGED_Alfa(xRow_EMP("razaosocial"), 35)
+        Caged_RegA.InscricaoNumero = Arquivo_Num(xRow_EMP("cnpj"), 14)
+        Caged_RegA.Nome = Arquivo_Alfa(xRow_EMP("razaosocial"), 35)
         Linha_Endereco_Empresa()
-        Caged_RegA.Endereco = CAGED_Alfa(wwsNew(91) & " " & wwsNew(2) & " " & wwsNew(3), 40)
-        Caged_RegA.CEP = CAGED_Num(wwsNew(6), 8)
-        Caged_RegA.UF = CAGED_Alfa(wwsNew(7), 2)
-        Caged_RegA.DDD = CAGED_Num(xRow_EMP("ddd"), 4)
-        Caged_RegA.Telefone = CAGED_Num(xRow_EMP("telefone"), 8)
+        Caged_RegA.Endereco = Arquivo_Alfa(wwsNew(91) & " " & wwsNew(2) & " " & wwsNew(3), 40)
+        Caged_RegA.CEP = Arquivo_Num(wwsNew(6), 8)
+        Caged_RegA.UF = Arquivo_Alfa(wwsNew(7), 2)
+        Caged_RegA.DDD = Arquivo_Num(xRow_EMP("ddd"), 4)
+        Caged_RegA.Telefone = Arquivo_Num(xRow_EMP("telefone"), 8)
         Caged_RegA.RAMAL = New String("0"c, 5)
-        Caged_RegA.Total_Empresas = CAGED_Num(wCAGED_Empresas, 5)
-        Caged_RegA.Total_QTD = CAGED_Num(wCAGED_Mov, 5)
+        Caged_RegA.Total_Empresas = Arquivo_Num(wCAGED_Empresas, 5)
+        Caged_RegA.Total_QTD = Arquivo_Num(wCAGED_Mov, 5)
         Caged_RegA.Brancos92 = Space(92)
         Caged_RegA.Final = vbCrLf
         FilePut(31, Caged_RegA, 1)

@@ -105,16 +105,6 @@ Partial Module SR_LOAD
     End Sub
 
     ''' <summary>
-    ''' Texto do campo da linha, vazio quando nulo.
-    ''' </summary>
-    Private Function LFL_Campo(ByVal wRow As System.Data.DataRow, ByVal wCampo As String) As String
-        If wRow Is Nothing Then Return ""
-        If wRow.Table.Columns.Contains(wCampo) = False Then Return ""
-        If wRow.IsNull(wCampo) Then Return ""
-        Return CStr(wRow(wCampo))
-    End Function
-
-    ''' <summary>
     ''' Linha com o texto até a coluna 200 e a chave (acesso com 8 dígitos) a partir da 201, como
     ''' nas listas que a tela de escolha devolve pelo acesso.
     ''' </summary>
@@ -146,7 +136,7 @@ Partial Module SR_LOAD
         nTabCAD = wn
         SQLTEXTO = wSQL
         If xTabCAD2.Rows.Count = 0 Then Return ""
-        Return RTrim(LFL_Campo(xTabCAD2.Rows(0), "nome"))
+        Return RTrim(Preenche_Campo(xTabCAD2.Rows(0), "nome"))
     End Function
 
     ''' <summary>
@@ -155,13 +145,13 @@ Partial Module SR_LOAD
     Private Sub LFL_Registros_TabREG()
         For z9 As Integer = 0 To xTabREG.Rows.Count - 1
             Dim wRow As System.Data.DataRow = xTabREG.Rows(z9)
-            Dim wReg As Long = Val(LFL_Campo(wRow, "registro"))
+            Dim wReg As Long = Val(Preenche_Campo(wRow, "registro"))
             Call ZeroAntes(wReg, 6)
             Dim wLinha As String = CampoZero & " - " & Mid(LFL_NomeFuncionario(wReg), 1, 35)
-            wLinha = wLinha & Space(45 - Len(wLinha)) & LFL_Data(LFL_Campo(wRow, "data1i"))
-            If Val(LFL_Campo(wRow, "data1f")) > 0 Then wLinha = wLinha & " a " & LFL_Data(LFL_Campo(wRow, "data1f"))
-            wLinha = wLinha & "  " & RTrim(LFL_Campo(wRow, "comentario"))
-            mLoadLista.Add(LFL_ComChave(wLinha, LFL_Campo(wRow, "acesso")))
+            wLinha = wLinha & Space(45 - Len(wLinha)) & LFL_Data(Preenche_Campo(wRow, "data1i"))
+            If Val(Preenche_Campo(wRow, "data1f")) > 0 Then wLinha = wLinha & " a " & LFL_Data(Preenche_Campo(wRow, "data1f"))
+            wLinha = wLinha & "  " & RTrim(Preenche_Campo(wRow, "comentario"))
+            mLoadLista.Add(LFL_ComChave(wLinha, Preenche_Campo(wRow, "acesso")))
         Next
     End Sub
 
@@ -175,7 +165,7 @@ Partial Module SR_LOAD
         For z9 As Integer = 0 To xTabTab.Rows.Count - 1
             xRow_TABTAB = xTabTab.Rows(z9)
             Call ZeroAntes(xRow_TABTAB("acesso"), 6)
-            mLoadLista.Add(CampoZero & " - " & RTrim(LFL_Campo(xRow_TABTAB, "nome")))
+            mLoadLista.Add(CampoZero & " - " & RTrim(Preenche_Campo(xRow_TABTAB, "nome")))
         Next
         TabTab = wTab
     End Sub
@@ -189,8 +179,8 @@ Partial Module SR_LOAD
         Call Leitura_TabTABx("", "", "codigo")
         For z9 As Integer = 0 To xTabTabx.Rows.Count - 1
             xRow_TABTABx = xTabTabx.Rows(z9)
-            If LFL_Campo(xRow_TABTABx, "situacao") = "D" Then Continue For
-            mLoadLista.Add(RTrim(LFL_Campo(xRow_TABTABx, "codigo")) & " - " & RTrim(LFL_Campo(xRow_TABTABx, "nome")))
+            If Preenche_Campo(xRow_TABTABx, "situacao") = "D" Then Continue For
+            mLoadLista.Add(RTrim(Preenche_Campo(xRow_TABTABx, "codigo")) & " - " & RTrim(Preenche_Campo(xRow_TABTABx, "nome")))
         Next
         TabTab = wTab
     End Sub
@@ -348,9 +338,9 @@ Partial Module SR_LOAD
                 Call Leitura_TabDEP(0, Acesso_TabCAD, "nome")
                 For z9 As Integer = 0 To xTabDEP.Rows.Count - 1
                     xRow_DEP = xTabDEP.Rows(z9)
-                    If LFL_Campo(xRow_DEP, "situacao") = "D" Then Continue For
+                    If Preenche_Campo(xRow_DEP, "situacao") = "D" Then Continue For
                     Call ZeroAntes(xRow_DEP("acesso"), 6)
-                    mLoadLista.Add(CampoZero & " - " & RTrim(LFL_Campo(xRow_DEP, "nome")) & "  " & LFL_Data(LFL_Campo(xRow_DEP, "datanasc")))
+                    mLoadLista.Add(CampoZero & " - " & RTrim(Preenche_Campo(xRow_DEP, "nome")) & "  " & LFL_Data(Preenche_Campo(xRow_DEP, "datanasc")))
                 Next
 
             Case "PENSIONISTA"
@@ -361,9 +351,9 @@ Partial Module SR_LOAD
                 Call Leitura_TabEmpresas(0, "codigo")
                 For z9 As Integer = 0 To xTabEmpresas.Rows.Count - 1
                     Dim wRow As System.Data.DataRow = xTabEmpresas.Rows(z9)
-                    If LFL_Campo(wRow, "situacao") = "D" Then Continue For
-                    Call ZeroAntes(Val(LFL_Campo(wRow, "codigo")), 6)
-                    mLoadLista.Add(CampoZero & " - " & RTrim(LFL_Campo(wRow, "razaosocial")) & "  CNPJ " & RTrim(LFL_Campo(wRow, "cnpj")))
+                    If Preenche_Campo(wRow, "situacao") = "D" Then Continue For
+                    Call ZeroAntes(Val(Preenche_Campo(wRow, "codigo")), 6)
+                    mLoadLista.Add(CampoZero & " - " & RTrim(Preenche_Campo(wRow, "razaosocial")) & "  CNPJ " & RTrim(Preenche_Campo(wRow, "cnpj")))
                 Next
 
             Case "FOLHAS", "MESES", "ADIANTA"
@@ -380,8 +370,8 @@ Partial Module SR_LOAD
                 Dim wUltima As String = ""
                 For z9 As Integer = 0 To xTabFolhas.Rows.Count - 1
                     xRow_Folha = xTabFolhas.Rows(z9)
-                    Dim wFolha As Long = Val(LFL_Campo(xRow_Folha, "folha"))
-                    Dim wFTipo As String = LFL_Campo(xRow_Folha, "folhatipo")
+                    Dim wFolha As Long = Val(Preenche_Campo(xRow_Folha, "folha"))
+                    Dim wFTipo As String = Preenche_Campo(xRow_Folha, "folhatipo")
                     If wTipo = "ADIANTA" And (wFolha <> FolhaUSU Or wFTipo <> "A") Then Continue For
                     If wTipo = "MESES" Then
                         If CStr(wFolha) = wUltima Then Continue For
@@ -392,32 +382,32 @@ Partial Module SR_LOAD
                     End If
                     Call ZeroAntes(wFolha, 6)
                     Dim wLinha As String = Mid(CampoZero, 5, 2) & "/" & Mid(CampoZero, 1, 4) & "  Tipo " & wFTipo
-                    wLinha = wLinha & "  Seq " & LFL_Campo(xRow_Folha, "folhaseq") & "  Situação " & LFL_Campo(xRow_Folha, "situacao")
-                    mLoadLista.Add(LFL_ComChave(wLinha, LFL_Campo(xRow_Folha, "acesso")))
+                    wLinha = wLinha & "  Seq " & Preenche_Campo(xRow_Folha, "folhaseq") & "  Situação " & Preenche_Campo(xRow_Folha, "situacao")
+                    mLoadLista.Add(LFL_ComChave(wLinha, Preenche_Campo(xRow_Folha, "acesso")))
                 Next
 
             Case "USUARIOS"
                 Call Leitura_TABUSU("", "nome")
                 For z9 As Integer = 0 To xTabUSU.Rows.Count - 1
                     xRow_USU = xTabUSU.Rows(z9)
-                    Call ZeroAntes(Val(LFL_Campo(xRow_USU, "acesso")), 6)
-                    mLoadLista.Add(CampoZero & " - " & RTrim(LFL_Campo(xRow_USU, "nome")))
+                    Call ZeroAntes(Val(Preenche_Campo(xRow_USU, "acesso")), 6)
+                    mLoadLista.Add(CampoZero & " - " & RTrim(Preenche_Campo(xRow_USU, "nome")))
                 Next
 
             Case "GRUPO_USUARIOS"
                 Call Leitura_TABGRUPOUSU("A", "nome")
                 For z9 As Integer = 0 To xTabGusu.Rows.Count - 1
                     xRow_gUSU = xTabGusu.Rows(z9)
-                    Call ZeroAntes(Val(LFL_Campo(xRow_gUSU, "acesso")), 6)
-                    mLoadLista.Add(CampoZero & " - " & RTrim(LFL_Campo(xRow_gUSU, "nome")))
+                    Call ZeroAntes(Val(Preenche_Campo(xRow_gUSU, "acesso")), 6)
+                    mLoadLista.Add(CampoZero & " - " & RTrim(Preenche_Campo(xRow_gUSU, "nome")))
                 Next
 
             Case "CONTACONTABIL"
                 Call Leitura_TabREG("0", "104", "", "", "", "", "", "", "", "", "", "", "campotxt24")
                 For z9 As Integer = 0 To xTabREG.Rows.Count - 1
                     xRow_REG = xTabREG.Rows(z9)
-                    Dim wLinha As String = RTrim(LFL_Campo(xRow_REG, "campotxt24")) & "  " & RTrim(Mid(LFL_Campo(xRow_REG, "comentario"), 1, 40))
-                    mLoadLista.Add(LFL_ComChave(wLinha, LFL_Campo(xRow_REG, "acesso")))
+                    Dim wLinha As String = RTrim(Preenche_Campo(xRow_REG, "campotxt24")) & "  " & RTrim(Mid(Preenche_Campo(xRow_REG, "comentario"), 1, 40))
+                    mLoadLista.Add(LFL_ComChave(wLinha, Preenche_Campo(xRow_REG, "acesso")))
                 Next
 
             Case "OUTRAS_FONTES"
@@ -436,9 +426,9 @@ Partial Module SR_LOAD
                 Call Leitura_TabREG("0", "102", "", "", "", "", "", "", "", "", "", "", "data1i")
                 For z9 As Integer = 0 To xTabREG.Rows.Count - 1
                     xRow_REG = xTabREG.Rows(z9)
-                    If Val(LFL_Campo(xRow_REG, "data1f")) > 0 Then Continue For
-                    Dim wLinha As String = RTrim(LFL_Campo(xRow_REG, "campotxt24")) & "  " & LFL_Data(LFL_Campo(xRow_REG, "data1i")) & "  " & RTrim(LFL_Campo(xRow_REG, "comentario"))
-                    mLoadLista.Add(LFL_ComChave(wLinha, LFL_Campo(xRow_REG, "acesso")))
+                    If Val(Preenche_Campo(xRow_REG, "data1f")) > 0 Then Continue For
+                    Dim wLinha As String = RTrim(Preenche_Campo(xRow_REG, "campotxt24")) & "  " & LFL_Data(Preenche_Campo(xRow_REG, "data1i")) & "  " & RTrim(Preenche_Campo(xRow_REG, "comentario"))
+                    mLoadLista.Add(LFL_ComChave(wLinha, Preenche_Campo(xRow_REG, "acesso")))
                 Next
 
             Case "FAIXASAL"
@@ -447,9 +437,9 @@ Partial Module SR_LOAD
                 Call Leitura_TabREG("0", "4", "1", "", "", "", "", "", "", "", "", "", "campotxt16")
                 For z9 As Integer = 0 To xTabREG.Rows.Count - 1
                     xRow_REG = xTabREG.Rows(z9)
-                    Call PONTUA(Val(LFL_Campo(xRow_REG, "ref1")), 2)
-                    Dim wLinha As String = RTrim(LFL_Campo(xRow_REG, "campotxt16")) & " - " & RTrim(LFL_Campo(xRow_REG, "campotxt24")) & "  R$ " & wwsNew(1)
-                    mLoadLista.Add(LFL_ComChave(wLinha, LFL_Campo(xRow_REG, "acesso")))
+                    Call PONTUA(Val(Preenche_Campo(xRow_REG, "ref1")), 2)
+                    Dim wLinha As String = RTrim(Preenche_Campo(xRow_REG, "campotxt16")) & " - " & RTrim(Preenche_Campo(xRow_REG, "campotxt24")) & "  R$ " & wwsNew(1)
+                    mLoadLista.Add(LFL_ComChave(wLinha, Preenche_Campo(xRow_REG, "acesso")))
                 Next
 
             Case "VIDEOS"
@@ -580,12 +570,12 @@ Partial Module SR_LOAD
                     Call Leitura_TABMOV(0, 0, 0, FolhaUSU, FolhaUSU, wVerba, FolhaUSU_Tipo, 0, "", -1, "registro")
                     For z9 As Integer = 0 To xTabMOV.Rows.Count - 1
                         xRow_MOV = xTabMOV.Rows(z9)
-                        Dim wReg As Long = Val(LFL_Campo(xRow_MOV, "registro"))
+                        Dim wReg As Long = Val(Preenche_Campo(xRow_MOV, "registro"))
                         Call ZeroAntes(wReg, 6)
                         Dim wLinha As String = CampoZero & " - " & Mid(LFL_NomeFuncionario(wReg), 1, 35)
-                        Call PONTUA(Val(LFL_Campo(xRow_MOV, "valor")), 2)
+                        Call PONTUA(Val(Preenche_Campo(xRow_MOV, "valor")), 2)
                         wLinha = wLinha & Space(45 - Len(wLinha)) & Space(12 - Len(Mid(wwsNew(1), 1, 12))) & Mid(wwsNew(1), 1, 12)
-                        mLoadLista.Add(LFL_ComChave(wLinha, LFL_Campo(xRow_MOV, "acesso")))
+                        mLoadLista.Add(LFL_ComChave(wLinha, Preenche_Campo(xRow_MOV, "acesso")))
                     Next
                 End If
 
@@ -663,7 +653,7 @@ Partial Module SR_LOAD
             For z9 As Integer = 0 To xTabTab.Rows.Count - 1
                 xRow_TABTAB = xTabTab.Rows(z9)
                 Call ZeroAntes(xRow_TABTAB("acesso"), 6)
-                FrmFormula1x.ListFormula.Items.Add(CampoZero & " - " & RTrim(LFL_Campo(xRow_TABTAB, "nome")) & "  " & RTrim(LFL_Campo(xRow_TABTAB, "textomemo")))
+                FrmFormula1x.ListFormula.Items.Add(CampoZero & " - " & RTrim(Preenche_Campo(xRow_TABTAB, "nome")) & "  " & RTrim(Preenche_Campo(xRow_TABTAB, "textomemo")))
             Next
             TabTab = wTab
         End If

@@ -10,26 +10,10 @@ Module SR_NF1
     Private wNF_Qtd As Integer
     Private wNF_Total As Double
 
-    Private Function NF_Alfa(ByVal wTexto As Object, ByVal wTamanho As Integer) As String
-        Dim wT As String = ""
-        If Not (wTexto Is Nothing OrElse IsDBNull(wTexto)) Then wT = CStr(wTexto)
-        Troca_Cedilha_Acento(UCase(Trim(wT)))
-        Return Left(wwsNew(1) & Space(wTamanho), wTamanho)
-    End Function
-
-    Private Function NF_Num(ByVal wValor As Object, ByVal wTamanho As Integer) As String
-        Dim wT As String = ""
-        If Not (wValor Is Nothing OrElse IsDBNull(wValor)) Then wT = CStr(wValor)
-        Texto_NumeroTotal(wT)
-        wT = Replace(CampoNumero, "-", "")
-        If Len(wT) > wTamanho Then wT = Right(wT, wTamanho)
-        Return wT.PadLeft(wTamanho, "0"c)
-    End Function
-
     Public Sub Gravacao_NF_Header()
         ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_NF1 = Gravacao_NF_Header"
 
-        Dim wCNPJ As String = NF_Num(xRow_Cli_NF("cnpj_cpf"), 14)
+        Dim wCNPJ As String = Arquivo_Num(xRow_Cli_NF("cnpj_cpf"), 14)
 
         wNF_Arquivo = "C:\001\RPS_" & HojeInvertido & "_" & Format(Now, "HHmmss") & ".TXT"
         wNF_Qtd = 0 : wNF_Total = 0
@@ -55,7 +39,7 @@ Module SR_NF1
     Public Sub Gravacao_NF_Detalhe(ByVal wCodCli As Integer)
         ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_NF1 = Gravacao_NF_Detalhe"
 
-        Dim wCNPJ As String = NF_Num(xRow_Cli_NF("cnpj_cpf"), 14)
+        Dim wCNPJ As String = Arquivo_Num(xRow_Cli_NF("cnpj_cpf"), 14)
         Dim wValor As Double
         Dim wNome As String = "CLIENTE " & CStr(wCodCli)
 
@@ -72,15 +56,15 @@ Module SR_NF1
 
         nfeD20.TipoRegistro = "20"
         nfeD20.TipoDOC = "01"
-        nfeD20.SerieDOC = NF_Alfa("RPS", 5)
-        nfeD20.NumeroDOC = NF_Num(NF_RPS, 15)
+        nfeD20.SerieDOC = Arquivo_Alfa("RPS", 5)
+        nfeD20.NumeroDOC = Arquivo_Num(NF_RPS, 15)
         nfeD20.DataEmissao = HojeInvertido
         nfeD20.Status = "1"
         nfeD20.Tipo_CNPJ = IIf(Len(Trim(xRow_Cli_NF("cnpj_cpf") & "")) <= 11 Or Val(Mid(wCNPJ, 1, 3)) = 0, "1", "2")
         nfeD20.CNPJ = wCNPJ
         nfeD20.InscMunicial = Space(15)
         nfeD20.InscEstadual = Space(15)
-        nfeD20.RazaoSocial = NF_Alfa(wNome, 115)
+        nfeD20.RazaoSocial = Arquivo_Alfa(wNome, 115)
         nfeD20.Endereco_Tipo = Space(3)
         nfeD20.Endereco_Rua = Space(125)
         nfeD20.Endereco_Numero = Space(10)
@@ -100,7 +84,7 @@ Module SR_NF1
         nfeD20.Lista_Servicos = "0107"
         nfeD20.CNAE = Space(20)
         nfeD20.Aliquota = New String("0"c, 5)
-        nfeD20.Valor_Servico = NF_Num(CLng(wValor), 15)
+        nfeD20.Valor_Servico = Arquivo_Num(CLng(wValor), 15)
         nfeD20.Valor_Deducoes = New String("0"c, 15)
         nfeD20.Valor_Desconto_Condicinado = New String("0"c, 15)
         nfeD20.Valor_Desconto_InCondicinado = New String("0"c, 15)
@@ -118,7 +102,7 @@ Module SR_NF1
         nfeD20.Substituicao_Serie = Space(5)
         nfeD20.Substituicao_NFe = Space(15)
         nfeD20.Brancos30 = Space(15)
-        nfeD20.Descricao_Servico = NF_Alfa(Mid(FrmNF1x.ListNF.Text, 31), 955)
+        nfeD20.Descricao_Servico = Arquivo_Alfa(Mid(FrmNF1x.ListNF.Text, 31), 955)
 
         PrintLine(31, nfeD20.TipoRegistro & nfeD20.TipoDOC & nfeD20.SerieDOC & nfeD20.NumeroDOC & nfeD20.DataEmissao & nfeD20.Status & nfeD20.Tipo_CNPJ & nfeD20.CNPJ &
                   nfeD20.InscMunicial & nfeD20.InscEstadual & nfeD20.RazaoSocial & nfeD20.Endereco_Tipo & nfeD20.Endereco_Rua & nfeD20.Endereco_Numero & nfeD20.Endereco_Complemento &
@@ -136,8 +120,8 @@ Module SR_NF1
         ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_NF1 = Gravacao_NF_Trailler"
 
         nfeT90.TipoRegistro = "90"
-        nfeT90.QtdLinhas20 = NF_Num(wNF_Qtd, 8)
-        nfeT90.ValorTotalNF = NF_Num(CLng(wNF_Total), 15)
+        nfeT90.QtdLinhas20 = Arquivo_Num(wNF_Qtd, 8)
+        nfeT90.ValorTotalNF = Arquivo_Num(CLng(wNF_Total), 15)
         nfeT90.ValorTotalDeducoes = New String("0"c, 15)
         nfeT90.ValorTotalDesc_Cond = New String("0"c, 15)
         nfeT90.ValorTotalDesc_InCond = New String("0"c, 15)

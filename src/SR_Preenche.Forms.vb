@@ -1099,10 +1099,10 @@ Partial Module SR_Preenche
             .txtUF.Text = RTrim(Mid(w16, 1, 2))
             .txtVara.Text = RTrim(Mid(w16, 3, 4))
             .lblCidade.Text = RTrim(Preenche_Campo(xRow_REG, "comentario"))
-            Limpa_Marcas_Processo(.ListAutor)
-            Limpa_Marcas_Processo(.ListTipo)
-            Limpa_Marcas_Processo(.ListDecisao)
-            Limpa_Marcas_Processo(.ListMateria)
+            Limpa_Marcas(.ListAutor)
+            Limpa_Marcas(.ListTipo)
+            Limpa_Marcas(.ListDecisao)
+            Limpa_Marcas(.ListMateria)
             ' Autoria (1 caractere), tipo (1), suspensão (2), depósito (S/N) e as matérias.
             Preenche_Marca(.ListAutor, Mid(w16, 7, 1), 1)
             Preenche_Marca(.ListTipo, Mid(w16, 8, 1), 1)
@@ -1114,12 +1114,6 @@ Partial Module SR_Preenche
         End With
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
-    End Sub
-
-    Private Sub Limpa_Marcas_Processo(ByVal wLista As CheckedListBox)
-        For z9 As Integer = 0 To wLista.Items.Count - 1
-            wLista.SetItemChecked(z9, False)
-        Next
     End Sub
 
     ''' <summary>

@@ -5,9 +5,10 @@ Partial Module SR_Preenche
     Public mFGTS_CodRec(40) As String
 
     ''' <summary>
-    ''' Texto de um campo da linha lida, vazio quando o campo é nulo.
+    ''' Texto de um campo da linha lida, vazio quando o campo é nulo ou não existe (também para
+    ''' SR_LOAD, SR_FGTS84 e FrmRegSel).
     ''' </summary>
-    Private Function Preenche_Campo(ByVal wRow As System.Data.DataRow, ByVal wCampo As String) As String
+    Friend Function Preenche_Campo(ByVal wRow As System.Data.DataRow, ByVal wCampo As String) As String
         If wRow Is Nothing Then Return ""
         If wRow.Table.Columns.Contains(wCampo) = False Then Return ""
         If wRow.IsNull(wCampo) Then Return ""

@@ -42,14 +42,7 @@ Partial Module SR_eSocial_2022
         w.WriteStartElement("envioLoteEventos")
         w.WriteAttributeString("grupo", wGrupo)
 
-        w.WriteStartElement("ideEmpregador")
-        w.WriteElementString("tpInsc", Trim(xRow_EMP("cnpj_tipo")))
-        If Trim(xRow_EMP("cnpj_tipo")) = "1" Then
-            w.WriteElementString("nrInsc", Mid(Trim(xRow_EMP("cnpj")), 1, 8))
-        Else
-            w.WriteElementString("nrInsc", Trim(xRow_EMP("cnpj")))
-        End If
-        w.WriteEndElement()
+        Call eSocial_ideEmpregador(w)
 
         ' Transmissor: o CNPJ/CPF do certificado de terceiro (TABREG 0/24/1, campotxt24) ou a
         ' própria empresa. A leitura vai para xTabREG6 para não mexer no xRow_REG do chamador.
@@ -81,7 +74,7 @@ Partial Module SR_eSocial_2022
     End Sub
 
     ''' <summary>
-    ''' ideEmpregador do evento (s2230): tpInsc e nrInsc (raiz de 8 dígitos para CNPJ).
+    ''' ideEmpregador do evento e do lote: tpInsc e nrInsc (raiz de 8 dígitos para CNPJ).
     ''' </summary>
     Public Sub eSocial_ideEmpregador(ByVal w As System.Xml.XmlWriter)
         w.WriteStartElement("ideEmpregador")

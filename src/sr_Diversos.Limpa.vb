@@ -32,7 +32,7 @@ Partial Module sr_Diversos
     ''' <summary>
     ''' Desmarca todos os itens de uma lista de marcação.
     ''' </summary>
-    Private Sub Limpa_Marcas(ByVal wLista As CheckedListBox)
+    Friend Sub Limpa_Marcas(ByVal wLista As CheckedListBox)
         For z9 As Integer = 0 To wLista.Items.Count - 1
             wLista.SetItemChecked(z9, False)
         Next
