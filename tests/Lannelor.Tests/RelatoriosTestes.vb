@@ -45,36 +45,4 @@ Public Class RelatoriosTestes
             Assert.Contains(wEsperado, wTexto)
         Next
     End Sub
-
-    ' The Imprimir button of FrmPRINT; returns the text of the PDF that comes out.
-    Private Function Imprimir_em_PDF() As String
-        Dim wPasta As String = Environment.GetEnvironmentVariable("LANNELOR_PDF")
-        If String.IsNullOrEmpty(wPasta) Then wPasta = "/tmp/pdf"
-        Dim wAntes As New HashSet(Of String)(IO.Directory.GetFiles(wPasta, "*.pdf"))
-
-        Declara.FrmPRINTx.Show()
-        Using Responder("OK")
-            Declara.FrmPRINTx.cmdImprimir.PerformClick()
-        End Using
-        Declara.FrmPRINTx.Hide()
-
-        ' cups-pdf writes the file a moment after the job is sent.
-        Dim wArquivo As String = Nothing
-        For wEspera As Integer = 1 To 120
-            wArquivo = IO.Directory.GetFiles(wPasta, "*.pdf").Where(Function(f) Not wAntes.Contains(f)).FirstOrDefault()
-            If wArquivo IsNot Nothing AndAlso New IO.FileInfo(wArquivo).Length > 0 Then
-                Threading.Thread.Sleep(1000)
-                Exit For
-            End If
-            Threading.Thread.Sleep(500)
-        Next
-        Assert.True(wArquivo IsNot Nothing, "No PDF in " & wPasta & " " & String.Join(" | ", Mensagens))
-
-        Dim wProcesso As New Diagnostics.Process()
-        wProcesso.StartInfo = New Diagnostics.ProcessStartInfo("pdftotext", "-layout """ & wArquivo & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
-        wProcesso.Start()
-        Dim wTexto As String = wProcesso.StandardOutput.ReadToEnd()
-        wProcesso.WaitForExit()
-        Return wTexto
-    End Function
 End Class

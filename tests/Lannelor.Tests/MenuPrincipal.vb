@@ -1,0 +1,88 @@
+''' <summary>
+''' The main menu as the login leaves it, behind the start's checks: Frm200 shown with its load's
+''' other steps but not the version-expiry and licence checks (they end the program today), so a
+''' test clicks a menu item or button and goes on through the screens the job opens. And the PDF
+''' printer's output of the print window (FrmPRINT), read back as text.
+''' </summary>
+Public Module Menu_Principal
+
+    ''' <summary>Frm200 shown as Frm000u leaves it (the globals of the company set first, e.g. by
+    ''' Empresa_com_Dois_Funcionarios), its Load (the checks) detached.</summary>
+    Public Function Abrir_Menu_Principal() As Frm200
+        Dim wMenu As New Frm200
+        Dim wChave = GetType(System.Windows.Forms.Form).GetField("EVENT_LOAD", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
+        If wChave Is Nothing Then wChave = GetType(System.Windows.Forms.Form).GetField("LoadEvent", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
+        Dim wEventos = CType(GetType(System.ComponentModel.Component).GetProperty("Events", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(wMenu), System.ComponentModel.EventHandlerList)
+        wEventos(wChave.GetValue(Nothing)) = Nothing
+        If Declara.xRow_USU Is Nothing Then
+            Call SR_Leitura.Leitura_TABUSU("A", "acesso")
+            Declara.xRow_USU = Declara.xTabUSU.Rows(0)
+        End If
+        If Declara.xRow_gUSU Is Nothing Then
+            Declara.Acesso_TabGrupoUSU = 1
+            Call SR_Leitura.Leitura_TABGRUPOUSU("", "")
+            Declara.xRow_gUSU = Declara.xTabGusu.Rows(0)
+            Declara.Acesso_TabGrupoUSU = 0
+        End If
+        Declara.Frm200x = wMenu
+        ' The load's steps besides the checks.
+        Declara.Qtd_Linhas_Papel = 95
+        Declara.OK = 1
+        Declara.Versao_DB = 32
+        Declara.Versao_Prog = "24.0224"
+        Declara.Versao_DBsmv = 32
+        Declara.Acesso_TABTAB = 999999
+        Call SR_Leitura.Leitura_TabTABx("", "", "")
+        Declara.xRow_TABTABx = Declara.xTabTabx.Rows(0)
+        Declara.Acesso_TABTAB = 0
+        wMenu.LBLEmpresa.Text = Declara.Empresa_Atual
+        Using Responder("OK", "OK", "OK")
+            wMenu.Show()
+            Declara.Tela_TipoY = wMenu.DesktopBounds.Height
+            Declara.Tela_TipoX = wMenu.DesktopBounds.Width
+            Call SR_LOAD.Load_Frm200()
+            System.Windows.Forms.Application.DoEvents()
+        End Using
+        Return wMenu
+    End Function
+
+    ''' <summary>Closes the windows a test left open, the menu last.</summary>
+    Public Sub Fechar_Telas()
+        For Each wForm As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form).ToArray()
+            If Not TypeOf wForm Is Frm200 Then wForm.Hide()
+        Next
+        Declara.Frm200x.Hide()
+    End Sub
+
+    ''' <summary>The Imprimir button of FrmPRINT; returns the text of the PDF that comes out.</summary>
+    Public Function Imprimir_em_PDF() As String
+        Dim wPasta As String = Environment.GetEnvironmentVariable("LANNELOR_PDF")
+        If String.IsNullOrEmpty(wPasta) Then wPasta = "/tmp/pdf"
+        Dim wAntes As New HashSet(Of String)(IO.Directory.GetFiles(wPasta, "*.pdf"))
+
+        Declara.FrmPRINTx.Show()
+        Using Responder("OK")
+            Declara.FrmPRINTx.cmdImprimir.PerformClick()
+        End Using
+        Declara.FrmPRINTx.Hide()
+
+        ' cups-pdf writes the file a moment after the job is sent.
+        Dim wArquivo As String = Nothing
+        For wEspera As Integer = 1 To 120
+            wArquivo = IO.Directory.GetFiles(wPasta, "*.pdf").Where(Function(f) Not wAntes.Contains(f)).FirstOrDefault()
+            If wArquivo IsNot Nothing AndAlso New IO.FileInfo(wArquivo).Length > 0 Then
+                Threading.Thread.Sleep(1000)
+                Exit For
+            End If
+            Threading.Thread.Sleep(500)
+        Next
+        Assert.True(wArquivo IsNot Nothing, "No PDF in " & wPasta & " " & String.Join(" | ", Mensagens))
+
+        Dim wProcesso As New Diagnostics.Process()
+        wProcesso.StartInfo = New Diagnostics.ProcessStartInfo("pdftotext", "-layout """ & wArquivo & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        wProcesso.Start()
+        Dim wTexto As String = wProcesso.StandardOutput.ReadToEnd()
+        wProcesso.WaitForExit()
+        Return wTexto
+    End Function
+End Module
