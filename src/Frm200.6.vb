@@ -69,6 +69,7 @@ Partial Public Class Frm200
         FrmRegSelx.lblSele_Ferias2.Text = FolhaUSU_DataF_Barras
         wwsNew(39) = "FERIAS_INICIO_NO_MES"
         FrmRegSel_Altera = 1
+        Preenche_FrmRegSel()
         FrmRegSelx.ListRegs.Focus()
 
         Configura_FrmRegSel()

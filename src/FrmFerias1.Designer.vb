@@ -30,6 +30,7 @@ Partial Class FrmFerias1
         Me.lblFerias_DataF_Gozo1 = New System.Windows.Forms.Label()
         Me.lblFerias_DataF_Gozo2 = New System.Windows.Forms.Label()
         Me.cmdVoltar = New System.Windows.Forms.Button()
+        Me.cmdGravar = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
         'lblFerias_DataI_Gozo1
@@ -99,12 +100,23 @@ Partial Class FrmFerias1
         Me.cmdVoltar.Text = "&Voltar"
         Me.cmdVoltar.UseVisualStyleBackColor = True
         '
+        'cmdGravar
+        '
+        Me.cmdGravar.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdGravar.Location = New System.Drawing.Point(170, 140)
+        Me.cmdGravar.Name = "cmdGravar"
+        Me.cmdGravar.Size = New System.Drawing.Size(120, 36)
+        Me.cmdGravar.TabIndex = 7
+        Me.cmdGravar.Text = "&Gravar"
+        Me.cmdGravar.UseVisualStyleBackColor = True
+        '
         'FrmFerias1
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(440, 190)
         Me.ControlBox = False
+        Me.Controls.Add(Me.cmdGravar)
         Me.Controls.Add(Me.cmdVoltar)
         Me.Controls.Add(Me.lblFerias_DataF_Gozo2)
         Me.Controls.Add(Me.lblFerias_DataF_Gozo1)
@@ -130,4 +142,5 @@ Partial Class FrmFerias1
     Friend WithEvents lblFerias_DataF_Gozo1 As System.Windows.Forms.Label
     Friend WithEvents lblFerias_DataF_Gozo2 As System.Windows.Forms.Label
     Friend WithEvents cmdVoltar As System.Windows.Forms.Button
+    Friend WithEvents cmdGravar As System.Windows.Forms.Button
 End Class

@@ -81,6 +81,11 @@ Partial Public Class FrmRegSel
             Case Opcao = "FERIAS_INFO"
                 Call RegSel_Ferias_Info()
 
+            ' ----- Eventuais: férias, afastamentos, rescisão (2-1 ... 2-3)
+            Case Opcao = "FERIAS_CALCULO"
+                Call CALCULO_FERIAS()
+                Call Load_Frm200()
+
             Case Else
                 ' Seleção para as próximas operações (2-S-2) e as operações que leem mselREG.
                 Call MSGBOX_ROTINA("0090", CStr(ELselREG) & " Funcionário(s) Selecionado(s)")
@@ -677,17 +682,18 @@ SAI_cmdSelecao:
     End Sub
 
     ''' <summary>
-    ''' Férias - informar (2-1-1): a tela do período de gozo (FrmFerias1) para o primeiro
-    ''' funcionário selecionado; os outros ficam em mselREG.
+    ''' Férias - informar (2-1-1): a tela do período de gozo (FrmFerias1) para o funcionário
+    ''' wN da seleção (mselREG); o Gravar da FrmFerias1 passa ao seguinte.
     ''' </summary>
-    Private Sub RegSel_Ferias_Info()
-        Call Leitura_TABCAD_1REG(mselREG(1))
+    Friend Sub RegSel_Ferias_Info(Optional ByVal wN As Integer = 1)
+        FrmFerias1x.nFerias1 = wN
+        Call Leitura_TABCAD_1REG(mselREG(wN))
         If ERRO = "E" Then
             ERRO = ""
             Call Load_Frm200()
             Exit Sub
         End If
-        Call ZeroAntes(mselREG(1), 6)
+        Call ZeroAntes(mselREG(wN), 6)
         FrmFerias1x.Text = "Lannelor:  Férias de " & CampoZero & " - " & RTrim(Preenche_Campo(xRow_CAD, "nome"))
         FrmFerias1x.txtFerias_DataI_Gozo.Text = ""
         FrmFerias1x.txtQtdDias.Text = ""

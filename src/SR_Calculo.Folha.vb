@@ -307,9 +307,10 @@ Final_Funcionario:
     ''' <summary>
     ''' Loads this employee's movements of the open payroll into MMOVV/MMOVq/MMOVo by verba and
     ''' complement, keeping their acesso in mselMovAcesso. An hour or day movement typed with a
-    ''' quantity only is valued here, and its tabmov row gets that value.
+    ''' quantity only is valued here, and its tabmov row gets that value. wTipo "F" reads the
+    ''' movement typed for the vacation instead.
     ''' </summary>
-    Private Sub Calculo_Folha_Movimento()
+    Private Sub Calculo_Folha_Movimento(Optional ByVal wTipo As String = "")
 
         ELLocal += 1 : LocalPro(ELLocal) = "SR_Calculo = Calculo_Folha_Movimento"
 
@@ -329,7 +330,8 @@ Final_Funcionario:
         End If
 
         nTabMOV = 0
-        Call Leitura_TABMOV(0, 0, Acesso_TabCAD, FolhaUSU, FolhaUSU, 0, FolhaUSU_Tipo, 0, "", -1, "verba, complemento")
+        If wTipo = "" Then wTipo = FolhaUSU_Tipo
+        Call Leitura_TABMOV(0, 0, Acesso_TabCAD, FolhaUSU, FolhaUSU, 0, wTipo, 0, "", -1, "verba, complemento")
         wTabMOV = xTabMOV
 
         For iM = 0 To wTabMOV.Rows.Count - 1
@@ -816,9 +818,9 @@ Final_Pensao:
     ''' One tabtotal row per employee and payroll: totals, INSS/FGTS/IRRF bases and values, as the
     ''' pay slip, folha, resumo and SEFIP readers take them (valor_base_inss1 = base up to the
     ''' ceiling, valor_base_inss2 = full base, valor05 = FGTS base of 13th-salary verbas, valor09 = FGTS base
-    ''' of the military leave).
+    ''' of the military leave). wTipo "F" records the vacation calculation.
     ''' </summary>
-    Private Sub Calculo_Folha_Gravar_TabTOTAL()
+    Private Sub Calculo_Folha_Gravar_TabTOTAL(Optional ByVal wTipo As String = "")
 
         ELLocal += 1 : LocalPro(ELLocal) = "SR_Calculo = Calculo_Folha_Gravar_TabTOTAL"
 
@@ -832,8 +834,9 @@ Final_Pensao:
         SQLTEXTO = SQLTEXTO & ",0,0,0,0,?,0,0,0,?"
         SQLTEXTO = SQLTEXTO & ",0,'0','0','0')"
         ' agentenocivo is a text column: it gets the number written out, as the literal stored it.
+        If wTipo = "" Then wTipo = FolhaUSU_Tipo
         Call Gravacao_BANCODADOS(SQLTEXTO, "tabtotal", "FOLHAnnn",
-            Val(Empresa_Codigo), Acesso_TabCAD, FolhaUSU, FolhaUSU_Tipo, FolhaUSU_SEQ,
+            Val(Empresa_Codigo), Acesso_TabCAD, FolhaUSU, wTipo, FolhaUSU_SEQ,
             Val(Calculo_Folha_Campo(xRow_CAD, "vinculo")), Val(Calculo_Folha_Campo(xRow_CAD, "funcaow")),
             Calculo_Folha_Campo(xRow_CAD, "centrocustow"), Calculo_Folha_Campo(xRow_CAD, "filialw"),
             LTrim(Str(Val(Calculo_Folha_Campo(xRow_CAD, "agentenocivow")))),

@@ -1,0 +1,137 @@
+''' <summary>
+''' Menu 2-1 (Férias) from the main menu, on Folha_de_Teste's company (March 2024): the vacation
+''' periods typed in 2-1-1, the vacation calculation of 2-1-4 and its receipt (2-1-5).
+''' </summary>
+Public Class FeriasTestes
+
+    Public Sub New()
+        Call Empresa_com_Dois_Funcionarios()
+    End Sub
+
+    ''' <summary>Menu 2-1-1 with the employees wRegistros marked in the selection.</summary>
+    Friend Shared Function Informar_Ferias(wMenu As Frm200, ParamArray wRegistros() As Integer) As FrmFerias1
+        wMenu.Menu_Eventuais_FERIAS_INFORMANDO.PerformClick()
+        Dim wSel = Declara.FrmRegSelx
+        For i = 0 To wSel.ListRegs.Items.Count - 1
+            wSel.ListRegs.SetItemChecked(i, wRegistros.Contains(CInt(Val(Mid(wSel.ListRegs.Items(i).ToString(), 1, 8)))))
+        Next
+        wSel.cmdSelecao.PerformClick()
+        Return Declara.FrmFerias1x
+    End Function
+
+    Friend Shared Sub Gozo(wTela As FrmFerias1, wInicio As String, wDias As String)
+        wTela.txtFerias_DataI_Gozo.Text = wInicio
+        wTela.txtQtdDias.Text = wDias
+        wTela.cmdGravar.PerformClick()
+    End Sub
+
+    ''' <summary>The vacations (tabreg 3) of an employee: "gozo aquisitivo" as yyyymmdd pairs.</summary>
+    Friend Shared Function Ferias_de(wRegistro As Integer) As List(Of String)
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 3 AND registro = ? ORDER BY data1i", "tabreg", "FOLHAnnn", wRegistro)
+        Return Declara.xTabREG.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("data1i") & "-" & r("data1f") & " " & r("data2i") & "-" & r("data2f") & " " & r("folha"))).ToList()
+    End Function
+
+    ' 2-1-1: both employees chosen; the screen asks for each one in turn. ANA's first acquisition
+    ' period runs from her admission (06/01/2020) for a year; BRUNO's from 01/08/2023.
+    <Fact>
+    Public Sub Informando_as_ferias_de_dois_funcionarios()
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK")
+            Dim wTela = Informar_Ferias(wMenu, 1, 2)
+            Assert.Contains("ANA SOUZA", wTela.Text)
+            Gozo(wTela, "11/03/2024", "20")
+            Assert.Contains("BRUNO LIMA", wTela.Text)
+            Gozo(wTela, "01042024", "10")
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("OPERAÇÃO FINALIZADA"))
+        Assert.Equal({"20240311-20240330 20200106-20210105 202403"}, Ferias_de(1))
+        Assert.Equal({"20240401-20240410 20230801-20240731 202403"}, Ferias_de(2))
+        Fechar_Telas()
+    End Sub
+
+    ' The checks of the screen: the start left empty, a start before the admission and a period
+    ' that falls on vacations already recorded save nothing and keep the screen on the employee.
+    <Fact>
+    Public Sub Ferias_recusadas_sem_inicio_antes_da_admissao_ou_sobre_outras_ferias()
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (2, 202402, 3, 1, '20240304', '20240313', '20230801', '20240731')", "tabreg", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK")
+            Dim wTela = Informar_Ferias(wMenu, 2)
+            Gozo(wTela, "", "10")
+            Gozo(wTela, "01/07/2023", "10")
+            Gozo(wTela, "10/03/2024", "10")
+            Assert.True(wTela.Visible)
+        End Using
+        Assert.Equal(3, Mensagens.Count)
+        Assert.Contains("Campo Obrigatório", Mensagens(0))
+        Assert.Contains("ANTERIOR à ADMISSÃO", Mensagens(1))
+        Assert.Contains("coincide com FÉRIAS", Mensagens(2))
+        Assert.Single(Ferias_de(2))
+        Fechar_Telas()
+    End Sub
+    ''' <summary>ANA's vacation from 11/03/2024 for 20 days, calculated by menu 2-1-4.</summary>
+    Friend Shared Sub Calcular_Ferias_da_Ana(wMenu As Frm200)
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (1, 202403, 3, 1, '20240311', '20240330', '20230106', '20240105')", "tabreg", "FOLHAnnn")
+        Using Responder("OK", "OK", "OK")
+            wMenu.Menu_Eventuais_FERIAS_CALCULO.PerformClick()
+            Dim wSel = Declara.FrmRegSelx
+            Assert.Equal({"00000001 - ANA SOUZA"}, wSel.ListRegs.Items.Cast(Of String).Select(Function(i) RTrim(i)))
+            wSel.ListRegs.SetItemChecked(0, True)
+            wSel.cmdSelecao.PerformClick()
+        End Using
+    End Sub
+
+    ' 2-1-4: ANA's 20 days from 11/03/2024 at 5.000,00 a month (Preenche_INSS_IRRF of 03/2024, as
+    ' in CalculoTestes): 5.000,00 x 20 / 30 = 3.333,33 (40) and a third, 1.111,11 (42); INSS on
+    ' 4.444,44 = 105,90 + 112,92 + 160,00 + 444,41 x 14% (62,21) = 441,03 (103); IRRF base
+    ' 4.444,44 - 564,80 = 3.879,64 (below 4.444,44 - 441,03): x 22,5% - 662,77 = 210,14 (121).
+    <Fact>
+    Public Sub Calculo_das_ferias_com_um_terco_INSS_e_IRRF()
+        Call Calcular_Ferias_da_Ana(Abrir_Menu_Principal())
+        Assert.Contains(Mensagens, Function(m) m.Contains("OPERAÇÃO FINALIZADA"))
+        Dim wEsperado As New Dictionary(Of Integer, Long) From {{40, 333333}, {42, 111111}, {103, 44103}, {121, 21014}}
+        Assert.Equal(wEsperado.OrderBy(Function(v) v.Key), Verbas(1, "F").OrderBy(Function(v) v.Key))
+        Dim wTot = Total(1, "F")
+        Assert.Equal(444444.0, CDbl(wTot("valor_base_inss2")))
+        Assert.Equal(444444.0 - 44103 - 21014, CDbl(wTot("valor_liquido")))
+        Fechar_Telas()
+    End Sub
+
+    ' The month calculated after the vacation (5-2): ANA works 10 days (1.666,67, verba 2); the INSS
+    ' of the month is that of 1.666,67 + the vacation's base 4.444,44 = 6.111,11 (105,90 + 112,92
+    ' + 160,00 + 2.111,08 x 14% = 674,37) less the 441,03 already withheld on the vacation.
+    <Fact>
+    Public Sub Folha_do_mes_desconta_o_INSS_ja_retido_nas_ferias()
+        Call Calcular_Ferias_da_Ana(Abrir_Menu_Principal())
+        Using Responder("OK", "OK", "OK")
+            Call Calcular_Folha()
+        End Using
+        Dim wAna = Verbas(1, "N")
+        Assert.Equal(166667L, wAna(2))
+        Assert.Equal(67437L - 44103L, wAna(101))
+        Assert.False(wAna.ContainsKey(120))
+        Fechar_Telas()
+    End Sub
+
+    ' 2-1-5: the receipt of the vacation, once the month is calculated (the receipts ask for it).
+    ' Frm400's start runs the company loop, whose end (Load_Frm200) empties the pages until the
+    ' shared-state part mends it: the loop's body is run here.
+    <Fact>
+    Public Sub Recibo_de_ferias_impresso()
+        Dim wMenu = Abrir_Menu_Principal()
+        Call Calcular_Ferias_da_Ana(wMenu)
+        Using Responder("OK", "OK", "OK")
+            Call Calcular_Folha()
+            wMenu.Menu_Eventuais_FERIAS_RECIBO.PerformClick()
+            Assert.Equal("RELATO_CONTRACHEQUE_FERIAS", Declara.Opcao)
+            Call SR_Imprimir.Imprimir_ContraCheque()
+            Call SR_Preenche.Preenche_FrmPrint(0, 0, "", "", "", "", "")
+        End Using
+        Dim wTexto As String = Imprimir_em_PDF()
+        For Each wEsperado In {"RECIBO DE FERIAS", "ANA SOUZA", "11/03/2024 a 30/03/2024", "0040       FERIAS (Férias)", "20", "1/3 FERIAS", "3.333,33", "1.111,11", "441,03", "210,14", "3.793,27"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Assert.DoesNotContain("BRUNO", wTexto)
+        Fechar_Telas()
+    End Sub
+End Class
