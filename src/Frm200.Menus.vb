@@ -975,6 +975,15 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_Eventuais_FERIAS_AJUSTES_FERIAS_ANTIGAS_EXCLUINDO_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_FERIAS_AJUSTES_FERIAS_ANTIGAS_EXCLUINDO.Click
+        ' The employee's vacations go to FrmList's check list, to be marked and deleted.
+        mParaForm(1) = "CENTRO"
+        mParaForm(2) = "800"
+        mParaForm(3) = "050"
+        mParaForm(4) = "440"
+        mParaForm(11) = "Lannelor - Escolher as FÉRIAS ANTIGAS para EXCLUIR"
+        mParaForm(12) = "FÉRIAS REGISTRADAS"
+        mParaForm(41) = "LISTSELE"
+        mParaForm(80) = ""
         Call Menus_FrmFun1("AJUSTE_FERIAS_ANTIGAS_EXCLUINDO", "2-1-7-2", "Escolher FUNCIONÁRIO para EXCLUIR FÉRIAS ANTIGAS")
     End Sub
 
@@ -1033,17 +1042,19 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_Eventuais_FERIAS_MOV_Alteracao_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_FERIAS_MOV_Alteracao.Click
-        ' 2-1-3-2: as 3-2, for the extra movement of the vacation.
+        ' 2-1-3-2: as 2-1-3-1, FrmFun1 asks for the employee; FrmMovA then lists the extra
+        ' movement of the vacation to change or delete.
         FrmMovAx.lblAviso.Text = ""
         FrmMovAx.lblAviso.Visible = False
         If Not Menus_Liberado("MOV_ALT_FERIAS", "2-1-3-2", "ALTERANDO") Then Exit Sub
-        mParaForm(151) = "S"
         If RTrim(mVerbas(1)) = "" Then Call Preenche_Matriz_TabVERBA()
-        FrmMovIx.lblAviso.Visible = False
         Call LOAD_FrmFun1()
         Call Unload_Menu_Principal()
-        FrmMovAx.Show()
-        FrmMovAx.Focus()
+        Resposta = 10000
+        BotaoVOLTAR = "FRM200"
+        FrmFun1x.lblMotivo.Text = "Escolher FUNCIONÁRIO para ALTERAR o MOVIMENTO EXTRA das FÉRIAS"
+        FrmFun1x.Show()
+        FrmFun1x.TxtRegistro.Focus()
     End Sub
 
     Private Sub Menu_Eventuais_FERIAS_RECIBO_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_FERIAS_RECIBO.Click

@@ -54,7 +54,7 @@ Partial Public Class FrmList
                 GoTo SAI_Rotina
 
             Case "EVENTUAIS_ESOCIAL_ASO_EXCLUIR", "EVENTUAIS_ESOCIAL_CONDICAO_DIFERENCIADA_EXCLUIR", "EVENTOS_ADVERTENCIAS_CANCELAR",
-                 "EVENTOS_SUSPENSOES_CANCELAR", "BEM_CANCELAR", "EVENTUAIS_ESTABILIDADE_EXCLUIR", "FERIAS_CANCELAR"
+                 "EVENTOS_SUSPENSOES_CANCELAR", "BEM_CANCELAR", "EVENTUAIS_ESTABILIDADE_EXCLUIR", "FERIAS_CANCELAR", "AJUSTE_FERIAS_ANTIGAS_EXCLUINDO"
                 Call MSGBOX_ROTINA("1022", Str(wItens.Count) & " Registro(s)")
                 If Resposta <> vbYes Then GoTo SAI_Rotina
                 For Each wItem As String In wItens
@@ -206,6 +206,11 @@ Partial Public Class FrmList
                 Next
                 Call Gravacao_LOG(wwTimer3x, 0, "Texto/Contrato " & wOrigem & " copiado para " & wNovo)
                 Call Lista_Fim("Novo Texto " & wNovo & " Gravado Igual ao Selecionado")
+                GoTo SAI_Rotina
+
+            ' ----- Eventuais: férias, afastamentos, rescisão (2-1 ... 2-3)
+            Case "AJUSTE_FERIAS_PAQ"
+                Call Lista_Ferias_PAQ(wItens)
                 GoTo SAI_Rotina
 
             Case "AJUDA_TEXTO"
@@ -389,6 +394,32 @@ SAI_Rotina:
         Call Load_Frm200()
         Frm200x.Show()
         Frm200x.Focus()
+    End Sub
+
+    ''' <summary>
+    ''' 2-1-7-3: the acquisition periods of the vacations marked follow from the admission, one
+    ''' year for each vacation of the employee, in the order of the gozo.
+    ''' </summary>
+    Private Sub Lista_Ferias_PAQ(ByVal wItens As List(Of String))
+        Dim wChaves As List(Of Long) = wItens.Select(Function(w) Lista_Chave(w)).ToList()
+        nTabREG = 0
+        Call ACCESS_DATASET("SELECT * FROM tabreg WHERE acesso = ?", "tabreg", "FOLHAnnn", wChaves(0))
+        Call Leitura_TABCAD_1REG(xTabREG.Rows(0)("registro"))
+        Call ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 3 AND registro = ? ORDER BY data1i", "tabreg", "FOLHAnnn", xRow_CAD("registro"))
+        Dim wTabREG As DataTable = xTabREG
+        For z1 = 0 To wTabREG.Rows.Count - 1
+            If wChaves.Contains(wTabREG.Rows(z1)("acesso")) Then
+                Call Data_Xmeses_Data(xRow_CAD("dataadmissao"), z1 * 12, "I") : w1s = wd
+                Call Data_Xmeses_Data(xRow_CAD("dataadmissao"), (z1 + 1) * 12, "I")
+                Call Data_Xdias_Data(wd, -1, "I") : w2s = wd
+                SQLTEXTO = "UPDATE tabreg SET data2i = ?, data2f = ? WHERE acesso = ?"
+                Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", w1s, w2s, wTabREG.Rows(z1)("acesso"))
+                Call BarraData(w1s, "I") : wwsNew(21) = wd
+                Call BarraData(w2s, "I")
+                Call Gravacao_LOG(wwTimer3x, xRow_CAD("registro"), "Período Aquisitivo Ajustado: " & wwsNew(21) & " a " & wd)
+            End If
+        Next
+        Call Lista_Fim("Período(s) Aquisitivo(s) AJUSTADO(S): " & Str(wItens.Count))
     End Sub
 
     Private Sub Lista_Volta_Frm400()

@@ -33,7 +33,10 @@ Public Class FrmMovA
 
         ListChkMOV.Items.Clear()
         If ELselREG < 1 Then GoTo Final_cmdMostrar
-        Leitura_TABMOV(0, Val(Empresa_Codigo), mselREG(1), FolhaUSU, FolhaUSU, 0, FolhaUSU_Tipo, Val(lblMov_Lote2.Text), RTrim(Mid(lblMov_Complemento.Text, 1, 6)), -1, "verba, complemento")
+        ' The extra movement of the vacation (2-1-3-2) is that of folhatipo F.
+        wwsNew(6) = FolhaUSU_Tipo
+        If Opcao = "MOV_ALT_FERIAS" Then wwsNew(6) = "F"
+        Leitura_TABMOV(0, Val(Empresa_Codigo), mselREG(1), FolhaUSU, FolhaUSU, 0, wwsNew(6), Val(lblMov_Lote2.Text), RTrim(Mid(lblMov_Complemento.Text, 1, 6)), -1, "verba, complemento")
         For i2 As Integer = 0 To xTabMOV.Rows.Count - 1
             xRow_MOV = xTabMOV.Rows(i2)
             ZeroAntes(xRow_MOV("verba"), 4)

@@ -419,7 +419,7 @@ Partial Module SR_LOAD
                 LFL_Registros_TabREG()
 
             Case "FERIAS_AJUSTE"
-                Call Leitura_TabREG(Acesso_TabCAD, 2, 0, "", "", "", "", "", "", "", "", "", "data1i DESC")
+                Call Leitura_TabREG(Acesso_TabCAD, 3, 0, "", "", "", "", "", "", "", "", "", "data1i DESC")
                 LFL_Registros_TabREG()
 
             Case "eSocial_Processos"

@@ -137,7 +137,8 @@ Partial Module SR_Verifica
     '----------------------------------------------------------------------------------------------
     ' FÉRIAS (tabreg op1 = 3): data1i-data1f gozo, data2i-data2f período aquisitivo, ref2 = dias
     ' perdidos por faltas.  mFeriasDatas: 1-8 e 9-16 gozo, 17-24 e 25-32 aquisitivo, 33-44
-    ' registro, 45-46 dias perdidos.  wwsNew(81) = "DENTRO" quando o gozo começa no período.
+    ' registro, 45-46 dias perdidos, 201-208 acesso.  wwsNew(81) = "DENTRO" quando o gozo começa
+    ' no período.
     '----------------------------------------------------------------------------------------------
     Public Sub Verifica_FERIAS(ByVal wDataI As String, ByVal wDataF As String, ByVal wSentido As String)
         ELLocal += 1 : LocalPro(ELLocal) = "SR_Verifica: Verifica_FERIAS"
@@ -172,7 +173,7 @@ Partial Module SR_Verifica
             ELFerias += 1
             ZeroAntes(wRowREG9("registro"), 12) : wwsNew(82) = CampoZero
             ZeroAntes(Val(wRowREG9("ref2") & ""), 2)
-            mFeriasDatas(ELFerias) = wIni & wFim & Mid(Verifica_Data_Inverte(wRowREG9("data2i"), "I") & "00000000", 1, 8) & Mid(Verifica_Data_Inverte(wRowREG9("data2f"), "I") & "00000000", 1, 8) & wwsNew(82) & CampoZero
+            mFeriasDatas(ELFerias) = wIni & wFim & Mid(Verifica_Data_Inverte(wRowREG9("data2i"), "I") & "00000000", 1, 8) & Mid(Verifica_Data_Inverte(wRowREG9("data2f"), "I") & "00000000", 1, 8) & wwsNew(82) & CampoZero & Space(154) & Format(Val(wRowREG9("acesso")), "00000000")
             mselREG_Ferias(ELFerias) = wRowREG9("registro")
             QtdDiasFerias += wDias
             If wIni >= wI And wIni <= wF Then wwsNew(81) = "DENTRO"

@@ -134,4 +134,62 @@ Public Class FeriasTestes
         Assert.DoesNotContain("BRUNO", wTexto)
         Fechar_Telas()
     End Sub
+
+    ' 2-1-3-2: the extra movement typed for ANA's vacation is listed and deleted.
+    <Fact>
+    Public Sub Movimento_extra_das_ferias_alterado()
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f) VALUES (1, 202403, 3, 1, '20240311', '20240330')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabmov (empresa, situacao, registro, folha, verba, folhatipo, folhaseq, complemento, qtd, valor, lote, origem) VALUES (1, 'A', 1, 202403, 32, 'F', 1, 0, 0, 15000, 0, 'M')", "tabmov", "FOLHAnnn")
+        Gravar("INSERT INTO tabmov (empresa, situacao, registro, folha, verba, folhatipo, folhaseq, complemento, qtd, valor, lote, origem) VALUES (1, 'A', 1, 202403, 32, 'N', 1, 0, 0, 9000, 0, 'M')", "tabmov", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Eventuais_FERIAS_MOV_Alteracao.PerformClick()
+        Call Escolher_Funcionario(1)
+        Dim wTela = Declara.FrmMovAx
+        Assert.True(wTela.Visible)
+        wTela.cmdMostrar.PerformClick()
+        Assert.Equal(1, wTela.ListChkMOV.Items.Count)
+        Assert.Contains("150,00", wTela.ListChkMOV.Items(0).ToString())
+        wTela.ListChkMOV.SetItemChecked(0, True)
+        Using Responder("Sim")
+            wTela.cmdExcluir.PerformClick()
+        End Using
+        Assert.Equal(0, wTela.ListChkMOV.Items.Count)
+        Assert.False(Verbas(1, "F").ContainsKey(32))
+        Assert.Equal(9000L, Verbas(1, "N")(32))
+        Fechar_Telas()
+    End Sub
+
+    ' 2-1-7-2: of ANA's two old vacations, the one marked is deleted.
+    <Fact>
+    Public Sub Ferias_antigas_excluidas()
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (1, 202107, 3, 1, '20210701', '20210730', '20200106', '20210105')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (1, 202207, 3, 1, '20220701', '20220730', '20210106', '20220105')", "tabreg", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Eventuais_FERIAS_AJUSTES_FERIAS_ANTIGAS_EXCLUINDO.PerformClick()
+        Call Escolher_Funcionario(1)
+        Assert.Equal(2, Declara.FrmListx.ListSele.Items.Count)
+        Using Responder("Sim", "OK")
+            Call Marcar_e_Confirmar("01/07/2021")
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("EXCLUÍDO"))
+        Assert.Equal({"20220701-20220730 20210106-20220105 202207"}, Ferias_de(1))
+        Fechar_Telas()
+    End Sub
+
+    ' 2-1-7-3: the vacation of 2022 recorded with the first acquisition period gets the second, the
+    ' year after the first vacation's.
+    <Fact>
+    Public Sub Periodo_aquisitivo_ajustado()
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (1, 202107, 3, 1, '20210701', '20210730', '20200106', '20210105')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (1, 202207, 3, 1, '20220701', '20220730', '20200106', '20210105')", "tabreg", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Eventuais_FERIAS_AJUSTES_PERIODO_AQUISITIVO.PerformClick()
+        Call Escolher_Funcionario(1)
+        Using Responder("OK")
+            Call Marcar_e_Confirmar("Gozo: 01/07/2022")
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("AJUSTADO"))
+        Assert.Equal({"20210701-20210730 20200106-20210105 202107", "20220701-20220730 20210106-20220105 202207"}, Ferias_de(1))
+        Fechar_Telas()
+    End Sub
 End Class
