@@ -1278,10 +1278,9 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_Eventuais_Suspensao_Imprimir1_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Suspensao_Imprimir1.Click
-        ' 2-8-4: there is no suspension letter in this version; the notice for options not
-        ' available is shown.
-        If Not Menus_Liberado("EVENTOS_SUSPENSOES_IMPRIMIR", "2-8-4", "") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        ' 2-8-4: one suspension is chosen and its letter is printed by Imprimir_Suspensao.
+        If Not Menus_Liberado("EVENTOS_SUSPENSOES_IMPRIMIR", "2-8-4", "Suspensões - Imprimir") Then Exit Sub
+        Call Menus_FrmList_TabREG("SELECT * FROM tabreg WHERE op1 = 23 ORDER BY data1i DESC, registro", "Escolher a Suspensão para IMPRIMIR", "SUSPENSÕES REGISTRADAS", True)
     End Sub
 
     Private Sub Menu_Eventuais_Texto_Inclusao_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Texto_Inclusao.Click

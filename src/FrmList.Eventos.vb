@@ -93,7 +93,7 @@ Partial Public Class FrmList
                     Dim wTexto As String = RTrim(xTabREG.Rows(0)("comentario") & "")
                     Call BarraData(xTabREG.Rows(0)("data1i"), "I")
                     FrmListx.Hide()
-                    Call Imprimir_Advertencia(wd, wTexto)
+                    Call Imprimir_Advertencia(wd, wTexto, Lista_Chave(wItens(0)))
                 End If
                 GoTo SAI_Rotina
 
@@ -211,6 +211,11 @@ Partial Public Class FrmList
             ' ----- Eventuais: férias, afastamentos, rescisão (2-1 ... 2-3)
             Case "AJUSTE_FERIAS_PAQ"
                 Call Lista_Ferias_PAQ(wItens)
+                GoTo SAI_Rotina
+
+            Case "EVENTOS_SUSPENSOES_IMPRIMIR"
+                FrmListx.Hide()
+                Call Imprimir_Suspensao(Lista_Chave(wItens(0)))
                 GoTo SAI_Rotina
 
             Case "AJUDA_TEXTO"

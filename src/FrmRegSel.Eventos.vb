@@ -85,6 +85,8 @@ Partial Public Class FrmRegSel
             Case Opcao = "FERIAS_CALCULO"
                 Call CALCULO_FERIAS()
                 Call Load_Frm200()
+            Case Opcao = "FERIAS_AVISO"
+                Call Imprimir_Aviso_Ferias()
 
             Case Else
                 ' Seleção para as próximas operações (2-S-2) e as operações que leem mselREG.

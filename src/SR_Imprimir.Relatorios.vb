@@ -517,10 +517,10 @@ Final_Horario:
 
     ''' <summary>
     ''' Letter of disciplinary warning for each warning saved (tabreg 22/1) on date wData
-    ''' (dd/mm/aaaa) with the text wTexto, one per page, with the signatures; shown on the print
-    ''' window.
+    ''' (dd/mm/aaaa) with the text wTexto (only the warning wAcesso when given), one per page, with
+    ''' the signatures; shown on the print window.
     ''' </summary>
-    Public Sub Imprimir_Advertencia(ByVal wData As String, ByVal wTexto As String)
+    Public Sub Imprimir_Advertencia(ByVal wData As String, ByVal wTexto As String, Optional ByVal wAcesso As Long = 0)
 
         ELLocal += 1 : LocalPro(ELLocal) = "SR_Imprimir: Imprimir_Advertencia"
 
@@ -541,7 +541,7 @@ Final_Horario:
         wTabREG = xTabREG
         For iR = 0 To wTabREG.Rows.Count - 1
             xRow_REG = wTabREG.Rows(iR)
-            If RTrim(xRow_REG("comentario") & "") = RTrim(wTexto) Then
+            If RTrim(xRow_REG("comentario") & "") = RTrim(wTexto) And (wAcesso = 0 Or xRow_REG("acesso") = wAcesso) Then
                 nTabCAD = 2
                 Call Leitura_TABCAD_1REG(xRow_REG("registro"))
                 nTabCAD = wnTabCAD
@@ -572,7 +572,7 @@ Final_Horario:
                     ELmLinhas += 1 : mLinhas(ELmLinhas) = ""
                     ELmLinhas += 1 : mLinhas(ELmLinhas) = "A repetição poderá acarretar a aplicação de penalidades mais severas, previstas na legislação."
                     ELmLinhas += 1 : mLinhas(ELmLinhas) = ""
-                    ELmLinhas += 1 : mLinhas(ELmLinhas) = RTrim(xRow_EMP("cidade") & "") & ", " & wData
+                    ELmLinhas += 1 : mLinhas(ELmLinhas) = Imprimir_Cidade_Empresa() & ", " & wData
                     ELmLinhas += 1 : mLinhas(ELmLinhas) = ""
                     ELmLinhas += 1 : mLinhas(ELmLinhas) = ""
                     ELmLinhas += 1 : mLinhas(ELmLinhas) = "_____________________________________" & Space(15) & "_____________________________________"

@@ -745,8 +745,9 @@ Partial Module TestErro
                     Next
                     ' Schedules whose name starts with ESCALA skip the working-day rule. Any other
                     ' schedule blocks a suspension that starts on a day where
-                    ' Verifica_Data_DiaTrabalho left QtdDiasTrab at zero.
-                    If UCase(Mid(xRow_Hora("nome"), 1, 6)) <> "ESCALA" Then
+                    ' Verifica_Data_DiaTrabalho left QtdDiasTrab at zero; a schedule not
+                    ' registered has every day as a working day.
+                    If xTabHora.Rows.Count = 0 OrElse UCase(Mid(xRow_Hora("nome"), 1, 6)) <> "ESCALA" Then
                         If QtdDiasTrab = 0 Then
                             BarraData(CampoNumero, "I")
                             MSGBOX_ROTINA("2260", "DO INICIO DA SUSPENSÃO")

@@ -192,4 +192,21 @@ Public Class FeriasTestes
         Assert.Equal({"20210701-20210730 20200106-20210105 202107", "20220701-20220730 20210106-20220105 202207"}, Ferias_de(1))
         Fechar_Telas()
     End Sub
+
+    ' 2-1-2: the notice of ANA's vacation (BRUNO, selected too, has none in March).
+    <Fact>
+    Public Sub Aviso_de_ferias_impresso()
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (1, 202403, 3, 1, '20240311', '20240330', '20230106', '20240105')", "tabreg", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Eventuais_FERIAS_AVISO.PerformClick()
+        Dim wSel = Declara.FrmRegSelx
+        Assert.Equal(1, wSel.ListRegs.Items.Count)
+        wSel.ListRegs.SetItemChecked(0, True)
+        wSel.cmdSelecao.PerformClick()
+        Dim wTexto As String = Imprimir_em_PDF()
+        For Each wEsperado In {"AVISO DE FÉRIAS", "ANA SOUZA", "06/01/2023 a 05/01/2024", "11/03/2024 a 30/03/2024 (20 dias)", "retornar ao trabalho em 31/03/2024"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
 End Class

@@ -26,6 +26,15 @@ Public Module Telas_Eventuais
         wForm.GetType().GetMethod("Timer1_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wForm, {wForm, EventArgs.Empty})
     End Sub
 
+    ''' <summary>FrmTexto: wTexto typed and Enter, then the tick that hands it on.</summary>
+    Public Sub Digitar_FrmTexto(wTexto As String)
+        Dim wTela = Declara.FrmTextox
+        Assert.True(wTela.Visible, "FrmTexto not shown")
+        wTela.txtTexto.Text = wTexto
+        Call Tecla(wTela, "txtTexto", ChrW(13))
+        Call Tique(wTela)
+    End Sub
+
     ''' <summary>FrmList: the lines whose text contains one of wTextos ticked, then Confirmar.</summary>
     Public Sub Marcar_e_Confirmar(ParamArray wTextos() As String)
         Dim wLista = Declara.FrmListx
