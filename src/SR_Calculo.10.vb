@@ -100,10 +100,12 @@ Partial Module SR_Calculo
                             Valor_Base_IRRF_sem_Deducao = Valor_Base_IRRF_sem_Deducao + MMOVV(wk, wTipoLanc)
                         End If
 
-                        ' "-" verbas reduce only Valor_Base_IRRF, so Valor_Base_IRRF_sem_Deducao
-                        ' sums the "+" verbas alone.
+                        ' "-" verbas reduce Valor_Base_IRRF; those that are no deduction (receita
+                        ' 101 to 104: official and private pension, alimony), such as absences,
+                        ' reduce Valor_Base_IRRF_sem_Deducao too.
                         If Mid(mVerbas(wk), 66, 1) = "-" Then
                             Valor_Base_IRRF = Valor_Base_IRRF - MMOVV(wk, wTipoLanc)
+                            If InStr(Mid(mVerbas(wk), 101, 4), "S") = 0 Then Valor_Base_IRRF_sem_Deducao = Valor_Base_IRRF_sem_Deducao - MMOVV(wk, wTipoLanc)
                         End If
 
                         ' For payroll type "1", verbas 281 to 289 with an advance in column 13 are
