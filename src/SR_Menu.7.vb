@@ -378,8 +378,11 @@ TemDesbloqueio:
             LOAD_FrmFun1()
             Unload_Menu_Principal()
 
-            FrmMovAx.Show()
-            FrmMovAx.Focus()
+            ' FrmFun1's MOV_ALT branch fills FrmMovA with the employee chosen and shows it.
+            BotaoVOLTAR = "FRM200"
+            FrmFun1x.lblMotivo.Text = mTF(1) & wwTimer3x & " ---> Escolher FUNCIONÁRIO para ALTERAR MOVIMENTO nesta FOLHA"
+            FrmFun1x.Show()
+            FrmFun1x.TxtRegistro.Focus()
 
         End If
 

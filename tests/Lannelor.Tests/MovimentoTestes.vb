@@ -16,6 +16,7 @@ Public Class MovimentoTestes
         Gravar("UPDATE tabcad SET salariow = 480000 WHERE registro = 1", "tabcad", "FOLHAnnn")
         ' The day verbas' base (i20's seed fix): the day's salary alone.
         Gravar("UPDATE tabverba SET verbasbase = '*' WHERE codigo = 90", "tabverba", "folhafix")
+        Call SR_Preenche.Preenche_Matriz_TabVERBA()
         Gravar("INSERT INTO tabmov (empresa, situacao, registro, folha, verba, folhatipo, folhaseq, complemento, qtd, valor, lote, origem) VALUES (1, 'A', 1, 202403, 90, 'N', 1, 0, 2, 0, 0, 'M')", "tabmov", "FOLHAnnn")
         Using Responder("OK", "OK", "OK")
             Call Calcular_Folha()
@@ -25,4 +26,49 @@ Public Class MovimentoTestes
         Assert.Equal(44601L, wAna(101))
         Assert.Equal(21815L, wAna(120))
     End Sub
+
+    ' 3-2: the employee chosen in FrmFun1, his movements shown; the first marked gets a new value,
+    ' the second is deleted.
+    <Fact>
+    Public Sub Movimento_3_2_altera_e_exclui()
+        Gravar("INSERT INTO tabmov (empresa, situacao, registro, folha, verba, folhatipo, folhaseq, complemento, qtd, valor, lote, origem) VALUES (1, 'A', 1, 202403, 32, 'N', 1, 0, 0, 15000, 0, 'M')", "tabmov", "FOLHAnnn")
+        Gravar("INSERT INTO tabmov (empresa, situacao, registro, folha, verba, folhatipo, folhaseq, complemento, qtd, valor, lote, origem) VALUES (1, 'A', 1, 202403, 111, 'N', 1, 0, 0, 5000, 0, 'M')", "tabmov", "FOLHAnnn")
+        Call Abrir_Menu_Principal()
+        Declara.Frm200x.Menu_Mov_Alteracao.PerformClick()
+        Call Escolher_Funcionario(1)
+        Dim wTela = Declara.FrmMovAx
+        Assert.True(wTela.Visible)
+        Assert.Equal("00000001 - ANA SOUZA", wTela.ListREGS.Items(0))
+        wTela.cmdMostrar.PerformClick()
+        Assert.Equal(2, wTela.ListChkMOV.Items.Count)
+        wTela.ListChkMOV.SetItemChecked(0, True)
+        wTela.lblMOV_Valor.Text = "R$ 250,00"
+        wTela.cmdAlterarValor.PerformClick()
+        wTela.ListChkMOV.SetItemChecked(1, True)
+        Using Responder("Sim")
+            wTela.cmdExcluir.PerformClick()
+        End Using
+        Assert.Equal(New Dictionary(Of Integer, Long) From {{32, 25000}}, Verbas(1, "N"))
+        Call Fechar_Telas()
+    End Sub
 End Class
+
+''' <summary>The steps of the screens the menu opens, as a user does them.</summary>
+Public Module Telas_do_Movimento
+
+    ''' <summary>FrmFun1: the registration typed and Enter; its timer opens the job's screen.</summary>
+    Public Sub Escolher_Funcionario(wRegistro As Integer)
+        Dim wTela = Declara.FrmFun1x
+        Assert.True(wTela.Visible, "FrmFun1 not shown")
+        wTela.TxtRegistro.Text = CStr(wRegistro)
+        Dim wTecla = GetType(FrmFUN1).GetMethod("TxtRegistro_KeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        wTecla.Invoke(wTela, {wTela.TxtRegistro, New System.Windows.Forms.KeyPressEventArgs(ChrW(13))})
+        Assert.Equal(10201, CInt(Declara.Resposta))
+        For wEspera As Integer = 1 To 100
+            If Declara.Resposta <> 10201 Then Exit For
+            System.Windows.Forms.Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Next
+        System.Windows.Forms.Application.DoEvents()
+    End Sub
+End Module
