@@ -360,6 +360,10 @@ Partial Public Class Frm400
             Case Opcao = "EVENTOS_ESOCIAL_S1299" : Call Gravacao_eSocial_2022_S1299_Fechamento_Eventos_Periodicos()
             Case Opcao = "ESOCIAL_INCLUSAO_MANUAL_REMESSA", Opcao = "ESOCIAL_EXCLUSAO_MANUAL_REMESSA" : Call Gravacao_eSocial_Remessa_Manual()
 
+            '----- Movimento, Mov Fixo e Cálculo (3, 4 e 5)
+            Case Opcao = "MOV_FIXO_INTERROMPER" : Call EvitaDUP_MovFixo_Interromper()
+            Case Opcao = "MOV_FIXO_LISTAGEM" : Call Imprimir_MovFixo_Listagem()
+
             Case Else
                 ' The jobs of this option have no routine in this version (see the notice).
                 Call MSGBOX_ROTINA("0999", "")

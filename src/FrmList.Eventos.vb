@@ -132,6 +132,17 @@ Partial Public Class FrmList
                 Call Lista_Fim("Interrupção CANCELADA: " & Str(wItens.Count) & " Movimento(s) Fixo(s)")
                 GoTo SAI_Rotina
 
+            '----- Movimento, Mov Fixo e Cálculo (3, 4 e 5)
+            Case "MOV_FIXO_INTERROMPER"
+                ' The fixed movements marked stop from this payroll on.
+                For Each wItem As String In wItens
+                    SQLTEXTO = "UPDATE tabfix SET folhaparada = ? WHERE acesso = ?"
+                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabfix", "FOLHAnnn", FolhaUSU, Lista_Chave(wItem))
+                    Call Gravacao_LOG(wwTimer3x, Val(Mid(wItem, 1, 8)), "Movimento Fixo Interrompido: " & RTrim(Mid(wItem, 1, 120)))
+                Next
+                Call Lista_Fim("Movimento(s) Fixo(s) INTERROMPIDO(S) a partir desta Folha: " & Str(wItens.Count))
+                GoTo SAI_Rotina
+
             Case "ESOCIAL_LISTA_ESPERA_EXCLUSAO"
                 Call MSGBOX_ROTINA("1022", Str(wItens.Count) & " Registro(s) da Lista de Espera")
                 If Resposta <> vbYes Then GoTo SAI_Rotina

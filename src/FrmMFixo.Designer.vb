@@ -58,6 +58,7 @@ Partial Class FrmMFixo
         Me.ListMovFixo = New System.Windows.Forms.ListBox()
         Me.cmdIncluir = New System.Windows.Forms.Button()
         Me.cmdVoltar = New System.Windows.Forms.Button()
+        Me.cmdGravar = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
         'lblVerba
@@ -379,6 +380,16 @@ Partial Class FrmMFixo
         Me.cmdVoltar.Text = "&Tela Principal"
         Me.cmdVoltar.UseVisualStyleBackColor = True
         '
+        'cmdGravar
+        '
+        Me.cmdGravar.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdGravar.Location = New System.Drawing.Point(510, 600)
+        Me.cmdGravar.Name = "cmdGravar"
+        Me.cmdGravar.Size = New System.Drawing.Size(150, 60)
+        Me.cmdGravar.TabIndex = 35
+        Me.cmdGravar.Text = "&Gravar"
+        Me.cmdGravar.UseVisualStyleBackColor = True
+        '
         'FrmMFixo
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 13.0!)
@@ -420,6 +431,7 @@ Partial Class FrmMFixo
         Me.Controls.Add(Me.ListMovFixo)
         Me.Controls.Add(Me.cmdIncluir)
         Me.Controls.Add(Me.cmdVoltar)
+        Me.Controls.Add(Me.cmdGravar)
         Me.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Location = New System.Drawing.Point(100, 0)
         Me.Name = "FrmMFixo"
@@ -464,4 +476,5 @@ Partial Class FrmMFixo
     Friend WithEvents ListMovFixo As System.Windows.Forms.ListBox
     Friend WithEvents cmdIncluir As System.Windows.Forms.Button
     Friend WithEvents cmdVoltar As System.Windows.Forms.Button
+    Friend WithEvents cmdGravar As System.Windows.Forms.Button
 End Class

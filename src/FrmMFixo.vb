@@ -45,6 +45,26 @@ Public Class FrmMFixo
         End If
     End Sub
 
+    Private Sub lblVerba_Click(sender As Object, e As EventArgs) Handles lblVerba.Click
+        ' FrmVerba0 puts the verba chosen here (Opcao MOV_FIXO_INCLUSAO or _EXCLUSAO).
+        FrmVerba0x.Show()
+        FrmVerba0x.cmdLivre.Visible = False
+        FrmVerba0x.TxtVerba.Focus()
+    End Sub
+
+    Private Sub ListREG_Click(sender As Object, e As EventArgs) Handles ListREG.Click
+        ' FrmFun1's MOV_FIXO_VERBA step puts the employee chosen here and shows his fixed movements.
+        ELop = ELop + 1 : Opcao1(ELop) = "MOV_FIXO_VERBA"
+        Call LOAD_FrmFun1()
+        FrmFun1x.lblMotivo.Text = "Escolher FUNCIONÁRIO para o MOVIMENTO FIXO"
+        FrmFun1x.Show()
+        FrmFun1x.TxtRegistro.Focus()
+    End Sub
+
+    Private Sub cmdGravar_Click(sender As Object, e As EventArgs) Handles cmdGravar.Click
+        Call Gravacao_TabFIX_MovFixo()
+    End Sub
+
     Private Sub cmdIncluir_Click(sender As Object, e As EventArgs) Handles cmdIncluir.Click
         ERRO = ""
         Preenche_ListMovFixo_daTela()

@@ -117,6 +117,13 @@ Public Class FrmVerba0
             mParaForm(103) = 12
             Configura_FrmTexto(0)
 
+        ElseIf Opcao = "MOV_FIXO_INCLUSAO" Or Opcao = "MOV_FIXO_EXCLUSAO" Then
+            FrmMFixox.lblVerba.Text = wTexto
+            If Opcao = "MOV_FIXO_EXCLUSAO" Then Call Preenche_FrmMFIXO_Inicial()
+            Me.Hide()
+            FrmMFixox.Show()
+            FrmMFixox.txtDataFinal.Focus()
+
         ElseIf Mid(Opcao, 1, 8) = "MOV_FIXO" Then
             Frm400x.lbl405b.Text = wTexto
             Me.Hide()
@@ -216,6 +223,8 @@ Final_Verba_Escolhida:
         ElseIf Opcao1(ELop) = "RESCISAO" Then
             ELop = ELop - 1
             FrmRescisaox.Focus()
+        ElseIf Opcao = "MOV_FIXO_INCLUSAO" Or Opcao = "MOV_FIXO_EXCLUSAO" Then
+            FrmMFixox.Focus()
         ElseIf Mid(Opcao, 1, 8) = "MOV_FIXO" Then
             Frm400x.Focus()
         ElseIf Opcao = "CAD_INC_CONTABIL2" Then

@@ -852,7 +852,7 @@ Partial Module SR_Preenche
     ''' <summary>
     ''' Primeira tela do movimento fixo: opções de férias e de afastamento, as listas de centros de
     ''' custo, funções, locais de trabalho, sindicatos e vínculos para o filtro, e, na exclusão, os
-    ''' movimentos fixos ativos do funcionário escolhido.
+    ''' movimentos fixos ativos da verba escolhida do funcionário.
     ''' </summary>
     Public Sub Preenche_FrmMFIXO_Inicial()
         ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_Preenche = Preenche_FrmMFIXO_Inicial"
@@ -869,26 +869,21 @@ Partial Module SR_Preenche
             .ListMovFixo_AFASTA.Items.Add("6 - Zerar o Valor")
             .ListMovFixo_AFASTA.Items.Add("7 - Proporcional aos Dias Trabalhados")
 
-            Preenche_Matriz_CC("ATIVOS", "codigo")
-            .ListCC.Items.Clear()
-            For z9 As Integer = 1 To ELcc : .ListCC.Items.Add(mCC(z9)) : Next
-            Preenche_Matriz_Funcoes("ATIVOS")
-            .ListFuncao.Items.Clear()
-            For z9 As Integer = 1 To ELFuncao : .ListFuncao.Items.Add(mFUNCAO(z9)) : Next
-            Preenche_Matriz_LT()
-            .ListLT.Items.Clear()
-            For z9 As Integer = 1 To ELLT : .ListLT.Items.Add(mLT(z9)) : Next
-            Acesso_TabSIND = 0
-            Preenche_Matriz_TabSind("ATIVOS")
-            .ListSindicato.Items.Clear()
-            For z9 As Integer = 1 To ELSind : .ListSindicato.Items.Add(mSindicatos(z9)) : Next
+            ' The filter lists hold the codes chosen for the movement, first "000000 - TODOS" (no
+            ' filter): Preenche_ListMovFixo_daTela makes one line for each code of each list.
+            .ListCC.Items.Clear() : .ListCC.Items.Add("000000 - TODOS")
+            .ListFuncao.Items.Clear() : .ListFuncao.Items.Add("000000 - TODOS")
+            .ListLT.Items.Clear() : .ListLT.Items.Add("000000 - TODOS")
+            .ListSindicato.Items.Clear() : .ListSindicato.Items.Add("000000 - TODOS")
+            .ListVinculos.Items.Clear() : .ListVinculos.Items.Add("00 - TODOS")
 
+            ' In the exclusion, once the verba is chosen: the employee's fixed movements of it.
             If Opcao = "MOV_FIXO_EXCLUSAO" Then
                 .ListMovFixo.Items.Clear()
-                Dim wReg As Long = Val(Mid(FrmFun1x.TxtRegistro.Text, 1, 8))
-                If ELselREG > 0 Then wReg = mselREG(ELselREG)
-                If wReg > 0 Then
-                    Call Leitura_TabFIX(0, "", wReg, "", 0, 0, 0, 0, 0, 0, 0, "verba, acesso")
+                Dim wReg As Long = 0
+                If .ListREG.Items.Count > 0 Then wReg = Val(Mid(.ListREG.Items(0).ToString(), 1, 8))
+                If wReg > 0 And Val(Mid(.lblVerba.Text, 1, 4)) > 0 Then
+                    Call Leitura_TabFIX(0, "", wReg, "", 0, 0, 0, Val(Mid(.lblVerba.Text, 1, 4)), 0, 0, 0, "verba, acesso")
                     For z9 As Integer = 0 To xTabFIX.Rows.Count - 1
                         xRow_FIX = xTabFIX.Rows(z9)
                         If Val(Preenche_Campo(xRow_FIX, "folhaparada")) > 0 Then Continue For

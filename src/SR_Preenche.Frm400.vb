@@ -296,6 +296,16 @@ Partial Module SR_Preenche
                 P400_Linha(405, "Mês/Ano da ALTERAÇÃO no eSocial", "")
                 P400_Linha(408, "Informação do FAP", "SIM - Vamos mandar a informação do FAP")
 
+            '----- Movimento, Mov Fixo e Cálculo (3, 4 e 5)
+            Case "MOV_FIXO_VALOR"
+                P400_Padrao(False, False, False)
+                P400_Linha(405, "Verba do Movimento Fixo", "")
+                P400_Linha(406, "Valor Atual", "")
+                P400_Linha(407, "Novo Valor", "")
+            Case "MOV_FIXO_INTERROMPER", "MOV_FIXO_LISTAGEM"
+                P400_Padrao(Opcao = "MOV_FIXO_LISTAGEM", True, False)
+                P400_Linha(405, "Verba do Movimento Fixo", "0000 - TODAS")
+
             Case Else
                 P400_Padrao(True, True, True)
 

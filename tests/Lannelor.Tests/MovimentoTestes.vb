@@ -51,6 +51,117 @@ Public Class MovimentoTestes
         Assert.Equal(New Dictionary(Of Integer, Long) From {{32, 25000}}, Verbas(1, "N"))
         Call Fechar_Telas()
     End Sub
+    ' 4-1: verba 30 chosen in FrmVerba0, ANA in FrmFun1, period without end, R$ 150,00, integral
+    ' in the vacations and kept when away; the line included and recorded, and the calculation
+    ' pays it.
+    <Fact>
+    Public Sub MovFixo_4_1_inclusao_gravada_e_calculada()
+        Call Abrir_Menu_Principal()
+        Declara.Frm200x.Menu_MovFixo_Inclusao.PerformClick()
+        Dim wTela = Declara.FrmMFixox
+        Assert.True(wTela.Visible)
+        Call Clicar(wTela.lblVerba)
+        Call Teclar(Declara.FrmVerba0x, "TxtVerba", "30")
+        Assert.Equal("0030 - INSALUBRIDADE", wTela.lblVerba.Text)
+        Call Clicar(wTela.ListREG)
+        Call Escolher_Funcionario(1)
+        Assert.StartsWith("00000001 -", wTela.ListREG.Items(0))
+        wTela.txtDataFinal.Text = "99/9999"
+        wTela.txtValor.Text = "15000"
+        wTela.ListMovFixo_FERIAS.SetItemChecked(1, True)
+        wTela.ListMovFixo_AFASTA.SetItemChecked(0, True)
+        wTela.cmdIncluir.PerformClick()
+        Assert.Equal(1, wTela.ListMovFixo.Items.Count)
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Call Fechar_Telas()
+
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabfix WHERE registro = 1", "tabfix", "FOLHAnnn")
+        Dim wFixo = Declara.xTabFIX.Rows(0)
+        Assert.Equal({"30", "15000", "202403", "999999", "0", "1", "5"}, {wFixo("verba"), wFixo("valor"), wFixo("folhai"), wFixo("folhaf"), wFixo("centrocusto"), wFixo("nas_ferias"), wFixo("se_afastado")}.Select(Function(v) CStr(v)).ToArray())
+        Using Responder("OK", "OK", "OK")
+            Call Calcular_Folha()
+        End Using
+        Assert.Equal(15000L, Verbas(1, "N")(30))
+    End Sub
+
+    ' 4-2: BRUNO chosen in FrmFun1 and verba 32 in FrmVerba0; his fixed movement marked and deleted.
+    <Fact>
+    Public Sub MovFixo_4_2_exclusao()
+        Call Abrir_Menu_Principal()
+        Declara.Frm200x.Menu_MovFixo_Exclusao.PerformClick()
+        Call Escolher_Funcionario(2)
+        Dim wTela = Declara.FrmMFixox
+        Assert.True(wTela.Visible)
+        Call Clicar(wTela.lblVerba)
+        Call Teclar(Declara.FrmVerba0x, "TxtVerba", "32")
+        Assert.StartsWith("0032 ", wTela.ListMovFixo.Items(0))
+        wTela.ListMovFixo.SelectedIndex = 0
+        Using Responder("Sim", "OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Call Fechar_Telas()
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabfix", "tabfix", "FOLHAnnn")
+        Assert.Equal(0, Declara.xTabFIX.Rows.Count)
+    End Sub
+    ' 4-4: line 5 the verba (FrmVerba0), lines 6 and 7 the current and the new value (FrmTexto);
+    ' Iniciar changes the fixed movements of that verba and value.
+    <Fact>
+    Public Sub MovFixo_4_4_altera_valor()
+        Call Abrir_Menu_Principal()
+        Declara.Frm200x.Menu_MovFixo_Valor.PerformClick()
+        Dim wTela = Declara.Frm400x
+        Assert.True(wTela.chk407.Visible)
+        Call Clicar(wTela.chk405)
+        Call Teclar(Declara.FrmVerba0x, "TxtVerba", "32")
+        Call Clicar(wTela.chk406)
+        Call Teclar(Declara.FrmTextox, "txtTexto", "20000")
+        Call Clicar(wTela.chk407)
+        Call Teclar(Declara.FrmTextox, "txtTexto", "25000")
+        Assert.Equal({"0032 - RISCO DE VIDA", "200,00", "250,00"}, {wTela.lbl405b.Text, wTela.lbl406b.Text, wTela.lbl407b.Text})
+        Using Responder("OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Call Fechar_Telas()
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabfix WHERE registro = 2", "tabfix", "FOLHAnnn")
+        Assert.Equal(25000.0, CDbl(Declara.xTabFIX.Rows(0)("valor")))
+    End Sub
+
+    ' 4-3-1: Iniciar lists the running fixed movements; the one marked stops in this payroll and
+    ' the calculation leaves it out.
+    <Fact>
+    Public Sub MovFixo_4_3_1_interrompe()
+        Call Abrir_Menu_Principal()
+        Declara.Frm200x.Menu_MovFixo_Interromper_Interromper.PerformClick()
+        Declara.Frm400x.cmdIniciar.PerformClick()
+        Dim wLista = Declara.FrmListx
+        Assert.True(wLista.Visible)
+        Assert.Contains("BRUNO LIMA", wLista.ListSele.Items(0).ToString())
+        wLista.ListSele.SetItemChecked(0, True)
+        Using Responder("OK")
+            Call Confirmar_Lista()
+        End Using
+        Call Fechar_Telas()
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabfix WHERE registro = 2", "tabfix", "FOLHAnnn")
+        Assert.Equal(202403L, CLng(Declara.xTabFIX.Rows(0)("folhaparada")))
+        Using Responder("OK", "OK", "OK")
+            Call Calcular_Folha()
+        End Using
+        Assert.False(Verbas(2, "N").ContainsKey(32))
+    End Sub
+
+    ' 4-5: the listing of the fixed movements in the print window, printed.
+    <Fact>
+    Public Sub MovFixo_4_5_listagem()
+        Call Abrir_Menu_Principal()
+        Declara.Frm200x.Menu_MovFixo_Listagem.PerformClick()
+        Declara.Frm400x.cmdIniciar.PerformClick()
+        Assert.True(Declara.FrmPRINTx.Visible)
+        Dim wTexto = Imprimir_em_PDF()
+        Call Fechar_Telas()
+        Assert.Matches("00000002 +BRUNO LIMA +0032 - RISCO DE VIDA +200,00", wTexto)
+    End Sub
 End Class
 
 ''' <summary>The steps of the screens the menu opens, as a user does them.</summary>
@@ -64,9 +175,35 @@ Public Module Telas_do_Movimento
         Dim wTecla = GetType(FrmFUN1).GetMethod("TxtRegistro_KeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         wTecla.Invoke(wTela, {wTela.TxtRegistro, New System.Windows.Forms.KeyPressEventArgs(ChrW(13))})
         Assert.Equal(10201, CInt(Declara.Resposta))
+        Call Esperar_Tela()
+    End Sub
+
+    ''' <summary>A click on a label or list, as the mouse does.</summary>
+    Public Sub Clicar(wControle As System.Windows.Forms.Control)
+        GetType(System.Windows.Forms.Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wControle, {EventArgs.Empty})
+        System.Windows.Forms.Application.DoEvents()
+    End Sub
+
+    ''' <summary>Text typed in a box of a form and Enter (the box's KeyPress handler).</summary>
+    Public Sub Teclar(wTela As System.Windows.Forms.Form, wCaixa As String, wTexto As String)
+        Dim wControle = wTela.Controls.Find(wCaixa, True)(0)
+        wControle.Text = wTexto
+        Dim wTecla = wTela.GetType().GetMethod(wCaixa & "_KeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        wTecla.Invoke(wTela, {wControle, New System.Windows.Forms.KeyPressEventArgs(ChrW(13))})
+        Call Esperar_Tela()
+    End Sub
+
+    ''' <summary>FrmList's Confirmar on the lines marked.</summary>
+    Public Sub Confirmar_Lista()
+        Declara.FrmListx.cmdFinal.PerformClick()
+        Call Esperar_Tela()
+    End Sub
+
+    ''' <summary>The timers of FrmFun1, FrmTexto and FrmList act on Resposta (10201, 10301, 10501).</summary>
+    Public Sub Esperar_Tela()
         For wEspera As Integer = 1 To 100
-            If Declara.Resposta <> 10201 Then Exit For
             System.Windows.Forms.Application.DoEvents()
+            If Declara.Resposta <> 10201 And Declara.Resposta <> 10301 And Declara.Resposta <> 10501 Then Exit For
             Threading.Thread.Sleep(20)
         Next
         System.Windows.Forms.Application.DoEvents()

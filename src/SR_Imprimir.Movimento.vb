@@ -1,0 +1,63 @@
+Partial Module SR_Imprimir
+
+    ''' <summary>
+    ''' 4-5: listing of the fixed movements of the employees of Frm400's lines 2 and 3 (those of
+    ''' no employee, by filter, always) and of the verba of line 5: verba, value or quantity,
+    ''' period, interruption and filters; shown in the print window.
+    ''' </summary>
+    Public Sub Imprimir_MovFixo_Listagem()
+        ELLocal += 1 : LocalPro(ELLocal) = "SR_Imprimir: Imprimir_MovFixo_Listagem"
+
+        Dim wVerba As Integer = Val(Mid(Frm400x.lbl405b.Text, 1, 4))
+        Dim wQtd As Integer = 0
+        If RTrim(mVerbas(1)) = "" Then Call Preenche_Matriz_TabVERBA()
+
+        Cabec0 = 0
+        Cabec1 = "Listagem do Movimento Fixo - " & RTrim(Frm200x.LBLEmpresa.Text)
+        Cabec2 = "REGISTRO  NOME                            VERBA                          VALOR/QTD  PARCELAS  INÍCIO   FINAL    PARADA   FILTROS"
+        Cabec3 = "*"
+        ELmLinhas = 0
+        Linha_Atual_Pagina = 999
+        Pagina = 0
+
+        Call ACCESS_DATASET("SELECT * FROM tabfix WHERE situacao = 'A' AND (verba = ? OR ? = 0) ORDER BY registro, verba, acesso", "tabfix", "FOLHAnnn", wVerba, wVerba)
+        For z1 = 0 To xTabFIX.Rows.Count - 1
+            xRow_FIX = xTabFIX.Rows(z1)
+            If Val(xRow_FIX("registro")) > 0 And Not EvitaDUP_Registro_Escolhido(xRow_FIX("registro")) Then Continue For
+            wQtd += 1
+            Call ZeroAntes(xRow_FIX("registro"), 8)
+            w1s = CampoZero & "  " & Mid(Frm200.Menus_Nome(xRow_FIX("registro")) & Space(30), 1, 30) & "  "
+            Call ZeroAntes(xRow_FIX("verba"), 4)
+            w1s = w1s & CampoZero & " - " & Mid(Mid(mVerbas(xRow_FIX("verba")), 45, 20) & Space(20), 1, 20) & "  "
+            If Mid(mVerbas(xRow_FIX("verba")), 65, 1) = "V" Then
+                Call PONTUA(xRow_FIX("valor"), 2)
+                w1s = w1s & Space(12 - Len(wwsNew(1))) & wwsNew(1) & "  " & Format(Val(xRow_FIX("qtd")), "00") & "        "
+            Else
+                Call PONTUA(xRow_FIX("qtd"), 2)
+                w1s = w1s & Space(12 - Len(wwsNew(1))) & wwsNew(1) & "  " & Format(Val(xRow_FIX("valor")), "00") & "        "
+            End If
+            w1s = w1s & Mid(Format(Val(xRow_FIX("folhai")), "000000"), 5, 2) & "/" & Mid(Format(Val(xRow_FIX("folhai")), "000000"), 1, 4) & "  "
+            If Val(xRow_FIX("folhaf")) = 999999 Then w1s = w1s & "Indeterm." Else w1s = w1s & Mid(Format(Val(xRow_FIX("folhaf")), "000000"), 5, 2) & "/" & Mid(Format(Val(xRow_FIX("folhaf")), "000000"), 1, 4) & "  "
+            If Val(xRow_FIX("folhaparada")) > 0 Then w1s = w1s & Mid(Format(Val(xRow_FIX("folhaparada")), "000000"), 5, 2) & "/" & Mid(Format(Val(xRow_FIX("folhaparada")), "000000"), 1, 4) & "  " Else w1s = w1s & Space(9)
+            If RTrim(xRow_FIX("centrocusto") & "") <> "0" And RTrim(xRow_FIX("centrocusto") & "") <> "" Then w1s = w1s & " CC:" & RTrim(xRow_FIX("centrocusto"))
+            If Val(xRow_FIX("funcao")) > 0 Then w1s = w1s & " Função:" & Str(xRow_FIX("funcao"))
+            If Val(xRow_FIX("localtrabalho")) > 0 Then w1s = w1s & " LT:" & Str(xRow_FIX("localtrabalho"))
+            If Val(xRow_FIX("sindicato")) > 0 Then w1s = w1s & " Sindicato:" & Str(xRow_FIX("sindicato"))
+            If Val(xRow_FIX("vinculo")) > 0 Then w1s = w1s & " Vínculo:" & Str(xRow_FIX("vinculo"))
+            Call Nova_Linha()
+            mLinhas(ELmLinhas) = w1s
+        Next
+        Call Nova_Linha()
+        mLinhas(ELmLinhas) = Linha_Tracos
+        Call Nova_Linha()
+        mLinhas(ELmLinhas) = Space(10) & ">>  Total de Movimentos Fixos: " & Str(wQtd)
+
+        Call Imprimir_Frm400_Menu_Preferencias()
+        Call Preenche_FrmPrint(0, 0, "", "", "", "Listagem do Movimento Fixo", "")
+        FrmPRINTx.Show()
+        FrmPRINTx.Focus()
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+End Module
