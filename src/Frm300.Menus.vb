@@ -308,7 +308,12 @@ Partial Public Class Frm300
     End Sub
 
     Private Sub Menu_F300_Gerenciamento_Suporte_PERIODICOS_FOLHA_Click(sender As Object, e As EventArgs) Handles Menu_F300_Gerenciamento_Suporte_PERIODICOS_FOLHA.Click
-        Call MSGBOX_ROTINA("0999", "")
+        ' S-3: the waiting list of the s1200 and s1210 of this payroll.
+        Timer3x = 1
+        wwTimer3x = "E-G-S-3"
+        Call SR_Folha.GrupoUsuario_Menu_Liberado()
+        If ERRO = "E" Then Exit Sub
+        Call EvitaDUP_eSocial_Gera_Remessas_Periodicos()
     End Sub
 
     Private Sub Menu_F300_Gerenciamento_Suporte_VERBAS_0281_0120_TOT_Click(sender As Object, e As EventArgs) Handles Menu_F300_Gerenciamento_Suporte_VERBAS_0281_0120_TOT.Click

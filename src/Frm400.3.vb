@@ -366,6 +366,7 @@ Partial Public Class Frm400
         If Opcao = "ESOCIAL_LISTAGEM_REMESSAS" Or Opcao = "ESOCIAL_INCLUSAO_MANUAL_REMESSA" Or Opcao = "ESOCIAL_EXCLUSAO_MANUAL_REMESSA" Or Opcao = "ESOCIAL_RECIBO_MANUAL" Or Opcao = "ESOCIAL_REGISTROS_SEM_RECIBOS" Or Opcao = "ESOCIAL_RECUPERAR_RECIBO" Then
             If chk405.Checked = True Then
                 mParaForm(20) = "ESOCIAL_100_LAYOUT"
+                ELop = ELop + 1 : Opcao1(ELop) = "LINHA=05"
                 Configura_FrmList()
                 ' mParaForm(41) is assigned after Configura_FrmList, so whatever that call leaves
                 ' in this slot is overwritten before LOAD_FrmLIST.

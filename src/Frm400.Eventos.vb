@@ -355,9 +355,12 @@ Partial Public Class Frm400
             '----- eSocial
             Case Opcao = "EVENTOS_ESOCIAL_NAO_PERIODICOS", Opcao = "EVENTOS_ESOCIAL_NAO_PERIODICOS_1005", Opcao = "EVENTOS_ESOCIAL_EMPRESA_ALTERAR"
                 Call SR_eS_Gravacao.Gravacao_eSocial_XML_NAO_Periodicos()
-            Case Opcao = "EVENTOS_ESOCIAL_S1280" : Call Gravacao_eSocial_2022_s1280()
-            Case Opcao = "EVENTOS_ESOCIAL_S1298" : Call Gravacao_eSocial_2022_S1298_Reabertura_Eventos_Periodicos()
-            Case Opcao = "EVENTOS_ESOCIAL_S1299" : Call Gravacao_eSocial_2022_S1299_Fechamento_Eventos_Periodicos()
+            Case Opcao = "EVENTOS_ESOCIAL_S1280" : Call Gravacao_eSocial_XML_Periodicos(1280, "")
+            Case Opcao = "EVENTOS_ESOCIAL_S1298" : Call Gravacao_eSocial_XML_Periodicos(1298, "")
+            Case Opcao = "EVENTOS_ESOCIAL_S1299" : Call Gravacao_eSocial_XML_Periodicos(1299, "")
+            Case Opcao = "EVENTOS_ESOCIAL_PERIODICOS_S1200" : Call Gravacao_eSocial_XML_Periodicos(1200, "")
+            Case Opcao = "EVENTOS_ESOCIAL_PERIODICOS_S1200_CI" : Call Gravacao_eSocial_XML_Periodicos(1200, "C")
+            Case Opcao = "EVENTOS_ESOCIAL_PERIODICOS_S1210" : Call Gravacao_eSocial_XML_Periodicos(1210, "")
             Case Opcao = "ESOCIAL_INCLUSAO_MANUAL_REMESSA", Opcao = "ESOCIAL_EXCLUSAO_MANUAL_REMESSA" : Call Gravacao_eSocial_Remessa_Manual()
 
             Case Else

@@ -201,4 +201,37 @@ Partial Module SR_EvitaDUP
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' S-3 (Gerador de Remessa PERIÓDICOS): a lista de espera do s1200 e do s1210 da folha atual, um
+    ''' registro para cada funcionário calculado nesta folha que ainda não o tem, como a remessa manual
+    ''' os grava (codigo2 = aaaamm; flag1 N, R demitido nesta folha, 1 na folha de 13o.).
+    ''' </summary>
+    Public Sub EvitaDUP_eSocial_Gera_Remessas_Periodicos()
+        ELLocal += 1 : LocalPro(ELLocal) = "SR_EvitaDUP: EvitaDUP_eSocial_Gera_Remessas_Periodicos"
+
+        Dim wQtd As Integer = 0
+        SQLTEXTO = "SELECT * FROM tabtotal WHERE folha = ? AND folhatipo = ? ORDER BY registro"
+        Call ACCESS_DATASET(SQLTEXTO, "tabtotal", "FOLHAnnn", FolhaUSU, FolhaUSU_Tipo)
+        For Each wRegistro As Integer In xTabTOTAL.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("registro"))).Distinct().ToList()
+            Call Leitura_TABCAD_1REG(wRegistro)
+            If ERRO = "E" Then Continue For
+            w2s = "N"
+            If xRow_CAD("situacao") = "D" And Val(Mid(xRow_CAD("datademissao"), 1, 6)) = FolhaUSU Then w2s = "R"
+            If FolhaUSU_Tipo = "1" Then w2s = "1"
+            For Each wLayout As String In {"1200", "1210"}
+                Call Leitura_TabeSocial("0", wLayout, wRegistro, "0", "", FolhaUSU, "acesso")
+                If xTabeSocial.Rows.Count = 0 Then
+                    Call ZeroAntes(wRegistro, 6)
+                    Call Preenche_eSocial_ID_Inicial(wLayout, CampoZero)
+                    Call Gravacao_TabeSocial(wwsNew(1), "0", wLayout, wRegistro, Mid(FolhaUSU_DataI, 1, 6), "I=" & HojeInvertido, w2s)
+                    wQtd += 1
+                End If
+            Next
+        Next
+        ERRO = ""
+        Call MSGBOX_ROTINA("0090", "eSocial - s1200/s1210 da Folha " & Mid(FolhaUSU_DataI_Barras, 4, 7) & vbLf & vbLf & Str(wQtd) & " Remessa(s) Gravada(s) na Lista de Espera")
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

@@ -44,6 +44,51 @@ Module SR_eS_Gravacao
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' Remessa dos eventos periódicos da folha atual (wLayout 1200, 1210, 1280, 1298, 1299; wCI
+    ''' "C" = o s1200 dos contribuintes individuais): o gravador monta o lote, que é assinado,
+    ''' transmitido e consultado. O s1200 e o s1210 vão em etapas de até 50 eventos. O s1298 e o
+    ''' s1299 são registrados em tabesocial (codigo1 = folha) para receber o recibo.
+    ''' </summary>
+    Public Sub Gravacao_eSocial_XML_Periodicos(ByVal wLayout As Short, ByVal wCI As String)
+        ELLocal += 1 : LocalPro(ELLocal) = "SR_eS_Gravacao: Gravacao_eSocial_XML_Periodicos"
+
+        Call eSocial_Leitura_Tabreg_op1_101()
+        If ERRO <> "E" Then
+            Call Localiza_eSocial_Ultimo_Lote_Remessa()
+            If wLayout = 1298 Or wLayout = 1299 Then
+                Call Preenche_eSocial_ID_Inicial(CStr(wLayout), CStr(FolhaUSU))
+                Call Gravacao_TabeSocial(wwsNew(1), "0", wLayout, FolhaUSU, "0", "I=" & HojeInvertido, "0")
+                Call Leitura_TabeSocial("0", CStr(wLayout), FolhaUSU, "0", "", FolhaUSU, "acesso DESC")
+                xRow_eSocial = xTabeSocial.Rows(0)
+            End If
+            Dim wEventos As Integer = 0
+            eSocial_Etapas_1200 = 0 : eSocial_Etapas_1210 = 0
+            For wEtapa As Short = 1 To 999
+                eSocial_Layout1 = wLayout
+                ELww = 0
+                Arquivo = ""
+                If wEtapa > 1 Then Contador_1200 = 0 : Contador_1210 = 0
+                Select Case wLayout
+                    Case 1200 : If wCI = "C" Then Call Gravacao_eSocial_2022_s1200_CI() Else Call Gravacao_eSocial_2022_S1200_Remuneracao_Trabalhador(wEtapa)
+                    Case 1210 : Call Gravacao_eSocial_2022_S1210_Rendimentos_Trabalho(wEtapa)
+                    Case 1280 : Call Gravacao_eSocial_2022_s1280()
+                    Case 1298 : Call Gravacao_eSocial_2022_S1298_Reabertura_Eventos_Periodicos()
+                    Case 1299 : Call Gravacao_eSocial_2022_S1299_Fechamento_Eventos_Periodicos()
+                End Select
+                If ELww = 0 Or RTrim(Arquivo) = "" OrElse Not System.IO.File.Exists(Arquivo) Then Exit For
+                wEventos += ELww
+                Call eSocial_Remessa_Transmitir(Arquivo)
+                If ELww < 50 Or wCI = "C" Or (wLayout <> 1200 And wLayout <> 1210) Then Exit For
+            Next
+            If wEventos = 0 Then MsgBox("Nenhuma Remessa do s" & wLayout & " Pendente nesta Folha", vbInformation, "Mensagem 12822: eSocial - Remessa")
+            eSocial_Layout1 = wLayout
+            Call EvitaDUP_Aviso_em_Processamento(0, "")
+        End If
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
     ' Texto do primeiro elemento de nome wNome dentro de wXML ("" quando não há).
     Private Function eSocial_Valor_XML(ByVal wXML As System.Xml.Linq.XElement, ByVal wNome As String) As String
         If wXML Is Nothing Then Return ""

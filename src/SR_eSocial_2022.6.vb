@@ -296,7 +296,7 @@ Partial Module SR_eSocial_2022
         ' CampoZero.
         Declara.mWW(Declara.ELww) = "1298" & "=" & Mid(Declara.FolhaUSU_DataI, 1, 6)
         Declara.mWW(Declara.ELww) = RTrim(Declara.mWW(Declara.ELww)) & Space(50 - Len(RTrim(Declara.mWW(Declara.ELww)))) & Declara.eSocial_ID
-        SubRot.ZeroAntes(0, 8)
+        SubRot.ZeroAntes(xRow_eSocial.Item("acesso"), 8)
 
         Declara.mWW(Declara.ELww) = RTrim(Declara.mWW(Declara.ELww)) & Space(100 - Len(RTrim(Declara.mWW(Declara.ELww)))) & Declara.CampoZero
 
@@ -482,7 +482,7 @@ Partial Module SR_eSocial_2022
         ' Example: "1299=202312", with the same column layout as the S-1298 record.
         Declara.mWW(Declara.ELww) = "1299" & "=" & Mid(Declara.FolhaUSU_DataI, 1, 6)
         Declara.mWW(Declara.ELww) = RTrim(Declara.mWW(Declara.ELww)) & Space(50 - Len(RTrim(Declara.mWW(Declara.ELww)))) & Declara.eSocial_ID
-        SubRot.ZeroAntes(0, 8)
+        SubRot.ZeroAntes(xRow_eSocial.Item("acesso"), 8)
 
         Declara.mWW(Declara.ELww) = RTrim(Declara.mWW(Declara.ELww)) & Space(100 - Len(RTrim(Declara.mWW(Declara.ELww)))) & Declara.CampoZero
         '

@@ -880,3 +880,54 @@ INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '226-7', 
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '232-1', 'SOCIEDADE UNIPESSOAL DE ADVOCACIA');
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '306-9', 'FUNDACAO PRIVADA');
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '399-9', 'ASSOCIACAO PRIVADA');
+
+-- =================================================================================================
+-- eSocial (issue 26): eSocial table 100 (the layouts, tabtabx 700) of the layout lists of Frm400
+-- and Frm300 (FrmList ESOCIAL_100_LAYOUT: the first 4 characters are the layout the routines
+-- read); table 121 (tabtabx 721, the situation of a remittance in the listing: R = with receipt);
+-- table 20 (tabtabx 620, the street types of the addresses of S-2200/S-2205, numeric codes:
+-- Preenche_Matriz_Logadouros pads them to 2 digits).
+-- =================================================================================================
+
+-- BASE: lannelorx
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1000', 'INFORMACOES DO EMPREGADOR');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1005', 'TABELA DE ESTABELECIMENTOS E OBRAS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1010', 'TABELA DE RUBRICAS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1020', 'TABELA DE LOTACOES TRIBUTARIAS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1060', 'TABELA DE AMBIENTES DE TRABALHO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1070', 'TABELA DE PROCESSOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1200', 'REMUNERACAO DO TRABALHADOR');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1210', 'PAGAMENTOS DE RENDIMENTOS DO TRABALHO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1280', 'INFORMACOES COMPLEMENTARES AOS EVENTOS PERIODICOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1298', 'REABERTURA DOS EVENTOS PERIODICOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1299', 'FECHAMENTO DOS EVENTOS PERIODICOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2190', 'REGISTRO PRELIMINAR DE TRABALHADOR');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2200', 'ADMISSAO DE TRABALHADOR');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2205', 'ALTERACAO DE DADOS CADASTRAIS DO TRABALHADOR');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2206', 'ALTERACAO DE CONTRATO DE TRABALHO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2210', 'COMUNICACAO DE ACIDENTE DE TRABALHO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2220', 'MONITORAMENTO DA SAUDE DO TRABALHADOR');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2230', 'AFASTAMENTO TEMPORARIO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2240', 'CONDICOES AMBIENTAIS DO TRABALHO - AGENTES NOCIVOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2298', 'REINTEGRACAO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2299', 'DESLIGAMENTO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2300', 'TRABALHADOR SEM VINCULO - INICIO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2306', 'TRABALHADOR SEM VINCULO - ALTERACAO CONTRATUAL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2399', 'TRABALHADOR SEM VINCULO - TERMINO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2500', 'PROCESSO TRABALHISTA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2501', 'INFORMACOES DE TRIBUTOS DECORRENTES DE PROCESSO TRABALHISTA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '3000', 'EXCLUSAO DE EVENTOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 721, 'R', 'REMESSAS COM RECIBO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 721, 'T', 'TODAS AS REMESSAS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '07', 'ALAMEDA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '08', 'AVENIDA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '14', 'BECO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '30', 'ESTRADA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '41', 'LADEIRA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '42', 'LARGO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '60', 'PRACA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '65', 'QUADRA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '74', 'RODOVIA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '81', 'RUA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '90', 'TRAVESSA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '97', 'VILA');
