@@ -42,11 +42,6 @@ Public Module eSocial_de_Teste
         End Using
     End Sub
 
-    ''' <summary>A click on a check box of a screen (it ticks or unticks it, then its Click).</summary>
-    Public Sub Clicar(wCaixa As System.Windows.Forms.CheckBox)
-        GetType(System.Windows.Forms.CheckBox).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wCaixa, {EventArgs.Empty})
-    End Sub
-
     ''' <summary>Ticks the line of FrmList that starts with wInicio and confirms it; FrmList's
     ''' timer hands the choice back.</summary>
     Public Sub Escolher_na_Lista(wInicio As String)

@@ -54,6 +54,38 @@ Public Module Menu_Principal
         Declara.Frm200x.Hide()
     End Sub
 
+    ''' <summary>A click on a control as the mouse does (a check box ticks or unticks, then its Click).</summary>
+    Public Sub Clicar(wControle As System.Windows.Forms.Control)
+        GetType(System.Windows.Forms.Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wControle, {EventArgs.Empty})
+        System.Windows.Forms.Application.DoEvents()
+    End Sub
+
+    ''' <summary>Presses wTecla on the control wControle of wForm (its handler wControle_KeyPress).</summary>
+    Public Sub Tecla(wForm As Object, wControle As String, wTecla As Char)
+        Dim wMetodo = wForm.GetType().GetMethod(wControle & "_KeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim wAlvo = wForm.GetType().GetField("_" & wControle, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(wForm)
+        wMetodo.Invoke(wForm, {wAlvo, New System.Windows.Forms.KeyPressEventArgs(wTecla)})
+    End Sub
+
+    ''' <summary>FrmFun1: the registration typed and Enter; its timer opens the job's screen.</summary>
+    Public Sub Escolher_Funcionario(wRegistro As Integer)
+        Dim wTela = Declara.FrmFun1x
+        Assert.True(wTela.Visible, "FrmFun1 not shown")
+        wTela.TxtRegistro.Text = CStr(wRegistro)
+        Call Tecla(wTela, "TxtRegistro", ChrW(13))
+        Call Esperar_Tela()
+    End Sub
+
+    ''' <summary>The timers of FrmFun1, FrmTexto and FrmList act on Resposta (10201, 10301, 10501).</summary>
+    Public Sub Esperar_Tela()
+        For wEspera As Integer = 1 To 100
+            System.Windows.Forms.Application.DoEvents()
+            If Declara.Resposta <> 10201 And Declara.Resposta <> 10301 And Declara.Resposta <> 10501 Then Exit For
+            Threading.Thread.Sleep(20)
+        Next
+        System.Windows.Forms.Application.DoEvents()
+    End Sub
+
     ''' <summary>The Imprimir button of FrmPRINT; returns the text of the PDF that comes out.</summary>
     Public Function Imprimir_em_PDF() As String
         Dim wPasta As String = Environment.GetEnvironmentVariable("LANNELOR_PDF")

@@ -167,23 +167,6 @@ End Class
 ''' <summary>The steps of the screens the menu opens, as a user does them.</summary>
 Public Module Telas_do_Movimento
 
-    ''' <summary>FrmFun1: the registration typed and Enter; its timer opens the job's screen.</summary>
-    Public Sub Escolher_Funcionario(wRegistro As Integer)
-        Dim wTela = Declara.FrmFun1x
-        Assert.True(wTela.Visible, "FrmFun1 not shown")
-        wTela.TxtRegistro.Text = CStr(wRegistro)
-        Dim wTecla = GetType(FrmFUN1).GetMethod("TxtRegistro_KeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        wTecla.Invoke(wTela, {wTela.TxtRegistro, New System.Windows.Forms.KeyPressEventArgs(ChrW(13))})
-        Assert.Equal(10201, CInt(Declara.Resposta))
-        Call Esperar_Tela()
-    End Sub
-
-    ''' <summary>A click on a label or list, as the mouse does.</summary>
-    Public Sub Clicar(wControle As System.Windows.Forms.Control)
-        GetType(System.Windows.Forms.Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wControle, {EventArgs.Empty})
-        System.Windows.Forms.Application.DoEvents()
-    End Sub
-
     ''' <summary>Text typed in a box of a form and Enter (the box's KeyPress handler).</summary>
     Public Sub Teclar(wTela As System.Windows.Forms.Form, wCaixa As String, wTexto As String)
         Dim wControle = wTela.Controls.Find(wCaixa, True)(0)
@@ -199,13 +182,4 @@ Public Module Telas_do_Movimento
         Call Esperar_Tela()
     End Sub
 
-    ''' <summary>The timers of FrmFun1, FrmTexto and FrmList act on Resposta (10201, 10301, 10501).</summary>
-    Public Sub Esperar_Tela()
-        For wEspera As Integer = 1 To 100
-            System.Windows.Forms.Application.DoEvents()
-            If Declara.Resposta <> 10201 And Declara.Resposta <> 10301 And Declara.Resposta <> 10501 Then Exit For
-            Threading.Thread.Sleep(20)
-        Next
-        System.Windows.Forms.Application.DoEvents()
-    End Sub
 End Module
