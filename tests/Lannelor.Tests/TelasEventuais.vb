@@ -1,22 +1,16 @@
 ''' <summary>
-''' The keys the Eventuais screens answer to (their KeyPress handlers are private) and the choice of
-''' one employee in FrmFun1, as the user types it: the registration, Enter, and the screen's timer
-''' that goes on with the job.
+''' The screens the Eventuais jobs go through, as the user fills them: a value typed in FrmTexto,
+''' the lines ticked in FrmList and Confirmar.
 ''' </summary>
 Public Module Telas_Eventuais
 
-    ''' <summary>One tick of the screen's Timer1, which goes on with what Enter or Confirmar asked.</summary>
-    Public Sub Tique(wForm As Object)
-        wForm.GetType().GetMethod("Timer1_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wForm, {wForm, EventArgs.Empty})
-    End Sub
-
-    ''' <summary>FrmTexto: wTexto typed and Enter, then the tick that hands it on.</summary>
+    ''' <summary>FrmTexto: wTexto typed and Enter; its timer hands it on.</summary>
     Public Sub Digitar_FrmTexto(wTexto As String)
         Dim wTela = Declara.FrmTextox
         Assert.True(wTela.Visible, "FrmTexto not shown")
         wTela.txtTexto.Text = wTexto
         Call Tecla(wTela, "txtTexto", ChrW(13))
-        Call Tique(wTela)
+        Call Esperar_Tela()
     End Sub
 
     ''' <summary>FrmList: the lines whose text contains one of wTextos ticked, then Confirmar.</summary>
@@ -28,6 +22,6 @@ Public Module Telas_Eventuais
             wLista.ListSele.SetItemChecked(i, wTextos.Any(Function(t) wLinha.Contains(t)))
         Next
         wLista.cmdFinal.PerformClick()
-        Call Tique(wLista)
+        Call Esperar_Tela()
     End Sub
 End Module
