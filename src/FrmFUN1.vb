@@ -1413,6 +1413,8 @@ Public Class FrmFUN1
                     MsgBox("APENAS AFASTAMENTOS REGISTRADOS NESTA FOLHA PODEM SER APAGADOS", vbInformation + vbOKOnly, "Mensagem 10238:  NENHUM AFASTAMENTO INICIANDO NESTA FOLHA")
                 Else
                     mParaForm(20) = "AFASTAMENTOS_1REG"          ' APENAS 1 REGISTRO DE AFASTAMENTO PELO DATAI OU PELO DATAF (numeros de dias de afastamentros)
+                    mParaForm(41) = "LISTSELE"
+                    mParaForm(80) = ""
                     Call LOAD_FrmLIST()
                     Timer1x = 1             ' Posição na Matriz da Mensagem
                     wwTimer1x = "Marque os AFASTAMENTOS para CANCELAR e clique em FINAL DA SELEÇÃO"
@@ -1506,6 +1508,8 @@ Public Class FrmFUN1
                         mParaForm(2) = "*"
                         mParaForm(3) = "*"
                         mParaForm(4) = "*"
+                        mParaForm(41) = "LISTSELE"
+                        mParaForm(80) = "1"
                         Call LOAD_FrmLIST()
                         FrmListx.Show()
                         FrmListx.Focus()

@@ -25,6 +25,15 @@ Partial Public Class FrmList
         End If
         If wItens.Count = 0 Then GoTo SAI_Rotina
 
+        ' ----- Eventuais: the leave's motive (2-2-1, 2-2-2) goes to FrmAfasta, which asks the dates.
+        If mParaForm(20) = "AFASTA_MOTIVOS" Then
+            FrmAfastax.lblMotivo2.Text = RTrim(Mid(wItens(0), 1, 200))
+            FrmListx.Hide()
+            FrmAfastax.Show()
+            FrmAfastax.txtDataAfasta.Focus()
+            GoTo SAI_Rotina
+        End If
+
         '----- Operações do menu que agem sobre os registros escolhidos
         Select Case Opcao
             Case "CAD_DEP_PENSAO_CANCELAR"
@@ -54,7 +63,7 @@ Partial Public Class FrmList
                 GoTo SAI_Rotina
 
             Case "EVENTUAIS_ESOCIAL_ASO_EXCLUIR", "EVENTUAIS_ESOCIAL_CONDICAO_DIFERENCIADA_EXCLUIR", "EVENTOS_ADVERTENCIAS_CANCELAR",
-                 "EVENTOS_SUSPENSOES_CANCELAR", "BEM_CANCELAR", "EVENTUAIS_ESTABILIDADE_EXCLUIR", "FERIAS_CANCELAR", "AJUSTE_FERIAS_ANTIGAS_EXCLUINDO"
+                 "EVENTOS_SUSPENSOES_CANCELAR", "BEM_CANCELAR", "EVENTUAIS_ESTABILIDADE_EXCLUIR", "FERIAS_CANCELAR", "AJUSTE_FERIAS_ANTIGAS_EXCLUINDO", "EVENTOS_AFASTA_CANCELAR"
                 Call MSGBOX_ROTINA("1022", Str(wItens.Count) & " Registro(s)")
                 If Resposta <> vbYes Then GoTo SAI_Rotina
                 For Each wItem As String In wItens
@@ -229,6 +238,26 @@ Partial Public Class FrmList
                 Call Imprimir_Suspensao(Lista_Chave(wItens(0)))
                 GoTo SAI_Rotina
 
+            Case "AFASTA_DATARETORNO"
+                ' The new return of the leave chosen (the selected line, its OS from column 201)
+                ' is typed in FrmTexto, whose step records it.
+                FrmListx.Hide()
+                mParaForm(1) = "*"
+                mParaForm(2) = "*"
+                mParaForm(3) = "*"
+                mParaForm(4) = "*"
+                mParaForm(11) = "Nova Data do RETORNO (DDMMAAAA)"
+                mParaForm(101) = mParaForm(11)
+                mParaForm(103) = 10
+                mParaForm(20) = "DATA1"
+                Call Configura_FrmTexto(0)
+                GoTo SAI_Rotina
+
+            Case "AFASTA_TROCAR_P3_P1"
+                Call Gravacao_Afastamento_P3_P1(Lista_Chave(wItens(0)))
+                Call Lista_Fim("Afastamento trocado de P3 para P1")
+                GoTo SAI_Rotina
+
             Case "AJUDA_TEXTO"
                 FrmListx.Hide()
                 w1s = "C:\Lannelor\Magic Briefcase\Lannelor\Textos\" & RTrim(Mid(wItens(0), 1, 200))
@@ -377,6 +406,16 @@ Partial Public Class FrmList
             FrmListx.Hide()
             FrmEmpESocialx.Show()
             FrmEmpESocialx.Focus()
+            GoTo SAI_Rotina
+        End If
+
+        If wPasso = "ESOCIAL_TAB18_MOTIVO_AFASTAMENTO" Then
+            ' The leave's eSocial motive (table 18) in FrmAfasta, whose Gravar records its code.
+            FrmAfastax.lblMotivo3.Text = RTrim(Mid(wItens(0), 1, 200))
+            ELop -= 1
+            FrmListx.Hide()
+            FrmAfastax.Show()
+            FrmAfastax.Focus()
             GoTo SAI_Rotina
         End If
 

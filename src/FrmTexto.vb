@@ -412,8 +412,6 @@ Public Class FrmTexto
                         wwsNew(102) = wd
                         SQLTEXTO = "UPDATE tabreg SET data1f = " & w1s & " WHERE registro = " & Str(Acesso_TabCAD) & " AND os = " & Str(w1)
                         ACCESS_DATASET(SQLTEXTO, "tabreg", "FOLHAnnn")
-                        ZeroAntes(xRow_TABTAB.Item("acesso"), 6)
-                        PONTUA(Val(CampoNumero), 2)
                         Gravacao_LOG(wwTimer3x, Acesso_TabCAD, "Data Retorno Alterada de " & wwsNew(101) & " para " & wwsNew(102) & " no Afastamento OS = " & Str(w1))
                     End If
                 Else

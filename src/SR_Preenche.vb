@@ -417,16 +417,11 @@ Partial Module SR_Preenche
                         wDataIN = xRow_REG.Item("data1f")
                         Call BarraData(wDataIN, "I")
                         wDataF = wd
-                        ' Stored YYYYMMDD dates are rebuilt as DD-MM-YYYY for DateDiff. The count
+                        ' Stored YYYYMMDD dates go to DateDiff as dates (whatever the culture). The count
                         ' is end minus start, so a leave from the 1st to the 8th gives 7, shown as
                         ' "007".
-                        wDataIN = Mid(xRow_REG.Item("data1i"), 7, 2) + "-" + _
-                                Mid(xRow_REG.Item("data1i"), 5, 2) + "-" + _
-                                Mid(xRow_REG.Item("data1i"), 1, 4)
-                        wDataFN = Mid(xRow_REG.Item("data1f"), 7, 2) + "-" + _
-                                  Mid(xRow_REG.Item("data1f"), 5, 2) + "-" + _
-                                  Mid(xRow_REG.Item("data1f"), 1, 4)
-                        wDataIN = DateDiff("d", wDataIN, wDataFN)
+                        wDataIN = DateDiff("d", DateSerial(Mid(xRow_REG.Item("data1i"), 1, 4), Mid(xRow_REG.Item("data1i"), 5, 2), Mid(xRow_REG.Item("data1i"), 7, 2)),
+                                                DateSerial(Mid(xRow_REG.Item("data1f"), 1, 4), Mid(xRow_REG.Item("data1f"), 5, 2), Mid(xRow_REG.Item("data1f"), 7, 2)))
                         Call ZeroAntes(Val(wDataIN), 3)
                         wDataIN = CampoZero
                     End If

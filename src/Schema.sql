@@ -938,3 +938,60 @@ INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '97', 'VI
 
 -- BASE: folhafix
 INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (40, 'FERIAS NORMAIS', 'FERIAS', '+', 'D', 'SSSNS', 0, 'NAO', 'SIM', 'NAO', 'NAO', 'NNNNNNNNNN', 'NNNNNNNNNNNNNSNNNNN', '0', 'A', '*', '0001', 0, 0, '1016', 0);
+
+-- The leave motives (tabtabx 503, chosen in 2-2-1 / 2-2-2: "codigo - textomemo", the SEFIP code in
+-- codigo, as the leave records it in campotxt16), their eSocial motive (table 18: tabtabx 618, that
+-- the leave requires and records in campotxt24) and the dismissal motives (tabtabx 508, chosen in
+-- 2-3-2: "codigo - nome", the RAIS cause in codigo; textomemo is the TRCT's field 22).
+-- BASE: lannelorx
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 503, 'O1', 'ACIDENTE TRABALHO > 15 DIAS', 'Acidente do trabalho por periodo superior a 15 dias');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 503, 'O2', 'NOVO ACIDENTE TRABALHO', 'Novo afastamento em decorrencia do mesmo acidente do trabalho');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 503, 'O3', 'ACIDENTE TRABALHO ATE 15 DIAS', 'Acidente do trabalho por periodo igual ou inferior a 15 dias');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 503, 'P1', 'DOENCA > 15 DIAS', 'Doenca por periodo superior a 15 dias');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 503, 'P2', 'NOVA DOENCA EM 60 DIAS', 'Novo afastamento pela mesma doenca dentro de 60 dias do retorno');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 503, 'P3', 'DOENCA ATE 15 DIAS', 'Doenca por periodo igual ou inferior a 15 dias');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 503, 'Q1', 'LICENCA MATERNIDADE', 'Licenca-maternidade (120 dias)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 503, 'Q2', 'PRORROGACAO MATERNIDADE', 'Prorrogacao da licenca-maternidade');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 503, 'Q3', 'ABORTO NAO CRIMINOSO', 'Aborto nao criminoso');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 503, 'Q4', 'ADOCAO ATE 1 ANO', 'Licenca-maternidade por adocao ou guarda de crianca ate 1 ano (120 dias)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 503, 'Q5', 'ADOCAO DE 1 A 4 ANOS', 'Licenca-maternidade por adocao ou guarda de crianca de 1 a 4 anos (60 dias)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 503, 'Q6', 'ADOCAO DE 4 A 8 ANOS', 'Licenca-maternidade por adocao ou guarda de crianca de 4 a 8 anos (30 dias)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 503, 'R', 'SERVICO MILITAR', 'Prestacao de servico militar obrigatorio');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 503, 'U1', 'APOSENTADORIA INVALIDEZ', 'Aposentadoria por invalidez');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 503, 'W', 'MANDATO SINDICAL', 'Exercicio de mandato sindical');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 503, 'X', 'LICENCA SEM VENCIMENTOS', 'Licenca sem vencimentos');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 503, 'Y', 'OUTROS MOTIVOS', 'Outros motivos de afastamento temporario');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 508, '10', 'JUSTA CAUSA', 'Despedida por justa causa, pelo empregador');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 508, '11', 'SEM JUSTA CAUSA PELO EMPREGADOR', 'Despedida sem justa causa, pelo empregador');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 508, '12', 'TERMINO CONTRATO A PRAZO', 'Extincao normal do contrato de trabalho por prazo determinado');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 508, '13', 'RESCISAO ANTECIPADA PELO EMPREGADOR', 'Rescisao antecipada, pelo empregador, do contrato de trabalho por prazo determinado');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 508, '14', 'RESCISAO ANTECIPADA PELO EMPREGADO', 'Rescisao antecipada, pelo empregado, do contrato de trabalho por prazo determinado');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 508, '17', 'CULPA RECIPROCA', 'Rescisao por culpa reciproca');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 508, '20', 'RESCISAO INDIRETA', 'Rescisao indireta, com justa causa, por iniciativa do empregado');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 508, '21', 'PEDIDO DE DEMISSAO', 'Rescisao contratual a pedido do empregado');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 508, '30', 'TRANSFERENCIA COM ONUS', 'Transferencia de empregado com onus para a cedente');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 508, '31', 'TRANSFERENCIA SEM ONUS', 'Transferencia de empregado sem onus para a cedente');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 508, '60', 'FALECIMENTO', 'Falecimento do empregado');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 508, '62', 'FALECIMENTO ACIDENTE TRABALHO', 'Falecimento do empregado decorrente de acidente do trabalho');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 508, '64', 'FALECIMENTO DOENCA PROFISSIONAL', 'Falecimento do empregado decorrente de doenca profissional');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 508, '70', 'APOSENTADORIA TEMPO CONTRIBUICAO', 'Aposentadoria por tempo de contribuicao, com rescisao contratual');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 508, '72', 'APOSENTADORIA POR IDADE', 'Aposentadoria por idade, com rescisao contratual');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 508, '73', 'INVALIDEZ ACIDENTE TRABALHO', 'Aposentadoria por invalidez decorrente de acidente do trabalho');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 508, '74', 'INVALIDEZ DOENCA PROFISSIONAL', 'Aposentadoria por invalidez decorrente de doenca profissional');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '01', 'ACIDENTE/DOENCA DO TRABALHO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '03', 'ACIDENTE/DOENCA NAO RELACIONADA AO TRABALHO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '06', 'APOSENTADORIA POR INVALIDEZ');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '07', 'LICENCA PARA ACOMPANHAMENTO DE MEMBRO DA FAMILIA ENFERMO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '11', 'CARCERE');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '14', 'GOZO DE FERIAS OU RECESSO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '15', 'LICENCA REMUNERADA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '17', 'LICENCA MATERNIDADE');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '18', 'LICENCA MATERNIDADE - PRORROGACAO 60 DIAS (LEI 11.770/2008)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '19', 'LICENCA MATERNIDADE - ABORTO NAO CRIMINOSO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '20', 'LICENCA MATERNIDADE - ADOCAO OU GUARDA JUDICIAL DE CRIANCA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '21', 'LICENCA NAO REMUNERADA OU SEM VENCIMENTO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '22', 'MANDATO ELEITORAL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '24', 'MANDATO SINDICAL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '29', 'SERVICO MILITAR');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '30', 'SUSPENSAO DISCIPLINAR');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '33', 'LICENCA MATERNIDADE - 180 DIAS (LEI 13.301/2016)');

@@ -13,13 +13,15 @@ Public Module Telas_Eventuais
         Call Esperar_Tela()
     End Sub
 
-    ''' <summary>FrmList: the lines whose text contains one of wTextos ticked, then Confirmar.</summary>
+    ''' <summary>FrmList: the lines whose text contains one of wTextos ticked (the last one also
+    ''' selected, as the click that ticks it leaves it), then Confirmar.</summary>
     Public Sub Marcar_e_Confirmar(ParamArray wTextos() As String)
         Dim wLista = Declara.FrmListx
         Assert.True(wLista.Visible, "FrmList not shown")
         For i = 0 To wLista.ListSele.Items.Count - 1
             Dim wLinha As String = wLista.ListSele.Items(i).ToString()
             wLista.ListSele.SetItemChecked(i, wTextos.Any(Function(t) wLinha.Contains(t)))
+            If wLista.ListSele.GetItemChecked(i) Then wLista.ListSele.SelectedIndex = i
         Next
         wLista.cmdFinal.PerformClick()
         Call Esperar_Tela()
