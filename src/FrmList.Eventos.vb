@@ -359,6 +359,17 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        '----- Cadastro (menu 1): companies, auxiliary tables, verbas and users
+        If wPasso = "VERBA_ESOCIAL_TAB03" Then
+            ' The eSocial nature of the verba (FrmVerba's yellow button): "codigo - nome".
+            FrmVerbax.lblEsocial.Text = RTrim(Mid(wItens(0), 1, 200))
+            ELop -= 1
+            FrmListx.Hide()
+            FrmVerbax.Show()
+            FrmVerbax.Focus()
+            GoTo SAI_Rotina
+        End If
+
         If wPasso = "CALCULO_VISUALIZA" Then
             ' The payroll chosen for the payslip or for viewing the calculation.
             Frm400x.lbl405b.Text = RTrim(Mid(wItens(0), 1, 200))

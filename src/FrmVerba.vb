@@ -1,6 +1,7 @@
 ''' <summary>
 ''' Pay item (verba) screen, opened by FrmVerba0 once a verba is chosen for registration
-''' (Opcao "CAD_VERBA"), deactivation ("VERBA_DESATIVAR") or reactivation ("VERBA_REATIVAR").
+''' (Opcao "CAD_VERBA", or "CAD_VERBA_INFO" for an informative verba), deactivation
+''' ("VERBA_DESATIVAR") or reactivation ("VERBA_REATIVAR").
 ''' </summary>
 Public Class FrmVerba
 
@@ -52,6 +53,32 @@ Public Class FrmVerba
         ' Every rule of the verba screen is checked; ERRO = "E" keeps the screen for correction.
         Teste_Erro_FrmVerba(999)
         If ERRO = "E" Then Exit Sub
+        Gravacao_TabVERBA()
+        If ERRO = "E" Then Exit Sub
+        Preenche_Matriz_TabVERBA()
+        Limpa_FrmVerba()
+        Volta_FrmVerba0()
+    End Sub
+
+    ''' <summary>
+    ''' The verba's nature in the eSocial (its table 03), chosen in FrmList; check 30 of the verba
+    ''' asks for it ("clique no botão Amarelo").
+    ''' </summary>
+    Private Sub cmdEsocial_Click(sender As Object, e As EventArgs) Handles cmdEsocial.Click
+        mParaForm(1) = "*"
+        mParaForm(2) = "*"
+        mParaForm(3) = "*"
+        mParaForm(4) = "*"
+        mParaForm(11) = ""
+        mParaForm(12) = "e-Social:  Natureza das Rubricas (Tabela 03)"
+        mParaForm(20) = "ESOCIAL=03"
+        mParaForm(41) = "LISTSELE"
+        mParaForm(80) = "1"
+        ELop = ELop + 1
+        Opcao1(ELop) = "VERBA_ESOCIAL_TAB03"
+        LOAD_FrmLIST()
+        FrmListx.Show()
+        FrmListx.Focus()
     End Sub
 
     Private Sub cmdDesativa_Click(sender As Object, e As EventArgs) Handles cmdDesativa.Click

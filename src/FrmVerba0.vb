@@ -44,16 +44,23 @@ Public Class FrmVerba0
             GoTo Final_Verba_Escolhida
         End If
 
+        ' Verbas informativas (que só informam, sem entrar no pagamento) são as de código acima de 9900
+        If Opcao = "CAD_VERBA_INFO" And wVerba <= 9900 Then
+            MSGBOX_ROTINA("2200", "Código da Verba Informativa (de 9901 a 9999)")
+            TxtVerba.Focus()
+            GoTo Final_Verba_Escolhida
+        End If
+
         Leitura_TABVERBA_1VERBA(wVerba)
         ZeroAntes(wVerba, 4)
 
         ' Só o Cadastramento aceita um código ainda não gravado (verba nova)
         If ERRO = "E" Then
-            If Opcao = "CAD_VERBA" Then
+            If Opcao = "CAD_VERBA" Or Opcao = "CAD_VERBA_INFO" Then
                 lblNome.Text = CampoZero & " - VERBA NOVA"
+                Limpa_FrmVerba()
                 FrmVerbax.lblVerba_Numero2.Text = CampoZero
-                FrmVerbax.txtVerba_NomeC.Text = ""
-                FrmVerbax.txtVerba_NomeR.Text = ""
+                EvitaDUP_Verba_Menor_1000(wVerba >= 1000)
                 Me.Hide()
                 FrmVerbax.Show()
                 FrmVerbax.txtVerba_NomeC.Focus()
@@ -142,7 +149,7 @@ Public Class FrmVerba0
                 FrmMovIx.txtMOV_QTD.Focus()
             End If
 
-        ElseIf Opcao = "CAD_VERBA" Or Opcao = "VERBA_DESATIVAR" Or Opcao = "VERBA_REATIVAR" Then
+        ElseIf Opcao = "CAD_VERBA" Or Opcao = "CAD_VERBA_INFO" Or Opcao = "VERBA_DESATIVAR" Or Opcao = "VERBA_REATIVAR" Then
             If Opcao = "VERBA_DESATIVAR" And xRow_Verba.Item("situacao") = "D" Then
                 MsgBox("Verba " & wTexto & " já está DESATIVADA", MsgBoxStyle.Information, "Lannelor:  Escolha da Verba")
                 TxtVerba.Focus()
@@ -154,9 +161,9 @@ Public Class FrmVerba0
                 GoTo Final_Verba_Escolhida
             End If
             FrmVerbax.lblVerba_Numero2.Text = CampoZero
-            FrmVerbax.txtVerba_NomeC.Text = RTrim(xRow_Verba.Item("nomec"))
-            FrmVerbax.txtVerba_NomeR.Text = RTrim(xRow_Verba.Item("nomer"))
-            FrmVerbax.cmdDesativa.Visible = (Opcao <> "CAD_VERBA")
+            Preenche_FrmVerba()
+            If Opcao = "CAD_VERBA" Or Opcao = "CAD_VERBA_INFO" Then EvitaDUP_Verba_Menor_1000(wVerba >= 1000)
+            FrmVerbax.cmdDesativa.Visible = (Opcao = "VERBA_DESATIVAR" Or Opcao = "VERBA_REATIVAR")
             Me.Hide()
             FrmVerbax.Show()
             FrmVerbax.Focus()

@@ -800,4 +800,71 @@ Partial Module SR_Gravacao
         FilePut(31, Caged_RegA, 1)
     End Sub
 
+    '----------------------------------------------------------------------------------------------
+    ' Verba da tela FrmVerbax (Opcao CAD_VERBA ou CAD_VERBA_INFO), depois de Teste_Erro_FrmVerba:
+    ' inclui a verba nova ou altera a gravada.  As posições da receita, do indicadort e a
+    ' incidência que a tela não mostra ficam como estavam gravadas.
+    '----------------------------------------------------------------------------------------------
+    Public Sub Gravacao_TabVERBA()
+        ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_TabVERBA"
+
+        Dim wVerba As Integer = Val(FrmVerbax.lblVerba_Numero2.Text)
+        Dim wReceita As String = "NNNNNNNNNN"
+        Dim wIndicador As String = "NNNNNNNNNNNNNNNNNNN"
+        Dim wIncidencia As String = "NNNNN"
+        Dim wBase As String = ""
+
+        Call Leitura_TABVERBA_1VERBA(wVerba)
+        Dim wNova As Boolean = (ERRO = "E")
+        ERRO = ""
+        If Not wNova Then
+            wReceita = Mid(RTrim(Preenche_Campo(xRow_Verba, "receita")) & wReceita, 1, 10)
+            wIndicador = Mid(RTrim(Preenche_Campo(xRow_Verba, "indicadort")) & wIndicador, 1, 19)
+            wIncidencia = RTrim(Preenche_Campo(xRow_Verba, "incidencia"))
+        End If
+        With FrmVerbax
+            Mid(wReceita, 1, 1) = IIf(.chkReceita01.Checked, "S", "N")
+            Mid(wReceita, 7, 1) = IIf(.chkReceita07.Checked, "S", "N")
+            Mid(wReceita, 8, 1) = IIf(.chkReceita08.Checked, "S", "N")
+            For z9 As Integer = 2 To 18
+                Mid(wIndicador, z9, 1) = IIf(CType(.gbOutros.Controls("chkOutras" & Format(z9, "00")), CheckBox).Checked, "S", "N")
+            Next
+            For z9 As Integer = 0 To .ListVerbasBase.Items.Count - 1
+                Call ZeroAntes(Val(Mid(.ListVerbasBase.Items(z9).ToString(), 1, 4)), 4)
+                wBase = wBase & CampoZero
+            Next
+            If wBase = "" Then wBase = "*"
+            Texto_NumeroTotal(.txtPercentual.Text)
+
+            Dim wValores() As Object = {RTrim(.txtVerba_NomeC.Text), RTrim(.txtVerba_NomeR.Text), IIf(.chkSinal_Provento.Checked, "+", "-"),
+                IIf(.chkUnidade_Valor.Checked, "V", IIf(.chkUnidade_Hora.Checked, "H", "D")), wIncidencia,
+                Gravacao_Verba_Incidencia(.chkIncFerias_NAO, .chkIncFerias_12u, .chkIncFerias_PA, .chkIncFerias_ULTIMO),
+                Gravacao_Verba_Incidencia(.chkIncRescisao_NAO, .chkIncRescisao_12u, Nothing, .chkIncRescisao_ULTIMO),
+                Gravacao_Verba_Incidencia(.chkInc13_NAO, .chkInc13_12u, Nothing, .chkInc13_ULTIMO),
+                Gravacao_Verba_Incidencia(.chkInc13a_NAO, .chkInc13a_12u, Nothing, .chkInc13a_ULTIMO),
+                wReceita, wIndicador, wBase, Val(CampoNumero), Trim(Mid(.lblEsocial.Text, 1, 4)), wVerba}
+            If wNova Then
+                SQLTEXTO = "INSERT INTO tabverba (nomec, nomer, sinal, unidade, incidencia, ferias, rescisao, [13sal], [13sala], receita, indicadort, verbasbase, percentual, esocial_tab03, codigo, empresa, alteracao, situacao, formula, familia, codigoantigo)"
+                SQLTEXTO += " VALUES (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,0,'0','A','*',0,0)"
+                w1s = "Inclusão da Verba: "
+            Else
+                SQLTEXTO = "UPDATE tabverba SET nomec = ?, nomer = ?, sinal = ?, unidade = ?, incidencia = ?, ferias = ?, rescisao = ?, [13sal] = ?, [13sala] = ?,"
+                SQLTEXTO += " receita = ?, indicadort = ?, verbasbase = ?, percentual = ?, esocial_tab03 = ? WHERE codigo = ?"
+                w1s = "Alteração da Verba: "
+            End If
+            Gravacao_BANCODADOS(SQLTEXTO, "tabverba", "folhafix", wValores)
+            If ERRO <> "E" Then Gravacao_LOG(wwTimer3x, 0, w1s & .lblVerba_Numero2.Text & " - " & RTrim(.txtVerba_NomeC.Text))
+        End With
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    Private Function Gravacao_Verba_Incidencia(ByVal wNAO As CheckBox, ByVal w12U As CheckBox, ByVal wPAQ As CheckBox, ByVal wULT As CheckBox) As String
+        If wNAO.Checked Then Return "NAO"
+        If w12U.Checked Then Return "12U"
+        If wPAQ IsNot Nothing AndAlso wPAQ.Checked Then Return "PAQ"
+        If wULT.Checked Then Return "ULT"
+        Return "CAL"
+    End Function
+
 End Module

@@ -1242,4 +1242,56 @@ Partial Module SR_Preenche
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' Tela da verba (FrmVerbax) com a verba lida em xRow_Verba: nomes, sinal, unidade, percentual,
+    ''' incidências (NAO, 12U, PAQ, ULT ou cálculo normal), receita (posições 1, 7 e 8), outras
+    ''' informações (indicadort, posições 2 a 18), as verbas da base (códigos de 4 dígitos) e o
+    ''' código eSocial.
+    ''' </summary>
+    Public Sub Preenche_FrmVerba()
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_Preenche = Preenche_FrmVerba"
+
+        Dim wMarca As String
+        With FrmVerbax
+            .txtVerba_NomeC.Text = RTrim(Preenche_Campo(xRow_Verba, "nomec"))
+            .txtVerba_NomeR.Text = RTrim(Preenche_Campo(xRow_Verba, "nomer"))
+            .chkSinal_Provento.Checked = (Preenche_Campo(xRow_Verba, "sinal") = "+")
+            .chkSinal_Desconto.Checked = (Preenche_Campo(xRow_Verba, "sinal") = "-")
+            .chkUnidade_Valor.Checked = (Preenche_Campo(xRow_Verba, "unidade") = "V")
+            .chkUnidade_Hora.Checked = (Preenche_Campo(xRow_Verba, "unidade") = "H")
+            .chkUnidade_Diaria.Checked = (Preenche_Campo(xRow_Verba, "unidade") = "D")
+            .txtPercentual.Text = IIf(Val(Preenche_Campo(xRow_Verba, "percentual")) = 0, "", Preenche_Campo(xRow_Verba, "percentual"))
+            wMarca = Preenche_Campo(xRow_Verba, "receita")
+            .chkReceita01.Checked = (Mid(wMarca, 1, 1) = "S")
+            .chkReceita07.Checked = (Mid(wMarca, 7, 1) = "S")
+            .chkReceita08.Checked = (Mid(wMarca, 8, 1) = "S")
+            Preenche_FrmVerba_Incidencia(Preenche_Campo(xRow_Verba, "ferias"), .chkIncFerias_NAO, .chkIncFerias_12u, .chkIncFerias_PA, .chkIncFerias_ULTIMO, .chkIncFerias_CALCULO_NORMAL)
+            Preenche_FrmVerba_Incidencia(Preenche_Campo(xRow_Verba, "rescisao"), .chkIncRescisao_NAO, .chkIncRescisao_12u, Nothing, .chkIncRescisao_ULTIMO, .chkIncRescisao_CALCULO_NORMAL)
+            Preenche_FrmVerba_Incidencia(Preenche_Campo(xRow_Verba, "13sal"), .chkInc13_NAO, .chkInc13_12u, Nothing, .chkInc13_ULTIMO, .chkInc13_CALCULO_NORMAL)
+            Preenche_FrmVerba_Incidencia(Preenche_Campo(xRow_Verba, "13sala"), .chkInc13a_NAO, .chkInc13a_12u, Nothing, .chkInc13a_ULTIMO, .chkInc13a_CALCULO_NORMAL)
+            wMarca = Preenche_Campo(xRow_Verba, "indicadort")
+            For z9 As Integer = 2 To 18
+                CType(.gbOutros.Controls("chkOutras" & Format(z9, "00")), CheckBox).Checked = (Mid(wMarca, z9, 1) = "S")
+            Next
+            .ListVerbasBase.Items.Clear()
+            wMarca = RTrim(Preenche_Campo(xRow_Verba, "verbasbase"))
+            For z9 As Integer = 1 To Len(wMarca) Step 4
+                If Val(Mid(wMarca, z9, 4)) > 0 Then .ListVerbasBase.Items.Add(Mid(wMarca, z9, 4) & " - " & RTrim(Mid(mVerbas(Val(Mid(wMarca, z9, 4))), 5, 40)))
+            Next
+            .lblEsocial.Text = RTrim(Preenche_Campo(xRow_Verba, "esocial_tab03"))
+        End With
+
+        ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    Private Sub Preenche_FrmVerba_Incidencia(ByVal wValor As String, ByVal wNAO As CheckBox, ByVal w12U As CheckBox, ByVal wPAQ As CheckBox, ByVal wULT As CheckBox, ByVal wCAL As CheckBox)
+        wValor = UCase(RTrim(wValor))
+        wNAO.Checked = (wValor = "NAO" Or wValor = "NÃO")
+        w12U.Checked = (wValor = "12U")
+        If wPAQ IsNot Nothing Then wPAQ.Checked = (wValor = "PAQ")
+        wULT.Checked = (wValor = "ULT")
+        ' Qualquer outro valor gravado (CAL, SIM) é a incidência pelo cálculo normal.
+        wCAL.Checked = (wValor <> "" And Not wNAO.Checked And Not w12U.Checked And Not wULT.Checked And wValor <> "PAQ")
+    End Sub
+
 End Module
