@@ -306,6 +306,10 @@ Partial Public Class Frm400
             Case Opcao = "ESOCIAL_LISTAGEM_REMESSAS", Opcao = "ESOCIAL_REGISTROS_SEM_RECIBOS" : Call Imprimir_eSocial_Posicao_Remessas()
             Case Opcao = "BEM_LISTAGEM" : Call Imprimir_Covid19_Suspensoes_Reducoes()
 
+            '----- Cadastro (menu 1): listagens das verbas e das mensagens do contracheque
+            Case Opcao = "CAD_VERBA_LISTA" : Call Imprimir_Relato_Verbas()
+            Case Opcao = "CAD_MENSAGENS_LISTAGEM" : Call Imprimir_Relato_Mensagens_Contracheque()
+
             '----- Listagens dos eventos registrados na TABREG
             Case Opcao = "EVENTOS_FALTAS_LISTAGEM" : Call Frm400_Listagem_TabREG(21, "Faltas")
             Case Opcao = "EVENTOS_ADVERTENCIAS_LISTAGEM" : Call Frm400_Listagem_TabREG(22, "Advertências")

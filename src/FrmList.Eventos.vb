@@ -370,6 +370,20 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        If (wPasso = "CC_MENSAGENS" Or wPasso = "LT_MENSAGENS" Or wPasso = "FRM400_SALARIOS_GRUPO_ADMITIDOS_ANO") And Opcao = "CAD_MENSAGENS_INCLUIR" Then
+            ' The lines of a payslip message (1-7-9-1): the cost centres (ELcc, mselCC) and
+            ' workplaces (ELselLT, mselLT) Gravacao_Mensagem_Contracheque writes it for, and when it
+            ' is printed (line 8, chosen after its QUANDO_MENSAGENS step).
+            Call Lista_Selecoes(wItens)
+            If wPasso = "CC_MENSAGENS" Then ELcc = ELselCC
+            Dim wLbl As Label = IIf(wPasso = "CC_MENSAGENS", Frm400x.lbl405b, IIf(wPasso = "LT_MENSAGENS", Frm400x.lbl406b, Frm400x.lbl408b))
+            wLbl.Text = IIf(wItens.Count = 1, RTrim(Mid(wItens(0), 1, 200)), Str(wItens.Count) & " Selecionados")
+            If wPasso = "FRM400_SALARIOS_GRUPO_ADMITIDOS_ANO" Then ELop -= 1
+            ELop -= 1
+            Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
         If wPasso = "CALCULO_VISUALIZA" Then
             ' The payroll chosen for the payslip or for viewing the calculation.
             Frm400x.lbl405b.Text = RTrim(Mid(wItens(0), 1, 200))

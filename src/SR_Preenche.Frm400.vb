@@ -296,6 +296,22 @@ Partial Module SR_Preenche
                 P400_Linha(405, "Mês/Ano da ALTERAÇÃO no eSocial", "")
                 P400_Linha(408, "Informação do FAP", "SIM - Vamos mandar a informação do FAP")
 
+            '----- Cadastro (menu 1): verbas e mensagens do contracheque
+            Case "CAD_VERBA_LISTA"
+                P400_Padrao(False, False, False)
+                P400_Linha(405, "Incluir as Desativadas", "NÃO")
+            Case "CAD_MENSAGENS_LISTAGEM"
+                P400_Padrao(False, False, False)
+                P400_Linha(405, "Incluir as Encerradas", "NÃO")
+            Case "CAD_MENSAGENS_INCLUIR"
+                P400_Padrao(False, True, False)
+                ELcc = 0 : ELselLT = 0
+                P400_Linha(405, "Centros de Custo", "TODOS")
+                P400_Linha(406, "Locais de Trabalho", "TODOS")
+                P400_Linha(407, "Mês/Ano Final", "")
+                P400_Linha(408, "Quando Imprimir", "")
+                P400_Linha(409, "Texto da Mensagem", "")
+
             Case Else
                 P400_Padrao(True, True, True)
 

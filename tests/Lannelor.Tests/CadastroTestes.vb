@@ -35,8 +35,13 @@ Public Class CadastroTestes
             wLista.ListSele.SetItemChecked(i, True)
         Next
         wLista.cmdFinal.PerformClick()
+        Esperar(10501)
+    End Sub
+
+    ' The timer of FrmList (10501) or FrmTexto (10301) hands the value on.
+    Private Shared Sub Esperar(wResposta As Integer)
         Dim wFim = Now.AddSeconds(5)
-        Do While Declara.Resposta = 10501 And Now < wFim
+        Do While Declara.Resposta = wResposta And Now < wFim
             System.Windows.Forms.Application.DoEvents()
             Threading.Thread.Sleep(20)
         Loop
@@ -62,6 +67,20 @@ Public Class CadastroTestes
         Assert.Single(wLinhas)
         Return wLinhas(0)
     End Function
+
+    ' A check box or label of a form clicked as the user does (a check box changes its mark).
+    Private Shared Sub Clicar(wControle As System.Windows.Forms.Control)
+        GetType(System.Windows.Forms.Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wControle, {EventArgs.Empty})
+    End Sub
+
+    ' A value typed in FrmTexto and Enter.
+    Private Shared Sub Digitar(wTexto As String)
+        Dim wTela = Declara.FrmTextox
+        Assert.True(wTela.Visible, "FrmTexto not shown " & String.Join(" | ", Mensagens))
+        wTela.txtTexto.Text = wTexto
+        Tecla(wTela, "txtTexto_KeyPress", wTela.txtTexto)
+        Esperar(10301)
+    End Sub
 
     Private Shared Sub Escolher_Verba(wCodigo As String)
         Dim wEscolha = Declara.FrmVerba0x
@@ -159,5 +178,71 @@ Public Class CadastroTestes
         Assert.Empty(Mensagens)
         Assert.Equal("BASE FGTS INFORMATIVA", Linha("SELECT * FROM tabverba WHERE codigo = 9950", "folhafix")("nomec"))
         Assert.StartsWith("9950INFO=BASE FGTS INFORMATIVA", Declara.mVerbas(9950))
+    End Sub
+    ' 1-6-4: the verbas listed in the print window and printed; a deactivated one only when line 5
+    ' asks for them.
+    <Fact>
+    Public Sub Listagem_das_verbas_pelo_menu_1_6_4()
+        Gravar("UPDATE tabverba SET situacao = 'D' WHERE codigo = 3", "tabverba", "folhafix")
+        Declara.Frm200x.Menu_Cadastro_Verbas_Listagem.PerformClick()
+        Assert.Equal("NÃO", Declara.Frm400x.lbl405b.Text)
+        Declara.Frm400x.cmdIniciar.PerformClick()
+        Assert.True(Declara.FrmPRINTx.Visible)
+        Dim wLinhas = Declara.FrmPRINTx.ListPrint.Items.Cast(Of String).ToList()
+        Assert.Contains(wLinhas, Function(l) l.StartsWith("0001   SALARIO MES"))
+        Assert.DoesNotContain(wLinhas, Function(l) l.StartsWith("0003"))
+        Dim wPDF = Imprimir_em_PDF()
+        Assert.Contains("LISTAGEM DAS VERBAS", wPDF)
+        Assert.Contains("0120   IRRF", wPDF)
+
+        Clicar(Declara.Frm400x.chk405)
+        Declara.Frm400x.cmdIniciar.PerformClick()
+        Assert.Contains(Declara.FrmPRINTx.ListPrint.Items.Cast(Of String), Function(l) l.StartsWith("0003") And l.EndsWith("Desativada"))
+    End Sub
+
+    ' 1-7-9-1: a message for every payslip until 12/2024, its month, when and text given on lines
+    ' 7 to 9 (cost centres and workplaces left as all), is written as tabreg op1 11; without its
+    ' text the check refuses it.
+    <Fact>
+    Public Sub Mensagem_do_contracheque_incluida_pelo_menu_1_7_9_1()
+        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Mensagens_Incluir.PerformClick()
+        Dim wTela = Declara.Frm400x
+        For Each wLinha In {wTela.chk405, wTela.chk406, wTela.chk407, wTela.chk408, wTela.chk409}
+            Assert.True(wLinha.Visible And wLinha.Enabled)
+        Next
+        Clicar(wTela.chk407)
+        Digitar("122024")
+        Assert.Equal("12/2024", wTela.lbl407b.Text)
+        Clicar(wTela.chk408)
+        Escolher("1 - ")
+        Assert.Equal("1 - Em todas as Folhas", wTela.lbl408b.Text)
+        Using Responder("OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Assert.Contains("Texto da Mensagem", Mensagens.Single())
+        Assert.Empty(Ler("SELECT * FROM tabreg WHERE op1 = 11", "FOLHAnnn"))
+        Clicar(wTela.chk409)
+        Digitar("FELIZ NATAL")
+        Mensagens.Clear()
+        Using Responder("OK", "OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Dim wMensagem = Linha("SELECT * FROM tabreg WHERE op1 = 11", "FOLHAnnn")
+        Assert.Equal("0|202412|1 - Em todas as Folhas|FELIZ NATAL|0", String.Join("|", {"registro", "ref1", "campotxt24", "comentario", "ref2"}.Select(Function(c) RTrim(CStr(wMensagem(c))))))
+    End Sub
+
+    ' 1-7-9-3: the messages in force listed and printed; one ended before this payroll only with line 5.
+    <Fact>
+    Public Sub Listagem_das_mensagens_pelo_menu_1_7_9_3()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, ref1, campotxt24, comentario) VALUES (0, 11, 1, 202412, '1 - Em todas as Folhas', 'FELIZ NATAL')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, ref1, campotxt24, comentario) VALUES (2, 11, 1, 202402, '2 - Apenas na Folha Atual', 'BOAS VINDAS')", "tabreg", "FOLHAnnn")
+        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Mensagens_Listagem.PerformClick()
+        Declara.Frm400x.cmdIniciar.PerformClick()
+        Dim wPDF = Imprimir_em_PDF()
+        Assert.Contains("FELIZ NATAL", wPDF)
+        Assert.DoesNotContain("BOAS VINDAS", wPDF)
+        Clicar(Declara.Frm400x.chk405)
+        Declara.Frm400x.cmdIniciar.PerformClick()
+        Assert.Contains(Declara.FrmPRINTx.ListPrint.Items.Cast(Of String), Function(l) l.StartsWith("000002 - BRUNO LIMA") And l.EndsWith("BOAS VINDAS"))
     End Sub
 End Class
