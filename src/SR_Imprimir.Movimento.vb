@@ -60,4 +60,60 @@ Partial Module SR_Imprimir
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' 5-1-6: the advances of this payroll (origem "A" or typed, verbas 161 onwards; line 5 one
+    ''' of them, or all) of the employees of lines 2 and 3: admission, verba and value, with the
+    ''' total; shown in the print window.
+    ''' </summary>
+    Public Sub Imprimir_Adiantamento_Listagem()
+        ELLocal += 1 : LocalPro(ELLocal) = "SR_Imprimir: Imprimir_Adiantamento_Listagem"
+
+        Dim wVerba As Integer = Val(Mid(Frm400x.lbl405b.Text, 1, 3))
+        Dim wMaximo As Integer = Val(mPara1(41))
+        Dim wQtd As Integer = 0
+        Dim wTotal As Long = 0
+        If wMaximo < 1 Then wMaximo = 1
+        If RTrim(mVerbas(1)) = "" Then Call Preenche_Matriz_TabVERBA()
+
+        Cabec0 = 0
+        Cabec1 = "Listagem do Adiantamento - " & RTrim(Frm200x.LBLEmpresa.Text) & "   Folha: " & Mid(FolhaUSU_DataI_Barras, 4, 7)
+        Cabec2 = "REGISTRO  NOME                                      ADMISSÃO    VERBA                             VALOR"
+        Cabec3 = "*"
+        ELmLinhas = 0
+        Linha_Atual_Pagina = 999
+        Pagina = 0
+
+        Call ACCESS_DATASET("SELECT * FROM tabmov WHERE situacao = 'A' AND folha = ? AND folhatipo = ? AND verba >= 161 AND verba <= ? AND (verba = ? OR ? = 0) ORDER BY registro, verba", "tabmov", "FOLHAnnn", FolhaUSU, FolhaUSU_Tipo, 160 + wMaximo, wVerba, wVerba)
+        Dim wTabMOV As DataTable = xTabMOV
+        For z1 = 0 To wTabMOV.Rows.Count - 1
+            xRow_MOV = wTabMOV.Rows(z1)
+            If Not EvitaDUP_Registro_Escolhido(xRow_MOV("registro")) Then Continue For
+            Call Leitura_TABCAD_1REG(xRow_MOV("registro"))
+            If ERRO = "E" Then ERRO = "" : Continue For
+            wQtd += 1
+            wTotal += xRow_MOV("valor")
+            Call ZeroAntes(xRow_MOV("registro"), 8)
+            w1s = CampoZero & "  " & Mid(RTrim(xRow_CAD("nome")) & Space(40), 1, 40) & "  "
+            Call BarraData(xRow_CAD("dataadmissao"), "I")
+            Call ZeroAntes(xRow_MOV("verba"), 4)
+            w1s = w1s & wd & "  " & CampoZero & " - " & Mid(Mid(mVerbas(xRow_MOV("verba")), 45, 20) & Space(20), 1, 20)
+            Call PONTUA(xRow_MOV("valor"), 2)
+            w1s = w1s & Space(16 - Len(wwsNew(1))) & wwsNew(1)
+            Call Nova_Linha()
+            mLinhas(ELmLinhas) = w1s
+        Next
+        Call Nova_Linha()
+        mLinhas(ELmLinhas) = Linha_Tracos
+        Call PONTUA(wTotal, 2)
+        Call Nova_Linha()
+        mLinhas(ELmLinhas) = Space(10) & ">>  Total de Adiantamentos: " & Str(wQtd) & Space(41 - Len(Str(wQtd))) & "Valor Total:" & Space(16 - Len(wwsNew(1))) & wwsNew(1)
+
+        Call Imprimir_Frm400_Menu_Preferencias()
+        Call Preenche_FrmPrint(0, 0, "", "", "", "Listagem do Adiantamento", "")
+        FrmPRINTx.Show()
+        FrmPRINTx.Focus()
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

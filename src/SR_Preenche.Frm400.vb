@@ -172,7 +172,9 @@ Partial Module SR_Preenche
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "O que Desfazer", "000000 - TODOS")
             Case "CALC_ADIANTA_APAGAR"
+                ' The advance found by EvitaDUP_Calculo_Adiantamento (w1), read back by its verba.
                 P400_Padrao(False, True, False)
+                P400_Linha(405, "Adiantamento a Apagar", Str(w1) & " - Adiantamento Número" & Str(w1 - 160))
                 P400_Linha(406, "Apagar também os Digitados Manualmente", "NÃO - NÃO Apagar os adiantamentos digitados manualmente")
 
             '----- Relatórios da folha
@@ -302,6 +304,9 @@ Partial Module SR_Preenche
                 P400_Linha(405, "Verba do Movimento Fixo", "")
                 P400_Linha(406, "Valor Atual", "")
                 P400_Linha(407, "Novo Valor", "")
+            Case "CALC_ADIANTA_LISTA", "CALC_ADIANTA_RECIBO"
+                P400_Padrao(True, True, False)
+                P400_Linha(405, "Adiantamento", IIf(Opcao = "CALC_ADIANTA_LISTA", "000 - Todos", "161"))
             Case "MOV_FIXO_INTERROMPER", "MOV_FIXO_LISTAGEM"
                 P400_Padrao(Opcao = "MOV_FIXO_LISTAGEM", True, False)
                 P400_Linha(405, "Verba do Movimento Fixo", "0000 - TODAS")

@@ -162,6 +162,58 @@ Public Class MovimentoTestes
         Call Fechar_Telas()
         Assert.Matches("00000002 +BRUNO LIMA +0032 - RISCO DE VIDA +200,00", wTexto)
     End Sub
+    ' 5-1-2 through the menu (ANA 40% of R$ 5.000,00), then 5-1-1 tells the advance calculated.
+    <Fact>
+    Public Sub Adiantamento_5_1_2_calculado_e_5_1_1_informado()
+        Call Calcular_Adiantamento()
+        Assert.Equal(200000L, Verbas(1, "N")(161))
+        Assert.False(Verbas(2, "N").ContainsKey(161))
+        Mensagens.Clear()
+        Using Responder("OK")
+            Declara.Frm200x.Menu_Calculo_Adiantamento_DataHora.PerformClick()
+        End Using
+        Assert.Contains(Mensagens, Function(m) Text.RegularExpressions.Regex.IsMatch(m, "Último Adiantamento Calculado: +161"))
+        Call Fechar_Telas()
+    End Sub
+
+    ' 5-1-6: the listing of the advance in the print window, printed.
+    <Fact>
+    Public Sub Adiantamento_5_1_6_listagem()
+        Call Calcular_Adiantamento()
+        Declara.Frm200x.Menu_Calculo_Adiantamento_Listagem.PerformClick()
+        Declara.Frm400x.cmdIniciar.PerformClick()
+        Assert.True(Declara.FrmPRINTx.Visible)
+        Dim wTexto = Imprimir_em_PDF()
+        Call Fechar_Telas()
+        Assert.Matches("00000001 +ANA SOUZA +06/01/2020 +0161 - ADIANTAMENTO +2.000,00", wTexto)
+    End Sub
+
+    ' 5-1-7: the receipt of the advance, printed.
+    <Fact>
+    Public Sub Adiantamento_5_1_7_recibo()
+        Call Calcular_Adiantamento()
+        Declara.Frm200x.Menu_Calculo_Adiantamento_Recibo.PerformClick()
+        Using Responder("OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wTexto = Imprimir_em_PDF()
+        Call Fechar_Telas()
+        Assert.Contains("ANA SOUZA", wTexto)
+        Assert.Matches("ADIANTAMENTO.*2.000,00", wTexto)
+    End Sub
+
+    ' 5-1-3: the last advance found, Iniciar erases it.
+    <Fact>
+    Public Sub Adiantamento_5_1_3_apagado()
+        Call Calcular_Adiantamento()
+        Declara.Frm200x.Menu_Calculo_Adiantamento_Apagar.PerformClick()
+        Assert.StartsWith(" 161", Declara.Frm400x.lbl405b.Text)
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Call Fechar_Telas()
+        Assert.False(Verbas(1, "N").ContainsKey(161))
+    End Sub
 End Class
 
 ''' <summary>The steps of the screens the menu opens, as a user does them.</summary>
@@ -176,6 +228,23 @@ Public Module Telas_do_Movimento
         wTecla.Invoke(wTela, {wTela.TxtRegistro, New System.Windows.Forms.KeyPressEventArgs(ChrW(13))})
         Assert.Equal(10201, CInt(Declara.Resposta))
         Call Esperar_Tela()
+    End Sub
+
+    ''' <summary>
+    ''' 5-1-2 from the main menu: ANA with 40% of advance, one advance a month (parameter 041,
+    ''' not yet among the seeds).
+    ''' </summary>
+    Public Sub Calcular_Adiantamento()
+        Gravar("UPDATE tabcad SET peradiantaw = 40 WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Gravar("INSERT INTO tabparat (codigo, empresa, resposta) VALUES (41, 0, '1')", "tabparat", "folhafix")
+        Call SR_Leitura.Leitura_TabParaT(0)
+        Call Abrir_Menu_Principal()
+        Declara.Frm200x.Menu_Calculo_Adiantamento_Calcular.PerformClick()
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Call Fechar_Telas()
+        Call Abrir_Menu_Principal()
     End Sub
 
     ''' <summary>A click on a label or list, as the mouse does.</summary>
