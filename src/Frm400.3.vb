@@ -762,7 +762,10 @@ Partial Public Class Frm400
                 mParaForm(2) = "*"
                 mParaForm(3) = "*"
                 mParaForm(4) = "*"
+                mParaForm(41) = "LISTSELE"
+                ELop = ELop + 1 : Opcao1(ELop) = "LINHA=05"
                 LOAD_FrmLIST()
+                FrmListx.Show()
             End If
         End If
 

@@ -182,6 +182,8 @@ Partial Public Class Frm400
         If Opcao = "RESCISAO_GRRF" And nLinha = 410 Then wPasso = "RESCISAO_GRRF_LOCAL_GRAVA"
         If Mid(Opcao, 1, 26) = "RESCISAO_SEGURO_DESEMPREGO" And nLinha = 412 Then wPasso = "SD_WEB_LOCAL_GRAVA"
         If Opcao = "ROTINA_ANUAL_RAIS" And nLinha = 417 Then wPasso = "FRM400_RAIS_VERBA106"
+        ' Relatórios (menu 6): the verbas and totals of the n Verbas listing are typed.
+        If Opcao = "RELATO_nVERBAS" And (nLinha = 410 Or nLinha = 412) Then wPasso = "LINHA=" & CStr(nLinha - 400)
 
         ' Lines chosen in a list: the reason of the increase and the collection code.
         If (Opcao = "EVENTOS_SALARIOS_GRUPO" Or Opcao = "EVENTOS_SALARIOS_CBO") And nLinha = 411 Then

@@ -189,14 +189,14 @@ Partial Module SR_Calculo
         Dim wPerc As Double = xRow_EMP.Item("risco")
 
         If xRow_EMP.Item("fap_codigo") <> 10000 Then
-            ' fap_codigo is scaled so that 10000 means a factor of 1. A risco of 2 with fap_codigo
+            ' fap_codigo is scaled so that 10000 means a factor of 1. A risco of 200 with fap_codigo
             ' 15000 gives 3%.
             wPerc = wPerc * xRow_EMP.Item("fap_codigo") / 10000
         End If
 
-        ' risco is a plain percent, unlike gps_fpasper and Total_Terceiros, which are in
-        ' hundredths of a percent. A base of 1000000 at 3% gives 30000.
-        w1 = Int(wTotal_Base_INSS_Empresa * wPerc / 100)
+        ' risco is in hundredths of a percent, as gps_fpasper and Total_Terceiros (the company
+        ' screen keeps "2,00" as 200). A base of 1000000 at 300 (3%) gives 30000.
+        w1 = Int(wTotal_Base_INSS_Empresa * wPerc / 10000)
         wINSS = wINSS + w1
 
         'Código para a contribuição de terceiros:

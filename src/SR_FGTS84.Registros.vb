@@ -119,7 +119,7 @@ Partial Module SR_FGTS84
     Public Sub Gravacao_SEFIP_REG10(ByVal wCNPJ As String)
         ELLocal += 1 : LocalPro(ELLocal) = "SR_FGTS84 = Gravacao_SEFIP_REG10"
 
-        Dim wRisco As Double = Val(Preenche_Campo(xRow_EMP, "risco"))
+        Dim wRisco As Double = Val(Preenche_Campo(xRow_EMP, "risco")) / 100
 
         wSEFIP_InscricaoTipo = SEFIP_Num(Preenche_Campo(xRow_EMP, "cnpj_tipo"), 1)
         wSEFIP_InscricaoNumero = SEFIP_Num(wCNPJ, 14)

@@ -602,11 +602,11 @@ Partial Module SR_Gravacao
                                         Valor_Base_INSS_semLimite = xRow_TOTAL.Item("valor_base_inss2")
                                         ' xRow_EMP is read but not loaded here, so the company row
                                         ' must already be current when this runs.
-                                        w2 = xRow_EMP.Item("risco")
+                                        w2 = xRow_EMP.Item("risco") / 100
 
                                         If xRow_EMP.Item("fap_codigo") <> 10000 Then
                                             ' fap_codigo is scaled by 10000, so 10000 leaves the
-                                            ' risk rate unchanged. Risco 2 with fap_codigo 15000
+                                            ' risk rate unchanged. Risco 200 (2%) with fap_codigo 15000
                                             ' gives 3.
                                             w2 = (w2 * xRow_EMP.Item("fap_codigo")) / 10000
                                         End If

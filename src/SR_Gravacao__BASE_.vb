@@ -1026,10 +1026,10 @@ Partial Module SR_Gravacao
                         ww1(101) = Int(Valor_Base_INSS_semLimite * xRow_EMP("gps_fpasper") / 10000)
 
                         '----------- calcula rat 2 que vale um, fap 1.93 -------
-                        w2 = xRow_EMP("risco")
+                        w2 = xRow_EMP("risco") / 100
 
                         ' A fap_codigo of 10000 is a factor of 1, so the adjustment is skipped.
-                        ' For example, risco 2 with 19300 gives w2 = 3.86, and a base of 100000
+                        ' For example, risco 200 with 19300 gives w2 = 3.86, and a base of 100000
                         ' then gives ww1(102) = 3860.
                         If xRow_EMP("fap_codigo") <> 10000 Then
                             If F10Cliente = 690 Then

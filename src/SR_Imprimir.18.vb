@@ -456,7 +456,7 @@ Partial Module SR_Imprimir
                             End If
                         End If
 
-                        If Resposta = 7 Then '*** Tem Funcao
+                        If ELprint = 1 Then '*** Listed: the employee's line (the columns chosen follow)
                             If RespTotais <> 6 Then
                                 Call Nova_Linha()
                             End If

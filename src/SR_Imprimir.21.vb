@@ -522,9 +522,9 @@ Partial Module SR_Imprimir
                     wParcela5 = "2.1 = INSS EMPRESA(FPAS)......." & w1s & Space(33 - Len(w1s)) & "= "
                     Nova_Linha()
                     mLinhas(ELmLinhas) = Space(15) & wParcela5 & Space(16 - Len(wwsNew(14))) & wwsNew(14)
-                    w2 = xRow_EMP("risco")
+                    w2 = xRow_EMP("risco") / 100
                     ' fap_codigo scales the risk rate in ten-thousandths, and 10000 leaves it
-                    ' unchanged. Example: risco 2 and fap_codigo 15000 give w2 = 3, printed as
+                    ' unchanged. Example: risco 200 and fap_codigo 15000 give w2 = 3, printed as
                     ' 3,0000 through PONTUA(w2 × 10000, 4).
                     If xRow_EMP("fap_codigo") <> 10000 Then w2 = w2 * xRow_EMP("fap_codigo") / 10000
                     PONTUA(w2 * 10000, 4)
@@ -864,9 +864,9 @@ Partial Module SR_Imprimir
                                         If FolhaUSU > 202011 And Not (F10Cliente = 338) Then w2 -= Val_Salario_Maternidade
                                         ' Per-filial risk share. The rate is characters 7-12 of
                                         ' the matching LinhaWC entry divided by 10000, and the sum
-                                        ' is rounded half up. Example: base 100000, risco 2 and
+                                        ' is rounded half up. Example: base 100000, risco 200 and
                                         ' rate 15000 give 100000 × 0.02 × 1.5 = 3000.
-                                        Q_ZZZ = Int(Q_ZZZ + w2 * (xRow_EMP("risco") / 100) * w1 + 0.5)
+                                        Q_ZZZ = Int(Q_ZZZ + w2 * (xRow_EMP("risco") / 10000) * w1 + 0.5)
                                     End If
                                 Next
                             End If
@@ -1147,7 +1147,7 @@ Partial Module SR_Imprimir
                         wParcela5 = "2.1 = INSS EMPRESA(FPAS)......." & w1s & Space(33 - Len(w1s)) & "= "
                         Nova_Linha()
                         mLinhas(ELmLinhas) = Space(15) & wParcela5 & Space(16 - Len(wwsNew(14))) & wwsNew(14)
-                        w2 = xRow_EMP("risco")
+                        w2 = xRow_EMP("risco") / 100
                         ' With filiais enabled and one selected, the risk factor comes from that
                         ' filial's register 34 for the payroll year. The newest record comes
                         ' first, so Rows(0) is the latest.
@@ -1539,6 +1539,9 @@ Partial Module SR_Imprimir
                         wParcela5 = "T.M = MINIMO A PAGAR = TERCEIROS ...............................= "
                     End If
                 End If
+                Nova_Linha()
+                Nova_Linha()
+                mLinhas(ELmLinhas) = Space(50) & ">>>  RESUMO DO FGTS  <<<"
                 PONTUA(Base_FGTS_Normal, 2)
                 wwsNew(12) = wwsNew(1)
                 PONTUA(Int(Base_FGTS_Normal * 0.08), 2)
@@ -1547,6 +1550,8 @@ Partial Module SR_Imprimir
                 ' regular deposit and wV(2) the GRRF deposit.
                 FGTS_Normal = Int(Base_FGTS_Normal * 0.08)
                 wV(1) = Int(Base_FGTS_Normal * 0.08)
+                Nova_Linha()
+                mLinhas(ELmLinhas) = Space(15) & "4.3 = FGTS Folha Normal ........................................= " & Space(16 - Len(wwsNew(12))) & wwsNew(12) & Space(20 - Len(wwsNew(13))) & wwsNew(13)
                 PONTUA(Base_FGTS_Ferias, 2)
                 wwsNew(12) = wwsNew(1)
                 Base_FGTS_Ferias = Base_FGTS_Ferias
@@ -1554,6 +1559,8 @@ Partial Module SR_Imprimir
                 wwsNew(13) = wwsNew(1)
                 FGTS_Ferias = Int(Base_FGTS_Ferias * 0.08)
                 wV(1) = wV(1) + Int(Base_FGTS_Ferias * 0.08)
+                Nova_Linha()
+                mLinhas(ELmLinhas) = Space(15) & "4.4 = FGTS Ferias ..............................................= " & Space(16 - Len(wwsNew(12))) & wwsNew(12) & Space(20 - Len(wwsNew(13))) & wwsNew(13)
                 PONTUA(Int(Base_FGTS_Acidente), 2)
                 wwsNew(12) = wwsNew(1)
                 Total_Base_FGTS = Total_Base_FGTS + Base_FGTS_Acidente
@@ -1561,6 +1568,8 @@ Partial Module SR_Imprimir
                 wwsNew(13) = wwsNew(1)
                 FGTS_Normal = FGTS_Normal + Int(Base_FGTS_Acidente * 0.08)
                 wV(1) = wV(1) + Int(Base_FGTS_Acidente * 0.08)
+                Nova_Linha()
+                mLinhas(ELmLinhas) = Space(15) & "4.5 = FGTS Afastados por Acidente de Trabalho ..................= " & Space(16 - Len(wwsNew(12))) & wwsNew(12) & Space(20 - Len(wwsNew(13))) & wwsNew(13)
                 PONTUA(Int(Base_FGTS_Rescisao), 2)
                 wwsNew(12) = wwsNew(1)
                 Total_Base_FGTS = Total_Base_FGTS + Base_FGTS_Rescisao
@@ -1568,6 +1577,8 @@ Partial Module SR_Imprimir
                 wwsNew(13) = wwsNew(1)
                 FGTS_Normal = FGTS_Normal + Int(Base_FGTS_Rescisao * 0.08)
                 wV(1) = wV(1) + Int(Base_FGTS_Rescisao * 0.08)
+                Nova_Linha()
+                mLinhas(ELmLinhas) = Space(15) & "4.6 = FGTS Rescisoes (Pagas nesta Folha) .......................= " & Space(16 - Len(wwsNew(12))) & wwsNew(12) & Space(20 - Len(wwsNew(13))) & wwsNew(13)
                 PONTUA(Int(Base_FGTS_Rescisao_05), 2)
                 wwsNew(12) = wwsNew(1)
                 Total_Base_FGTS = Total_Base_FGTS + Base_FGTS_Rescisao_05
@@ -1575,6 +1586,8 @@ Partial Module SR_Imprimir
                 wwsNew(13) = wwsNew(1)
                 FGTS_Normal = FGTS_Normal + Int(Base_FGTS_Rescisao_05 * 0.08)
                 wV(1) = wV(1) + Int(Base_FGTS_Rescisao_05 * 0.08)
+                Nova_Linha()
+                mLinhas(ELmLinhas) = Space(15) & "4.7 = FGTS Rescisoes (Pagas nesta Folha) 13.Salario ............= " & Space(16 - Len(wwsNew(12))) & wwsNew(12) & Space(20 - Len(wwsNew(13))) & wwsNew(13)
                 ' Replaces the sum built up in the lines above with the five regular bases. GRRF
                 ' bases stay apart in Total_Base_FGTS_GRRF.
                 Total_Base_FGTS = Base_FGTS_Normal + Base_FGTS_Ferias + Base_FGTS_Rescisao + Base_FGTS_Rescisao_05 + Base_FGTS_Acidente
@@ -1582,12 +1595,16 @@ Partial Module SR_Imprimir
                 wwsNew(12) = wwsNew(1)
                 PONTUA(wV(1), 2)
                 wwsNew(13) = wwsNew(1)
+                Nova_Linha()
+                mLinhas(ELmLinhas) = Space(15) & "4.8 = TOTAL DO FGTS DESTA FOLHA ................................= " & Space(16 - Len(wwsNew(12))) & wwsNew(12) & Space(20 - Len(wwsNew(13))) & wwsNew(13)
                 PONTUA(Base_FGTS_GRRF, 2)
                 wwsNew(12) = wwsNew(1)
                 Base_FGTS_GRRF_Total = Base_FGTS_GRRF
                 PONTUA(Int(Base_FGTS_GRRF * 0.08), 2)
                 wwsNew(13) = wwsNew(1)
                 wV(2) = Int(Base_FGTS_GRRF * 0.08)
+                Nova_Linha()
+                mLinhas(ELmLinhas) = Space(15) & "4.9 = FGTS Rescisao (Pagas na GRRF) ............................= " & Space(16 - Len(wwsNew(12))) & wwsNew(12) & Space(20 - Len(wwsNew(13))) & wwsNew(13)
                 PONTUA(Base_FGTS_GRRF_05, 2)
                 wwsNew(12) = wwsNew(1)
                 Base_FGTS_GRRF_Total = Base_FGTS_GRRF_Total + Base_FGTS_GRRF_05
@@ -1601,10 +1618,14 @@ Partial Module SR_Imprimir
                 wwsNew(12) = wwsNew(1)
                 PONTUA(wV(2), 2)
                 wwsNew(13) = wwsNew(1)
+                Nova_Linha()
+                mLinhas(ELmLinhas) = Space(15) & "4.11= TOTAL DO FGTS NA GRRF ....................................= " & Space(16 - Len(wwsNew(12))) & wwsNew(12) & Space(20 - Len(wwsNew(13))) & wwsNew(13)
                 PONTUA(Total_Base_FGTS + Total_Base_FGTS_GRRF, 2)
                 wwsNew(12) = wwsNew(1)
                 PONTUA(wV(1) + wV(2), 2)
                 wwsNew(13) = wwsNew(1)
+                Nova_Linha()
+                mLinhas(ELmLinhas) = Space(15) & "4.T = TOTAL DO FGTS ............................................= " & Space(16 - Len(wwsNew(12))) & wwsNew(12) & Space(20 - Len(wwsNew(13))) & wwsNew(13)
                 ' Half of the total FGTS deposit, regular plus GRRF. Example: 8000 + 2000 gives
                 ' 5000.
                 ww1(80) = Int((wV(1) + wV(2)) / 2)
@@ -1621,24 +1642,32 @@ Partial Module SR_Imprimir
                     PONTUA(Int(Base_FGTS_MA * 0.02), 2)
                     wwsNew(13) = wwsNew(1)
                     wV(3) = Int(Base_FGTS_MA * 0.02)
+                    Nova_Linha()
+                    mLinhas(ELmLinhas) = Space(15) & "4.22= FGTS Folha Normal (Menor Aprendiz 2%) ....................= " & Space(16 - Len(wwsNew(12))) & wwsNew(12) & Space(20 - Len(wwsNew(13))) & wwsNew(13)
                     PONTUA(Base_FGTS_Ferias_MA, 2)
                     wwsNew(12) = wwsNew(1)
                     Base_FGTS_Ferias_MA = Base_FGTS_Ferias_MA
                     PONTUA(Int(Base_FGTS_Ferias_MA * 0.02), 2)
                     wwsNew(13) = wwsNew(1)
                     wV(3) = wV(3) + Int(Base_FGTS_Ferias_MA * 0.02)
+                    Nova_Linha()
+                    mLinhas(ELmLinhas) = Space(15) & "4.23= FGTS Ferias (Menor Aprendiz) .............................= " & Space(16 - Len(wwsNew(12))) & wwsNew(12) & Space(20 - Len(wwsNew(13))) & wwsNew(13)
                     PONTUA(Int(Base_FGTS_Acidente_MA), 2)
                     wwsNew(12) = wwsNew(1)
                     Total_Base_FGTS = Total_Base_FGTS + Base_FGTS_Acidente_MA
                     PONTUA(Int(Base_FGTS_Acidente_MA * 0.02), 2)
                     wwsNew(13) = wwsNew(1)
                     wV(3) = wV(3) + Int(Base_FGTS_Acidente_MA * 0.02)
+                    Nova_Linha()
+                    mLinhas(ELmLinhas) = Space(15) & "4.24= FGTS Acidente de Trabalho (Menor Apr) ....................= " & Space(16 - Len(wwsNew(12))) & wwsNew(12) & Space(20 - Len(wwsNew(13))) & wwsNew(13)
                     PONTUA(Int(Base_FGTS_Rescisao_MA), 2)
                     wwsNew(12) = wwsNew(1)
                     Total_Base_FGTS = Total_Base_FGTS + Base_FGTS_Rescisao_MA
                     PONTUA(Int(Base_FGTS_Rescisao_MA * 0.02), 2)
                     wwsNew(13) = wwsNew(1)
                     wV(3) = wV(3) + Int(Base_FGTS_Rescisao_MA * 0.02)
+                    Nova_Linha()
+                    mLinhas(ELmLinhas) = Space(15) & "4.25= FGTS Rescisoes (Pagas nesta Folha) (Menor Apr) ...........= " & Space(16 - Len(wwsNew(12))) & wwsNew(12) & Space(20 - Len(wwsNew(13))) & wwsNew(13)
                     PONTUA(Int(Base_FGTS_Rescisao_05_MA), 2)
                     wwsNew(12) = wwsNew(1)
                     Total_Base_FGTS = Total_Base_FGTS + Base_FGTS_Rescisao_05_MA
@@ -1652,26 +1681,36 @@ Partial Module SR_Imprimir
                     wwsNew(12) = wwsNew(1)
                     PONTUA(wV(3), 2)
                     wwsNew(13) = wwsNew(1)
+                    Nova_Linha()
+                    mLinhas(ELmLinhas) = Space(15) & "4.27= TOTAL DO FGTS DESTA FOLHA (Menor Apr) ....................= " & Space(16 - Len(wwsNew(12))) & wwsNew(12) & Space(20 - Len(wwsNew(13))) & wwsNew(13)
                     PONTUA(Base_FGTS_GRRF_MA, 2)
                     wwsNew(12) = wwsNew(1)
                     Base_FGTS_GRRF_Total_MA = Base_FGTS_GRRF_MA
                     PONTUA(Int(Base_FGTS_GRRF_MA * 0.02), 2)
                     wwsNew(13) = wwsNew(1)
                     wV(4) = Int(Base_FGTS_GRRF_MA * 0.02)
+                    Nova_Linha()
+                    mLinhas(ELmLinhas) = Space(15) & "4.28= FGTS Rescisao (GRRF) (Menor Apr) .........................= " & Space(16 - Len(wwsNew(12))) & wwsNew(12) & Space(20 - Len(wwsNew(13))) & wwsNew(13)
                     PONTUA(Base_FGTS_GRRF_05_MA, 2)
                     wwsNew(12) = wwsNew(1)
                     Base_FGTS_GRRF_Total_MA = Base_FGTS_GRRF_Total_MA + Base_FGTS_GRRF_05_MA
                     PONTUA(Int(Base_FGTS_GRRF_05_MA * 0.02), 2)
                     wwsNew(13) = wwsNew(1)
                     wV(4) = wV(4) + Int(Base_FGTS_GRRF_05_MA * 0.02)
+                    Nova_Linha()
+                    mLinhas(ELmLinhas) = Space(15) & "4.29= FGTS Rescisao (GRRF) 13.Salario (Menor Apr) ..............= " & Space(16 - Len(wwsNew(12))) & wwsNew(12) & Space(20 - Len(wwsNew(13))) & wwsNew(13)
                     PONTUA(Base_FGTS_GRRF_Total_MA, 2)
                     wwsNew(12) = wwsNew(1)
                     PONTUA(wV(4), 2)
                     wwsNew(13) = wwsNew(1)
+                    Nova_Linha()
+                    mLinhas(ELmLinhas) = Space(15) & "4.30= TOTAL DO FGTS NA GRRF (Menor Apr) ........................= " & Space(16 - Len(wwsNew(12))) & wwsNew(12) & Space(20 - Len(wwsNew(13))) & wwsNew(13)
                     PONTUA(Total_Base_FGTS_MA + Base_FGTS_GRRF_MA + Base_FGTS_GRRF_05_MA, 2)
                     wwsNew(12) = wwsNew(1)
                     PONTUA(wV(3) + wV(4), 2)
                     wwsNew(13) = wwsNew(1)
+                    Nova_Linha()
+                    mLinhas(ELmLinhas) = Space(15) & "4.T2= TOTAL DO FGTS (Menor Apr) ................................= " & Space(16 - Len(wwsNew(12))) & wwsNew(12) & Space(20 - Len(wwsNew(13))) & wwsNew(13)
                     wTOTAIS(6) = wwsNew(12)
                 End If
                 PONTUA(IR_Folha, 2)

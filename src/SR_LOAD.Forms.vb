@@ -477,7 +477,8 @@ Partial Module SR_LOAD
                 LFL_Itens("0 - SEM ESPAÇO entre as Linhas", "1 - UMA linha em branco entre os Registros", "2 - DUAS linhas em branco entre os Registros", "3 - Linha TRACEJADA entre os Registros")
 
             Case "MEMORIA"
-                LFL_Itens("0 - SEM Memória de Cálculo", "1 - COM Memória de Cálculo", "2 - Memória de Cálculo DETALHADA")
+                ' As Frm400_Memoria and FrmFun1 read the first digit: the menu whose memory is printed.
+                LFL_Itens("1 - Memória de Cálculo da Folha (5-2)", "2 - Memória de Cálculo das Férias (2-1-4)", "3 - Memória de Cálculo da Rescisão (2-3-3)")
 
             Case "FGTS_MODALIDADE"
                 LFL_Itens("  - Recolhimento ao FGTS e Declaração à Previdência", "1 - Declaração ao FGTS e à Previdência", "9 - Confirmação de Informações anteriores - Recolhimento/Declaração ao FGTS e Declaração à Previdência")

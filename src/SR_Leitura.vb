@@ -413,6 +413,13 @@ Module SR_Leitura
         If Declara.xtabFuncao.Rows.Count > 0 And wFuncao > 0 Then
             Declara.xRow_Funcao = Declara.xtabFuncao.Rows(0)
             Declara.Acesso_TabFUN = Declara.xRow_Funcao("acesso")
+        Else
+            ' Função 0 (none) or not registered: empty texts and zeros, so the employee's função
+            ' prints blank instead of the last one read.
+            Declara.xRow_Funcao = Declara.xtabFuncao.NewRow()
+            For Each wColuna As DataColumn In Declara.xtabFuncao.Columns
+                If wColuna.DataType Is GetType(String) Then Declara.xRow_Funcao(wColuna) = "" Else Declara.xRow_Funcao(wColuna) = 0
+            Next
         End If
 
         If Declara.F10CliN = 690 And Declara.Acesso_TabFUN = 165 Then

@@ -231,7 +231,7 @@ Partial Module SR_Preenche
 
         FrmEmpINSS2x.txtCodPag.Text = xRow_EMP("gps_cod_pg")
         Call PONTUA(xRow_EMP("risco"), 2)
-        FrmEmpINSS2x.txtRisco.Text = xRow_EMP("risco")                    ' Indice do Risco (Exemplo: 2  0 | 3  0 | 2  5)
+        FrmEmpINSS2x.txtRisco.Text = wwsNew(1)                            ' Indice do Risco (Exemplo: 2  0 | 3  0 | 2  5)
         Call PONTUA(xRow_EMP("gps_filantropia"), 2)
         FrmEmpINSS2x.txtPerFilantropia.Text = wwsNew(1)                   ' Adicional de isençao Filantropica
         ' The FAP factor is formatted with 4 decimals, the rates with 2.

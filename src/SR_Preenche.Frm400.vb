@@ -186,6 +186,49 @@ Partial Module SR_Preenche
             Case "RELATO_DARF_PIS"
                 P400_Padrao(False, False, False)
                 P400_Linha(405, "Todas as Empresas", "Apenas esta Empresa")
+
+            '----- Relatórios da folha (menu 6): as linhas que cada rotina lê, com o valor que o
+            '----- clique da caixa dá quando ela fica desmarcada.
+            Case "RELATO_FOLHA"
+                P400_Padrao(True, False, False)
+                P400_Linha(405, "Vínculos", "TODOS")
+                P400_Linha(406, "Tipo de Folha", "TODOS")
+                P400_Linha(407, "Imprimir as Bases e Totais", "NÃO")
+                P400_Linha(409, "Linha para Assinatura", "NÃO")
+            Case "RELATO_RESUMO"
+                P400_Padrao(False, False, False)
+                P400_Linha(405, "Vínculos", "TODOS")
+                P400_Linha(406, "Tipo de Folha", "TODOS")
+                P400_Linha(407, "Por Centro de Custo", "NÃO")
+                P400_Linha(408, "Conferência do INSS", "NÃO")
+                P400_Linha(409, "Conferência do FGTS", "NÃO")
+            Case "RELATO_LIQUIDOS"
+                P400_Padrao(True, True, False)
+                P400_Linha(405, "Vínculos", "TODOS")
+                P400_Linha(407, "Mostrar a Função", "NÃO")
+                P400_Linha(408, "Mostrar o Centro de Custo", "NÃO")
+                P400_Linha(409, "Mostrar o Local de Trabalho", "NÃO")
+                P400_Linha(411, "Banco (000 = Sem Banco)", "999 - TODOS os Bancos")
+                P400_Linha(412, "Mostrar a Conta Bancária", "NÃO")
+                P400_Linha(413, "Mostrar o CPF", "NÃO")
+                P400_Linha(414, "Tipo (1, 2, 3, T, A a D)", "1 - Líquido da Folha")
+            Case "RELATO_nVERBAS"
+                P400_Padrao(True, False, False)
+                P400_Linha(405, "Vínculos", "TODOS")
+                P400_Linha(406, "Tipo de Folha", "TODOS")
+                P400_Linha(407, "Mostrar a Função", "NÃO")
+                P400_Linha(408, "Mostrar o Centro de Custo", "NÃO")
+                P400_Linha(409, "Mostrar o Local de Trabalho", "NÃO")
+                P400_Linha(410, "Verbas (0001 0002 ...)", "")
+                P400_Linha(412, "Totais (01 02 ...)", "")
+                P400_Linha(413, "Mostrar a Quantidade", "NÃO")
+            Case "RELATO_FF"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Ano", Mid(FolhaUSU_DataF, 1, 4))
+            Case "RELATO_MEMO"
+                P400_Padrao(False, True, False)
+                Frm400x.chk403.Enabled = False
+                P400_Linha(405, "Memória", "1 - Memória de Cálculo da Folha (5-2)")
             Case "NIS_CAIXA"
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "CPF do Responsável pela Informação", "")

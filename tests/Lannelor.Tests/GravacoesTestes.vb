@@ -38,7 +38,7 @@ Public Class GravacoesTestes
         Grava("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (902, 2, 'A', '000901', 'CENTRO')", "folhafix")
         Grava("INSERT INTO tabempresas (codigo, razaosocial, nomefantasia, cnpj_tipo, cnpj, endereco, numero, complemento, cep, estado, cidade, bairro, ddd, telefone, folhaatual, folhatipo, folhaseq, " &
               "gps_fpas, gps_saleduc, gps_incra, gps_senac, gps_sesc, gps_sebrae, gps_cod_pg, risco, simples, cnae) VALUES (1, 'PADARIA BOA VISTA LTDA', 'PADARIA', '1', '11222333000181', 'RUA DAS FLORES', '100', '', " &
-              "'01001000', 'SP', 901, 902, '11', '33334444', 202403, 'N', 1, 515, 2.5, 0.2, 1, 1.5, 0.6, 2100, 2, '1', '1091102')", "folhafix")
+              "'01001000', 'SP', 901, 902, '11', '33334444', 202403, 'N', 1, 515, 2.5, 0.2, 1, 1.5, 0.6, 2100, 200, '1', '1091102')", "folhafix")
         Call SR_Leitura.Leitura_TabEmpresas(1, "")
         Declara.xRow_EMP = Declara.xTabEmpresas.Rows(0)
         Declara.Empresa_Atual = "0001 - PADARIA"

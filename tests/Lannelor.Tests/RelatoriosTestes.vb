@@ -29,20 +29,23 @@ Public Class RelatoriosTestes
         Next
     End Sub
 
+    ' Menu 6-1-2, Frm400's Iniciar with the lines as offered; the company's RAT typed "2,00" on
+    ' its screen (200) and FPAS 20,00%.
     <Fact>
     Public Sub Resumo_da_folha_impresso_com_os_totais()
-        Call SR_EvitaDUP.EvitaDUP_Menu_Relatorios_FolhaMes_Resumo_612()
-        ' What Frm400's start runs for the summary: the all-companies routine fills the print window.
-        Using Responder("OK", "OK", "OK")
-            Call SR_EvitaDUP.EvitaDUP_Todas_Empresas()
-        End Using
-        Dim wTexto As String = Imprimir_em_PDF()
+        Gravar("UPDATE tabempresas SET risco = 200, fap_codigo = 10000, gps_fpasper = 2000", "tabempresas", "folhafix")
+        Call SR_Leitura.Leitura_TabEmpresas(1, "codigo")
+        Declara.xRow_EMP = Declara.xTabEmpresas.Rows(0)
+        Dim wMenu = RelatoriosMenuTestes.Menu()
+        Dim wTexto As String = RelatoriosMenuTestes.Relatorio(wMenu.Menu_Relatorios_FolhaMes_Resumo)
         ' Totals by verba of the two employees: earnings 5.000,00 + 1.933,33 + 200,00, INSS
-        ' 518,81 + 170,81, IRRF 335,15, net 4.146,04 + 1.962,52.
+        ' 518,81 + 170,81, IRRF 335,15, net 4.146,04 + 1.962,52; RAT 2% of 7.133,33 = 142,66;
+        ' FGTS 8% of 5.000,00 + 2.133,33 = 400,00 + 170,66.
         Assert.DoesNotContain("MEMÓRIA DE CÁLCULO", wTexto)
         For Each wEsperado In {"PADARIA EXEMPLO", "RESUMO - 2024 Mes Março", "SALARIO MES", "SALARIO PROPORCIONAL", "RISCO DE VIDA", "INSS", "IRRF",
-                               "5.000,00", "1.933,33", "200,00", "7.133,33", "689,62", "335,15", "6.108,56"}
+                               "5.000,00", "1.933,33", "200,00", "7.133,33", "689,62", "335,15", "6.108,56", "2,0000", "142,66", "570,66"}
             Assert.Contains(wEsperado, wTexto)
         Next
+        Fechar_Telas()
     End Sub
 End Class
