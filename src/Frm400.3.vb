@@ -652,6 +652,8 @@ Partial Public Class Frm400
                 mParaForm(3) = "*"
                 mParaForm(4) = "*"
                 mParaForm(20) = "ESPACO_ENTRE_LINHAS"
+                mParaForm(41) = "LISTSELE"
+                mParaForm(80) = "1"
                 LOAD_FrmLIST()
                 FrmListx.Show()
                 FrmListx.Focus()

@@ -651,6 +651,7 @@ Partial Public Class Frm400
                 mParaForm(3) = "*"
                 mParaForm(4) = "*"
                 mParaForm(20) = "SITUACAO"
+                mParaForm(41) = "LISTSELE"
                 mParaForm(80) = "1"
                 mParaForm(82) = "0"
                 mParaForm(83) = "0"

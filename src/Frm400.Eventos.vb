@@ -158,6 +158,10 @@ Partial Public Class Frm400
     Private Sub chk441_Click(sender As Object, e As EventArgs) Handles chk441.Click
         Call Frm400_Linha(441, chk441)
     End Sub
+    ' Relatórios: CheckBox1 is the second box of line 22 (the designer's "22-").
+    Private Sub CheckBox1_Click(sender As Object, e As EventArgs) Handles CheckBox1.Click
+        Call Frm400_Linha(422, CheckBox1)
+    End Sub
 
     ''' <summary>
     ''' A line of the preferences: the lines whose value is typed ask it in FrmTexto (the Opcao1

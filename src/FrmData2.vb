@@ -33,6 +33,8 @@ Public Class FrmData2
         If e.KeyChar = ChrW(Keys.Enter) Then
             e.Handled = True
             Texto_NumeroTotal(txtData2_DataI.Text)
+            ' Data_Teste only marks an error: a date refused before is not this one's.
+            ERRO = ""
             Data_Teste(CampoNumero, "")
             If ERRO = "E" Then
                 MSGBOX_ROTINA("2200", "Data Inicial")
@@ -64,6 +66,7 @@ Public Class FrmData2
         Dim wDataF As String
 
         Texto_NumeroTotal(txtData2_DataF.Text)
+        ERRO = ""
         Data_Teste(CampoNumero, "")
         If ERRO = "E" Then
             MSGBOX_ROTINA("2200", "Data Final")

@@ -235,6 +235,14 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        If wPasso = "LINHA_ENTRE_REGISTROS" Or wPasso = "LISTAGEM_FUNCIONARIOS_SITUACAO" Then
+            ' Relatórios: the spacing (line 5) and the situation (line 6) of the listings.
+            If wPasso = "LINHA_ENTRE_REGISTROS" Then Frm400x.lbl405b.Text = RTrim(wItens(0)) Else Frm400x.lbl406b.Text = RTrim(wItens(0))
+            ELop -= 1
+            Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
         If wPasso = "FRM400_CLASSIFICA" Then
             Frm400x.lbl401b.Text = RTrim(wItens(0))
             ELop -= 1

@@ -407,13 +407,12 @@ Partial Module SR_Imprimir
                 ' Labels are built only inside this branch, so only registros listed in mselREG
                 ' get one.
                 If OK = 1 Then
+                    ' Leitura_TabFuncao leaves the função found, or a blank one for none; the
+                    ' cost centre is blank when the employee has none or it is not registered.
                     Call Leitura_TabFuncao(xRow_CAD.Item("funcaow"))
-                    ' Rows(0) is read without a count check, so every funcaow and centrocustow
-                    ' must exist in its table.
-                    xRow_Funcao = xtabFuncao.Rows(0)
 
                     Call Leitura_TabCC("", xRow_CAD.Item("centrocustow"), "")
-                    xRow_CC = xTabCC.Rows(0)
+                    If xTabCC.Rows.Count > 0 And RTrim(xRow_CAD.Item("centrocustow")) <> "" Then xRow_CC = xTabCC.Rows(0) Else xRow_CC = xTabCC.NewRow() : xRow_CC("nome") = ""
 
                     ' k picks the slot block. A value of 0 fills wwsNew(103..110) for the left
                     ' label; 50 fills wwsNew(153..160) for the right.
@@ -502,6 +501,14 @@ Partial Module SR_Imprimir
             End If
 
         Next
+
+        ' A last label alone on its row is written too, with the right side empty.
+        If Col = 1 Then
+            For IndicePontoHorario = 101 To 110 Step 1
+                Nova_Linha()
+                mLinhas(ELmLinhas) = Space(5) & RTrim(wwsNew(IndicePontoHorario))
+            Next
+        End If
 
         db_Flag = 0
         Call ACCESS_DATABASE_ABRIR_FECHAR("FECHAR")

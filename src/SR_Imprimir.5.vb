@@ -447,14 +447,24 @@ Prox_CAD:
 
                 BarraData(xRow_CAD("datademissao"), "I")
                 Data_Xdias_Data(xRow_CAD("datademissao"), MMOVq(61, 0) + MMOVq(69, 0), "I")
+                BarraData(wd, "I")
+                ' The projected date opens this line, then the sentence goes on to the last day
+                ' worked.
                 wwsNew(100) = wd & " E A DATA DO ÚLTIMO DIA"
+                mImpLinhaAtual = ImpLinhaAtual
+                ImpLinhaAtual = ImpLinhaAtual + 15
+                ZeroAntes(ImpLinhaAtual, 5)
+                wwsNew(71) = CampoZero
+                Nova_Linha()
+                mLinhas(ELmLinhas) = wwsNew(100)
+                mLinhas(ELmLinhas) = VB.RTrim(mLinhas(ELmLinhas)) _
+                                    & Space(200 - VB.Len(VB.RTrim(mLinhas(ELmLinhas)))) _
+                                    & "07        TXT 001             " & wwsNew(72) & wwsNew(71)
 
 
                 Data_Xdias_Data(xRow_CAD("datademissao"), MMOVq(61, 0) + MMOVq(69, 0), "I")
                 w1s = wd : BarraData(w1s, "I")
-                ' The projected date opens this line. It comes from the Data_Xdias_Data call just
-                ' above and is formatted through w1s.
-                wwsNew(100) = wd & " EFETIVAMENTE TRABALHADO FOI "
+                wwsNew(100) = "EFETIVAMENTE TRABALHADO FOI "
                 mImpLinhaAtual = ImpLinhaAtual
                 ImpLinhaAtual = ImpLinhaAtual + 15
                 ZeroAntes(ImpLinhaAtual, 5)

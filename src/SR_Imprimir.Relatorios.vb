@@ -264,6 +264,11 @@ Final_Horario:
         Call Leitura_TABCAD()
         wTabCAD = xTabCAD
 
+        ' The slip messages (TABREG 11) that each drawing reads, as the classic slip reads them.
+        nTabREG = 2
+        Call Leitura_TabREG(0, 11, 1, "", "", "", "", "", "", "", "", "", "acesso")
+        nTabREG = 0
+
         ww1(90) = 1
         Print_RET = 0 : Print_TXT = 0 : Print_LINE = 0
         Call Pbar1_Prepara(wTabCAD.Rows.Count)

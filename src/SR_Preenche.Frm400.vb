@@ -25,6 +25,25 @@ Partial Module SR_Preenche
     End Sub
 
     ''' <summary>
+    ''' As classificações da linha 401 (mCLA, pelo código de duas letras que SQLTexto_Frm400_TabCAD
+    ''' lê; as 61 a 66 ela mesma põe), que a lista da linha 1 mostra conforme a operação.
+    ''' </summary>
+    Private Sub P400_Classificacoes()
+        Dim wTextos() As String = {"01 - Nome do Funcionario", "02 - Registro do Funcionario (Numerica)", "03 - Centro de Custo/Registro do Funcionario",
+            "04 - Centro de Custo/Nome do Funcionario", "05 - Local de Trabalho/Registro do Funcionario", "06 - Local de Trabalho/Nome do Funcionario",
+            "07 - Filial/Registro do Funcionario", "08 - Filial/Nome do Funcionario", "11 - Data de Admissao/Nome do Funcionario",
+            "12 - Data de Admissao/Registro do Funcionario", "16 - Data de Demissao/Nome do Funcionario", "17 - Data de Demissao/Registro do Funcionario",
+            "20 - CPF/Registro do Funcionario", "21 - Funcao/Nome do Funcionario", "22 - Funcao/Registro do Funcionario",
+            "23 - Funcao/Centro de Custo/Nome do Funcionario", "31 - Salario Crescente/Registro do Funcionario", "32 - Salario Crescente/Nome do Funcionario",
+            "33 - Salario Decrescente/Registro do Funcionario", "34 - Salario Decrescente/Nome do Funcionario", "36 - Banco/Nome do Funcionario",
+            "37 - Banco/Registro do Funcionario", "38 - Centro de Custo/Banco/Nome do Funcionario", "39 - Centro de Custo/Banco/Registro do Funcionario",
+            "41 - Codigo da Verba", "42 - Verba/Registro do Funcionario", "51 - Nome da Verba", "81 - Tomador/Nome do Funcionario", "82 - Tomador/Registro do Funcionario"}
+        For Each wTexto As String In wTextos
+            mCLA(Val(Mid(wTexto, 1, 2))) = wTexto
+        Next
+    End Sub
+
+    ''' <summary>
     ''' As linhas 401 a 404 (classificação, um funcionário, vários funcionários e período) ficam
     ''' à vista; a classificação só vale para as listagens (wClassifica True).
     ''' </summary>
@@ -35,7 +54,7 @@ Partial Module SR_Preenche
         Frm400x.chk404.Visible = True : Frm400x.lbl404a.Visible = True : Frm400x.lbl404b.Visible = True
         If wClassifica Then
             Dim wCla As Integer = Val(mPara1(401))
-            If wCla < 1 Or wCla > UBound(mCLA) Then wCla = 1
+            If wCla < 1 Or wCla > UBound(mCLA) Then wCla = 2
             If RTrim(mCLA(wCla)) <> "" Then Frm400x.lbl401b.Text = mCLA(wCla) Else Frm400x.lbl401b.Text = "Numérica"
         Else
             Frm400x.chk401.Enabled = False
@@ -62,6 +81,7 @@ Partial Module SR_Preenche
         ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_Preenche = Preenche_Frm400"
 
         Call Limpa_Frm400()
+        If RTrim(mCLA(1)) = "" Then P400_Classificacoes()
 
         w1s = RTrim(wwTimer2x)
         If w1s = "" Then w1s = "Preferências"
@@ -70,6 +90,10 @@ Partial Module SR_Preenche
         Frm400x.lblAviso.Text = ""
         Frm400x.lblAviso2.Text = ""
         Frm400x.chkTodasEmpresas.Visible = (QtdEmpresas_Ativas > 1)
+        ' The PDF box and the help button are offered with every option (the menus that have
+        ' no PDF hide the box again after this).
+        Frm400x.chkPDF.Visible = True
+        Frm400x.cmdHelp1.Visible = True
 
         Dim wMes As String = Mid(FolhaUSU_DataI_Barras, 4, 7)
 
@@ -225,6 +249,14 @@ Partial Module SR_Preenche
             Case "RELATO_FF"
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Ano", Mid(FolhaUSU_DataF, 1, 4))
+            Case "RELATO_FORMULARIO_ETIQUETA_CARTAOPONTO", "RELATO_FORMULARIO_ETIQUETA_ESPECIAL", "RELATO_FORMULARIO_ETIQUETA_CTPS_AVISOPREVIO",
+                 "RELATO_FORMULARIO_ETIQUETA_CTPS_GORJETA", "RELATO_FORMULARIO_ETIQUETA_CTPS_FERIAS", "RELATO_FORMULARIO_ETIQUETA_CTPS_SALARIO"
+                P400_Padrao(True, True, False)
+                If Opcao = "RELATO_FORMULARIO_ETIQUETA_CTPS_FERIAS" Then P400_Linha(406, "Apenas as Férias desta Folha", "NÃO")
+                If Opcao = "RELATO_FORMULARIO_ETIQUETA_CTPS_SALARIO" Then P400_Linha(406, "Apenas os Salários desta Folha", "NÃO")
+                P400_Linha(407, "Ajuste na Vertical", "0")
+                P400_Linha(408, "Ajuste na Horizontal", "25")
+                P400_Linha(409, "Espaço Extra entre Etiquetas", "0")
             Case "RELATO_MEMO"
                 P400_Padrao(False, True, False)
                 Frm400x.chk403.Enabled = False

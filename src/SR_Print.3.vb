@@ -23,11 +23,13 @@ Partial Module SR_Print
         ' Identificar a impressora a utilizar
         Dim pgSetting As New System.Drawing.Printing.PageSettings
         Dim prnSetting As System.Drawing.Printing.PrinterSettings.StringCollection = System.Drawing.Printing.PrinterSettings.InstalledPrinters
+        ' With none of the PDF printers below installed, the default printer prints it.
+        Printer_Padrao = New System.Drawing.Printing.PrinterSettings().PrinterName
 
         For z1 = 0 To (prnSetting.Count - 1)
             ' The match ignores case. A later match among the listed PDF printers replaces an
             ' earlier one, but "MICROSOFT PRINT TO PDF" stops the scan, so it wins whenever it is
-            ' installed. If none match, Printer_Padrao keeps its previous value.
+            ' installed. If none match, Printer_Padrao stays the default printer.
             If UCase(prnSetting.Item(z1)) = "MICROSOFT PRINT TO PDF" Or UCase(prnSetting.Item(z1)) = "PDFCREATOR" Or UCase(prnSetting.Item(z1)) = "PDF CREATOR" Or UCase(prnSetting.Item(z1)) = "PDF CREATOR2" Or UCase(prnSetting.Item(z1)) = "PDFCREATOR2" Or UCase(prnSetting.Item(z1)) = "DOROPDFWRITER" Then
                 Printer_Padrao = prnSetting.Item(z1)
 
@@ -49,14 +51,26 @@ Partial Module SR_Print
             .PrintToFile = True
             .PrintFileName = "C:\Lannelor-Relatorios-emPDF\WORK\PDF.PDF"
         End With
+        ' Each page draws the lines of the text file, one under the other, as they were prepared.
+        AddHandler doc.PrintPage, Sub(sender As Object, e As PrintPageEventArgs)
+                                      Dim wFonte As New Font("Courier New", 7)
+                                      Dim wY As Single = e.MarginBounds.Top
+                                      Do While StreamPdf.Peek() >= 0 And wY < e.MarginBounds.Bottom
+                                          e.Graphics.DrawString(StreamPdf.ReadLine(), wFonte, Brushes.Black, e.MarginBounds.Left, wY)
+                                          wY += wFonte.GetHeight(e.Graphics)
+                                      Loop
+                                      e.HasMorePages = StreamPdf.Peek() >= 0
+                                  End Sub
 
         doc.Print()
+        StreamPdf.Close()
 
         ' apagar os ex-TXTs
-        Kill("C:\Lannelor-Relatorios-emPDF\WORK\*.TXT")
+        If Dir("C:\Lannelor-Relatorios-emPDF\WORK\*.TXT") <> "" Then Kill("C:\Lannelor-Relatorios-emPDF\WORK\*.TXT")
 
         ' Pasta IMPRESSORA_PDF, a partir do PrintToFile
         Dim oDir As New IO.DirectoryInfo("C:\IMPRESSORA\")
+        If Not oDir.Exists Then oDir.Create()
         ' The listing is taken once here, so files that arrive later are not seen by the loop
         ' below.
         Dim aryFi As IO.FileInfo() = oDir.GetFiles()

@@ -33,6 +33,31 @@ Public Class RelatoriosMenuTestes
         Return Imprimir_em_PDF()
     End Function
 
+    ''' <summary>The text of the PDFs that wImprimir sends straight to the printer (no print window),
+    ''' one a page, once no new one comes for three seconds.</summary>
+    Public Shared Function PDF_Impresso(wImprimir As Action) As String
+        Dim wPasta As String = Environment.GetEnvironmentVariable("LANNELOR_PDF")
+        If String.IsNullOrEmpty(wPasta) Then wPasta = "/tmp/pdf"
+        Dim wAntes As New HashSet(Of String)(IO.Directory.GetFiles(wPasta, "*.pdf"))
+        wImprimir()
+        Dim wNovos As New List(Of String)
+        Dim wParado As Integer = 0
+        For wEspera As Integer = 1 To 120
+            Threading.Thread.Sleep(500)
+            Dim wAgora = IO.Directory.GetFiles(wPasta, "*.pdf").Where(Function(f) Not wAntes.Contains(f) AndAlso New IO.FileInfo(f).Length > 0).OrderBy(Function(f) IO.File.GetLastWriteTime(f)).ToList()
+            If wAgora.Count > wNovos.Count Then wNovos = wAgora : wParado = 0 Else wParado += 1
+            If wNovos.Count > 0 And wParado >= 6 Then Exit For
+        Next
+        Assert.True(wNovos.Count > 0, "No PDF in " & wPasta & " " & String.Join(" | ", Mensagens))
+        Dim wTexto As String = ""
+        For Each wArquivo In wNovos
+            Dim wProcesso = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("pdftotext", "-layout """ & wArquivo & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            wTexto &= wProcesso.StandardOutput.ReadToEnd()
+            wProcesso.WaitForExit()
+        Next
+        Return wTexto
+    End Function
+
     ''' <summary>A key typed in a control (KeyPress), as the user's Enter in a text box.</summary>
     Public Shared Sub Teclar(wControle As System.Windows.Forms.Control, wTexto As String, wTecla As Char)
         wControle.Text = wTexto
@@ -61,6 +86,16 @@ Public Class RelatoriosMenuTestes
         Esperar(Function() Declara.Frm400x.lbl402b.Text <> "")
     End Sub
 
+    ''' <summary>The item of FrmList that starts with wInicio, ticked and confirmed; back on Frm400.</summary>
+    Public Shared Sub Escolher_na_Lista(wInicio As String)
+        Dim wLista = Declara.FrmListx.ListSele
+        Dim wItem As Integer = wLista.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.ToString().StartsWith(wInicio))
+        Assert.True(wItem >= 0, wInicio & " not in the list")
+        wLista.SetItemChecked(wItem, True)
+        Declara.FrmListx.cmdFinal.PerformClick()
+        Esperar(Function() Declara.Resposta <> 10501 And Not Declara.FrmListx.Visible)
+    End Sub
+
     ''' <summary>A typed line of Frm400 (FrmTexto), confirmed with Enter.</summary>
     Public Shared Sub Digitar_Linha(wCaixa As System.Windows.Forms.CheckBox, wValor As String, wRotulo As System.Windows.Forms.Label)
         Clicar(wCaixa)
@@ -75,6 +110,56 @@ Public Class RelatoriosMenuTestes
         For Each wEsperado In {"FOLHA DE PAGAMENTO", "ANA SOUZA", "BRUNO LIMA", "CARLOS NUNES", "GERENTE", "PADEIRO", "5.000,00", "4.146,04", "1.962,52", "Vínculos", "TODOS"}
             Assert.Contains(wEsperado, wTexto)
         Next
+        Fechar_Telas()
+    End Sub
+
+    ' Line 1 (classificação) of the Folha: by função and name, CARLOS (no função) comes first.
+    <Fact>
+    Public Sub Folha_classificada_pela_linha_1()
+        Dim wMenu = Menu()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_FolhaMes_Folha, Sub()
+                                                                       Clicar(Declara.Frm400x.chk401)
+                                                                       Escolher_na_Lista("21")
+                                                                   End Sub)
+        Assert.Contains("21 - Funcao/Nome do Funcionario", wTexto)
+        Assert.True(wTexto.IndexOf("CARLOS NUNES") < wTexto.IndexOf("ANA SOUZA"))
+        Assert.True(wTexto.IndexOf("ANA SOUZA") < wTexto.IndexOf("BRUNO LIMA"))
+        Fechar_Telas()
+    End Sub
+
+    ' 6-4 with line 6 (situação) chosen in its list: all, so the dismissed CARLOS is listed too.
+    <Fact>
+    Public Sub Listagem_Simples_com_a_situacao_escolhida()
+        Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20240220' WHERE registro = 3", "tabcad", "FOLHAnnn")
+        Dim wMenu = Menu()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_ListaFuncionario)
+        Assert.DoesNotContain("CARLOS NUNES", wTexto)
+        Call SR_LOAD.Load_Frm200() ' back to the main menu
+        wTexto = Relatorio(wMenu.Menu_Relatorios_ListaFuncionario, Sub()
+                                                                       Clicar(Declara.Frm400x.chk406)
+                                                                       Escolher_na_Lista("T")
+                                                                   End Sub)
+        Assert.Contains("Demitido em 20/02/2024", wTexto)
+        For Each wEsperado In {"ANA SOUZA", "BRUNO LIMA", "CARLOS NUNES"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
+
+    ' Frm400 of the Resumo with a second active company: the all-companies box, the PDF box and the
+    ' help button with the menu's text.
+    <Fact>
+    Public Sub Frm400_todas_as_empresas_PDF_e_ajuda()
+        Gravar("INSERT INTO tabempresas (codigo, razaosocial, nomefantasia, folhaatual, folhatipo, folhaseq) VALUES (2, 'CONFEITARIA DOIS LTDA', 'CONFEITARIA', 202403, 'N', 1)", "tabempresas", "folhafix")
+        Dim wMenu = Menu()
+        Using Responder("OK", "OK", "OK")
+            wMenu.Menu_Relatorios_FolhaMes_Resumo.PerformClick()
+        End Using
+        Assert.True(Declara.Frm400x.chkTodasEmpresas.Visible)
+        Assert.True(Declara.Frm400x.chkPDF.Visible)
+        Declara.Frm400x.cmdHelp1.PerformClick()
+        Assert.True(Declara.FrmHelpx.Visible)
+        Assert.Contains(Declara.FrmHelpx.ListHelp.Items.Cast(Of Object), Function(i) i.ToString().Contains("FPAS, RAT e terceiros"))
         Fechar_Telas()
     End Sub
 
@@ -108,6 +193,55 @@ Public Class RelatoriosMenuTestes
         Dim wMenu = Menu()
         Dim wTexto = Relatorio(wMenu.Menu_Relatorios_FF, Sub() Um_Funcionario("1"))
         For Each wEsperado In {"FICHA FINANCEIRA - ANO: 2024", "ANA SOUZA", "5.000,00", "518,81"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
+
+    ' 6-1-3 with line 10 (Modelo 2016): each slip drawn and sent to the printer; CARLOS has no função.
+    <Fact>
+    Public Sub Contracheques_modelo_2016_pelo_menu()
+        Dim wMenu = Menu()
+        Dim wTexto = PDF_Impresso(Sub()
+                                      Using Responder("OK", "OK", "OK")
+                                          wMenu.Menu_Relatorios_FolhaMes_ContraCheque.PerformClick()
+                                          Clicar(Declara.Frm400x.chk410)
+                                          Declara.Frm400x.cmdIniciar.PerformClick()
+                                      End Using
+                                  End Sub)
+        For Each wEsperado In {"RECIBO DE PAGAMENTO", "ANA SOUZA", "GERENTE", "5.000,00", "4.146,04", "BRUNO LIMA", "CARLOS NUNES", "1.386,18"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
+
+    ' 6-F-E-P for CARLOS, with no função and no cost centre.
+    <Fact>
+    Public Sub Etiqueta_Cartao_de_Ponto_pelo_menu()
+        Dim wMenu = Menu()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_Etiquetas_CartaoPonto, Sub() Um_Funcionario("3"))
+        For Each wEsperado In {"000003 - CARLOS NUNES", "Funçao:", "CentroCusto:", "01/03/2024 até 31/03/2024"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
+
+    ' 6-F-E-C-A for BRUNO, dismissed on 15/03/2024 with 30 + 3 days of notice (verbas 61 and 69):
+    ' projected date 17/04/2024, last day worked 15/03/2024.
+    <Fact>
+    Public Sub Etiqueta_CTPS_Aviso_Previo_com_o_ultimo_dia()
+        Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20240315' WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Gravar("INSERT INTO tabmov (situacao, registro, folha, folhatipo, folhaseq, verba, qtd, valor) VALUES ('A', 2, 202403, 'R', 1, 61, 30, 200000)", "tabmov", "FOLHAnnn")
+        Gravar("INSERT INTO tabmov (situacao, registro, folha, folhatipo, folhaseq, verba, qtd, valor) VALUES ('A', 2, 202403, 'R', 1, 69, 3, 20000)", "tabmov", "FOLHAnnn")
+        Dim wMenu = Menu()
+        Dim wTexto = PDF_Impresso(Sub()
+                                      Using Responder("OK", "OK", "OK")
+                                          wMenu.Menu_Relatorios_Etiquetas_CTPS_AvisoPrevio.PerformClick()
+                                          Um_Funcionario("2")
+                                          Declara.Frm400x.cmdIniciar.PerformClick()
+                                      End Using
+                                  End Sub)
+        For Each wEsperado In {"BRUNO LIMA", "17/04/2024 E A DATA DO ÚLTIMO DIA", "EFETIVAMENTE TRABALHADO FOI", "15/03/2024"}
             Assert.Contains(wEsperado, wTexto)
         Next
         Fechar_Telas()
