@@ -201,6 +201,7 @@ Partial Module SR_Preenche
                 P400_Linha(408, "Data do Pagamento do FGTS", "")
                 P400_Linha(409, "Indicador de Recolhimento da Previdência", "1 - GPS no prazo")
                 P400_Linha(411, "Código de Recolhimento", mFGTS_CodRec(1))
+                P400_Linha(413, "Local do Arquivo para o SEFIP", "C:\001\")
             Case "RESCISAO_GRRF"
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Data do Pagamento", "")

@@ -1,0 +1,68 @@
+''' <summary>
+''' Conexões (menu 7), Diversos (menu 9) and the main menu's other buttons, each from the main menu
+''' behind the start's checks, on the company of Empresa_com_Dois_Funcionarios with its payroll
+''' calculated; the files are read back against the base, column by column.
+''' </summary>
+Public Class ConexoesDiversosTestes
+    Implements IDisposable
+
+    Private ReadOnly Menu As Frm200
+
+    Public Sub New()
+        Call Empresa_com_Dois_Funcionarios()
+        Using Responder("OK", "OK", "OK")
+            Call Calcular_Folha()
+        End Using
+        Declara.ERRO = ""
+        Menu = Abrir_Menu_Principal()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Call Fechar_Telas()
+    End Sub
+
+    ''' <summary>Clicks a line's check box of Frm400 (chk4nn) as the user does.</summary>
+    Private Shared Sub Linha(nLinha As Integer)
+        Dim wChk = DirectCast(Declara.Frm400x.Controls.Find("chk" & nLinha, True)(0), System.Windows.Forms.CheckBox)
+        GetType(System.Windows.Forms.Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wChk, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Types a value in FrmTexto and presses Enter; waits for its timer to take it.</summary>
+    Private Shared Sub Digitar(wTexto As String)
+        Dim wForm = Declara.FrmTextox
+        wForm.txtTexto.Text = wTexto
+        GetType(FrmTexto).GetMethod("txtTexto_KeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wForm, {wForm.txtTexto, New System.Windows.Forms.KeyPressEventArgs(ChrW(13))})
+        For wEspera As Integer = 1 To 100
+            System.Windows.Forms.Application.DoEvents()
+            If Declara.Resposta <> 10301 Then Exit For
+            Threading.Thread.Sleep(50)
+        Next
+    End Sub
+
+    Private Shared Function Campo(wLinha As String, wInicio As Integer, wFim As Integer) As String
+        Return wLinha.Substring(wInicio - 1, wFim - wInicio + 1)
+    End Function
+
+    ' 7-2-1: line 13 takes the folder; the file holds the company and the two employees.
+    <Fact>
+    Public Sub SEFIP_pelo_menu_grava_o_arquivo_na_pasta_da_linha_13()
+        Gravar("UPDATE tabcad SET pis = '1000000000' || registro", "tabcad", "FOLHAnnn")
+        Menu.Menu_Conexoes_FGTSINSS_SEFIP.PerformClick()
+        IO.Directory.CreateDirectory("C:\SEFIP\")
+        Assert.True(Declara.Frm400x.chk413.Visible)
+        Linha(413)
+        Digitar("C:\SEFIP\")
+        Assert.Equal("C:\SEFIP\", Declara.Frm400x.lbl413b.Text)
+        Using Responder("OK", "OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinhas() As String = IO.File.ReadAllLines("C:\SEFIP\SEFIP.RE")
+        Assert.Equal("00", Campo(wLinhas(0), 1, 2))
+        Assert.Equal("10111222333000181", Campo(wLinhas(1), 1, 17))
+        Assert.Equal("ANA SOUZA".PadRight(70), Campo(wLinhas(2), 54, 123))
+        Assert.Equal("000000000500000", Campo(wLinhas(2), 168, 182))
+        Assert.Equal("BRUNO LIMA".PadRight(70), Campo(wLinhas(3), 54, 123))
+        Assert.Equal("000000000213333", Campo(wLinhas(3), 168, 182))
+        Assert.Equal("90", Campo(wLinhas(4), 1, 2))
+    End Sub
+End Class
