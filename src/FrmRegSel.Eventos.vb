@@ -75,7 +75,7 @@ Partial Public Class FrmRegSel
             Case Opcao = "EPI_DEVOLUCAO"
                 Call RegSel_EPI_Devolucao()
 
-            Case Mid(Opcao, 1, 26) = "DIVERSOS_LIMPEZA_EVENTOS_"
+            Case Mid(Opcao, 1, 25) = "DIVERSOS_LIMPEZA_EVENTOS_"
                 Call RegSel_Limpeza()
 
             Case Opcao = "FERIAS_INFO"

@@ -65,4 +65,23 @@ Public Class ConexoesDiversosTestes
         Assert.Equal("000000000213333", Campo(wLinhas(3), 168, 182))
         Assert.Equal("90", Campo(wLinhas(4), 1, 2))
     End Sub
+
+    ' 9-2-4-F: the function changes (tabreg 1/1) of the employee chosen go; the other's stay, and
+    ' so do his other records.
+    <Fact>
+    Public Sub Limpar_Eventos_Funcoes_apaga_os_registros_do_funcionario_escolhido()
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, ref1) VALUES (1, 202401, 1, 1, '20240101', 2)", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, ref1) VALUES (1, 202401, 1, 11, '20240101', 3)", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, ref1) VALUES (2, 202401, 1, 1, '20240101', 1)", "tabreg", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Diversos_Limpeza_Eventos_Funcoes.PerformClick()
+        End Using
+        Dim wLista = Declara.FrmRegSelx.ListRegs
+        wLista.SetItemChecked(Enumerable.Range(0, wLista.Items.Count).First(Function(i) CStr(wLista.Items(i)).Contains("ANA SOUZA")), True)
+        Using Responder("Sim", "OK", "OK")
+            Declara.FrmRegSelx.cmdSelecao.PerformClick()
+        End Using
+        Call SR_Leitura.ACCESS_DATASET("SELECT registro, op2 FROM tabreg WHERE op1 = 1 ORDER BY registro, op2", "tabreg", "FOLHAnnn")
+        Assert.Equal({"1/11", "2/1"}, Declara.xTabREG.Rows.Cast(Of DataRow).Select(Function(r) r("registro") & "/" & r("op2")).ToArray())
+    End Sub
 End Class
