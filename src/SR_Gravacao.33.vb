@@ -66,8 +66,8 @@ Partial Module SR_Gravacao
             End If
             If OK = 1 Then
                 Leitura_TabCC("", Trim(xRow_CAD("centrocustow")), "")
-                xRow_CC = xTabCC.Rows.Item(0)
-                wwsNew(101) = Trim(xRow_CC("nome"))
+                wwsNew(101) = ""
+                If xTabCC.Rows.Count > 0 Then xRow_CC = xTabCC.Rows.Item(0) : wwsNew(101) = Trim(xRow_CC("nome"))
                 ' Pads to a fixed width of 40, so "ADM" is followed by 37 spaces. A name longer
                 ' than 40 makes the Space count negative, which raises an error rather than
                 ' truncating the name.
@@ -206,7 +206,7 @@ Partial Module SR_Gravacao
         '---------------------------------------------
         Pbar1_Prepara(xTabCAD.Rows.Count - 1)
         p1 = 0
-        For Contador = 1 To CShort(xTabCAD.Rows.Count - 1)
+        For Contador = 0 To CShort(xTabCAD.Rows.Count - 1)
             Pbar1_Rotina()
             xRow_CAD = xTabCAD.Rows.Item(Contador)
             OK = 1

@@ -21,22 +21,16 @@ Public Class ConexoesDiversosTestes
         Call Fechar_Telas()
     End Sub
 
-    ''' <summary>Clicks a line's check box of Frm400 (chk4nn) as the user does.</summary>
+    ''' <summary>Clicks a line of Frm400 (chk4nn).</summary>
     Private Shared Sub Linha(nLinha As Integer)
-        Dim wChk = DirectCast(Declara.Frm400x.Controls.Find("chk" & nLinha, True)(0), System.Windows.Forms.CheckBox)
-        GetType(System.Windows.Forms.Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wChk, {EventArgs.Empty})
+        Call Clicar(Declara.Frm400x.Controls.Find("chk" & nLinha, True)(0))
     End Sub
 
-    ''' <summary>Types a value in FrmTexto and presses Enter; waits for its timer to take it.</summary>
+    ''' <summary>Types a value in FrmTexto and presses Enter.</summary>
     Private Shared Sub Digitar(wTexto As String)
-        Dim wForm = Declara.FrmTextox
-        wForm.txtTexto.Text = wTexto
-        GetType(FrmTexto).GetMethod("txtTexto_KeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wForm, {wForm.txtTexto, New System.Windows.Forms.KeyPressEventArgs(ChrW(13))})
-        For wEspera As Integer = 1 To 100
-            System.Windows.Forms.Application.DoEvents()
-            If Declara.Resposta <> 10301 Then Exit For
-            Threading.Thread.Sleep(50)
-        Next
+        Declara.FrmTextox.txtTexto.Text = wTexto
+        Call Tecla(Declara.FrmTextox, "txtTexto", ChrW(13))
+        Call Esperar_Tela()
     End Sub
 
     Private Shared Function Campo(wLinha As String, wInicio As Integer, wFim As Integer) As String
@@ -83,5 +77,42 @@ Public Class ConexoesDiversosTestes
         End Using
         Call SR_Leitura.ACCESS_DATASET("SELECT registro, op2 FROM tabreg WHERE op1 = 1 ORDER BY registro, op2", "tabreg", "FOLHAnnn")
         Assert.Equal({"1/11", "2/1"}, Declara.xTabREG.Rows.Cast(Of DataRow).Select(Function(r) r("registro") & "/" & r("op2")).ToArray())
+    End Sub
+
+    ''' <summary>The file the job wrote under the literal name that begins with wInicio.</summary>
+    Private Shared Function Arquivo_Gravado(wInicio As String) As String
+        Return IO.Directory.GetFiles(".").Select(Function(f) IO.Path.GetFileName(f)).Single(Function(f) f.StartsWith(wInicio, StringComparison.OrdinalIgnoreCase))
+    End Function
+
+    ' 7-9-P: every employee (the first too) with his function and cost centre.
+    <Fact>
+    Public Sub PALAS_Cadastro_pelo_menu_grava_todos_os_funcionarios()
+        Gravar("INSERT INTO tabcc (situacao, codigo, nome) VALUES ('A', 'ADM', 'ADMINISTRACAO')", "tabcc", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET centrocustow = 'ADM', pis = '1000000000' || registro, id_num = '12345', id_orgao = 'SSP'", "tabcad", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_ESPECIAIS_PALAS_CAD.PerformClick()
+        End Using
+        Using Responder("OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinhas() As String = IO.File.ReadAllLines(Arquivo_Gravado("c:\PALAS_LANNELOR\Q_F10_"))
+        Assert.Equal({
+            "ANA SOUZA".PadRight(40) & ";06/01/2020;000001;000001;" & "12345  SSP".PadRight(25) & ";" & "10000000001".PadRight(12) & ";" & "GERENTE".PadRight(40) & ";" & "ADMINISTRACAO".PadRight(40) & ";000001;;001",
+            "BRUNO LIMA".PadRight(40) & ";01/08/2023;000002;000002;" & "12345  SSP".PadRight(25) & ";" & "10000000002".PadRight(12) & ";" & "PADEIRO".PadRight(40) & ";" & "ADMINISTRACAO".PadRight(40) & ";000002;;001"}, wLinhas)
+    End Sub
+
+    ' 7-9-I: an employee whose cost centre is not registered goes with the name blank.
+    <Fact>
+    Public Sub IndexMed_pelo_menu_grava_o_funcionario_sem_centro_de_custo()
+        Gravar("UPDATE tabcad SET centrocustow = 'XYZ', sexo = 'F' WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_ESPECIAIS_INDEXMED.PerformClick()
+        End Using
+        Using Responder("OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinhas() As String = IO.File.ReadAllLines(Arquivo_Gravado("c:\INDEXMED_LANNELOR\INDEXMED_F10_")).Where(Function(l) l <> "").ToArray()
+        Assert.Equal(2, wLinhas.Length)
+        Assert.Equal(Space(40) & ";142105    ;" & "GERENTE".PadRight(40) & ";10/05/1990;06/01/2020;" & Space(10) & ";F;000001;52998224725;A;", wLinhas(0))
     End Sub
 End Class
