@@ -158,6 +158,10 @@ Partial Public Class Frm400
     Private Sub chk441_Click(sender As Object, e As EventArgs) Handles chk441.Click
         Call Frm400_Linha(441, chk441)
     End Sub
+    ' Relatórios: CheckBox1 is the second box of line 22 (the designer's "22-").
+    Private Sub CheckBox1_Click(sender As Object, e As EventArgs) Handles CheckBox1.Click
+        Call Frm400_Linha(422, CheckBox1)
+    End Sub
 
     ''' <summary>
     ''' A line of the preferences: the lines whose value is typed ask it in FrmTexto (the Opcao1
@@ -182,6 +186,8 @@ Partial Public Class Frm400
         If Opcao = "RESCISAO_GRRF" And nLinha = 410 Then wPasso = "RESCISAO_GRRF_LOCAL_GRAVA"
         If Mid(Opcao, 1, 26) = "RESCISAO_SEGURO_DESEMPREGO" And nLinha = 412 Then wPasso = "SD_WEB_LOCAL_GRAVA"
         If Opcao = "ROTINA_ANUAL_RAIS" And nLinha = 417 Then wPasso = "FRM400_RAIS_VERBA106"
+        ' Relatórios (menu 6): the verbas and totals of the n Verbas listing are typed.
+        If Opcao = "RELATO_nVERBAS" And (nLinha = 410 Or nLinha = 412) Then wPasso = "LINHA=" & CStr(nLinha - 400)
 
         ' Lines chosen in a list: the reason of the increase and the collection code.
         If (Opcao = "EVENTOS_SALARIOS_GRUPO" Or Opcao = "EVENTOS_SALARIOS_CBO") And nLinha = 411 Then
@@ -306,6 +312,10 @@ Partial Public Class Frm400
             Case Opcao = "ESOCIAL_LISTAGEM_REMESSAS", Opcao = "ESOCIAL_REGISTROS_SEM_RECIBOS" : Call Imprimir_eSocial_Posicao_Remessas()
             Case Opcao = "BEM_LISTAGEM" : Call Imprimir_Covid19_Suspensoes_Reducoes()
 
+            '----- Cadastro (menu 1): listagens das verbas e das mensagens do contracheque
+            Case Opcao = "CAD_VERBA_LISTA" : Call Imprimir_Relato_Verbas()
+            Case Opcao = "CAD_MENSAGENS_LISTAGEM" : Call Imprimir_Relato_Mensagens_Contracheque()
+
             '----- Listagens dos eventos registrados na TABREG
             Case Opcao = "EVENTOS_FALTAS_LISTAGEM" : Call Frm400_Listagem_TabREG(21, "Faltas")
             Case Opcao = "EVENTOS_ADVERTENCIAS_LISTAGEM" : Call Frm400_Listagem_TabREG(22, "Advertências")
@@ -366,6 +376,7 @@ Partial Public Class Frm400
             '----- Movimento, Mov Fixo e Cálculo (3, 4 e 5)
             Case Opcao = "MOV_FIXO_INTERROMPER" : Call EvitaDUP_MovFixo_Interromper()
             Case Opcao = "MOV_FIXO_LISTAGEM" : Call Imprimir_MovFixo_Listagem()
+            Case Opcao = "CALC_ADIANTA_LISTA" : Call Imprimir_Adiantamento_Listagem()
 
             Case Else
                 ' The jobs of this option have no routine in this version (see the notice).
