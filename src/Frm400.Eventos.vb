@@ -362,6 +362,9 @@ Partial Public Class Frm400
             Case Opcao = "CALC_ADIANTA_APAGAR" : Call Calculo_Adiantamento_Apagar()
             Case Opcao = "RESCISAO_HOMOLOGNET" : Call Gravacao_HomologNet_XML()
 
+            '----- Eventuais: férias, afastamentos, rescisão (2-1 ... 2-3)
+            Case Opcao = "RESCISAO_AVISOPREVIO_REGISTRO" : Call Gravacao_AvisoPrevio_Registro()
+
             '----- eSocial
             Case Opcao = "EVENTOS_ESOCIAL_NAO_PERIODICOS", Opcao = "EVENTOS_ESOCIAL_NAO_PERIODICOS_1005", Opcao = "EVENTOS_ESOCIAL_EMPRESA_ALTERAR"
                 Call SR_eS_Gravacao.Gravacao_eSocial_XML_NAO_Periodicos()

@@ -417,6 +417,14 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        If wPasso = "AVISO_PREVIO=QUEM" Then
+            ' Who gave the notice (2-3-1-1, line 9): E, F or A is what the notice records.
+            Frm400x.lbl409b.Text = RTrim(Mid(wItens(0), 1, 200))
+            ELop -= 1
+            Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
         If wPasso = "ESOCIAL_TAB18_MOTIVO_AFASTAMENTO" Then
             ' The leave's eSocial motive (table 18) in FrmAfasta, whose Gravar records its code.
             FrmAfastax.lblMotivo3.Text = RTrim(Mid(wItens(0), 1, 200))

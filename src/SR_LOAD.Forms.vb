@@ -514,7 +514,7 @@ Partial Module SR_LOAD
                 LFL_Itens("1 - Aumento Integral", "2 - Aumento Proporcional aos Meses Trabalhados", "3 - Sem Aumento")
 
             Case "AVISO_PREVIO=QUEM"
-                LFL_Itens("1 - Empresa", "2 - Funcionário", "3 - Acordo entre as Partes (art. 484-A da CLT)")
+                LFL_Itens("E - Empresa", "F - Funcionário", "A - Acordo entre as Partes (art. 484-A da CLT)")
 
             Case "TIPOSALARIO"
                 LFL_Itens("M - Mensalista", "H - Horista", "D - Diarista", "S - Semanalista", "Q - Quinzenalista", "T - Tarefeiro", "C - Comissionista")

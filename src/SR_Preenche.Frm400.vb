@@ -402,6 +402,17 @@ Partial Module SR_Preenche
                 P400_Linha(408, "Quando Imprimir", "")
                 P400_Linha(409, "Texto da Mensagem", "")
 
+            '----- Eventuais: férias, afastamentos, rescisão (2-1 ... 2-3)
+            Case "RESCISAO_AVISOPREVIO_REGISTRO"
+                ' Line 5 turns to Trabalhado when ticked; line 11 is the type Teste_Erro_AVISOPREVIO_REGISTRO
+                ' asks for (3 or 4 when the employee gives notice).
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Aviso Prévio", "Indenizado")
+                P400_Linha(407, "Final de Contrato de Experiência", "NÃO")
+                P400_Linha(408, "Data do Aviso Prévio", "")
+                P400_Linha(409, "Quem Deu o Aviso", "E - Empresa")
+                P400_Linha(411, "Tipo do Aviso Prévio (1, 2: redução de horas ou dias; 3, 4: pedido do empregado; 9: indenizado)", "?")
+
             Case Else
                 P400_Padrao(True, True, True)
 
