@@ -364,6 +364,7 @@ Partial Public Class Frm400
 
             '----- Eventuais: férias, afastamentos, rescisão (2-1 ... 2-3)
             Case Opcao = "RESCISAO_AVISOPREVIO_REGISTRO" : Call Gravacao_AvisoPrevio_Registro()
+            Case Opcao = "RESCISAO_IMPRIMIR" : Call Imprimir_Rescisoes()
 
             '----- eSocial
             Case Opcao = "EVENTOS_ESOCIAL_NAO_PERIODICOS", Opcao = "EVENTOS_ESOCIAL_NAO_PERIODICOS_1005", Opcao = "EVENTOS_ESOCIAL_EMPRESA_ALTERAR"

@@ -469,9 +469,10 @@ Partial Public Class FrmFun5
                 ' other branches.
                 Opcao1(ELop) = "RESCISAO_INFORMAR"
 
-                ' This branch loads the list but calls neither Show nor Focus. It also sets slot
-                ' 80 to "*" where the others use "1".
+                ' Slot 80 is "*" where the others use "1".
                 LOAD_FrmLIST()
+                FrmListx.Show()
+                FrmListx.Focus()
 
             End If
 

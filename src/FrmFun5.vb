@@ -353,6 +353,18 @@ Partial Public Class FrmFun5
             End If
         End If
 
+        ' Termination (2-3-2): Enter on an employee asks his dismissal date in FrmTexto, whose
+        ' RESCISAO_INFORMAR step puts it on the line (column 69).
+        If e.KeyCode = Keys.Enter And Opcao = "RESCISAO_INFORMAR" And ListREG.SelectedIndex <> -1 Then
+            mParaForm(1) = "*" : mParaForm(2) = "*" : mParaForm(3) = "*" : mParaForm(4) = "*"
+            mParaForm(11) = "Data da Demissão (DDMMAAAA)"
+            mParaForm(101) = mParaForm(11)
+            mParaForm(103) = 10
+            mParaForm(20) = "DATA1"
+            ELop = ELop + 1 : Opcao1(ELop) = "RESCISAO_INFORMAR"
+            Call SR_ConfigForm.Configura_FrmTexto(0)
+        End If
+
         ' The clamp keeps ELLocal from going below zero even if the pushes and pops get out of
         ' step.
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0

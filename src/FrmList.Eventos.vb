@@ -417,6 +417,16 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        If wPasso = "RESCISAO_INFORMAR" Then
+            ' The dismissal motive (2-3-2) in FrmFun5, whose Gravar records its code.
+            FrmFun5x.lblNova2.Text = RTrim(Mid(wItens(0), 1, 200))
+            ELop -= 1
+            FrmListx.Hide()
+            FrmFun5x.Show()
+            FrmFun5x.Focus()
+            GoTo SAI_Rotina
+        End If
+
         If wPasso = "AVISO_PREVIO=QUEM" Then
             ' Who gave the notice (2-3-1-1, line 9): E, F or A is what the notice records.
             Frm400x.lbl409b.Text = RTrim(Mid(wItens(0), 1, 200))

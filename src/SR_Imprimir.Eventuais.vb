@@ -131,4 +131,44 @@ Partial Module SR_Imprimir
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' 2-3-5: the TRCT (Rescisao2016_Imprimir) of each dismissed employee chosen in Frm400 (lines
+    ''' 2 and 3), one after the other; line 5 adds the TQRCT/THRCT to each.
+    ''' </summary>
+    Public Sub Imprimir_Rescisoes()
+
+        ELLocal += 1 : LocalPro(ELLocal) = "SR_Imprimir: Imprimir_Rescisoes"
+
+        Dim iR As Integer
+        Dim wQtd As Integer = 0
+
+        If ELselREG = 0 Then
+            Call MSGBOX_ROTINA("2000", "Escolha os Funcionários na Linha 2 ou 3")
+            GoTo Final_Rescisoes
+        End If
+        ELmLinhas = 0
+        RespostaTHTQ = IIf(Frm400x.chk405.Checked, 6, 0)
+        For iR = 1 To ELselREG
+            Call Leitura_TABCAD_1REG(mselREG(iR))
+            If ERRO = "E" Then ERRO = "" : Continue For
+            If RTrim(xRow_CAD("situacao") & "") <> "D" Then Continue For
+            If wQtd > 0 Then ELmLinhas += 1 : mLinhas(ELmLinhas) = Space(120) & Marca_Nova_Pagina
+            wQtd += 1
+            ww1(77) = 77
+            Call Rescisao2016_Imprimir()
+        Next
+        ww1(77) = 0
+        If wQtd = 0 Then
+            Call MSGBOX_ROTINA("0500", "Rescisão dos Funcionários escolhidos")
+        Else
+            Call Preenche_FrmPrint(0, 0, "", "", "", "", "")
+            FrmPRINTx.Text = "Lannelor - Rescisões"
+            FrmPRINTx.Show()
+            FrmPRINTx.Focus()
+        End If
+
+Final_Rescisoes:
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

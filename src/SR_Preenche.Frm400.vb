@@ -412,6 +412,9 @@ Partial Module SR_Preenche
                 P400_Linha(408, "Data do Aviso Prévio", "")
                 P400_Linha(409, "Quem Deu o Aviso", "E - Empresa")
                 P400_Linha(411, "Tipo do Aviso Prévio (1, 2: redução de horas ou dias; 3, 4: pedido do empregado; 9: indenizado)", "?")
+            Case "RESCISAO_IMPRIMIR"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Imprimir também o Termo de Quitação/Homologação", "NÃO")
 
             Case Else
                 P400_Padrao(True, True, True)

@@ -190,7 +190,8 @@ Rescisao_Localiza_DataFinal_AvisoPrevio_Final:
             End If
         Else
 
-            If Mid(xRow_REG("campotxt16"), 1, 1) = "T" Then
+            ' Without a notice record (xRow_REG Nothing) the notice is not a worked one.
+            If xRow_REG IsNot Nothing AndAlso Mid(xRow_REG("campotxt16"), 1, 1) = "T" Then
 
                 If Mid(xRow_REG("campotxt16"), 4, 1) = "A" Then
 

@@ -506,6 +506,8 @@ Final_Rescisao:
             xRow_REG = xTabREG.Rows(0)
             Return UCase(Mid(RTrim(xRow_REG("campotxt16") & ""), 1, 1)) <> "T"
         End If
+        ' No notice record: nothing is left in xRow_REG for Rescisao_AvisoPrevio_Adicional.
+        xRow_REG = Nothing
         Return wAviso = Rescisao_Campo("datademissao")
     End Function
 
@@ -589,21 +591,12 @@ Final_Rescisao:
         mLinhas(ELmLinhas) = Space(18) & CampoZero & "-" & RTrim(Mid(mVerbas(wVerba), 45, 20)) & Space(21 - Len(RTrim(Mid(mVerbas(wVerba), 45, 20)))) & Space(14 - Len(wwsNew(1))) & wwsNew(1) & "   " & wTexto
     End Sub
 
-    ' Description of the dismissal motive codes used by the termination print.
+    ' Description of the dismissal motive: its name in table 508 (tabtabx), as 2-3-2 lists it.
     Private Function Rescisao_Motivo_Texto(ByVal wMotivo As Integer) As String
-        Select Case wMotivo
-            Case 10 : Return "Justa Causa"
-            Case 11 : Return "Sem Justa Causa - Iniciativa do Empregador"
-            Case 12 : Return "Término do Contrato a Prazo"
-            Case 13, 14 : Return "Rescisão Antecipada do Contrato a Prazo"
-            Case 17 : Return "Culpa Recíproca"
-            Case 20 : Return "Pedido de Demissão"
-            Case 21 : Return "Sem Justa Causa - Aviso Prévio Trabalhado"
-            Case 30, 31 : Return "Transferência"
-            Case 60, 62, 64 : Return "Falecimento"
-            Case 70, 72, 73, 74 : Return "Aposentadoria"
-            Case Else : Return "Motivo" & Str(wMotivo)
-        End Select
+        Call ZeroAntes(wMotivo, 2)
+        Call ACCESS_DATASET("SELECT * FROM tabtabx WHERE tabela = 508 AND codigo = ?", "tabtabx", "lannelorx", CampoZero)
+        If xTabTabx.Rows.Count = 0 Then Return "Motivo" & Str(wMotivo)
+        Return RTrim(xTabTabx.Rows(0)("nome") & "")
     End Function
 
     ' Text of a column of the employee (xRow_CAD), "" when empty.

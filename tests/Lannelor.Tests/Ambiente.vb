@@ -22,6 +22,10 @@ Public Module Ambiente
         Declara.Empresa_Codigo = "0001"
         Declara.NomeBaseFOLHA = "F999999_0001"
         Declara.ERRO = ""
+        ' The first-time setup (Frm200_Unload = 1) and the employees selected (ELselREG) of an
+        ' earlier test are not this one's.
+        Declara.Frm200_Unload = 0
+        Declara.ELselREG = 0
         Mensagens.Clear()
     End Sub
 

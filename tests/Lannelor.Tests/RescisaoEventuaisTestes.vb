@@ -66,4 +66,83 @@ Public Class RescisaoEventuaisTestes
         Assert.Equal({"20240315-20240414 TF3", "20240315"}, Avisos(1))
         Fechar_Telas()
     End Sub
+
+    ''' <summary>ANA's notice of 15/03/2024, indemnified by the company, as 2-3-1-1 records it.</summary>
+    Friend Shared Sub Aviso_da_Ana()
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, campotxt16) VALUES (1, 202403, 9, 1, '20240315', '20240426', 'IE9')", "tabreg", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET dataavisoprevio = '20240315' WHERE registro = 1", "tabcad", "FOLHAnnn")
+    End Sub
+
+    ''' <summary>Menu 2-3-2: the employees with a notice listed, ANA chosen, the motive picked in
+    ''' the list of table 508, Enter on her line and the dismissal date typed, Gravar.</summary>
+    Friend Shared Sub Informar_Rescisao(wMenu As Frm200, wMotivo As String, wData As String)
+        wMenu.Menu_Eventuais_Rescisao_Informar.PerformClick()
+        Dim wSel = Declara.FrmRegSelx
+        Assert.Equal({"ANA SOUZA"}, wSel.ListRegs.Items.Cast(Of String).Select(Function(i) RTrim(Mid(i, 12, 20))))
+        wSel.ListRegs.SetItemChecked(0, True)
+        wSel.cmdSelecao.PerformClick()
+        Dim wTela = Declara.FrmFun5x
+        wTela.cmdOutra.PerformClick()
+        Call Marcar_e_Confirmar(wMotivo & " - ")
+        wTela.ListREG.SelectedIndex = 0
+        GetType(FrmFun5).GetMethod("ListREG_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wTela, {wTela.ListREG, New System.Windows.Forms.KeyEventArgs(System.Windows.Forms.Keys.Enter)})
+        Call Digitar_FrmTexto(wData)
+        wTela.ListREG.SelectedIndex = 0
+        wTela.cmdGravar.PerformClick()
+    End Sub
+
+    ' 2-3-2: ANA, under notice, dismissed without cause (motive 11 of table 508) on 15/03/2024.
+    <Fact>
+    Public Sub Rescisao_informada()
+        Call Aviso_da_Ana()
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK")
+            Call Informar_Rescisao(wMenu, "11", "15032024")
+        End Using
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Assert.Equal({"D", "20240315", "20240315", "11", "1"}, {"situacao", "datademissao", "dataavisoprevio", "motivodemissao", "codigosaque"}.Select(Function(c) RTrim(CStr(Declara.xTabCAD.Rows(0)(c)))))
+        Fechar_Telas()
+    End Sub
+
+    ''' <summary>ANA dismissed without cause (11) on 15/03/2024 with no notice record, as when the
+    ''' dismissal is typed into the register.</summary>
+    Friend Shared Sub Ana_Demitida()
+        Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20240315', dataavisoprevio = '20240315', motivodemissao = 11 WHERE registro = 1", "tabcad", "FOLHAnnn")
+    End Sub
+
+    ''' <summary>Menu 2-3-3: Enter on ANA calculates her termination, Gravar records it.</summary>
+    Friend Shared Sub Calcular_Rescisao(wMenu As Frm200)
+        wMenu.Menu_Eventuais_Rescisao_Calcular.PerformClick()
+        Dim wForm = Declara.FrmRescisaox
+        Assert.Equal("000001 - ANA SOUZA", wForm.ListREG.Items(0))
+        wForm.ListREG.SelectedIndex = 0
+        Call Tecla(wForm, "ListREG", ChrW(13))
+        wForm.cmdGravar.PerformClick()
+        wForm.Hide()
+    End Sub
+
+    ' 2-3-3 and 2-3-5: without a notice record (the notice date is the dismissal date: indemnified)
+    ' the termination is calculated and its TRCT printed with the cause of table 508 (field 22).
+    <Fact>
+    Public Sub Rescisao_sem_registro_de_aviso_calculada_e_impressa()
+        Call Ana_Demitida()
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK", "OK", "OK")
+            Call Calcular_Rescisao(wMenu)
+            Assert.Contains(Mensagens, Function(m) m.Contains("FINAL DO CÁLCULO DA RESCISÃO"))
+            wMenu.Menu_Eventuais_Rescisao_Imprimir.PerformClick()
+            Call Clicar(Declara.Frm400x.chk402)
+            Call Escolher_Funcionario(1)
+            Call Clicar(Declara.Frm400x.cmdIniciar)
+        End Using
+        Dim wMov = Verbas(1, "R")
+        Assert.Equal(250000L, wMov(10))
+        Assert.Equal(500000L, wMov(61))
+        Assert.Equal(200000L, wMov(69))
+        Dim wTexto As String = Imprimir_em_PDF()
+        For Each wEsperado In {"ANA SOUZA", "Despedida sem justa causa, pelo empregador", "2.500,00", "5.000,00", "2.000,00"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
 End Class
