@@ -87,6 +87,9 @@ Partial Public Class FrmRegSel
                 Call Load_Frm200()
             Case Opcao = "FERIAS_AVISO"
                 Call Imprimir_Aviso_Ferias()
+            Case Opcao = "RESCISAO_CANCELAR", Opcao = "RESCISAO_AVISOPREVIO_CANCELAR"
+                Call Gravacao_Rescisao_Cancelar()
+                Call Load_Frm200()
 
             Case Else
                 ' Seleção para as próximas operações (2-S-2) e as operações que leem mselREG.

@@ -74,4 +74,44 @@ Final_AvisoPrevio:
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' 2-3-4 (Opcao RESCISAO_CANCELAR): the termination of the employees selected (mselREG) is
+    ''' undone: its movement, totals and memory of this payroll are deleted and the employee is
+    ''' active again, still under notice. 2-3-1-2 (RESCISAO_AVISOPREVIO_CANCELAR): the notice of
+    ''' those not dismissed is deleted (tabreg 9) and the register loses its notice date.
+    ''' </summary>
+    Public Sub Gravacao_Rescisao_Cancelar()
+        ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_Rescisao_Cancelar"
+
+        Dim iR As Integer
+        Dim wQtd As Integer = 0
+        Dim wAviso As Boolean = (Opcao = "RESCISAO_AVISOPREVIO_CANCELAR")
+
+        Call MSGBOX_ROTINA("2102", IIf(wAviso, "o CANCELAMENTO do AVISO PRÉVIO", "o CANCELAMENTO da RESCISÃO") & " de" & Str(ELselREG) & " Funcionário(s)")
+        If Resposta = vbYes Then
+            For iR = 1 To ELselREG
+                Call Leitura_TABCAD_1REG(mselREG(iR))
+                If ERRO = "E" Then ERRO = "" : Continue For
+                If wAviso Then
+                    If RTrim(xRow_CAD("situacao") & "") = "D" Then Continue For
+                    Call Gravacao_BANCODADOS("DELETE FROM tabreg WHERE op1 = 9 AND registro = ?", "tabreg", "FOLHAnnn", mselREG(iR))
+                    Call Gravacao_BANCODADOS("UPDATE tabcad SET dataavisoprevio = '0' WHERE registro = ?", "tabcad", "FOLHAnnn", mselREG(iR))
+                    Call Gravacao_LOG(wwTimer3x, mselREG(iR), "Aviso Prévio Cancelado")
+                Else
+                    If RTrim(xRow_CAD("situacao") & "") <> "D" Then Continue For
+                    Call Gravacao_BANCODADOS("DELETE FROM tabmov WHERE registro = ? AND folha = ? AND folhatipo = 'R'", "tabmov", "FOLHAnnn", mselREG(iR), FolhaUSU)
+                    Call Gravacao_BANCODADOS("DELETE FROM tabtotal WHERE registro = ? AND folha = ? AND folhatipo = 'R'", "tabtotal", "FOLHAnnn", mselREG(iR), FolhaUSU)
+                    Call Gravacao_BANCODADOS("DELETE FROM tabmemo WHERE registro = ? AND folha = ? AND menu = '2-3-3'", "tabmemo", "FOLHAnnn", mselREG(iR), FolhaUSU)
+                    Call Gravacao_BANCODADOS("UPDATE tabcad SET situacao = 'A', datademissao = '0', motivodemissao = 0, codigosaque = 0 WHERE registro = ?", "tabcad", "FOLHAnnn", mselREG(iR))
+                    Call BarraData(xRow_CAD("datademissao"), "I")
+                    Call Gravacao_LOG(wwTimer3x, mselREG(iR), "Rescisão de " & wd & " Cancelada")
+                End If
+                wQtd += 1
+            Next
+            Call MSGBOX_ROTINA("0090", IIf(wAviso, "Aviso(s) Prévio(s)", "Rescisão(ões)") & " CANCELADO(S):" & Str(wQtd))
+        End If
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

@@ -145,4 +145,44 @@ Public Class RescisaoEventuaisTestes
         Next
         Fechar_Telas()
     End Sub
+
+    ''' <summary>The selection of the menu item with ANA ticked, Final da Seleção.</summary>
+    Private Sub Selecionar_Ana(wItem As System.Windows.Forms.MenuItem)
+        wItem.PerformClick()
+        Dim wSel = Declara.FrmRegSelx
+        For i = 0 To wSel.ListRegs.Items.Count - 1
+            wSel.ListRegs.SetItemChecked(i, wSel.ListRegs.Items(i).ToString().Contains("ANA SOUZA"))
+        Next
+        wSel.cmdSelecao.PerformClick()
+    End Sub
+
+    ' 2-3-4: ANA's termination, calculated and recorded, is cancelled: she is active again, still
+    ' under notice, and her termination movement is gone.
+    <Fact>
+    Public Sub Rescisao_cancelada()
+        Call Ana_Demitida()
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK", "Sim", "OK")
+            Call Calcular_Rescisao(wMenu)
+            Assert.NotEmpty(Verbas(1, "R"))
+            Call Selecionar_Ana(wMenu.Menu_Eventuais_Rescisao_Cancelar)
+        End Using
+        Assert.Contains("CANCELADO(S): 1", Mensagens.Last())
+        Assert.Empty(Verbas(1, "R"))
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Assert.Equal({"A", "0", "20240315", "0"}, {"situacao", "datademissao", "dataavisoprevio", "motivodemissao"}.Select(Function(c) RTrim(CStr(Declara.xTabCAD.Rows(0)(c)))))
+        Fechar_Telas()
+    End Sub
+
+    ' 2-3-1-2: ANA's notice is cancelled.
+    <Fact>
+    Public Sub Aviso_previo_cancelado()
+        Call Aviso_da_Ana()
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("Sim", "OK")
+            Call Selecionar_Ana(wMenu.Menu_Eventuais_Rescisao_AvisoPrevio_Cancelar)
+        End Using
+        Assert.Equal({"0"}, Avisos(1))
+        Fechar_Telas()
+    End Sub
 End Class
