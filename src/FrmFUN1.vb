@@ -1603,6 +1603,7 @@ Public Class FrmFUN1
                 mselREG(ELselREG) = Val(Mid(TxtRegistro.Text, 1, 8))
                 ZeroAntes(mselREG(ELselREG), 8)
                 FrmFun5x.ListREG.Items.Clear()
+                FrmFun5x.ListDados.Items.Clear()
                 Acesso_TabCAD = xRow_CAD("registro")
                 ZeroAntes(Acesso_TabCAD, 8)
                 wwsNew(1) = ""

@@ -689,7 +689,8 @@ Partial Module SR_LOAD
     ''' <summary>
     ''' Prepara a tela de mudanças do funcionário (FrmFun5x) para a operação em Opcao: centralizada,
     ''' com a área de dados e o botão de gravar à vista e o aviso escondido. Nas faltas a lista de
-    ''' dados recebe as datas informadas.
+    ''' dados recebe as datas informadas (quem abre as faltas a esvazia: esta rotina roda também no
+    ''' Load da tela, depois da primeira data).
     ''' </summary>
     Public Sub LOAD_FrmFun5()
         ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_LOAD = LOAD_FrmFun5"
@@ -708,7 +709,6 @@ Partial Module SR_LOAD
             FrmFun5x.lblListDados.Text = "Datas das Faltas"
             FrmFun5x.lblListDados.Visible = True
             FrmFun5x.ListDados.Visible = True
-            FrmFun5x.ListDados.Items.Clear()
         End If
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0

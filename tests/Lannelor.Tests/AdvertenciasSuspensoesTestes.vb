@@ -1,6 +1,6 @@
 ''' <summary>
-''' Menus 2-7 (advertências) and 2-8 (suspensões) from the main menu, on Folha_de_Teste's company
-''' (whose city is named here, for the letters' place and date).
+''' Menus 2-6 (faltas), 2-7 (advertências) and 2-8 (suspensões) from the main menu, on
+''' Folha_de_Teste's company (whose city is named here, for the letters' place and date).
 ''' </summary>
 Public Class AdvertenciasSuspensoesTestes
 
@@ -76,6 +76,28 @@ Public Class AdvertenciasSuspensoesTestes
         For Each wEsperado In {"SUSPENSÃO DISCIPLINAR", "BRUNO LIMA", "2 dia(s), de 11/03/2024 a 12/03/2024", "retornar em 13/03/2024", "BRIGA NO SERVIÇO", "RECIFE, 11/03/2024"}
             Assert.Contains(wEsperado, wTexto)
         Next
+        Fechar_Telas()
+    End Sub
+
+    ' 2-6-1, the first absences typed in a run of the program (FrmFun5 shown for the first time):
+    ' ANA's 13/03 and 14/03/2024 are both recorded.
+    <Fact>
+    Public Sub Faltas_informadas()
+        Declara.FrmFun5x.Dispose()
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK")
+            wMenu.Menu_Eventuais_Faltas_Informar.PerformClick()
+            Call Escolher_Funcionario(1)
+            Call Digitar_FrmTexto("13032024")
+            Dim wTela = Declara.FrmFun5x
+            Assert.Equal(1, wTela.ListDados.Items.Count)
+            wTela.cmdOutra.PerformClick()
+            Call Digitar_FrmTexto("14032024")
+            Assert.Equal(2, wTela.ListDados.Items.Count)
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 21 AND registro = 1 ORDER BY data1i", "tabreg", "FOLHAnnn")
+        Assert.Equal({"20240313", "20240314"}, Declara.xTabREG.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("data1i"))))
         Fechar_Telas()
     End Sub
 End Class
