@@ -1212,15 +1212,14 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_Eventuais_Salarios_Guardar_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Salarios_Guardar.Click
-        ' 2-4-7 (hidden): no store of the current salaries exists apart from the time tunnel's,
-        ' which other options overwrite; the notice for options not available is shown.
-        If Not Menus_Liberado("SALARIOS_GUARDAR", "2-4-7", "") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        ' 2-4-7: the salaries of now are kept (Gravacao_Salarios_Guardar) for 2-4-8 to bring back.
+        If Not Menus_Liberado("SALARIOS_GUARDAR", "2-4-7", "Guardar Salários") Then Exit Sub
+        Call Gravacao_Salarios_Guardar()
     End Sub
 
     Private Sub Menu_Eventuais_Salarios_Voltar_Guardados_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Salarios_Voltar_Guardados.Click
-        If Not Menus_Liberado("SALARIOS_VOLTAR", "2-4-8", "") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        If Not Menus_Liberado("SALARIOS_VOLTAR", "2-4-8", "Voltar Salários Guardados") Then Exit Sub
+        Call Gravacao_Salarios_Voltar()
     End Sub
 
     Private Sub Menu_Eventuais_Selecao_Limpar_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Selecao_Limpar.Click

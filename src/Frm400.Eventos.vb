@@ -180,6 +180,9 @@ Partial Public Class Frm400
         ' Lines with a step of their own in FrmTexto.
         If (Opcao = "EVENTOS_SALARIOS_GRUPO" Or Opcao = "EVENTOS_SALARIOS_CBO") And nLinha = 410 Then wPasso = "FRM400_SALARIOS_GRUPO_PERCENTUAL"
         If (Opcao = "EVENTOS_SALARIOS_GRUPO" Or Opcao = "EVENTOS_SALARIOS_CBO") And nLinha = 413 Then wPasso = "FRM400=LINHA13"
+        If (Opcao = "EVENTOS_SALARIOS_GRUPO" Or Opcao = "EVENTOS_SALARIOS_CBO") And nLinha = 405 Then wPasso = "FRM400_SALARIOS_GRUPO_LIMITE_INFERIOR"
+        If (Opcao = "EVENTOS_SALARIOS_GRUPO" Or Opcao = "EVENTOS_SALARIOS_CBO") And nLinha = 406 Then wPasso = "FRM400_SALARIOS_GRUPO_LIMITE_SUPERIOR"
+        If (Opcao = "EVENTOS_SALARIOS_GRUPO" Or Opcao = "EVENTOS_SALARIOS_CBO") And nLinha = 407 Then wPasso = "FRM400_SALARIOS_GRUPO_DATA_AUMENTO"
         If Opcao = "GRAVACAO_SODEXO" And nLinha = 410 Then wPasso = "FRM400_SODEXO_VALOR_CREDITO"
         If Opcao = "FGTS_SEFIP" And nLinha = 410 Then wPasso = "FGTS_SEFIP_DATAPG_INSS"
         If Opcao = "FGTS_SEFIP" And nLinha = 413 Then wPasso = "FGTS_SEFIP_LOCAL_GRAVA"
@@ -365,6 +368,7 @@ Partial Public Class Frm400
             '----- Eventuais: férias, afastamentos, rescisão (2-1 ... 2-3)
             Case Opcao = "RESCISAO_AVISOPREVIO_REGISTRO" : Call Gravacao_AvisoPrevio_Registro()
             Case Opcao = "RESCISAO_IMPRIMIR" : Call Imprimir_Rescisoes()
+            Case Opcao = "EVENTOS_SALARIOS_LISTAGEM" : Call Imprimir_Relato_Salarios()
 
             '----- eSocial
             Case Opcao = "EVENTOS_ESOCIAL_NAO_PERIODICOS", Opcao = "EVENTOS_ESOCIAL_NAO_PERIODICOS_1005", Opcao = "EVENTOS_ESOCIAL_EMPRESA_ALTERAR"

@@ -29,6 +29,19 @@ Public Class FrmFun6
         End If
     End Sub
 
+    ''' <summary>
+    ''' Gravar: the salary changes of the list go to the register (Gravacao_Salarios_Valor_Valor);
+    ''' the screen closes and the menu comes back.
+    ''' </summary>
+    Private Sub cmdGravar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdGravar.Click
+        If ListAltera.Items.Count = 0 Then
+            Call MSGBOX_ROTINA("1001", "Salários DE-PARA (use o botão do Salário)")
+            Exit Sub
+        End If
+        Call Gravacao_Salarios_Valor_Valor()
+        Call cmdVoltar_Click(sender, e)
+    End Sub
+
     Private Sub cmdVoltar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdVoltar.Click
         ListAltera.Items.Clear()
         ListREG.Items.Clear()

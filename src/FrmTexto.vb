@@ -1177,9 +1177,11 @@ Public Class FrmTexto
         If Opcao1(ELop) = "FRMFUN6_SALARIO_VALOR_VALOR2" Then
             Linha = 0
             ELop = ELop - 1
-            PONTUA(Val(wwsNew(11)), 2)
+            Texto_NumeroTotal(wwsNew(11))
+            PONTUA(Val(CampoNumero), 2)
             wwsNew(11) = wwsNew(1)
-            PONTUA(Val(FrmTextox.txtTexto.Text), 2)
+            Texto_NumeroTotal(FrmTextox.txtTexto.Text)
+            PONTUA(Val(CampoNumero), 2)
             wwsNew(12) = wwsNew(1)
             FrmFun6x.ListAltera.Items.Add("de " & Space(12 - Len(wwsNew(11))) & wwsNew(11) & "  para  " & Space(12 - Len(wwsNew(12))) & wwsNew(12))
 

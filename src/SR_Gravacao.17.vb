@@ -47,7 +47,9 @@ Partial Module SR_Gravacao
         Cabec2 = "Registro  NOME                                            ---------SALARIO---------    PERCENTUAL"
         Cabec3 = "                                                            ANTERIOR          NOVO"
         '
-        ELselREG = 0
+        ' The CBO runs company by company over all employees; the group change (2-4-2) keeps the
+        ' employees chosen in lines 2 and 3.
+        If Opcao = "EVENTOS_SALARIOS_CBO" Then ELselREG = 0
         If ELselREG = 0 Then
             wTrabAfas = "D"
             SQLTEXTO = "SELECT * FROM tabcad WHERE situacao <> '" + Declara.w1s + "'"
@@ -114,7 +116,8 @@ Partial Module SR_Gravacao
                 End If
             End If
             '
-            If OK = 1 Then
+            ' Only the CBO (2-4-4) picks the employees by the CBO of their function.
+            If OK = 1 And Opcao = "EVENTOS_SALARIOS_CBO" Then
                 OK = 0
                 For ind = 1 To ELFuncao
                     ' mFUNCAO entries are fixed width. Characters 1-6 hold the function code and

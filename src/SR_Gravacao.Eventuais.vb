@@ -114,4 +114,122 @@ Final_AvisoPrevio:
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' 2-4-3: for each pair "de X para Y" of FrmFun6's list, every employee not dismissed whose
+    ''' salary is X (only those of FrmFun6's ListREG when it names any) gets Y from the date of
+    ''' lblData2, with its history row (TABREG 5/3: ref1 old, ref2 new, the reason of lblNova2) and
+    ''' the eSocial change (2206) to send.
+    ''' </summary>
+    Public Sub Gravacao_Salarios_Valor_Valor()
+        ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_Salarios_Valor_Valor"
+
+        Dim wLinha As String
+        Dim wDe As Long, wPara As Long
+        Dim wRegs As New List(Of Long)
+        Dim wQtd As Integer = 0
+        Dim wTabCAD As DataTable
+        Dim iC As Integer
+
+        For Each wItem As Object In FrmFun6x.ListREG.Items
+            If Val(Mid(wItem.ToString(), 1, 8)) > 0 Then wRegs.Add(Val(Mid(wItem.ToString(), 1, 8)))
+        Next
+        Call Texto_NumeroTotal(FrmFun6x.lblData2.Text)
+        DataEs = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
+        Call Ordem_Servico()
+        For Each wItem As Object In FrmFun6x.ListAltera.Items
+            wLinha = wItem.ToString()
+            Call Texto_NumeroTotal(Mid(wLinha, 4, 12)) : wDe = Val(CampoNumero)
+            Call Texto_NumeroTotal(Mid(wLinha, 24, 12)) : wPara = Val(CampoNumero)
+            nTabCAD = 0
+            Call ACCESS_DATASET("SELECT * FROM tabcad WHERE salario = ? AND situacao <> 'D' ORDER BY registro", "tabcad", "FOLHAnnn", wDe)
+            wTabCAD = xTabCAD
+            For iC = 0 To wTabCAD.Rows.Count - 1
+                xRow_CAD = wTabCAD.Rows(iC)
+                If wRegs.Count > 0 And Not wRegs.Contains(xRow_CAD("registro")) Then Continue For
+                SQLTEXTO = "UPDATE tabcad SET salario = ?, salariow = ? WHERE registro = ?"
+                Call Gravacao_BANCODADOS(SQLTEXTO, "tabcad", "FOLHAnnn", wPara, wPara, xRow_CAD("registro"))
+                wTabReg_Registro = xRow_CAD("registro")
+                wTabReg_OP1 = 5
+                wTabReg_OP2 = 3
+                wTabReg_data1i = DataEs
+                wTabReg_data1f = "0" : wTabReg_data2i = "0" : wTabReg_data2f = "0"
+                wTabReg_Ref1 = wDe : wTabReg_Ref2 = wPara : wTabReg_Ref3 = 0
+                wTabReg_campotxt16 = "" : wTabReg_campotxt24 = "" : wTabReg_Comentario = ""
+                wTabReg_Motivo = Val(Mid(FrmFun6x.lblNova2.Text, 1, 6))
+                wTabReg_OS = nOS
+                Call Gravacao_TabREG()
+                Call ZeroAntes(xRow_CAD("registro"), 6)
+                Call Preenche_eSocial_ID_Inicial("2206", CampoZero)
+                Call Gravacao_TabeSocial(wwsNew(1), "0", "2206", xRow_CAD("registro"), Str(nOS), "I=" & DataEs & "=" & RTrim(Mid(CStr(Now), 12, 2) & Mid(CStr(Now), 15, 2)), "0")
+                Call Gravacao_LOG(wwTimer3x, xRow_CAD("registro"), "Alteracao de SALARIO: " & RTrim(wLinha) & " em " & FrmFun6x.lblData2.Text)
+                wQtd += 1
+            Next
+        Next
+        Call MSGBOX_ROTINA("0090", "Salário alterado de" & Str(wQtd) & " Funcionário(s)")
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>
+    ''' 2-4-7: the salary (salario, salariow) of each employee not dismissed is kept in TABREG
+    ''' 5/7 (ref1, ref2), in place of the salaries kept before, for 2-4-8.
+    ''' </summary>
+    Public Sub Gravacao_Salarios_Guardar()
+        ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_Salarios_Guardar"
+
+        Dim wTabCAD As DataTable
+        Dim iC As Integer
+
+        Call Gravacao_BANCODADOS("DELETE FROM tabreg WHERE op1 = 5 AND op2 = 7", "tabreg", "FOLHAnnn")
+        nTabCAD = 0
+        Call ACCESS_DATASET("SELECT * FROM tabcad WHERE situacao <> 'D' ORDER BY registro", "tabcad", "FOLHAnnn")
+        wTabCAD = xTabCAD
+        For iC = 0 To wTabCAD.Rows.Count - 1
+            wTabReg_Registro = wTabCAD.Rows(iC)("registro")
+            wTabReg_OP1 = 5
+            wTabReg_OP2 = 7
+            wTabReg_data1i = HojeInvertido
+            wTabReg_data1f = "0" : wTabReg_data2i = "0" : wTabReg_data2f = "0"
+            wTabReg_Ref1 = Val(wTabCAD.Rows(iC)("salario") & "") : wTabReg_Ref2 = Val(wTabCAD.Rows(iC)("salariow") & "") : wTabReg_Ref3 = 0
+            wTabReg_campotxt16 = "" : wTabReg_campotxt24 = "" : wTabReg_Comentario = "Salário Guardado"
+            wTabReg_Motivo = 0
+            wTabReg_OS = nOS
+            Call Gravacao_TabREG()
+        Next
+        Call Gravacao_LOG(wwTimer3x, 0, "Salários Guardados:" & Str(wTabCAD.Rows.Count))
+        Call MSGBOX_ROTINA("0090", "Salários Guardados de" & Str(wTabCAD.Rows.Count) & " Funcionário(s)")
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>
+    ''' 2-4-8: the salaries kept by 2-4-7 go back to the register, once confirmed.
+    ''' </summary>
+    Public Sub Gravacao_Salarios_Voltar()
+        ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_Salarios_Voltar"
+
+        Dim wTabREG As DataTable
+        Dim iR As Integer
+
+        nTabREG = 0
+        Call ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 5 AND op2 = 7 ORDER BY registro", "tabreg", "FOLHAnnn")
+        wTabREG = xTabREG
+        If wTabREG.Rows.Count = 0 Then
+            Call MSGBOX_ROTINA("0500", "Salários Guardados (Menu 2-4-7)")
+        Else
+            Call BarraData(wTabREG.Rows(0)("data1i"), "I")
+            Call MSGBOX_ROTINA("2102", "a VOLTA dos Salários Guardados em " & wd)
+            If Resposta = vbYes Then
+                For iR = 0 To wTabREG.Rows.Count - 1
+                    SQLTEXTO = "UPDATE tabcad SET salario = ?, salariow = ? WHERE registro = ?"
+                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabcad", "FOLHAnnn", wTabREG.Rows(iR)("ref1"), wTabREG.Rows(iR)("ref2"), wTabREG.Rows(iR)("registro"))
+                Next
+                Call Gravacao_LOG(wwTimer3x, 0, "Salários Guardados em " & wd & " de volta:" & Str(wTabREG.Rows.Count))
+                Call MSGBOX_ROTINA("0090", "Salários Guardados em " & wd & " de volta:" & Str(wTabREG.Rows.Count) & " Funcionário(s)")
+            End If
+        End If
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

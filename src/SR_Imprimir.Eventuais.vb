@@ -171,4 +171,67 @@ Final_Rescisoes:
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' 2-4-6: the salary of each employee (those chosen in lines 2 and 3, or all) and, unless line
+    ''' 5 asks only for the current one, the changes of his salary (TABREG 5: date, from, to, the
+    ''' reason), in the period of line 4 when it is ticked; shown on the print window.
+    ''' </summary>
+    Public Sub Imprimir_Relato_Salarios()
+
+        ELLocal += 1 : LocalPro(ELLocal) = "SR_Imprimir: Imprimir_Relato_Salarios"
+
+        Dim wTabCAD As DataTable
+        Dim iC As Integer
+        Dim iR As Integer
+        Dim wDataI As String = "0"
+        Dim wDataF As String = "99999999"
+        Dim wLinha As String
+
+        If Frm400x.chk404.Checked And Len(RTrim(Frm400x.lbl404b.Text)) >= 23 Then
+            Call Texto_Numero(Mid(Frm400x.lbl404b.Text, 1, 10))
+            wDataI = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
+            Call Texto_Numero(Mid(Frm400x.lbl404b.Text, 14, 10))
+            wDataF = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
+        End If
+        ELmLinhas = 0
+        Cabec0 = 0
+        Linha_Atual_Pagina = 999
+        Pagina = 0
+        Cabec1 = "LISTAGEM DOS SALÁRIOS - " & RTrim(Frm200x.LBLEmpresa.Text)
+        Cabec2 = "REGISTRO  NOME" & Space(38) & "SALÁRIO ATUAL    ALTERAÇÃO         DE             PARA"
+        Cabec3 = "*"
+        nTabCAD = 0
+        Call ACCESS_DATASET("SELECT * FROM tabcad ORDER BY registro", "tabcad", "FOLHAnnn")
+        wTabCAD = xTabCAD
+        For iC = 0 To wTabCAD.Rows.Count - 1
+            xRow_CAD = wTabCAD.Rows(iC)
+            If ELselREG > 0 AndAlso Array.IndexOf(mselREG, CLng(xRow_CAD("registro")), 1, ELselREG) < 0 Then Continue For
+            Call ZeroAntes(xRow_CAD("registro"), 6)
+            Call PONTUA(Val(xRow_CAD("salariow") & ""), 2)
+            wLinha = CampoZero & "    " & Mid(RTrim(xRow_CAD("nome")) & Space(40), 1, 40) & Space(16 - Len(wwsNew(1))) & wwsNew(1)
+            Call Nova_Linha()
+            mLinhas(ELmLinhas) = wLinha
+            If Not Frm400x.chk405.Checked Then
+                nTabREG = 0
+                Call ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 5 AND op2 <> 7 AND registro = ? AND data1i >= ? AND data1i <= ? ORDER BY data1i", "tabreg", "FOLHAnnn", xRow_CAD("registro"), wDataI, wDataF)
+                For iR = 0 To xTabREG.Rows.Count - 1
+                    Call BarraData(xTabREG.Rows(iR)("data1i"), "I")
+                    wLinha = Space(66) & wd
+                    Call PONTUA(Val(xTabREG.Rows(iR)("ref1") & ""), 2)
+                    wLinha = wLinha & Space(15 - Len(wwsNew(1))) & wwsNew(1)
+                    Call PONTUA(Val(xTabREG.Rows(iR)("ref2") & ""), 2)
+                    wLinha = wLinha & Space(15 - Len(wwsNew(1))) & wwsNew(1)
+                    Call Nova_Linha()
+                    mLinhas(ELmLinhas) = wLinha
+                Next
+            End If
+        Next
+        Call Preenche_FrmPrint(0, 0, "", "", "", "", "")
+        FrmPRINTx.Text = "Lannelor - Listagem dos Salários"
+        FrmPRINTx.Show()
+        FrmPRINTx.Focus()
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

@@ -172,14 +172,17 @@ Partial Module SR_Preenche
             Case "EVENTOS_SALARIOS_LISTAGEM"
                 P400_Padrao(True, True, True)
                 P400_Linha(405, "Apenas o Salário Atual", "NÃO  (Serão listados todos os salários dos funcionários)")
-            Case "EVENTOS_SALARIOS_GRUPO"
-                P400_Padrao(False, True, False)
-                P400_Linha(405, "Limite Inferior do Salário Atual", "")
-                P400_Linha(406, "Limite Superior do Salário Atual", "")
+            Case "EVENTOS_SALARIOS_GRUPO", "EVENTOS_SALARIOS_CBO"
+                P400_Padrao(False, Opcao = "EVENTOS_SALARIOS_GRUPO", False)
+                P400_Linha(405, "Limite Inferior do Salário Atual", "R$ 0,00")
+                P400_Linha(406, "Limite Superior do Salário Atual", "R$ 99.999.999,99")
                 P400_Linha(407, "Data do Aumento do Salário", "")
                 P400_Linha(408, "Arredondamento", "0 - NÃO ARREDONDAR")
                 P400_Linha(409, "Admitidos no Período", "1 - Aumento Integral")
                 P400_Linha(410, "Percentual do Aumento", "")
+                P400_Linha(411, "Motivo do Aumento", "")
+                If Opcao = "EVENTOS_SALARIOS_CBO" Then P400_Linha(413, "CBO das Funções", "")
+                P400_Linha(414, "Gravar os Novos Salários", "NÃO")
             Case "EVENTOS_TRANSFERENCIA"
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Empresa Destino", "")
@@ -405,13 +408,13 @@ Partial Module SR_Preenche
             '----- Eventuais: férias, afastamentos, rescisão (2-1 ... 2-3)
             Case "RESCISAO_AVISOPREVIO_REGISTRO"
                 ' Line 5 turns to Trabalhado when ticked; line 11 is the type Teste_Erro_AVISOPREVIO_REGISTRO
-                ' asks for (3 or 4 when the employee gives notice).
+                ' asks for: 1 or 2 (reduced hours or days), 3 or 4 (given by the employee), 9 indemnified.
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Aviso Prévio", "Indenizado")
                 P400_Linha(407, "Final de Contrato de Experiência", "NÃO")
                 P400_Linha(408, "Data do Aviso Prévio", "")
                 P400_Linha(409, "Quem Deu o Aviso", "E - Empresa")
-                P400_Linha(411, "Tipo do Aviso Prévio (1, 2: redução de horas ou dias; 3, 4: pedido do empregado; 9: indenizado)", "?")
+                P400_Linha(411, "Tipo do Aviso Prévio (1 2 3 4 9)", "?")
             Case "RESCISAO_IMPRIMIR"
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Imprimir também o Termo de Quitação/Homologação", "NÃO")
