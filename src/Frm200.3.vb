@@ -462,8 +462,12 @@ Partial Public Class Frm200
 			Frm200x.gb_Extra.Visible = True
 		End If 
 		
-		' Until the company has at least one employee, this runs on every focus, rebuilding the
-		' database name, reconnecting and hiding most menus.
+	End Sub
+	
+	' Until the company has at least one employee, this runs on every return to the menu
+	' (Load_Frm200, also run by GotFocus), rebuilding the database name, reconnecting and hiding
+	' most menus.
+	Public Sub Frm200_Funcionarios_Cadastrados()
 		If Flag(2) = 0 Then
 			Call ZeroAntes(xRow_EMP("codigo"), 4)
 			Empresa_Codigo = CampoZero

@@ -437,6 +437,7 @@ Partial Module SR_LOAD
             End If
 
             Verifica_eSocial_s1299_noMes()
+            Frm200x.Frm200_Funcionarios_Cadastrados()
 
             Frm200x.Enabled = True
             Frm200x.Visible = True

@@ -15,6 +15,7 @@ Public Class ImplantacaoTestes
             wForm.Close()
         Next
         Declara.Implantando = 0
+        Declara.Frm200_Unload = 0
     End Sub
 
     <Fact>
