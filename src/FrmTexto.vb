@@ -649,6 +649,15 @@ Public Class FrmTexto
             End If
         End If
 
+        ' 9-1: the answer of the chosen line of FrmPara (code in columns 1-4, company in 35-40).
+        If Opcao1(ELop) = "PARAMETRO_ALTERA" Then
+            ELop = ELop - 1
+            SQLTEXTO = "UPDATE tabparat SET resposta = ? WHERE codigo = ? AND empresa = ?"
+            Gravacao_BANCODADOS(SQLTEXTO, "tabparat", "folhafix", RTrim(txtTexto.Text), Val(Mid(FrmParax.ListPara.Text, 1, 4)), Val(Mid(FrmParax.ListPara.Text, 35, 6)))
+            Preenche_Frmpara_ListPara()
+            FrmParax.Focus()
+        End If
+
         If Opcao1(ELop) = "EMPRESA_ESOCIAL_PROCESSO_FAP" Then 'AC-1133
             wwsNew(1) = Mid(FrmListx.ListSele.Text, 1, 1) & " = " & txtTexto.Text
             FrmEmpESocialx.lblProcessoFAP.Text = wwsNew(1)

@@ -10,6 +10,16 @@ Public Class EstadoTestes
     End Sub
 
 
+    ' Enter in the program's text box (FrmTexto) and its timer's turn.
+    Private Sub Digitar_no_FrmTexto(wTexto As String)
+        Declara.FrmTextox.txtTexto.Text = wTexto
+        GetType(FrmTexto).GetMethod("txtTexto_KeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Declara.FrmTextox, {Declara.FrmTextox.txtTexto, New System.Windows.Forms.KeyPressEventArgs(ChrW(13))})
+        Do While Declara.Resposta = 10301
+            System.Windows.Forms.Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
+
     ' The employee check of the main menu runs when the menu is shown (no GotFocus under Mono):
     ' with employees the eSocial panel opens; a company without employees hides the menus and
     ' its calculation asks for them first.
@@ -32,6 +42,38 @@ Public Class EstadoTestes
             wMenu.Menu_Calculo_Calculo.PerformClick()
         End Using
         Assert.Contains(Mensagens, Function(m) m.Contains("Cadastre primeiro os Funcionários"))
+        Call Fechar_Telas()
+    End Sub
+
+    ' Two days of FALTAS (verba 90) on R$ 4.800,00: 2 x 160,00; the day's salary is not counted
+    ' twice.
+    <Fact>
+    Public Sub Faltas_em_dias_pelo_valor_do_dia()
+        Gravar("UPDATE tabcad SET salariow = 480000 WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Gravar("INSERT INTO tabmov (situacao, registro, folha, folhatipo, folhaseq, verba, qtd, valor, origem) VALUES ('A', 1, 202403, 'N', 1, 90, 2, 0, 'M')", "tabmov", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK")
+            wMenu.Menu_Calculo_Calculo.PerformClick()
+        End Using
+        Assert.Equal(32000L, Verbas(1, "N")(90))
+        Call Fechar_Telas()
+    End Sub
+
+    ' 9-1 lists the parameters of the seeds; Enter on a line takes its new answer, which the
+    ' company's parameters (mPara1) then hold.
+    <Fact>
+    Public Sub Parametros_listados_e_alterados_pelo_menu_9_1()
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Diversos_Parametros.PerformClick()
+        Dim wLista = Declara.FrmParax.ListPara
+        Dim wLinha = wLista.Items.Cast(Of String).ToList().FindIndex(Function(l) l.StartsWith("0002"))
+        Assert.Contains("CENTROS DE CUSTO", CStr(wLista.Items(wLinha)))
+        wLista.SelectedIndex = wLinha
+        GetType(FrmPara).GetMethod("ListPara_KeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Declara.FrmParax, {wLista, New System.Windows.Forms.KeyPressEventArgs(ChrW(13))})
+        Assert.Equal(1, Declara.FrmTextox.txtTexto.MaxLength)
+        Digitar_no_FrmTexto("S")
+        Assert.Equal("S", Declara.mPara1(2))
+        Assert.StartsWith("0002  =  S ", CStr(wLista.Items(wLinha)))
         Call Fechar_Telas()
     End Sub
 End Class

@@ -64,9 +64,10 @@ Public Class ImplantacaoTestes
         Assert.Equal(1, CInt(wEmp("codigo")))
         Assert.Equal("EMPRESA TESTE LTDA", wEmp("razaosocial"))
         Assert.Equal("11222333000181", wEmp("cnpj"))
-        ' City and neighbourhood: the tabtab keys the address screen offered (acesso 2 and 3; 1 is the base version).
-        Assert.Equal(2, CInt(wEmp("cidade")))
-        Assert.Equal(3, CInt(wEmp("bairro")))
+        ' City and neighbourhood: the tabtab keys the address screen offered (acesso 12 and 13; 1 is the base
+        ' version, 2 to 11 the verba complements).
+        Assert.Equal(12, CInt(wEmp("cidade")))
+        Assert.Equal(13, CInt(wEmp("bairro")))
         Assert.Equal(5, CInt(wEmp("dissidio_mes")))
         Assert.True(IO.File.Exists("C:\Lannelor\Banco_de_Dados\F999999_0001.ACCDB"))
         ' The company base holds its eSocial record (classe 99, natureza 206-2) and the opening date.

@@ -26,6 +26,7 @@ Public Module Menu_Principal
         End If
         Declara.Frm200x = wMenu
         ' The load's steps besides the checks.
+        Declara.Frm200_Unload = 0
         Declara.Qtd_Linhas_Papel = 95
         Declara.OK = 1
         Declara.Versao_DB = 32
