@@ -46,6 +46,8 @@ Public Class Frm000u
         FolhaUSU_Tipo = xRow_EMP("folhatipo")
         FolhaUSU_SEQ = xRow_EMP("folhaseq")
         Frm200x = New Frm200
+        Call Preenche_LBLFOLHA()
+        Call Leitura_TabParaT(0)
         Frm200x.Show()
     End Sub
 End Class

@@ -9,6 +9,28 @@ Public Class EstadoTestes
         Call Empresa_com_Dois_Funcionarios()
     End Sub
 
+    ' The login (Frm000u) opens the company with its payroll month and parameters loaded, before
+    ' the main menu's load: that load (the expiry and licence checks) is kept from running by the
+    ' missing client row, on which it stops at its first line.
+    <Fact>
+    Public Sub Login_carrega_a_folha_atual_e_os_parametros_da_empresa()
+        Declara.FolhaUSU_DataI = "" : Declara.FolhaUSU_DataF = "" : Declara.FolhaUSU_Situacao = ""
+        Declara.mPara1(41) = ""
+        Declara.xRow_CLI = Nothing
+        Dim wUsuario As New Frm000u
+        wUsuario.Show()
+        wUsuario.txtUsuario.Text = "ADMIN"
+        wUsuario.txtSenha.Text = "ADMIN"
+        Assert.ThrowsAny(Of Exception)(Sub() wUsuario.cmdOK.PerformClick())
+        Assert.Equal("20240301", Declara.FolhaUSU_DataI)
+        Assert.Equal("20240331", Declara.FolhaUSU_DataF)
+        Assert.Equal("X", Declara.FolhaUSU_Situacao)
+        ' Parameter 041 (one advance a month) of the seeds.
+        Assert.Equal("1", Declara.mPara1(41))
+        Declara.Frm001x.Hide()
+        ' The menu window that failed to load leaves its messages in the queue.
+        System.Windows.Forms.Application.DoEvents()
+    End Sub
 
     ' Enter in the program's text box (FrmTexto) and its timer's turn.
     Private Sub Digitar_no_FrmTexto(wTexto As String)
