@@ -11,6 +11,7 @@ Public Class Frm000
         Base_Local = If(System.Configuration.ConfigurationManager.AppSettings("Base_Local"), "C:\Lannelor\Banco_de_Dados")
         LocalDB = Base_Local
         HojeInvertido = Format(Now, "yyyyMMdd")
+        HOJE = Format(Now, "ddMMyyyy")
         Frm000x = My.Forms.Frm000
         Frm000ux = My.Forms.Frm000u
         Frm001x = My.Forms.Frm001

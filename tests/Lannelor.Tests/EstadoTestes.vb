@@ -42,6 +42,37 @@ Public Class EstadoTestes
         Loop
     End Sub
 
+    ' HOJE as the start sets it (day first): 9-9-S-1 seals the open payroll with the support's
+    ' code, the day and the hour; the hour alone is refused.
+    <Fact>
+    Public Sub Lacrar_pelo_suporte_com_dia_e_hora_de_HOJE()
+        Dim wFecha As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler wFecha.Tick, Sub()
+                                    wFecha.Stop()
+                                    Declara.Frm000x.Close()
+                                End Sub
+        wFecha.Start()
+        Call Frm000.Main()
+        Assert.Equal(Format(Now, "ddMMyyyy"), Declara.HOJE)
+
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Diversos__Especiais_Suporte_Lacrar.PerformClick()
+        Assert.True(Declara.FrmTextox.Visible)
+        Using Responder("OK")
+            Digitar_no_FrmTexto(Mid(TimeOfDay.ToString("HH:mm:ss"), 1, 2))
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("ERRADA"))
+
+        wMenu.Menu_Diversos__Especiais_Suporte_Lacrar.PerformClick()
+        Using Responder("OK")
+            Digitar_no_FrmTexto(Format(Now, "dd") & TimeOfDay.ToString("HH"))
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("Folha Fechada Diretamente"))
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabfolhas WHERE folha = 202403", "tabfolhas", "FOLHAnnn")
+        Assert.Equal("L", Declara.xTabFolhas.Rows(0)("situacao"))
+        Call Fechar_Telas()
+    End Sub
+
     ' The employee check of the main menu runs when the menu is shown (no GotFocus under Mono):
     ' with employees the eSocial panel opens; a company without employees hides the menus and
     ' its calculation asks for them first.
