@@ -48,7 +48,7 @@ Partial Module SR_Gravacao
         If FrmFolhax.chkTipo1.Checked = True Then wTipo = "1"
         If FrmFolhax.chkTipoA.Checked = True Then wTipo = "A"
 
-        SQLTEXTO = "INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao, calculo_qtd, lacre_numero, lacre_data, lacre_hora, autenticacao) VALUES (?,?,1,'A',0,0,'0','0','0')"
+        SQLTEXTO = "INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao, calculo_qtd, lacre_numero, lacre_data, lacre_hora, autenticacao) VALUES (?,?,1,'X',0,0,'0','0','0')"
         Gravacao_BANCODADOS(SQLTEXTO, "tabfolhas", "FOLHAnnn", wFolha, wTipo)
 
         If ERRO <> "E" Then
@@ -76,15 +76,15 @@ Partial Module SR_Gravacao
     End Sub
 
     '----------------------------------------------------------------------------------------------
-    ' Reabertura da folha calculada (volta a Aberta) e da folha fechada (tira o lacre e volta a
-    ' Aberta, para ser recalculada).
+    ' Reabertura da folha calculada (volta a Aberta Total, "X", a marca que o cálculo 5-2 aceita) e
+    ' da folha fechada (tira o lacre e volta a Aberta, para ser recalculada).
     '----------------------------------------------------------------------------------------------
     Public Sub Gravacao_TabFolha_Calculo_Reabre()
         ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_TabFolha_Calculo_Reabre"
 
-        SQLTEXTO = "UPDATE tabfolhas SET situacao = 'A' WHERE acesso = ?"
+        SQLTEXTO = "UPDATE tabfolhas SET situacao = 'X' WHERE acesso = ?"
         Gravacao_BANCODADOS(SQLTEXTO, "tabfolhas", "FOLHAnnn", CLng(xRow_Folha("acesso")))
-        If ERRO <> "E" Then FolhaUSU_Situacao = "A"
+        If ERRO <> "E" Then FolhaUSU_Situacao = "X"
 
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
@@ -92,9 +92,9 @@ Partial Module SR_Gravacao
     Public Sub Gravacao_TabFolha_Lacrada_Reabre()
         ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_TabFolha_Lacrada_Reabre"
 
-        SQLTEXTO = "UPDATE tabfolhas SET situacao = 'A', lacre_numero = 0, lacre_data = '0', lacre_hora = '0', autenticacao = '0' WHERE acesso = ?"
+        SQLTEXTO = "UPDATE tabfolhas SET situacao = 'X', lacre_numero = 0, lacre_data = '0', lacre_hora = '0', autenticacao = '0' WHERE acesso = ?"
         Gravacao_BANCODADOS(SQLTEXTO, "tabfolhas", "FOLHAnnn", CLng(xRow_Folha("acesso")))
-        If ERRO <> "E" Then FolhaUSU_Situacao = "A"
+        If ERRO <> "E" Then FolhaUSU_Situacao = "X"
 
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub

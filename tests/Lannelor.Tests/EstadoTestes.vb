@@ -98,6 +98,28 @@ Public Class EstadoTestes
         Call Fechar_Telas()
     End Sub
 
+    ' A calculated payroll reopened by 1-1-7 carries the open mark that 5-2 calculates: the same
+    ' figures again, the payroll calculated once more.
+    <Fact>
+    Public Sub Folha_reaberta_e_calculada_de_novo_pelo_menu_5_2()
+        Using Responder("OK", "OK", "OK")
+            Call Calcular_Folha()
+        End Using
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Cadastro_Folha_Reabrir_Calculada.PerformClick()
+        Assert.Contains("Aberta", wMenu.LBLFolhaAtual_Situacao.Text)
+        Using Responder("OK", "OK", "OK")
+            wMenu.Menu_Calculo_Calculo.PerformClick()
+        End Using
+        Assert.DoesNotContain(Mensagens, Function(m) m.Contains("NÃO SERÁ PROCESSADO"))
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabfolhas WHERE folha = 202403", "tabfolhas", "FOLHAnnn")
+        Assert.Equal("C", Declara.xTabFolhas.Rows(0)("situacao"))
+        Assert.Equal(2, CInt(Declara.xTabFolhas.Rows(0)("calculo_qtd")))
+        Assert.Equal(51881L, Verbas(1, "N")(101))
+        Assert.Equal(193333L, Verbas(2, "N")(2))
+        Call Fechar_Telas()
+    End Sub
+
     ' Two days of FALTAS (verba 90) on R$ 4.800,00: 2 x 160,00; the day's salary is not counted
     ' twice.
     <Fact>
