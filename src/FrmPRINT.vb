@@ -1,6 +1,7 @@
 ''' <summary>
 ''' Janela de Impressão dos Relatórios. ListPrint mostra as linhas (Preenche_FrmPrint) e
-''' PrintDoc1 imprime, página a página, mLinhas(1 a ELmLinhas) com Qtd_Linhas_Papel linhas por
+''' PrintDoc1 imprime, página a página, as linhas que ela guardou de mLinhas (Linhas_Impressao: a
+''' volta à Tela Principal esvazia mLinhas antes da impressão) com Qtd_Linhas_Papel linhas por
 ''' página (". ." na coluna 121 quebra a página) e, na primeira página, o desenho posicionado
 ''' (mRetangulos, mPrtLineXY e mPrtTexto, em 1/100 de polegada).
 ''' </summary>
@@ -10,6 +11,7 @@ Partial Public Class FrmPRINT
     Private wProximaLinha As Integer
     Private wPaginaImpressa As Integer
     Private wFonteFator As Single = 1
+    Public Linhas_Impressao As New List(Of String)
 
     Private Sub cmdImprimir_Click(sender As Object, e As EventArgs) Handles cmdImprimir.Click
         Try
@@ -57,8 +59,8 @@ Partial Public Class FrmPRINT
         Dim wTamanho As Single = CSng(Math.Min(wAltura * 0.72 / 1.15, wArea.Width * 0.72 / (132 * 0.6)))
         Dim wLinha As Integer = 0
 
-        Do While wProximaLinha <= ELmLinhas
-            Dim wTexto As String = mLinhas(wProximaLinha) & ""
+        Do While wProximaLinha <= Linhas_Impressao.Count
+            Dim wTexto As String = Linhas_Impressao(wProximaLinha - 1)
             If Nova_Pagina(wTexto) Then
                 wProximaLinha += 1
                 If wLinha > 0 Then Exit Do
@@ -87,10 +89,10 @@ Partial Public Class FrmPRINT
         Loop
 
         ' Marcas de quebra no fim da lista não abrem página em branco.
-        Do While wProximaLinha <= ELmLinhas AndAlso Nova_Pagina(mLinhas(wProximaLinha) & "")
+        Do While wProximaLinha <= Linhas_Impressao.Count AndAlso Nova_Pagina(Linhas_Impressao(wProximaLinha - 1))
             wProximaLinha += 1
         Loop
-        e.HasMorePages = wProximaLinha <= ELmLinhas
+        e.HasMorePages = wProximaLinha <= Linhas_Impressao.Count
     End Sub
 
     Private Function Nova_Pagina(wTexto As String) As Boolean

@@ -340,7 +340,6 @@ Partial Module SR_EvitaDUP
             FolhaCALC = FolhaUSU
             Print_RET = 0
             nTabREG = 0
-            FrmPRINTx.Hide()
             Call Load_Frm200()
         End If
 

@@ -94,7 +94,8 @@ Partial Module SR_Preenche
     ''' mudar a orientação; nas listagens a orientação passa a paisagem quando alguma linha passa de
     ''' 132 colunas. wPaginaInicial maior que zero continua a numeração de páginas. wTitulo, quando
     ''' informado, é o título da janela e do documento; wCabecEmpresa/wCabecData/wCabecPagina e
-    ''' wColunas ("S"/"N") ficam na tela para a impressão, em mParaForm(401) a (404).
+    ''' wColunas ("S"/"N") ficam na tela para a impressão, em mParaForm(401) a (404). A tela guarda as
+    ''' linhas que imprime e fica à vista.
     ''' </summary>
     Public Sub Preenche_FrmPrint(ByVal wFormulario As Integer, ByVal wPaginaInicial As Integer, ByVal wCabecEmpresa As String, ByVal wCabecData As String, ByVal wCabecPagina As String, ByVal wTitulo As String, ByVal wColunas As String)
         ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_Preenche = Preenche_FrmPrint"
@@ -102,10 +103,12 @@ Partial Module SR_Preenche
         Dim wLargura As Integer = 0
         FrmPRINTx.ListPrint.BeginUpdate()
         FrmPRINTx.ListPrint.Items.Clear()
+        FrmPRINTx.Linhas_Impressao.Clear()
         For z9 As Integer = 1 To ELmLinhas
             Dim wLinha As String = RTrim(Mid(mLinhas(z9) & "", 1, 200))
             If Len(wLinha) > wLargura Then wLargura = Len(wLinha)
             FrmPRINTx.ListPrint.Items.Add(wLinha)
+            FrmPRINTx.Linhas_Impressao.Add(mLinhas(z9) & "")
         Next
         FrmPRINTx.ListPrint.EndUpdate()
 
@@ -123,6 +126,8 @@ Partial Module SR_Preenche
         mParaForm(402) = wCabecData
         mParaForm(403) = wCabecPagina
         mParaForm(404) = wColunas
+        ' Shown, as the program's own forms (FrmCC, FrmFuncao ...) show it after filling it.
+        FrmPRINTx.Show()
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub

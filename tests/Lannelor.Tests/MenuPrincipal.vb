@@ -25,6 +25,9 @@ Public Module Menu_Principal
             Declara.Acesso_TabGrupoUSU = 0
         End If
         Declara.Frm200x = wMenu
+        ' What Frm000u does after it creates the menu: the payroll month and the company's parameters.
+        Call SR_Preenche.Preenche_LBLFOLHA()
+        Call SR_Leitura.Leitura_TabParaT(0)
         ' The load's steps besides the checks.
         Declara.Frm200_Unload = 0
         Declara.Qtd_Linhas_Papel = 95

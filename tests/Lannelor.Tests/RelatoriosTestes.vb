@@ -14,19 +14,22 @@ Public Class RelatoriosTestes
 
     <Fact>
     Public Sub ContraCheques_impressos_com_nomes_verbas_e_liquidos()
-        Call SR_EvitaDUP.EvitaDUP_Menu_Relatorios_FolhaMes_ContraCheque_613()
-        ' What the company loop of EvitaDUP_Todas_Empresas runs for the pay slips (its return to
-        ' the main menu would run Frm200's load, which ends the program on the version expiry).
+        ' Menu 6-1-3, Frm400's Iniciar: the pay slips fill the print window, which stays shown
+        ' after the return to the main menu and prints what was built.
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Relatorios_FolhaMes_ContraCheque.PerformClick()
         Using Responder("OK", "OK", "OK")
-            Call SR_Imprimir.Imprimir_ContraCheque()
-            Call SR_Preenche.Preenche_FrmPrint(0, 0, "", "", "", "", "")
+            Declara.Frm400x.cmdIniciar.PerformClick()
         End Using
+        Assert.True(Declara.FrmPRINTx.Visible)
+        Assert.Equal(0, CInt(Declara.ELmLinhas))
         Dim wTexto As String = Imprimir_em_PDF()
         Assert.DoesNotContain("MEMÓRIA DE CÁLCULO", wTexto)
         For Each wEsperado In {"CONTRACHEQUE - Março / 2024", "ANA SOUZA", "BRUNO LIMA", "SALARIO", "INSS", "IRRF", "RISCO DE VIDA",
                                "5.000,00", "518,81", "335,15", "4.146,04", "1.933,33", "200,00", "170,81", "1.962,52"}
             Assert.Contains(wEsperado, wTexto)
         Next
+        Call Fechar_Telas()
     End Sub
 
     <Fact>
