@@ -125,6 +125,9 @@ Public Class FrmFun2
             If ERRO = "E" Then Exit Sub
             Gravacao_Funcionario_Inclusao()
             If ERRO = "E" Then Exit Sub
+            ' The address typed (tabreg 1/61 of the new registration, which the inclusion sets in
+            ' Acesso_TabCAD).
+            Gravacao_Funcionario_Endereco()
         End If
         Limpa_FrmFun2()
         FrmFun2x.Hide()

@@ -6,19 +6,8 @@
 Public Class FrmFunDadosFixos
 
     Private Sub FrmFunDadosFixos_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' The nationality and disability lists come from their tables.
-        If ListNacionalidade.Items.Count = 0 Then
-            Preenche_Matriz_Nacionalidade()
-            For z2 As Integer = 1 To ELww
-                ListNacionalidade.Items.Add(mWW(z2))
-            Next z2
-        End If
-        If ListDeficiente.Items.Count = 0 Then
-            Preenche_Matriz_Deficiencia()
-            For z2 As Integer = 0 To ElDeficiencia - 1
-                ListDeficiente.Items.Add(mDeficiencia(z2))
-            Next z2
-        End If
+        ' The coded lists and those that come from their tables.
+        Preenche_FrmFunDadosFixos_Listas()
     End Sub
 
     Private Sub txtNome_GotFocus(sender As Object, e As EventArgs) Handles txtNome.GotFocus
@@ -101,6 +90,7 @@ Public Class FrmFunDadosFixos
         Teste_Erro_FrmFunDadosFixos(999)
         If ERRO = "E" Then Exit Sub
         FrmFunDadosFixosx.Hide()
+        Preenche_FrmFun2_ListDadosI_Digitado()
         Volta_FrmFun2()
     End Sub
 

@@ -272,6 +272,36 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        '----- Cadastro de funcionários (i21): the choice goes to its line of FrmFun2's lists, in the
+        ' positions Gravacao_Funcionario_Inclusao reads (code first; hours at 24-26 and 28-29).
+        If Mid(wPasso, 1, 8) = "FRMFUN2_" Then
+            Dim wEscolha As String = RTrim(Mid(wItens(0), 1, 200))
+            Dim wHoras As String = FrmFun2x.ListVariavel2.Items(3)
+            Select Case wPasso
+                Case "FRMFUN2_FILIAL" : FrmFun2x.ListVariavel1.Items(0) = wEscolha
+                Case "FRMFUN2_CC" : FrmFun2x.ListVariavel1.Items(1) = wEscolha
+                Case "FRMFUN2_LT" : FrmFun2x.ListVariavel1.Items(2) = wEscolha
+                Case "FRMFUN2_HORARIO" : FrmFun2x.ListVariavel1.Items(3) = wEscolha
+                Case "FRMFUN2_SINDICATO" : FrmFun2x.ListVariavel2.Items(0) = wEscolha
+                Case "FRMFUN2_FUNCAO" : FrmFun2x.ListVariavel2.Items(1) = wEscolha
+                Case "FRMFUN2_HORASTRAB"
+                    Call ZeroAntes(Val(wEscolha), 3)
+                    FrmFun2x.ListVariavel2.Items(3) = Mid(wHoras, 1, 23) & CampoZero & Mid(wHoras, 27)
+                Case "FRMFUN2_HORASTRAB_SEMANAL"
+                    Call ZeroAntes(Val(wEscolha), 2)
+                    FrmFun2x.ListVariavel2.Items(3) = Mid(wHoras, 1, 27) & CampoZero
+                Case "FRMFUN2_VINCULO" : FrmFun2x.ListOutros.Items(0) = wEscolha
+                Case "FRMFUN2_AGENTENOCIVO" : FrmFun2x.ListOutros.Items(1) = wEscolha
+                Case "FRMFUN2_CATEGORIA" : FrmFun2x.ListEsocial.Items(0) = wEscolha
+            End Select
+            Opcao1(ELop) = ""
+            ELop -= 1
+            FrmListx.Hide()
+            FrmFun2x.Show()
+            FrmFun2x.Focus()
+            GoTo SAI_Rotina
+        End If
+
         If Mid(wPasso, 1, 10) = "FRMREGSEL_" Then
             ' A filter of the employee selection: the list of employees is filled again.
             Call Lista_Selecoes(wItens)

@@ -72,7 +72,9 @@ Partial Module SR_EvitaDUP
 
         mParaForm(20) = "ESOCIAL=01"
         mParaForm(1) = "CENTRO" : mParaForm(2) = "*" : mParaForm(3) = "120" : mParaForm(4) = "280"
-        mParaForm(41) = "LISTSELE" : mParaForm(80) = "" : mParaForm(82) = "1" : mParaForm(83) = "1"
+        mParaForm(41) = "LISTSELE" : mParaForm(80) = "1" : mParaForm(82) = "1" : mParaForm(83) = "1"
+        mParaForm(11) = "Lannelor: Cadastro de Funcionário: e-Social"
+        mParaForm(12) = "Escolha a CATEGORIA do Trabalhador (Tabela 01 do eSocial)"
         ELop += 1
         Opcao1(ELop) = "FRMFUN2_CATEGORIA"
         w1s = "999999"

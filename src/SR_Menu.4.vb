@@ -48,8 +48,15 @@ Partial Module SR_Menu
                     mParaForm(4) = "*"
                     mParaForm(80) = "1"
                     mParaForm(20) = "VINCULOS"
+                    mParaForm(11) = "Lannelor: Cadastro de Funcionário: VÍNCULO"
+                    mParaForm(12) = "Escolha o VÍNCULO do Funcionário"
+                    mParaForm(41) = "LISTSELE"
+                    ELop = ELop + 1
+                    Opcao1(ELop) = "FRMFUN2_VINCULO"
 
                     Call LOAD_FrmLIST()
+                    FrmListx.Show()
+                    FrmListx.Focus()
                 End If
             End If
         End If

@@ -69,10 +69,21 @@ Partial Module SR_Menu
         If ERRO <> "E" Then
             Call Preenche_Help_MENU()
             Call Ordem_Servico()
+            Call Verifica_Qtd_Filial_CC_LT_Sindicato_Horario()
             Call Limpa_FrmFun2()
             FrmFun2x.cmdGravar.Visible = True
             FrmFun2x.cmdProxima.Visible = True
             FrmFun2x.cmdOutraMat.Visible = False
+            ' An alteration or consultation before this one left the groups hidden, the
+            ' registration locked and (consultation) the menus off.
+            For Each wGrupo As Control In FrmFun2x.Controls
+                If TypeOf wGrupo Is GroupBox Then wGrupo.Visible = True
+            Next
+            For Each wItem As MenuItem In FrmFun2x.Menu.MenuItems
+                wItem.Enabled = True
+            Next
+            FrmFun2x.txtREG.Enabled = True
+            FrmFun2x.cmdHELP.Visible = True
             Call Unload_Menu_Principal()
             FrmFun2x.Show()
             FrmFun2x.Focus()

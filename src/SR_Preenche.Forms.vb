@@ -591,15 +591,37 @@ Partial Module SR_Preenche
         ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_Preenche = Preenche_FrmFun2_ListDadosI_Gravado"
 
         Call Leitura_TABCAD_1REG(Acesso_TabCAD)
-        FrmFun2x.ListDadosI.Items.Clear()
-        FrmFun2x.ListDadosI.Items.Add("Nome: " & RTrim(Preenche_Campo(xRow_CAD, "nome")) & "   (" & RTrim(Preenche_Campo(xRow_CAD, "nomeresumido")) & ")")
-        FrmFun2x.ListDadosI.Items.Add("Nascimento: " & Preenche_Data_Barras(Preenche_Campo(xRow_CAD, "datanascimento")) & "    Admissão: " & Preenche_Data_Barras(Preenche_Campo(xRow_CAD, "dataadmissao")))
-        FrmFun2x.ListDadosI.Items.Add("CPF: " & RTrim(Preenche_Campo(xRow_CAD, "cpf")) & "    Sexo: " & Preenche_Campo(xRow_CAD, "sexo") & "    Estado Civil: " & Preenche_Campo(xRow_CAD, "estadocivil") & "    Raça: " & Preenche_Campo(xRow_CAD, "raca"))
-        FrmFun2x.ListDadosI.Items.Add("Mãe: " & RTrim(Preenche_Campo(xRow_CAD, "nomemae")) & "    Pai: " & RTrim(Preenche_Campo(xRow_CAD, "nomepai")))
-        FrmFun2x.ListDadosI.Items.Add("Grau Instrução: " & Preenche_Campo(xRow_CAD, "grauinstrucao") & "    Nacionalidade: " & Preenche_Campo(xRow_CAD, "nacionalidade") & "    Deficiente: " & Preenche_Campo(xRow_CAD, "deficiente"))
+        Preenche_ListDadosI(RTrim(Preenche_Campo(xRow_CAD, "nome")), RTrim(Preenche_Campo(xRow_CAD, "nomeresumido")), Preenche_Data_Barras(Preenche_Campo(xRow_CAD, "datanascimento")), Preenche_Data_Barras(Preenche_Campo(xRow_CAD, "dataadmissao")),
+                            RTrim(Preenche_Campo(xRow_CAD, "cpf")), Preenche_Campo(xRow_CAD, "sexo"), Preenche_Campo(xRow_CAD, "estadocivil"), Preenche_Campo(xRow_CAD, "raca"), RTrim(Preenche_Campo(xRow_CAD, "nomemae")), RTrim(Preenche_Campo(xRow_CAD, "nomepai")),
+                            Preenche_Campo(xRow_CAD, "grauinstrucao"), Preenche_Campo(xRow_CAD, "nacionalidade"), Preenche_Campo(xRow_CAD, "deficiente"))
         If Preenche_Campo(xRow_CAD, "situacao") = "D" Then FrmFun2x.ListDadosI.Items.Add("Demitido em " & Preenche_Data_Barras(Preenche_Campo(xRow_CAD, "datademissao")) & "    Motivo: " & Preenche_Campo(xRow_CAD, "motivodemissao"))
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>
+    ''' Dados iniciais digitados na tela de dados fixos (FrmFunDadosFixosx) na lista da tela do
+    ''' funcionário (os códigos das listas escolhidas).
+    ''' </summary>
+    Public Sub Preenche_FrmFun2_ListDadosI_Digitado()
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_Preenche = Preenche_FrmFun2_ListDadosI_Digitado"
+
+        With FrmFunDadosFixosx
+            Preenche_ListDadosI(RTrim(.txtNome.Text), RTrim(.txtNomePeq.Text), .txtDataNasc.Text, .txtDataAdmissao.Text, RTrim(.txtCPF.Text), Mid(.ListSexo.Text, 1, 1), Mid(.ListEstCivil.Text, 1, 1),
+                                Mid(.ListRaca.Text, 1, 1), RTrim(.txtNomeMae.Text), RTrim(.txtNomePai.Text), Mid(.ListGrauI.Text, 1, 2), Mid(.ListNacionalidade.Text, 1, 2), Mid(.ListDeficiente.Text, 1, 1))
+        End With
+
+        ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    Private Sub Preenche_ListDadosI(ByVal wNome As String, ByVal wNomeResumido As String, ByVal wNasc As String, ByVal wAdm As String, ByVal wCPF As String, ByVal wSexo As String, ByVal wCivil As String,
+                                    ByVal wRaca As String, ByVal wMae As String, ByVal wPai As String, ByVal wGrau As String, ByVal wNacionalidade As String, ByVal wDeficiente As String)
+        FrmFun2x.ListDadosI.Items.Clear()
+        FrmFun2x.ListDadosI.Items.Add("Nome: " & wNome & "   (" & wNomeResumido & ")")
+        FrmFun2x.ListDadosI.Items.Add("Nascimento: " & wNasc & "    Admissão: " & wAdm)
+        FrmFun2x.ListDadosI.Items.Add("CPF: " & wCPF & "    Sexo: " & wSexo & "    Estado Civil: " & wCivil & "    Raça: " & wRaca)
+        FrmFun2x.ListDadosI.Items.Add("Mãe: " & wMae & "    Pai: " & wPai)
+        FrmFun2x.ListDadosI.Items.Add("Grau Instrução: " & wGrau & "    Nacionalidade: " & wNacionalidade & "    Deficiente: " & wDeficiente)
     End Sub
 
     ''' <summary>
@@ -784,6 +806,7 @@ Partial Module SR_Preenche
     Public Sub Preenche_FrmFunDadosFixos_Gravado()
         ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_Preenche = Preenche_FrmFunDadosFixos_Gravado"
 
+        Call Preenche_FrmFunDadosFixos_Listas()
         With FrmFunDadosFixosx
             .lblNome1.Text = "Registro: " & Preenche_Campo(xRow_CAD, "registro")
             .txtNome.Text = RTrim(Preenche_Campo(xRow_CAD, "nome"))
@@ -805,6 +828,34 @@ Partial Module SR_Preenche
         End With
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>
+    ''' As listas da tela de dados fixos, uma vez: os códigos que a inclusão grava (sexo, raça e
+    ''' estado civil como o eSocial os converte, sangue nas colunas 5-7, primeiro emprego) e as
+    ''' tabelas de grau de instrução, nacionalidade e deficiência.
+    ''' </summary>
+    Public Sub Preenche_FrmFunDadosFixos_Listas()
+        With FrmFunDadosFixosx
+            If .ListSexo.Items.Count > 0 Then Exit Sub
+            .ListSexo.Items.AddRange({"M - Masculino", "F - Feminino"})
+            .ListRaca.Items.AddRange({"2 - Branca", "4 - Preta", "8 - Parda", "6 - Amarela", "1 - Indígena", "9 - Não Informada"})
+            .ListEstCivil.Items.AddRange({"1 - Solteiro", "2 - Casado", "3 - Divorciado", "4 - Separado", "5 - Viúvo"})
+            .ListSangue.Items.AddRange({"1 - A+", "2 - A-", "3 - B+", "4 - B-", "5 - AB+", "6 - AB-", "7 - O+", "8 - O-"})
+            .ListEmprego.Items.AddRange({"N - Não é o Primeiro Emprego", "S - Primeiro Emprego"})
+            Call Preenche_Matriz_GrauInstrucao()
+            For z9 As Integer = 1 To ELww
+                .ListGrauI.Items.Add(mWW(z9))
+            Next
+            Call Preenche_Matriz_Nacionalidade()
+            For z9 As Integer = 1 To ELww
+                .ListNacionalidade.Items.Add(mWW(z9))
+            Next
+            Call Preenche_Matriz_Deficiencia()
+            For z9 As Integer = 0 To ElDeficiencia - 1
+                .ListDeficiente.Items.Add(mDeficiencia(z9))
+            Next
+        End With
     End Sub
 
     ''' <summary>

@@ -880,3 +880,97 @@ INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '226-7', 
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '232-1', 'SOCIEDADE UNIPESSOAL DE ADVOCACIA');
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '306-9', 'FUNDACAO PRIVADA');
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '399-9', 'ASSOCIACAO PRIVADA');
+
+-- =================================================================================================
+-- Cadastro de funcionarios (i21): the lists of the employee's screens, tabtabx in lannelorx ("codigo - nome").
+-- 504 nacionalidade and 505 grau de instrucao (2 digits, tabcad nacionalidade/grauinstrucao; 10 = brasileira,
+-- as the eSocial events read it); 509 vinculo (3 digits, tabcad vinculo; the codes EvitaDUP_Qual_Categoria
+-- knows, textomemo as SR_Folha reads it); 601 eSocial tabela 01, categoria do trabalhador (3 digits, tabcad
+-- esocial_tab01_categoria); 607 agente nocivo (1 digit, tabcad agentenocivo: the SEFIP ocorrencia, 2-4 and 6-8
+-- the special retirement at 15, 20, 25 years); 502 parentesco of the dependants (Preenche_Matriz_TabTabX:
+-- codigo, tabdep relacao, and textomemo, the eSocial tpDep).
+-- =================================================================================================
+
+-- BASE: lannelorx
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '10', 'BRASILEIRA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '20', 'NATURALIZADO BRASILEIRO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '21', 'ARGENTINA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '22', 'BOLIVIANA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '23', 'CHILENA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '24', 'PARAGUAIA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '25', 'URUGUAIA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '26', 'VENEZUELANA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '27', 'COLOMBIANA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '28', 'PERUANA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '30', 'ALEMA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '35', 'ESPANHOLA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '36', 'NORTE-AMERICANA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '37', 'FRANCESA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '39', 'ITALIANA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '40', 'HAITIANA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '41', 'JAPONESA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '42', 'CHINESA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '45', 'PORTUGUESA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '50', 'OUTRAS NACIONALIDADES');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 505, '01', 'ANALFABETO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 505, '02', 'ATE O 5O. ANO INCOMPLETO DO ENSINO FUNDAMENTAL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 505, '03', '5O. ANO COMPLETO DO ENSINO FUNDAMENTAL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 505, '04', 'DO 6O. AO 9O. ANO DO ENSINO FUNDAMENTAL INCOMPLETO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 505, '05', 'ENSINO FUNDAMENTAL COMPLETO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 505, '06', 'ENSINO MEDIO INCOMPLETO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 505, '07', 'ENSINO MEDIO COMPLETO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 505, '08', 'EDUCACAO SUPERIOR INCOMPLETA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 505, '09', 'EDUCACAO SUPERIOR COMPLETA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 505, '10', 'POS-GRADUACAO COMPLETA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 505, '11', 'MESTRADO COMPLETO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 505, '12', 'DOUTORADO COMPLETO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 509, '010', 'EMPREGADO CLT - EMPREGADOR PESSOA JURIDICA - PRAZO INDETERMINADO', '010');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 509, '012', 'MENOR APRENDIZ', '012');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 509, '014', 'EMPREGADO DOMESTICO', '014');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 509, '015', 'EMPREGADO CLT - EMPREGADOR PESSOA FISICA - PRAZO INDETERMINADO', '015');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 509, '020', 'TRABALHADOR RURAL CLT - EMPREGADOR PESSOA JURIDICA', '020');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 509, '025', 'TRABALHADOR RURAL CLT - EMPREGADOR PESSOA FISICA', '025');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 509, '040', 'TRABALHADOR AVULSO', '040');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 509, '050', 'TRABALHADOR TEMPORARIO', '050');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 509, '060', 'EMPREGADO CLT - PRAZO DETERMINADO', '060');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 509, '080', 'DIRETOR SEM VINCULO EMPREGATICIO COM FGTS', '080');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 509, '081', 'DIRETOR SEM VINCULO EMPREGATICIO SEM FGTS', '081');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 509, '102', 'ESTAGIARIO', '102');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '101', 'EMPREGADO - GERAL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '102', 'EMPREGADO - TRABALHADOR RURAL POR PEQUENO PRAZO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '103', 'EMPREGADO - APRENDIZ');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '104', 'EMPREGADO - DOMESTICO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '105', 'EMPREGADO - CONTRATO A TERMO FIRMADO NOS TERMOS DA LEI 9.601/1998');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '106', 'TRABALHADOR TEMPORARIO - CONTRATO NOS TERMOS DA LEI 6.019/1974');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '111', 'EMPREGADO - CONTRATO DE TRABALHO INTERMITENTE');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '201', 'TRABALHADOR AVULSO PORTUARIO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '202', 'TRABALHADOR AVULSO NAO PORTUARIO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '701', 'CONTRIBUINTE INDIVIDUAL - AUTONOMO EM GERAL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '711', 'CONTRIBUINTE INDIVIDUAL - TRANSPORTADOR AUTONOMO DE PASSAGEIROS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '712', 'CONTRIBUINTE INDIVIDUAL - TRANSPORTADOR AUTONOMO DE CARGA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '721', 'CONTRIBUINTE INDIVIDUAL - DIRETOR NAO EMPREGADO, COM FGTS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '722', 'CONTRIBUINTE INDIVIDUAL - DIRETOR NAO EMPREGADO, SEM FGTS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '723', 'CONTRIBUINTE INDIVIDUAL - EMPRESARIO, SOCIO E MEMBRO DE CONSELHO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '731', 'CONTRIBUINTE INDIVIDUAL - COOPERADO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '741', 'CONTRIBUINTE INDIVIDUAL - MICROEMPREENDEDOR INDIVIDUAL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '781', 'MINISTRO DE CONFISSAO RELIGIOSA OU MEMBRO DE VIDA CONSAGRADA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '901', 'ESTAGIARIO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '902', 'MEDICO RESIDENTE');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '903', 'BOLSISTA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 607, '1', 'NAO EXPOSICAO A AGENTE NOCIVO - JA ESTEVE EXPOSTO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 607, '2', 'EXPOSICAO A AGENTE NOCIVO - APOSENTADORIA ESPECIAL AOS 15 ANOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 607, '3', 'EXPOSICAO A AGENTE NOCIVO - APOSENTADORIA ESPECIAL AOS 20 ANOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 607, '4', 'EXPOSICAO A AGENTE NOCIVO - APOSENTADORIA ESPECIAL AOS 25 ANOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 607, '5', 'MAIS DE UM VINCULO - NAO EXPOSICAO A AGENTE NOCIVO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 607, '6', 'MAIS DE UM VINCULO - APOSENTADORIA ESPECIAL AOS 15 ANOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 607, '7', 'MAIS DE UM VINCULO - APOSENTADORIA ESPECIAL AOS 20 ANOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 607, '8', 'MAIS DE UM VINCULO - APOSENTADORIA ESPECIAL AOS 25 ANOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 502, '11', 'CONJUGE', '01');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 502, '12', 'COMPANHEIRO(A) COM FILHO OU COM VIDA EM COMUM HA MAIS DE 5 ANOS', '02');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 502, '21', 'FILHO(A) OU ENTEADO(A)', '03');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 502, '22', 'FILHO(A) OU ENTEADO(A) UNIVERSITARIO(A) ATE 24 ANOS', '04');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 502, '31', 'IRMAO(A), NETO(A) OU BISNETO(A) SOB GUARDA JUDICIAL', '06');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 502, '41', 'PAIS, AVOS E BISAVOS', '09');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 502, '51', 'MENOR POBRE SOB GUARDA JUDICIAL', '10');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 502, '61', 'PESSOA ABSOLUTAMENTE INCAPAZ SOB TUTELA OU CURATELA', '11');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 502, '71', 'EX-CONJUGE', '12');

@@ -267,6 +267,28 @@ Partial Module sr_Diversos
         FrmFun2x.ListOutros.Items.Clear()
         FrmFun2x.ListMovFixo.Items.Clear()
 
+        ' The lines a new registration starts with, in the positions the inclusion reads (code
+        ' first; "000000" or "???" until chosen). A filial, centre, place, schedule, union or hours
+        ' that is the only one recorded (Verifica_Qtd_Filial_CC_LT_Sindicato_Horario) is already in.
+        FrmFun2x.ListVariavel1.Items.Add(IIf(QtdReg1_Filial = 1, mQtdRegU(1), "000000 - Filial ??????"))
+        FrmFun2x.ListVariavel1.Items.Add(IIf(QtdReg1_CC = 1, mQtdRegU(2), "000000 - Centro Custo ??????"))
+        FrmFun2x.ListVariavel1.Items.Add(IIf(QtdReg1_LT = 1, mQtdRegU(3), "000000 - Local de Trabalho ??????"))
+        FrmFun2x.ListVariavel1.Items.Add(IIf(QtdReg1_Horario = 1, mQtdRegU(4), "000000 - Horário ??????"))
+        FrmFun2x.ListVariavel2.Items.Add(IIf(QtdReg1_SIND = 1, mQtdRegU(5), "000000 - Sindicato ??????"))
+        FrmFun2x.ListVariavel2.Items.Add("000000 - Função ??????")
+        FrmFun2x.ListVariavel2.Items.Add("Salário: R$ 0,00")
+        FrmFun2x.ListVariavel2.Items.Add("Horas Trab Mes/Semana: " & IIf(QtdReg1_HorasMes = 1, mQtdRegU(6), "???") & "/" & IIf(QtdReg1_HorasSem = 1, mQtdRegU(7), "??"))
+        FrmFun2x.ListVariavel2.Items.Add("Tipo de Salário: M - Mensalista")
+        FrmFun2x.ListVariavel3.Items.Add("Periculosidade: 0,00%")
+        FrmFun2x.ListVariavel3.Items.Add("Insalubridade:  0,00%")
+        FrmFun2x.ListVariavel3.Items.Add("Risco de Vida:  0,00%")
+        FrmFun2x.ListOutros.Items.Add("000 - Vínculo ??????")
+        FrmFun2x.ListOutros.Items.Add("0 - Agente Nocivo")
+        FrmFun2x.ListOutros.Items.Add("000 = PAGAMENTO NO CAIXA DA EMPRESA")
+        FrmFun2x.ListOutros.Items.Add("Vale Transporte: NENHUM")
+        FrmFun2x.ListOutros.Items.Add("Contrato de Experiencia: NÃO")
+        FrmFun2x.ListEsocial.Items.Add("000 - Categoria eSocial ??????")
+
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 

@@ -1,0 +1,156 @@
+Imports System.Windows.Forms
+
+''' <summary>
+''' The company of Folha_de_Teste with what the employee's screens choose from (a union, two
+''' schedules, two cost centres, a city and its neighbourhood), the client row the start leaves
+''' (the licence checks of the menus read it), and the steps a user takes in the screens: a line
+''' ticked in FrmList, a value typed in FrmTexto, Enter in a box.
+''' </summary>
+Public Module Cadastro_de_Teste
+
+    Public Sub Empresa_para_Cadastro()
+        Call Empresa_com_Dois_Funcionarios()
+        Gravar("INSERT INTO tabsind (situacao, nome, codigo) VALUES ('A', 'SIND PADEIROS', '1')", "tabsind", "folhafix")
+        Gravar("INSERT INTO tabhorario (situacao, horario, nome) VALUES ('A', 1, '08:00 12:00 13:00 17:00')", "tabhorario", "folhafix")
+        Gravar("INSERT INTO tabhorario (situacao, horario, nome) VALUES ('A', 2, '09:00 13:00 14:00 18:00')", "tabhorario", "folhafix")
+        Gravar("INSERT INTO tabcc (situacao, codigo, nome) VALUES ('A', 'ADM', 'ADMINISTRACAO')", "tabcc", "FOLHAnnn")
+        Gravar("INSERT INTO tabcc (situacao, codigo, nome) VALUES ('A', 'PROD', 'PRODUCAO')", "tabcc", "FOLHAnnn")
+        Gravar("INSERT INTO tabtab (situacao, tabela, codigo, nome) VALUES ('A', 1, '3550308', 'SAO PAULO')", "tabtab", "folhafix")
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = 1", "tabtab", "folhafix")
+        Call SubRot.ZeroAntes(Declara.xTabTab.Rows(0)("acesso"), 6)
+        Gravar("INSERT INTO tabtab (situacao, tabela, codigo, nome) VALUES ('A', 2, '" & Declara.CampoZero & "', 'MOOCA')", "tabtab", "folhafix")
+        Gravar("UPDATE tabempresas SET estado = 'SP', peradianta = '40'", "tabempresas", "folhafix")
+        Call SR_Leitura.Leitura_TabEmpresas(1, "codigo")
+        Declara.xRow_EMP = Declara.xTabEmpresas.Rows(0)
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabclientes WHERE cliente_codigo = 999999", "tabclientes", "lannelorx")
+        Declara.xRow_CLI = Declara.xTabCLI.Rows(0)
+        ' The company's parameter 2: it uses cost centres.
+        Declara.mPara1(2) = "S"
+        Declara.ELop = 0
+    End Sub
+
+    ''' <summary>Pumps the windows' messages (the screens' timers) until wFeito or 5 seconds.</summary>
+    Public Sub Esperar(wFeito As Func(Of Boolean))
+        For wVez As Integer = 1 To 100
+            Application.DoEvents()
+            If wFeito() Then Exit Sub
+            Threading.Thread.Sleep(50)
+        Next
+    End Sub
+
+    ''' <summary>Ticks in FrmList the line that holds wTexto and confirms; its timer hands the line back.</summary>
+    Public Sub Escolher(wTexto As String, ParamArray wRespostas() As String)
+        Dim wLista = Declara.FrmListx.ListSele
+        Dim wLinha As Integer = wLista.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.ToString().Contains(wTexto))
+        Assert.True(wLinha >= 0, wTexto & " not in " & Declara.FrmListx.Text & ": " & String.Join(" | ", wLista.Items.Cast(Of Object)))
+        wLista.SelectedIndex = wLinha
+        wLista.SetItemChecked(wLinha, True)
+        Using Responder(wRespostas)
+            Declara.FrmListx.cmdFinal.PerformClick()
+            Esperar(Function() Declara.Resposta <> 10501)
+        End Using
+    End Sub
+
+    ''' <summary>Types wTexto in FrmTexto and Enter; its timer hands the value back.</summary>
+    Public Sub Digitar(wTexto As String, ParamArray wRespostas() As String)
+        Declara.FrmTextox.txtTexto.Text = wTexto
+        Using Responder(wRespostas)
+            Enter(Declara.FrmTextox.txtTexto)
+            Esperar(Function() Declara.Resposta <> 10301)
+        End Using
+    End Sub
+
+    Public Sub Enter(wCaixa As Control)
+        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wCaixa, {New KeyPressEventArgs(ChrW(13))})
+    End Sub
+
+    ''' <summary>1-2-1 behind the licence notice up to FrmFun2 with the registration and the dados iniciais.</summary>
+    Public Sub Incluir_Dados_Iniciais(wRegistro As String, wNome As String, wCPF As String)
+        Call SR_Menu.Rotina_MENU_Frm200_Cadastro_Funcionarios_Inclusao_121()
+        Dim wFun2 = Declara.FrmFun2x
+        wFun2.txtREG.Text = wRegistro
+        Enter(wFun2.txtREG)
+        With Declara.FrmFunDadosFixosx
+            .txtNome.Text = wNome
+            .txtNomeMae.Text = "MARIA DIAS"
+            .txtCPF.Text = wCPF
+            .txtDataNasc.Text = "10051990"
+            .txtDataAdmissao.Text = "04032024"
+            .ListSexo.SelectedIndex = 1
+            .ListRaca.SelectedIndex = 2
+            .ListEstCivil.SelectedIndex = 0
+            .ListGrauI.SelectedIndex = 6
+            .ListNacionalidade.SelectedIndex = 0
+            .cmdVoltarcomTeste.PerformClick()
+        End With
+    End Sub
+
+    Public Function Cadastro(wRegistro As Integer) As DataRow
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = ?", "tabcad", "FOLHAnnn", wRegistro)
+        Assert.Equal(1, Declara.xTabCAD.Rows.Count)
+        Return Declara.xTabCAD.Rows(0)
+    End Function
+End Module
+
+''' <summary>Menu 1-2: inclusion, alteration and the other jobs of the employee's record.</summary>
+Public Class CadastroFuncionariosTestes
+    Implements IDisposable
+
+    Public Sub New()
+        Call Empresa_para_Cadastro()
+        Call Abrir_Menu_Principal()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Call Fechar_Telas()
+    End Sub
+
+    ' 1-2-1 through the screens: the menu stops at the licence notice of the unregistered client;
+    ' behind it, the registration, dados iniciais, address and the lists of FrmFun2, and Gravar.
+    <Fact>
+    Public Sub Inclusao_pelas_telas_grava_o_funcionario_e_o_endereco()
+        Using Responder("OK", "OK")
+            Declara.Frm200x.Menu_Cadastro_Funcionarios_Inclusao.PerformClick()
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("12001") Or m.Contains("12002"))
+        Assert.False(Declara.FrmFun2x.Visible)
+
+        Call Incluir_Dados_Iniciais("10", "CARLA DIAS", "39053344705")
+        Dim wFun2 = Declara.FrmFun2x
+        Assert.Equal("Nome: CARLA DIAS   ()", wFun2.ListDadosI.Items(0))
+
+        wFun2.Menu_Cadastro_Enderecos.PerformClick()
+        With Declara.FrmEnderecox
+            .txtEndereco.Text = "RUA DAS FLORES"
+            .txtNumero.Text = "100"
+            .txtCEP.Text = "01001000"
+            ' The only city and neighbourhood recorded are already chosen.
+            .cmdVoltarcomTeste.PerformClick()
+        End With
+        wFun2.Menu_Cadastro_Variaveis_CC.PerformClick() : Escolher("PROD")
+        wFun2.Menu_Cadastro_Variaveis_Horario.PerformClick() : Escolher("09:00")
+        wFun2.Menu_Cadastro_Variaveis_Funcao.PerformClick() : Escolher("PADEIRO")
+        wFun2.Menu_Cadastro_Variaveis_HorasTrab.PerformClick() : Escolher("220")
+        wFun2.Menu_Cadastro_Variaveis_HorasTrab_Semanal.PerformClick() : Escolher("44")
+        wFun2.Menu_Cadastro_Vinculo.PerformClick() : Escolher("010 ")
+        wFun2.Menu_Cadastro_Variaveis_eSocial_Categoria.PerformClick() : Escolher("101 ")
+        wFun2.Menu_Cadastro_Variaveis_AgenteNocivo.PerformClick() : Escolher("4 - ")
+        wFun2.Menu_Cadastro_Variaveis_Salario.PerformClick() : Digitar("2500,00")
+        wFun2.Menu_Cadastro_Variaveis_Periculosidade.PerformClick() : Digitar("3000")
+        Assert.Equal("000001 - SIND PADEIROS", wFun2.ListVariavel2.Items(0))
+        Using Responder("OK", "OK", "OK")
+            wFun2.cmdGravar.PerformClick()
+        End Using
+        Assert.False(wFun2.Visible)
+
+        Dim wCad = Cadastro(10)
+        For Each wCampo In {"nome=CARLA DIAS", "sexo=F", "raca=8", "estadocivil=1", "grauinstrucao=07", "nacionalidade=10", "cpf=39053344705", "datanascimento=19900510",
+                            "dataadmissao=20240304", "centrocusto=PROD", "horario=2", "sindicato=1", "funcao=2", "salario=250000", "horastrab=220", "horastrabsemana=44",
+                            "tiposal=M", "periculosidade=3000", "vinculo=10", "esocial_tab01_categoria=101", "agentenocivo=4"}
+            Assert.Equal(wCampo, Split(wCampo, "=")(0) & "=" & RTrim(CStr(wCad(Split(wCampo, "=")(0)))))
+        Next
+        Call SR_Leitura.Leitura_TabREG(10, 1, 61, "", "", "", "", "", "", "", "", "", "acesso")
+        Assert.StartsWith("RUA DAS FLORES                          100", Declara.xTabREG.Rows(0)("comentario"))
+        Assert.Contains("01001000SP", Declara.xTabREG.Rows(0)("comentario"))
+    End Sub
+End Class
