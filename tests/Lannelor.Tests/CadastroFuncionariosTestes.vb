@@ -64,8 +64,8 @@ Public Module Cadastro_de_Teste
         GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wCaixa, {New KeyPressEventArgs(ChrW(13))})
     End Sub
 
-    ''' <summary>1-2-1 behind the licence notice up to FrmFun2 with the registration and the dados iniciais.</summary>
-    Public Sub Incluir_Dados_Iniciais(wRegistro As String, wNome As String, wCPF As String)
+    ''' <summary>1-2-1 behind the licence notice: FrmFun2 with the registration, the dados iniciais and the address.</summary>
+    Public Sub Incluir_Dados_e_Endereco(wRegistro As String, wNome As String, wCPF As String)
         Call SR_Menu.Rotina_MENU_Frm200_Cadastro_Funcionarios_Inclusao_121()
         Dim wFun2 = Declara.FrmFun2x
         wFun2.txtREG.Text = wRegistro
@@ -83,12 +83,20 @@ Public Module Cadastro_de_Teste
             .ListNacionalidade.SelectedIndex = 0
             .cmdVoltarcomTeste.PerformClick()
         End With
+        wFun2.Menu_Cadastro_Enderecos.PerformClick()
+        With Declara.FrmEnderecox
+            .txtEndereco.Text = "RUA DAS FLORES"
+            .txtNumero.Text = "100"
+            .txtCEP.Text = "01001000"
+            ' The only city and neighbourhood recorded are already chosen.
+            .cmdVoltarcomTeste.PerformClick()
+        End With
     End Sub
 
     Public Function Cadastro(wRegistro As Integer) As DataRow
-        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = ?", "tabcad", "FOLHAnnn", wRegistro)
-        Assert.Equal(1, Declara.xTabCAD.Rows.Count)
-        Return Declara.xTabCAD.Rows(0)
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = ?", "tabcad", "FOLHAnnn2", wRegistro)
+        Assert.Equal(1, Declara.xTabCAD2.Rows.Count)
+        Return Declara.xTabCAD2.Rows(0)
     End Function
 End Module
 
@@ -115,18 +123,10 @@ Public Class CadastroFuncionariosTestes
         Assert.Contains(Mensagens, Function(m) m.Contains("12001") Or m.Contains("12002"))
         Assert.False(Declara.FrmFun2x.Visible)
 
-        Call Incluir_Dados_Iniciais("10", "CARLA DIAS", "39053344705")
+        Call Incluir_Dados_e_Endereco("10", "CARLA DIAS", "39053344705")
         Dim wFun2 = Declara.FrmFun2x
         Assert.Equal("Nome: CARLA DIAS   ()", wFun2.ListDadosI.Items(0))
 
-        wFun2.Menu_Cadastro_Enderecos.PerformClick()
-        With Declara.FrmEnderecox
-            .txtEndereco.Text = "RUA DAS FLORES"
-            .txtNumero.Text = "100"
-            .txtCEP.Text = "01001000"
-            ' The only city and neighbourhood recorded are already chosen.
-            .cmdVoltarcomTeste.PerformClick()
-        End With
         wFun2.Menu_Cadastro_Variaveis_CC.PerformClick() : Escolher("PROD")
         wFun2.Menu_Cadastro_Variaveis_Horario.PerformClick() : Escolher("09:00")
         wFun2.Menu_Cadastro_Variaveis_Funcao.PerformClick() : Escolher("PADEIRO")
@@ -152,5 +152,48 @@ Public Class CadastroFuncionariosTestes
         Call SR_Leitura.Leitura_TabREG(10, 1, 61, "", "", "", "", "", "", "", "", "", "acesso")
         Assert.StartsWith("RUA DAS FLORES                          100", Declara.xTabREG.Rows(0)("comentario"))
         Assert.Contains("01001000SP", Declara.xTabREG.Rows(0)("comentario"))
+    End Sub
+
+    ' The checks of the inclusion: the dados iniciais stay open without a list chosen; Gravar
+    ' refuses a registration without a schedule, then one whose eSocial category does not fit its
+    ' vínculo (010 takes 101 or 111), and writes nothing.
+    <Fact>
+    Public Sub Inclusao_recusada_sem_escolha_ou_com_categoria_incompativel()
+        Call Incluir_Dados_e_Endereco("11", "DIEGO ROCHA", "39053344705")
+        Dim wFun2 = Declara.FrmFun2x
+        wFun2.Menu_Cadastro_DadosIniciais.PerformClick()
+        Declara.FrmFunDadosFixosx.ListSexo.SelectedIndex = -1
+        Using Responder("OK")
+            Declara.FrmFunDadosFixosx.cmdVoltarcomTeste.PerformClick()
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("1001") And m.Contains("Sexo"))
+        Assert.True(Declara.FrmFunDadosFixosx.Visible)
+        Declara.FrmFunDadosFixosx.ListSexo.SelectedIndex = 0
+        Declara.FrmFunDadosFixosx.cmdVoltarcomTeste.PerformClick()
+
+        wFun2.Menu_Cadastro_Variaveis_CC.PerformClick() : Escolher("ADM")
+        wFun2.Menu_Cadastro_Variaveis_Funcao.PerformClick() : Escolher("GERENTE")
+        wFun2.Menu_Cadastro_Variaveis_HorasTrab.PerformClick() : Escolher("220")
+        wFun2.Menu_Cadastro_Variaveis_HorasTrab_Semanal.PerformClick() : Escolher("44")
+        wFun2.Menu_Cadastro_Vinculo.PerformClick() : Escolher("010 ")
+        wFun2.Menu_Cadastro_Variaveis_eSocial_Categoria.PerformClick() : Escolher("103 ")
+        wFun2.Menu_Cadastro_Variaveis_Salario.PerformClick() : Digitar("1800,00")
+        Mensagens.Clear()
+        Using Responder("OK", "OK")
+            wFun2.cmdGravar.PerformClick()
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("HORÁRIO NÃO DEFINIDO"))
+        Assert.DoesNotContain(Mensagens, Function(m) m.Contains("10267"))
+
+        wFun2.Menu_Cadastro_Variaveis_Horario.PerformClick() : Escolher("08:00")
+        Mensagens.Clear()
+        Using Responder("OK")
+            wFun2.cmdGravar.PerformClick()
+        End Using
+        Assert.Equal(1, Mensagens.Count)
+        Assert.Contains("10267", Mensagens(0))
+        Assert.True(wFun2.Visible)
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = 11", "tabcad", "FOLHAnnn2")
+        Assert.Equal(0, Declara.xTabCAD2.Rows.Count)
     End Sub
 End Class
