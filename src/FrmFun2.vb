@@ -118,8 +118,12 @@ Public Class FrmFun2
     End Sub
 
     Private Sub cmdGravar_Click(sender As Object, e As EventArgs) Handles cmdGravar.Click
-        ' Alterations are saved part by part in their own screens; only an inclusion is written
-        ' here, after the full check of every part.
+        ' An inclusion is written after the full check of every part; an alteration writes what
+        ' its screens may change (the rest is saved part by part through 1-2-4).
+        If Opcao = "CAD_FUNCIONARIO_ALT" Then
+            Gravacao_Funcionario_Alteracao()
+            If ERRO = "E" Then Exit Sub
+        End If
         If Opcao = "CAD_FUNCIONARIO_INC" Then
             Teste_Erro_FrmFun2(999)
             If ERRO = "E" Then Exit Sub

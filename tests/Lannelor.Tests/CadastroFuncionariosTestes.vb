@@ -60,6 +60,16 @@ Public Module Cadastro_de_Teste
         End Using
     End Sub
 
+    ''' <summary>The employee chosen in FrmFun1 (registration and Enter); its timer starts the job.</summary>
+    Public Sub Escolher_Funcionario(wRegistro As Integer, ParamArray wRespostas() As String)
+        Declara.FrmFun1x.TxtRegistro.Text = CStr(wRegistro)
+        Using Responder(wRespostas)
+            Enter(Declara.FrmFun1x.TxtRegistro)
+            Esperar(Function() Declara.Resposta <> 10201)
+            Application.DoEvents()
+        End Using
+    End Sub
+
     Public Sub Enter(wCaixa As Control)
         GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wCaixa, {New KeyPressEventArgs(ChrW(13))})
     End Sub
@@ -152,6 +162,11 @@ Public Class CadastroFuncionariosTestes
         Call SR_Leitura.Leitura_TabREG(10, 1, 61, "", "", "", "", "", "", "", "", "", "acesso")
         Assert.StartsWith("RUA DAS FLORES                          100", Declara.xTabREG.Rows(0)("comentario"))
         Assert.Contains("01001000SP", Declara.xTabREG.Rows(0)("comentario"))
+
+        ' 1-2-5 Consulta shows the address recorded.
+        Declara.Frm200x.Menu_Cadastro_Funcionarios_Consulta.PerformClick()
+        Escolher_Funcionario(10)
+        Assert.StartsWith("RUA DAS FLORES  100", wFun2.ListEndereco.Items(0))
     End Sub
 
     ' The checks of the inclusion: the dados iniciais stay open without a list chosen; Gravar
@@ -195,5 +210,62 @@ Public Class CadastroFuncionariosTestes
         Assert.True(wFun2.Visible)
         Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = 11", "tabcad", "FOLHAnnn2")
         Assert.Equal(0, Declara.xTabCAD2.Rows.Count)
+    End Sub
+
+    ' 1-2-2: the record shown, the dados iniciais and documents changed and Gravar writes them,
+    ' with the eSocial alteration (S-2205) queued.
+    <Fact>
+    Public Sub Alteracao_grava_dados_iniciais_e_documentos()
+        Declara.Frm200x.Menu_Cadastro_Funcionarios_Alteracao.PerformClick()
+        Call Alterar_BRUNO()
+        Dim wCad = Cadastro(2)
+        Assert.Equal("BRUNO LIMA SILVA", RTrim(wCad("nome")))
+        Assert.Equal("2", wCad("estadocivil"))
+        Assert.Equal("M", wCad("sexo"))
+        Assert.Equal("7654321", wCad("ctps_numero"))
+        Assert.Equal("20150201", wCad("ctps_data"))
+        Assert.Equal(10, CInt(wCad("vinculo")))
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabesocial WHERE codigo1 = 2", "tabesocial", "FOLHAnnn")
+        Assert.Equal("2205", CStr(Declara.xTabeSocial.Rows(0)("layout")))
+    End Sub
+
+    ' 1-2-6 (Sagres) is the same alteration under its own menu code.
+    <Fact>
+    Public Sub Sagres_grava_a_alteracao()
+        Declara.Frm200x.Menu_Cadastro_Funcionarios_Sagres.PerformClick()
+        Call Alterar_BRUNO()
+        Assert.Equal("BRUNO LIMA SILVA", RTrim(Cadastro(2)("nome")))
+    End Sub
+
+    Private Sub Alterar_BRUNO()
+        Escolher_Funcionario(2)
+        Dim wFun2 = Declara.FrmFun2x
+        Assert.True(wFun2.Visible)
+        Assert.StartsWith("Nome: BRUNO LIMA", wFun2.ListDadosI.Items(0))
+        wFun2.Menu_Cadastro_DadosIniciais.PerformClick()
+        With Declara.FrmFunDadosFixosx
+            Assert.Equal("BRUNO LIMA", .txtNome.Text)
+            .txtNome.Text = "BRUNO LIMA SILVA"
+            .txtNomeMae.Text = "JOANA LIMA"
+            .ListSexo.SelectedIndex = 0
+            .ListRaca.SelectedIndex = 0
+            .ListEstCivil.SelectedIndex = 1
+            .ListGrauI.SelectedIndex = 6
+            .ListNacionalidade.SelectedIndex = 0
+            .cmdVoltarcomTeste.PerformClick()
+        End With
+        wFun2.Menu_Cadastro_Documentos.PerformClick()
+        With Declara.FrmFunDOCx
+            .txtdoc_CTPSNum.Text = "7654321"
+            .txtdoc_CTPSSerie.Text = "0012"
+            .txtdoc_CTPSEstado.Text = "SP"
+            .txtdoc_CTPSData.Text = "01022015"
+            .cmdVoltarcomTeste.PerformClick()
+        End With
+        Using Responder("OK")
+            wFun2.cmdGravar.PerformClick()
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("ALTERADO"))
+        Assert.False(wFun2.Visible)
     End Sub
 End Class
