@@ -284,6 +284,8 @@ Partial Module TestErro
                         Resposta = MsgBox("Localizamos CPF já Cadastrado na Base de Dados" & vbNewLine & CampoZero & "-" & Trim(xRow_CAD2("nome")) & " CPF: " & wwsNew(1) & vbNewLine & wwsNew(2), MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo, "Mensagem 13490: CONFIRMA NOVO CADASTRO COM MESMO CPF")
                         If Resposta <> vbYes Then ERRO = "E"
                     End If
+                    ' Later reads of tabcad go to xTabCAD again.
+                    nTabCAD = 0
                 End If
             End If
 

@@ -171,7 +171,7 @@ Public Class CadastroFuncionariosTestes
 
     ' The checks of the inclusion: the dados iniciais stay open without a list chosen; Gravar
     ' refuses a registration without a schedule, then one whose eSocial category does not fit its
-    ' vínculo (010 takes 101 or 111), and writes nothing.
+    ' vínculo (010 takes 101 or 111), and writes nothing; the next registration offered follows the last.
     <Fact>
     Public Sub Inclusao_recusada_sem_escolha_ou_com_categoria_incompativel()
         Call Incluir_Dados_e_Endereco("11", "DIEGO ROCHA", "39053344705")
@@ -210,6 +210,9 @@ Public Class CadastroFuncionariosTestes
         Assert.True(wFun2.Visible)
         Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = 11", "tabcad", "FOLHAnnn2")
         Assert.Equal(0, Declara.xTabCAD2.Rows.Count)
+        ' The check's look for a repeated CPF leaves the next reads where they were.
+        wFun2.cmdProxima.PerformClick()
+        Assert.Equal("3", wFun2.txtREG.Text)
     End Sub
 
     ' 1-2-2: the record shown, the dados iniciais and documents changed and Gravar writes them,
