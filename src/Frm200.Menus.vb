@@ -532,12 +532,12 @@ SAI_Rotina:
     End Sub
 
     ''' <summary>
-    ''' 1-2-3 "Registro Inicial" (hidden in the menu): no screen or routine of the program does an
-    ''' initial registration apart from the inclusion (1-2-1), so only the rights are checked.
+    ''' 1-2-3 "Registro Inicial" (hidden in the menu): the initial registration of an employee is
+    ''' the inclusion's, behind the same licence checks (as 1-2-6 repeats 1-2-2 under its own code).
     ''' </summary>
     Private Sub Menu_Cadastro_Funcionarios_RegistroInicial_Click(sender As Object, e As EventArgs) Handles Menu_Cadastro_Funcionarios_RegistroInicial.Click
         If Not Menus_Liberado("CAD_FUNCIONARIO_REGISTRO_INICIAL", "1-2-3", "Registro Inicial") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        Call Rotina_Menu_Cadastro_Funcionarios_Inclusao()
     End Sub
 
     ''' <summary>

@@ -271,4 +271,16 @@ Public Class CadastroFuncionariosTestes
         Assert.Contains(Mensagens, Function(m) m.Contains("ALTERADO"))
         Assert.False(wFun2.Visible)
     End Sub
+
+    ' 1-2-3 (hidden in the menu) is the inclusion under its own code: the same licence notice
+    ' stops the unregistered client before the screens.
+    <Fact>
+    Public Sub Registro_inicial_passa_pela_licenca_da_inclusao()
+        Using Responder("OK", "OK")
+            Declara.Frm200x.Menu_Cadastro_Funcionarios_RegistroInicial.PerformClick()
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("12001") Or m.Contains("12002"))
+        Assert.False(Declara.FrmFun2x.Visible)
+        Assert.Equal("CAD_FUNCIONARIO_REGISTRO_INICIAL", Declara.Opcao)
+    End Sub
 End Class
