@@ -309,6 +309,7 @@ Partial Public Class Frm400
             '----- Cadastro (menu 1): listagens das verbas e das mensagens do contracheque
             Case Opcao = "CAD_VERBA_LISTA" : Call Imprimir_Relato_Verbas()
             Case Opcao = "CAD_MENSAGENS_LISTAGEM" : Call Imprimir_Relato_Mensagens_Contracheque()
+            Case Opcao = "CAD_HORA_LISTA" : Call Imprimir_Relato_Horarios()
 
             '----- Listagens dos eventos registrados na TABREG
             Case Opcao = "EVENTOS_FALTAS_LISTAGEM" : Call Frm400_Listagem_TabREG(21, "Faltas")

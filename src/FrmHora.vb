@@ -4,6 +4,27 @@
 ''' </summary>
 Public Class FrmHora
 
+    ''' <summary>
+    ''' The times of each day (GBHora1 = 2a.Feira ... GBHora7 = Domingo, as tabhorario.horario):
+    ''' four boxes txtHora<dia><n> (entrada, saída, entrada, saída; FOLGA or COMPE in the first for
+    ''' a day without work).
+    ''' </summary>
+    Public Sub New()
+        InitializeComponent()
+        Dim wDias() As String = {"2a.Feira", "3a.Feira", "4a.Feira", "5a.Feira", "6a.Feira", "Sabado", "Domingo"}
+        For wDia As Integer = 1 To 7
+            Dim wGrupo As Control = Controls.Find("GBHora" & wDia, True)(0)
+            wGrupo.Text = wDias(wDia - 1)
+            For wSlot As Integer = 1 To 4
+                wGrupo.Controls.Add(New TextBox With {.Name = "txtHora" & wDia & wSlot, .Location = New Point(8 + (wSlot - 1) * 53, 32), .Size = New Size(50, 20), .MaxLength = 5})
+            Next
+        Next
+    End Sub
+
+    Friend Function Hora_Campo(ByVal wDia As Integer, ByVal wSlot As Integer) As TextBox
+        Return CType(Controls.Find("txtHora" & wDia & wSlot, True)(0), TextBox)
+    End Function
+
     Private Sub Menu_FrmHora_Incluir_Click(sender As Object, e As EventArgs) Handles Menu_FrmHora_Incluir.Click
         Timer2x = 1 : wwTimer2x = "INCLUINDO"
         Timer3x = 1 : wwTimer3x = "1-7-5-1"
@@ -14,6 +35,11 @@ Public Class FrmHora
         Posicao_FrmHora(11)
         cmdVoltar.Text = "&Cancelar"
         txtNome.Text = ""
+        chkEscala.Checked = False
+        ListHora.Items.Clear()
+        For wCampo As Integer = 11 To 74
+            If wCampo Mod 10 >= 1 And wCampo Mod 10 <= 4 Then Hora_Campo(wCampo \ 10, wCampo Mod 10).Text = ""
+        Next
         txtNome.Focus()
     End Sub
 
@@ -103,6 +129,15 @@ Public Class FrmHora
     End Sub
 
     Private Sub cmdGravar_Click(sender As Object, e As EventArgs) Handles cmdGravar.Click
+        ' Inclusion, or alteration of the schedule chosen in FrmList, after its checks.
+        If Opcao = "CAD_HORA_INC" Or (Opcao = "CAD_HORA_ALT" And Acesso_TabHORA > 0) Then
+            Teste_Erro_FrmHora(999)
+            If ERRO = "E" Then Exit Sub
+            Gravacao_TabHORA()
+            If ERRO = "E" Then Exit Sub
+            Posicao_FrmHora(0)
+            cmdVoltar.Text = "&Tela Principal"
+        End If
         ' Deactivation and reactivation of the schedule chosen in FrmList (Acesso_TabHORA).
         If (Opcao = "CAD_HORA_DES" Or Opcao = "CAD_HORA_REA") And Acesso_TabHORA > 0 Then
             Gravacao_TabHora_DESATIVAR_REATIVAR()

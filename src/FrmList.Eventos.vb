@@ -384,6 +384,33 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        If Opcao = "CAD_HORA_ALT" Or Opcao = "CAD_HORA_DES" Or Opcao = "CAD_HORA_REA" Or
+           Opcao = "CAD_SIND_ALT" Or Opcao = "CAD_SIND_DES" Or Opcao = "CAD_SIND_REA" Then
+            ' The schedule or union chosen comes to its screen to be changed, or shown for its
+            ' Gravar to deactivate or reactivate it.
+            FrmListx.Hide()
+            If Mid(Opcao, 1, 8) = "CAD_HORA" Then
+                Acesso_TabHORA = Val(Mid(wItens(0), 1, 6))
+                Call Leitura_TabHora()
+                xRow_Hora = xTabHora.Rows(0)
+                Call Preenche_FrmHora()
+                Call Posicao_FrmHora(1)
+                Call Posicao_FrmHora(IIf(Opcao = "CAD_HORA_ALT", 11, 10))
+                FrmHorax.cmdGravar.Enabled = True
+                FrmHorax.cmdVoltar.Text = "&Cancelar"
+                FrmHorax.Show()
+            Else
+                Acesso_TabSIND = Val(Mid(wItens(0), 1, 6))
+                Call Preenche_FrmSind()
+                Call Posicao_FrmSind(1)
+                Call Posicao_FrmSind(IIf(Opcao = "CAD_SIND_ALT", 11, 10))
+                FrmSindX.cmdGravar.Enabled = True
+                FrmSindX.cmdVoltar.Text = "&Cancelar"
+                FrmSindX.Show()
+            End If
+            GoTo SAI_Rotina
+        End If
+
         If wPasso = "CALCULO_VISUALIZA" Then
             ' The payroll chosen for the payslip or for viewing the calculation.
             Frm400x.lbl405b.Text = RTrim(Mid(wItens(0), 1, 200))

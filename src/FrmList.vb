@@ -202,7 +202,7 @@ Partial Class FrmList
                 ElseIf Opcao = "AFASTA_DATARETORNO" Then
                     MSGBOX_ROTINA("1001", "de AFASTAMENTOS")
                 Else
-                    MSGBOX_ROTINA("1001", "de Horários")
+                    MSGBOX_ROTINA("1001", mParaForm(12))
                 End If
                 ERRO = "E"
             End If

@@ -11,6 +11,7 @@ Public Class FrmSind
         Opcao = "CAD_SIND_INC"
         Acesso_TabSIND = 0
         Limpa_FrmSind()
+        Limpa_FrmEndereco()
         Posicao_FrmSind(1)
         Posicao_FrmSind(11)
         cmdVoltar.Text = "&Cancelar"
@@ -129,6 +130,18 @@ Public Class FrmSind
     End Sub
 
     Private Sub cmdGravar_Click(sender As Object, e As EventArgs) Handles cmdGravar.Click
+        ' Inclusion, or alteration of the union chosen in FrmList, after its checks; the address
+        ' is the one of the address screen (Endereço).
+        If Opcao = "CAD_SIND_INC" Or (Opcao = "CAD_SIND_ALT" And Acesso_TabSIND > 0) Then
+            Teste_Erro_FrmSind(999)
+            If ERRO = "E" Then Exit Sub
+            Gravacao_TabSIND()
+            If ERRO = "E" Then Exit Sub
+            Limpa_FrmSind()
+            Limpa_FrmEndereco()
+            Posicao_FrmSind(0)
+            cmdVoltar.Text = "&Tela Principal"
+        End If
         ' Deactivation and reactivation of the union chosen in FrmList (Acesso_TabSIND).
         If (Opcao = "CAD_SIND_DES" Or Opcao = "CAD_SIND_REA") And Acesso_TabSIND > 0 Then
             Gravacao_TabSind_DESATIVAR_REATIVAR()

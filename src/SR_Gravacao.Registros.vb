@@ -867,4 +867,62 @@ Partial Module SR_Gravacao
         Return "CAL"
     End Function
 
+    '----------------------------------------------------------------------------------------------
+    ' Horário (FrmHorax; Opcao CAD_HORA_INC, ou CAD_HORA_ALT de Acesso_TabHORA): o nome (o de
+    ' escala começa por ESCALA) e tabhorario.horario, 7 dias x 4 horas de 6 colunas (HH:MM, FOLGA
+    ' ou COMPE).
+    '----------------------------------------------------------------------------------------------
+    Public Sub Gravacao_TabHORA()
+        ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_TabHORA"
+
+        Dim wNome As String = RTrim(FrmHorax.txtNome.Text)
+        Dim wHorario As String = ""
+        If FrmHorax.chkEscala.Checked And UCase(Mid(wNome, 1, 6)) <> "ESCALA" Then wNome = "ESCALA " & wNome
+        For wDia As Integer = 1 To 7
+            For wSlot As Integer = 1 To 4
+                w1s = UCase(RTrim(FrmHorax.Hora_Campo(wDia, wSlot).Text))
+                If w1s <> "" And w1s <> "FOLGA" And w1s <> "COMPE" Then
+                    Texto_NumeroTotal(w1s)
+                    w1s = Mid(CampoNumero, 1, 2) & ":" & Mid(CampoNumero, 3, 2)
+                End If
+                wHorario = wHorario & Mid(w1s & Space(6), 1, 6)
+            Next
+        Next
+        If Opcao = "CAD_HORA_INC" Then
+            Gravacao_BANCODADOS("INSERT INTO tabhorario (situacao, nome, horario) VALUES ('A',?,?)", "tabhorario", "folhafix", wNome, wHorario)
+            w1s = "Inclusão do Horário: "
+        Else
+            Gravacao_BANCODADOS("UPDATE tabhorario SET nome = ?, horario = ? WHERE acesso = ?", "tabhorario", "folhafix", wNome, wHorario, Acesso_TabHORA)
+            w1s = "Alteração do Horário: "
+        End If
+        If ERRO <> "E" Then Gravacao_LOG(wwTimer3x, 0, w1s & wNome)
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    '----------------------------------------------------------------------------------------------
+    ' Sindicato (FrmSindX; Opcao CAD_SIND_INC, ou CAD_SIND_ALT de Acesso_TabSIND): código, nome,
+    ' CNPJ (dígitos), empresa (0 = de todas) e o endereço da tela de endereço.
+    '----------------------------------------------------------------------------------------------
+    Public Sub Gravacao_TabSIND()
+        ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_TabSIND"
+
+        Texto_NumeroTotal(FrmSindX.txtSind2.Text)
+        Dim wValores As New List(Of Object) From {RTrim(FrmSindX.txtSind0.Text), RTrim(FrmSindX.TxtSind1.Text), CampoNumero,
+            IIf(FrmSindX.ChkEmpresa.Checked, Val(Empresa_Codigo), 0), RTrim(FrmEnderecox.txtEndereco.Text), RTrim(FrmEnderecox.txtNumero.Text),
+            RTrim(FrmEnderecox.txtComplemento.Text), Val(Mid(FrmEnderecox.lblBairro1.Text, 1, 6)), Val(Mid(FrmEnderecox.lblCidade1.Text, 1, 6))}
+        If Opcao = "CAD_SIND_INC" Then
+            SQLTEXTO = "INSERT INTO tabsind (codigo, nome, cnpj, empresa, endereco, numero, complemento, bairro, cidade, situacao) VALUES (?,?,?,?,?,?,?,?,?,'A')"
+            w1s = "Inclusão do Sindicato: "
+        Else
+            SQLTEXTO = "UPDATE tabsind SET codigo = ?, nome = ?, cnpj = ?, empresa = ?, endereco = ?, numero = ?, complemento = ?, bairro = ?, cidade = ? WHERE acesso = ?"
+            wValores.Add(Acesso_TabSIND)
+            w1s = "Alteração do Sindicato: "
+        End If
+        Gravacao_BANCODADOS(SQLTEXTO, "tabsind", "folhafix", wValores.ToArray())
+        If ERRO <> "E" Then Gravacao_LOG(wwTimer3x, 0, w1s & RTrim(FrmSindX.TxtSind1.Text))
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

@@ -90,4 +90,36 @@ Partial Module SR_Imprimir
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' 1-7-5-5: os horários ativos (tabhorario), cada um numa linha com os dias e as horas
+    ''' (Imprimir_Linha_Horario_em_1Linha).
+    ''' </summary>
+    Public Sub Imprimir_Relato_Horarios()
+        ELLocal += 1 : LocalPro(ELLocal) = "SR_Imprimir: Imprimir_Relato_Horarios"
+
+        Cabec0 = 0
+        Pagina = 0
+        ELmLinhas = 0
+        Cabec1 = "LISTAGEM DOS HORÁRIOS"
+        Cabec2 = "Código  Nome                                      Horário"
+        Cabec3 = "*"
+        Acesso_TabHORA = 0
+        Call ACCESS_DATASET("SELECT * FROM tabhorario WHERE situacao = 'A' ORDER BY nome", "tabhorario", "folhafix")
+        For z1 = 0 To xTabHora.Rows.Count - 1
+            xRow_Hora = xTabHora.Rows(z1)
+            Call Imprimir_Linha_Horario_em_1Linha()
+            Call ZeroAntes(xRow_Hora("acesso"), 6)
+            Call Nova_Linha()
+            mLinhas(ELmLinhas) = CampoZero & "  " & Mid(RTrim(Preenche_Campo(xRow_Hora, "nome")) & Space(40), 1, 40) & "  " & wwsNew(1)
+        Next
+        Call Nova_Linha()
+        mLinhas(ELmLinhas) = Space(8) & ">>  Total de Horários: " & Str(xTabHora.Rows.Count)
+
+        Call Preenche_FrmPrint(0, 0, "", "", "", "Listagem dos Horários", "")
+        FrmPRINTx.Show()
+        FrmPRINTx.Focus()
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

@@ -245,7 +245,7 @@ Partial Module SR_LOAD
 
             Case "SINDICATOS"
                 Acesso_TabSIND = 0
-                Preenche_Matriz_TabSind("ATIVOS")
+                Preenche_Matriz_TabSind(IIf(Opcao = "CAD_SIND_REA", "DESATIVADOS", "ATIVOS"))
                 LFL_Matriz(mSindicatos, ElSind)
 
             Case "FUNCOES", "LINHA=37"
@@ -253,7 +253,7 @@ Partial Module SR_LOAD
                 LFL_Matriz(mFUNCAO, ELFuncao)
 
             Case "HORARIO"
-                Preenche_Matriz_Hora("ATIVOS")
+                Preenche_Matriz_Hora(IIf(Opcao = "CAD_HORA_REA", "DESATIVADOS", "ATIVOS"))
                 LFL_Matriz(mHora, ELHora)
 
             Case "TABTAB", "tabtab"

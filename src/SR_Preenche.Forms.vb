@@ -1294,4 +1294,56 @@ Partial Module SR_Preenche
         wCAL.Checked = (wValor <> "" And Not wNAO.Checked And Not w12U.Checked And Not wULT.Checked And wValor <> "PAQ")
     End Sub
 
+    ''' <summary>
+    ''' Tela do horário (FrmHorax) com o horário de xRow_Hora: nome, escala, as 4 horas de cada dia
+    ''' e o horário completo (Preenche_1Horario_Completo) em ListHora.
+    ''' </summary>
+    Public Sub Preenche_FrmHora()
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_Preenche = Preenche_FrmHora"
+
+        Dim wHorario As String = Preenche_Campo(xRow_Hora, "horario")
+        FrmHorax.txtNome.Text = RTrim(Preenche_Campo(xRow_Hora, "nome"))
+        FrmHorax.chkEscala.Checked = (UCase(Mid(FrmHorax.txtNome.Text, 1, 6)) = "ESCALA")
+        For wDia As Integer = 1 To 7
+            For wSlot As Integer = 1 To 4
+                FrmHorax.Hora_Campo(wDia, wSlot).Text = RTrim(Mid(wHorario, ((wDia - 1) * 4 + wSlot - 1) * 6 + 1, 6))
+            Next
+        Next
+        Call Preenche_1Horario_Completo()
+        FrmHorax.ListHora.Items.Clear()
+        For z9 As Integer = 1 To Math.Max(ELww, 1)
+            FrmHorax.ListHora.Items.Add(mWW(z9))
+        Next
+
+        ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>
+    ''' Tela do sindicato (FrmSindX) e a tela de endereço com o sindicato de Acesso_TabSIND.
+    ''' </summary>
+    Public Sub Preenche_FrmSind()
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_Preenche = Preenche_FrmSind"
+
+        Call ACCESS_DATASET("SELECT * FROM tabsind WHERE acesso = ?", "tabsind", "folhafix", Acesso_TabSIND)
+        If xTabSIND.Rows.Count > 0 Then
+            xRow_SIND = xTabSIND.Rows(0)
+            FrmSindX.txtSind0.Text = RTrim(Preenche_Campo(xRow_SIND, "codigo"))
+            FrmSindX.TxtSind1.Text = RTrim(Preenche_Campo(xRow_SIND, "nome"))
+            FrmSindX.txtSind2.Text = RTrim(Preenche_Campo(xRow_SIND, "cnpj"))
+            FrmSindX.ChkEmpresa.Checked = (Val(Preenche_Campo(xRow_SIND, "empresa")) > 0)
+            Call Limpa_FrmEndereco()
+            FrmEnderecox.txtEndereco.Text = RTrim(Preenche_Campo(xRow_SIND, "endereco"))
+            FrmEnderecox.txtNumero.Text = RTrim(Preenche_Campo(xRow_SIND, "numero"))
+            FrmEnderecox.txtComplemento.Text = RTrim(Preenche_Campo(xRow_SIND, "complemento"))
+            Acesso_Bairro1 = Val(Preenche_Campo(xRow_SIND, "bairro"))
+            Call Leitura_Unica_Encontra_BAIRRO()
+            If ELselBairro > 0 Then FrmEnderecox.lblBairro1.Text = RTrim(Mid(mBairros(ELselBairro), 1, 39))
+            Acesso_Cidade1 = Val(Preenche_Campo(xRow_SIND, "cidade"))
+            Call Leitura_Unica_Encontra_CIDADE()
+            If ELselCidade > 0 Then FrmEnderecox.lblCidade1.Text = RTrim(Mid(mCidades(ELselCidade), 1, 39))
+        End If
+
+        ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

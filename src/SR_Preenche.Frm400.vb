@@ -296,7 +296,9 @@ Partial Module SR_Preenche
                 P400_Linha(405, "Mês/Ano da ALTERAÇÃO no eSocial", "")
                 P400_Linha(408, "Informação do FAP", "SIM - Vamos mandar a informação do FAP")
 
-            '----- Cadastro (menu 1): verbas e mensagens do contracheque
+            '----- Cadastro (menu 1): verbas, mensagens do contracheque e horários
+            Case "CAD_HORA_LISTA"
+                P400_Padrao(False, False, False)
             Case "CAD_VERBA_LISTA"
                 P400_Padrao(False, False, False)
                 P400_Linha(405, "Incluir as Desativadas", "NÃO")

@@ -215,6 +215,63 @@ Partial Module TestErro
     End Sub
 
     '----------------------------------------------------------------------------------------------
+    ' Horário (FrmHorax): o nome e cada hora dos dias em HH:MM (a primeira do dia pode ser FOLGA
+    ' ou COMPE); o horário de escala não tem horas.
+    '----------------------------------------------------------------------------------------------
+    Public Sub Teste_Erro_FrmHora(ByVal TesteNumero As Integer)
+        Dim wAnterior As String = TestErro_Inicio()
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "TestErro = Teste_Erro_FrmHora"
+        Dim I As Integer, wI As Integer, wF As Integer
+        TestErro_Passos(TesteNumero, 2, wI, wF)
+
+        For I = wI To wF
+            If I = 1 Then If TestErro_Vazio(FrmHorax.txtNome, "Nome do Horário") Then Exit For
+            If I = 2 And Not FrmHorax.chkEscala.Checked Then
+                For wCampo As Integer = 11 To 74
+                    If wCampo Mod 10 < 1 Or wCampo Mod 10 > 4 Then Continue For
+                    Dim wHora As String = UCase(RTrim(FrmHorax.Hora_Campo(wCampo \ 10, wCampo Mod 10).Text))
+                    If wHora = "" Or (wCampo Mod 10 = 1 And (wHora = "FOLGA" Or wHora = "COMPE")) Then Continue For
+                    Texto_NumeroTotal(wHora)
+                    If Len(CampoNumero) <> 4 Or Val(Mid(CampoNumero, 1, 2)) > 23 Or Val(Mid(CampoNumero, 3, 2)) > 59 Then
+                        ERRO = "E"
+                        MSGBOX_ROTINA("2200", "Hora (HH:MM) do dia " & FrmHorax.Hora_Campo(wCampo \ 10, 1).Parent.Text & ": " & wHora)
+                        FrmHorax.Hora_Campo(wCampo \ 10, wCampo Mod 10).Focus()
+                        Exit For
+                    End If
+                Next
+            End If
+        Next
+
+        TestErro_Fim(wAnterior)
+    End Sub
+
+    '----------------------------------------------------------------------------------------------
+    ' Sindicato (FrmSindX): código (sem repetir na inclusão), nome e o CNPJ quando informado
+    '----------------------------------------------------------------------------------------------
+    Public Sub Teste_Erro_FrmSind(ByVal TesteNumero As Integer)
+        Dim wAnterior As String = TestErro_Inicio()
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "TestErro = Teste_Erro_FrmSind"
+        Dim I As Integer, wI As Integer, wF As Integer
+        TestErro_Passos(TesteNumero, 4, wI, wF)
+
+        For I = wI To wF
+            If I = 1 Then If TestErro_Vazio(FrmSindX.txtSind0, "Código do Sindicato") Then Exit For
+            If I = 2 Then If TestErro_Vazio(FrmSindX.TxtSind1, "Nome do Sindicato") Then Exit For
+            If I = 3 Then
+                Texto_NumeroTotal(FrmSindX.txtSind2.Text)
+                If Val(CampoNumero) > 0 Then Digito_CNPJ(CampoNumero, "SIM")
+                If ERRO = "E" Then FrmSindX.txtSind2.Focus() : Exit For
+            End If
+            If I = 4 And Opcao = "CAD_SIND_INC" Then
+                Call ACCESS_DATASET("SELECT * FROM tabsind WHERE codigo = ?", "tabsind", "folhafix", RTrim(FrmSindX.txtSind0.Text))
+                If xTabSIND.Rows.Count > 0 Then ERRO = "E" : MSGBOX_ROTINA("2200", "Sindicato JÁ CADASTRADO: " & RTrim(FrmSindX.txtSind0.Text)) : FrmSindX.txtSind0.Focus() : Exit For
+            End If
+        Next
+
+        TestErro_Fim(wAnterior)
+    End Sub
+
+    '----------------------------------------------------------------------------------------------
     ' Centro de Custo (FrmCCx)
     '----------------------------------------------------------------------------------------------
     Public Sub Teste_Erro_FrmCC(ByVal TesteNumero As Integer)

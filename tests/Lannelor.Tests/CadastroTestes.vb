@@ -245,4 +245,104 @@ Public Class CadastroTestes
         Declara.Frm400x.cmdIniciar.PerformClick()
         Assert.Contains(Declara.FrmPRINTx.ListPrint.Items.Cast(Of String), Function(l) l.StartsWith("000002 - BRUNO LIMA") And l.EndsWith("BOAS VINDAS"))
     End Sub
+    ' 1-7-5: a schedule included (Monday to Friday in two shifts, Saturday morning with its
+    ' afternoon left empty, Sunday off; an hour 25:30 refused first), changed on Saturday, and
+    ' listed in one line per schedule.
+    <Fact>
+    Public Sub Horario_incluido_alterado_e_listado_pelo_menu_1_7_5()
+        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Horarios.PerformClick()
+        Dim wTela = Declara.FrmHorax
+        wTela.Menu_FrmHora_Incluir.PerformClick()
+        wTela.txtNome.Text = "COMERCIAL"
+        For wDia = 1 To 5
+            wTela.Hora_Campo(wDia, 1).Text = "08:00" : wTela.Hora_Campo(wDia, 2).Text = "12:00"
+            wTela.Hora_Campo(wDia, 3).Text = "13:00" : wTela.Hora_Campo(wDia, 4).Text = "17:00"
+        Next
+        wTela.Hora_Campo(6, 1).Text = "0800" : wTela.Hora_Campo(6, 2).Text = "25:30"
+        wTela.Hora_Campo(7, 1).Text = "FOLGA"
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Contains("25:30", Mensagens.Single())
+        Assert.Empty(Ler("SELECT * FROM tabhorario", "folhafix"))
+        wTela.Hora_Campo(6, 2).Text = "12:00"
+        Mensagens.Clear()
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Empty(Mensagens)
+        Dim wHorario = Linha("SELECT * FROM tabhorario", "folhafix")
+        Assert.Equal("COMERCIAL|A", wHorario("nome") & "|" & wHorario("situacao"))
+        Assert.Equal(String.Concat(Enumerable.Repeat("08:00 12:00 13:00 17:00 ", 5)) & "08:00 12:00 " & Space(12) & "FOLGA" & Space(19), CStr(wHorario("horario")))
+
+        wTela.Menu_FrmHora_Alterar.PerformClick()
+        Escolher(Format(CInt(wHorario("acesso")), "000000"))
+        Assert.Equal("COMERCIAL", wTela.txtNome.Text)
+        Assert.Equal("17:00", wTela.Hora_Campo(5, 4).Text)
+        wTela.Hora_Campo(6, 1).Text = "FOLGA" : wTela.Hora_Campo(6, 2).Text = ""
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Equal("FOLGA", Mid(CStr(Linha("SELECT * FROM tabhorario", "folhafix")("horario")), 121, 5))
+
+        wTela.Menu_FrmHora_Listagem.PerformClick()
+        Declara.Frm400x.cmdIniciar.PerformClick()
+        Assert.Matches("COMERCIAL +Seg a Sex 08:00-12:00 13:00-17:00 +Sab a Dom FOLGA", Imprimir_em_PDF())
+    End Sub
+
+    ' 1-7-7: a union included with its address (a wrong CNPJ refused first), changed (its list
+    ' refuses an OK with nothing ticked, naming the list), and listed.
+    <Fact>
+    Public Sub Sindicato_incluido_alterado_e_listado_pelo_menu_1_7_7()
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (902, 2, 'A', '000901', 'CENTRO')", "tabtab", "folhafix")
+        Declara.ELCidades = 0 : Declara.ELBairros = 0
+        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Sindicatos.PerformClick()
+        Dim wTela = Declara.FrmSindX
+        wTela.Menu_FrmSind_Incluir.PerformClick()
+        wTela.txtSind0.Text = "SEAAC"
+        wTela.TxtSind1.Text = "SINDICATO DOS EMPREGADOS"
+        wTela.txtSind2.Text = "11.222.333/0001-00"
+        wTela.cmdEndereco.PerformClick()
+        Dim wEndereco = Declara.FrmEnderecox
+        wEndereco.txtEndereco.Text = "RUA DO CARMO"
+        wEndereco.txtNumero.Text = "10"
+        wEndereco.lblBairro1.Text = "000902 - CENTRO"
+        wEndereco.lblCidade1.Text = "000901 - SAO PAULO"
+        wEndereco.Hide()
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Single(Mensagens)
+        Assert.Empty(Ler("SELECT * FROM tabsind", "folhafix"))
+        wTela.txtSind2.Text = "11.222.333/0001-81"
+        Mensagens.Clear()
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Empty(Mensagens)
+        Dim wSind = Linha("SELECT * FROM tabsind", "folhafix")
+        Assert.Equal("SEAAC|SINDICATO DOS EMPREGADOS|11222333000181|0|RUA DO CARMO|10||902|901|A",
+                     String.Join("|", {"codigo", "nome", "cnpj", "empresa", "endereco", "numero", "complemento", "bairro", "cidade", "situacao"}.Select(Function(c) CStr(wSind(c)))))
+
+        wTela.Menu_FrmSind_Alterar.PerformClick()
+        ' OK with nothing ticked names the list it is on.
+        Using Responder("OK")
+            Declara.FrmListx.cmdFinal.PerformClick()
+        End Using
+        Assert.Contains("Escolha o SINDICATO para ALTERAR", Mensagens.Last())
+        Escolher(Format(CInt(wSind("acesso")), "000000"))
+        Assert.Equal("SEAAC", wTela.txtSind0.Text)
+        Assert.Equal("000902 - CENTRO", RTrim(wEndereco.lblBairro1.Text))
+        wTela.TxtSind1.Text = "SIND EMPREGADOS COMERCIO"
+        wTela.ChkEmpresa.Checked = True
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        wSind = Linha("SELECT * FROM tabsind", "folhafix")
+        Assert.Equal("SIND EMPREGADOS COMERCIO|1|RUA DO CARMO", wSind("nome") & "|" & wSind("empresa") & "|" & wSind("endereco"))
+
+        wTela.Menu_FrmSind_Listagem.PerformClick()
+        Assert.Contains("SIND EMPREGADOS COMERCIO", Imprimir_em_PDF())
+    End Sub
 End Class
