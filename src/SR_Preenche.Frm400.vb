@@ -387,6 +387,9 @@ Partial Module SR_Preenche
                 P400_Padrao(Opcao = "MOV_FIXO_LISTAGEM", True, False)
                 P400_Linha(405, "Verba do Movimento Fixo", "0000 - TODAS")
             '----- Cadastro (menu 1): verbas e mensagens do contracheque
+            '----- Cadastro (menu 1): verbas, mensagens do contracheque e horários
+            Case "CAD_HORA_LISTA"
+                P400_Padrao(False, False, False)
             Case "CAD_VERBA_LISTA"
                 P400_Padrao(False, False, False)
                 P400_Linha(405, "Incluir as Desativadas", "NÃO")
