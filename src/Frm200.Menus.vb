@@ -1402,11 +1402,14 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_Mov_Transferencia_Click(sender As Object, e As EventArgs) Handles Menu_Mov_Transferencia.Click
-        ' 3-3: movement of another payroll (or verba) copied into this one; Frm400 asks for the
-        ' origin payroll, the verbas and the factor.
+        ' 3-3: movement of another payroll (or verba) copied into this one; FrmMovT asks for the
+        ' origin payroll, the verbas, the factor and the lote.
         Call Ordem_Servico()
-        ELselREG = 0
-        Call Menus_Frm400("MOV_TRANSFERENCIA", "3-3", "Transferência de Movimento")
+        If Not Menus_Liberado("MOV_TRANSFERENCIA", "3-3", "Transferência de Movimento") Then Exit Sub
+        Call Preenche_FrmMovT()
+        Call Unload_Menu_Principal()
+        FrmMovTx.Show()
+        FrmMovTx.Focus()
     End Sub
 
     Private Sub Menu_Mov_OutrasFontes_Click(sender As Object, e As EventArgs) Handles Menu_Mov_OutrasFontes.Click

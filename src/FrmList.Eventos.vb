@@ -370,6 +370,25 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        '----- Movimento, Mov Fixo e Cálculo (3, 4 e 5)
+        If wPasso = "MOV_TRA_FOLHA_ORIGEM" Then
+            ' The origin payroll of the transfer (3-3).
+            FrmMovTx.lblFolhaOrigem.Text = Preenche_Folha_Origem(wItens(0))
+            ELop -= 1
+            FrmListx.Hide()
+            FrmMovTx.Show()
+            FrmMovTx.Focus()
+            GoTo SAI_Rotina
+        End If
+
+        If wPasso = "MOV_DISSIDIO_DIF" Then
+            ' The base payroll of the dissídio (3-D, line 6).
+            Frm400x.lbl406b.Text = Preenche_Folha_Origem(wItens(0))
+            ELop -= 1
+            Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
         If wPasso = "CALCULO_VISUALIZA" Then
             ' The payroll chosen for the payslip or for viewing the calculation.
             Frm400x.lbl405b.Text = RTrim(Mid(wItens(0), 1, 200))

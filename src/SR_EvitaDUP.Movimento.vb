@@ -59,4 +59,36 @@ Partial Module SR_EvitaDUP
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' 5-3 without an employee in line 2: the calculation of the employees of line 3 (or of all
+    ''' calculated in this payroll) in FrmCalcV, the first shown, Próximo and Anterior going through
+    ''' the others (mselREG, ended by a zero).
+    ''' </summary>
+    Public Sub EvitaDUP_Calculo_Visualiza()
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_EvitaDUP: EvitaDUP_Calculo_Visualiza"
+
+        If ELselREG = 0 Then
+            Call ACCESS_DATASET("SELECT DISTINCT registro FROM tabtotal WHERE folha = ? AND folhatipo = ? AND folhaseq = ? ORDER BY registro", "tabtotal", "FOLHAnnn", FolhaUSU, FolhaUSU_Tipo, FolhaUSU_SEQ)
+            For z1 = 0 To xTabTOTAL.Rows.Count - 1
+                ELselREG += 1
+                mselREG(ELselREG) = xTabTOTAL.Rows(z1)("registro")
+            Next
+        End If
+        If ELselREG = 0 Then
+            Call MSGBOX_ROTINA("0500", "FUNCIONÁRIO CALCULADO NESTA FOLHA")
+        Else
+            mselREG(ELselREG + 1) = 0
+            ELselREG = 1
+            Acesso_TabCAD = mselREG(ELselREG)
+            Call Leitura_TABCAD_1REG(Acesso_TabCAD)
+            FrmCalcVx.cmdAnterior.Visible = True
+            FrmCalcVx.cmdProximo.Visible = True
+            FrmCalcVx.Visible = True
+            Call Preenche_FrmCalcV()
+            FrmCalcVx.Focus()
+        End If
+
+        ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

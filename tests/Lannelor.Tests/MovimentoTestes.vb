@@ -6,6 +6,8 @@ Public Class MovimentoTestes
 
     Public Sub New()
         Call Empresa_com_Dois_Funcionarios()
+        ' What Frm200's Timer3 sets once the company has employees (the menus 3-1, 5-2 ... check it).
+        Declara.Flag(2) = 1
     End Sub
 
     ' ANA at R$ 4.800,00 with 2 days' absence (verba 90, 320,00): INSS on 4.480,00 = 105,90 +
@@ -213,6 +215,49 @@ Public Class MovimentoTestes
         End Using
         Call Fechar_Telas()
         Assert.False(Verbas(1, "N").ContainsKey(161))
+    End Sub
+    ' 3-3: ANA's verba 32 of February (R$ 100,00) goes to verba 31 of March, lote 90001.
+    <Fact>
+    Public Sub Movimento_3_3_transferencia()
+        Gravar("INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao) VALUES (202402, 'N', 1, 'L')", "tabfolhas", "FOLHAnnn")
+        Gravar("INSERT INTO tabmov (empresa, situacao, registro, folha, verba, folhatipo, folhaseq, complemento, qtd, valor, lote, origem) VALUES (1, 'A', 1, 202402, 32, 'N', 1, 0, 0, 10000, 0, 'M')", "tabmov", "FOLHAnnn")
+        Call Abrir_Menu_Principal()
+        Declara.Frm200x.Menu_Mov_Transferencia.PerformClick()
+        Dim wTela = Declara.FrmMovTx
+        Assert.True(wTela.Visible)
+        wTela.cmdFolha.PerformClick()
+        Dim wLista = Declara.FrmListx.ListSele
+        wLista.SetItemChecked(wLista.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.ToString().StartsWith("02/2024")), True)
+        Call Confirmar_Lista()
+        Assert.Equal("2024 - Fevereiro", wTela.lblFolhaOrigem.Text)
+        wTela.cmdVerbaOrigem.PerformClick()
+        Call Teclar(Declara.FrmVerba0x, "TxtVerba", "32")
+        wTela.cmdVerbaDestino.PerformClick()
+        Call Teclar(Declara.FrmVerba0x, "TxtVerba", "31")
+        wTela.ListMovT.SetItemChecked(0, True)
+        Using Responder("Não", "OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Call Fechar_Telas()
+        Assert.Equal(10000L, Verbas(1, "N")(31))
+    End Sub
+    ' 5-3 with no employee in line 2: the calculation of the first calculated employee, Próximo
+    ' goes to the next.
+    <Fact>
+    Public Sub Calculo_5_3_visualiza_todos()
+        Using Responder("OK", "OK", "OK")
+            Call Calcular_Folha()
+        End Using
+        Call Abrir_Menu_Principal()
+        Declara.Frm200x.Menu_Calculo_Visualiza.PerformClick()
+        Declara.Frm400x.cmdIniciar.PerformClick()
+        Dim wTela = Declara.FrmCalcVx
+        Assert.True(wTela.Visible)
+        Assert.Contains("ANA SOUZA", wTela.lblNome2.Text)
+        Assert.Contains(wTela.ListCalc.Items.Cast(Of Object), Function(l) l.ToString().Contains("5.000,00"))
+        wTela.cmdProximo.PerformClick()
+        Assert.Contains("BRUNO LIMA", wTela.lblNome2.Text)
+        Call Fechar_Telas()
     End Sub
 End Class
 
