@@ -366,6 +366,7 @@ Partial Public Class Frm400
         If Opcao = "ESOCIAL_LISTAGEM_REMESSAS" Or Opcao = "ESOCIAL_INCLUSAO_MANUAL_REMESSA" Or Opcao = "ESOCIAL_EXCLUSAO_MANUAL_REMESSA" Or Opcao = "ESOCIAL_RECIBO_MANUAL" Or Opcao = "ESOCIAL_REGISTROS_SEM_RECIBOS" Or Opcao = "ESOCIAL_RECUPERAR_RECIBO" Then
             If chk405.Checked = True Then
                 mParaForm(20) = "ESOCIAL_100_LAYOUT"
+                ELop = ELop + 1 : Opcao1(ELop) = "LINHA=05"
                 Configura_FrmList()
                 ' mParaForm(41) is assigned after Configura_FrmList, so whatever that call leaves
                 ' in this slot is overwritten before LOAD_FrmLIST.
@@ -652,6 +653,8 @@ Partial Public Class Frm400
                 mParaForm(3) = "*"
                 mParaForm(4) = "*"
                 mParaForm(20) = "ESPACO_ENTRE_LINHAS"
+                mParaForm(41) = "LISTSELE"
+                mParaForm(80) = "1"
                 LOAD_FrmLIST()
                 FrmListx.Show()
                 FrmListx.Focus()
@@ -762,7 +765,10 @@ Partial Public Class Frm400
                 mParaForm(2) = "*"
                 mParaForm(3) = "*"
                 mParaForm(4) = "*"
+                mParaForm(41) = "LISTSELE"
+                ELop = ELop + 1 : Opcao1(ELop) = "LINHA=05"
                 LOAD_FrmLIST()
+                FrmListx.Show()
             End If
         End If
 

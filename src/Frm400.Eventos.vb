@@ -158,6 +158,10 @@ Partial Public Class Frm400
     Private Sub chk441_Click(sender As Object, e As EventArgs) Handles chk441.Click
         Call Frm400_Linha(441, chk441)
     End Sub
+    ' Relatórios: CheckBox1 is the second box of line 22 (the designer's "22-").
+    Private Sub CheckBox1_Click(sender As Object, e As EventArgs) Handles CheckBox1.Click
+        Call Frm400_Linha(422, CheckBox1)
+    End Sub
 
     ''' <summary>
     ''' A line of the preferences: the lines whose value is typed ask it in FrmTexto (the Opcao1
@@ -182,6 +186,8 @@ Partial Public Class Frm400
         If Opcao = "RESCISAO_GRRF" And nLinha = 410 Then wPasso = "RESCISAO_GRRF_LOCAL_GRAVA"
         If Mid(Opcao, 1, 26) = "RESCISAO_SEGURO_DESEMPREGO" And nLinha = 412 Then wPasso = "SD_WEB_LOCAL_GRAVA"
         If Opcao = "ROTINA_ANUAL_RAIS" And nLinha = 417 Then wPasso = "FRM400_RAIS_VERBA106"
+        ' Relatórios (menu 6): the verbas and totals of the n Verbas listing are typed.
+        If Opcao = "RELATO_nVERBAS" And (nLinha = 410 Or nLinha = 412) Then wPasso = "LINHA=" & CStr(nLinha - 400)
 
         ' Lines chosen in a list: the reason of the increase and the collection code.
         If (Opcao = "EVENTOS_SALARIOS_GRUPO" Or Opcao = "EVENTOS_SALARIOS_CBO") And nLinha = 411 Then
@@ -306,6 +312,10 @@ Partial Public Class Frm400
             Case Opcao = "ESOCIAL_LISTAGEM_REMESSAS", Opcao = "ESOCIAL_REGISTROS_SEM_RECIBOS" : Call Imprimir_eSocial_Posicao_Remessas()
             Case Opcao = "BEM_LISTAGEM" : Call Imprimir_Covid19_Suspensoes_Reducoes()
 
+            '----- Cadastro (menu 1): listagens das verbas e das mensagens do contracheque
+            Case Opcao = "CAD_VERBA_LISTA" : Call Imprimir_Relato_Verbas()
+            Case Opcao = "CAD_MENSAGENS_LISTAGEM" : Call Imprimir_Relato_Mensagens_Contracheque()
+
             '----- Listagens dos eventos registrados na TABREG
             Case Opcao = "EVENTOS_FALTAS_LISTAGEM" : Call Frm400_Listagem_TabREG(21, "Faltas")
             Case Opcao = "EVENTOS_ADVERTENCIAS_LISTAGEM" : Call Frm400_Listagem_TabREG(22, "Advertências")
@@ -355,9 +365,12 @@ Partial Public Class Frm400
             '----- eSocial
             Case Opcao = "EVENTOS_ESOCIAL_NAO_PERIODICOS", Opcao = "EVENTOS_ESOCIAL_NAO_PERIODICOS_1005", Opcao = "EVENTOS_ESOCIAL_EMPRESA_ALTERAR"
                 Call SR_eS_Gravacao.Gravacao_eSocial_XML_NAO_Periodicos()
-            Case Opcao = "EVENTOS_ESOCIAL_S1280" : Call Gravacao_eSocial_2022_s1280()
-            Case Opcao = "EVENTOS_ESOCIAL_S1298" : Call Gravacao_eSocial_2022_S1298_Reabertura_Eventos_Periodicos()
-            Case Opcao = "EVENTOS_ESOCIAL_S1299" : Call Gravacao_eSocial_2022_S1299_Fechamento_Eventos_Periodicos()
+            Case Opcao = "EVENTOS_ESOCIAL_S1280" : Call Gravacao_eSocial_XML_Periodicos(1280, "")
+            Case Opcao = "EVENTOS_ESOCIAL_S1298" : Call Gravacao_eSocial_XML_Periodicos(1298, "")
+            Case Opcao = "EVENTOS_ESOCIAL_S1299" : Call Gravacao_eSocial_XML_Periodicos(1299, "")
+            Case Opcao = "EVENTOS_ESOCIAL_PERIODICOS_S1200" : Call Gravacao_eSocial_XML_Periodicos(1200, "")
+            Case Opcao = "EVENTOS_ESOCIAL_PERIODICOS_S1200_CI" : Call Gravacao_eSocial_XML_Periodicos(1200, "C")
+            Case Opcao = "EVENTOS_ESOCIAL_PERIODICOS_S1210" : Call Gravacao_eSocial_XML_Periodicos(1210, "")
             Case Opcao = "ESOCIAL_INCLUSAO_MANUAL_REMESSA", Opcao = "ESOCIAL_EXCLUSAO_MANUAL_REMESSA" : Call Gravacao_eSocial_Remessa_Manual()
 
             '----- Movimento, Mov Fixo e Cálculo (3, 4 e 5)

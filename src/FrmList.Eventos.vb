@@ -54,7 +54,7 @@ Partial Public Class FrmList
                 GoTo SAI_Rotina
 
             Case "EVENTUAIS_ESOCIAL_ASO_EXCLUIR", "EVENTUAIS_ESOCIAL_CONDICAO_DIFERENCIADA_EXCLUIR", "EVENTOS_ADVERTENCIAS_CANCELAR",
-                 "EVENTOS_SUSPENSOES_CANCELAR", "BEM_CANCELAR", "EVENTUAIS_ESTABILIDADE_EXCLUIR", "FERIAS_CANCELAR"
+                 "EVENTOS_SUSPENSOES_CANCELAR", "BEM_CANCELAR", "EVENTUAIS_ESTABILIDADE_EXCLUIR", "FERIAS_CANCELAR", "AJUSTE_FERIAS_ANTIGAS_EXCLUINDO"
                 Call MSGBOX_ROTINA("1022", Str(wItens.Count) & " Registro(s)")
                 If Resposta <> vbYes Then GoTo SAI_Rotina
                 For Each wItem As String In wItens
@@ -93,7 +93,7 @@ Partial Public Class FrmList
                     Dim wTexto As String = RTrim(xTabREG.Rows(0)("comentario") & "")
                     Call BarraData(xTabREG.Rows(0)("data1i"), "I")
                     FrmListx.Hide()
-                    Call Imprimir_Advertencia(wd, wTexto)
+                    Call Imprimir_Advertencia(wd, wTexto, Lista_Chave(wItens(0)))
                 End If
                 GoTo SAI_Rotina
 
@@ -219,6 +219,16 @@ Partial Public Class FrmList
                 Call Lista_Fim("Novo Texto " & wNovo & " Gravado Igual ao Selecionado")
                 GoTo SAI_Rotina
 
+            ' ----- Eventuais: férias, afastamentos, rescisão (2-1 ... 2-3)
+            Case "AJUSTE_FERIAS_PAQ"
+                Call Lista_Ferias_PAQ(wItens)
+                GoTo SAI_Rotina
+
+            Case "EVENTOS_SUSPENSOES_IMPRIMIR"
+                FrmListx.Hide()
+                Call Imprimir_Suspensao(Lista_Chave(wItens(0)))
+                GoTo SAI_Rotina
+
             Case "AJUDA_TEXTO"
                 FrmListx.Hide()
                 w1s = "C:\Lannelor\Magic Briefcase\Lannelor\Textos\" & RTrim(Mid(wItens(0), 1, 200))
@@ -241,6 +251,14 @@ Partial Public Class FrmList
                 mEmpresas(ELEmpresas) = Val(Mid(wItem, 1, 4))
             Next
             If wPasso = "CAGED_EMPRESAS" Then Frm400x.lbl405b.Text = "SIM - " & Str(ELEmpresas) & " Empresa(s)"
+            ELop -= 1
+            Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
+        If wPasso = "LINHA_ENTRE_REGISTROS" Or wPasso = "LISTAGEM_FUNCIONARIOS_SITUACAO" Then
+            ' Relatórios: the spacing (line 5) and the situation (line 6) of the listings.
+            If wPasso = "LINHA_ENTRE_REGISTROS" Then Frm400x.lbl405b.Text = RTrim(wItens(0)) Else Frm400x.lbl406b.Text = RTrim(wItens(0))
             ELop -= 1
             Call Lista_Volta_Frm400()
             GoTo SAI_Rotina
@@ -389,6 +407,31 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        '----- Cadastro (menu 1): companies, auxiliary tables, verbas and users
+        If wPasso = "VERBA_ESOCIAL_TAB03" Then
+            ' The eSocial nature of the verba (FrmVerba's yellow button): "codigo - nome".
+            FrmVerbax.lblEsocial.Text = RTrim(Mid(wItens(0), 1, 200))
+            ELop -= 1
+            FrmListx.Hide()
+            FrmVerbax.Show()
+            FrmVerbax.Focus()
+            GoTo SAI_Rotina
+        End If
+
+        If (wPasso = "CC_MENSAGENS" Or wPasso = "LT_MENSAGENS" Or wPasso = "FRM400_SALARIOS_GRUPO_ADMITIDOS_ANO") And Opcao = "CAD_MENSAGENS_INCLUIR" Then
+            ' The lines of a payslip message (1-7-9-1): the cost centres (ELcc, mselCC) and
+            ' workplaces (ELselLT, mselLT) Gravacao_Mensagem_Contracheque writes it for, and when it
+            ' is printed (line 8, chosen after its QUANDO_MENSAGENS step).
+            Call Lista_Selecoes(wItens)
+            If wPasso = "CC_MENSAGENS" Then ELcc = ELselCC
+            Dim wLbl As Label = IIf(wPasso = "CC_MENSAGENS", Frm400x.lbl405b, IIf(wPasso = "LT_MENSAGENS", Frm400x.lbl406b, Frm400x.lbl408b))
+            wLbl.Text = IIf(wItens.Count = 1, RTrim(Mid(wItens(0), 1, 200)), Str(wItens.Count) & " Selecionados")
+            If wPasso = "FRM400_SALARIOS_GRUPO_ADMITIDOS_ANO" Then ELop -= 1
+            ELop -= 1
+            Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
         If wPasso = "CALCULO_VISUALIZA" Then
             ' The payroll chosen for the payslip or for viewing the calculation.
             Frm400x.lbl405b.Text = RTrim(Mid(wItens(0), 1, 200))
@@ -419,6 +462,32 @@ SAI_Rotina:
         Call Load_Frm200()
         Frm200x.Show()
         Frm200x.Focus()
+    End Sub
+
+    ''' <summary>
+    ''' 2-1-7-3: the acquisition periods of the vacations marked follow from the admission, one
+    ''' year for each vacation of the employee, in the order of the gozo.
+    ''' </summary>
+    Private Sub Lista_Ferias_PAQ(ByVal wItens As List(Of String))
+        Dim wChaves As List(Of Long) = wItens.Select(Function(w) Lista_Chave(w)).ToList()
+        nTabREG = 0
+        Call ACCESS_DATASET("SELECT * FROM tabreg WHERE acesso = ?", "tabreg", "FOLHAnnn", wChaves(0))
+        Call Leitura_TABCAD_1REG(xTabREG.Rows(0)("registro"))
+        Call ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 3 AND registro = ? ORDER BY data1i", "tabreg", "FOLHAnnn", xRow_CAD("registro"))
+        Dim wTabREG As DataTable = xTabREG
+        For z1 = 0 To wTabREG.Rows.Count - 1
+            If wChaves.Contains(wTabREG.Rows(z1)("acesso")) Then
+                Call Data_Xmeses_Data(xRow_CAD("dataadmissao"), z1 * 12, "I") : w1s = wd
+                Call Data_Xmeses_Data(xRow_CAD("dataadmissao"), (z1 + 1) * 12, "I")
+                Call Data_Xdias_Data(wd, -1, "I") : w2s = wd
+                SQLTEXTO = "UPDATE tabreg SET data2i = ?, data2f = ? WHERE acesso = ?"
+                Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", w1s, w2s, wTabREG.Rows(z1)("acesso"))
+                Call BarraData(w1s, "I") : wwsNew(21) = wd
+                Call BarraData(w2s, "I")
+                Call Gravacao_LOG(wwTimer3x, xRow_CAD("registro"), "Período Aquisitivo Ajustado: " & wwsNew(21) & " a " & wd)
+            End If
+        Next
+        Call Lista_Fim("Período(s) Aquisitivo(s) AJUSTADO(S): " & Str(wItens.Count))
     End Sub
 
     Private Sub Lista_Volta_Frm400()
