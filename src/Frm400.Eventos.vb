@@ -378,6 +378,7 @@ Partial Public Class Frm400
             Case Opcao = "MOV_FIXO_LISTAGEM" : Call Imprimir_MovFixo_Listagem()
             Case Opcao = "CALC_ADIANTA_LISTA" : Call Imprimir_Adiantamento_Listagem()
             Case Opcao = "CALCULO_VISUALIZA" : Call EvitaDUP_Calculo_Visualiza()
+            Case Opcao = "CAD_OUTRASFONTES_LISTAGEM" : Call Imprimir_OutrasFontes_Listagem()
 
             Case Else
                 ' The jobs of this option have no routine in this version (see the notice).

@@ -133,6 +133,18 @@ Partial Public Class FrmList
                 GoTo SAI_Rotina
 
             '----- Movimento, Mov Fixo e Cálculo (3, 4 e 5)
+            Case "CAD_OUTRASFONTES_PARADA", "CAD_OUTRASFONTES_EXCLUSAO"
+                ' The other source marked goes to FrmOutrasFontes, whose Gravar stops or deletes it.
+                FrmOutrasFontesx.ListJaExiste.Items.Clear()
+                FrmOutrasFontesx.ListJaExiste.Items.Add(wItens(0))
+                FrmOutrasFontesx.lblJaExiste.Visible = True
+                FrmOutrasFontesx.ListJaExiste.Visible = True
+                FrmOutrasFontesx.cmdGravar.Visible = True
+                FrmListx.Hide()
+                FrmOutrasFontesx.Show()
+                FrmOutrasFontesx.Focus()
+                GoTo SAI_Rotina
+
             Case "MOV_FIXO_INTERROMPER"
                 ' The fixed movements marked stop from this payroll on.
                 For Each wItem As String In wItens

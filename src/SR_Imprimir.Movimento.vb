@@ -116,4 +116,54 @@ Partial Module SR_Imprimir
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' 3-4-5: the other sources of income (tabreg op1 26) of the employees of lines 2 and 3: the
+    ''' paying CNPJ or CPF, the period, the total and the INSS; with line 5 "SIM" only those still
+    ''' running in this payroll. Shown in the print window.
+    ''' </summary>
+    Public Sub Imprimir_OutrasFontes_Listagem()
+        ELLocal += 1 : LocalPro(ELLocal) = "SR_Imprimir: Imprimir_OutrasFontes_Listagem"
+
+        Dim wQtd As Integer = 0
+        Cabec0 = 0
+        Cabec1 = "Listagem de Outras Fontes - " & RTrim(Frm200x.LBLEmpresa.Text)
+        Cabec2 = "REGISTRO  NOME                            FONTE (CNPJ/CPF)     PERÍODO             VALOR TOTAL     VALOR INSS"
+        Cabec3 = "*"
+        ELmLinhas = 0
+        Linha_Atual_Pagina = 999
+        Pagina = 0
+
+        nTabREG = 0
+        Call ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 26 ORDER BY registro, data1i", "tabreg", "FOLHAnnn")
+        Dim wTabREG As DataTable = xTabREG
+        For z1 = 0 To wTabREG.Rows.Count - 1
+            xRow_REG = wTabREG.Rows(z1)
+            If Not EvitaDUP_Registro_Escolhido(xRow_REG("registro")) Then Continue For
+            If Mid(Frm400x.lbl405b.Text, 1, 3) = "SIM" And Val(xRow_REG("data1f") & "") < FolhaUSU Then Continue For
+            wQtd += 1
+            Call ZeroAntes(xRow_REG("registro"), 8)
+            w1s = CampoZero & "  " & Mid(Frm200.Menus_Nome(xRow_REG("registro")) & Space(30), 1, 30) & "  "
+            Call Pontua_CNPJ_CEI_CPF_PIS(xRow_REG("campotxt16"), IIf(Len(RTrim(xRow_REG("campotxt16") & "")) <= 11, "CPF", "CNPJ"))
+            w1s = w1s & Mid(wwsNew(1) & Space(20), 1, 20) & " " & Mid(xRow_REG("data1i") & "", 5, 2) & "/" & Mid(xRow_REG("data1i") & "", 1, 4) & " a "
+            If Val(xRow_REG("data1f") & "") = 999999 Then w1s = w1s & "(em aberto)" Else w1s = w1s & Mid(xRow_REG("data1f") & "", 5, 2) & "/" & Mid(xRow_REG("data1f") & "", 1, 4) & "    "
+            Call PONTUA(Val(xRow_REG("campotxt24") & ""), 2)
+            w1s = w1s & Space(16 - Len(wwsNew(1))) & wwsNew(1)
+            Call PONTUA(Val(xRow_REG("ref1") & ""), 2)
+            w1s = w1s & Space(15 - Len(wwsNew(1))) & wwsNew(1)
+            Call Nova_Linha()
+            mLinhas(ELmLinhas) = w1s
+        Next
+        Call Nova_Linha()
+        mLinhas(ELmLinhas) = Linha_Tracos
+        Call Nova_Linha()
+        mLinhas(ELmLinhas) = Space(10) & ">>  Total de Registros: " & Str(wQtd)
+
+        Call Imprimir_Frm400_Menu_Preferencias()
+        Call Preenche_FrmPrint(0, 0, "", "", "", "Listagem de Outras Fontes", "")
+        FrmPRINTx.Show()
+        FrmPRINTx.Focus()
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

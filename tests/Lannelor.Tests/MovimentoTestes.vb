@@ -259,6 +259,39 @@ Public Class MovimentoTestes
         Assert.Contains("BRUNO LIMA", wTela.lblNome2.Text)
         Call Fechar_Telas()
     End Sub
+    ' 3-4-2 and 3-4-3: the other source chosen in FrmList after the employee; Gravar stops it in
+    ' the month before this payroll or, entered in this payroll, deletes it.
+    <Theory>
+    <InlineData(2, 202401, "202402")>
+    <InlineData(3, 202403, "")>
+    Public Sub OutrasFontes_3_4_parada_e_exclusao(wItem As Integer, wInicio As Integer, wFim As String)
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f, ref1, campotxt16, campotxt24) VALUES (1, 26, 1, '" & wInicio & "', '999999', 30000, '11222333000181', '300000')", "tabreg", "FOLHAnnn")
+        Call Abrir_Menu_Principal()
+        Declara.Frm200x.Menu_Mov_OutrasFontes.PerformClick()
+        Dim wTela = Declara.FrmOutrasFontesx
+        If wItem = 2 Then wTela.Menu_FrmOutrasFontes_Parada.PerformClick() Else wTela.Menu_FrmOutrasFontes_Exclusao.PerformClick()
+        Call Escolher_Funcionario(1)
+        Declara.FrmListx.ListSele.SetItemChecked(0, True)
+        Call Confirmar_Lista()
+        Assert.True(wTela.cmdGravar.Visible)
+        wTela.cmdGravar.PerformClick()
+        Call Fechar_Telas()
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 26", "tabreg", "FOLHAnnn")
+        Assert.Equal(wFim, String.Join("", Declara.xTabREG.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("data1f")))))
+    End Sub
+
+    ' 3-4-5: the listing of the other sources, printed.
+    <Fact>
+    Public Sub OutrasFontes_3_4_5_listagem()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f, ref1, campotxt16, campotxt24) VALUES (1, 26, 1, '202401', '999999', 30000, '11222333000181', '300000')", "tabreg", "FOLHAnnn")
+        Call Abrir_Menu_Principal()
+        Declara.Frm200x.Menu_Mov_OutrasFontes.PerformClick()
+        Declara.FrmOutrasFontesx.Menu_FrmOutrasFontes_Listagem.PerformClick()
+        Declara.Frm400x.cmdIniciar.PerformClick()
+        Dim wTexto = Imprimir_em_PDF()
+        Call Fechar_Telas()
+        Assert.Matches("00000001 +ANA SOUZA +11.222.333/0001-81 +01/2024 a \(em aberto\) +3.000,00 +300,00", wTexto)
+    End Sub
 End Class
 
 ''' <summary>The steps of the screens the menu opens, as a user does them.</summary>
