@@ -133,6 +133,18 @@ Partial Public Class FrmList
                 GoTo SAI_Rotina
 
             '----- Movimento, Mov Fixo e Cálculo (3, 4 e 5)
+            Case "CAD_OUTRASFONTES_PARADA", "CAD_OUTRASFONTES_EXCLUSAO"
+                ' The other source marked goes to FrmOutrasFontes, whose Gravar stops or deletes it.
+                FrmOutrasFontesx.ListJaExiste.Items.Clear()
+                FrmOutrasFontesx.ListJaExiste.Items.Add(wItens(0))
+                FrmOutrasFontesx.lblJaExiste.Visible = True
+                FrmOutrasFontesx.ListJaExiste.Visible = True
+                FrmOutrasFontesx.cmdGravar.Visible = True
+                FrmListx.Hide()
+                FrmOutrasFontesx.Show()
+                FrmOutrasFontesx.Focus()
+                GoTo SAI_Rotina
+
             Case "MOV_FIXO_INTERROMPER"
                 ' The fixed movements marked stop from this payroll on.
                 For Each wItem As String In wItens
@@ -415,6 +427,25 @@ Partial Public Class FrmList
             FrmListx.Hide()
             FrmEmpESocialx.Show()
             FrmEmpESocialx.Focus()
+            GoTo SAI_Rotina
+        End If
+
+        '----- Movimento, Mov Fixo e Cálculo (3, 4 e 5)
+        If wPasso = "MOV_TRA_FOLHA_ORIGEM" Then
+            ' The origin payroll of the transfer (3-3).
+            FrmMovTx.lblFolhaOrigem.Text = Preenche_Folha_Origem(wItens(0))
+            ELop -= 1
+            FrmListx.Hide()
+            FrmMovTx.Show()
+            FrmMovTx.Focus()
+            GoTo SAI_Rotina
+        End If
+
+        If wPasso = "MOV_DISSIDIO_DIF" Then
+            ' The base payroll of the dissídio (3-D, line 6).
+            Frm400x.lbl406b.Text = Preenche_Folha_Origem(wItens(0))
+            ELop -= 1
+            Call Lista_Volta_Frm400()
             GoTo SAI_Rotina
         End If
 
