@@ -373,6 +373,9 @@ Partial Public Class Frm400
             Case Opcao = "MOV_FIXO_INTERROMPER" : Call EvitaDUP_MovFixo_Interromper()
             Case Opcao = "MOV_FIXO_LISTAGEM" : Call Imprimir_MovFixo_Listagem()
 
+            '----- Relatórios (menu 6): the report routines of SR_Imprimir.25 to 27
+            Case Opcao = "RELATO_DARF_PIS", Opcao = "RELATO_DARF_SALARIO" : Call Imprimir_Relato_DARF()
+
             Case Else
                 ' The jobs of this option have no routine in this version (see the notice).
                 Call MSGBOX_ROTINA("0999", "")

@@ -207,7 +207,7 @@ Partial Module SR_Preenche
                 P400_Linha(408, "Duas Vias", "NÃO")
                 P400_Linha(409, "Pular os Zerados", "NÃO")
                 P400_Linha(410, "Modelo 2016", "NÃO")
-            Case "RELATO_DARF_PIS"
+            Case "RELATO_DARF_PIS", "RELATO_DARF_SALARIO"
                 P400_Padrao(False, False, False)
                 P400_Linha(405, "Todas as Empresas", "Apenas esta Empresa")
 

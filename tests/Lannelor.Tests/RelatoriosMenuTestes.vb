@@ -1,12 +1,10 @@
 ''' <summary>
-''' The reports of menu 6 from the main menu, behind the start's checks, on the calculated payroll
-''' of Folha_de_Teste with a third employee, CARLOS, who has no função, no bank and no cost centre:
-''' the menu item opens Frm400 with the lines of the report, Iniciar fills the print window, and
-''' the listing is printed to the PDF printer.
+''' The calculated payroll of Folha_de_Teste with a third employee, CARLOS, who has no função, no
+''' bank and no cost centre; and the steps the report tests take from the main menu to the PDF.
 ''' </summary>
-Public Class RelatoriosMenuTestes
+Public Module Relatorios_de_Teste
 
-    Public Sub New()
+    Public Sub Folha_com_Tres_Funcionarios()
         Call Empresa_com_Dois_Funcionarios()
         Gravar("UPDATE tabcad SET banco_numerow = 341, banco_agenciaw = '1234', banco_contaw = '56789' WHERE registro = 1", "tabcad", "FOLHAnnn")
         Gravar("INSERT INTO tabcad (situacao, registro, empresa, nome, funcao, funcaow, tiposalw, salariow, horastrabw, horariow, vinculo, datanascimento, dataadmissao, cpf) VALUES ('A', 3, 1, 'CARLOS NUNES', 0, 0, 'M', 150000, 220, 1, 10, '19800101', '20220301', '39053344705')", "tabcad", "FOLHAnnn")
@@ -17,14 +15,14 @@ Public Class RelatoriosMenuTestes
 
     ''' <summary>The main menu behind the checks, with the payroll month on its label (what the login
     ''' leaves on it; the titles of the reports take it).</summary>
-    Public Shared Function Menu() As Frm200
+    Public Function Menu() As Frm200
         Dim wMenu = Abrir_Menu_Principal()
         Call SR_Preenche.Preenche_LBLFOLHA()
         Return wMenu
     End Function
 
     ''' <summary>The menu item, then Frm400's Iniciar (after wLinhas fills lines); the PDF's text.</summary>
-    Public Shared Function Relatorio(wItem As System.Windows.Forms.MenuItem, Optional wLinhas As Action = Nothing) As String
+    Public Function Relatorio(wItem As System.Windows.Forms.MenuItem, Optional wLinhas As Action = Nothing) As String
         Using Responder("OK", "OK", "OK")
             wItem.PerformClick()
             If wLinhas IsNot Nothing Then wLinhas()
@@ -35,7 +33,7 @@ Public Class RelatoriosMenuTestes
 
     ''' <summary>The text of the PDFs that wImprimir sends straight to the printer (no print window),
     ''' one a page, once no new one comes for three seconds.</summary>
-    Public Shared Function PDF_Impresso(wImprimir As Action) As String
+    Public Function PDF_Impresso(wImprimir As Action) As String
         Dim wPasta As String = Environment.GetEnvironmentVariable("LANNELOR_PDF")
         If String.IsNullOrEmpty(wPasta) Then wPasta = "/tmp/pdf"
         Dim wAntes As New HashSet(Of String)(IO.Directory.GetFiles(wPasta, "*.pdf"))
@@ -58,49 +56,32 @@ Public Class RelatoriosMenuTestes
         Return wTexto
     End Function
 
-    ''' <summary>A key typed in a control (KeyPress), as the user's Enter in a text box.</summary>
-    Public Shared Sub Teclar(wControle As System.Windows.Forms.Control, wTexto As String, wTecla As Char)
-        wControle.Text = wTexto
-        GetType(System.Windows.Forms.Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wControle, {New System.Windows.Forms.KeyPressEventArgs(wTecla)})
-    End Sub
-
-    ''' <summary>A click on a check box (it turns its mark and raises Click).</summary>
-    Public Shared Sub Clicar(wCaixa As System.Windows.Forms.CheckBox)
-        GetType(System.Windows.Forms.CheckBox).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wCaixa, {EventArgs.Empty})
-    End Sub
-
-    ''' <summary>Pumps the UI (the forms' timers) until wFeito or five seconds.</summary>
-    Public Shared Sub Esperar(wFeito As Func(Of Boolean))
-        For z As Integer = 1 To 100
-            System.Windows.Forms.Application.DoEvents()
-            If wFeito() Then Exit Sub
-            Threading.Thread.Sleep(50)
-        Next
-        Assert.True(wFeito(), "waited 5 s")
-    End Sub
-
     ''' <summary>Line 2 of Frm400: the employee typed in FrmFun1, back on Frm400.</summary>
-    Public Shared Sub Um_Funcionario(wRegistro As String)
+    Public Sub Um_Funcionario(wRegistro As Integer)
         Clicar(Declara.Frm400x.chk402)
-        Teclar(Declara.FrmFun1x.TxtRegistro, wRegistro, Chr(13))
-        Esperar(Function() Declara.Frm400x.lbl402b.Text <> "")
-    End Sub
-
-    ''' <summary>The item of FrmList that starts with wInicio, ticked and confirmed; back on Frm400.</summary>
-    Public Shared Sub Escolher_na_Lista(wInicio As String)
-        Dim wLista = Declara.FrmListx.ListSele
-        Dim wItem As Integer = wLista.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.ToString().StartsWith(wInicio))
-        Assert.True(wItem >= 0, wInicio & " not in the list")
-        wLista.SetItemChecked(wItem, True)
-        Declara.FrmListx.cmdFinal.PerformClick()
-        Esperar(Function() Declara.Resposta <> 10501 And Not Declara.FrmListx.Visible)
+        Escolher_Funcionario(wRegistro)
     End Sub
 
     ''' <summary>A typed line of Frm400 (FrmTexto), confirmed with Enter.</summary>
-    Public Shared Sub Digitar_Linha(wCaixa As System.Windows.Forms.CheckBox, wValor As String, wRotulo As System.Windows.Forms.Label)
+    Public Sub Digitar_Linha(wCaixa As System.Windows.Forms.CheckBox, wValor As String, wRotulo As System.Windows.Forms.Label)
         Clicar(wCaixa)
-        Teclar(Declara.FrmTextox.txtTexto, wValor, Chr(13))
-        Esperar(Function() wRotulo.Text = wValor)
+        Declara.FrmTextox.txtTexto.Text = wValor
+        Tecla(Declara.FrmTextox, "txtTexto", ChrW(13))
+        Esperar_Tela()
+        Assert.Equal(wValor, wRotulo.Text)
+    End Sub
+End Module
+
+''' <summary>
+''' The reports of menu 6 from the main menu, behind the start's checks, on the calculated payroll
+''' of Folha_de_Teste with a third employee, CARLOS, who has no função, no bank and no cost centre:
+''' the menu item opens Frm400 with the lines of the report, Iniciar fills the print window, and
+''' the listing is printed to the PDF printer.
+''' </summary>
+Public Class RelatoriosMenuTestes
+
+    Public Sub New()
+        Call Folha_com_Tres_Funcionarios()
     End Sub
 
     <Fact>
@@ -191,7 +172,7 @@ Public Class RelatoriosMenuTestes
     <Fact>
     Public Sub Ficha_Financeira_pelo_menu()
         Dim wMenu = Menu()
-        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_FF, Sub() Um_Funcionario("1"))
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_FF, Sub() Um_Funcionario(1))
         For Each wEsperado In {"FICHA FINANCEIRA - ANO: 2024", "ANA SOUZA", "5.000,00", "518,81"}
             Assert.Contains(wEsperado, wTexto)
         Next
@@ -219,7 +200,7 @@ Public Class RelatoriosMenuTestes
     <Fact>
     Public Sub Etiqueta_Cartao_de_Ponto_pelo_menu()
         Dim wMenu = Menu()
-        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_Etiquetas_CartaoPonto, Sub() Um_Funcionario("3"))
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_Etiquetas_CartaoPonto, Sub() Um_Funcionario(3))
         For Each wEsperado In {"000003 - CARLOS NUNES", "Funçao:", "CentroCusto:", "01/03/2024 até 31/03/2024"}
             Assert.Contains(wEsperado, wTexto)
         Next
@@ -237,7 +218,7 @@ Public Class RelatoriosMenuTestes
         Dim wTexto = PDF_Impresso(Sub()
                                       Using Responder("OK", "OK", "OK")
                                           wMenu.Menu_Relatorios_Etiquetas_CTPS_AvisoPrevio.PerformClick()
-                                          Um_Funcionario("2")
+                                          Um_Funcionario(2)
                                           Declara.Frm400x.cmdIniciar.PerformClick()
                                       End Using
                                   End Sub)
@@ -250,7 +231,7 @@ Public Class RelatoriosMenuTestes
     <Fact>
     Public Sub Memoria_de_Calculo_pelo_menu()
         Dim wMenu = Menu()
-        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_MEMORIA, Sub() Um_Funcionario("2"))
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_MEMORIA, Sub() Um_Funcionario(2))
         For Each wEsperado In {"MEMÓRIA DE CÁLCULO", "BRUNO LIMA", "1.933,33", "170,66"}
             Assert.Contains(wEsperado, wTexto)
         Next
