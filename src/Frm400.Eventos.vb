@@ -381,6 +381,9 @@ Partial Public Class Frm400
             Case Opcao = "CALCULO_VISUALIZA" : Call EvitaDUP_Calculo_Visualiza()
             Case Opcao = "CAD_OUTRASFONTES_LISTAGEM" : Call Imprimir_OutrasFontes_Listagem()
 
+            '----- Relatórios (menu 6): the report routines of SR_Imprimir.25 to 27
+            Case Opcao = "RELATO_DARF_PIS", Opcao = "RELATO_DARF_SALARIO" : Call Imprimir_Relato_DARF()
+
             Case Else
                 ' The jobs of this option have no routine in this version (see the notice).
                 Call MSGBOX_ROTINA("0999", "")
