@@ -341,6 +341,7 @@ Partial Public Class Frm400
             Case Opcao = "MENTORE_CADASTRO" : Call Frm400_Mentore_Cadastro()
             Case Opcao = "MEGA_FERIAS" : Call Frm400_MEGA("FERIAS")
             Case Opcao = "MEGA_AFASTAMENTOS" : Call Frm400_MEGA("AFASTAMENTO")
+            Case Opcao = "MEGA_RESCISAO" : Call Frm400_MEGA("RESCISAO")
             Case Opcao = "CORAL_CI_IMPORT" : Call Gravacao_TabCIM_Coral_CI()
             Case Opcao = "PE_CESTA" : Call Gravacao_TabMOV_PE_CestaBasica()
             Case Opcao = "PONTOMAIS" : Call Leitura_PontoMais()
@@ -499,8 +500,9 @@ Partial Public Class Frm400
         SQLTEXTO = "SELECT * FROM tabcad WHERE situacao <> 'D' ORDER BY registro"
         Call Leitura_TABCAD()
         wTabCAD = xTabCAD
-        For z1 = 0 To wTabCAD.Rows.Count - 1
-            xRow_CAD = wTabCAD.Rows(z1)
+        ww1(31) = 0 : ww1(32) = 0 : ww1(33) = 0
+        For wLinha As Integer = 0 To wTabCAD.Rows.Count - 1
+            xRow_CAD = wTabCAD.Rows(wLinha)
             If ELselREG > 0 Then
                 Dim wOK As Boolean = False
                 For z2 = 1 To ELselREG
@@ -527,11 +529,15 @@ Partial Public Class Frm400
             Call MSGBOX_ROTINA("2000", "Escolha os Funcionários nas Linhas 2 ou 3")
             Exit Sub
         End If
-        For z1 = 1 To ELselREG
-            Call Leitura_TABCAD_1REG(mselREG(z1))
-            If ERRO <> "E" Then Call Gravacao_MELDETRA_MEGA_2018(wTipo)
+        ' All in the file the first one opens (k = 9999 keeps channel 30 open for the next).
+        k = 0
+        For wSel As Integer = 1 To ELselREG
+            Call Leitura_TABCAD_1REG(mselREG(wSel))
+            If ERRO <> "E" Then Call Gravacao_MELDETRA_MEGA_2018(wTipo) : k = 9999
             ERRO = ""
         Next
+        FileClose(30)
+        k = 0
         Call MSGBOX_ROTINA("0090", "Exportação MEGA: " & Str(ELselREG) & " Funcionário(s)")
     End Sub
 

@@ -269,6 +269,8 @@ Module SR_BancoMentore
             wRS(10) = Trim(Mid(xRow_REG("comentario"), 107, 50)) + Space(50 - Len(Trim(Mid(xRow_REG("comentario"), 107, 50))))
         Else
             wRS(10) = Space(50)
+            ' Without an address record the address fields of Detalhe2 and Detalhe3 go blank.
+            xRow_REG = xTabREG.NewRow() : xRow_REG("comentario") = ""
         End If
 
         wRS(11) = Space(50)
@@ -339,15 +341,15 @@ Module SR_BancoMentore
         wRS(7) = Trim(Mid(xRow_REG("comentario"), 1, 40)) + Space(50 - Len(Trim(Mid(xRow_REG("comentario"), 1, 40))))
         wRS(8) = Trim(Mid(xRow_REG("comentario"), 46, 5)) + Space(5 - Len(Trim(Mid(xRow_REG("comentario"), 46, 5))))
         wRS(9) = Trim(Mid(xRow_REG("comentario"), 47, 20)) + Space(30 - Len(Trim(Mid(xRow_REG("comentario"), 47, 20))))
+        ' The neighbourhood and the city by their tabtab key; none (no address) goes blank.
         Acesso_TABTAB = Val(Mid(xRow_REG("comentario"), 67, 6))
         Leitura_TABTAB("", "")
-        ' This expects the lookup to find a row; an empty result throws here.
-        xRow_TABTAB = xTabTab.Rows(0)
-        wRS(10) = Trim(xRow_TABTAB("nome")) + Space(40 - Len(Trim(xRow_TABTAB("nome"))))
+        wRS(10) = Space(40)
+        If Acesso_TABTAB > 0 And xTabTab.Rows.Count > 0 Then xRow_TABTAB = xTabTab.Rows(0) : wRS(10) = Trim(xRow_TABTAB("nome")) + Space(40 - Len(Trim(xRow_TABTAB("nome"))))
         Acesso_TABTAB = Val(Mid(xRow_REG("comentario"), 73, 6))
         Leitura_TABTAB("", "")
-        xRow_TABTAB = xTabTab.Rows(0)
-        wRS(11) = Trim(xRow_TABTAB("nome")) + Space(40 - Len(Trim(xRow_TABTAB("nome"))))
+        wRS(11) = Space(40)
+        If Acesso_TABTAB > 0 And xTabTab.Rows.Count > 0 Then xRow_TABTAB = xTabTab.Rows(0) : wRS(11) = Trim(xRow_TABTAB("nome")) + Space(40 - Len(Trim(xRow_TABTAB("nome"))))
 
         wRS(12) = Trim(Mid(xRow_REG("comentario"), 87, 2)) + Space(2 - Len(Trim(Mid(xRow_REG("comentario"), 87, 2))))
 

@@ -196,11 +196,12 @@ Partial Module SR_Gravacao
         w1s = RTrim(wd)
         wLinha = wLinha & RTrim(w1s) & Space(w1 - Len(RTrim(w1s)))
 
-        ' Rows(0) is the newest type 3 entry because of "acesso DESC". An empty result raises an
-        ' error here.
+        ' Rows(0) is the newest type 3 entry because of "acesso DESC"; without one the employee is
+        ' left out.
         If wTipoRemessa = "FERIAS" Then
             nTabREG = 4
             Leitura_TabREG(xRow_CAD("registro"), "3", "1", "", "", "", "", "", "", "", "", "", "acesso DESC")
+            If xTabREG4.Rows.Count = 0 Then GoTo Gravacao_MELDETRA_MEGA_2018_SEM_REGISTRO
             xRow_REG4 = xTabREG4.Rows(0)
 
             BarraData(xRow_REG4("data2i"), "I")    'trocado em 08/11/2022
@@ -221,9 +222,9 @@ Partial Module SR_Gravacao
             w1s = RTrim(wd)
             wLinha = wLinha & RTrim(w1s) & Space(w1 - Len(RTrim(w1s)))
 
-            ' The test reads xRow_REG. When it is positive, the fourth date comes from the first 8
-            ' characters of xRow_REG4 campotxt16, otherwise from data1f.
-            If Val(xRow_REG("campotxt16")) > 0 Then
+            ' When campotxt16 is positive, the fourth date comes from its first 8 characters,
+            ' otherwise from data1f.
+            If Val(xRow_REG4("campotxt16")) > 0 Then
                 BarraData(Mid(xRow_REG4("campotxt16"), 1, 8), "I")    'trocado em 08/11/2022
             Else
                 BarraData(xRow_REG4("data1f"), "I")
@@ -235,15 +236,16 @@ Partial Module SR_Gravacao
         ElseIf wTipoRemessa = "AFASTAMENTO" Then
             nTabREG = 4
             Leitura_TabREG(xRow_CAD("registro"), "6", "", "", "", "", "", "", "", "", "", "", "acesso DESC")
+            If xTabREG4.Rows.Count = 0 Then GoTo Gravacao_MELDETRA_MEGA_2018_SEM_REGISTRO
             xRow_REG4 = xTabREG4.Rows(0)
             If xRow_REG4("op2") < 100 Then
-                BarraData(xRow_REG("data1i"), "I")    'trocado em 08/11/2022
+                BarraData(xRow_REG4("data1i"), "I")    'trocado em 08/11/2022
 
                 w1 = 10
                 w1s = RTrim(wd)
                 wLinha = wLinha & RTrim(w1s) & Space(w1 - Len(RTrim(w1s)))
 
-                BarraData(xRow_REG("data1f"), "I")    'trocado em 08/11/2022
+                BarraData(xRow_REG4("data1f"), "I")    'trocado em 08/11/2022
 
                 w1 = 10
                 w1s = RTrim(wd)
@@ -421,6 +423,13 @@ Partial Module SR_Gravacao
 
         ' With no record number, FilePut writes at the current position of channel 30.
         FilePut(30, MemoTXTx)
+        GoTo Gravacao_MELDETRA_MEGA_2018_FIM
+
+        ' An employee without the vacation or leave record that the export sends is told and left out.
+Gravacao_MELDETRA_MEGA_2018_SEM_REGISTRO:
+        MsgBox("Funcionário SEM Registro de " & wTipoRemessa & ": " & RTrim(xRow_CAD("nome")), vbCritical, "Lannelor - Mega - MELDETRA")
+
+Gravacao_MELDETRA_MEGA_2018_FIM:
 
         ' This pops the trace entry pushed at the start. The clamp keeps the index from going
         ' below 0.

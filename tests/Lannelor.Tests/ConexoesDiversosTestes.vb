@@ -115,4 +115,92 @@ Public Class ConexoesDiversosTestes
         Assert.Equal(2, wLinhas.Length)
         Assert.Equal(Space(40) & ";142105    ;" & "GERENTE".PadRight(40) & ";10/05/1990;06/01/2020;" & Space(10) & ";F;000001;52998224725;A;", wLinhas(0))
     End Sub
+
+    ''' <summary>Frm400's line 3: the employees ticked in FrmRegSel (by name) and its Final da Seleção.</summary>
+    Private Shared Sub Escolher_Funcionarios(ParamArray wNomes() As String)
+        Linha(403)
+        Dim wLista = Declara.FrmRegSelx.ListRegs
+        For z As Integer = 0 To wLista.Items.Count - 1
+            wLista.SetItemChecked(z, wNomes.Any(Function(n) CStr(wLista.Items(z)).Contains(n)))
+        Next
+        Using Responder("OK")
+            Declara.FrmRegSelx.cmdSelecao.PerformClick()
+        End Using
+    End Sub
+
+    ' 7-9-6: ANA's last vacation (acquisition and enjoyment dates); BRUNO, who has none, is told
+    ' and left out of the one file both go to.
+    <Fact>
+    Public Sub MEGA_Ferias_pelo_menu_exporta_as_ferias_registradas()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f, data2i, data2f, campotxt16) VALUES (1, 3, 1, '20240101', '20240130', '20220106', '20230105', '0')", "tabreg", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_ESPECIAIS_MEGA_EXPORTACAO.PerformClick()
+        End Using
+        Escolher_Funcionarios("ANA SOUZA", "BRUNO LIMA")
+        Using Responder("OK", "OK", "OK", "OK", "OK", "OK", "OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("SEM Registro de FERIAS: BRUNO LIMA"))
+        Dim wLinhas() As String = IO.File.ReadAllLines(Arquivo_Gravado("\Lannelor_Mega\MELDETRA_MEGA_LANNELOR_CADASTRO_")).Where(Function(l) l.Trim() <> "").ToArray()
+        Assert.Single(wLinhas)
+        Assert.Equal("0000010000000100000001" & "ANA SOUZA".PadRight(40) & "10/05/1990", Campo(wLinhas(0), 1, 72))
+        Assert.Equal("06/01/2020  /  /    " & "06/01/202205/01/202301/01/202430/01/2024", Campo(wLinhas(0), 300, 359))
+    End Sub
+
+    ' 7-9-8: BRUNO's last leave, its start and end.
+    <Fact>
+    Public Sub MEGA_Afastamentos_pelo_menu_exporta_o_ultimo_afastamento()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f) VALUES (2, 6, 1, '20240305', '20240320')", "tabreg", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_ESPECIAIS_MEGA_Afastamentos.PerformClick()
+        End Using
+        Linha(402)
+        Escolher_Funcionario(2)
+        Using Responder("OK", "OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinha As String = IO.File.ReadAllLines(Arquivo_Gravado("\Lannelor_Mega\MELDETRA_MEGA_LANNELOR_CADASTRO_"))(0)
+        Assert.Equal("0000020000000200000002" & "BRUNO LIMA".PadRight(40), Campo(wLinha, 1, 62))
+        Assert.Equal("01/08/2023  /  /    05/03/202420/03/2024", Campo(wLinha, 300, 339))
+    End Sub
+
+    ' 7-9-7: those dismissed in this payroll, with the dismissal date.
+    <Fact>
+    Public Sub MEGA_Rescisoes_pelo_menu_exporta_os_demitidos_do_mes()
+        Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20240315' WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_ESPECIAIS_MEGA_Demissoes.PerformClick()
+        End Using
+        Escolher_Funcionarios("BRUNO LIMA")
+        Using Responder("OK", "OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinha As String = IO.File.ReadAllLines(Arquivo_Gravado("\Lannelor_Mega\MELDETRA_MEGA_LANNELOR_CADASTRO_"))(0)
+        Assert.Equal("0000020000000200000002" & "BRUNO LIMA".PadRight(40), Campo(wLinha, 1, 62))
+        Assert.Equal("01/08/202315/03/2024" & "01/08/202331/07/2024", Campo(wLinha, 300, 339))
+    End Sub
+
+    ' 7-9-B-1: the register of each employee in three details (ANA's address, BRUNO without one,
+    ' blank), between the file's and the lot's headers and trailers.
+    <Fact>
+    Public Sub Mentore_Cadastro_pelo_menu_grava_todos_os_funcionarios()
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 2, 'A', '000901', 'BOA VIAGEM')", "tabtab", "folhafix")
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (902, 1, 'A', '2611606', 'RECIFE')", "tabtab", "folhafix")
+        Gravar("INSERT INTO tabreg (registro, op1, op2) VALUES (1, 1, 61)", "tabreg", "FOLHAnnn")
+        Call SR_BancoDados_2022.Gravacao_BANCODADOS("UPDATE tabreg SET comentario = ? WHERE op1 = 1 AND op2 = 61", "tabreg", "FOLHAnnn",
+            "RUA DO SOL".PadRight(40) & "000123" & "APTO 2".PadRight(20) & "000901" & "000902" & "51020000" & "PE" & "81" & "33334444" & Space(9) & "ana@exemplo.com.br")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_ESPECIAIS_Mentore_Cadastro.PerformClick()
+        End Using
+        Using Responder("OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinhas() As String = IO.File.ReadAllLines(Arquivo_Gravado("C:\Lannelor\ARQUIVOS\BANCOS\MENTORE_CADASTRO_0001_"))
+        Assert.Equal({"11", "21", "31", "32", "33", "31", "32", "33", "29", "19"}, wLinhas.Select(Function(l) Campo(l, 1, 2)).ToArray())
+        Assert.Equal("31F00052998224725000001        " & "ANA SOUZA".PadRight(50), Campo(wLinhas(2), 1, 81))
+        Assert.Equal("BOA VIAGEM".PadRight(40) & "RECIFE".PadRight(40) & "PE", Campo(wLinhas(3), 1 + 2 + 1 + 14 + 14 + 2 + 8 + 50 + 5 + 30, 2 + 1 + 14 + 14 + 2 + 8 + 50 + 5 + 30 + 82))
+        Assert.Equal("31F00011144477735000002        " & "BRUNO LIMA".PadRight(50), Campo(wLinhas(5), 1, 81))
+        Assert.Equal(Space(82), Campo(wLinhas(6), 1 + 2 + 1 + 14 + 14 + 2 + 8 + 50 + 5 + 30, 2 + 1 + 14 + 14 + 2 + 8 + 50 + 5 + 30 + 82))
+        Assert.Equal("29" & "00000" & "00001" & "J11222333000181" & "00001" & "00002" & "00002" & "00002", Campo(wLinhas(8), 1, 47))
+    End Sub
 End Class
