@@ -532,6 +532,7 @@ Partial Public Class Frm400
                 mParaForm(82) = "0"
                 mParaForm(83) = "0"
                 mParaForm(20) = "QUALITY-TIPO"
+                ELop = ELop + 1 : Opcao1(ELop) = "LINHA=05"
                 LOAD_FrmLIST()
                 FrmListx.Show()
                 FrmListx.Focus()

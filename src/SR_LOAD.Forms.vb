@@ -471,7 +471,7 @@ Partial Module SR_LOAD
                 LFL_Itens("1 - SALÁRIOS: desfazer aumentos de salário gravados nesta folha")
 
             Case "QUALITY-TIPO"
-                LFL_Itens("1 - FOLHA", "2 - FÉRIAS", "3 - RESCISÃO")
+                LFL_Itens("N - FOLHA", "A - ADIANTAMENTO", "F - FÉRIAS", "R - RESCISÃO", "1 - 13o SALÁRIO", "7 - FGTS", "I - INSS", "S - 152 SINDICATO", "P - PENSÃO")
 
             Case "ESPACO_ENTRE_LINHAS"
                 LFL_Itens("0 - SEM ESPAÇO entre as Linhas", "1 - UMA linha em branco entre os Registros", "2 - DUAS linhas em branco entre os Registros", "3 - Linha TRACEJADA entre os Registros")

@@ -241,6 +241,9 @@ Partial Module SR_Preenche
                 P400_Linha(406, "Listagem para Conferência", "NÃO")
             Case "QUALITY-FOLHA", "QUALITY-FERIAS", "QUALITY-RESCISAO"
                 P400_Padrao(False, True, False)
+            Case "QUALITY"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Tipo do Arquivo", "N - FOLHA")
             Case "MOV_IMP_LAYOUT"
                 P400_Padrao(False, False, False)
                 P400_Linha(406, "Posição do Campo Empresa", "")

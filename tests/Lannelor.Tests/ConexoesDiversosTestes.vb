@@ -203,4 +203,25 @@ Public Class ConexoesDiversosTestes
         Assert.Equal(Space(82), Campo(wLinhas(6), 1 + 2 + 1 + 14 + 14 + 2 + 8 + 50 + 5 + 30, 2 + 1 + 14 + 14 + 2 + 8 + 50 + 5 + 30 + 82))
         Assert.Equal("29" & "00000" & "00001" & "J11222333000181" & "00001" & "00002" & "00002" & "00002", Campo(wLinhas(8), 1, 47))
     End Sub
+
+    ' 7-9-Q: the kind chosen in line 5 (here the FGTS, 8% of each base, one line a cost centre)
+    ' names the file and its lines.
+    <Fact>
+    Public Sub Quality_pelo_menu_grava_o_tipo_escolhido_na_linha_5()
+        Using Responder("OK")
+            Menu.Menu_Conexoes_ESPECIAIS_Quality.PerformClick()
+        End Using
+        Assert.True(Declara.Frm400x.chk405.Visible)
+        Linha(405)
+        Escolher_na_Lista("7 - ")
+        Assert.Equal("7 - FGTS", Declara.Frm400x.lbl405b.Text)
+        Using Responder("OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        ' (FilePut fills the rest of a short fixed field, the blank cost centre, with NULs.)
+        Dim wArquivo As String = Arquivo_Gravado("c:\QUALITY_LANNELOR\Q_F10_")
+        Assert.EndsWith(" - FGTS.TXT", wArquivo)
+        Dim wLinhas() As String = IO.File.ReadAllLines(wArquivo).Where(Function(l) l <> "").Select(Function(l) l.Replace(vbNullChar, " ")).ToArray()
+        Assert.Equal({"FGTS  1234567890920240331000000057067000000000000000000000000000000057067" & Space(9) & "001" & "FGTS".PadRight(60)}, wLinhas)
+    End Sub
 End Class
