@@ -603,7 +603,7 @@ Partial Module SR_Gravacao
     ' CAGED (registros A, B e C de 240 posições) da folha aberta, um arquivo para as empresas
     ' escolhidas: a 1a empresa cria o arquivo e o registro A, cada empresa grava o seu B e um C por
     ' admissão ou desligamento do mês; a última reescreve o A com os totais.  Frm400: 406 = qtd
-    ' no dia 1 (ou calculada), 407 = pasta, 408 = data.
+    ' no dia 1 (ou calculada), 407 = pasta, 408 = data, 409 = listagem para conferência.
     '----------------------------------------------------------------------------------------------
     Private wCAGED_Arquivo As String = ""
     Private wCAGED_Seq As Integer
@@ -623,7 +623,7 @@ Partial Module SR_Gravacao
         Dim wT As String = ""
         If Not (wValor Is Nothing OrElse IsDBNull(wValor)) Then wT = CStr(wValor)
         Texto_NumeroTotal(wT)
-        wT = Replace(CampoNumero, "-", "")
+        wT = Replace(CampoNumero, "-", "") & ""
         If Len(wT) > wTamanho Then wT = Right(wT, wTamanho)
         Return wT.PadLeft(wTamanho, "0"c)
     End Function
@@ -755,6 +755,8 @@ Partial Module SR_Gravacao
                 Caged_RegC.Final = vbCrLf
                 FilePut(31, Caged_RegC, wSeqRegistro) : wSeqRegistro += 1
 
+                ' Line 9: the listing for checking, when asked.
+                If Mid(Frm400x.lbl409b.Text, 1, 3) <> "SIM" Then Continue For
                 Nova_Linha()
                 ZeroAntes(xRow_CAD("registro"), 6)
                 mLinhas(ELmLinhas) = "Empresa " & Empresa_Codigo & "  " & CampoZero & " - " & Mid(RTrim(xRow_CAD("nome")) & Space(40), 1, 40) & IIf(wVez = 1, "  ADMISSÃO    ", "  DESLIGAMENTO ") & Caged_RegC.DataAdmissao & "  Tipo " & wTipoMov
@@ -764,8 +766,12 @@ Partial Module SR_Gravacao
         If wUltima Then
             CAGED_RegistroA()
             FileClose(31)
-            Nova_Linha()
-            mLinhas(ELmLinhas) = "Arquivo CAGED gravado: " & wCAGED_Arquivo & "   Empresas:" & Str(wCAGED_Empresas) & "   Movimentações:" & Str(wCAGED_Mov)
+            If Mid(Frm400x.lbl409b.Text, 1, 3) = "SIM" Then
+                Nova_Linha()
+                mLinhas(ELmLinhas) = "Arquivo CAGED gravado: " & wCAGED_Arquivo & "   Empresas:" & Str(wCAGED_Empresas) & "   Movimentações:" & Str(wCAGED_Mov)
+            Else
+                MSGBOX_ROTINA("0091", wCAGED_Arquivo)
+            End If
             Gravacao_LOG(wwTimer3x, 0, "CAGED " & wComp & " gravado em " & wCAGED_Arquivo)
         Else
             FileClose(31)

@@ -224,4 +224,32 @@ Public Class ConexoesDiversosTestes
         Dim wLinhas() As String = IO.File.ReadAllLines(wArquivo).Where(Function(l) l <> "").Select(Function(l) l.Replace(vbNullChar, " ")).ToArray()
         Assert.Equal({"FGTS  1234567890920240331000000057067000000000000000000000000000000057067" & Space(9) & "001" & "FGTS".PadRight(60)}, wLinhas)
     End Sub
+
+    ' 7-3: BRUNO admitted in the month gets his C record (after the company's A and B), and line 9
+    ' asks for the listing for checking.
+    <Fact>
+    Public Sub CAGED_pelo_menu_grava_a_admissao_do_mes_e_a_listagem()
+        Gravar("UPDATE tabcad SET dataadmissao = '20240311', pis = '10000000002' WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_CAGED.PerformClick()
+        End Using
+        IO.Directory.CreateDirectory("C:\CAGED\")
+        Linha(407)
+        Digitar("C:\CAGED\")
+        Linha(409)
+        Using Responder("OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinhas() As String = IO.File.ReadAllLines("C:\CAGED\CAGED_202403.TXT")
+        Assert.Equal({"A", "B", "C"}, wLinhas.Select(Function(l) Campo(l, 1, 1)).ToArray())
+        Assert.Equal("A" & "L2009" & "  " & "2" & "032024" & "1" & "00001" & "1" & "11222333000181", Campo(wLinhas(0), 1, 36))
+        Assert.Equal("00001" & "00001", Campo(wLinhas(0), 139, 148))
+        Assert.Equal("B" & "1" & "11222333000181" & "00002", Campo(wLinhas(1), 1, 21))
+        Assert.Equal("00001", Campo(wLinhas(1), 139, 143))
+        Assert.Equal("C" & "1" & "11222333000181" & "00003" & "10000000002" & "1" & "20021995", Campo(wLinhas(2), 1, 41))
+        Assert.Equal("11032024" & "20" & "  " & "BRUNO LIMA".PadRight(40), Campo(wLinhas(2), 58, 109))
+        Assert.Equal("848305", Campo(wLinhas(2), 131, 136))
+        Assert.Equal("11144477735", Campo(wLinhas(2), 141, 151))
+        Assert.Contains("BRUNO LIMA", String.Join(vbLf, Declara.mLinhas.Take(Declara.ELmLinhas + 1)))
+    End Sub
 End Class
