@@ -521,6 +521,8 @@ Module SR_Manad
 
                     'LEITURA DO FUNCIONARIO--------------------------------------------------------------------------
                     Leitura_TabFuncao(xRow_CAD("funcaow"))
+                    ' Without a registered function its CBO and name go blank.
+                    If Acesso_TabFUN = 0 Then xRow_Funcao = xtabFuncao.NewRow() : xRow_Funcao("cbo") = "" : xRow_Funcao("nome") = ""
 
                     'VERIFICA DEPENDENTES (QTD DEP IRRF E SF)-------------------------------------------------------
                     Verifica_Dependentes(xRow_CAD("registro"))
@@ -571,7 +573,7 @@ Module SR_Manad
                                 'NOME DA FUNCAO
                                 ImpLin250 = ImpLin250 & RTrim(xRow_Funcao("nome")) & Chr(124)
 
-                                ImpLin250 = ImpLin250 & Mid(Str(xRow_CAD("agentenocivow")), 2, 1) & Chr(124)
+                                ImpLin250 = ImpLin250 & Mid(Str(Val(xRow_CAD("agentenocivow") & "")), 2, 1) & Chr(124)
                                 ImpLin250 = ImpLin250 & Mid(Str(QtdDepSF), 2, 1) & Chr(124)
 
                                 'BASE IRRF

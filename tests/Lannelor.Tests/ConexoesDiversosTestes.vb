@@ -252,4 +252,21 @@ Public Class ConexoesDiversosTestes
         Assert.Equal("11144477735", Campo(wLinhas(2), 141, 151))
         Assert.Contains("BRUNO LIMA", String.Join(vbLf, Declara.mLinhas.Take(Declara.ELmLinhas + 1)))
     End Sub
+
+    ' 7-M: the year's file with the payroll masters (K250) of March: ANA with her function, BRUNO
+    ' with none registered.
+    <Fact>
+    Public Sub MANAD_pelo_menu_grava_o_mestre_da_folha_de_cada_funcionario()
+        Gravar("UPDATE tabcad SET funcaow = 0 WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_MANAD.PerformClick()
+        End Using
+        Using Responder("OK", "OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wK250() As String = IO.File.ReadAllLines("C:\MANAD\Manad_CNPJ_11222333000181_Ano_2024.TXT").Where(Function(l) l.StartsWith("K250|")).ToArray()
+        Assert.Equal(2, wK250.Length)
+        Assert.Equal("K250|11222333000181|1|0001-|0001-000001|032024|31032024|142105|0|GERENTE|0|0|00005000,00|00005000,00", wK250(0))
+        Assert.Equal("K250|11222333000181|1|0001-|0001-000002|032024|31032024||0||0|0|00002133,33|00002133,33", wK250(1))
+    End Sub
 End Class
