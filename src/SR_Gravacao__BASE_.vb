@@ -425,7 +425,10 @@ Partial Module SR_Gravacao
                     mWW(EL) = RTrim(xRow_REG("campotxt24"))
                 End If
             End If
-            Call Gravacao_Integracao_Contabil_Prepara_Gravacao(Empresa, w, "")
+            ' One entry for each account of the last verba, as at each break above.
+            For y = 1 To EL
+                Call Gravacao_Integracao_Contabil_Prepara_Gravacao(Empresa, w, "")
+            Next
         End If
 
         ww1(101) = 0
@@ -680,6 +683,9 @@ Partial Module SR_Gravacao
 
             '--------------------- Prepara Gravacao DE FGTS NÂO RESCISAO --------------------------------
             If Erro <> "E" Then
+                ' The totals of every employee: INFORM and ALTERDATA skip the read of the net pay
+                ' above, which leaves only the last employee's read by the verbas.
+                If (Empresa = "INFORM" Or Empresa = "ALTERDATA") And F10CliN <> 690 Then Call Leitura_TabTotal(0, FolhaUSU, 0, "", "registro")
                 SubRot.Pbar2_Prepara(xTabTOTAL.Rows.Count)
                 ' This walks whatever xTabTOTAL the last Leitura_TabTotal call above left loaded.
                 ' Which read that was depends on the branches taken.

@@ -241,6 +241,9 @@ Partial Module SR_Preenche
                 P400_Linha(406, "Listagem para Conferência", "NÃO")
             Case "QUALITY-FOLHA", "QUALITY-FERIAS", "QUALITY-RESCISAO"
                 P400_Padrao(False, True, False)
+            Case "CONEXAO_INTEGRACAO_CONTABIL"
+                P400_Padrao(False, False, False)
+                P400_Linha(405, "Local do Arquivo de Integração Contábil", "C:\001\")
             Case "QUALITY"
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Tipo do Arquivo", "N - FOLHA")

@@ -269,4 +269,37 @@ Public Class ConexoesDiversosTestes
         Assert.Equal("K250|11222333000181|1|0001-|0001-000001|032024|31032024|142105|0|GERENTE|0|0|00005000,00|00005000,00", wK250(0))
         Assert.Equal("K250|11222333000181|1|0001-|0001-000002|032024|31032024||0||0|0|00002133,33|00002133,33", wK250(1))
     End Sub
+
+    ' 7-I (parameter 7 names the accounting system): a debit and a credit of each verba's total,
+    ' with the accounts of its plan, in the file of line 5's folder.
+    <Fact>
+    Public Sub Integracao_Contabil_pelo_menu_grava_os_lancamentos_das_verbas()
+        Gravar("INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (7, 'Sistema Contabil', 1, 1, 'G', 1)", "tabparat", "folhafix")
+        Call SR_Leitura.Leitura_TabParaT(0)
+        For Each wConta In {"0001C|2101", "0001D|3101", "0002C|2101", "0002D|3101", "0032C|2101", "0032D|3102", "0101C|2102", "0101D|2101", "0120C|2103", "0120D|2101"}
+            Call SR_BancoDados_2022.Gravacao_BANCODADOS("INSERT INTO tabtab (tabela, situacao, codigo, nome) VALUES (300, 'A', ?, ?)", "tabtab", "folhafix", Split(wConta, "|")(0), Split(wConta, "|")(1))
+        Next
+        ' The company's FGTS and INSS accounts (tabreg 104: 21/22 FGTS debit/credit, 11/12 INSS).
+        For Each wConta In {"21|3201", "22|2201", "11|3202", "12|2202"}
+            Call SR_BancoDados_2022.Gravacao_BANCODADOS("INSERT INTO tabreg (registro, op1, op2, campotxt24, campotxt16) VALUES (0, 104, ?, ?, '')", "tabreg", "FOLHAnnn", Split(wConta, "|")(0), Split(wConta, "|")(1))
+        Next
+        Using Responder("OK")
+            Menu.Menu_Conexoes_Contabil.PerformClick()
+        End Using
+        Assert.True(Declara.Frm400x.chk405.Visible)
+        Linha(405)
+        Digitar("C:\CONTABIL\")
+        Using Responder("OK", "OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinhas() As String = IO.File.ReadAllLines(Arquivo_Gravado("C:\CONTABIL\INFORM Empresa ")).Where(Function(l) l <> "").ToArray()
+        ' Date, document, company, branch (10), credit, debit (20 each), value (cents) at 129, history.
+        Dim wLancamentos = wLinhas.Select(Function(l) Trim(Campo(l, 49, 68)) & "/" & Trim(Campo(l, 69, 88)) & "/" & Campo(l, 129, 143)).ToArray()
+        Assert.Equal({"2101//000000000500000", "/3101/000000000500000", "2101//000000000193333", "/3101/000000000193333",
+                      "2101//000000000020000", "/3102/000000000020000", "2102//000000000068962", "/2101/000000000068962",
+                      "2103//000000000033515", "/2101/000000000033515", "/3201/000000000057066", "2201//000000000057066",
+                      "2202//000000000000000", "/3202/000000000000000"}, wLancamentos)
+        Assert.Equal("31032024" & "202403N".PadRight(20) & "0001".PadRight(10), Campo(wLinhas(0), 1, 38))
+        Assert.StartsWith("0001 SALARIO MES 03/2024", Campo(wLinhas(0), 144, 393))
+    End Sub
 End Class
