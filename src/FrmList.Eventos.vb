@@ -93,7 +93,7 @@ Partial Public Class FrmList
                     Dim wTexto As String = RTrim(xTabREG.Rows(0)("comentario") & "")
                     Call BarraData(xTabREG.Rows(0)("data1i"), "I")
                     FrmListx.Hide()
-                    Call Imprimir_Advertencia(wd, wTexto)
+                    Call Imprimir_Advertencia(wd, wTexto, Lista_Chave(wItens(0)))
                 End If
                 GoTo SAI_Rotina
 
@@ -224,6 +224,11 @@ Partial Public Class FrmList
                 Call Lista_Ferias_PAQ(wItens)
                 GoTo SAI_Rotina
 
+            Case "EVENTOS_SUSPENSOES_IMPRIMIR"
+                FrmListx.Hide()
+                Call Imprimir_Suspensao(Lista_Chave(wItens(0)))
+                GoTo SAI_Rotina
+
             Case "AJUDA_TEXTO"
                 FrmListx.Hide()
                 w1s = "C:\Lannelor\Magic Briefcase\Lannelor\Textos\" & RTrim(Mid(wItens(0), 1, 200))
@@ -246,6 +251,14 @@ Partial Public Class FrmList
                 mEmpresas(ELEmpresas) = Val(Mid(wItem, 1, 4))
             Next
             If wPasso = "CAGED_EMPRESAS" Then Frm400x.lbl405b.Text = "SIM - " & Str(ELEmpresas) & " Empresa(s)"
+            ELop -= 1
+            Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
+        If wPasso = "LINHA_ENTRE_REGISTROS" Or wPasso = "LISTAGEM_FUNCIONARIOS_SITUACAO" Then
+            ' Relatórios: the spacing (line 5) and the situation (line 6) of the listings.
+            If wPasso = "LINHA_ENTRE_REGISTROS" Then Frm400x.lbl405b.Text = RTrim(wItens(0)) Else Frm400x.lbl406b.Text = RTrim(wItens(0))
             ELop -= 1
             Call Lista_Volta_Frm400()
             GoTo SAI_Rotina
@@ -372,6 +385,31 @@ Partial Public Class FrmList
             FrmListx.Hide()
             FrmEmpESocialx.Show()
             FrmEmpESocialx.Focus()
+            GoTo SAI_Rotina
+        End If
+
+        '----- Cadastro (menu 1): companies, auxiliary tables, verbas and users
+        If wPasso = "VERBA_ESOCIAL_TAB03" Then
+            ' The eSocial nature of the verba (FrmVerba's yellow button): "codigo - nome".
+            FrmVerbax.lblEsocial.Text = RTrim(Mid(wItens(0), 1, 200))
+            ELop -= 1
+            FrmListx.Hide()
+            FrmVerbax.Show()
+            FrmVerbax.Focus()
+            GoTo SAI_Rotina
+        End If
+
+        If (wPasso = "CC_MENSAGENS" Or wPasso = "LT_MENSAGENS" Or wPasso = "FRM400_SALARIOS_GRUPO_ADMITIDOS_ANO") And Opcao = "CAD_MENSAGENS_INCLUIR" Then
+            ' The lines of a payslip message (1-7-9-1): the cost centres (ELcc, mselCC) and
+            ' workplaces (ELselLT, mselLT) Gravacao_Mensagem_Contracheque writes it for, and when it
+            ' is printed (line 8, chosen after its QUANDO_MENSAGENS step).
+            Call Lista_Selecoes(wItens)
+            If wPasso = "CC_MENSAGENS" Then ELcc = ELselCC
+            Dim wLbl As Label = IIf(wPasso = "CC_MENSAGENS", Frm400x.lbl405b, IIf(wPasso = "LT_MENSAGENS", Frm400x.lbl406b, Frm400x.lbl408b))
+            wLbl.Text = IIf(wItens.Count = 1, RTrim(Mid(wItens(0), 1, 200)), Str(wItens.Count) & " Selecionados")
+            If wPasso = "FRM400_SALARIOS_GRUPO_ADMITIDOS_ANO" Then ELop -= 1
+            ELop -= 1
+            Call Lista_Volta_Frm400()
             GoTo SAI_Rotina
         End If
 

@@ -99,14 +99,14 @@ CREATE TABLE IF NOT EXISTS tabcad (
     tomador_cnpj_tipo TEXT COLLATE NOCASE DEFAULT '',
     tomadorw_cnpj TEXT COLLATE NOCASE DEFAULT '',
     tomadorw_cnpj_tipo TEXT COLLATE NOCASE DEFAULT '',
-    banco_numero TEXT COLLATE NOCASE DEFAULT '',
+    banco_numero INTEGER DEFAULT 0,
     banco_agencia TEXT COLLATE NOCASE DEFAULT '',
     banco_agenciadv TEXT COLLATE NOCASE DEFAULT '',
     banco_tipoconta TEXT COLLATE NOCASE DEFAULT '',
     banco_conta TEXT COLLATE NOCASE DEFAULT '',
     banco_contadac TEXT COLLATE NOCASE DEFAULT '',
     banco_contac2 TEXT COLLATE NOCASE DEFAULT '',
-    banco_numerow TEXT COLLATE NOCASE DEFAULT '',
+    banco_numerow INTEGER DEFAULT 0,
     banco_agenciaw TEXT COLLATE NOCASE DEFAULT '',
     banco_agenciadvw TEXT COLLATE NOCASE DEFAULT '',
     banco_tipocontaw TEXT COLLATE NOCASE DEFAULT '',
@@ -880,6 +880,54 @@ INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '226-7', 
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '232-1', 'SOCIEDADE UNIPESSOAL DE ADVOCACIA');
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '306-9', 'FUNDACAO PRIVADA');
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 690, '399-9', 'ASSOCIACAO PRIVADA');
+
+-- BASE: lannelorx
+-- The help texts of the menu 6 options (FrmHelp through Frm400's ? button, Preenche_Help_MENU).
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-1', 'Folha de Pagamento do mes: proventos, descontos e liquido de cada funcionario, com os totais da folha.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (2, '6-1-1', 'Linhas: 1 classificacao, 5 vinculos, 6 tipo de folha (N, F, R, C), 7 bases e totais, 9 linha para assinatura.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-2', 'Resumo da Folha: totais por verba, liquidos, INSS retido e da empresa (FPAS, RAT e terceiros) e o FGTS do mes.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (2, '6-1-2', 'Linhas: 7 por centro de custo, 8 conferencia das verbas do INSS, 9 conferencia das verbas do FGTS.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-3', 'Contracheques da folha do mes (linha 10: modelo 2016); o botao eMail envia cada contracheque ao funcionario.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-4', 'Relacao dos Liquidos por banco (linha 11: 999 todos, 000 quem recebe no caixa) e tipo (linha 14: 1 folha, 2 ferias, 3 rescisao, T todos).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-5', 'Relacao de n Verbas: digite na linha 10 as verbas (0001 0101 ...) e na linha 12 os totais (01 02 ...).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-D-P', 'DARF do PIS sobre a folha do mes (1% da base do PIS das verbas com incidencia).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-D-I', 'DARF do IRRF retido dos funcionarios no mes (codigo 0561), com o vencimento.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-G-1', 'Mapa de Custo da Folha: proventos, encargos (INSS da empresa, RAT, terceiros e FGTS) e custo total por centro de custo.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-G-2', 'Relacao da Movimentacao Interna do mes.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-9-1-1', 'Conta Corrente de emprestimo interno: mapa analitico.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-9-1-2', 'Conta Corrente de emprestimo interno: extrato de cada funcionario, com os lancamentos e o saldo.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-P', 'Pensionistas: listagem ou recibo da pensao alimenticia descontada na folha.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-T', 'Contracheque para o terminal de autoatendimento: banco (linha 5), data da disponibilidade (6) e numero da remessa (7) gravam o arquivo.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-2-1', 'Gerador de Relatorio: escolha um gerador na lista, ou defina um novo com os campos, e imprima.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-2-2', 'Gerador de Arquivo: os campos do gerador escolhido gravados num arquivo texto.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-3', 'Ficha Financeira do ano (linha 5) do funcionario escolhido na linha 2 ou 3: as verbas mes a mes.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-4', 'Listagem Simples dos Funcionarios (linha 5 espaco entre as linhas, 6 situacao).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-5', 'Listagens de Insalubridade, Periculosidade e Risco de Vida dos funcionarios.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-C-E', 'Listagem dos Enderecos dos funcionarios.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-C-V', 'Listagem do Vale Transporte de cada funcionario.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-E-1', 'Funcionarios admitidos no periodo da folha (linha 4).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-E-2', 'Funcionarios demitidos no periodo da folha (linha 4).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-E-3', 'Resumo Anual: as verbas do ano (linha 5) mes a mes.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-E-4', 'Funcionarios transferidos entre empresas no periodo (linha 4).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-E-5', 'Admitidos, demitidos, ferias e afastados no periodo da folha.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-E-6', 'Contratos de experiencia: primeiro vencimento e prorrogacao de cada funcionario.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-E-8', 'Movimentacao de funcoes, centros de custo ou filiais no periodo (linha 5).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-E-9', 'Movimentacao de filial, centro de custo e local de trabalho no periodo.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-1', 'Formulario de cadastramento do NIS (PIS) na Caixa para os funcionarios sem PIS.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-A', 'Ficha de Apontamento de Presenca: um quadro por dia do periodo para cada funcionario.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-D', 'Declaracao de Dependentes para o IRRF de cada funcionario, para assinatura.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-F', 'Termo de Responsabilidade do Salario-Familia, com os filhos do funcionario.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-V', 'Solicitacao (ou renuncia) do Vale-Transporte, para assinatura do funcionario.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-E-P', 'Etiquetas para o Cartao de Ponto dos funcionarios escolhidos (linhas 2 ou 3).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-E-C-S', 'Etiquetas de anotacao de salario na CTPS.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-E-C-F', 'Etiquetas de anotacao de ferias na CTPS.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-E-C-A', 'Etiquetas de anotacao do aviso previo na CTPS (data projetada e ultimo dia trabalhado).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-E-C-G', 'Etiquetas de anotacao de gorjeta na CTPS.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-L', 'LOG: os registros da utilizacao do Lannelor no periodo (linha 4), por usuario (linha 6).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-M', 'Memoria de Calculo do funcionario escolhido na linha 2 (linha 5: folha, ferias ou rescisao).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-P-1', 'Provisao de Ferias do mes: dias e valores vencidos e proporcionais, com os encargos.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-P-2', 'Provisao do 13o Salario do mes: avos e valores, com os encargos.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-R', 'Ficha de Registro do funcionario escolhido.');
 
 -- =================================================================================================
 -- eSocial (issue 26): eSocial table 100 (the layouts, tabtabx 700) of the layout lists of Frm400
