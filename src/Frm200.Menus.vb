@@ -2587,6 +2587,11 @@ SAI_Rotina:
         End If
         If Not Menus_Liberado("ESOCIAL_PAINEL", "E", "eSocial - Painel de Controle") Then Exit Sub
         Call Unload_Menu_Principal()
+        ' The panel's buttons of the remittance of all registers, the verba packages and the
+        ' layout pre-selected are shown with the others (their menu items stay as they are).
+        For Each wBotao As Control In {Frm300x.cmdeSocial_NAO_Periodico_Remessa, Frm300x.Button3, Frm300x.cmdAjuste_VerbasNovoLayout202204, Frm300x.Button1, Frm300x.cmdeSocial_Gerencia_Layout_PreSelecionado, Frm300x.lblLayout_Pre_Selecionado}
+            wBotao.Visible = True
+        Next
         Frm300x.Show()
         Frm300x.Focus()
     End Sub

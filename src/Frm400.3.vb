@@ -168,7 +168,7 @@ Partial Public Class Frm400
             End If
         End If
 
-        If Opcao = "EVENTOS_ESOCIAL_EMPRESA" Or Opcao = "EVENTOS_ESOCIAL_NAO_PERIODICOS_1005" Then
+        If Opcao = "EVENTOS_ESOCIAL_EMPRESA" Or Opcao = "EVENTOS_ESOCIAL_EMPRESA_ALTERAR" Or Opcao = "EVENTOS_ESOCIAL_NAO_PERIODICOS_1005" Then
             If chk405.Checked = True Then
                 mParaForm(1) = "CENTRO"
                 mParaForm(2) = "300"

@@ -27,11 +27,13 @@ Partial Module SR_Imprimir
         ' Local copy of p1. The reads below are skipped by testing p1, while the header
         ' rollbacks and the employee-event group test wP1, so both must hold the same value
         ' for the whole run. wP1 is cleared at the end.
-        Dim wP1 As Short = p1
+        Dim wP1 As Integer = p1
         Dim wLayout_Folha As Short = 0
 
         db_Flag = 1
 
+        ' The environment the receipts are compared with (eSocial_Ambiente) and the XML folder.
+        Call eSocial_Leitura_Tabreg_op1_101()
         nTABeSocial = 0
 
         ' The first digit of lbl419b is passed to Linhas_Entre_Registros after each listed

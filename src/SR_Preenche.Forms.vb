@@ -29,9 +29,9 @@ Partial Module SR_Preenche
             mID_Sequencia = 0
         End If
         mID_Sequencia = mID_Sequencia + 1
-        Call ZeroAntes(mID_Sequencia, 5)
 
-        wwsNew(1) = "ID" & wTipo & wInscricao & wAgora & CampoZero
+        ' CampoZero is left as the caller had it (the 04/2022 verbas build their code on it).
+        wwsNew(1) = "ID" & wTipo & wInscricao & wAgora & Format(mID_Sequencia, "00000")
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub

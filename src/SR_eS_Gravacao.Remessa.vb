@@ -18,20 +18,32 @@ Module SR_eS_Gravacao
             Call Localiza_eSocial_Ultimo_Lote_Remessa()
             Contador_1005 = 0 : Contador_1020 = 0 : Contador_1030 = 0 : Contador_1040 = 0 : Contador_1050 = 0 : Contador_2190 = 0
 
-            For wGravador As Short = 1 To 9
+            For wGravador As Short = 1 To 21
                 eSocial_Layout1 = wLayout
                 ELww = 0
                 Arquivo = ""
                 Select Case wGravador
-                    Case 1 : Call Gravacao_eSocial_2022_S1005_Estabelecimentos("I")
-                    Case 2 : Call Gravacao_eSocial_2022_S2190_Admissao_Registro_Preliminar()
-                    Case 3 : Call Gravacao_eSocial_2022_S2200_Admissao()
-                    Case 4 : Call Gravacao_eSocial_2022_S2205_Alteracao_DadosCadastrais(1)
-                    Case 5 : Call Gravacao_eSocial_2022_S2206_Alteracao_ContratoTrabalho()
-                    Case 6 : Call Gravacao_eSocial_2022_S2230_Afastamento_Temporario()
-                    Case 7 : Call Gravacao_eSocial_2022_S2298_Reintegracao()
-                    Case 8 : Call Gravacao_eSocial_2022_S2299_Desligamento()
-                    Case 9 : Call Gravacao_eSocial_2022_s2306()
+                    Case 1 : Call Gravacao_eSocial_2022_S1000_Empregador()
+                    Case 2 : Call Gravacao_eSocial_2022_S1005_Estabelecimentos("I")
+                    Case 3 : Call Gravacao_eSocial_2022_S1010_Rubricas()
+                    Case 4 : Call Gravacao_eSocial_2022_S1020_Lotacoes()
+                    Case 5 : Call Gravacao_eSocial_2022_S1060_Ambientes()
+                    Case 6 : Call Gravacao_eSocial_2022_S1070_Processos()
+                    Case 7 : Call Gravacao_eSocial_2022_S2190_Admissao_Registro_Preliminar()
+                    Case 8 : Call Gravacao_eSocial_2022_S2200_Admissao()
+                    Case 9 : Call Gravacao_eSocial_2022_S2205_Alteracao_DadosCadastrais(1)
+                    Case 10 : Call Gravacao_eSocial_2022_S2206_Alteracao_ContratoTrabalho()
+                    Case 11 : Call Gravacao_eSocial_2022_S2210_CAT()
+                    Case 12 : Call Gravacao_eSocial_2022_S2220_Monitoramento_Saude()
+                    Case 13 : Call Gravacao_eSocial_2022_S2230_Afastamento_Temporario()
+                    Case 14 : Call Gravacao_eSocial_2022_S2240_Agentes_Nocivos()
+                    Case 15 : Call Gravacao_eSocial_2022_S2298_Reintegracao()
+                    Case 16 : Call Gravacao_eSocial_2022_S2299_Desligamento()
+                    Case 17 : Call Gravacao_eSocial_2022_S2300_TSV_Inicio()
+                    Case 18 : Call Gravacao_eSocial_2022_s2306()
+                    Case 19 : Call Gravacao_eSocial_2022_S2399_TSV_Termino()
+                    Case 20 : Call Gravacao_eSocial_2022_s2500()
+                    Case 21 : Call Gravacao_eSocial_2022_s2501()
                 End Select
                 If ELww > 0 And RTrim(Arquivo) <> "" Then
                     If System.IO.File.Exists(Arquivo) Then Call eSocial_Remessa_Transmitir(Arquivo)
@@ -245,6 +257,12 @@ Saida:
                 SQLTEXTO = SQLTEXTO & " WHERE acesso = ?"
                 wValores.Add(wAcesso)
                 Call Gravacao_BANCODADOS(SQLTEXTO, "tabesocial", "FOLHAnnn", wValores.ToArray())
+                ' O S-1000 não tem registro em tabesocial: o recibo é o da empresa.
+                If Mid(mWW(z), 1, 5) = "1000=" And wTipo <> "" Then
+                    Call Gravacao_BANCODADOS("UPDATE tabempresas SET esocial_recibo = ? WHERE codigo = ?", "tabempresas", "folhafix", w1s & "", Val(Mid(mWW(z), 6, 4)))
+                    Call Leitura_TabEmpresas(Val(Mid(mWW(z), 6, 4)), "codigo")
+                    xRow_EMP = xTabEmpresas.Rows(0)
+                End If
             End If
         Next
     End Sub

@@ -285,10 +285,6 @@ Partial Module SR_eSocial_2022
                 writer.WriteEndElement()    'Fecha evtContProc
                 writer.WriteEndElement()    'Fecha eSocial
                 writer.WriteEndElement()    'Fecha Evento
-                writer.WriteEndElement()
-                writer.WriteEndElement()
-                writer.WriteEndElement()
-                writer.WriteEndElement()
 
                 ELww = ELww + 1
                 SubRot.ZeroAntes(xRow_CAD.Item("registro"), 6)

@@ -47,6 +47,18 @@ Public Module eSocial_de_Teste
         GetType(System.Windows.Forms.CheckBox).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wCaixa, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>Types wTexto in FrmTexto and presses Enter; FrmTexto's timer takes it.</summary>
+    Public Sub Digitar(wTexto As String)
+        Assert.True(Declara.FrmTextox.Visible, "FrmTexto not shown " & String.Join(" | ", Mensagens))
+        Declara.FrmTextox.txtTexto.Text = wTexto
+        GetType(System.Windows.Forms.Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Declara.FrmTextox.txtTexto, {New System.Windows.Forms.KeyPressEventArgs(ChrW(13))})
+        For wEspera As Integer = 1 To 60
+            If Declara.Resposta <> 10301 Then Exit For
+            System.Windows.Forms.Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Next
+    End Sub
+
     ''' <summary>Ticks the line of FrmList that starts with wInicio and confirms it; FrmList's
     ''' timer hands the choice back.</summary>
     Public Sub Escolher_na_Lista(wInicio As String)
@@ -61,6 +73,28 @@ Public Module eSocial_de_Teste
             System.Windows.Forms.Application.DoEvents()
             Threading.Thread.Sleep(50)
         Next
+    End Sub
+
+    ''' <summary>Control manual, inclusion (G-2-1): the layout chosen in line 5, then Iniciar.</summary>
+    Public Sub Remessa_Manual(wPainel As Frm300, wLayout As String, Optional wRegistro As Integer = 0)
+        wPainel.Menu_F300_Gerenciamento_Controle_Manual_Inclusao.PerformClick()
+        Call Clicar(Declara.Frm400x.chk405)
+        Call Escolher_na_Lista(wLayout)
+        If wRegistro > 0 Then Call Escolher_Funcionario(wRegistro)
+        Call Iniciar("OK", "OK", "OK")
+    End Sub
+
+    ''' <summary>Line 2 of Frm400: the employee typed in FrmFun1.</summary>
+    Public Sub Escolher_Funcionario(wRegistro As Integer)
+        Call Clicar(Declara.Frm400x.chk402)
+        Declara.FrmFun1x.TxtRegistro.Text = CStr(wRegistro)
+        GetType(System.Windows.Forms.Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Declara.FrmFun1x.TxtRegistro, {New System.Windows.Forms.KeyPressEventArgs(ChrW(13))})
+        For wEspera As Integer = 1 To 60
+            If Not Declara.FrmFun1x.Visible Then Exit For
+            System.Windows.Forms.Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Next
+        Assert.Equal(1, Declara.ELselREG)
     End Sub
 
     ''' <summary>The tabesocial rows of a layout, oldest first.</summary>
@@ -185,7 +219,213 @@ Public Class ESocialRemessasTestes
         Call Iniciar("OK", "OK", "OK")
         Assert.Equal("2024-03", Valor(Eventos_Assinados("1298").Single(), "perApur"))
         Call Com_Recibo(Remessas("1298"), Servidor)
-        Console.WriteLine(String.Join(vbLf, Mensagens))
+        Call Fechar_Telas()
+    End Sub
+    ' The company (S-1000) by the panel's button 0 (inclusion) and by menu 1-0 (alteration from
+    ' the month typed in line 5); its receipt is the company's (tabempresas.esocial_recibo).
+    <Fact>
+    Public Sub S1000_inclusao_e_alteracao_com_o_recibo_da_empresa()
+        Dim wPainel As Frm300 = Painel_eSocial()
+        Using Responder("OK", "OK", "OK", "OK", "OK", "OK", "OK", "OK", "OK", "OK")
+            wPainel.cmdeSocial_1000.PerformClick()
+        End Using
+        Dim wEmpresa = Eventos_Assinados("1000").Single()
+        Assert.Equal("99", Valor(wEmpresa, "classTrib"))
+        Assert.NotNull(wEmpresa.Descendants().SingleOrDefault(Function(x) x.Name.LocalName = "inclusao"))
+        Call SR_Leitura.Leitura_TabEmpresas(1, "codigo")
+        Dim wRecibo As String = Declara.xTabEmpresas.Rows(0)("esocial_recibo")
+        Assert.Matches("^1\.2\.\d{19}$", wRecibo)
+
+        wPainel = Painel_eSocial()
+        Using Responder("OK")
+            wPainel.Menu_F300_Remessa_s1000_Altera.PerformClick()
+        End Using
+        Call Clicar(Declara.Frm400x.chk405)
+        Call Digitar("052024")
+        Call Iniciar("OK", "OK", "OK")
+        wEmpresa = Eventos_Assinados("1000").Single()
+        Assert.Equal("2024-05", Valor(wEmpresa, "iniValid"))
+        Assert.NotNull(wEmpresa.Descendants().SingleOrDefault(Function(x) x.Name.LocalName = "alteracao"))
+        Call SR_Leitura.Leitura_TabEmpresas(1, "codigo")
+        Assert.NotEqual(wRecibo, Declara.xTabEmpresas.Rows(0)("esocial_recibo"))
+        Call Com_Recibo(Remessas("1000"), Servidor)
+        Assert.Equal({1L, 2L}, Remessas("1000").Select(Function(r) CLng(r("lote"))))
+        Call Fechar_Telas()
+    End Sub
+    ' The listing of the remittances (G-1): before the company's S-1000 only the notice; after the
+    ' load of the company (button 0, which also sends ANA's admission waiting) the layouts with
+    ' ANA's receipt, on the print window and the PDF printer.
+    <Fact>
+    Public Sub Listagem_da_posicao_das_remessas_impressa()
+        Call SR_Preenche.Preenche_eSocial_ID_Inicial("2200", "000001")
+        Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "0", "2200", 1, "0", "I=20240306", "I")
+        Dim wPainel As Frm300 = Painel_eSocial()
+        wPainel.Menu_F300_Gerenciamento_Listagem.PerformClick()
+        Call Iniciar("OK", "OK")
+        Assert.Contains("A remessa da Empresa é a primeira", String.Join(vbLf, Declara.mLinhas.Take(Declara.ELmLinhas + 1)))
+
+        wPainel = Painel_eSocial()
+        Using Responder("OK", "OK", "OK", "OK", "OK", "OK", "OK", "OK", "OK", "OK")
+            wPainel.cmdeSocial_1000.PerformClick()
+        End Using
+        Painel_eSocial().cmdeSocial_Gerencia_Listagem.PerformClick()
+        Call Iniciar("OK", "OK")
+        Assert.True(Declara.FrmPRINTx.Visible)
+        Dim wTexto As String = Imprimir_em_PDF()
+        Assert.Contains("Layout 2200 = Cadastro de FUNCIONÁRIOS", wTexto)
+        Assert.Matches("2200 na Folha 03/2024 = 000001- -ANA SOUZA +52998224725 Lote:000002 = RECIBO: 1\.2\.\d{19}", wTexto)
+        Call Fechar_Telas()
+    End Sub
+    ' The tables: the verbas of the 04/2022 layout (the panel's button, S-1010 of 0120-0122 for
+    ' each payroll), the cost centre (S-1020) and the process (S-1070) queued by the manual
+    ' control, the workplace (S-1060) of its menu; each sent from its menu with the receipts.
+    <Fact>
+    Public Sub Tabelas_S1010_S1020_S1060_S1070_enviadas_com_recibos()
+        Gravar("UPDATE tabempresas SET gps_fpas = 515, gps_saleduc = 2.5, gps_incra = 0.2, gps_senac = 1, gps_sesc = 1.5, gps_sebrae = 0.6", "tabempresas", "folhafix")
+        Gravar("INSERT INTO tabcc (situacao, empresa, codigo, nome, tomador, esocial_tablotacao) VALUES ('A', 1, '1', 'LOJA', '0', '01')", "tabcc", "FOLHAnnn")
+        Gravar("INSERT INTO tabtab (acesso, situacao, tabela, codigo, nome) VALUES (901, 'A', 9, '1', 'PADARIA - PRODUCAO')", "tabtab", "folhafix")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, campotxt16, campotxt24, comentario, os) VALUES (0, 102, 2, '20230815', 'SP12  1292N1', '00012345620238260100', '3550', 77)", "tabreg", "FOLHAnnn")
+        Call SR_Leitura.Leitura_TabEmpresas(1, "codigo")
+        Declara.xRow_EMP = Declara.xTabEmpresas.Rows(0)
+
+        Dim wPainel As Frm300 = Painel_eSocial()
+        Using Responder("Sim")
+            wPainel.cmdAjuste_VerbasNovoLayout202204.PerformClick()
+        End Using
+        Call Iniciar("OK", "OK", "OK", "OK", "OK", "OK", "OK")
+        Dim wVerbas = Eventos_Assinados("1010")
+        Assert.Equal(12, wVerbas.Length)
+        Dim wIRRF = wVerbas.Single(Function(e) Valor(e, "codRubr") = "0120-FOL")
+        Assert.Equal("2022-04", Valor(wIRRF, "iniValid"))
+        Assert.Equal("2", Valor(wIRRF, "tpRubr"))
+        Assert.Equal("31", Valor(wIRRF, "codIncIRRF"))
+        Call Com_Recibo(Remessas("1010"), Servidor)
+
+        Call Remessa_Manual(wPainel, "1020")
+        Call Remessa_Manual(wPainel, "1070")
+        Using Responder("OK", "OK", "OK")
+            wPainel.Menu_F300_Remessa_s1020.PerformClick()
+            wPainel.Menu_F300_Remessa_s1060.PerformClick()
+            wPainel.Menu_F300_Remessa_s1070.PerformClick()
+        End Using
+        Dim wLotacao = Eventos_Assinados("1020").Single()
+        Assert.Equal("1", Valor(wLotacao, "codLotacao"))
+        Assert.Equal("515", Valor(wLotacao, "fpas"))
+        Assert.Equal("0115", Valor(wLotacao, "codTercs"))
+        Dim wAmbiente = Eventos_Assinados("1060").Single()
+        Assert.Equal("000901", Valor(wAmbiente, "codAmb"))
+        Assert.Equal("PADARIA - PRODUCAO", Valor(wAmbiente, "dscAmb"))
+        Dim wProcesso = Eventos_Assinados("1070").Single()
+        Assert.Equal("00012345620238260100", Valor(wProcesso, "nrProc"))
+        Assert.Equal("2023-08", Valor(wProcesso, "iniValid"))
+        Assert.Equal("3550308", Valor(wProcesso, "codMunic"))
+        For Each wLayout In {"1020", "1060", "1070"}
+            Call Com_Recibo(Remessas(wLayout), Servidor)
+        Next
+        Call Fechar_Telas()
+    End Sub
+    ' ANA's accident at work of 10/03/2024 with its CAT (the leave's records 6/1, 6/101 and 6/102),
+    ' her periodic exam (106) and her exposure to a harmful agent (301/10), each queued by the
+    ' manual control for her (line 2) and sent by its menu (D, E, G): S-2210, S-2220, S-2240.
+    <Fact>
+    Public Sub SST_S2210_S2220_S2240_enviados_com_recibos()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f, campotxt16, campotxt24, os) VALUES (1, 6, 1, '20240310', '20240320', 'O1', '01', 55)", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, campotxt16, campotxt24, comentario, os) VALUES (1, 6, 101, '20240310', '11NNNS0', '0000000   1003202415301', '" & "DR JOSE PEREIRA".PadRight(39) & "1" & "123456".PadRight(8) & "SP" & "0930" & "0004" & Space(42) & "702000000 " & "ENTORSE" & "', 55)", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, ref1, ref3, campotxt16, comentario, os) VALUES (1, 6, 102, '20240310', 3550, 1, '005S610    1', '" & "200004300753030000303065000" & Space(43) & "RUA DAS FLORES 100" & "', 55)", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, campotxt16, campotxt24, comentario, os) VALUES (1, 106, 1, '20240305', '0295   1', '1', '" & "DRA MARIA LIMA".PadRight(50) & "654321".PadRight(20) & "SP', 66)", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f, campotxt16, comentario, os) VALUES (1, 301, 10, '20240301', '0', '01.01.001', '" & "PREPARO DA MASSA NO FORNO".PadRight(100) & "11144477735" & "123456".PadRight(8) & "SP', 88)", "tabreg", "FOLHAnnn")
+
+        Dim wPainel As Frm300 = Painel_eSocial()
+        For Each wLayout In {"2210", "2220", "2240"}
+            Call Remessa_Manual(wPainel, wLayout, 1)
+        Next
+        ' The manual 2210 queues the employee and, apart, the accident of this payroll.
+        Assert.Equal({"0", "55"}, Remessas("2210").Select(Function(r) Trim(r("codigo2"))))
+        For Each wItem In {wPainel.Menu_F300_Remessa_s2210, wPainel.Menu_F300_Remessa_s2220, wPainel.Menu_F300_Remessa_s2240}
+            wItem.PerformClick()
+            Call Iniciar("OK", "OK", "OK", "OK", "OK", "OK", "OK")
+        Next
+
+        Dim wCAT = Eventos_Assinados("2210").Single()
+        Assert.Equal("2024-03-10", Valor(wCAT, "dtAcid"))
+        Assert.Equal("0930", Valor(wCAT, "hrAcid"))
+        Assert.Equal("753030000", Valor(wCAT, "codParteAting"))
+        Assert.Equal("S610", Valor(wCAT, "codCID"))
+        Assert.Equal("DR JOSE PEREIRA", Valor(wCAT, "nmEmit"))
+        Assert.Equal("3550308", Valor(wCAT, "codMunic"))
+        Dim wASO = Eventos_Assinados("2220").Single()
+        Assert.Equal("1", Valor(wASO, "tpExameOcup"))
+        Assert.Equal("2024-03-05", Valor(wASO, "dtAso"))
+        Assert.Equal("0295", Valor(wASO, "procRealizado"))
+        Assert.Equal("654321", Valor(wASO, "nrCRM"))
+        Dim wRisco = Eventos_Assinados("2240").Single()
+        Assert.Equal("2024-03-01", Valor(wRisco, "dtIniCondicao"))
+        Assert.Equal("01.01.001", Valor(wRisco, "codAgNoc"))
+        Assert.Equal("PREPARO DA MASSA NO FORNO", Valor(wRisco, "dscAtivDes"))
+        For Each wLayout In {"2210", "2220", "2240"}
+            Assert.Equal("000001", Valor(Eventos_Assinados(wLayout).Single(), "matricula"))
+            Call Com_Recibo(Remessas(wLayout), Servidor)
+        Next
+        Call Fechar_Telas()
+    End Sub
+
+    ' The workers without a contract: a contributor queued by its registration (S-2300, menu M)
+    ' and BRUNO as a director dismissed on 15/03/2024 (S-2399, menu P).
+    <Fact>
+    Public Sub Sem_vinculo_S2300_e_S2399_enviados_com_recibos()
+        Gravar("INSERT INTO tabci (acesso, situacao, nome, cpf, categoria, cbo, centrocusto, datanascimento, datacadastro, sexo, grauinstrucao) VALUES (5, 'A', 'CARLOS PINTOR', '39053344705', 13, '848305', '1', '19800101', '20240301', 'M', '07')", "tabci", "folhafix")
+        Call SR_Preenche.Preenche_eSocial_ID_Inicial("2300", "000005")
+        Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "0", "2300", 5, "", "I=" & Declara.HojeInvertido, "C")
+        Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20240315', esocial_tab01_categoriaw = 721 WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Call SR_Preenche.Preenche_eSocial_ID_Inicial("2399", "000002")
+        Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "0", "2399", 2, "0", "I=" & Declara.HojeInvertido, "R")
+
+        For Each wMenu In {"Menu_F300_Remessa_s2300", "Menu_F300_Remessa_s2399"}
+            Dim wPainel As Frm300 = Painel_eSocial()
+            CType(GetType(Frm300).GetProperty(wMenu, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(wPainel), System.Windows.Forms.ToolStripMenuItem).PerformClick()
+            Call Iniciar("OK", "OK", "OK", "OK", "OK", "OK", "OK")
+        Next
+
+        Dim wInicio = Eventos_Assinados("2300").Single()
+        Assert.Equal("39053344705", Valor(wInicio, "cpfTrab"))
+        Assert.Equal("701", Valor(wInicio, "codCateg"))
+        Assert.Equal("2024-03-01", Valor(wInicio, "dtInicio"))
+        Assert.Equal("PADEIRO", Valor(wInicio, "nmCargo"))
+        Dim wTermino = Eventos_Assinados("2399").Single()
+        Assert.Equal("11144477735", Valor(wTermino, "cpfTrab"))
+        Assert.Equal("2024-03-15", Valor(wTermino, "dtTerm"))
+        Call Com_Recibo(Remessas("2300"), Servidor)
+        Call Com_Recibo(Remessas("2399"), Servidor)
+        Call Fechar_Telas()
+    End Sub
+    ' ANA's labour lawsuit (TABREG 400: the process, the contract, the values, a period and the
+    ' taxes) queued as its registration queues it, then Q (S-2500) and R (S-2501) of the panel.
+    <Fact>
+    Public Sub Processo_trabalhista_S2500_e_S2501_enviados_com_recibos()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, campotxt16, campotxt24) VALUES (1, 400, 1, '20240220', '2SP35503080001', '00012345620245020001')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, campotxt16) VALUES (1, 400, 10, '1SNNNN')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f, ref1) VALUES (1, 400, 100, '20230101', '20231231', 1)", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data2i, data2f, ref1, campotxt16) VALUES (1, 400, 1001, '20230601', '1', 100000, '0')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, ref1, ref2, ref3, campotxt16, campotxt24) VALUES (1, 400, 2001, '20240301', 100000, 0, 100000, '0', '00012345620245020001')", "tabreg", "FOLHAnnn")
+        For Each wLayout In {"2500", "2501"}
+            Call SR_Preenche.Preenche_eSocial_ID_Inicial(wLayout, "000001")
+            Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "", wLayout, 1, "0", "I=" & Declara.HojeInvertido, "N")
+        Next
+
+        For Each wMenu In {"Menu_F300_Remessa_s2500", "Menu_F300_Remessa_s2510"}
+            Dim wPainel As Frm300 = Painel_eSocial()
+            CType(GetType(Frm300).GetProperty(wMenu, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(wPainel), System.Windows.Forms.ToolStripMenuItem).PerformClick()
+            Call Iniciar("OK", "OK", "OK", "OK", "OK", "OK", "OK")
+        Next
+
+        Dim wProcesso = Eventos_Assinados("2500").Single()
+        Assert.Equal("00012345620245020001", Valor(wProcesso, "nrProcTrab"))
+        Assert.Equal("2023-06", Valor(wProcesso, "perRef"))
+        Dim wTributos = Eventos_Assinados("2501").Single()
+        Assert.Equal("00012345620245020001", Valor(wTributos, "nrProcTrab"))
+        Assert.Equal("2024-03", Valor(wTributos, "perApurPgto"))
+        Call Com_Recibo(Remessas("2500"), Servidor)
+        Call Com_Recibo(Remessas("2501"), Servidor)
         Call Fechar_Telas()
     End Sub
 End Class
