@@ -653,6 +653,8 @@ Partial Public Class Frm400
                 mParaForm(3) = "*"
                 mParaForm(4) = "*"
                 mParaForm(20) = "ESPACO_ENTRE_LINHAS"
+                mParaForm(41) = "LISTSELE"
+                mParaForm(80) = "1"
                 LOAD_FrmLIST()
                 FrmListx.Show()
                 FrmListx.Focus()
@@ -763,7 +765,10 @@ Partial Public Class Frm400
                 mParaForm(2) = "*"
                 mParaForm(3) = "*"
                 mParaForm(4) = "*"
+                mParaForm(41) = "LISTSELE"
+                ELop = ELop + 1 : Opcao1(ELop) = "LINHA=05"
                 LOAD_FrmLIST()
+                FrmListx.Show()
             End If
         End If
 

@@ -42,21 +42,12 @@ Public Module eSocial_de_Teste
         End Using
     End Sub
 
-    ''' <summary>A click on a check box of a screen (it ticks or unticks it, then its Click).</summary>
-    Public Sub Clicar(wCaixa As System.Windows.Forms.CheckBox)
-        GetType(System.Windows.Forms.CheckBox).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wCaixa, {EventArgs.Empty})
-    End Sub
-
     ''' <summary>Types wTexto in FrmTexto and presses Enter; FrmTexto's timer takes it.</summary>
     Public Sub Digitar(wTexto As String)
         Assert.True(Declara.FrmTextox.Visible, "FrmTexto not shown " & String.Join(" | ", Mensagens))
         Declara.FrmTextox.txtTexto.Text = wTexto
-        GetType(System.Windows.Forms.Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Declara.FrmTextox.txtTexto, {New System.Windows.Forms.KeyPressEventArgs(ChrW(13))})
-        For wEspera As Integer = 1 To 60
-            If Declara.Resposta <> 10301 Then Exit For
-            System.Windows.Forms.Application.DoEvents()
-            Threading.Thread.Sleep(50)
-        Next
+        Call Tecla(Declara.FrmTextox, "txtTexto", ChrW(13))
+        Call Esperar_Tela()
     End Sub
 
     ''' <summary>Ticks the line of FrmList that starts with wInicio and confirms it; FrmList's
@@ -68,11 +59,7 @@ Public Module eSocial_de_Teste
         Assert.True(wLinha >= 0, wInicio & " not in " & String.Join(" | ", wLista.ListSele.Items.Cast(Of Object)))
         wLista.ListSele.SetItemChecked(wLinha, True)
         wLista.cmdFinal.PerformClick()
-        For wEspera As Integer = 1 To 60
-            If Declara.Resposta <> 10501 Then Exit For
-            System.Windows.Forms.Application.DoEvents()
-            Threading.Thread.Sleep(50)
-        Next
+        Call Esperar_Tela()
     End Sub
 
     ''' <summary>Control manual, inclusion (G-2-1): the layout chosen in line 5, then Iniciar.</summary>
@@ -80,21 +67,11 @@ Public Module eSocial_de_Teste
         wPainel.Menu_F300_Gerenciamento_Controle_Manual_Inclusao.PerformClick()
         Call Clicar(Declara.Frm400x.chk405)
         Call Escolher_na_Lista(wLayout)
-        If wRegistro > 0 Then Call Escolher_Funcionario(wRegistro)
+        If wRegistro > 0 Then
+            Call Clicar(Declara.Frm400x.chk402)
+            Call Escolher_Funcionario(wRegistro)
+        End If
         Call Iniciar("OK", "OK", "OK")
-    End Sub
-
-    ''' <summary>Line 2 of Frm400: the employee typed in FrmFun1.</summary>
-    Public Sub Escolher_Funcionario(wRegistro As Integer)
-        Call Clicar(Declara.Frm400x.chk402)
-        Declara.FrmFun1x.TxtRegistro.Text = CStr(wRegistro)
-        GetType(System.Windows.Forms.Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Declara.FrmFun1x.TxtRegistro, {New System.Windows.Forms.KeyPressEventArgs(ChrW(13))})
-        For wEspera As Integer = 1 To 60
-            If Not Declara.FrmFun1x.Visible Then Exit For
-            System.Windows.Forms.Application.DoEvents()
-            Threading.Thread.Sleep(50)
-        Next
-        Assert.Equal(1, Declara.ELselREG)
     End Sub
 
     ''' <summary>The tabesocial rows of a layout, oldest first.</summary>
