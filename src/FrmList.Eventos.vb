@@ -473,6 +473,11 @@ Partial Public Class FrmList
         If wPasso = "MOV_DISSIDIO_DIF" Then
             ' The base payroll of the dissídio (3-D, line 6).
             Frm400x.lbl406b.Text = Preenche_Folha_Origem(wItens(0))
+            ELop -= 1
+            Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
         If wPasso = "AVISO_PREVIO=QUEM" Then
             ' Who gave the notice (2-3-1-1, line 9): E, F or A is what the notice records.
             Frm400x.lbl409b.Text = RTrim(Mid(wItens(0), 1, 200))
