@@ -6,8 +6,8 @@ Public Class AdvertenciasSuspensoesTestes
 
     Public Sub New()
         Call Empresa_com_Dois_Funcionarios()
-        Gravar("INSERT INTO tabtab (acesso, situacao, tabela, codigo, nome) VALUES (2, 'A', 1, '2611606', 'RECIFE')", "tabtab", "folhafix")
-        Gravar("UPDATE tabempresas SET cidade = 2 WHERE codigo = 1", "tabempresas", "folhafix")
+        Gravar("INSERT INTO tabtab (acesso, situacao, tabela, codigo, nome) VALUES (9001, 'A', 1, '2611606', 'RECIFE')", "tabtab", "folhafix")
+        Gravar("UPDATE tabempresas SET cidade = 9001 WHERE codigo = 1", "tabempresas", "folhafix")
         Call SR_Leitura.Leitura_TabEmpresas(1, "codigo")
         Declara.xRow_EMP = Declara.xTabEmpresas.Rows(0)
     End Sub

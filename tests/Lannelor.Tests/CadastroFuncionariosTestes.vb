@@ -51,25 +51,6 @@ Public Module Cadastro_de_Teste
         End Using
     End Sub
 
-    ''' <summary>Types wTexto in FrmTexto and Enter; its timer hands the value back.</summary>
-    Public Sub Digitar(wTexto As String, ParamArray wRespostas() As String)
-        Declara.FrmTextox.txtTexto.Text = wTexto
-        Using Responder(wRespostas)
-            Enter(Declara.FrmTextox.txtTexto)
-            Esperar(Function() Declara.Resposta <> 10301)
-        End Using
-    End Sub
-
-    ''' <summary>The employee chosen in FrmFun1 (registration and Enter); its timer starts the job.</summary>
-    Public Sub Escolher_Funcionario(wRegistro As Integer, ParamArray wRespostas() As String)
-        Declara.FrmFun1x.TxtRegistro.Text = CStr(wRegistro)
-        Using Responder(wRespostas)
-            Enter(Declara.FrmFun1x.TxtRegistro)
-            Esperar(Function() Declara.Resposta <> 10201)
-            Application.DoEvents()
-        End Using
-    End Sub
-
     Public Sub Enter(wCaixa As Control)
         GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wCaixa, {New KeyPressEventArgs(ChrW(13))})
     End Sub

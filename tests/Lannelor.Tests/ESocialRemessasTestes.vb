@@ -42,14 +42,6 @@ Public Module eSocial_de_Teste
         End Using
     End Sub
 
-    ''' <summary>Types wTexto in FrmTexto and presses Enter; FrmTexto's timer takes it.</summary>
-    Public Sub Digitar(wTexto As String)
-        Assert.True(Declara.FrmTextox.Visible, "FrmTexto not shown " & String.Join(" | ", Mensagens))
-        Declara.FrmTextox.txtTexto.Text = wTexto
-        Call Tecla(Declara.FrmTextox, "txtTexto", ChrW(13))
-        Call Esperar_Tela()
-    End Sub
-
     ''' <summary>Ticks the line of FrmList that starts with wInicio and confirms it; FrmList's
     ''' timer hands the choice back.</summary>
     Public Sub Escolher_na_Lista(wInicio As String)

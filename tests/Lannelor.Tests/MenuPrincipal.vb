@@ -72,12 +72,24 @@ Public Module Menu_Principal
     End Sub
 
     ''' <summary>FrmFun1: the registration typed and Enter; its timer opens the job's screen.</summary>
-    Public Sub Escolher_Funcionario(wRegistro As Integer)
+    Public Sub Escolher_Funcionario(wRegistro As Integer, ParamArray wRespostas() As String)
         Dim wTela = Declara.FrmFun1x
         Assert.True(wTela.Visible, "FrmFun1 not shown")
         wTela.TxtRegistro.Text = CStr(wRegistro)
-        Call Tecla(wTela, "TxtRegistro", ChrW(13))
-        Call Esperar_Tela()
+        Using Responder(wRespostas)
+            Call Tecla(wTela, "TxtRegistro", ChrW(13))
+            Call Esperar_Tela()
+        End Using
+    End Sub
+
+    ''' <summary>FrmTexto: the text typed and Enter; its timer hands it to the job's step.</summary>
+    Public Sub Digitar(wTexto As String, ParamArray wRespostas() As String)
+        Assert.True(Declara.FrmTextox.Visible, "FrmTexto not shown " & String.Join(" | ", Mensagens))
+        Declara.FrmTextox.txtTexto.Text = wTexto
+        Using Responder(wRespostas)
+            Call Tecla(Declara.FrmTextox, "txtTexto", ChrW(13))
+            Call Esperar_Tela()
+        End Using
     End Sub
 
     ''' <summary>The timers of FrmFun1, FrmTexto and FrmList act on Resposta (10201, 10301, 10501).</summary>
