@@ -97,7 +97,7 @@ Public Module Menu_Principal
         For wEspera As Integer = 1 To 100
             System.Windows.Forms.Application.DoEvents()
             If Declara.Resposta <> 10201 And Declara.Resposta <> 10301 And Declara.Resposta <> 10501 Then Exit For
-            Threading.Thread.Sleep(20)
+            Threading.Thread.Sleep(50)
         Next
         System.Windows.Forms.Application.DoEvents()
     End Sub
