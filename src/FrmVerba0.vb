@@ -44,16 +44,23 @@ Public Class FrmVerba0
             GoTo Final_Verba_Escolhida
         End If
 
+        ' Verbas informativas (que só informam, sem entrar no pagamento) são as de código acima de 9900
+        If Opcao = "CAD_VERBA_INFO" And wVerba <= 9900 Then
+            MSGBOX_ROTINA("2200", "Código da Verba Informativa (de 9901 a 9999)")
+            TxtVerba.Focus()
+            GoTo Final_Verba_Escolhida
+        End If
+
         Leitura_TABVERBA_1VERBA(wVerba)
         ZeroAntes(wVerba, 4)
 
         ' Só o Cadastramento aceita um código ainda não gravado (verba nova)
         If ERRO = "E" Then
-            If Opcao = "CAD_VERBA" Then
+            If Opcao = "CAD_VERBA" Or Opcao = "CAD_VERBA_INFO" Then
                 lblNome.Text = CampoZero & " - VERBA NOVA"
+                Limpa_FrmVerba()
                 FrmVerbax.lblVerba_Numero2.Text = CampoZero
-                FrmVerbax.txtVerba_NomeC.Text = ""
-                FrmVerbax.txtVerba_NomeR.Text = ""
+                EvitaDUP_Verba_Menor_1000(wVerba >= 1000)
                 Me.Hide()
                 FrmVerbax.Show()
                 FrmVerbax.txtVerba_NomeC.Focus()
@@ -117,6 +124,13 @@ Public Class FrmVerba0
             mParaForm(103) = 12
             Configura_FrmTexto(0)
 
+        ElseIf Opcao = "MOV_FIXO_INCLUSAO" Or Opcao = "MOV_FIXO_EXCLUSAO" Then
+            FrmMFixox.lblVerba.Text = wTexto
+            If Opcao = "MOV_FIXO_EXCLUSAO" Then Call Preenche_FrmMFIXO_Inicial()
+            Me.Hide()
+            FrmMFixox.Show()
+            FrmMFixox.txtDataFinal.Focus()
+
         ElseIf Mid(Opcao, 1, 8) = "MOV_FIXO" Then
             Frm400x.lbl405b.Text = wTexto
             Me.Hide()
@@ -142,7 +156,7 @@ Public Class FrmVerba0
                 FrmMovIx.txtMOV_QTD.Focus()
             End If
 
-        ElseIf Opcao = "CAD_VERBA" Or Opcao = "VERBA_DESATIVAR" Or Opcao = "VERBA_REATIVAR" Then
+        ElseIf Opcao = "CAD_VERBA" Or Opcao = "CAD_VERBA_INFO" Or Opcao = "VERBA_DESATIVAR" Or Opcao = "VERBA_REATIVAR" Then
             If Opcao = "VERBA_DESATIVAR" And xRow_Verba.Item("situacao") = "D" Then
                 MsgBox("Verba " & wTexto & " já está DESATIVADA", MsgBoxStyle.Information, "Lannelor:  Escolha da Verba")
                 TxtVerba.Focus()
@@ -154,9 +168,9 @@ Public Class FrmVerba0
                 GoTo Final_Verba_Escolhida
             End If
             FrmVerbax.lblVerba_Numero2.Text = CampoZero
-            FrmVerbax.txtVerba_NomeC.Text = RTrim(xRow_Verba.Item("nomec"))
-            FrmVerbax.txtVerba_NomeR.Text = RTrim(xRow_Verba.Item("nomer"))
-            FrmVerbax.cmdDesativa.Visible = (Opcao <> "CAD_VERBA")
+            Preenche_FrmVerba()
+            If Opcao = "CAD_VERBA" Or Opcao = "CAD_VERBA_INFO" Then EvitaDUP_Verba_Menor_1000(wVerba >= 1000)
+            FrmVerbax.cmdDesativa.Visible = (Opcao = "VERBA_DESATIVAR" Or Opcao = "VERBA_REATIVAR")
             Me.Hide()
             FrmVerbax.Show()
             FrmVerbax.Focus()
@@ -216,6 +230,8 @@ Final_Verba_Escolhida:
         ElseIf Opcao1(ELop) = "RESCISAO" Then
             ELop = ELop - 1
             FrmRescisaox.Focus()
+        ElseIf Opcao = "MOV_FIXO_INCLUSAO" Or Opcao = "MOV_FIXO_EXCLUSAO" Then
+            FrmMFixox.Focus()
         ElseIf Mid(Opcao, 1, 8) = "MOV_FIXO" Then
             Frm400x.Focus()
         ElseIf Opcao = "CAD_INC_CONTABIL2" Then
