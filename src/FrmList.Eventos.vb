@@ -163,6 +163,22 @@ Partial Public Class FrmList
                 Call EvitaDUP_Todas_Empresas()
                 GoTo SAI_Rotina
 
+            ' ----- Folha em uso (i20): 1-1-3 neste computador, 1-1-4 em todos
+            Case "FOLHA_TEMPO", "FOLHA_ATIVA"
+                ' The payroll chosen (its key at column 201) becomes the one in use, and the main
+                ' menu shows it.
+                Acesso_TabFolha = Lista_Chave(wItens(0))
+                Call Leitura_TabFolhas(0, "", 0, "", "")
+                Acesso_TabFolha = 0
+                FolhaUSU = xTabFolhas.Rows(0)("folha")
+                FolhaUSU_Tipo = xTabFolhas.Rows(0)("folhatipo")
+                FolhaUSU_SEQ = xTabFolhas.Rows(0)("folhaseq")
+                FrmListx.Hide()
+                Call EvitaDUP_Trocar_Folha_AnoMes()
+                Call Load_Frm200()
+                Frm200x.Show()
+                GoTo SAI_Rotina
+
             Case "VERBA_9"
                 ' The entries of verba 9 ticked become verba 29.
                 For Each wItem As String In wItens

@@ -322,6 +322,7 @@ Partial Module SR_EvitaDUP
         End If
 
         If Opcao = "CAD_FOLHA_NOVOMES" Then
+            Call Preenche_LBLFOLHA()
             Call Load_Frm200()
             Frm200x.Show()
             Frm200x.Focus()
@@ -330,6 +331,7 @@ Partial Module SR_EvitaDUP
 
         End If
         If Opcao = "FOLHA_LACRAR" Or Opcao = "FOLHA_CALC_LACRAR" Then
+            Call Preenche_LBLFOLHA()
             Call Load_Frm200()
             Frm200x.Show()
             Frm200x.Focus()

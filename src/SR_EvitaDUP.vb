@@ -512,7 +512,11 @@ Partial Module SR_EvitaDUP
 
     Sub EvitaDUP_Trocar_Folha_AnoMes()
 
+        ' Preenche_LBLFolha leaves Opcao FOLHA_ATIVA (for the month buttons): the choice of 1-1-3 or
+        ' 1-1-4 is kept for the steps below.
+        Dim wOpcao As String = Opcao
         Preenche_LBLFolha()
+        Opcao = wOpcao
 
         ' Str() puts a leading space before a positive number, so the year starts at position 2
         ' and the month at 6. For example, FolhaUSU 202405 becomes " 202405", giving Ano 2024 and

@@ -14,7 +14,7 @@ Partial Module SR_Preenche
             If My.Computer.FileSystem.FileExists("C:\LANNELOR\AnoMes.TXT") Then
                 ' Record length 9 matches the record written below: six year-month digits, the
                 ' type character at position 7, then vbCrLf.
-                FileOpen(99, "c:\Lannelor\AnoMes.TXT", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Shared, 9)
+                FileOpen(99, "C:\LANNELOR\AnoMes.TXT", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Shared, 9)
                 FileGet(99, YM_Folha, 1)
                 ERRO = ""
                 ' Year and month are compared as strings, which orders correctly only because
@@ -52,7 +52,7 @@ Partial Module SR_Preenche
             ' With a six-character CampoZero this gives "202403N" plus vbCrLf, the 9-byte
             ' layout read back above.
             YM_Folha.AnoMes_Folha = CampoZero & FolhaUSU_Tipo & vbCrLf & ""
-            FileOpen(99, "c:\Lannelor\AnoMes.TXT", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Shared, 9)
+            FileOpen(99, "C:\LANNELOR\AnoMes.TXT", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Shared, 9)
             FilePut(99, YM_Folha)
             FileClose(99)
         End If

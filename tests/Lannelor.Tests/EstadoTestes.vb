@@ -151,4 +151,43 @@ Public Class EstadoTestes
         Assert.StartsWith("0002  =  S ", CStr(wLista.Items(wLinha)))
         Call Fechar_Telas()
     End Sub
+
+    ' 1-1-4 (every computer) makes the payroll chosen the company's current one; 1-1-3 makes it
+    ' this computer's (AnoMes.TXT), which the next start here reads back whatever the company's is.
+    <Fact>
+    Public Sub Folha_em_uso_trocada_pelos_menus_1_1_4_e_1_1_3()
+        Gravar("INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao) VALUES (202402, 'N', 1, 'C')", "tabfolhas", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Cadastro_Folha_Ativa.PerformClick()
+        RelatoriosMenuTestes.Escolher_na_Lista("02/2024")
+        Assert.Equal("20240229", Declara.FolhaUSU_DataF)
+        Assert.Equal("Folha Atual:  2024 Mes Fevereiro", wMenu.LBLFolhaAtual.Text)
+        Assert.Equal("Calculada", Trim(wMenu.LBLFolhaAtual_Situacao.Text))
+        Call SR_Leitura.Leitura_TabEmpresas(1, "codigo")
+        Assert.Equal(202402, CInt(Declara.xTabEmpresas.Rows(0)("folhaatual")))
+
+        wMenu.Menu_Cadastro_Folha_Temporario.PerformClick()
+        RelatoriosMenuTestes.Escolher_na_Lista("03/2024")
+        Assert.Equal("Folha Atual:  2024 Mes Março  Uso TEMPORÁRIO", wMenu.LBLFolhaAtual.Text)
+        Gravar("UPDATE tabempresas SET folhaatual = 202402", "tabempresas", "folhafix")
+        Declara.FolhaUSU = 202402
+        Declara.MesAno_Lido = 0
+        wMenu = Abrir_Menu_Principal()
+        Assert.Equal("Folha Atual:  2024 Mes Março", wMenu.LBLFolhaAtual.Text)
+        Call Fechar_Telas()
+    End Sub
+
+    ' 1-1-1: the new payroll, chosen in the list of months, is the one the main menu then shows.
+    <Fact>
+    Public Sub Nova_folha_mostrada_no_menu_principal()
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Cadastro_Folha_NovaFolha.PerformClick()
+        Dim wMes As String = Declara.FrmListx.ListSele.Items(0).ToString()
+        Using Responder("OK", "OK", "OK")
+            RelatoriosMenuTestes.Escolher_na_Lista(wMes)
+        End Using
+        Assert.Equal("Folha Atual:  " & Mid(wMes, 4, 4) & " Mes " & Declara.MesesNomes(CInt(Mid(wMes, 1, 2))), wMenu.LBLFolhaAtual.Text)
+        Assert.Equal("Aberta Total", Trim(wMenu.LBLFolhaAtual_Situacao.Text))
+        Call Fechar_Telas()
+    End Sub
 End Class
