@@ -856,7 +856,8 @@ Public Class FrmTabTab
                     End If
                 End If
             End If
-            cmdVoltar.Text = "&Tela Principal"
+            ' During the first-time setup the button keeps the caption of the next step set above.
+            If Implantando = 0 Then cmdVoltar.Text = "&Tela Principal"
             wwTimer1x = ""
         End If
     End Sub

@@ -202,6 +202,7 @@ Partial Module SR_Menu
 
             Call LOAD_FrmLIST()
             FrmListx.Show()
+            FrmListx.BringToFront()
             FrmListx.Focus()
         End If
 

@@ -111,8 +111,11 @@ Partial Module SR_Preenche
                 FrmListx.Visible = True
                 FrmListx.Activate()
                 FrmListx.Show()
+                ' Shown again, the list keeps its place under FrmFolha (Mono raises no window).
+                FrmListx.BringToFront()
                 FrmListx.Focus()
                 mParaForm(11) = "Lannelor - Escolha MES/ANO para Nova Folha"
+                mParaForm(12) = "Mes/Ano da 1a. Folha"
                 mParaForm(1) = "*"
                 mParaForm(2) = "*"
                 mParaForm(3) = "*"

@@ -190,4 +190,45 @@ Public Class EstadoTestes
         Assert.Equal("Aberta Total", Trim(wMenu.LBLFolhaAtual_Situacao.Text))
         Call Fechar_Telas()
     End Sub
+
+    ' First-time setup: after the first city is saved, the button leads on to the neighbourhoods
+    ' and says so; the company's Indicativo de Desoneração is chosen from its list (table 98);
+    ' the first payroll's months come in the list under their own title.
+    <Fact>
+    Public Sub Implantacao_da_cidade_a_primeira_folha()
+        Call Novo_Ambiente()
+        Dim wUsuario As New Frm000u
+        wUsuario.Show()
+        wUsuario.txtUsuario.Text = "ADMIN"
+        wUsuario.txtSenha.Text = "ADMIN"
+        Using Responder("Sim")
+            wUsuario.cmdOK.PerformClick()
+        End Using
+        Dim wCidades = Declara.FrmTABTABx
+        wCidades.txtTAB1.Text = "2611606"
+        wCidades.txtTAB2.Text = "RECIFE"
+        Using Responder("OK", "OK")
+            wCidades.cmdGravar.PerformClick()
+        End Using
+        Assert.Equal("&Cadastrar" & vbLf & vbLf & "BAIRROS", wCidades.cmdVoltar.Text)
+        wCidades.Hide()
+
+        ' The company being included (FrmEmp's eSocial part).
+        Call Empresa_com_Dois_Funcionarios()
+        Declara.ELop = 0
+        Declara.Opcao = "CAD_EMPRESA_INCLUIR"
+        Clicar(Declara.FrmEmpESocialx.lblIndDesoneracao2)
+        Assert.Equal(2, Declara.FrmListx.ListSele.Items.Count)
+        RelatoriosMenuTestes.Escolher_na_Lista("1 - ")
+        Assert.Equal("1 - Empresa enquadrada nos Art 7 a 9 da Lei 12.546/2011", Declara.FrmEmpESocialx.lblIndDesoneracao2.Text)
+
+        Gravar("DELETE FROM tabfolhas", "tabfolhas", "FOLHAnnn")
+        Using Responder("OK")
+            Call SR_Preenche.Preenche_LBLFOLHA()
+        End Using
+        Assert.True(Declara.FrmListx.Visible)
+        Assert.Equal("Mes/Ano da 1a. Folha", Declara.FrmListx.lblLIST.Text)
+        Declara.Implantando = 0
+        Call Fechar_Telas()
+    End Sub
 End Class
