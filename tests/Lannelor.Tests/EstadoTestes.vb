@@ -151,4 +151,84 @@ Public Class EstadoTestes
         Assert.StartsWith("0002  =  S ", CStr(wLista.Items(wLinha)))
         Call Fechar_Telas()
     End Sub
+
+    ' 1-1-4 (every computer) makes the payroll chosen the company's current one; 1-1-3 makes it
+    ' this computer's (AnoMes.TXT), which the next start here reads back whatever the company's is.
+    <Fact>
+    Public Sub Folha_em_uso_trocada_pelos_menus_1_1_4_e_1_1_3()
+        Gravar("INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao) VALUES (202402, 'N', 1, 'C')", "tabfolhas", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Cadastro_Folha_Ativa.PerformClick()
+        RelatoriosMenuTestes.Escolher_na_Lista("02/2024")
+        Assert.Equal("20240229", Declara.FolhaUSU_DataF)
+        Assert.Equal("Folha Atual:  2024 Mes Fevereiro", wMenu.LBLFolhaAtual.Text)
+        Assert.Equal("Calculada", Trim(wMenu.LBLFolhaAtual_Situacao.Text))
+        Call SR_Leitura.Leitura_TabEmpresas(1, "codigo")
+        Assert.Equal(202402, CInt(Declara.xTabEmpresas.Rows(0)("folhaatual")))
+
+        wMenu.Menu_Cadastro_Folha_Temporario.PerformClick()
+        RelatoriosMenuTestes.Escolher_na_Lista("03/2024")
+        Assert.Equal("Folha Atual:  2024 Mes Março  Uso TEMPORÁRIO", wMenu.LBLFolhaAtual.Text)
+        Gravar("UPDATE tabempresas SET folhaatual = 202402", "tabempresas", "folhafix")
+        Declara.FolhaUSU = 202402
+        Declara.MesAno_Lido = 0
+        wMenu = Abrir_Menu_Principal()
+        Assert.Equal("Folha Atual:  2024 Mes Março", wMenu.LBLFolhaAtual.Text)
+        Call Fechar_Telas()
+    End Sub
+
+    ' 1-1-1: the new payroll, chosen in the list of months, is the one the main menu then shows.
+    <Fact>
+    Public Sub Nova_folha_mostrada_no_menu_principal()
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Cadastro_Folha_NovaFolha.PerformClick()
+        Dim wMes As String = Declara.FrmListx.ListSele.Items(0).ToString()
+        Using Responder("OK", "OK", "OK")
+            RelatoriosMenuTestes.Escolher_na_Lista(wMes)
+        End Using
+        Assert.Equal("Folha Atual:  " & Mid(wMes, 4, 4) & " Mes " & Declara.MesesNomes(CInt(Mid(wMes, 1, 2))), wMenu.LBLFolhaAtual.Text)
+        Assert.Equal("Aberta Total", Trim(wMenu.LBLFolhaAtual_Situacao.Text))
+        Call Fechar_Telas()
+    End Sub
+
+    ' First-time setup: after the first city is saved, the button leads on to the neighbourhoods
+    ' and says so; the company's Indicativo de Desoneração is chosen from its list (table 98);
+    ' the first payroll's months come in the list under their own title.
+    <Fact>
+    Public Sub Implantacao_da_cidade_a_primeira_folha()
+        Call Novo_Ambiente()
+        Dim wUsuario As New Frm000u
+        wUsuario.Show()
+        wUsuario.txtUsuario.Text = "ADMIN"
+        wUsuario.txtSenha.Text = "ADMIN"
+        Using Responder("Sim")
+            wUsuario.cmdOK.PerformClick()
+        End Using
+        Dim wCidades = Declara.FrmTABTABx
+        wCidades.txtTAB1.Text = "2611606"
+        wCidades.txtTAB2.Text = "RECIFE"
+        Using Responder("OK", "OK")
+            wCidades.cmdGravar.PerformClick()
+        End Using
+        Assert.Equal("&Cadastrar" & vbLf & vbLf & "BAIRROS", wCidades.cmdVoltar.Text)
+        wCidades.Hide()
+
+        ' The company being included (FrmEmp's eSocial part).
+        Call Empresa_com_Dois_Funcionarios()
+        Declara.ELop = 0
+        Declara.Opcao = "CAD_EMPRESA_INCLUIR"
+        Clicar(Declara.FrmEmpESocialx.lblIndDesoneracao2)
+        Assert.Equal(2, Declara.FrmListx.ListSele.Items.Count)
+        RelatoriosMenuTestes.Escolher_na_Lista("1 - ")
+        Assert.Equal("1 - Empresa enquadrada nos Art 7 a 9 da Lei 12.546/2011", Declara.FrmEmpESocialx.lblIndDesoneracao2.Text)
+
+        Gravar("DELETE FROM tabfolhas", "tabfolhas", "FOLHAnnn")
+        Using Responder("OK")
+            Call SR_Preenche.Preenche_LBLFOLHA()
+        End Using
+        Assert.True(Declara.FrmListx.Visible)
+        Assert.Equal("Mes/Ano da 1a. Folha", Declara.FrmListx.lblLIST.Text)
+        Declara.Implantando = 0
+        Call Fechar_Telas()
+    End Sub
 End Class
