@@ -424,8 +424,7 @@ Partial Module SR_Preenche
             If Val(w1s) > 0 Then w1s = Mid(w1s, 7, 2) & "/" & Mid(w1s, 5, 2) & "/" & Mid(w1s, 1, 4) Else w1s = Space(10)
             FrmDEPx.ListDep.Items.Add(CampoZero & " - " & Preenche_Ajusta(Preenche_Campo(xRow_DEP, "nome"), 40) & " " & w1s & "  CPF " & RTrim(Preenche_Campo(xRow_DEP, "cpf")))
         Next
-        Call ZeroAntes(Acesso_TabCAD, 6)
-        FrmDEPx.lblREG.Text = "Registro: " & CampoZero
+        ' lblREG keeps the employee as FrmFun1 wrote it, registration in columns 1-8 (Gravacao_TabDEP).
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub

@@ -284,3 +284,69 @@ Public Class CadastroFuncionariosTestes
         Assert.Equal("CAD_FUNCIONARIO_REGISTRO_INICIAL", Declara.Opcao)
     End Sub
 End Class
+
+''' <summary>Menu 1-3: the dependants of an employee.</summary>
+Public Class CadastroDependentesTestes
+    Implements IDisposable
+
+    Public Sub New()
+        Call Empresa_para_Cadastro()
+        Call Abrir_Menu_Principal()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Call Fechar_Telas()
+    End Sub
+
+    ' 1-3-1: BRUNO chosen, a daughter included with her kinship; saved under his registration.
+    <Fact>
+    Public Sub Dependente_incluido_com_o_parentesco()
+        Declara.Frm200x.Menu_Cadastro_Dependentes_INCLUIR.PerformClick()
+        Escolher_Funcionario(2)
+        With Declara.FrmDEPx
+            Assert.True(.Visible)
+            .Menu_FrmDEP_Inclusao.PerformClick()
+            .txtDep_Nome.Text = "JULIA LIMA"
+            .txtDep_DataNasc.Text = "15032015"
+            .txtDep_DataEntrega.Text = "01092023"
+            .txtCPF.Text = "52998224725"
+            .chkSexoF.Checked = True
+            .chkSFam.Checked = True
+            Dim wFilho As Integer = .ListGrau.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.ToString().Contains("FILHO(A) OU ENTEADO(A)"))
+            .ListGrau.SetItemChecked(wFilho, True)
+            Using Responder("OK", "OK", "OK")
+                .cmdGravar.PerformClick()
+            End Using
+        End With
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabdep", "tabdep", "FOLHAnnn")
+        Assert.Equal(1, Declara.xTabDEP.Rows.Count)
+        Dim wDep = Declara.xTabDEP.Rows(0)
+        Assert.Equal(2, CInt(wDep("registro")))
+        Assert.Equal("JULIA LIMA", RTrim(wDep("nome")))
+        Assert.Equal("20150315", wDep("datanasc"))
+        Assert.Equal(21, CInt(Val(wDep("relacao"))))
+        Assert.Equal("F", wDep("sexo"))
+        Assert.Equal("S", wDep("descsf"))
+    End Sub
+
+    ' Without a kinship ticked the dependant is refused and nothing is written.
+    <Fact>
+    Public Sub Dependente_sem_parentesco_recusado()
+        Declara.Frm200x.Menu_Cadastro_Dependentes_INCLUIR.PerformClick()
+        Escolher_Funcionario(2)
+        With Declara.FrmDEPx
+            .Menu_FrmDEP_Inclusao.PerformClick()
+            .txtDep_Nome.Text = "JULIA LIMA"
+            For wItem As Integer = 0 To .ListGrau.Items.Count - 1
+                .ListGrau.SetItemChecked(wItem, False)
+            Next
+            Using Responder("OK")
+                .cmdGravar.PerformClick()
+            End Using
+        End With
+        Assert.Contains(Mensagens, Function(m) m.Contains("1001") And m.Contains("Parentesco"))
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabdep", "tabdep", "FOLHAnnn")
+        Assert.Equal(0, Declara.xTabDEP.Rows.Count)
+    End Sub
+
+End Class
