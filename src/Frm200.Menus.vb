@@ -975,6 +975,15 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_Eventuais_FERIAS_AJUSTES_FERIAS_ANTIGAS_EXCLUINDO_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_FERIAS_AJUSTES_FERIAS_ANTIGAS_EXCLUINDO.Click
+        ' The employee's vacations go to FrmList's check list, to be marked and deleted.
+        mParaForm(1) = "CENTRO"
+        mParaForm(2) = "800"
+        mParaForm(3) = "050"
+        mParaForm(4) = "440"
+        mParaForm(11) = "Lannelor - Escolher as FÉRIAS ANTIGAS para EXCLUIR"
+        mParaForm(12) = "FÉRIAS REGISTRADAS"
+        mParaForm(41) = "LISTSELE"
+        mParaForm(80) = ""
         Call Menus_FrmFun1("AJUSTE_FERIAS_ANTIGAS_EXCLUINDO", "2-1-7-2", "Escolher FUNCIONÁRIO para EXCLUIR FÉRIAS ANTIGAS")
     End Sub
 
@@ -1033,17 +1042,19 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_Eventuais_FERIAS_MOV_Alteracao_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_FERIAS_MOV_Alteracao.Click
-        ' 2-1-3-2: as 3-2, for the extra movement of the vacation.
+        ' 2-1-3-2: as 2-1-3-1, FrmFun1 asks for the employee; FrmMovA then lists the extra
+        ' movement of the vacation to change or delete.
         FrmMovAx.lblAviso.Text = ""
         FrmMovAx.lblAviso.Visible = False
         If Not Menus_Liberado("MOV_ALT_FERIAS", "2-1-3-2", "ALTERANDO") Then Exit Sub
-        mParaForm(151) = "S"
         If RTrim(mVerbas(1)) = "" Then Call Preenche_Matriz_TabVERBA()
-        FrmMovIx.lblAviso.Visible = False
         Call LOAD_FrmFun1()
         Call Unload_Menu_Principal()
-        FrmMovAx.Show()
-        FrmMovAx.Focus()
+        Resposta = 10000
+        BotaoVOLTAR = "FRM200"
+        FrmFun1x.lblMotivo.Text = "Escolher FUNCIONÁRIO para ALTERAR o MOVIMENTO EXTRA das FÉRIAS"
+        FrmFun1x.Show()
+        FrmFun1x.TxtRegistro.Focus()
     End Sub
 
     Private Sub Menu_Eventuais_FERIAS_RECIBO_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_FERIAS_RECIBO.Click
@@ -1267,10 +1278,9 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_Eventuais_Suspensao_Imprimir1_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Suspensao_Imprimir1.Click
-        ' 2-8-4: there is no suspension letter in this version; the notice for options not
-        ' available is shown.
-        If Not Menus_Liberado("EVENTOS_SUSPENSOES_IMPRIMIR", "2-8-4", "") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        ' 2-8-4: one suspension is chosen and its letter is printed by Imprimir_Suspensao.
+        If Not Menus_Liberado("EVENTOS_SUSPENSOES_IMPRIMIR", "2-8-4", "Suspensões - Imprimir") Then Exit Sub
+        Call Menus_FrmList_TabREG("SELECT * FROM tabreg WHERE op1 = 23 ORDER BY data1i DESC, registro", "Escolher a Suspensão para IMPRIMIR", "SUSPENSÕES REGISTRADAS", True)
     End Sub
 
     Private Sub Menu_Eventuais_Texto_Inclusao_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Texto_Inclusao.Click
@@ -1402,11 +1412,14 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_Mov_Transferencia_Click(sender As Object, e As EventArgs) Handles Menu_Mov_Transferencia.Click
-        ' 3-3: movement of another payroll (or verba) copied into this one; Frm400 asks for the
-        ' origin payroll, the verbas and the factor.
+        ' 3-3: movement of another payroll (or verba) copied into this one; FrmMovT asks for the
+        ' origin payroll, the verbas, the factor and the lote.
         Call Ordem_Servico()
-        ELselREG = 0
-        Call Menus_Frm400("MOV_TRANSFERENCIA", "3-3", "Transferência de Movimento")
+        If Not Menus_Liberado("MOV_TRANSFERENCIA", "3-3", "Transferência de Movimento") Then Exit Sub
+        Call Preenche_FrmMovT()
+        Call Unload_Menu_Principal()
+        FrmMovTx.Show()
+        FrmMovTx.Focus()
     End Sub
 
     Private Sub Menu_Mov_OutrasFontes_Click(sender As Object, e As EventArgs) Handles Menu_Mov_OutrasFontes.Click
@@ -2587,6 +2600,11 @@ SAI_Rotina:
         End If
         If Not Menus_Liberado("ESOCIAL_PAINEL", "E", "eSocial - Painel de Controle") Then Exit Sub
         Call Unload_Menu_Principal()
+        ' The panel's buttons of the remittance of all registers, the verba packages and the
+        ' layout pre-selected are shown with the others (their menu items stay as they are).
+        For Each wBotao As Control In {Frm300x.cmdeSocial_NAO_Periodico_Remessa, Frm300x.Button3, Frm300x.cmdAjuste_VerbasNovoLayout202204, Frm300x.Button1, Frm300x.cmdeSocial_Gerencia_Layout_PreSelecionado, Frm300x.lblLayout_Pre_Selecionado}
+            wBotao.Visible = True
+        Next
         Frm300x.Show()
         Frm300x.Focus()
     End Sub

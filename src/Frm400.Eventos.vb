@@ -158,6 +158,10 @@ Partial Public Class Frm400
     Private Sub chk441_Click(sender As Object, e As EventArgs) Handles chk441.Click
         Call Frm400_Linha(441, chk441)
     End Sub
+    ' Relatórios: CheckBox1 is the second box of line 22 (the designer's "22-").
+    Private Sub CheckBox1_Click(sender As Object, e As EventArgs) Handles CheckBox1.Click
+        Call Frm400_Linha(422, CheckBox1)
+    End Sub
 
     ''' <summary>
     ''' A line of the preferences: the lines whose value is typed ask it in FrmTexto (the Opcao1
@@ -182,6 +186,8 @@ Partial Public Class Frm400
         If Opcao = "RESCISAO_GRRF" And nLinha = 410 Then wPasso = "RESCISAO_GRRF_LOCAL_GRAVA"
         If Mid(Opcao, 1, 26) = "RESCISAO_SEGURO_DESEMPREGO" And nLinha = 412 Then wPasso = "SD_WEB_LOCAL_GRAVA"
         If Opcao = "ROTINA_ANUAL_RAIS" And nLinha = 417 Then wPasso = "FRM400_RAIS_VERBA106"
+        ' Relatórios (menu 6): the verbas and totals of the n Verbas listing are typed.
+        If Opcao = "RELATO_nVERBAS" And (nLinha = 410 Or nLinha = 412) Then wPasso = "LINHA=" & CStr(nLinha - 400)
 
         ' Lines chosen in a list: the reason of the increase and the collection code.
         If (Opcao = "EVENTOS_SALARIOS_GRUPO" Or Opcao = "EVENTOS_SALARIOS_CBO") And nLinha = 411 Then
@@ -306,6 +312,11 @@ Partial Public Class Frm400
             Case Opcao = "ESOCIAL_LISTAGEM_REMESSAS", Opcao = "ESOCIAL_REGISTROS_SEM_RECIBOS" : Call Imprimir_eSocial_Posicao_Remessas()
             Case Opcao = "BEM_LISTAGEM" : Call Imprimir_Covid19_Suspensoes_Reducoes()
 
+            '----- Cadastro (menu 1): listagens das verbas e das mensagens do contracheque
+            Case Opcao = "CAD_VERBA_LISTA" : Call Imprimir_Relato_Verbas()
+            Case Opcao = "CAD_MENSAGENS_LISTAGEM" : Call Imprimir_Relato_Mensagens_Contracheque()
+            Case Opcao = "CAD_HORA_LISTA" : Call Imprimir_Relato_Horarios()
+
             '----- Listagens dos eventos registrados na TABREG
             Case Opcao = "EVENTOS_FALTAS_LISTAGEM" : Call Frm400_Listagem_TabREG(21, "Faltas")
             Case Opcao = "EVENTOS_ADVERTENCIAS_LISTAGEM" : Call Frm400_Listagem_TabREG(22, "Advertências")
@@ -341,6 +352,7 @@ Partial Public Class Frm400
             Case Opcao = "MENTORE_CADASTRO" : Call Frm400_Mentore_Cadastro()
             Case Opcao = "MEGA_FERIAS" : Call Frm400_MEGA("FERIAS")
             Case Opcao = "MEGA_AFASTAMENTOS" : Call Frm400_MEGA("AFASTAMENTO")
+            Case Opcao = "MEGA_RESCISAO" : Call Frm400_MEGA("RESCISAO")
             Case Opcao = "CORAL_CI_IMPORT" : Call Gravacao_TabCIM_Coral_CI()
             Case Opcao = "PE_CESTA" : Call Gravacao_TabMOV_PE_CestaBasica()
             Case Opcao = "PONTOMAIS" : Call Leitura_PontoMais()
@@ -352,13 +364,29 @@ Partial Public Class Frm400
             Case Opcao = "CALC_ADIANTA_APAGAR" : Call Calculo_Adiantamento_Apagar()
             Case Opcao = "RESCISAO_HOMOLOGNET" : Call Gravacao_HomologNet_XML()
 
+            '----- Eventuais: férias, afastamentos, rescisão (2-1 ... 2-3)
+            Case Opcao = "RESCISAO_AVISOPREVIO_REGISTRO" : Call Gravacao_AvisoPrevio_Registro()
+
             '----- eSocial
             Case Opcao = "EVENTOS_ESOCIAL_NAO_PERIODICOS", Opcao = "EVENTOS_ESOCIAL_NAO_PERIODICOS_1005", Opcao = "EVENTOS_ESOCIAL_EMPRESA_ALTERAR"
                 Call SR_eS_Gravacao.Gravacao_eSocial_XML_NAO_Periodicos()
-            Case Opcao = "EVENTOS_ESOCIAL_S1280" : Call Gravacao_eSocial_2022_s1280()
-            Case Opcao = "EVENTOS_ESOCIAL_S1298" : Call Gravacao_eSocial_2022_S1298_Reabertura_Eventos_Periodicos()
-            Case Opcao = "EVENTOS_ESOCIAL_S1299" : Call Gravacao_eSocial_2022_S1299_Fechamento_Eventos_Periodicos()
+            Case Opcao = "EVENTOS_ESOCIAL_S1280" : Call Gravacao_eSocial_XML_Periodicos(1280, "")
+            Case Opcao = "EVENTOS_ESOCIAL_S1298" : Call Gravacao_eSocial_XML_Periodicos(1298, "")
+            Case Opcao = "EVENTOS_ESOCIAL_S1299" : Call Gravacao_eSocial_XML_Periodicos(1299, "")
+            Case Opcao = "EVENTOS_ESOCIAL_PERIODICOS_S1200" : Call Gravacao_eSocial_XML_Periodicos(1200, "")
+            Case Opcao = "EVENTOS_ESOCIAL_PERIODICOS_S1200_CI" : Call Gravacao_eSocial_XML_Periodicos(1200, "C")
+            Case Opcao = "EVENTOS_ESOCIAL_PERIODICOS_S1210" : Call Gravacao_eSocial_XML_Periodicos(1210, "")
             Case Opcao = "ESOCIAL_INCLUSAO_MANUAL_REMESSA", Opcao = "ESOCIAL_EXCLUSAO_MANUAL_REMESSA" : Call Gravacao_eSocial_Remessa_Manual()
+
+            '----- Movimento, Mov Fixo e Cálculo (3, 4 e 5)
+            Case Opcao = "MOV_FIXO_INTERROMPER" : Call EvitaDUP_MovFixo_Interromper()
+            Case Opcao = "MOV_FIXO_LISTAGEM" : Call Imprimir_MovFixo_Listagem()
+            Case Opcao = "CALC_ADIANTA_LISTA" : Call Imprimir_Adiantamento_Listagem()
+            Case Opcao = "CALCULO_VISUALIZA" : Call EvitaDUP_Calculo_Visualiza()
+            Case Opcao = "CAD_OUTRASFONTES_LISTAGEM" : Call Imprimir_OutrasFontes_Listagem()
+
+            '----- Relatórios (menu 6): the report routines of SR_Imprimir.25 to 27
+            Case Opcao = "RELATO_DARF_PIS", Opcao = "RELATO_DARF_SALARIO" : Call Imprimir_Relato_DARF()
 
             Case Else
                 ' The jobs of this option have no routine in this version (see the notice).
@@ -492,8 +520,9 @@ Partial Public Class Frm400
         SQLTEXTO = "SELECT * FROM tabcad WHERE situacao <> 'D' ORDER BY registro"
         Call Leitura_TABCAD()
         wTabCAD = xTabCAD
-        For z1 = 0 To wTabCAD.Rows.Count - 1
-            xRow_CAD = wTabCAD.Rows(z1)
+        ww1(31) = 0 : ww1(32) = 0 : ww1(33) = 0
+        For wLinha As Integer = 0 To wTabCAD.Rows.Count - 1
+            xRow_CAD = wTabCAD.Rows(wLinha)
             If ELselREG > 0 Then
                 Dim wOK As Boolean = False
                 For z2 = 1 To ELselREG
@@ -520,11 +549,15 @@ Partial Public Class Frm400
             Call MSGBOX_ROTINA("2000", "Escolha os Funcionários nas Linhas 2 ou 3")
             Exit Sub
         End If
-        For z1 = 1 To ELselREG
-            Call Leitura_TABCAD_1REG(mselREG(z1))
-            If ERRO <> "E" Then Call Gravacao_MELDETRA_MEGA_2018(wTipo)
+        ' All in the file the first one opens (k = 9999 keeps channel 30 open for the next).
+        k = 0
+        For wSel As Integer = 1 To ELselREG
+            Call Leitura_TABCAD_1REG(mselREG(wSel))
+            If ERRO <> "E" Then Call Gravacao_MELDETRA_MEGA_2018(wTipo) : k = 9999
             ERRO = ""
         Next
+        FileClose(30)
+        k = 0
         Call MSGBOX_ROTINA("0090", "Exportação MEGA: " & Str(ELselREG) & " Funcionário(s)")
     End Sub
 

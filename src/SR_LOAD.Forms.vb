@@ -245,7 +245,7 @@ Partial Module SR_LOAD
 
             Case "SINDICATOS"
                 Acesso_TabSIND = 0
-                Preenche_Matriz_TabSind("ATIVOS")
+                Preenche_Matriz_TabSind(IIf(Opcao = "CAD_SIND_REA", "DESATIVADOS", "ATIVOS"))
                 LFL_Matriz(mSindicatos, ElSind)
 
             Case "FUNCOES", "LINHA=37"
@@ -253,7 +253,7 @@ Partial Module SR_LOAD
                 LFL_Matriz(mFUNCAO, ELFuncao)
 
             Case "HORARIO"
-                Preenche_Matriz_Hora("ATIVOS")
+                Preenche_Matriz_Hora(IIf(Opcao = "CAD_HORA_REA", "DESATIVADOS", "ATIVOS"))
                 LFL_Matriz(mHora, ELHora)
 
             Case "TABTAB", "tabtab"
@@ -419,7 +419,7 @@ Partial Module SR_LOAD
                 LFL_Registros_TabREG()
 
             Case "FERIAS_AJUSTE"
-                Call Leitura_TabREG(Acesso_TabCAD, 2, 0, "", "", "", "", "", "", "", "", "", "data1i DESC")
+                Call Leitura_TabREG(Acesso_TabCAD, 3, 0, "", "", "", "", "", "", "", "", "", "data1i DESC")
                 LFL_Registros_TabREG()
 
             Case "eSocial_Processos"
@@ -471,13 +471,14 @@ Partial Module SR_LOAD
                 LFL_Itens("1 - SALÁRIOS: desfazer aumentos de salário gravados nesta folha")
 
             Case "QUALITY-TIPO"
-                LFL_Itens("1 - FOLHA", "2 - FÉRIAS", "3 - RESCISÃO")
+                LFL_Itens("N - FOLHA", "A - ADIANTAMENTO", "F - FÉRIAS", "R - RESCISÃO", "1 - 13o SALÁRIO", "7 - FGTS", "I - INSS", "S - 152 SINDICATO", "P - PENSÃO")
 
             Case "ESPACO_ENTRE_LINHAS"
                 LFL_Itens("0 - SEM ESPAÇO entre as Linhas", "1 - UMA linha em branco entre os Registros", "2 - DUAS linhas em branco entre os Registros", "3 - Linha TRACEJADA entre os Registros")
 
             Case "MEMORIA"
-                LFL_Itens("0 - SEM Memória de Cálculo", "1 - COM Memória de Cálculo", "2 - Memória de Cálculo DETALHADA")
+                ' As Frm400_Memoria and FrmFun1 read the first digit: the menu whose memory is printed.
+                LFL_Itens("1 - Memória de Cálculo da Folha (5-2)", "2 - Memória de Cálculo das Férias (2-1-4)", "3 - Memória de Cálculo da Rescisão (2-3-3)")
 
             Case "FGTS_MODALIDADE"
                 LFL_Itens("  - Recolhimento ao FGTS e Declaração à Previdência", "1 - Declaração ao FGTS e à Previdência", "9 - Confirmação de Informações anteriores - Recolhimento/Declaração ao FGTS e Declaração à Previdência")
@@ -513,7 +514,7 @@ Partial Module SR_LOAD
                 LFL_Itens("1 - Aumento Integral", "2 - Aumento Proporcional aos Meses Trabalhados", "3 - Sem Aumento")
 
             Case "AVISO_PREVIO=QUEM"
-                LFL_Itens("1 - Empresa", "2 - Funcionário", "3 - Acordo entre as Partes (art. 484-A da CLT)")
+                LFL_Itens("E - Empresa", "F - Funcionário", "A - Acordo entre as Partes (art. 484-A da CLT)")
 
             Case "TIPOSALARIO"
                 LFL_Itens("M - Mensalista", "H - Horista", "D - Diarista", "S - Semanalista", "Q - Quinzenalista", "T - Tarefeiro", "C - Comissionista")

@@ -18,25 +18,82 @@ Module SR_eS_Gravacao
             Call Localiza_eSocial_Ultimo_Lote_Remessa()
             Contador_1005 = 0 : Contador_1020 = 0 : Contador_1030 = 0 : Contador_1040 = 0 : Contador_1050 = 0 : Contador_2190 = 0
 
-            For wGravador As Short = 1 To 9
+            For wGravador As Short = 1 To 21
                 eSocial_Layout1 = wLayout
                 ELww = 0
                 Arquivo = ""
                 Select Case wGravador
-                    Case 1 : Call Gravacao_eSocial_2022_S1005_Estabelecimentos("I")
-                    Case 2 : Call Gravacao_eSocial_2022_S2190_Admissao_Registro_Preliminar()
-                    Case 3 : Call Gravacao_eSocial_2022_S2200_Admissao()
-                    Case 4 : Call Gravacao_eSocial_2022_S2205_Alteracao_DadosCadastrais(1)
-                    Case 5 : Call Gravacao_eSocial_2022_S2206_Alteracao_ContratoTrabalho()
-                    Case 6 : Call Gravacao_eSocial_2022_S2230_Afastamento_Temporario()
-                    Case 7 : Call Gravacao_eSocial_2022_S2298_Reintegracao()
-                    Case 8 : Call Gravacao_eSocial_2022_S2299_Desligamento()
-                    Case 9 : Call Gravacao_eSocial_2022_s2306()
+                    Case 1 : Call Gravacao_eSocial_2022_S1000_Empregador()
+                    Case 2 : Call Gravacao_eSocial_2022_S1005_Estabelecimentos("I")
+                    Case 3 : Call Gravacao_eSocial_2022_S1010_Rubricas()
+                    Case 4 : Call Gravacao_eSocial_2022_S1020_Lotacoes()
+                    Case 5 : Call Gravacao_eSocial_2022_S1060_Ambientes()
+                    Case 6 : Call Gravacao_eSocial_2022_S1070_Processos()
+                    Case 7 : Call Gravacao_eSocial_2022_S2190_Admissao_Registro_Preliminar()
+                    Case 8 : Call Gravacao_eSocial_2022_S2200_Admissao()
+                    Case 9 : Call Gravacao_eSocial_2022_S2205_Alteracao_DadosCadastrais(1)
+                    Case 10 : Call Gravacao_eSocial_2022_S2206_Alteracao_ContratoTrabalho()
+                    Case 11 : Call Gravacao_eSocial_2022_S2210_CAT()
+                    Case 12 : Call Gravacao_eSocial_2022_S2220_Monitoramento_Saude()
+                    Case 13 : Call Gravacao_eSocial_2022_S2230_Afastamento_Temporario()
+                    Case 14 : Call Gravacao_eSocial_2022_S2240_Agentes_Nocivos()
+                    Case 15 : Call Gravacao_eSocial_2022_S2298_Reintegracao()
+                    Case 16 : Call Gravacao_eSocial_2022_S2299_Desligamento()
+                    Case 17 : Call Gravacao_eSocial_2022_S2300_TSV_Inicio()
+                    Case 18 : Call Gravacao_eSocial_2022_s2306()
+                    Case 19 : Call Gravacao_eSocial_2022_S2399_TSV_Termino()
+                    Case 20 : Call Gravacao_eSocial_2022_s2500()
+                    Case 21 : Call Gravacao_eSocial_2022_s2501()
                 End Select
                 If ELww > 0 And RTrim(Arquivo) <> "" Then
                     If System.IO.File.Exists(Arquivo) Then Call eSocial_Remessa_Transmitir(Arquivo)
                 End If
             Next
+            eSocial_Layout1 = wLayout
+            Call EvitaDUP_Aviso_em_Processamento(0, "")
+        End If
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>
+    ''' Remessa dos eventos periódicos da folha atual (wLayout 1200, 1210, 1280, 1298, 1299; wCI
+    ''' "C" = o s1200 dos contribuintes individuais): o gravador monta o lote, que é assinado,
+    ''' transmitido e consultado. O s1200 e o s1210 vão em etapas de até 50 eventos. O s1298 e o
+    ''' s1299 são registrados em tabesocial (codigo1 = folha) para receber o recibo.
+    ''' </summary>
+    Public Sub Gravacao_eSocial_XML_Periodicos(ByVal wLayout As Short, ByVal wCI As String)
+        ELLocal += 1 : LocalPro(ELLocal) = "SR_eS_Gravacao: Gravacao_eSocial_XML_Periodicos"
+
+        Call eSocial_Leitura_Tabreg_op1_101()
+        If ERRO <> "E" Then
+            Call Localiza_eSocial_Ultimo_Lote_Remessa()
+            If wLayout = 1298 Or wLayout = 1299 Then
+                Call Preenche_eSocial_ID_Inicial(CStr(wLayout), CStr(FolhaUSU))
+                Call Gravacao_TabeSocial(wwsNew(1), "0", wLayout, FolhaUSU, "0", "I=" & HojeInvertido, "0")
+                Call Leitura_TabeSocial("0", CStr(wLayout), FolhaUSU, "0", "", FolhaUSU, "acesso DESC")
+                xRow_eSocial = xTabeSocial.Rows(0)
+            End If
+            Dim wEventos As Integer = 0
+            eSocial_Etapas_1200 = 0 : eSocial_Etapas_1210 = 0
+            For wEtapa As Short = 1 To 999
+                eSocial_Layout1 = wLayout
+                ELww = 0
+                Arquivo = ""
+                If wEtapa > 1 Then Contador_1200 = 0 : Contador_1210 = 0
+                Select Case wLayout
+                    Case 1200 : If wCI = "C" Then Call Gravacao_eSocial_2022_s1200_CI() Else Call Gravacao_eSocial_2022_S1200_Remuneracao_Trabalhador(wEtapa)
+                    Case 1210 : Call Gravacao_eSocial_2022_S1210_Rendimentos_Trabalho(wEtapa)
+                    Case 1280 : Call Gravacao_eSocial_2022_s1280()
+                    Case 1298 : Call Gravacao_eSocial_2022_S1298_Reabertura_Eventos_Periodicos()
+                    Case 1299 : Call Gravacao_eSocial_2022_S1299_Fechamento_Eventos_Periodicos()
+                End Select
+                If ELww = 0 Or RTrim(Arquivo) = "" OrElse Not System.IO.File.Exists(Arquivo) Then Exit For
+                wEventos += ELww
+                Call eSocial_Remessa_Transmitir(Arquivo)
+                If ELww < 50 Or wCI = "C" Or (wLayout <> 1200 And wLayout <> 1210) Then Exit For
+            Next
+            If wEventos = 0 Then MsgBox("Nenhuma Remessa do s" & wLayout & " Pendente nesta Folha", vbInformation, "Mensagem 12822: eSocial - Remessa")
             eSocial_Layout1 = wLayout
             Call EvitaDUP_Aviso_em_Processamento(0, "")
         End If
@@ -200,6 +257,12 @@ Saida:
                 SQLTEXTO = SQLTEXTO & " WHERE acesso = ?"
                 wValores.Add(wAcesso)
                 Call Gravacao_BANCODADOS(SQLTEXTO, "tabesocial", "FOLHAnnn", wValores.ToArray())
+                ' O S-1000 não tem registro em tabesocial: o recibo é o da empresa.
+                If Mid(mWW(z), 1, 5) = "1000=" And wTipo <> "" Then
+                    Call Gravacao_BANCODADOS("UPDATE tabempresas SET esocial_recibo = ? WHERE codigo = ?", "tabempresas", "folhafix", w1s & "", Val(Mid(mWW(z), 6, 4)))
+                    Call Leitura_TabEmpresas(Val(Mid(mWW(z), 6, 4)), "codigo")
+                    xRow_EMP = xTabEmpresas.Rows(0)
+                End If
             End If
         Next
     End Sub
