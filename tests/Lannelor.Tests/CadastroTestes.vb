@@ -18,35 +18,6 @@ Public Class CadastroTestes
         Next
     End Sub
 
-    ' A key on a field: the form's own KeyPress handler.
-    Private Shared Sub Tecla(wForm As System.Windows.Forms.Form, wHandler As String, wCampo As Object, Optional wTecla As Char = ChrW(13))
-        wForm.GetType().GetMethod(wHandler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
-            .Invoke(wForm, {wCampo, New System.Windows.Forms.KeyPressEventArgs(wTecla)})
-    End Sub
-
-    ' FrmList: ticks the lines that start with each text, OK, and waits for its timer to hand the
-    ' choice back.
-    Private Shared Sub Escolher(ParamArray wInicios() As String)
-        Dim wLista = Declara.FrmListx
-        Assert.True(wLista.Visible, "FrmList not shown " & String.Join(" | ", Mensagens))
-        For Each wInicio In wInicios
-            Dim i = wLista.ListSele.Items.Cast(Of Object).ToList().FindIndex(Function(x) x.ToString().StartsWith(wInicio))
-            Assert.True(i >= 0, wInicio & " not in " & String.Join(" | ", wLista.ListSele.Items.Cast(Of Object)))
-            wLista.ListSele.SetItemChecked(i, True)
-        Next
-        wLista.cmdFinal.PerformClick()
-        Esperar(10501)
-    End Sub
-
-    ' The timer of FrmList (10501) or FrmTexto (10301) hands the value on.
-    Private Shared Sub Esperar(wResposta As Integer)
-        Dim wFim = Now.AddSeconds(5)
-        Do While Declara.Resposta = wResposta And Now < wFim
-            System.Windows.Forms.Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-    End Sub
-
     ' The rows of a SELECT on a base, read through the program's own connection to it.
     Private Shared Function Ler(wSQL As String, wBase As String, ParamArray wValores() As Object) As DataRow()
         Dim wConexao = GetType(SR_BancoDados_2022).GetMethod("BANCODADOS_Conexao", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, {wBase})
@@ -68,24 +39,10 @@ Public Class CadastroTestes
         Return wLinhas(0)
     End Function
 
-    ' A check box or label of a form clicked as the user does (a check box changes its mark).
-    Private Shared Sub Clicar(wControle As System.Windows.Forms.Control)
-        GetType(System.Windows.Forms.Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wControle, {EventArgs.Empty})
-    End Sub
-
-    ' A value typed in FrmTexto and Enter.
-    Private Shared Sub Digitar(wTexto As String)
-        Dim wTela = Declara.FrmTextox
-        Assert.True(wTela.Visible, "FrmTexto not shown " & String.Join(" | ", Mensagens))
-        wTela.txtTexto.Text = wTexto
-        Tecla(wTela, "txtTexto_KeyPress", wTela.txtTexto)
-        Esperar(10301)
-    End Sub
-
     Private Shared Sub Escolher_Verba(wCodigo As String)
         Dim wEscolha = Declara.FrmVerba0x
         wEscolha.TxtVerba.Text = wCodigo
-        Tecla(wEscolha, "TxtVerba_KeyPress", wEscolha.TxtVerba)
+        Tecla(wEscolha, "TxtVerba", ChrW(13))
     End Sub
 
     ' 1-6-1: a new verba 1050 (percentual left empty, verba 0030 in its base, eSocial nature 1000
@@ -111,7 +68,7 @@ Public Class CadastroTestes
         wTela.chkOutras05.Checked = False
         wTela.ListVerbasBase.Items.Add("0030 - ADICIONAL DE INSALUBRIDADE")
         wTela.cmdEsocial.PerformClick()
-        Escolher("1000")
+        Marcar_e_Confirmar("1000")
         Assert.Equal("1000 - Salário, vencimento, soldo", wTela.lblEsocial.Text)
         Using Responder("OK", "OK")
             wTela.cmdGravar.PerformClick()
@@ -211,10 +168,10 @@ Public Class CadastroTestes
             Assert.True(wLinha.Visible And wLinha.Enabled)
         Next
         Clicar(wTela.chk407)
-        Digitar("122024")
+        Digitar_FrmTexto("122024")
         Assert.Equal("12/2024", wTela.lbl407b.Text)
         Clicar(wTela.chk408)
-        Escolher("1 - ")
+        Marcar_e_Confirmar("1 - ")
         Assert.Equal("1 - Em todas as Folhas", wTela.lbl408b.Text)
         Using Responder("OK")
             wTela.cmdIniciar.PerformClick()
@@ -222,7 +179,7 @@ Public Class CadastroTestes
         Assert.Contains("Texto da Mensagem", Mensagens.Single())
         Assert.Empty(Ler("SELECT * FROM tabreg WHERE op1 = 11", "FOLHAnnn"))
         Clicar(wTela.chk409)
-        Digitar("FELIZ NATAL")
+        Digitar_FrmTexto("FELIZ NATAL")
         Mensagens.Clear()
         Using Responder("OK", "OK")
             wTela.cmdIniciar.PerformClick()
@@ -276,7 +233,7 @@ Public Class CadastroTestes
         Assert.Equal(String.Concat(Enumerable.Repeat("08:00 12:00 13:00 17:00 ", 5)) & "08:00 12:00 " & Space(12) & "FOLGA" & Space(19), CStr(wHorario("horario")))
 
         wTela.Menu_FrmHora_Alterar.PerformClick()
-        Escolher(Format(CInt(wHorario("acesso")), "000000"))
+        Marcar_e_Confirmar(Format(CInt(wHorario("acesso")), "000000"))
         Assert.Equal("COMERCIAL", wTela.txtNome.Text)
         Assert.Equal("17:00", wTela.Hora_Campo(5, 4).Text)
         wTela.Hora_Campo(6, 1).Text = "FOLGA" : wTela.Hora_Campo(6, 2).Text = ""
@@ -331,7 +288,7 @@ Public Class CadastroTestes
             Declara.FrmListx.cmdFinal.PerformClick()
         End Using
         Assert.Contains("Escolha o SINDICATO para ALTERAR", Mensagens.Last())
-        Escolher(Format(CInt(wSind("acesso")), "000000"))
+        Marcar_e_Confirmar(Format(CInt(wSind("acesso")), "000000"))
         Assert.Equal("SEAAC", wTela.txtSind0.Text)
         Assert.Equal("000902 - CENTRO", RTrim(wEndereco.lblBairro1.Text))
         wTela.TxtSind1.Text = "SIND EMPREGADOS COMERCIO"

@@ -1,0 +1,27 @@
+''' <summary>
+''' The screens the Eventuais jobs go through, as the user fills them: a value typed in FrmTexto,
+''' the lines ticked in FrmList and Confirmar.
+''' </summary>
+Public Module Telas_Eventuais
+
+    ''' <summary>FrmTexto: wTexto typed and Enter; its timer hands it on.</summary>
+    Public Sub Digitar_FrmTexto(wTexto As String)
+        Dim wTela = Declara.FrmTextox
+        Assert.True(wTela.Visible, "FrmTexto not shown")
+        wTela.txtTexto.Text = wTexto
+        Call Tecla(wTela, "txtTexto", ChrW(13))
+        Call Esperar_Tela()
+    End Sub
+
+    ''' <summary>FrmList: the lines whose text contains one of wTextos ticked, then Confirmar.</summary>
+    Public Sub Marcar_e_Confirmar(ParamArray wTextos() As String)
+        Dim wLista = Declara.FrmListx
+        Assert.True(wLista.Visible, "FrmList not shown")
+        For i = 0 To wLista.ListSele.Items.Count - 1
+            Dim wLinha As String = wLista.ListSele.Items(i).ToString()
+            wLista.ListSele.SetItemChecked(i, wTextos.Any(Function(t) wLinha.Contains(t)))
+        Next
+        wLista.cmdFinal.PerformClick()
+        Call Esperar_Tela()
+    End Sub
+End Module
