@@ -440,6 +440,48 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        If wPasso = "CAD_VALET" Or wPasso = "CAD_LT" Then
+            ' The city of a transit voucher or workplace ("Vincular a uma Cidade"): FrmTabTab's
+            ' Gravar writes its code from lblExtra.
+            FrmTABTABx.lblExtra.Text = RTrim(Mid(wItens(0), 1, 200))
+            ELop -= 1
+            FrmListx.Hide()
+            FrmTABTABx.Show()
+            FrmTABTABx.Focus()
+            GoTo SAI_Rotina
+        End If
+
+        If mParaForm(20) = "TABTAB" And Mid(wPasso, 1, 5) <> "PLANO" And (Opcao = "TABTAB_ALT" Or Opcao = "TABTAB_DES" Or Opcao = "TABTAB_REA") Then
+            ' A row of the tables of FrmTabTab (cidades, bairros, motivos, complementos, locais de
+            ' trabalho, justificativas, vale-transporte, planos de saúde): the one chosen comes to
+            ' the screen for its Gravar to change it; those ticked are deactivated or reactivated
+            ' (a complement by its code).
+            FrmListx.Hide()
+            If Opcao = "TABTAB_ALT" Then
+                Acesso_TABTAB = Val(Mid(wItens(0), 1, 6))
+                Call ACCESS_DATASET("SELECT * FROM tabtab WHERE acesso = ?", "tabtab", "folhafix", Acesso_TABTAB)
+                xRow_TABTAB = xTabTab.Rows(0)
+                Call Posicao_FrmTabTab(1)
+                Call Preenche_FrmTabTab()
+                FrmTABTABx.Show()
+                GoTo SAI_Rotina
+            End If
+            For Each wItem As String In wItens
+                Acesso_TABTAB = Val(Mid(wItem, 1, 6))
+                If TabTab = 8 Then
+                    Call ACCESS_DATASET("SELECT * FROM tabtab WHERE acesso = ?", "tabtab", "folhafix", Acesso_TABTAB)
+                    Acesso_TABTAB = Val(xTabTab.Rows(0)("codigo"))
+                End If
+                If Opcao = "TABTAB_DES" Then Call Gravacao_TABTAB_DESATIVAR() Else Call Gravacao_TABTAB_REATIVAR()
+            Next
+            If Opcao = "TABTAB_DES" Then Call Gravacao_TABTAB_DESATIVAR_LOG(Str(wItens.Count)) Else Call Gravacao_TABTAB_REATIVAR_LOG(Str(wItens.Count))
+            If TabTab = 1 Then ELCidades = 0
+            If TabTab = 2 Then ELBairros = 0
+            Call MSGBOX_ROTINA("0090", IIf(Opcao = "TABTAB_DES", "Desativados: ", "Reativados: ") & Str(wItens.Count))
+            FrmTABTABx.Show()
+            GoTo SAI_Rotina
+        End If
+
         If wPasso = "CALCULO_VISUALIZA" Then
             ' The payroll chosen for the payslip or for viewing the calculation.
             Frm400x.lbl405b.Text = RTrim(Mid(wItens(0), 1, 200))

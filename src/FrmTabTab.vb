@@ -517,7 +517,7 @@ Public Class FrmTabTab
     Private Sub cmdExtra_Click(sender As Object, e As EventArgs) Handles cmdExtra.Click
         ELop += 1
         Opcao1(ELop) = "CAD_VALET"
-        If Tabela_Inss1 = 9 Then
+        If TabTab = 9 Then
             Opcao1(ELop) = "CAD_LT"
         End If
         mParaForm(1) = "*"

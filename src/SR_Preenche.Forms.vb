@@ -1341,4 +1341,35 @@ Partial Module SR_Preenche
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' Tela de tabelas (FrmTABTABx) com a linha de xRow_TABTAB para ser alterada: código e nome, o
+    ''' CNPJ do plano de saúde (22), a cidade do local de trabalho (9, código = cidade) ou do vale
+    ''' transporte (21, código "XX-cidade") e os dados do local (textomemo: CNPJ/CPF 1-20, descrição
+    ''' 21-220, fator de risco a partir de 221).
+    ''' </summary>
+    Public Sub Preenche_FrmTabTab()
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_Preenche = Preenche_FrmTabTab"
+
+        Dim wCodigo As String = RTrim(Preenche_Campo(xRow_TABTAB, "codigo"))
+        Dim wMemo As String = Preenche_Campo(xRow_TABTAB, "textomemo")
+        With FrmTABTABx
+            .txtTAB1.Text = IIf(TabTab = 21, RTrim(Mid(wCodigo, 1, 2)), wCodigo)
+            .txtTAB2.Text = RTrim(Preenche_Campo(xRow_TABTAB, "nome"))
+            .txtTAB3.Text = IIf(TabTab = 22, RTrim(wMemo), "")
+            If TabTab = 9 Or TabTab = 21 Then
+                Acesso_Cidade1 = Val(IIf(TabTab = 9, wCodigo, Mid(wCodigo, 4, 6)))
+                Call Leitura_Unica_Encontra_CIDADE()
+                If Acesso_Cidade1 > 0 And ELselCidade > 0 Then .lblExtra.Text = RTrim(Mid(mCidades(ELselCidade), 1, 39))
+            End If
+            If TabTab = 9 Then
+                .txtCNPJ_CPF.Text = RTrim(Mid(wMemo, 1, 20))
+                .chkLocal.Checked = (.txtCNPJ_CPF.Text <> "")
+                .txtDescLocal.Text = RTrim(Mid(wMemo, 21, 200))
+                If RTrim(Mid(wMemo, 221)) <> "" Then .lblFatorRisco.Text = RTrim(Mid(wMemo, 221))
+            End If
+        End With
+
+        ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

@@ -39,6 +39,21 @@ Public Class CadastroTestes
         Return wLinhas(0)
     End Function
 
+    ' FrmList: each line that starts with one of wInicios clicked as the mouse does (selected and
+    ' ticked), then OK.
+    Private Shared Sub Clicar_na_Lista(ParamArray wInicios() As String)
+        Dim wLista = Declara.FrmListx.ListSele
+        Assert.True(Declara.FrmListx.Visible, "FrmList not shown " & String.Join(" | ", Mensagens))
+        For Each wInicio In wInicios
+            Dim i = wLista.Items.Cast(Of Object).ToList().FindIndex(Function(x) x.ToString().StartsWith(wInicio))
+            Assert.True(i >= 0, wInicio & " not in " & String.Join(" | ", wLista.Items.Cast(Of Object)))
+            wLista.SelectedIndex = i
+            wLista.SetItemChecked(i, True)
+        Next
+        Declara.FrmListx.cmdFinal.PerformClick()
+        Esperar_Tela()
+    End Sub
+
     Private Shared Sub Escolher_Verba(wCodigo As String)
         Dim wEscolha = Declara.FrmVerba0x
         wEscolha.TxtVerba.Text = wCodigo
@@ -301,5 +316,73 @@ Public Class CadastroTestes
 
         wTela.Menu_FrmSind_Listagem.PerformClick()
         Assert.Contains("SIND EMPREGADOS COMERCIO", Imprimir_em_PDF())
+    End Sub
+    ' 1-7-C Cidades (as the other tables of FrmTabTab): one chosen in the list comes to the screen
+    ' and its change is written; two ticked are deactivated, and one of them reactivated.
+    <Fact>
+    Public Sub Cidades_alteradas_desativadas_e_reativadas_pelo_menu_1_7_C()
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (902, 1, 'A', '3304557', 'RIO DE JANEIRO')", "tabtab", "folhafix")
+        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Cidades.PerformClick()
+        Dim wTela = Declara.FrmTABTABx
+        wTela.Menu_FrmTab_Alterar.PerformClick()
+        Clicar_na_Lista("000902")
+        Assert.Equal("3304557|RIO DE JANEIRO", wTela.txtTAB1.Text & "|" & wTela.txtTAB2.Text)
+        Assert.True(wTela.cmdGravar.Visible)
+        wTela.txtTAB2.Text = "RIO DE JANEIRO (CAPITAL)"
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Equal("RIO DE JANEIRO (CAPITAL)", Linha("SELECT * FROM tabtab WHERE acesso = 902", "folhafix")("nome"))
+
+        wTela.Menu_FrmTab_Desativar.PerformClick()
+        Using Responder("OK")
+            Clicar_na_Lista("000901", "000902")
+        End Using
+        Assert.Equal(2, Ler("SELECT * FROM tabtab WHERE tabela = 1 AND situacao = 'D'", "folhafix").Length)
+        wTela.Menu_FrmTab_Reativar.PerformClick()
+        Assert.Equal(2, Declara.FrmListx.ListSele.Items.Count)
+        Using Responder("OK")
+            Clicar_na_Lista("000901")
+        End Using
+        Assert.Equal("A", Linha("SELECT * FROM tabtab WHERE acesso = 901", "folhafix")("situacao"))
+        Assert.Equal("D", Linha("SELECT * FROM tabtab WHERE acesso = 902", "folhafix")("situacao"))
+    End Sub
+
+    ' 1-7-6 and 1-7-V: "Vincular a uma Cidade" gives a new workplace and a new transit voucher
+    ' their city (the workplace's code is the city; the voucher's "code-city"); the workplace
+    ' changed later shows it.
+    <Fact>
+    Public Sub Local_de_trabalho_e_vale_transporte_vinculados_a_uma_cidade_1_7_6_e_1_7_V()
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
+        Declara.ELCidades = 0
+        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_LocalTrab.PerformClick()
+        Dim wTela = Declara.FrmTABTABx
+        wTela.Menu_FrmTab_Inclusao.PerformClick()
+        wTela.txtTAB2.Text = "LOJA CENTRO"
+        wTela.cmdExtra.PerformClick()
+        Clicar_na_Lista("000901")
+        Assert.StartsWith("000901 - SAO PAULO", wTela.lblExtra.Text)
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Dim wLocal = Linha("SELECT * FROM tabtab WHERE tabela = 9", "folhafix")
+        Assert.Equal("000901|LOJA CENTRO", wLocal("codigo") & "|" & wLocal("nome"))
+        wTela.Menu_FrmTab_Alterar.PerformClick()
+        Clicar_na_Lista(Format(CInt(wLocal("acesso")), "000000"))
+        Assert.StartsWith("000901 - SAO PAULO", wTela.lblExtra.Text)
+        Assert.Equal("LOJA CENTRO", wTela.txtTAB2.Text)
+        wTela.Hide()
+
+        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_ValeT.PerformClick()
+        wTela.Menu_FrmTab_Inclusao.PerformClick()
+        wTela.txtTAB1.Text = "B1"
+        wTela.txtTAB2.Text = "ONIBUS MUNICIPAL"
+        wTela.cmdExtra.PerformClick()
+        Clicar_na_Lista("000901")
+        Using Responder("OK", "OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Equal("B1-000901", Linha("SELECT * FROM tabtab WHERE tabela = 21", "folhafix")("codigo"))
     End Sub
 End Class
