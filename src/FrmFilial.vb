@@ -163,7 +163,7 @@ Public Class FrmFilial
 
 #Region "MENU DE ENDERECO"
     Private Sub cmdEndereco_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEndereco.Click
-        FrmEndereco.Text = "Lannelor:  ENDEREÇO DA FILIAL"
+        FrmEnderecox.Text = "Lannelor:  ENDEREÇO DA FILIAL"
         FrmEnderecox.Text = "Lannelor - Cadastro de Filais"
         FrmEnderecox.lblNome1.Text = "ENDEREÇO DA FILIAL: " + FrmFilialx.txtNome.Text
         FrmEnderecox.gb2.Visible = False

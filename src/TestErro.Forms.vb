@@ -752,11 +752,13 @@ Partial Module TestErro
 
         For I = wI To wF
             If I = 1 And Opcao <> "CAD_FILIAL_FAP" Then
-                Digito_CNPJ(FrmFilialx.txtCNPJ.Text, "SIM")
-                If ERRO = "E" Then FrmFilialx.txtCNPJ.Focus() : Exit For
-                Texto_NumeroTotal(FrmFilialx.txtCNPJ.Text) : wCNPJ = CampoNumero.PadLeft(14, "0"c)
+                ' The filial's CNPJ is its termination (order and check digits, 6 digits) after
+                ' the company's root.
+                Texto_NumeroTotal(FrmFilialx.txtCNPJ.Text) : wCNPJ = CampoNumero
                 Texto_NumeroTotal(xRow_EMP("cnpj") & "")
-                If Mid(wCNPJ, 1, 8) <> Mid(CampoNumero.PadLeft(14, "0"c), 1, 8) Then ERRO = "E" : MSGBOX_ROTINA("2200", "CNPJ da Filial com RAIZ diferente da Empresa") : FrmFilialx.txtCNPJ.Focus() : Exit For
+                If Len(wCNPJ) <> 6 Then ERRO = "E" : MSGBOX_ROTINA("2200", "CNPJ da Filial (Terminação: 6 dígitos)") : FrmFilialx.txtCNPJ.Focus() : Exit For
+                Digito_CNPJ(Mid(CampoNumero.PadLeft(14, "0"c), 1, 8) & wCNPJ, "SIM")
+                If ERRO = "E" Then FrmFilialx.txtCNPJ.Focus() : Exit For
             End If
             If I = 2 And Opcao = "CAD_FILIAL_INC" Then
                 SQLTEXTO = "SELECT * FROM tabfilial WHERE cnpj = ?"

@@ -385,4 +385,43 @@ Public Class CadastroTestes
         End Using
         Assert.Equal("B1-000901", Linha("SELECT * FROM tabtab WHERE tabela = 21", "folhafix")("codigo"))
     End Sub
+    ' 1-7-2: a branch included with its address (the Endereço button opens the address screen, its
+    ' Voltar brings it back); the CNPJ is the termination after the company's root, a wrong check
+    ' digit refused; its FAP record (tabreg 34) and the eSocial S-1005 are recorded.
+    <Fact>
+    Public Sub Filial_incluida_com_endereco_pelo_menu_1_7_2()
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (902, 2, 'A', '000901', 'CENTRO')", "tabtab", "folhafix")
+        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Filial.PerformClick()
+        Dim wTela = Declara.FrmFilialx
+        wTela.Menu_FILIAL_INC.PerformClick()
+        wTela.txtCNPJ.Text = "000263"
+        wTela.txtNome.Text = "PADARIA FILIAL CENTRO"
+        wTela.cmdEndereco.PerformClick()
+        Dim wEndereco = Declara.FrmEnderecox
+        Assert.True(wEndereco.Visible)
+        wEndereco.txtEndereco.Text = "RUA DIREITA"
+        wEndereco.txtNumero.Text = "200"
+        wEndereco.lblBairro1.Text = "000902 - CENTRO"
+        wEndereco.lblCidade1.Text = "000901 - SAO PAULO"
+        wEndereco.txtUF.Text = "SP"
+        wEndereco.txtCEP.Text = "01002000"
+        wEndereco.cmdVoltar.PerformClick()
+        Assert.True(wTela.Visible)
+        Assert.Contains("RUA DIREITA", wTela.lblEndereco1.Text)
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Single(Mensagens)
+        Assert.Empty(Ler("SELECT * FROM tabfilial", "FOLHAnnn"))
+        wTela.txtCNPJ.Text = "000262"
+        Mensagens.Clear()
+        Using Responder("OK", "OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Dim wFilial = Linha("SELECT * FROM tabfilial", "FOLHAnnn")
+        Assert.Equal("000262|PADARIA FILIAL CENTRO|RUA DIREITA|200|902|901|SP|A", String.Join("|", {"cnpj", "nome", "endereco", "numero", "bairro", "cidade", "estado", "situacao"}.Select(Function(c) CStr(wFilial(c)))))
+        Assert.Single(Ler("SELECT * FROM tabreg WHERE op1 = 34 AND op2 = 262", "FOLHAnnn"))
+        Assert.Single(Ler("SELECT * FROM tabesocial WHERE layout = '1005'", "FOLHAnnn"))
+    End Sub
 End Class
