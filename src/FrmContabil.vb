@@ -169,6 +169,8 @@ Public Class FrmContabil
             MsgBox("Conta Especifica para Liquido/INSS/FGTS - Marque apenas 1", vbInformation, "Mensagem 10451 - Integração Contábil")
             Exit Sub
         End If
+        Teste_Erro_FrmContabil(999)
+        If ERRO = "E" Then Exit Sub
 
         '1. EXCLUIR PARA ALTERAR
         '-----------------------

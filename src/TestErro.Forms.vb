@@ -272,6 +272,23 @@ Partial Module TestErro
     End Sub
 
     '----------------------------------------------------------------------------------------------
+    ' Conta Contábil da Integração (FrmContabilx): o código e o nome da conta
+    '----------------------------------------------------------------------------------------------
+    Public Sub Teste_Erro_FrmContabil(ByVal TesteNumero As Integer)
+        Dim wAnterior As String = TestErro_Inicio()
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "TestErro = Teste_Erro_FrmContabil"
+        Dim I As Integer, wI As Integer, wF As Integer
+        TestErro_Passos(TesteNumero, 2, wI, wF)
+
+        For I = wI To wF
+            If I = 1 Then If TestErro_Vazio(FrmContabilx.txtCodigoConta, "Código da Conta Contábil") Then Exit For
+            If I = 2 Then If TestErro_Vazio(FrmContabilx.txtNomeConta, "Nome da Conta Contábil") Then Exit For
+        Next
+
+        TestErro_Fim(wAnterior)
+    End Sub
+
+    '----------------------------------------------------------------------------------------------
     ' Centro de Custo (FrmCCx)
     '----------------------------------------------------------------------------------------------
     Public Sub Teste_Erro_FrmCC(ByVal TesteNumero As Integer)

@@ -424,4 +424,28 @@ Public Class CadastroTestes
         Assert.Single(Ler("SELECT * FROM tabreg WHERE op1 = 34 AND op2 = 262", "FOLHAnnn"))
         Assert.Single(Ler("SELECT * FROM tabesocial WHERE layout = '1005'", "FOLHAnnn"))
     End Sub
+    ' 1-7-I: an account of the accounting integration with its code and name is written (tabreg
+    ' 104) and listed; an empty Gravar is refused and writes nothing.
+    <Fact>
+    Public Sub Conta_contabil_incluida_pelo_menu_1_7_I()
+        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_IntegracaoContabil.PerformClick()
+        Dim wTela = Declara.FrmContabilx
+        Assert.True(wTela.Visible)
+        wTela.Menu_ContaContabil_INC.PerformClick()
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Contains("Código da Conta Contábil", Mensagens.Single())
+        Assert.Empty(Ler("SELECT * FROM tabreg WHERE op1 = 104", "FOLHAnnn"))
+        wTela.txtCodigoConta.Text = "3.1.01"
+        wTela.txtNomeConta.Text = "SALARIOS"
+        Mensagens.Clear()
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Empty(Mensagens)
+        Dim wConta = Linha("SELECT * FROM tabreg WHERE op1 = 104", "FOLHAnnn")
+        Assert.Equal("3.1.01|SALARIOS", wConta("campotxt24") & "|" & RTrim(wConta("comentario")))
+        Assert.StartsWith("3.1.01", wTela.ListContas.Items(0).ToString())
+    End Sub
 End Class
