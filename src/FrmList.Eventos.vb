@@ -482,6 +482,15 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        If Opcao = "CAD_USU_INC" And mParaForm(20) = "GRUPO_USUARIOS" Then
+            ' The group of the user (FrmUSU's Grupo button), "acesso - nome".
+            FrmUSUx.lblGrupo2.Text = RTrim(Mid(wItens(0), 1, 200))
+            FrmListx.Hide()
+            FrmUSUx.Show()
+            FrmUSUx.Focus()
+            GoTo SAI_Rotina
+        End If
+
         If wPasso = "CALCULO_VISUALIZA" Then
             ' The payroll chosen for the payslip or for viewing the calculation.
             Frm400x.lbl405b.Text = RTrim(Mid(wItens(0), 1, 200))

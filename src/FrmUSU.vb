@@ -51,6 +51,21 @@ Public Class FrmUSU
         FrmListx.Focus()
     End Sub
 
+    Private Sub cmdGravar_Click(sender As Object, e As EventArgs) Handles cmdGravar.Click
+        ' The user is checked and written (a login already recorded is changed); the screen is
+        ' cleared for the next one.
+        Teste_Erro_FrmUSU(999)
+        If ERRO = "E" Then Exit Sub
+        Gravacao_TabUSU()
+        If ERRO = "E" Then Exit Sub
+        txtNome.Text = ""
+        txtLogin.Text = ""
+        txtSenha.Text = ""
+        txtDataLimite.Text = ""
+        lblGrupo2.Text = ""
+        txtNome.Focus()
+    End Sub
+
     Private Sub cmdVoltar_Click(sender As Object, e As EventArgs) Handles cmdVoltar.Click
         Posicao_FrmUSU(0)
         FrmUSUx.Hide()

@@ -925,4 +925,28 @@ Partial Module SR_Gravacao
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    '----------------------------------------------------------------------------------------------
+    ' Usuário (FrmUSUx): nome, senha, grupo e data limite (AAAAMMDD, "0" sem limite) do login; um
+    ' login já gravado é alterado, um novo é incluído.
+    '----------------------------------------------------------------------------------------------
+    Public Sub Gravacao_TabUSU()
+        ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_TabUSU"
+
+        Dim wLogin As String = Trim(FrmUSUx.txtLogin.Text)
+        Texto_NumeroTotal(FrmUSUx.txtDataLimite.Text)
+        Dim wData As String = IIf(Len(CampoNumero) = 8, Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2), "0")
+        Call ACCESS_DATASET("SELECT * FROM tabusuario WHERE login = ?", "tabusuario", "folhafix", wLogin)
+        If xTabUSU.Rows.Count = 0 Then
+            SQLTEXTO = "INSERT INTO tabusuario (nome, senha, grupo, datalimite, login, situacao) VALUES (?,?,?,?,?,'A')"
+            w1s = "Inclusão do Usuário: "
+        Else
+            SQLTEXTO = "UPDATE tabusuario SET nome = ?, senha = ?, grupo = ?, datalimite = ? WHERE login = ?"
+            w1s = "Alteração do Usuário: "
+        End If
+        Gravacao_BANCODADOS(SQLTEXTO, "tabusuario", "folhafix", RTrim(FrmUSUx.txtNome.Text), RTrim(FrmUSUx.txtSenha.Text), Val(Mid(FrmUSUx.lblGrupo2.Text, 1, 6)), wData, wLogin)
+        If ERRO <> "E" Then Gravacao_LOG(wwTimer3x, 0, w1s & wLogin & " - " & RTrim(FrmUSUx.txtNome.Text))
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

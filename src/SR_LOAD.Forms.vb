@@ -387,19 +387,20 @@ Partial Module SR_LOAD
                 Next
 
             Case "USUARIOS"
+                ' The rows are read into a local: xRow_USU is the user logged in.
                 Call Leitura_TABUSU("", "nome")
-                For z9 As Integer = 0 To xTabUSU.Rows.Count - 1
-                    xRow_USU = xTabUSU.Rows(z9)
-                    Call ZeroAntes(Val(Preenche_Campo(xRow_USU, "acesso")), 6)
-                    mLoadLista.Add(CampoZero & " - " & RTrim(Preenche_Campo(xRow_USU, "nome")))
+                For Each wUsuario As System.Data.DataRow In xTabUSU.Rows
+                    Call ZeroAntes(Val(Preenche_Campo(wUsuario, "acesso")), 6)
+                    mLoadLista.Add(CampoZero & " - " & RTrim(Preenche_Campo(wUsuario, "nome")))
                 Next
 
             Case "GRUPO_USUARIOS"
+                ' The rows are read into a local: xRow_gUSU is the group of the user logged in, whose
+                ' menus GrupoUsuario_Menu_Liberado checks.
                 Call Leitura_TABGRUPOUSU("A", "nome")
-                For z9 As Integer = 0 To xTabGusu.Rows.Count - 1
-                    xRow_gUSU = xTabGusu.Rows(z9)
-                    Call ZeroAntes(Val(Preenche_Campo(xRow_gUSU, "acesso")), 6)
-                    mLoadLista.Add(CampoZero & " - " & RTrim(Preenche_Campo(xRow_gUSU, "nome")))
+                For Each wGrupo As System.Data.DataRow In xTabGusu.Rows
+                    Call ZeroAntes(Val(Preenche_Campo(wGrupo, "acesso")), 6)
+                    mLoadLista.Add(CampoZero & " - " & RTrim(Preenche_Campo(wGrupo, "nome")))
                 Next
 
             Case "CONTACONTABIL"

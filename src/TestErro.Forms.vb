@@ -289,6 +289,26 @@ Partial Module TestErro
     End Sub
 
     '----------------------------------------------------------------------------------------------
+    ' Usuário (FrmUSUx): nome, login, senha, a data limite quando informada e o grupo
+    '----------------------------------------------------------------------------------------------
+    Public Sub Teste_Erro_FrmUSU(ByVal TesteNumero As Integer)
+        Dim wAnterior As String = TestErro_Inicio()
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "TestErro = Teste_Erro_FrmUSU"
+        Dim I As Integer, wI As Integer, wF As Integer
+        TestErro_Passos(TesteNumero, 5, wI, wF)
+
+        For I = wI To wF
+            If I = 1 Then If TestErro_Vazio(FrmUSUx.txtNome, "Nome do Usuário") Then Exit For
+            If I = 2 Then If TestErro_Vazio(FrmUSUx.txtLogin, "Login do Usuário") Then Exit For
+            If I = 3 Then If TestErro_Vazio(FrmUSUx.txtSenha, "Senha do Usuário") Then Exit For
+            If I = 4 Then If TestErro_Data(FrmUSUx.txtDataLimite, "Data Limite (DDMMAAAA)", False) Then Exit For
+            If I = 5 And Val(Mid(FrmUSUx.lblGrupo2.Text, 1, 6)) = 0 Then ERRO = "E" : MSGBOX_ROTINA("2200", "Grupo do Usuário") : FrmUSUx.cmdGrupo.Focus() : Exit For
+        Next
+
+        TestErro_Fim(wAnterior)
+    End Sub
+
+    '----------------------------------------------------------------------------------------------
     ' Centro de Custo (FrmCCx)
     '----------------------------------------------------------------------------------------------
     Public Sub Teste_Erro_FrmCC(ByVal TesteNumero As Integer)

@@ -448,4 +448,46 @@ Public Class CadastroTestes
         Assert.Equal("3.1.01|SALARIOS", wConta("campotxt24") & "|" & RTrim(wConta("comentario")))
         Assert.StartsWith("3.1.01", wTela.ListContas.Items(0).ToString())
     End Sub
+    ' 1-9-1: a user with name, login, password and group (the date limit left empty; without a
+    ' password the check refuses it) is written, and the login window lets the new user in.
+    <Fact>
+    Public Sub Usuario_incluido_pelo_menu_1_9_1_entra_no_programa()
+        Gravar("INSERT INTO tabgrupousu (acesso, situacao, nome, menu_codigo) VALUES (2, 'A', 'CONSULTA', '6-1-1       ')", "tabgrupousu", "folhafix")
+        Declara.Frm200x.Menu_Cadastro_Usuarios_Usuarios.PerformClick()
+        Dim wTela = Declara.FrmUSUx
+        Assert.True(wTela.Visible)
+        wTela.txtNome.Text = "MARIA DO RH"
+        wTela.txtLogin.Text = "MARIA"
+        wTela.cmdGrupo.PerformClick()
+        Marcar_e_Confirmar("000001")
+        Assert.Equal("000001 - ADMINISTRADORES", wTela.lblGrupo2.Text)
+        ' The list of groups leaves the group of the user logged in as it was.
+        Assert.Equal("9999", Declara.xRow_gUSU("menu_codigo"))
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Contains("Senha do Usuário", Mensagens.Single())
+        wTela.txtSenha.Text = "1234"
+        Mensagens.Clear()
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Empty(Mensagens)
+        Dim wUsuario = Linha("SELECT * FROM tabusuario WHERE login = 'MARIA'", "folhafix")
+        Assert.Equal("MARIA DO RH|1234|1|0|A", String.Join("|", {"nome", "senha", "grupo", "datalimite", "situacao"}.Select(Function(c) CStr(wUsuario(c)))))
+
+        ' The login window (a base without company, so it stops at the first-company setup
+        ' instead of the main menu's expiry check).
+        Gravar("DELETE FROM tabempresas", "tabempresas", "folhafix")
+        Dim wLogin As New Frm000u
+        wLogin.Show()
+        wLogin.txtUsuario.Text = "maria"
+        wLogin.txtSenha.Text = "1234"
+        Using Responder("Sim", "OK")
+            wLogin.cmdOK.PerformClick()
+        End Using
+        Declara.Implantando = 0
+        Assert.Equal("MARIA DO RH", Declara.xRow_USU("nome"))
+        Assert.Equal("ADMINISTRADORES", Declara.xRow_gUSU("nome"))
+    End Sub
 End Class
