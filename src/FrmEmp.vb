@@ -49,8 +49,23 @@ Public Class FrmEmp
         If ERRO = "E" Then Exit Sub
         Teste_Erro_FrmEmpESocial(999)
         If ERRO = "E" Then Exit Sub
+        Teste_Erro_FrmEndereco(999)
+        If ERRO = "E" Then Exit Sub
 
+        ' A new company from the menu writes the rows of its own base (matriz, e-mail, eSocial) in
+        ' it; the company open in the menu stays open.
+        Dim wAberta As String = NomeBaseFOLHA
+        If Opcao = "CAD_EMPRESA_INCLUIR" And Implantando = 0 Then
+            ZeroAntes(Val(Empresa_Codigo), 4)
+            NomeBaseFOLHA = "F" & F10Cliente & "_" & CampoZero
+            BANCODADOS_CONEXAO_NNN_2022()
+        End If
         Gravacao_TabEMPRESAS()
+        If Opcao = "CAD_EMPRESA_INCLUIR" And Implantando = 0 Then
+            Empresa_Codigo = Mid(Empresa_Atual, 1, 4)
+            NomeBaseFOLHA = wAberta
+            BANCODADOS_CONEXAO_NNN_2022()
+        End If
         If ERRO = "E" Then Exit Sub
 
         cmdGravar.Visible = False

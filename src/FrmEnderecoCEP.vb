@@ -529,4 +529,29 @@ Public Class FrmEnderecoCEP
         txtDDD.BackColor = Color.Gainsboro
     End Sub
 
+    ''' <summary>
+    ''' Nova Cidade / Novo Bairro: the table screen includes it and its Gravar brings the new city or
+    ''' neighbourhood (of the city shown here) back to this screen: the steps FRMENDERECO_CIDADE /
+    ''' FRMENDERECO_BAIRRO, with the caller's Opcao one step below.
+    ''' </summary>
+    Private Sub cmdCidade_Click(sender As Object, e As EventArgs) Handles cmdCidade.Click
+        ELop += 1 : Opcao1(ELop) = Opcao
+        ELop += 1 : Opcao1(ELop) = "FRMENDERECO_CIDADE"
+        Me.Hide()
+        EvitaDUP_Menu_Cad_Cidade()
+        EvitaDUP_Menu_FrmTab_Incluir()
+    End Sub
+
+    Private Sub cmdBairro_Click(sender As Object, e As EventArgs) Handles cmdBairro.Click
+        Acesso_TABTAB_Cidade = Val(Mid(lblCidade1.Text, 1, 6))
+        If Acesso_TABTAB_Cidade = 0 Then
+            MSGBOX_ROTINA("2200", "Cidade do Bairro")
+            Exit Sub
+        End If
+        ELop += 1 : Opcao1(ELop) = Opcao
+        ELop += 1 : Opcao1(ELop) = "FRMENDERECO_BAIRRO"
+        Me.Hide()
+        EvitaDUP_Menu_Cad_Bairro()
+    End Sub
+
 End Class

@@ -6,8 +6,9 @@ Public Class CadastroTestes
     Implements IDisposable
 
     Public Sub New()
-        ' The company parameters (tabparat) another test of the class may have left set.
+        ' The company parameters (tabparat) and the setup step other tests may have left set.
         Array.Clear(Declara.mPara1, 0, Declara.mPara1.Length)
+        Declara.Implantando = 0
         Call Empresa_com_Dois_Funcionarios()
         Call Abrir_Menu_Principal()
     End Sub
@@ -489,5 +490,84 @@ Public Class CadastroTestes
         Declara.Implantando = 0
         Assert.Equal("MARIA DO RH", Declara.xRow_USU("nome"))
         Assert.Equal("ADMINISTRADORES", Declara.xRow_gUSU("nome"))
+    End Sub
+    ' 1-E-2: a new company whose address gets a new city and neighbourhood from the address screen
+    ' (Nova Cidade / Novo Bairro include them in the tables and bring them back); Gravar is refused
+    ' while the neighbourhood is not chosen; the company is written as 0002, its matriz in its own
+    ' base, and the company open in the menu stays 0001 (1-E-1 then alters that one).
+    <Fact>
+    Public Sub Empresa_nova_com_cidade_e_bairro_novos_pelo_menu_1_E_2()
+        Declara.Frm200x.Menu_Cadastro_Empresas_Incluir.PerformClick()
+        Dim wEmp = Declara.FrmEmpx
+        Assert.True(wEmp.Visible)
+        wEmp.chkFiliais.Checked = True
+        Using Responder("OK", "OK", "OK")
+            wEmp.Menu_Empresas_DadosIniciais.PerformClick()
+            With Declara.FrmEmpDadosIniciaisx
+                .txtNome.Text = "CONFEITARIA NOVA LTDA"
+                .txtInscricao.Text = "11444777000161"
+                .txtNomeFantasia.Text = "CONFEITARIA"
+                .txtCNAE.Text = "1091102"
+                .ListMes.SelectedIndex = 4
+                .txtDataAbertura.Text = "01012020"
+                .cmdVoltarcomTeste.PerformClick()
+            End With
+            wEmp.Menu_Empresas_ESocial.PerformClick()
+            With Declara.FrmEmpESocialx
+                .txtDataInfo.Text = "01012020"
+                .lblEsocial_Tab08_ClassTrib2.Text = "99 - PESSOAS JURIDICAS EM GERAL"
+                .lblEsocial_Tabela_Natureza_Juridica2.Text = "206-2 - SOCIEDADE EMPRESARIA LIMITADA"
+                .cmdVoltarcomTeste.PerformClick()
+            End With
+        End Using
+        Declara.FrmEmpRespx.txtRespEmp_Nome.Text = "JOSE DA SILVA"
+        Declara.FrmEmpRespx.txtRespEmp_CPF.Text = "52998224725"
+        Declara.FrmEmpINSS2x.txtCodigoFPAS.Text = "515"
+        Declara.FrmEmpINSS2x.txtCodPag.Text = "2100"
+
+        wEmp.Menu_Empresas_Endereco.PerformClick()
+        Dim wEndereco = Declara.FrmEnderecox
+        wEndereco.txtEndereco.Text = "RUA NOVA"
+        wEndereco.txtNumero.Text = "5"
+        wEndereco.txtUF.Text = "SP"
+        wEndereco.txtCEP.Text = "01001000"
+        wEndereco.cmdCidade.PerformClick()
+        Dim wTabela = Declara.FrmTABTABx
+        Assert.True(wTabela.Visible And wTabela.cmdGravar.Visible)
+        wTabela.txtTAB1.Text = "3509502"
+        wTabela.txtTAB2.Text = "CAMPINAS"
+        Using Responder("OK")
+            wTabela.cmdGravar.PerformClick()
+        End Using
+        Assert.True(wEndereco.Visible)
+        Assert.Matches("^\d{6} - CAMPINAS", wEndereco.lblCidade1.Text)
+        Using Responder("OK")
+            wEmp.cmdGravar.PerformClick()
+        End Using
+        Assert.Contains("Bairro", Mensagens.Last())
+        wEndereco.cmdBairro.PerformClick()
+        wTabela.txtTAB2.Text = "CAMBUI"
+        Using Responder("OK")
+            wTabela.cmdGravar.PerformClick()
+        End Using
+        Assert.Matches("^\d{6} - CAMBUI", wEndereco.lblBairro1.Text)
+        Dim wBairro = Linha("SELECT * FROM tabtab WHERE tabela = 2", "folhafix")
+        Assert.Equal(Mid(wEndereco.lblCidade1.Text, 1, 6), CStr(wBairro("codigo")))
+
+        Using Responder("OK", "OK", "OK")
+            wEmp.cmdGravar.PerformClick()
+        End Using
+        Dim wNova = Linha("SELECT * FROM tabempresas WHERE codigo = 2", "folhafix")
+        Assert.Equal("CONFEITARIA NOVA LTDA|RUA NOVA", wNova("razaosocial") & "|" & wNova("endereco"))
+        Assert.Equal(CInt(wBairro("acesso")), CInt(wNova("bairro")))
+        Assert.Equal("0001", Declara.Empresa_Codigo)
+        Assert.Equal("F999999_0001", Declara.NomeBaseFOLHA)
+        Assert.Empty(Ler("SELECT * FROM tabfilial", "FOLHAnnn"))
+        Declara.NomeBaseFOLHA = "F999999_0002"
+        Assert.Equal("MATRIZ", Linha("SELECT * FROM tabfilial", "FOLHAnnn")("nome"))
+        Declara.NomeBaseFOLHA = "F999999_0001"
+
+        Declara.Frm200x.Menu_Cadastro_Empresas_Alterar.PerformClick()
+        Assert.StartsWith("0001 - PADARIA EXEMPLO", wEmp.lblNumeroEmp.Text)
     End Sub
 End Class
