@@ -61,6 +61,7 @@ Public Class FrmEmp
             BANCODADOS_CONEXAO_NNN_2022()
         End If
         Gravacao_TabEMPRESAS()
+        If Opcao = "CAD_EMPRESA_INCLUIR" And ERRO <> "E" Then Gravacao_TabParaT_Empresa()
         If Opcao = "CAD_EMPRESA_INCLUIR" And Implantando = 0 Then
             Empresa_Codigo = Mid(Empresa_Atual, 1, 4)
             NomeBaseFOLHA = wAberta

@@ -371,6 +371,17 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        '----- Cadastro (menu 1): the lotação type of a cost centre (FrmCC), whose step starts as the
+        ' company's eSocial ones
+        If wPasso = "EMPRESA_ESOCIAL_TAB10_TIPO_LOTACAO_FRMCC" Then
+            FrmCCx.lblEsocial_Tab10_TipoLotacao2.Text = RTrim(Mid(wItens(0), 1, 200))
+            ELop -= 1
+            FrmListx.Hide()
+            FrmCCx.Show()
+            FrmCCx.Focus()
+            GoTo SAI_Rotina
+        End If
+
         If Mid(wPasso, 1, 15) = "EMPRESA_ESOCIAL" Then
             ' The eSocial data of the company (FrmEmpESocial): the line chosen ("codigo - nome") goes
             ' to the label of its table, which Gravacao_TabEMPRESAS reads by position.

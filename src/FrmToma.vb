@@ -148,9 +148,9 @@ Final_Tomador_Escolhido:
         End If
         If wEndereco = True Then
             Texto_Numero(FrmEnderecox.txtCEP.Text)
-            SQLTEXTO = "UPDATE tabtoma SET endereco = ?, numero = ?, complemento = ?, cidade = ?, cep = ?, estado = ? WHERE cnpj = ?"
+            SQLTEXTO = "UPDATE tabtoma SET endereco = ?, numero = ?, complemento = ?, bairro = ?, cidade = ?, cep = ?, estado = ? WHERE cnpj = ?"
             Gravacao_BANCODADOS(SQLTEXTO, "tabtoma", "folhafix", RTrim(FrmEnderecox.txtEndereco.Text), RTrim(FrmEnderecox.txtNumero.Text),
-                RTrim(FrmEnderecox.txtComplemento.Text), RTrim(Mid(FrmEnderecox.lblCidade1.Text, 1, 6)), CampoNumero,
+                RTrim(FrmEnderecox.txtComplemento.Text), Val(Mid(FrmEnderecox.lblBairro1.Text, 1, 6)), RTrim(Mid(FrmEnderecox.lblCidade1.Text, 1, 6)), CampoNumero,
                 RTrim(FrmEnderecox.txtUF.Text), wCNPJ)
         End If
         Gravacao_LOG(wwTimer3x, 0, IIf(wTomaAlterando, "Alteração", "Inclusão") & " de Tomador  " & wCNPJ & " - " & RTrim(txtNome.Text))

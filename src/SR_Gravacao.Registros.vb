@@ -949,4 +949,23 @@ Partial Module SR_Gravacao
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    '----------------------------------------------------------------------------------------------
+    ' Parâmetros da empresa de Empresa_Codigo marcados no FrmEmpx: 1 Filiais, 2 Centros de Custo,
+    ' 3 Locais de Trabalho, 4 Tomadores (tabparat da empresa, "S" ou "N", com a descrição da linha
+    ' de todas as empresas), que Leitura_TabParaT põe em mPara1.
+    '----------------------------------------------------------------------------------------------
+    Public Sub Gravacao_TabParaT_Empresa()
+        ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_TabParaT_Empresa"
+
+        Dim wMarcas() As CheckBox = {FrmEmpx.chkFiliais, FrmEmpx.chkCC, FrmEmpx.chkLT, FrmEmpx.chkTomador}
+        For wCodigo As Integer = 1 To 4
+            Gravacao_BANCODADOS("DELETE FROM tabparat WHERE codigo = ? AND empresa = ?", "tabparat", "folhafix", wCodigo, Val(Empresa_Codigo))
+            SQLTEXTO = "INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta)"
+            SQLTEXTO += " SELECT codigo, descricao, ?, nivel, ?, tamanhomaxresposta FROM tabparat WHERE codigo = ? AND empresa = 0"
+            Gravacao_BANCODADOS(SQLTEXTO, "tabparat", "folhafix", Val(Empresa_Codigo), IIf(wMarcas(wCodigo - 1).Checked, "S", "N"), wCodigo)
+        Next
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

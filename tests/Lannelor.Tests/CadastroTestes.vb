@@ -55,6 +55,16 @@ Public Class CadastroTestes
         Esperar_Tela()
     End Sub
 
+    ' The company parameters 1 to 4 of every company (tabparat empresa 0, as the seeds have them),
+    ' and the open company's own answer for wCodigo, read as the login reads them.
+    Private Shared Sub Parametros(wCodigo As Integer, wResposta As String)
+        For wParametro = 1 To 4
+            Gravar("INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) SELECT " & wParametro & ", 'PARAMETRO " & wParametro & " (S/N)', 0, 99, 'N', 1 WHERE NOT EXISTS (SELECT 1 FROM tabparat WHERE codigo = " & wParametro & " AND empresa = 0)", "tabparat", "folhafix")
+        Next
+        If wCodigo > 0 Then Gravar("INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (" & wCodigo & ", '', 1, 99, '" & wResposta & "', 1)", "tabparat", "folhafix")
+        Call SR_Leitura.Leitura_TabParaT(0)
+    End Sub
+
     Private Shared Sub Escolher_Verba(wCodigo As String)
         Dim wEscolha = Declara.FrmVerba0x
         wEscolha.TxtVerba.Text = wCodigo
@@ -497,10 +507,13 @@ Public Class CadastroTestes
     ' base, and the company open in the menu stays 0001 (1-E-1 then alters that one).
     <Fact>
     Public Sub Empresa_nova_com_cidade_e_bairro_novos_pelo_menu_1_E_2()
+        Call Parametros(0, "")
         Declara.Frm200x.Menu_Cadastro_Empresas_Incluir.PerformClick()
         Dim wEmp = Declara.FrmEmpx
         Assert.True(wEmp.Visible)
         wEmp.chkFiliais.Checked = True
+        wEmp.chkCC.Checked = True
+        wEmp.chkTomador.Checked = True
         Using Responder("OK", "OK", "OK")
             wEmp.Menu_Empresas_DadosIniciais.PerformClick()
             With Declara.FrmEmpDadosIniciaisx
@@ -569,5 +582,66 @@ Public Class CadastroTestes
 
         Declara.Frm200x.Menu_Cadastro_Empresas_Alterar.PerformClick()
         Assert.StartsWith("0001 - PADARIA EXEMPLO", wEmp.lblNumeroEmp.Text)
+
+        ' Its "Tem Filiais / Centros de Custo / Tomadores" are its parameters 1, 2 and 4 when it is
+        ' opened (the open company's stay "N").
+        Assert.Equal("NNNN", String.Concat(Enumerable.Range(1, 4).Select(Function(c) Declara.mPara1(c))))
+        Declara.Empresa_Codigo = "0002"
+        Call SR_Leitura.Leitura_TabParaT(0)
+        Assert.Equal("SSNS", String.Concat(Enumerable.Range(1, 4).Select(Function(c) Declara.mPara1(c))))
+        Declara.Empresa_Codigo = "0001"
+    End Sub
+    ' 1-7-3: with the company's parameter 2 "S" the cost centres open; the lotação type is chosen in
+    ' the list of eSocial table 10 and comes back to FrmCC, whose Gravar writes it.
+    <Fact>
+    Public Sub Centro_de_custo_com_tipo_de_lotacao_da_lista_pelo_menu_1_7_3()
+        Gravar("INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 610, '01', 'CLASSIFICACAO DA ATIVIDADE ECONOMICA')", "tabtabx", "lannelorx")
+        Gravar("INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 610, '04', 'PESSOA JURIDICA TOMADORA DE SERVICOS')", "tabtabx", "lannelorx")
+        Declara.ELeSocial(10) = 0
+        Call Parametros(2, "S")
+        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_CentroCusto.PerformClick()
+        Dim wTela = Declara.FrmCCx
+        Assert.True(wTela.Visible)
+        wTela.Menu_CC_INC.PerformClick()
+        wTela.txtCodigo.Text = "OBRA1"
+        wTela.txtNome.Text = "OBRA DO CENTRO"
+        Clicar(wTela.lblEsocial_Tab10_TipoLotacao2)
+        Marcar_e_Confirmar("04 - ")
+        Assert.True(wTela.Visible)
+        Assert.StartsWith("04 - PESSOA JURIDICA", wTela.lblEsocial_Tab10_TipoLotacao2.Text)
+        Using Responder("OK", "OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Dim wCC = Linha("SELECT * FROM tabcc WHERE codigo = 'OBRA1'", "FOLHAnnn")
+        Assert.Equal("OBRA DO CENTRO|04", wCC("nome") & "|" & wCC("esocial_tablotacao"))
+    End Sub
+
+    ' 1-7-T: with the company's parameter 4 "S" the service takers open; one included with its
+    ' address keeps the neighbourhood chosen.
+    <Fact>
+    Public Sub Tomador_incluido_com_bairro_pelo_menu_1_7_T()
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (902, 2, 'A', '000901', 'CENTRO')", "tabtab", "folhafix")
+        Call Parametros(4, "S")
+        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Tomador.PerformClick()
+        Dim wTela = Declara.FrmTomax
+        Assert.True(wTela.Visible)
+        wTela.cmdIncluir.PerformClick()
+        wTela.txtCNPJ.Text = "11.444.777/0001-61"
+        wTela.txtNome.Text = "CONSTRUTORA ALFA"
+        wTela.cmdEndereco.PerformClick()
+        Dim wEndereco = Declara.FrmEnderecox
+        wEndereco.txtEndereco.Text = "AV BRASIL"
+        wEndereco.txtNumero.Text = "900"
+        wEndereco.lblBairro1.Text = "000902 - CENTRO"
+        wEndereco.lblCidade1.Text = "000901 - SAO PAULO"
+        wEndereco.txtUF.Text = "SP"
+        wEndereco.txtCEP.Text = "01002000"
+        wEndereco.cmdVoltar.PerformClick()
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Dim wToma = Linha("SELECT * FROM tabtoma", "folhafix")
+        Assert.Equal("11444777000161|CONSTRUTORA ALFA|AV BRASIL|902|901", String.Join("|", {"cnpj", "nome", "endereco", "bairro", "cidade"}.Select(Function(c) CStr(wToma(c)))))
     End Sub
 End Class
