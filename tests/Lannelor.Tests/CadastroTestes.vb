@@ -9,6 +9,7 @@ Public Class CadastroTestes
         ' The company parameters (tabparat) and the setup step other tests may have left set.
         Array.Clear(Declara.mPara1, 0, Declara.mPara1.Length)
         Declara.Implantando = 0
+        Declara.TabTabG = 0
         Call Empresa_com_Dois_Funcionarios()
         Call Abrir_Menu_Principal()
     End Sub
@@ -64,6 +65,24 @@ Public Class CadastroTestes
         If wCodigo > 0 Then Gravar("INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (" & wCodigo & ", '', 1, 99, '" & wResposta & "', 1)", "tabparat", "folhafix")
         Call SR_Leitura.Leitura_TabParaT(0)
     End Sub
+
+    ' FrmList opened as a dialog (ShowDialog): while the returned timer runs, the line that starts
+    ' with wInicio is clicked and OK pressed.
+    Private Shared Function Escolher_no_Dialogo(wInicio As String) As System.Windows.Forms.Timer
+        Dim wTimer As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler wTimer.Tick,
+            Sub()
+                Dim wLista = Declara.FrmListx
+                If Not (wLista.Visible And wLista.Modal) Then Exit Sub
+                wTimer.Stop()
+                Dim i = wLista.ListSele.Items.Cast(Of Object).ToList().FindIndex(Function(x) x.ToString().StartsWith(wInicio))
+                wLista.ListSele.SelectedIndex = i
+                wLista.ListSele.SetItemChecked(i, True)
+                wLista.cmdFinal.PerformClick()
+            End Sub
+        wTimer.Start()
+        Return wTimer
+    End Function
 
     Private Shared Sub Escolher_Verba(wCodigo As String)
         Dim wEscolha = Declara.FrmVerba0x
@@ -643,5 +662,58 @@ Public Class CadastroTestes
         End Using
         Dim wToma = Linha("SELECT * FROM tabtoma", "folhafix")
         Assert.Equal("11444777000161|CONSTRUTORA ALFA|AV BRASIL|902|901", String.Join("|", {"cnpj", "nome", "endereco", "bairro", "cidade"}.Select(Function(c) CStr(wToma(c)))))
+    End Sub
+    ' 1-7-P: the company's paying bank chosen among the banks, its agency and account typed (the
+    ' convênio left empty), written as tabreg 25 of that bank.
+    <Fact>
+    Public Sub Banco_pagador_gravado_pelo_menu_1_7_P()
+        Gravar("INSERT INTO tabbanco (banco_numero, banco_nome) VALUES (1, 'BANCO DO BRASIL S.A.')", "tabbanco", "lannelorx")
+        Gravar("INSERT INTO tabbanco (banco_numero, banco_nome) VALUES (341, 'ITAU UNIBANCO S.A.')", "tabbanco", "lannelorx")
+        Declara.ELBanco = 0
+        Using Escolher_no_Dialogo("341")
+            Declara.Frm200x.Menu_Cadastro_TabAuxiliares_BancoPagador.PerformClick()
+        End Using
+        Esperar_Tela()
+        Dim wTela = Declara.FrmBancox
+        Assert.True(wTela.Visible)
+        Assert.StartsWith("341 - ITAU", wTela.lblBanco2.Text)
+        Assert.True(wTela.cmdGravar.Visible)
+        wTela.txtAgencia.Text = "1234"
+        wTela.txtAgenciaDV.Text = "5"
+        wTela.txtConta.Text = "56789"
+        wTela.txtContaDAC.Text = "0"
+        wTela.ListTipoConta.SetItemChecked(0, True)
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Dim wConta = Linha("SELECT * FROM tabreg WHERE op1 = 25", "FOLHAnnn")
+        Assert.Equal(341, CInt(wConta("op2")))
+        ' Bank, agency and its digit; account type, account and its digit (the fixed columns of the line).
+        Assert.Equal("341  1234 5|1        56789 0", CStr(wConta("campotxt16")) & "|" & RTrim(CStr(wConta("campotxt24"))))
+        Assert.False(wTela.Visible)
+    End Sub
+    ' 1-6-5: the ten complements are pre-recorded as RESERVADO, so a new one is refused; Alterar
+    ' names one of them.
+    <Fact>
+    Public Sub Complemento_de_verba_alterado_pelo_menu_1_6_5()
+        For Each wCodigo In {"000001", "000002"}
+            Gravar("INSERT INTO tabtab (situacao, tabela, codigo, nome) SELECT 'A', 8, '" & wCodigo & "', 'RESERVADO' WHERE NOT EXISTS (SELECT 1 FROM tabtab WHERE tabela = 8 AND codigo = '" & wCodigo & "')", "tabtab", "folhafix")
+        Next
+        Declara.Frm200x.Menu_Cadastro_Verbas_Complemento.PerformClick()
+        Dim wTela = Declara.FrmTABTABx
+        Using Responder("OK")
+            wTela.Menu_FrmTab_Inclusao.PerformClick()
+        End Using
+        Assert.Contains("RESERVADO", Mensagens.Single())
+        Dim wComplemento = Linha("SELECT * FROM tabtab WHERE tabela = 8 AND codigo = '000002'", "folhafix")
+        wTela.Menu_FrmTab_Alterar.PerformClick()
+        Clicar_na_Lista(Format(CInt(wComplemento("acesso")), "000000"))
+        Assert.Equal("RESERVADO", wTela.txtTAB2.Text)
+        wTela.txtTAB2.Text = "NOTURNO"
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Equal("NOTURNO", Linha("SELECT * FROM tabtab WHERE tabela = 8 AND codigo = '000002'", "folhafix")("nome"))
+        Assert.Equal("RESERVADO", Linha("SELECT * FROM tabtab WHERE tabela = 8 AND codigo = '000001'", "folhafix")("nome"))
     End Sub
 End Class
