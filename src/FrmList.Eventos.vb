@@ -493,6 +493,48 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        If wPasso = "MENU_GRUPOUSU" Then
+            ' The menus ticked (their numbers, tabtabx 514) join the group's list of menus.
+            For Each wItem As String In wItens
+                FrmGrupoUSUx.ListMenu.Items.Add(RTrim(Mid(wItem, 1, 12)))
+            Next
+            ELop -= 1
+            FrmListx.Hide()
+            FrmGrupoUSUx.Show()
+            FrmGrupoUSUx.Focus()
+            GoTo SAI_Rotina
+        End If
+
+        If wPasso = "CAD_GRUPOUSU_ALT" Or wPasso = "CAD_GRUPOUSU_DES" Or wPasso = "CAD_GRUPOUSU_REA" Then
+            ' The group chosen comes to the screen with its menus (12 columns each) for Gravar;
+            ' those ticked are deactivated or reactivated.
+            ELop -= 1
+            FrmListx.Hide()
+            For Each wItem As String In wItens
+                Acesso_TabGrupoUSU = Val(Mid(wItem, 1, 6))
+                If wPasso <> "CAD_GRUPOUSU_ALT" Then
+                    FrmGrupoUSUx.txtNome.Text = RTrim(Mid(wItem, 10, 60))
+                    Call Gravacao_TabGrupoUSU()
+                End If
+            Next
+            If wPasso = "CAD_GRUPOUSU_ALT" Then
+                Call ACCESS_DATASET("SELECT * FROM tabgrupousu WHERE acesso = ?", "tabgrupousu", "folhafix", Acesso_TabGrupoUSU)
+                FrmGrupoUSUx.txtNome.Text = RTrim(Preenche_Campo(xTabGusu.Rows(0), "nome"))
+                FrmGrupoUSUx.ListMenu.Items.Clear()
+                w1s = Preenche_Campo(xTabGusu.Rows(0), "menu_codigo")
+                For z1 = 1 To Len(w1s) Step 12
+                    FrmGrupoUSUx.ListMenu.Items.Add(RTrim(Mid(w1s, z1, 12)))
+                Next
+                Call Posicao_FrmGrupoUSU(1)
+            Else
+                Acesso_TabGrupoUSU = 0
+                FrmGrupoUSUx.txtNome.Text = ""
+                Call MSGBOX_ROTINA("0090", IIf(wPasso = "CAD_GRUPOUSU_DES", "Desativados: ", "Reativados: ") & Str(wItens.Count))
+            End If
+            FrmGrupoUSUx.Show()
+            GoTo SAI_Rotina
+        End If
+
         If Opcao = "CAD_USU_INC" And mParaForm(20) = "GRUPO_USUARIOS" Then
             ' The group of the user (FrmUSU's Grupo button), "acesso - nome".
             FrmUSUx.lblGrupo2.Text = RTrim(Mid(wItens(0), 1, 200))

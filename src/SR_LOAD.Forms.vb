@@ -397,7 +397,7 @@ Partial Module SR_LOAD
             Case "GRUPO_USUARIOS"
                 ' The rows are read into a local: xRow_gUSU is the group of the user logged in, whose
                 ' menus GrupoUsuario_Menu_Liberado checks.
-                Call Leitura_TABGRUPOUSU("A", "nome")
+                Call Leitura_TABGRUPOUSU(IIf(Opcao = "CAD_GRUPOUSU_REA", "D", "A"), "nome")
                 For Each wGrupo As System.Data.DataRow In xTabGusu.Rows
                     Call ZeroAntes(Val(Preenche_Campo(wGrupo, "acesso")), 6)
                     mLoadLista.Add(CampoZero & " - " & RTrim(Preenche_Campo(wGrupo, "nome")))

@@ -549,7 +549,9 @@ Partial Module SR_Preenche
         For z9 As Integer = 0 To xTabTabx.Rows.Count - 1
             xRow_TABTABx = xTabTabx.Rows(z9)
             If TabTab = 514 Then
-                Call ZeroAntes(xRow_TABTABx("acesso"), 6)
+                ' The key keeps its 6 columns (the base's version row is acesso 999999, so the rows
+                ' after it pass that).
+                Call ZeroAntes(xRow_TABTABx("acesso") Mod 1000000, 6)
                 w1s = CampoZero
                 Call ZeroAntes(Val(Preenche_Campo(xRow_TABTABx, "codigo")), 6)
                 ELtabtabx_514_Menu = ELtabtabx_514_Menu + 1

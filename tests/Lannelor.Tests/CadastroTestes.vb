@@ -716,4 +716,50 @@ Public Class CadastroTestes
         Assert.Equal("NOTURNO", Linha("SELECT * FROM tabtab WHERE tabela = 8 AND codigo = '000002'", "folhafix")("nome"))
         Assert.Equal("RESERVADO", Linha("SELECT * FROM tabtab WHERE tabela = 8 AND codigo = '000001'", "folhafix")("nome"))
     End Sub
+    ' 1-9-2: a group with the menus chosen in the list of menus (tabtabx 514) is written; a user of
+    ' that group opens those menus and is refused the others (GrupoUsuario_Menu_Liberado). The
+    ' group is then deactivated.
+    <Fact>
+    Public Sub Grupo_de_usuarios_com_seus_menus_pelo_menu_1_9_2()
+        For Each wMenu In {"1-6-1", "1-9-1", "6-1-1"}
+            Gravar("INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '00000" & Mid(wMenu, 5, 1) & "', '" & wMenu & "', '')", "tabtabx", "lannelorx")
+        Next
+        Declara.ELtabtabx_514_Menu = 0
+        Declara.Frm200x.Menu_Cadastro_Usuarios_GrupoUsu.PerformClick()
+        Dim wTela = Declara.FrmGrupoUSUx
+        wTela.Menu_GrupoUSU_INC.PerformClick()
+        wTela.txtNome.Text = "RECURSOS HUMANOS"
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Contains("Menu Liberado", Mensagens.Single())
+        wTela.cmdMenu.PerformClick()
+        Assert.Equal(3, Declara.FrmListx.ListSele.Items.Count)
+        Marcar_e_Confirmar("1-9-1", "6-1-1")
+        Assert.Equal({"1-9-1", "6-1-1"}, wTela.ListMenu.Items.Cast(Of String).ToArray())
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Dim wGrupo = Linha("SELECT * FROM tabgrupousu WHERE nome = 'RECURSOS HUMANOS'", "folhafix")
+        Assert.Equal("1-9-1       6-1-1", RTrim(wGrupo("menu_codigo")))
+
+        Dim wAdministradores = Declara.xRow_gUSU
+        Declara.xRow_gUSU = wGrupo
+        Mensagens.Clear()
+        Using Responder("OK")
+            Declara.Frm200x.Menu_Cadastro_Verbas_Cadastramento.PerformClick()
+        End Using
+        Assert.Contains("NÃO LIBERADA", Mensagens.Single())
+        Assert.False(Declara.FrmVerba0x.Visible)
+        Declara.Frm200x.Menu_Cadastro_Usuarios_Usuarios.PerformClick()
+        Assert.True(Declara.FrmUSUx.Visible)
+        Declara.FrmUSUx.Hide()
+        Declara.xRow_gUSU = wAdministradores
+
+        wTela.Menu_GrupoUSU_DES.PerformClick()
+        Using Responder("OK")
+            Marcar_e_Confirmar(Format(CInt(wGrupo("acesso")), "000000"))
+        End Using
+        Assert.Equal("D", Linha("SELECT * FROM tabgrupousu WHERE nome = 'RECURSOS HUMANOS'", "folhafix")("situacao"))
+    End Sub
 End Class
