@@ -458,6 +458,17 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        '----- Cadastro (menu 1): the lotação type of a cost centre (FrmCC), whose step starts as the
+        ' company's eSocial ones
+        If wPasso = "EMPRESA_ESOCIAL_TAB10_TIPO_LOTACAO_FRMCC" Then
+            FrmCCx.lblEsocial_Tab10_TipoLotacao2.Text = RTrim(Mid(wItens(0), 1, 200))
+            ELop -= 1
+            FrmListx.Hide()
+            FrmCCx.Show()
+            FrmCCx.Focus()
+            GoTo SAI_Rotina
+        End If
+
         If Mid(wPasso, 1, 15) = "EMPRESA_ESOCIAL" Then
             ' The eSocial data of the company (FrmEmpESocial): the line chosen ("codigo - nome") goes
             ' to the label of its table, which Gravacao_TabEMPRESAS reads by position.
@@ -561,6 +572,99 @@ Partial Public Class FrmList
                 FrmSindX.cmdVoltar.Text = "&Cancelar"
                 FrmSindX.Show()
             End If
+            GoTo SAI_Rotina
+        End If
+
+        If wPasso = "CAD_VALET" Or wPasso = "CAD_LT" Then
+            ' The city of a transit voucher or workplace ("Vincular a uma Cidade"): FrmTabTab's
+            ' Gravar writes its code from lblExtra.
+            FrmTABTABx.lblExtra.Text = RTrim(Mid(wItens(0), 1, 200))
+            ELop -= 1
+            FrmListx.Hide()
+            FrmTABTABx.Show()
+            FrmTABTABx.Focus()
+            GoTo SAI_Rotina
+        End If
+
+        If mParaForm(20) = "TABTAB" And Mid(wPasso, 1, 5) <> "PLANO" And (Opcao = "TABTAB_ALT" Or Opcao = "TABTAB_DES" Or Opcao = "TABTAB_REA") Then
+            ' A row of the tables of FrmTabTab (cidades, bairros, motivos, complementos, locais de
+            ' trabalho, justificativas, vale-transporte, planos de saúde): the one chosen comes to
+            ' the screen for its Gravar to change it; those ticked are deactivated or reactivated
+            ' (a complement by its code).
+            FrmListx.Hide()
+            If Opcao = "TABTAB_ALT" Then
+                Acesso_TABTAB = Val(Mid(wItens(0), 1, 6))
+                Call ACCESS_DATASET("SELECT * FROM tabtab WHERE acesso = ?", "tabtab", "folhafix", Acesso_TABTAB)
+                xRow_TABTAB = xTabTab.Rows(0)
+                Call Posicao_FrmTabTab(1)
+                Call Preenche_FrmTabTab()
+                FrmTABTABx.Show()
+                GoTo SAI_Rotina
+            End If
+            For Each wItem As String In wItens
+                Acesso_TABTAB = Val(Mid(wItem, 1, 6))
+                If TabTab = 8 Then
+                    Call ACCESS_DATASET("SELECT * FROM tabtab WHERE acesso = ?", "tabtab", "folhafix", Acesso_TABTAB)
+                    Acesso_TABTAB = Val(xTabTab.Rows(0)("codigo"))
+                End If
+                If Opcao = "TABTAB_DES" Then Call Gravacao_TABTAB_DESATIVAR() Else Call Gravacao_TABTAB_REATIVAR()
+            Next
+            If Opcao = "TABTAB_DES" Then Call Gravacao_TABTAB_DESATIVAR_LOG(Str(wItens.Count)) Else Call Gravacao_TABTAB_REATIVAR_LOG(Str(wItens.Count))
+            If TabTab = 1 Then ELCidades = 0
+            If TabTab = 2 Then ELBairros = 0
+            Call MSGBOX_ROTINA("0090", IIf(Opcao = "TABTAB_DES", "Desativados: ", "Reativados: ") & Str(wItens.Count))
+            FrmTABTABx.Show()
+            GoTo SAI_Rotina
+        End If
+
+        If wPasso = "MENU_GRUPOUSU" Then
+            ' The menus ticked (their numbers, tabtabx 514) join the group's list of menus.
+            For Each wItem As String In wItens
+                FrmGrupoUSUx.ListMenu.Items.Add(RTrim(Mid(wItem, 1, 12)))
+            Next
+            ELop -= 1
+            FrmListx.Hide()
+            FrmGrupoUSUx.Show()
+            FrmGrupoUSUx.Focus()
+            GoTo SAI_Rotina
+        End If
+
+        If wPasso = "CAD_GRUPOUSU_ALT" Or wPasso = "CAD_GRUPOUSU_DES" Or wPasso = "CAD_GRUPOUSU_REA" Then
+            ' The group chosen comes to the screen with its menus (12 columns each) for Gravar;
+            ' those ticked are deactivated or reactivated.
+            ELop -= 1
+            FrmListx.Hide()
+            For Each wItem As String In wItens
+                Acesso_TabGrupoUSU = Val(Mid(wItem, 1, 6))
+                If wPasso <> "CAD_GRUPOUSU_ALT" Then
+                    FrmGrupoUSUx.txtNome.Text = RTrim(Mid(wItem, 10, 60))
+                    Call Gravacao_TabGrupoUSU()
+                End If
+            Next
+            If wPasso = "CAD_GRUPOUSU_ALT" Then
+                Call ACCESS_DATASET("SELECT * FROM tabgrupousu WHERE acesso = ?", "tabgrupousu", "folhafix", Acesso_TabGrupoUSU)
+                FrmGrupoUSUx.txtNome.Text = RTrim(Preenche_Campo(xTabGusu.Rows(0), "nome"))
+                FrmGrupoUSUx.ListMenu.Items.Clear()
+                w1s = Preenche_Campo(xTabGusu.Rows(0), "menu_codigo")
+                For z1 = 1 To Len(w1s) Step 12
+                    FrmGrupoUSUx.ListMenu.Items.Add(RTrim(Mid(w1s, z1, 12)))
+                Next
+                Call Posicao_FrmGrupoUSU(1)
+            Else
+                Acesso_TabGrupoUSU = 0
+                FrmGrupoUSUx.txtNome.Text = ""
+                Call MSGBOX_ROTINA("0090", IIf(wPasso = "CAD_GRUPOUSU_DES", "Desativados: ", "Reativados: ") & Str(wItens.Count))
+            End If
+            FrmGrupoUSUx.Show()
+            GoTo SAI_Rotina
+        End If
+
+        If Opcao = "CAD_USU_INC" And mParaForm(20) = "GRUPO_USUARIOS" Then
+            ' The group of the user (FrmUSU's Grupo button), "acesso - nome".
+            FrmUSUx.lblGrupo2.Text = RTrim(Mid(wItens(0), 1, 200))
+            FrmListx.Hide()
+            FrmUSUx.Show()
+            FrmUSUx.Focus()
             GoTo SAI_Rotina
         End If
 
