@@ -379,6 +379,7 @@ Partial Public Class Frm400
             Case Opcao = "CALC_ADIANTA_LISTA" : Call Imprimir_Adiantamento_Listagem()
             Case Opcao = "CALCULO_VISUALIZA" : Call EvitaDUP_Calculo_Visualiza()
             Case Opcao = "CAD_OUTRASFONTES_LISTAGEM" : Call Imprimir_OutrasFontes_Listagem()
+            Case Opcao = "NF_TOMADOR_LISTAGEM" : Call Imprimir_NF_Tomador_Listagem()
 
             Case Else
                 ' The jobs of this option have no routine in this version (see the notice).

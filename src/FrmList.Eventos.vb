@@ -145,6 +145,11 @@ Partial Public Class FrmList
                 FrmOutrasFontesx.Focus()
                 GoTo SAI_Rotina
 
+            Case "NF_TOMADOR"
+                FrmListx.Hide()
+                Call Preenche_FrmFun5_NF_Tomador(wItens(0))
+                GoTo SAI_Rotina
+
             Case "MOV_FIXO_INTERROMPER"
                 ' The fixed movements marked stop from this payroll on.
                 For Each wItem As String In wItens

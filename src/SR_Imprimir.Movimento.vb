@@ -166,4 +166,66 @@ Partial Module SR_Imprimir
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' 3-6-5: the invoice values of the service takers (tabreg 27, registro 0) of the payrolls
+    ''' of the period of line 4, with the taker's name and the total; and the value to offset in
+    ''' the INSS (tabreg 164) of each payroll. Shown in the print window.
+    ''' </summary>
+    Public Sub Imprimir_NF_Tomador_Listagem()
+        ELLocal += 1 : LocalPro(ELLocal) = "SR_Imprimir: Imprimir_NF_Tomador_Listagem"
+
+        Dim wFolhaI As Long = Val(Mid(FolhaUSU_DataI, 1, 6))
+        Dim wFolhaF As Long = wFolhaI
+        Dim wTotal As Long = 0
+        Dim wTabREG As DataTable
+        If Len(RTrim(Frm400x.lbl404b.Text)) >= 23 Then
+            Call Texto_Numero(Mid(Frm400x.lbl404b.Text, 1, 10))
+            wFolhaI = Val(Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2))
+            Call Texto_Numero(Mid(Frm400x.lbl404b.Text, 14, 10))
+            wFolhaF = Val(Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2))
+        End If
+
+        Cabec0 = 0
+        Cabec1 = "NF de Tomadores - Listagem dos Valores - " & RTrim(Frm200x.LBLEmpresa.Text)
+        Cabec2 = "FOLHA    CNPJ/CPF DO TOMADOR   NOME DO TOMADOR                                   VALOR DA NOTA FISCAL"
+        Cabec3 = "*"
+        ELmLinhas = 0
+        Linha_Atual_Pagina = 999
+        Pagina = 0
+
+        nTabREG = 0
+        Call ACCESS_DATASET("SELECT * FROM tabreg WHERE registro = 0 AND (op1 = 27 OR op1 = 164) AND folha >= ? AND folha <= ? ORDER BY folha, op1, campotxt16", "tabreg", "FOLHAnnn", wFolhaI, wFolhaF)
+        wTabREG = xTabREG
+        For z1 = 0 To wTabREG.Rows.Count - 1
+            xRow_REG = wTabREG.Rows(z1)
+            Call ZeroAntes(xRow_REG("folha"), 6)
+            w1s = Mid(CampoZero, 5, 2) & "/" & Mid(CampoZero, 1, 4) & "  "
+            If xRow_REG("op1") = 164 Then
+                w1s = w1s & Mid("Valor a Compensar no INSS" & Space(70), 1, 70)
+            Else
+                Call Leitura_TABTOMA(0, RTrim(xRow_REG("campotxt16") & ""))
+                Call Pontua_CNPJ_CEI_CPF_PIS(xRow_REG("campotxt16"), IIf(Len(RTrim(xRow_REG("campotxt16") & "")) <= 11, "CPF", "CNPJ"))
+                w1s = w1s & Mid(wwsNew(1) & Space(20), 1, 20) & "  "
+                If xTabTOMA.Rows.Count > 0 Then w1s = w1s & Mid(RTrim(xTabTOMA.Rows(0)("nome") & "") & Space(48), 1, 48) Else w1s = w1s & Space(48)
+                wTotal += Val(xRow_REG("ref1") & "")
+            End If
+            Call PONTUA(Val(xRow_REG("ref1") & ""), 2)
+            w1s = w1s & Space(20 - Len(wwsNew(1))) & wwsNew(1)
+            Call Nova_Linha()
+            mLinhas(ELmLinhas) = w1s
+        Next
+        Call Nova_Linha()
+        mLinhas(ELmLinhas) = Linha_Tracos
+        Call PONTUA(wTotal, 2)
+        Call Nova_Linha()
+        mLinhas(ELmLinhas) = Space(10) & ">>  Total das Notas Fiscais:" & Space(41) & Space(20 - Len(wwsNew(1))) & wwsNew(1)
+
+        Call Imprimir_Frm400_Menu_Preferencias()
+        Call Preenche_FrmPrint(0, 0, "", "", "", "NF de Tomadores - Listagem dos Valores", "")
+        FrmPRINTx.Show()
+        FrmPRINTx.Focus()
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

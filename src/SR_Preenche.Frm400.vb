@@ -383,6 +383,8 @@ Partial Module SR_Preenche
             Case "CALC_ADIANTA_LISTA", "CALC_ADIANTA_RECIBO"
                 P400_Padrao(True, True, False)
                 P400_Linha(405, "Adiantamento", IIf(Opcao = "CALC_ADIANTA_LISTA", "000 - Todos", "161"))
+            Case "NF_TOMADOR_LISTAGEM"
+                P400_Padrao(False, False, True)
             Case "MOV_FIXO_INTERROMPER", "MOV_FIXO_LISTAGEM"
                 P400_Padrao(Opcao = "MOV_FIXO_LISTAGEM", True, False)
                 P400_Linha(405, "Verba do Movimento Fixo", "0000 - TODAS")

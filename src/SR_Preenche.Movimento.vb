@@ -32,4 +32,31 @@ Partial Module SR_Preenche
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' 3-6-1: the service taker chosen in FrmList (CNPJ in its first 14 columns) in FrmFun5, where
+    ''' the value of its invoice for this payroll (tabreg 27, shown when already typed) is typed
+    ''' and recorded by Gravar.
+    ''' </summary>
+    Public Sub Preenche_FrmFun5_NF_Tomador(ByVal wTomador As String)
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_Preenche = Preenche_FrmFun5_NF_Tomador"
+
+        Call Limpa_FrmFun5()
+        Call LOAD_FrmFun5()
+        FrmFun5x.Text = "Lannelor:  NF de Tomadores - Valor da Nota Fiscal"
+        FrmFun5x.lblListREG.Text = "Tomador de Serviço"
+        FrmFun5x.ListREG.Items.Add(wTomador)
+        FrmFun5x.lblNova1.Text = "Valor da Nota Fiscal nesta Folha"
+        FrmFun5x.lblNova1.Visible = True
+        FrmFun5x.txtNovo.Visible = True
+        Call ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 27 AND registro = 0 AND folha = ? AND campotxt16 = ?", "tabreg", "FOLHAnnn", FolhaUSU, RTrim(Mid(wTomador, 1, 14)))
+        If xTabREG.Rows.Count > 0 Then
+            Call PONTUA(Val(xTabREG.Rows(0)("ref1") & ""), 2)
+            FrmFun5x.txtNovo.Text = wwsNew(1)
+        End If
+        FrmFun5x.Show()
+        FrmFun5x.txtNovo.Focus()
+
+        ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module
