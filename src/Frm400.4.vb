@@ -510,6 +510,7 @@ Partial Public Class Frm400
             mParaForm(4) = "*"
             mParaForm(12) = "Escolher a FOLHA para Diferença Dissídio"
             mParaForm(20) = "FOLHAS"
+            mParaForm(41) = "LISTSELE"
             mParaForm(80) = "*"
             mParaForm(82) = "0"
             mParaForm(83) = "0"

@@ -65,11 +65,11 @@ Partial Public Class Frm400
 
 
         If Opcao = "MOV_DISSIDIO_DIF" Then
-            If chk408.Checked = True Then
-                Frm400x.lbl408b.Text = "Gravar a Diferença e Emitir Relatório"
+            If chk409.Checked = True Then
+                Frm400x.lbl409b.Text = "Gravar a Diferença e Emitir Relatório"
                 Frm400x.chk403.Enabled = True
             Else
-                Frm400x.lbl408b.Text = "Apenas Emissão do Relatório com o Cálculo da Diferença"
+                Frm400x.lbl409b.Text = "Apenas Emissão do Relatório com o Cálculo da Diferença"
                 Frm400x.chk403.Enabled = False
                 Frm400x.lbl403b.Text = ""
             End If

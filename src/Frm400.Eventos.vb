@@ -332,7 +332,9 @@ Partial Public Class Frm400
             Case Opcao = "EVENTOS_TRANSFERENCIA"
                 Call Teste_Erro_Frm400_EVENTOS_TRANSFERENCIA(999)
                 If ERRO <> "E" Then Call Gravacao_Transferencia_Funcionario_Entre_Empresas()
-            Case Opcao = "MOV_DISSIDIO_DIF" : Call Gravacao_TabMOV_Dissidio_Diferenca()
+            Case Opcao = "MOV_DISSIDIO_DIF"
+                Call Teste_Erro_Frm400_MOV_DISSIDIO_DIF(999)
+                If ERRO <> "E" Then Call Gravacao_TabMOV_Dissidio_Diferenca()
             Case Opcao = "EVENTOS_SALARIOS_GRUPO"
                 Call Teste_Erro_Frm400_EVENTOS_SALARIOS_GRUPO(999)
                 If ERRO <> "E" Then Call Gravacao_Salarios_CBO()

@@ -424,6 +424,14 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        If wPasso = "MOV_DISSIDIO_DIF = VERBA NAO" Then
+            ' The verbas left out of the dissídio (line 7), as 4-digit codes one space apart.
+            Frm400x.lbl407b.Text = String.Join(" ", wItens.Select(Function(i) Mid(i, 1, 4)))
+            ELop -= 1
+            Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
         '----- Cadastro (menu 1): companies, auxiliary tables, verbas and users
         If wPasso = "VERBA_ESOCIAL_TAB03" Then
             ' The eSocial nature of the verba (FrmVerba's yellow button): "codigo - nome".

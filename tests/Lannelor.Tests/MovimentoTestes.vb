@@ -322,6 +322,41 @@ Public Class MovimentoTestes
         Call Fechar_Telas()
         Assert.Matches("03/2024 +33.444.555/0001-66 +CONSTRUTORA ALFA +1.500,00", wTexto)
     End Sub
+    ' 3-D: without the verba (line 5) Iniciar asks for it; with verba 28, February as the base
+    ' (BRUNO R$ 1.800,00 then, R$ 2.000,00 now: 11,11%) and line 9 (Gravar), BRUNO gets 200,00
+    ' over his February salary and ANA, with no raise, nothing.
+    <Fact>
+    Public Sub Dissidio_3_D_diferenca_gravada()
+        Gravar("INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao) VALUES (202402, 'N', 1, 'L')", "tabfolhas", "FOLHAnnn")
+        For Each wSalario In {({1, 500000}), ({2, 180000})}
+            Gravar("INSERT INTO tabtotal (registro, folha, folhatipo, folhaseq, valor_salario) VALUES (" & wSalario(0) & ", 202402, 'N', 1, " & wSalario(1) & ")", "tabtotal", "FOLHAnnn")
+            Gravar("INSERT INTO tabmov (empresa, situacao, registro, folha, verba, folhatipo, folhaseq, complemento, qtd, valor, lote, origem) VALUES (1, 'A', " & wSalario(0) & ", 202402, 1, 'N', 1, 0, 30, " & wSalario(1) & ", 0, 'C')", "tabmov", "FOLHAnnn")
+        Next
+        Call Abrir_Menu_Principal()
+        Using Responder("Sim")
+            Declara.Frm200x.Menu_Mov_DissidioDiferenca.PerformClick()
+        End Using
+        Dim wTela = Declara.Frm400x
+        Using Responder("OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("Verba do Dissídio (Linha 5)"))
+        Call Clicar(wTela.chk405)
+        Call Teclar(Declara.FrmVerba0x, "TxtVerba", "28")
+        Call Clicar(wTela.chk406)
+        Dim wLista = Declara.FrmListx.ListSele
+        wLista.SetItemChecked(wLista.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.ToString().StartsWith("02/2024")), True)
+        Call Confirmar_Lista()
+        Assert.Equal("2024 - Fevereiro", wTela.lbl406b.Text)
+        Call Clicar(wTela.chk409)
+        Assert.Equal("Gravar a Diferença e Emitir Relatório", wTela.lbl409b.Text)
+        Using Responder("OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Call Fechar_Telas()
+        Assert.Equal(20000L, Verbas(2, "N")(28))
+        Assert.False(Verbas(1, "N").ContainsKey(28))
+    End Sub
 End Class
 
 ''' <summary>The steps of the screens the menu opens, as a user does them.</summary>
