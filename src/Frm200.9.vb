@@ -355,13 +355,13 @@ SAI_Rotina:
         If Resposta <> vbYes Then GoTo SAI_Rotina
 
         w1s = "33001"
-        ' The delete is limited to the open payroll (folha, folhatipo, folhaseq) and to lot 33001.
-        ' It therefore removes every lot 33001 row of that payroll and leaves other lots alone.
-        ' Single quotes in FolhaUSU_Tipo are doubled. Str puts a leading space before non-negative
-        ' numbers: with folha 202, type M and seq 1 the text reads "folha = 202 AND folhatipo =
-        ' 'M' AND folhaseq = 1 AND (lote = 33001)".
+        ' The delete is limited to the open payroll (folha, folhatipo, folhaseq) and to the lots of
+        ' the imports: 33001 and the PIS credit's 201009 (3-I-P, which sends the user here to erase
+        ' it). Single quotes in FolhaUSU_Tipo are doubled. Str puts a leading space before
+        ' non-negative numbers: with folha 202, type M and seq 1 the text reads "folha = 202 AND
+        ' folhatipo = 'M' AND folhaseq = 1 AND (lote = 33001 OR lote = 201009)".
         SQLTEXTO = "DELETE FROM tabmov WHERE folha =" & Str(FolhaUSU) & " AND folhatipo = '" & Replace(FolhaUSU_Tipo, "'", "''") & "' AND folhaseq =" & Str(FolhaUSU_SEQ)
-        SQLTEXTO = SQLTEXTO & " AND (lote = " & w1s & ")"
+        SQLTEXTO = SQLTEXTO & " AND (lote = " & w1s & " OR lote = 201009)"
 
         Call Gravacao_BANCODADOS(SQLTEXTO, "tabmov", "FOLHAnnn")
         ' Message 4005 follows the call whatever number of rows matched.

@@ -889,6 +889,22 @@ Partial Public Class Frm400
             LOAD_FrmLIST()
         End If
 
+        If Opcao = "MOV_IMP_LAYOUT" Then
+            ' 3-I-3: the columns of the company field, typed "XX a YY" (FrmTexto puts it in line 5).
+            mParaForm(1) = "CENTRO"
+            mParaForm(2) = "300"
+            mParaForm(3) = "120"
+            mParaForm(4) = "250"
+            mParaForm(11) = "Posição Inicial/Final do Campo Empresa"
+            mParaForm(20) = "CAMPO1"
+            mParaForm(101) = "Digite assim: XX a YY"
+            mParaForm(102) = ""
+            mParaForm(103) = 7
+            ELop += 1
+            Opcao1(ELop) = "MOV_IMP_LAYOUT_EMPRESA"
+            Configura_FrmTexto(0)
+        End If
+
         If Opcao = "MOV_IMP_NF_PREFEITURA" Then
             If chk405.Checked = True Then
                 ELop = ELop + 1 : Opcao1(ELop) = "FRM400=LINHA05"

@@ -542,7 +542,7 @@ Partial Public Class Frm400
             mParaForm(2) = "300"
             mParaForm(3) = "120"
             mParaForm(4) = "250"
-            mParaForm(11) = "Posição Inicial/Final do Campo Empresa"
+            mParaForm(11) = "Posição Inicial/Final do Campo Mês"
             mParaForm(20) = "CAMPO1"
             ' The label shows the required format, and 103 is 7 because "XX a YY" is exactly seven
             ' characters.
@@ -550,7 +550,7 @@ Partial Public Class Frm400
             mParaForm(102) = ""
             mParaForm(103) = 7
             ELop += 1
-            Opcao1(ELop) = "MOV_IMP_LAYOUT_EMPRESA"
+            Opcao1(ELop) = "MOV_IMP_LAYOUT_MES"
             Configura_FrmTexto(0)
         End If
 

@@ -782,7 +782,7 @@ Partial Public Class Frm400
                 mParaForm(3) = "120"
                 mParaForm(4) = "250"
 
-                mParaForm(11) = $"Posição Inicial/Final do Campo Empresa"
+                mParaForm(11) = $"Posição Inicial/Final do Campo Ano"
                 mParaForm(20) = "CAMPO1"
 
                 ' The entry is typed as "XX a YY", which takes seven characters, for example "01 a
@@ -791,7 +791,7 @@ Partial Public Class Frm400
                 mParaForm(102) = ""
                 mParaForm(103) = 7
 
-                ELop += 1 : Opcao1(ELop) = "MOV_IMP_LAYOUT_MES"
+                ELop += 1 : Opcao1(ELop) = "MOV_IMP_LAYOUT_ANO"
 
                 Call Configura_FrmTexto(0)
 

@@ -223,14 +223,14 @@ Partial Public Class Frm400
             mParaForm(2) = "300"
             mParaForm(3) = "120"
             mParaForm(4) = "250"
-            mParaForm(11) = "Posição Inicial/Final do Campo Ano"
+            mParaForm(11) = "Posição Inicial/Final do Campo Matrícula"
             mParaForm(20) = "CAMPO1"
             ' Here slot 101 holds an entry hint instead of repeating the title in slot 11.
             mParaForm(101) = "Digite assim: XX a YY"
             mParaForm(102) = ""
             mParaForm(103) = 7
             ELop = ELop + 1
-            Opcao1(ELop) = "MOV_IMP_LAYOUT_ANO"
+            Opcao1(ELop) = "MOV_IMP_LAYOUT_REGISTRO"
             Call Configura_FrmTexto(0)
         End If
 

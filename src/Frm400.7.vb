@@ -203,13 +203,13 @@ Partial Public Class Frm400
             mParaForm(2) = "300"
             mParaForm(3) = "120"
             mParaForm(4) = "250"
-            mParaForm(11) = "Posição Inicial/Final do Campo Ano"
+            mParaForm(11) = "Posição Inicial/Final do Campo Verba"
             mParaForm(20) = "CAMPO1"
             mParaForm(101) = "Digite assim: XX a YY"  ''IMPORTAÇÃO/IMPUTAÇÃO
             mParaForm(102) = ""
             mParaForm(103) = 7
             ELop = ELop + 1
-            Opcao1(ELop) = "MOV_IMP_IMP_REGISTRO"
+            Opcao1(ELop) = "MOV_IMP_LAYOUT_VERBA"
             Configura_FrmTexto(0)
         End If
 

@@ -186,6 +186,8 @@ Partial Public Class Frm400
         If Opcao = "RESCISAO_GRRF" And nLinha = 410 Then wPasso = "RESCISAO_GRRF_LOCAL_GRAVA"
         If Mid(Opcao, 1, 26) = "RESCISAO_SEGURO_DESEMPREGO" And nLinha = 412 Then wPasso = "SD_WEB_LOCAL_GRAVA"
         If Opcao = "ROTINA_ANUAL_RAIS" And nLinha = 417 Then wPasso = "FRM400_RAIS_VERBA106"
+        ' 3-I-3: the columns of the quantity field, as FrmTexto's MOV_IMP_LAYOUT step reads them.
+        If Opcao = "MOV_IMP_LAYOUT" And nLinha = 410 Then wPasso = "MOV_IMP_LAYOUT_QTD"
         ' Relatórios (menu 6): the verbas and totals of the n Verbas listing are typed.
         If Opcao = "RELATO_nVERBAS" And (nLinha = 410 Or nLinha = 412) Then wPasso = "LINHA=" & CStr(nLinha - 400)
 
@@ -382,6 +384,7 @@ Partial Public Class Frm400
             Case Opcao = "CALCULO_VISUALIZA" : Call EvitaDUP_Calculo_Visualiza()
             Case Opcao = "CAD_OUTRASFONTES_LISTAGEM" : Call Imprimir_OutrasFontes_Listagem()
             Case Opcao = "NF_TOMADOR_LISTAGEM" : Call Imprimir_NF_Tomador_Listagem()
+            Case Opcao = "MOV_IMP_LAYOUT" : Call Gravacao_TabREG_Layout_Importacao()
 
             Case Else
                 ' The jobs of this option have no routine in this version (see the notice).

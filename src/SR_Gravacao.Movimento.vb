@@ -87,4 +87,36 @@ Final_Gravacao:
         Return Val(CampoNumero)
     End Function
 
+    '----------------------------------------------------------------------------------------------
+    ' 3-I-3: the layout of the movement import from Frm400's lines 5 to 10 ("XX a YY": company,
+    ' month, year, registration, verba, quantity) in the layout row (tabreg registro 0, op1 31,
+    ' op2 1) that Gravacao_TabMOV_Importado reads: campotxt16 "XXYY XXYY XXYY" for the first three,
+    ' campotxt24 for the others.
+    '----------------------------------------------------------------------------------------------
+    Public Sub Gravacao_TabREG_Layout_Importacao()
+        ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_TabREG_Layout_Importacao"
+
+        Dim wCampos(5) As String
+        Dim wLinhas() As Label = {Frm400x.lbl405b, Frm400x.lbl406b, Frm400x.lbl407b, Frm400x.lbl408b, Frm400x.lbl409b, Frm400x.lbl410b}
+        For z9 As Integer = 0 To 5
+            Call Texto_Numero(wLinhas(z9).Text)
+            If Len(CampoNumero) <> 4 Then
+                Call MSGBOX_ROTINA("1010", "Posição Inicial/Final (XX a YY) da Linha " & CStr(z9 + 5))
+                GoTo Final_Gravacao
+            End If
+            wCampos(z9) = CampoNumero
+        Next
+
+        SQLTEXTO = "DELETE FROM tabreg WHERE registro = 0 AND op1 = 31 AND op2 = 1"
+        Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn")
+        SQLTEXTO = "INSERT INTO tabreg (datagravacao, horagravacao, usuario, registro, folha, op1, op2, campotxt16, campotxt24, os, empresa) VALUES (?,?,?,0,?,31,1,?,?,?,?)"
+        Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", HojeInvertido, Registros_Hora(), AcessoFixo_TabUSU, FolhaUSU,
+            wCampos(0) & " " & wCampos(1) & " " & wCampos(2), wCampos(3) & " " & wCampos(4) & " " & wCampos(5), nOS, Val(Empresa_Codigo))
+        Call Gravacao_LOG(wwTimer3x, 0, "Layout da Importação do Movimento: " & wCampos(0) & " " & wCampos(1) & " " & wCampos(2) & " " & wCampos(3) & " " & wCampos(4) & " " & wCampos(5))
+        Call MSGBOX_ROTINA("0090", "LAYOUT DA IMPORTAÇÃO GRAVADO")
+
+Final_Gravacao:
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

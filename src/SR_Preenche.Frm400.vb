@@ -319,11 +319,16 @@ Partial Module SR_Preenche
             Case "QUALITY-FOLHA", "QUALITY-FERIAS", "QUALITY-RESCISAO"
                 P400_Padrao(False, True, False)
             Case "MOV_IMP_LAYOUT"
+                ' The columns (first a last) of each field, from the layout row (tabreg 31/1) or
+                ' the standard of 26 columns.
                 P400_Padrao(False, False, False)
-                P400_Linha(406, "Posição do Campo Empresa", "")
-                P400_Linha(407, "Posição do Campo Registro", "10")
-                P400_Linha(408, "Posição do Campo Verba", "")
-                P400_Linha(409, "Posição do Campo Valor", "")
+                Dim wLayout As String = Preenche_Layout_Importacao()
+                P400_Linha(405, "Posição do Campo Empresa", Mid(wLayout, 1, 7))
+                P400_Linha(406, "Posição do Campo Mês", Mid(wLayout, 8, 7))
+                P400_Linha(407, "Posição do Campo Ano", Mid(wLayout, 15, 7))
+                P400_Linha(408, "Posição do Campo Matrícula", Mid(wLayout, 22, 7))
+                P400_Linha(409, "Posição do Campo Verba", Mid(wLayout, 29, 7))
+                P400_Linha(410, "Posição do Campo Quantidade", Mid(wLayout, 36, 7))
             Case "MOV_IMPESP_COMISSAO"
                 P400_Padrao(False, False, False)
                 P400_Linha(405, "Arquivo para Importar", "** Localizar Manualmente")
@@ -383,6 +388,11 @@ Partial Module SR_Preenche
             Case "CALC_ADIANTA_LISTA", "CALC_ADIANTA_RECIBO"
                 P400_Padrao(True, True, False)
                 P400_Linha(405, "Adiantamento", IIf(Opcao = "CALC_ADIANTA_LISTA", "000 - Todos", "161"))
+            Case "MOV_IMP_IMP"
+                P400_Padrao(False, False, False)
+                P400_Linha(405, "Arquivo para Importar", "** Localizar Manualmente")
+                P400_Linha(406, "Gravação", "Listagem para Verificação")
+                P400_Linha(407, "Número do Lote", "33001")
             Case "NF_TOMADOR_LISTAGEM"
                 P400_Padrao(False, False, True)
             Case "MOV_FIXO_INTERROMPER", "MOV_FIXO_LISTAGEM"

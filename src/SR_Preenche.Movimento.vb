@@ -59,4 +59,21 @@ Partial Module SR_Preenche
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' The layout of the movement import (tabreg 31/1: campotxt16 company, month and year,
+    ''' campotxt24 registration, verba and quantity, each as first and last column "XXYY" one space
+    ''' apart) as six "XX a YY"; without the row, the standard: company 1-2, month 3-4, year 5-8,
+    ''' registration 9-14, verba 15-18, quantity 19-26.
+    ''' </summary>
+    Public Function Preenche_Layout_Importacao() As String
+        Dim wCampos As String = "0102 0304 0508 0914 1518 1926"
+        Call Leitura_TabREG("0", "031", "001", "", "", "", "", "", "", "", "", "", "acesso")
+        If xTabREG.Rows.Count > 0 Then wCampos = Mid(RTrim(xTabREG.Rows(0)("campotxt16") & "") & Space(14), 1, 14) & " " & RTrim(xTabREG.Rows(0)("campotxt24") & "")
+        w1s = ""
+        For z9 As Integer = 1 To 26 Step 5
+            w1s = w1s & Mid(wCampos, z9, 2) & " a " & Mid(wCampos, z9 + 2, 2)
+        Next
+        Return w1s
+    End Function
+
 End Module

@@ -357,6 +357,63 @@ Public Class MovimentoTestes
         Assert.Equal(20000L, Verbas(2, "N")(28))
         Assert.False(Verbas(1, "N").ContainsKey(28))
     End Sub
+    ' 3-I-3 with no layout yet: the import shows the standard layout (26 columns); the
+    ' registration typed again through line 8, Iniciar records the layout row.
+    <Fact>
+    Public Sub Importacao_3_I_3_layout_gravado()
+        Call Abrir_Menu_Principal()
+        Using Responder("OK")
+            Declara.Frm200x.Menu_Mov_Importar_Layout.PerformClick()
+        End Using
+        Dim wTela = Declara.Frm400x
+        Assert.Equal({"01 a 02", "03 a 04", "05 a 08", "09 a 14", "15 a 18", "19 a 26"}, {wTela.lbl405b.Text, wTela.lbl406b.Text, wTela.lbl407b.Text, wTela.lbl408b.Text, wTela.lbl409b.Text, wTela.lbl410b.Text})
+        Call Clicar(wTela.chk408)
+        Call Teclar(Declara.FrmTextox, "txtTexto", "09 a 14")
+        Assert.Equal("09 a 14", wTela.lbl408b.Text)
+        Using Responder("OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Call Fechar_Telas()
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 31 AND op2 = 1", "tabreg", "FOLHAnnn")
+        Assert.Equal({"0102 0304 0508", "0914 1518 1926"}, {CStr(Declara.xTabREG.Rows(0)("campotxt16")), CStr(Declara.xTabREG.Rows(0)("campotxt24"))})
+    End Sub
+
+    ' 3-I-1: the file chosen in FrmFile (one line: company 1, March 2024, ANA, verba 32, 150,00),
+    ' line 6 Gravação; the listing has no error and the movement is written with lote 33001.
+    <Fact>
+    Public Sub Importacao_3_I_1_movimento_gravado()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, campotxt16, campotxt24) VALUES (0, 31, 1, '0102 0304 0508', '0914 1518 1926')", "tabreg", "FOLHAnnn")
+        Dim wArquivo = IO.Path.Combine(Environment.CurrentDirectory, "movimento.txt")
+        IO.File.WriteAllText(wArquivo, "01032024000001003200015000" & vbCrLf)
+        Call Abrir_Menu_Principal()
+        Declara.Frm200x.Menu_Mov_Importar_Importar.PerformClick()
+        Dim wTela = Declara.Frm400x
+        Call Clicar(wTela.chk405)
+        Declara.FrmFilex.TxtArquivo.Text = wArquivo
+        Declara.FrmFilex.cmdFinal.PerformClick()
+        Assert.Equal(wArquivo, wTela.lbl405b.Text)
+        Call Clicar(wTela.chk406)
+        Using Responder("Sim", "OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Call Fechar_Telas()
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabmov WHERE registro = 1 AND verba = 32", "tabmov", "FOLHAnnn")
+        Assert.Equal({"15000", "33001"}, {CStr(Declara.xTabMOV.Rows(0)("valor")), CStr(Declara.xTabMOV.Rows(0)("lote"))})
+    End Sub
+
+    ' 3-I-2: the imported lotes (33001 and the PIS credit's 201009) erased, a typed one kept.
+    <Fact>
+    Public Sub Importacao_3_I_2_apaga_importados()
+        For Each wLote In {33001, 201009, 0}
+            Gravar("INSERT INTO tabmov (empresa, situacao, registro, folha, verba, folhatipo, folhaseq, complemento, qtd, valor, lote, origem) VALUES (1, 'A', 1, 202403, 32, 'N', 1, 0, 0, 1000, " & wLote & ", 'M')", "tabmov", "FOLHAnnn")
+        Next
+        Call Abrir_Menu_Principal()
+        Using Responder("Sim", "OK")
+            Declara.Frm200x.Menu_Mov_Importar_Cancelar_Ultima.PerformClick()
+        End Using
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabmov", "tabmov", "FOLHAnnn")
+        Assert.Equal({"0"}, Declara.xTabMOV.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("lote"))).ToArray())
+    End Sub
 End Class
 
 ''' <summary>The steps of the screens the menu opens, as a user does them.</summary>
