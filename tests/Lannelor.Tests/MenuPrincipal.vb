@@ -25,6 +25,8 @@ Public Module Menu_Principal
             Declara.Acesso_TabGrupoUSU = 0
         End If
         Declara.Frm200x = wMenu
+        ' The menu as the login leaves it, not unloaded by a first-time setup run before.
+        Declara.Frm200_Unload = 0
         ' The load's steps besides the checks.
         Declara.Qtd_Linhas_Papel = 95
         Declara.OK = 1
