@@ -61,13 +61,10 @@ Partial Module SR_Gravacao
 
         If ELselVerbas = 0 Then Call Preenche_Matriz_TabVERBA()
 
-        ' With no register row there is nothing to import; jump straight to hiding the form.
-        If xTabREG.Rows.Count <= 0 Then
+        ' Without the file there is nothing to import; jump straight to hiding the form.
+        If Not System.IO.File.Exists(FileNamex) Then
             GoTo Pula_Carga
         End If
-
-        ' localiza no registro
-        xRow_REG = xTabREG.Rows(0)
 
         ' Random-access record length comes from the fixed-size EscalaMP structure.
         ELREGS = Len(EscalaMP)
@@ -181,6 +178,8 @@ Partial Module SR_Gravacao
                 End If
             End If
 
+            ' This file has no verba nor quantity: their columns of the listing stay blank.
+            wwsNew(1) = "" : wwsNew(13) = ""
             Nova_Linha()
 
             mLinhas(ELmLinhas) = vCampoA & "      " & vMes & "/" & vAno & "   " & vRegistro & "-" & RTrim(Mid(mRegCAD(iv), 7, 20)) &

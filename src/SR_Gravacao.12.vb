@@ -78,11 +78,9 @@ Partial Module SR_Gravacao
             Call Preenche_Matriz_TabVERBA()
         End If
         '
-        '  SE TIVER REGISTRO NA TABELA REG
+        '  SE O ARQUIVO EXISTE (the file's columns are fixed below; no layout row is read)
         '
-        If xTabREG.Rows.Count > 0 Then
-            ' Only the first row of xTabREG is used; without any row nothing is read or written.
-            xRow_REG = xTabREG.Rows(0)
+        If System.IO.File.Exists(NomeArq) Then
 
             ' The record length passed to FileOpen is the size of MovImp, so each FileGet reads
             ' one whole fixed-width line.
@@ -205,8 +203,10 @@ Partial Module SR_Gravacao
                     End If
                 End If
 
-                ' The listing shows this line's own quantity, not the running total.
+                ' The listing shows this line's own quantity, not the running total, and the name
+                ' of the verba.
                 wwsNew(1) = Str(QTD)
+                wwsNew(13) = Mid(mVerbas(Val(ComplementoXX)), 45, 20)
 
                 Call Nova_Linha()
                 ' Name and verba columns are padded to 23 characters and the quantity is

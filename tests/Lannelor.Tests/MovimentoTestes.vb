@@ -414,6 +414,39 @@ Public Class MovimentoTestes
         Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabmov", "tabmov", "FOLHAnnn")
         Assert.Equal({"0"}, Declara.xTabMOV.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("lote"))).ToArray())
     End Sub
+    ' 3-E-1 and 3-E-2: the file chosen in FrmFile, Gravação; Madis writes the meals (verba 341)
+    ' of each employee, Escala MP the change of cost centre (tabreg 1/11) of its second record
+    ' (each file ends with a trailer record that is not read).
+    <Theory>
+    <InlineData("Madis")>
+    <InlineData("EscalaMP")>
+    Public Sub Importacao_especial_3_E_1_e_3_E_2(wImportacao As String)
+        Dim wArquivo = IO.Path.Combine(Environment.CurrentDirectory, wImportacao & ".txt")
+        If wImportacao = "Madis" Then
+            IO.File.WriteAllText(wArquivo, String.Join("", {"01", "01"}.Select(Function(q) "01" & "0000000000000002" & Space(6) & q & vbCrLf)) & "01" & New String("9"c, 24) & vbCrLf)
+        Else
+            Dim wLinha = Function(r As String) "001" & "01032024" & "0800" & r & "001001" & "01032024" & "31032024" & "001" & "1.01".PadRight(16) & "1.02".PadRight(16) & Space(48) & vbCrLf
+            IO.File.WriteAllText(wArquivo, wLinha("00000001") & wLinha("00000002") & wLinha("00000002"))
+        End If
+        Call Abrir_Menu_Principal()
+        If wImportacao = "Madis" Then Declara.Frm200x.Menu_Mov_ImportarEspecial_MadisRefeitorio.PerformClick() Else Declara.Frm200x.Menu_Mov_ImportarEspecial_EscalaMP.PerformClick()
+        Dim wTela = Declara.Frm400x
+        Call Clicar(wTela.chk405)
+        Declara.FrmFilex.TxtArquivo.Text = wArquivo
+        Declara.FrmFilex.cmdFinal.PerformClick()
+        Call Clicar(wTela.chk406)
+        Using Responder("Sim", "OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Call Fechar_Telas()
+        If wImportacao = "Madis" Then
+            Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabmov WHERE verba = 341", "tabmov", "FOLHAnnn")
+            Assert.Equal({"2", "2"}, {CStr(Declara.xTabMOV.Rows(0)("registro")), CStr(Declara.xTabMOV.Rows(0)("qtd"))})
+        Else
+            Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 1 AND op2 = 11", "tabreg", "FOLHAnnn")
+            Assert.Equal({"2", "20240301", "1.01", "1.02"}, {CStr(Declara.xTabREG.Rows(0)("registro")), CStr(Declara.xTabREG.Rows(0)("data1i")), CStr(Declara.xTabREG.Rows(0)("campotxt16")), CStr(Declara.xTabREG.Rows(0)("campotxt24"))})
+        End If
+    End Sub
 End Class
 
 ''' <summary>The steps of the screens the menu opens, as a user does them.</summary>
