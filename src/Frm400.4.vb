@@ -633,7 +633,7 @@ Partial Public Class Frm400
             LOAD_FrmLIST()
         End If
 
-        If Opcao = "MOV_IMP_IMP" Or Opcao = "MOV_IMPESP_MADISREFEITORIO" Or Opcao = "MOV_IMPESP_ESCALA_MP" Then
+        If Opcao = "MOV_IMP_IMP" Or Opcao = "MOV_IMPESP_MADISREFEITORIO" Or Opcao = "MOV_IMPESP_ESCALA_MP" Or Opcao = "MOV_IMPESP_COMISSAO" Then
             If chk406.Checked = True Then
                 lbl406b.Text = "Gravação: Se houver Erro(s) NÃO grava."
             Else

@@ -41,7 +41,7 @@ Partial Module SR_Gravacao
         Dim iContador As Integer = 0
         Dim xReg As String
 
-        If F10CliN = 690 Then xReg = "COMISSAO"
+        If F10CliN <> 801 Then xReg = "COMISSAO"
         If F10CliN = 801 Then xReg = "FARMACIA"
 
         xArquivo = Frm400x.lbl405b.Text
@@ -127,8 +127,9 @@ Partial Module SR_Gravacao
             Else
                 xRow_CAD = xTabCAD.Rows(0)
 
-                ' These verba codes must match the ones written to wws(4) in the import pass.
-                If F10CliN = 690 Then wVerba0 = "0015"
+                ' These verba codes must match the ones written to wws(4) in the import pass: the
+                ' pharmacy's for client 801, the commission (0015) for the others.
+                If F10CliN <> 801 Then wVerba0 = "0015"
                 If F10CliN = 801 Then wVerba0 = "0310"
 
                 wImportados = "0"
@@ -255,7 +256,7 @@ Partial Module SR_Gravacao
                                     wws(1) = Str(Empresa_Codigo)
                                     wws(2) = Str(xRow_CAD("registro"))
                                     wws(3) = Str(FolhaUSU)
-                                    If F10CliN = 690 Then wws(4) = "0015"
+                                    If F10CliN <> 801 Then wws(4) = "0015"
                                     If F10CliN = 801 Then wws(4) = "0310"
                                     wws(5) = FolhaUSU_Tipo
                                     ' folhaseq is stored zero-padded to two digits.

@@ -329,10 +329,7 @@ Partial Module SR_Preenche
                 P400_Linha(408, "Posição do Campo Matrícula", Mid(wLayout, 22, 7))
                 P400_Linha(409, "Posição do Campo Verba", Mid(wLayout, 29, 7))
                 P400_Linha(410, "Posição do Campo Quantidade", Mid(wLayout, 36, 7))
-            Case "MOV_IMPESP_COMISSAO"
-                P400_Padrao(False, False, False)
-                P400_Linha(405, "Arquivo para Importar", "** Localizar Manualmente")
-            Case "MOV_IMPESP_ESCALA_MP", "MOV_IMPESP_MADISREFEITORIO"
+            Case "MOV_IMPESP_ESCALA_MP", "MOV_IMPESP_MADISREFEITORIO", "MOV_IMPESP_COMISSAO"
                 P400_Padrao(False, False, False)
                 P400_Linha(405, "Arquivo para Importar", "** Localizar Manualmente")
                 P400_Linha(406, "Gravação", "Listagem para Verificação")

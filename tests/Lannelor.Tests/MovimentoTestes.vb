@@ -447,6 +447,25 @@ Public Class MovimentoTestes
             Assert.Equal({"2", "20240301", "1.01", "1.02"}, {CStr(Declara.xTabREG.Rows(0)("registro")), CStr(Declara.xTabREG.Rows(0)("data1i")), CStr(Declara.xTabREG.Rows(0)("campotxt16")), CStr(Declara.xTabREG.Rows(0)("campotxt24"))})
         End If
     End Sub
+    ' 3-E-3: the file of commissions by CPF chosen in FrmFile (ANA, R$ 123,45), Gravação; the
+    ' commission (verba 15) is written to ANA.
+    <Fact>
+    Public Sub Importacao_especial_3_E_3_comissao_pelo_CPF()
+        Dim wArquivo = IO.Path.Combine(Environment.CurrentDirectory, "comissao.txt")
+        IO.File.WriteAllText(wArquivo, "529.982.247-25 " & Space(3) & "000000012345" & vbCrLf)
+        Call Abrir_Menu_Principal()
+        Declara.Frm200x.Menu_Mov_ImportarEspecial_Comissao.PerformClick()
+        Dim wTela = Declara.Frm400x
+        Call Clicar(wTela.chk405)
+        Declara.FrmFilex.TxtArquivo.Text = wArquivo
+        Declara.FrmFilex.cmdFinal.PerformClick()
+        Call Clicar(wTela.chk406)
+        Using Responder("Sim", "OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Call Fechar_Telas()
+        Assert.Equal(12345L, Verbas(1, "N")(15))
+    End Sub
 End Class
 
 ''' <summary>The steps of the screens the menu opens, as a user does them.</summary>
