@@ -390,6 +390,13 @@ Partial Module SR_Preenche
                 P400_Linha(405, "Arquivo para Importar", "** Localizar Manualmente")
                 P400_Linha(406, "Gravação", "Listagem para Verificação")
                 P400_Linha(407, "Número do Lote", "33001")
+            Case "PONTO_PALAS_2021", "PONTOMAIS", "CORAL_CI_IMPORT", "MOV_IMP_NF_PREFEITURA"
+                P400_Padrao(False, False, False)
+                P400_Linha(405, "Arquivo para Importar", "** Localizar Manualmente")
+                P400_Linha(406, "Gravação", "Apenas Listagem - SEM GRAVAR")
+            Case "PE_CESTA"
+                P400_Padrao(False, False, False)
+                P400_Linha(406, "Gravação", "Apenas Listagem para Conferencia")
             Case "NF_TOMADOR_LISTAGEM"
                 P400_Padrao(False, False, True)
             Case "MOV_FIXO_INTERROMPER", "MOV_FIXO_LISTAGEM"

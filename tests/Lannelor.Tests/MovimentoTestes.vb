@@ -466,6 +466,55 @@ Public Class MovimentoTestes
         Call Fechar_Telas()
         Assert.Equal(12345L, Verbas(1, "N")(15))
     End Sub
+    ' 3-E-4 and 3-E-5: the file chosen in FrmFile, Gravação; Ponto Palas (a workbook: ANA with 2
+    ' absences, verba 132, and R$ 50,00 in verba 202) and PontoMais (the company's CNPJ, ANA, 10
+    ' hours of verba 80) write ANA's movement.
+    <Theory>
+    <InlineData("Palas")>
+    <InlineData("PontoMais")>
+    Public Sub Importacao_especial_3_E_4_e_3_E_5(wImportacao As String)
+        Dim wArquivo = IO.Path.Combine(Environment.CurrentDirectory, wImportacao & ".xml")
+        If wImportacao = "Palas" Then
+            IO.File.WriteAllText(wArquivo, "<?xml version=""1.0""?><Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet""><Worksheet ss:Name=""WorkSheet""><Table>" &
+                "<Row ss:Index=""2""><Cell ss:Index=""1""><Data ss:Type=""String"">ANA SOUZA</Data></Cell><Cell ss:Index=""2""><Data ss:Type=""Number"">1</Data></Cell>" &
+                "<Cell ss:Index=""5""><Data ss:Type=""String"">2</Data></Cell><Cell ss:Index=""8""><Data ss:Type=""String"">50,00</Data></Cell></Row></Table></Worksheet></Workbook>")
+        Else
+            IO.File.WriteAllText(wArquivo, "11222333000181" & "000001" & "0080" & "0000001000" & Space(8) & vbCrLf)
+        End If
+        Call Abrir_Menu_Principal()
+        If wImportacao = "Palas" Then Declara.Frm200x.Menu_Mov_ImportarEspecial_PontoPalas2021.PerformClick() Else Declara.Frm200x.Menu_Mov_ImportarEspecial_PontoMais.PerformClick()
+        Dim wTela = Declara.Frm400x
+        Call Clicar(wTela.chk405)
+        Declara.FrmFilex.TxtArquivo.Text = wArquivo
+        Declara.FrmFilex.cmdFinal.PerformClick()
+        Call Clicar(wTela.chk406)
+        Assert.Equal("GRAVAR no Lannelor", wTela.lbl406b.Text)
+        Using Responder("Sim", "OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Call Fechar_Telas()
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabmov WHERE registro = 1 ORDER BY verba", "tabmov", "FOLHAnnn")
+        Dim wMov = String.Join(" ", Declara.xTabMOV.Rows.Cast(Of DataRow).Select(Function(r) r("verba") & ":" & r("qtd") & "/" & r("valor")))
+        Assert.Equal(If(wImportacao = "Palas", "132:2/0 202:0/5000", "80:1000/0"), wMov)
+    End Sub
+
+    ' 3-E-8: the food basket (R$ 132,14, no absence last month) of the employees of union 2 (ANA),
+    ' written in verba 1036 with line 6.
+    <Fact>
+    Public Sub Importacao_especial_3_E_8_cesta_basica()
+        Gravar("UPDATE tabcad SET sindicatow = 2 WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Call Abrir_Menu_Principal()
+        Declara.Frm200x.Menu_Mov_ImportarEspecial_PE_Cesta.PerformClick()
+        Dim wTela = Declara.Frm400x
+        Call Clicar(wTela.chk406)
+        Assert.Equal("Listagem com GRAVAÇÃO", wTela.lbl406b.Text)
+        Using Responder("OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Call Fechar_Telas()
+        Assert.Equal(New Dictionary(Of Integer, Long) From {{1036, 13214}}, Verbas(1, "N"))
+        Assert.Empty(Verbas(2, "N"))
+    End Sub
 End Class
 
 ''' <summary>The steps of the screens the menu opens, as a user does them.</summary>
