@@ -412,8 +412,6 @@ Public Class FrmTexto
                         wwsNew(102) = wd
                         SQLTEXTO = "UPDATE tabreg SET data1f = " & w1s & " WHERE registro = " & Str(Acesso_TabCAD) & " AND os = " & Str(w1)
                         ACCESS_DATASET(SQLTEXTO, "tabreg", "FOLHAnnn")
-                        ZeroAntes(xRow_TABTAB.Item("acesso"), 6)
-                        PONTUA(Val(CampoNumero), 2)
                         Gravacao_LOG(wwTimer3x, Acesso_TabCAD, "Data Retorno Alterada de " & wwsNew(101) & " para " & wwsNew(102) & " no Afastamento OS = " & Str(w1))
                     End If
                 Else
@@ -647,6 +645,15 @@ Public Class FrmTexto
             If ERRO <> "E" Then
                 Frm400x.lbl406b.Text = FrmTextox.txtTexto.Text
             End If
+        End If
+
+        ' 9-1: the answer of the chosen line of FrmPara (code in columns 1-4, company in 35-40).
+        If Opcao1(ELop) = "PARAMETRO_ALTERA" Then
+            ELop = ELop - 1
+            SQLTEXTO = "UPDATE tabparat SET resposta = ? WHERE codigo = ? AND empresa = ?"
+            Gravacao_BANCODADOS(SQLTEXTO, "tabparat", "folhafix", RTrim(txtTexto.Text), Val(Mid(FrmParax.ListPara.Text, 1, 4)), Val(Mid(FrmParax.ListPara.Text, 35, 6)))
+            Preenche_Frmpara_ListPara()
+            FrmParax.Focus()
         End If
 
         If Opcao1(ELop) = "EMPRESA_ESOCIAL_PROCESSO_FAP" Then 'AC-1133

@@ -245,7 +245,7 @@ Partial Module SR_LOAD
 
             Case "SINDICATOS"
                 Acesso_TabSIND = 0
-                Preenche_Matriz_TabSind("ATIVOS")
+                Preenche_Matriz_TabSind(IIf(Opcao = "CAD_SIND_REA", "DESATIVADOS", "ATIVOS"))
                 LFL_Matriz(mSindicatos, ElSind)
 
             Case "FUNCOES", "LINHA=37"
@@ -253,7 +253,7 @@ Partial Module SR_LOAD
                 LFL_Matriz(mFUNCAO, ELFuncao)
 
             Case "HORARIO"
-                Preenche_Matriz_Hora("ATIVOS")
+                Preenche_Matriz_Hora(IIf(Opcao = "CAD_HORA_REA", "DESATIVADOS", "ATIVOS"))
                 LFL_Matriz(mHora, ELHora)
 
             Case "TABTAB", "tabtab"
@@ -471,7 +471,7 @@ Partial Module SR_LOAD
                 LFL_Itens("1 - SALÁRIOS: desfazer aumentos de salário gravados nesta folha")
 
             Case "QUALITY-TIPO"
-                LFL_Itens("1 - FOLHA", "2 - FÉRIAS", "3 - RESCISÃO")
+                LFL_Itens("N - FOLHA", "A - ADIANTAMENTO", "F - FÉRIAS", "R - RESCISÃO", "1 - 13o SALÁRIO", "7 - FGTS", "I - INSS", "S - 152 SINDICATO", "P - PENSÃO")
 
             Case "ESPACO_ENTRE_LINHAS"
                 LFL_Itens("0 - SEM ESPAÇO entre as Linhas", "1 - UMA linha em branco entre os Registros", "2 - DUAS linhas em branco entre os Registros", "3 - Linha TRACEJADA entre os Registros")
@@ -514,7 +514,7 @@ Partial Module SR_LOAD
                 LFL_Itens("1 - Aumento Integral", "2 - Aumento Proporcional aos Meses Trabalhados", "3 - Sem Aumento")
 
             Case "AVISO_PREVIO=QUEM"
-                LFL_Itens("1 - Empresa", "2 - Funcionário", "3 - Acordo entre as Partes (art. 484-A da CLT)")
+                LFL_Itens("E - Empresa", "F - Funcionário", "A - Acordo entre as Partes (art. 484-A da CLT)")
 
             Case "TIPOSALARIO"
                 LFL_Itens("M - Mensalista", "H - Horista", "D - Diarista", "S - Semanalista", "Q - Quinzenalista", "T - Tarefeiro", "C - Comissionista")
