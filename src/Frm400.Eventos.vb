@@ -186,6 +186,8 @@ Partial Public Class Frm400
         If Opcao = "RESCISAO_GRRF" And nLinha = 410 Then wPasso = "RESCISAO_GRRF_LOCAL_GRAVA"
         If Mid(Opcao, 1, 26) = "RESCISAO_SEGURO_DESEMPREGO" And nLinha = 412 Then wPasso = "SD_WEB_LOCAL_GRAVA"
         If Opcao = "ROTINA_ANUAL_RAIS" And nLinha = 417 Then wPasso = "FRM400_RAIS_VERBA106"
+        ' 3-I-3: the columns of the quantity field, as FrmTexto's MOV_IMP_LAYOUT step reads them.
+        If Opcao = "MOV_IMP_LAYOUT" And nLinha = 410 Then wPasso = "MOV_IMP_LAYOUT_QTD"
         ' Relatórios (menu 6): the verbas and totals of the n Verbas listing are typed.
         If Opcao = "RELATO_nVERBAS" And (nLinha = 410 Or nLinha = 412) Then wPasso = "LINHA=" & CStr(nLinha - 400)
 
@@ -333,7 +335,9 @@ Partial Public Class Frm400
             Case Opcao = "EVENTOS_TRANSFERENCIA"
                 Call Teste_Erro_Frm400_EVENTOS_TRANSFERENCIA(999)
                 If ERRO <> "E" Then Call Gravacao_Transferencia_Funcionario_Entre_Empresas()
-            Case Opcao = "MOV_DISSIDIO_DIF" : Call Gravacao_TabMOV_Dissidio_Diferenca()
+            Case Opcao = "MOV_DISSIDIO_DIF"
+                Call Teste_Erro_Frm400_MOV_DISSIDIO_DIF(999)
+                If ERRO <> "E" Then Call Gravacao_TabMOV_Dissidio_Diferenca()
             Case Opcao = "EVENTOS_SALARIOS_GRUPO"
                 Call Teste_Erro_Frm400_EVENTOS_SALARIOS_GRUPO(999)
                 If ERRO <> "E" Then Call Gravacao_Salarios_CBO()
@@ -384,6 +388,8 @@ Partial Public Class Frm400
             Case Opcao = "CALC_ADIANTA_LISTA" : Call Imprimir_Adiantamento_Listagem()
             Case Opcao = "CALCULO_VISUALIZA" : Call EvitaDUP_Calculo_Visualiza()
             Case Opcao = "CAD_OUTRASFONTES_LISTAGEM" : Call Imprimir_OutrasFontes_Listagem()
+            Case Opcao = "NF_TOMADOR_LISTAGEM" : Call Imprimir_NF_Tomador_Listagem()
+            Case Opcao = "MOV_IMP_LAYOUT" : Call Gravacao_TabREG_Layout_Importacao()
 
             '----- Relatórios (menu 6): the report routines of SR_Imprimir.25 to 27
             Case Opcao = "RELATO_DARF_PIS", Opcao = "RELATO_DARF_SALARIO" : Call Imprimir_Relato_DARF()

@@ -154,6 +154,11 @@ Partial Public Class FrmList
                 FrmOutrasFontesx.Focus()
                 GoTo SAI_Rotina
 
+            Case "NF_TOMADOR"
+                FrmListx.Hide()
+                Call Preenche_FrmFun5_NF_Tomador(wItens(0))
+                GoTo SAI_Rotina
+
             Case "MOV_FIXO_INTERROMPER"
                 ' The fixed movements marked stop from this payroll on.
                 For Each wItem As String In wItens
@@ -500,6 +505,14 @@ Partial Public Class FrmList
         If wPasso = "MOV_DISSIDIO_DIF" Then
             ' The base payroll of the dissídio (3-D, line 6).
             Frm400x.lbl406b.Text = Preenche_Folha_Origem(wItens(0))
+            ELop -= 1
+            Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
+        If wPasso = "MOV_DISSIDIO_DIF = VERBA NAO" Then
+            ' The verbas left out of the dissídio (line 7), as 4-digit codes one space apart.
+            Frm400x.lbl407b.Text = String.Join(" ", wItens.Select(Function(i) Mid(i, 1, 4)))
             ELop -= 1
             Call Lista_Volta_Frm400()
             GoTo SAI_Rotina
