@@ -363,6 +363,9 @@ Partial Public Class Frm400
             Case Opcao = "CALC_ADIANTA_APAGAR" : Call Calculo_Adiantamento_Apagar()
             Case Opcao = "RESCISAO_HOMOLOGNET" : Call Gravacao_HomologNet_XML()
 
+            '----- Conexões (7) e Diversos (9)
+            Case Opcao = "BANCO_CREDITO" : Call Gravacao_BANCO_Credito()
+
             '----- eSocial
             Case Opcao = "EVENTOS_ESOCIAL_NAO_PERIODICOS", Opcao = "EVENTOS_ESOCIAL_NAO_PERIODICOS_1005", Opcao = "EVENTOS_ESOCIAL_EMPRESA_ALTERAR"
                 Call SR_eS_Gravacao.Gravacao_eSocial_XML_NAO_Periodicos()

@@ -264,6 +264,14 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        '----- Conexões (7-1-1): o banco pagador (linha 5) e o líquido a creditar (linha 9)
+        If wPasso = "BANCO_CREDITO" Or wPasso = "BANCO_CREDITO_LIQUIDO" Then
+            If wPasso = "BANCO_CREDITO" Then Frm400x.lbl405b.Text = RTrim(Mid(wItens(0), 1, 200)) Else Frm400x.lbl409b.Text = RTrim(Mid(wItens(0), 1, 200))
+            ELop -= 1
+            Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
         If wPasso = "FRM400_CLASSIFICA" Then
             Frm400x.lbl401b.Text = RTrim(wItens(0))
             ELop -= 1

@@ -117,6 +117,133 @@ Partial Module SR_Gravacao
 
     End Sub
 
+    ''' <summary>
+    ''' Segment A, the credit of one employee (xRow_CAD) in his account (tabcad banco_*w) of the
+    ''' paying bank: the value (cents) in ww1(101), the date of the credit of line 6.
+    ''' </summary>
+    Public Sub Gravacao_BANCO_Arquivo_Credito_CNAB240_SegmentoA()
+
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_BANCO_Arquivo_Credito_CNAB240_SegmentoA"
+
+        ZeroAntes(nBanco, 3)
+        CNAB240SegA.Banco = CampoZero
+        CNAB240SegA.Lote = "0001"
+        CNAB240SegA.TipoRegistro = "3"
+
+        NumSeq = NumSeq + 1
+        ZeroAntes(NumSeq, 5)
+        CNAB240SegA.NumSEQ = CampoZero
+        CNAB240SegA.CodSegmento = "A"
+        CNAB240SegA.TipoMov = "0"
+        CNAB240SegA.CodInstrucaoMOV = "00"
+        ' Credit in an account of the paying bank itself.
+        CNAB240SegA.CamaraCompensacao = "000"
+        ZeroAntes(Val(xRow_CAD("banco_numerow") & ""), 3)
+        CNAB240SegA.Banco1 = CampoZero
+        Texto_NumeroTotal(xRow_CAD("banco_agenciaw"))
+        ZeroAntes(Val(CampoNumero), 5)
+        wwsNew(1) = CampoZero & Left(Trim(xRow_CAD("banco_agenciadvw") & "") & " ", 1)
+        Texto_NumeroTotal(xRow_CAD("banco_contaw"))
+        ZeroAntes(Val(CampoNumero), 12)
+        CNAB240SegA.Agencia_Conta = wwsNew(1) & CampoZero & Left(Trim(xRow_CAD("banco_contadacw") & "") & " ", 1) & " "
+        Troca_Cedilha_Acento(UCase(Trim(xRow_CAD("nome") & "")))
+        CNAB240SegA.Nome = Left(wwsNew(1) & Space(30), 30)
+        ZeroAntes(xRow_CAD("registro"), 6)
+        CNAB240SegA.NumDOC = Left(CampoZero & Space(20), 20)
+        Texto_NumeroTotal(Frm400x.lbl406b.Text)
+        CNAB240SegA.DataPAG = Left(CampoNumero & "00000000", 8)
+        CNAB240SegA.MoedaTipo = "BRL"
+        CNAB240SegA.MoedaQTD = New String("0"c, 15)
+        ZeroAntes(ww1(101), 15)
+        CNAB240SegA.ValorPG = CampoZero
+        ' Our number, real date and value (the bank's), information and purposes.
+        CNAB240SegA.Brancos95 = Space(20) & "00000000" & New String("0"c, 15) & Space(52)
+        CNAB240SegA.Avisa = "0"
+        CNAB240SegA.Brancos10 = Space(10)
+        CNAB240SegA.Final = vbCrLf
+
+        TotalQtdRegsLote = TotalQtdRegsLote + 1
+        TotalValorLote = TotalValorLote + ww1(101)
+        TotalValorTotal = TotalValorTotal + ww1(101)
+
+        FilePut(30, CNAB240SegA)
+
+        ELLocal = ELLocal - 1
+        If ELLocal < 0 Then ELLocal = 0
+
+    End Sub
+
+    ''' <summary>
+    ''' Crédito na Conta (7-1-1): the CNAB 240 file of the paying bank of line 5 (the company's
+    ''' account of tabreg 25) in the folder of line 7 (the name of line 11), with a segment A and
+    ''' the address segment B for each employee (lines 2 and 3, or all) whose account is in that
+    ''' bank and who has the net pay of line 9 (1 payroll, 2 vacations, 4 and 5 the advances of
+    ''' verbas 161 and 162, 6 termination). An account without number cancels the file.
+    ''' </summary>
+    Public Sub Gravacao_BANCO_Credito()
+
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_BANCO_Credito"
+
+        Dim wTabCAD As DataTable
+        Dim wTipo As Integer = Val(Mid(Frm400x.lbl409b.Text, 1, 1))
+        Dim wQtd As Integer = 0
+
+        nBanco = Val(Mid(Frm400x.lbl405b.Text, 1, 3))
+        nTabREG = 0
+        Call Leitura_TabREG("0", "25", CStr(nBanco), "", "", "", "", "", "", "", "", "", "acesso DESC")
+        If nBanco = 0 Or xTabREG.Rows.Count = 0 Then
+            Call MSGBOX_ROTINA("2000", "Escolha na Linha 5 o Banco Pagador com a Conta da Empresa cadastrada (Menu 1-7-P)")
+            GoTo Gravacao_BANCO_Credito_FIM
+        End If
+        xRow_REG = xTabREG.Rows(0)
+
+        Erros_Contador = 0
+        TotalValorTotal = 0
+        Call Gravacao_BANCO_Arquivo_Credito_CNAB240_Header()
+        If ERRO = "E" Then GoTo Gravacao_BANCO_Credito_FIM
+        Call Gravacao_BANCO_Arquivo_Credito_CNAB240_Header_Lote()
+
+        Call ACCESS_DATASET("SELECT * FROM tabcad WHERE banco_numerow = ? ORDER BY registro", "tabcad", "FOLHAnnn", nBanco)
+        wTabCAD = xTabCAD
+        For wLinha As Integer = 0 To wTabCAD.Rows.Count - 1
+            xRow_CAD = wTabCAD.Rows(wLinha)
+            If ELselREG > 0 And Not mselREG.Skip(1).Take(ELselREG).Contains(Val(xRow_CAD("registro"))) Then Continue For
+
+            ww1(101) = 0
+            If wTipo = 1 Or wTipo = 2 Or wTipo = 6 Then
+                Call Leitura_TabTotal(xRow_CAD("registro"), FolhaUSU, 0, Mid("NF   R", wTipo, 1), "")
+                If xTabTOTAL.Rows.Count > 0 Then ww1(101) = xTabTOTAL.Rows(0)("valor_liquido")
+            ElseIf wTipo = 4 Or wTipo = 5 Then
+                Call Leitura_TABMOV(0, 0, xRow_CAD("registro"), FolhaUSU, FolhaUSU, 157 + wTipo, "", 0, "", -1, "")
+                If xTabMOV.Rows.Count > 0 Then ww1(101) = xTabMOV.Rows(0)("valor")
+            End If
+            If ww1(101) <= 0 Then Continue For
+
+            If Val(xRow_CAD("banco_contaw") & "") = 0 Then
+                Erros_Contador = Erros_Contador + 1
+                Call ZeroAntes(xRow_CAD("registro"), 6)
+                MsgBox("Funcionário " & CampoZero & " - " & RTrim(xRow_CAD("nome")) & " SEM Número da Conta", MsgBoxStyle.Information, "Mensagem 10574: GRAVAÇAO ARQUIVO PARA BANCO")
+                Continue For
+            End If
+            Call Gravacao_BANCO_Arquivo_Credito_CNAB240_SegmentoA()
+            Call Gravacao_BANCO_Arquivo_Credito_CNAB240_SegmentoB()
+            wQtd = wQtd + 1
+        Next
+
+        Call Gravacao_BANCO_Arquivo_Credito_CNAB240_Trailler_Lote()
+        If Erros_Contador = 0 Then
+            w1 = wQtd
+            Call Gravacao_BANCO_Arquivo_Credito_CNAB240_Trailler()
+            Call Gravacao_LOG(wwTimer3x, 0, "Arquivo de Crédito gravado: " & Arquivo)
+        End If
+        FileClose(30)
+
+Gravacao_BANCO_Credito_FIM:
+        ELLocal = ELLocal - 1
+        If ELLocal < 0 Then ELLocal = 0
+
+    End Sub
+
     Public Sub Gravacao_BANCO_Arquivo_Credito_CNAB240_SegmentoP()
 
         ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_BANCO_Arquivo_Credito_CNAB240_SegmentoP"

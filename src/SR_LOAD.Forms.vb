@@ -502,7 +502,7 @@ Partial Module SR_LOAD
                 LFL_Itens("1 - Em todas as Folhas", "2 - Apenas na Folha Atual", "3 - Apenas nas Férias", "4 - Apenas no 13º Salário")
 
             Case "LIQUIDO"
-                LFL_Itens("1 - Líquido da Folha", "2 - Líquido do Adiantamento", "3 - Líquido das Férias", "4 - Líquido do 13º Salário", "5 - Líquido da Rescisão")
+                LFL_Itens("1 - Líquido da Folha", "2 - Líquido das Férias", "4 - Adiantamento Salarial (Verba 161)", "5 - Adiantamento Salarial 2 (Verba 162)", "6 - Líquido da Rescisão")
 
             Case "TOTAIS"
                 LFL_Itens("01 - Total de Proventos", "02 - Total de Descontos", "03 - Líquido", "04 - Base do INSS", "05 - Base do FGTS", "06 - Valor do FGTS", "07 - Base do IRRF")

@@ -300,6 +300,7 @@ Partial Module SR_Preenche
                 P400_Linha(407, "Local do Arquivo de Crédito", "C:\001\")
                 P400_Linha(408, "Número da Remessa", "")
                 P400_Linha(409, "Líquido a Creditar", "1 - Líquido da Folha")
+                P400_Linha(411, "Nome do Arquivo de Crédito", "CREDITO_" & CStr(FolhaUSU) & ".REM")
             Case "GRAVACAO_SODEXO"
                 P400_Padrao(False, True, False)
                 P400_Linha(406, "SODEXO - Data da Entrega", "")

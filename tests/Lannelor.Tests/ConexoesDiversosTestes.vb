@@ -14,6 +14,8 @@ Public Class ConexoesDiversosTestes
             Call Calcular_Folha()
         End Using
         Declara.ERRO = ""
+        ' The day of the start (ddmmaaaa), which the files' names and dates take.
+        Declara.HOJE = Format(Now, "ddMMyyyy")
         Menu = Abrir_Menu_Principal()
     End Sub
 
@@ -30,7 +32,11 @@ Public Class ConexoesDiversosTestes
     Private Shared Sub Digitar(wTexto As String)
         Declara.FrmTextox.txtTexto.Text = wTexto
         Call Tecla(Declara.FrmTextox, "txtTexto", ChrW(13))
-        Call Esperar_Tela()
+        ' FrmTexto's timer (a second) takes it; a loaded machine may need more than one wait.
+        For wEspera As Integer = 1 To 5
+            Call Esperar_Tela()
+            If Declara.Resposta <> 10301 Then Exit For
+        Next
     End Sub
 
     Private Shared Function Campo(wLinha As String, wInicio As Integer, wFim As Integer) As String
@@ -301,5 +307,60 @@ Public Class ConexoesDiversosTestes
                       "2202//000000000000000", "/3202/000000000000000"}, wLancamentos)
         Assert.Equal("31032024" & "202403N".PadRight(20) & "0001".PadRight(10), Campo(wLinhas(0), 1, 38))
         Assert.StartsWith("0001 SALARIO MES 03/2024", Campo(wLinhas(0), 144, 393))
+    End Sub
+
+    ' 7-1-1: the CNAB 240 file of the paying bank chosen in line 5, a credit (segment A) and the
+    ' address (B) of each employee with his account there, of the payroll's net pay.
+    <Fact>
+    Public Sub Credito_na_Conta_pelo_menu_grava_o_arquivo_CNAB240_do_banco()
+        Gravar("INSERT INTO tabbanco (banco_nome, banco_numero) VALUES ('BANCO DO BRASIL', 1)", "tabbanco", "lannelorx")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, campotxt16, campotxt24, comentario) VALUES (0, 25, 1, '001 01234 5', '1 000000123456 7', '000123456')", "tabreg", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET banco_numerow = 1, banco_agenciaw = '4321', banco_agenciadvw = '0', banco_contaw = '98765', banco_contadacw = '1' WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET banco_numerow = 1, banco_agenciaw = '4321', banco_agenciadvw = '0', banco_contaw = '55555', banco_contadacw = '2' WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_BANCOS_Credito.PerformClick()
+        End Using
+        Linha(405)
+        Escolher_na_Lista("001 - ")
+        Linha(406)
+        Digitar("05042024")
+        IO.Directory.CreateDirectory("C:\BANCO\")
+        Linha(407)
+        Digitar("C:\BANCO\")
+        Linha(408)
+        Digitar("17")
+        Using Responder("OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinhas() As String = IO.File.ReadAllLines("C:\BANCO\CREDITO_202403.REM")
+        Assert.Equal({"0", "1", "3A", "3B", "3A", "3B", "5", "9"}, wLinhas.Select(Function(l) Campo(l, 8, 8) & If(Campo(l, 8, 8) = "3", Campo(l, 14, 14), "")).ToArray())
+        Assert.Equal("00100000         2" & "11222333000181" & "000123456".PadRight(20) & "01234" & "5" & "000000123456" & "7", Campo(wLinhas(0), 1, 71))
+        Assert.Equal("000017", Campo(wLinhas(0), 158, 163))
+        ' ANA: bank, agency and account, name, her registration, date and value of the net pay.
+        Assert.Equal("0010001300001A000000001" & "043210" & "000000098765" & "1 " & "ANA SOUZA".PadRight(30) & "000001".PadRight(20) & "05042024" & "BRL" & New String("0"c, 15) & "000000000414604", Campo(wLinhas(2), 1, 134))
+        Assert.Equal("000000000196252", Campo(wLinhas(4), 120, 134))
+        Assert.Equal("52998224725", Campo(wLinhas(3), 22, 32))
+        ' Lot trailer: 6 records (its header, 4 segments and itself) and the sum; file trailer: 8.
+        Assert.Equal("00100015         000006" & "000000000000610856", Campo(wLinhas(6), 1, 41))
+        Assert.Equal("00199999         000001000008", Campo(wLinhas(7), 1, 29))
+    End Sub
+
+    ' An employee of the paying bank with net pay but no account number: told, and no file left.
+    <Fact>
+    Public Sub Credito_na_Conta_sem_numero_da_conta_cancela_o_arquivo()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, campotxt16, campotxt24, comentario) VALUES (0, 25, 1, '001 01234 5', '1 000000123456 7', '000123456')", "tabreg", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET banco_numerow = 1, banco_agenciaw = '4321', banco_contaw = '98765' WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET banco_numerow = 1, banco_agenciaw = '4321', banco_contaw = '' WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_BANCOS_Credito.PerformClick()
+        End Using
+        Declara.Frm400x.lbl405b.Text = "001 - BANCO DO BRASIL"
+        Declara.Frm400x.lbl407b.Text = "C:\BANCO\"
+        IO.Directory.CreateDirectory("C:\BANCO\")
+        Using Responder("OK", "OK", "OK")
+            Call SR_Gravacao.Gravacao_BANCO_Credito()
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("BRUNO LIMA SEM Número da Conta"))
+        Assert.False(IO.File.Exists("C:\BANCO\CREDITO_202403.REM"))
     End Sub
 End Class
