@@ -2508,19 +2508,31 @@ SAI_Rotina:
         Call Zipar()
     End Sub
 
+    ''' <summary>
+    ''' The security copies of this client, newest first, found as Gravacao_COPIA_SEGURANCA writes
+    ''' them: the folder's name and the copy's name make one path (a file in that folder on
+    ''' Windows, a file of that whole name where \ is no separator).
+    ''' </summary>
+    Private Function Menus_Copias(ByVal wPasta As String) As List(Of System.IO.FileInfo)
+        Dim wModelo As String = System.IO.Path.GetFullPath(wPasta & "X.zip")
+        Dim wPrefixo As String = Mid(System.IO.Path.GetFileName(wModelo), 1, Len(System.IO.Path.GetFileName(wModelo)) - Len("X.zip"))
+        Dim wArquivos As New List(Of System.IO.FileInfo)
+        For Each wNome As String In System.IO.Directory.GetFiles(System.IO.Path.GetDirectoryName(wModelo))
+            If System.IO.Path.GetFileName(wNome).StartsWith(wPrefixo) And UCase(Microsoft.VisualBasic.Right(wNome, 4)) = ".ZIP" Then wArquivos.Add(New System.IO.FileInfo(wNome))
+        Next
+        wArquivos.Sort(Function(a, b) b.LastWriteTime.CompareTo(a.LastWriteTime))
+        Return wArquivos
+    End Function
+
     Private Sub cmdCopia10_Verifica_Click(sender As Object, e As EventArgs) Handles cmdCopia10_Verifica.Click
         ' "Copia10 - Verifica": the copies kept for this client, newest first.
         Dim wPasta As String = "C:\Lannelor\ARQUIVOS\COPIA\CONGELADA\" & F10Cliente & "\"
-        Dim wArquivos As New List(Of System.IO.FileInfo)
-        If Not System.IO.Directory.Exists(wPasta) Then
+        Dim wArquivos As List(Of System.IO.FileInfo) = Menus_Copias(wPasta)
+        If wArquivos.Count = 0 Then
             wwsNew(1) = wPasta
             Call MSGBOX_ROTINA("0032", "Cópias de Segurança")
             Exit Sub
         End If
-        For Each wNome As String In System.IO.Directory.GetFiles(wPasta, "*.zip")
-            wArquivos.Add(New System.IO.FileInfo(wNome))
-        Next
-        wArquivos.Sort(Function(a, b) b.LastWriteTime.CompareTo(a.LastWriteTime))
         Cabec0 = 0
         Cabec1 = "Cópias de Segurança em " & wPasta
         Cabec2 = "DATA       HORA        TAMANHO  ARQUIVO"
@@ -2530,7 +2542,7 @@ SAI_Rotina:
         Pagina = 0
         For Each wArq As System.IO.FileInfo In wArquivos
             Call Nova_Linha()
-            mLinhas(ELmLinhas) = Format(wArq.LastWriteTime, "dd/MM/yyyy HH:mm") & Space(12 - Len(CStr(wArq.Length))) & CStr(wArq.Length) & "  " & wArq.Name
+            mLinhas(ELmLinhas) = Format(wArq.LastWriteTime, "dd/MM/yyyy HH:mm") & Space(12 - Len(CStr(wArq.Length))) & CStr(wArq.Length) & "  " & Mid(wArq.Name, InStrRev(wArq.Name, "\") + 1)
         Next
         Call Nova_Linha()
         mLinhas(ELmLinhas) = Space(10) & ">>  Total de Cópias: " & Str(wArquivos.Count)
@@ -2554,17 +2566,11 @@ SAI_Rotina:
 
     Private Sub cmdLimpaCopias_Click(sender As Object, e As EventArgs) Handles cmdLimpaCopias.Click
         ' "Limpa Cópias": only the 10 newest copies of the client are kept.
-        Dim wPasta As String = "C:\Lannelor\ARQUIVOS\COPIA\CONGELADA\" & F10Cliente & "\"
-        Dim wArquivos As New List(Of System.IO.FileInfo)
-        If Not System.IO.Directory.Exists(wPasta) Then Exit Sub
-        For Each wNome As String In System.IO.Directory.GetFiles(wPasta, "*.zip")
-            wArquivos.Add(New System.IO.FileInfo(wNome))
-        Next
+        Dim wArquivos As List(Of System.IO.FileInfo) = Menus_Copias("C:\Lannelor\ARQUIVOS\COPIA\CONGELADA\" & F10Cliente & "\")
         If wArquivos.Count <= 10 Then
             Call MSGBOX_ROTINA("0090", "Existem apenas " & Str(wArquivos.Count) & " Cópias - Nenhuma Apagada")
             Exit Sub
         End If
-        wArquivos.Sort(Function(a, b) b.LastWriteTime.CompareTo(a.LastWriteTime))
         Call MSGBOX_ROTINA("1022", Str(wArquivos.Count - 10) & " Cópias de Segurança mais Antigas")
         If Resposta <> vbYes Then Exit Sub
         For z1 = 10 To wArquivos.Count - 1

@@ -363,4 +363,35 @@ Public Class ConexoesDiversosTestes
         Assert.Contains(Mensagens, Function(m) m.Contains("BRUNO LIMA SEM Número da Conta"))
         Assert.False(IO.File.Exists("C:\BANCO\CREDITO_202403.REM"))
     End Sub
+
+    ' cmdCopiaNova then cmdCopia10_Verifica: the copy just made is listed (found where it is
+    ' written) and printed.
+    <Fact>
+    Public Sub Copia10_Verifica_lista_a_copia_feita()
+        Using Responder("OK", "OK")
+            Menu.cmdCopiaNova.PerformClick()
+        End Using
+        Dim wCopia As String = Declara.wwsNew(202)
+        Using Responder("OK")
+            Menu.cmdCopia10_Verifica.PerformClick()
+        End Using
+        Dim wTexto As String = Imprimir_em_PDF()
+        Assert.Contains(wCopia, wTexto)
+        Assert.Contains("Total de Cópias: 1", wTexto)
+    End Sub
+
+    ' cmdLimpaCopias: of 12 copies the 10 newest stay.
+    <Fact>
+    Public Sub Limpa_Copias_deixa_as_10_mais_novas()
+        For wDia As Integer = 1 To 12
+            Dim wCopia As String = "C:\Lannelor\ARQUIVOS\COPIA\CONGELADA\999999\Lannelor_999999_202401" & Format(wDia, "00") & "_120000.zip"
+            IO.File.WriteAllText(wCopia, "copia")
+            IO.File.SetLastWriteTime(wCopia, New Date(2024, 1, wDia, 12, 0, 0))
+        Next
+        Using Responder("Sim", "OK")
+            Menu.cmdLimpaCopias.PerformClick()
+        End Using
+        Dim wFicam = IO.Directory.GetFiles(".", "*.zip").Select(Function(f) Right(f, 19)).OrderBy(Function(f) f).ToArray()
+        Assert.Equal(Enumerable.Range(3, 10).Select(Function(d) "202401" & Format(d, "00") & "_120000.zip").ToArray(), wFicam)
+    End Sub
 End Class

@@ -100,14 +100,18 @@ Public Class ProgramasExternosTestes
     End Sub
 
     <Fact>
-    Public Sub Copia10_Teste_empacota_pelo_WinRAR_as_bases_da_pasta_copia1()
-        Gravar("INSERT INTO tabcad (situacao, registro, nome) VALUES ('A', 1, 'ANA SOUZA')", "tabcad", "FOLHAnnn")
+    Public Sub Copia10_Teste_empacota_pelo_WinRAR_as_bases()
+        Call Empresa_com_Dois_Funcionarios()
         Call SR_BancoDados_2022.BANCODADOS_FECHAR_2022("S", "S", "S")
-        IO.File.Copy(Declara.Base_Local & "\F999999_0001.ACCDB", "c:\lannelor\arquivos\copia1\F999999_0001.ACCDB")
         Call Executar("bash", """" & IO.Path.Combine(Raiz(), "scripts", "layout.sh") & """")
 
-        ' Frm200's "Copia10 = TESTE": WinRAR started without waiting; the archive gets ".rar".
-        Call SR_Zip.Zipar()
+        ' Frm200's "Copia10 = TESTE": WinRAR started without waiting on the bases where they are;
+        ' the archive gets ".rar".
+        ' (Its designer hides the button; it is clicked as if shown.)
+        Dim wMenu As Frm200 = Abrir_Menu_Principal()
+        wMenu.cmdCopia10Teste.Visible = True
+        wMenu.cmdCopia10Teste.PerformClick()
+        Call Fechar_Telas()
         Dim wArquivo As String = "c:\lannelor\arquivos\copia1\Arquivo.rar"
         For wEspera As Integer = 1 To 100
             If IO.File.Exists(wArquivo) Then Exit For
