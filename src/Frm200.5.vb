@@ -309,7 +309,22 @@ Partial Public Class Frm200
     End Sub
 
     Private Sub cmdEmpresas_Click1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEmpresas.Click
-
+        ' "Outra Empresa": the client's companies in FrmList; the one chosen opens (Load_Outra_Empresa).
+        mParaForm(1) = "CENTRO"
+        mParaForm(2) = "*"
+        mParaForm(3) = "120"
+        mParaForm(4) = "300"
+        mParaForm(11) = "Lannelor - Outra Empresa"
+        mParaForm(12) = "Escolha a Empresa"
+        mParaForm(20) = "EMPRESAS"
+        mParaForm(41) = "LISTSELE"
+        mParaForm(80) = "1"
+        mParaForm(82) = "0"
+        mParaForm(83) = "0"
+        ELop = ELop + 1 : Opcao1(ELop) = "OUTRA_EMPRESA"
+        Call LOAD_FrmLIST()
+        FrmListx.Show()
+        FrmListx.Focus()
     End Sub
 
     ''' <summary>

@@ -272,6 +272,14 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        '----- Outra Empresa (botão da tela principal)
+        If wPasso = "OUTRA_EMPRESA" Then
+            ELop -= 1
+            FrmListx.Hide()
+            Call Load_Outra_Empresa(Val(Mid(wItens(0), 1, 6)))
+            GoTo SAI_Rotina
+        End If
+
         If wPasso = "FRM400_CLASSIFICA" Then
             Frm400x.lbl401b.Text = RTrim(wItens(0))
             ELop -= 1

@@ -42,4 +42,34 @@ Partial Module SR_LOAD
 
     End Sub
 
+    ''' <summary>
+    ''' Outra Empresa: the company wCodigo of the client opens as the login opens the first one (its
+    ''' base and its open payroll), and the main menu comes back with it.
+    ''' </summary>
+    Public Sub Load_Outra_Empresa(ByVal wCodigo As Integer)
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_LOAD = Load_Outra_Empresa"
+
+        Call Leitura_TabEmpresas(wCodigo, "codigo")
+        If xTabEmpresas.Rows.Count > 0 Then
+            xRow_EMP = xTabEmpresas.Rows(0)
+            Call ZeroAntes(xRow_EMP("codigo"), 4)
+            Empresa_Codigo = CampoZero
+            Empresa_Atual = Empresa_Codigo & " - " & RTrim(xRow_EMP("nomefantasia"))
+            NomeBaseFOLHA = "F" & F10Cliente & "_" & Empresa_Codigo
+            Call BANCODADOS_CONEXAO_NNN_2022()
+            FolhaUSU = Val(xRow_EMP("folhaatual"))
+            FolhaUSU_Tipo = xRow_EMP("folhatipo")
+            FolhaUSU_SEQ = xRow_EMP("folhaseq")
+            Frm200x.LBLEmpresa.Text = Empresa_Atual
+            Call Preenche_LBLFOLHA()
+            Call Gravacao_LOG("Outra Empresa", 0, "Empresa aberta: " & Empresa_Atual)
+        End If
+        Call Load_Frm200()
+        Frm200x.Show()
+        Frm200x.Focus()
+
+        ELLocal = ELLocal - 1
+        If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

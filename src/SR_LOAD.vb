@@ -301,6 +301,7 @@ Partial Module SR_LOAD
             For Each wEmpresa As DataRow In xTabEmpresas2.Rows
                 If RTrim(wEmpresa("fax") & "") <> "550000000000" Then QtdEmpresas_Ativas += 1
             Next
+            QtdReg1_Empresas = xTabEmpresas2.Rows.Count
 
             ' Opcao still names the screen last used, so its form is cleared here. These checks
             ' must come before Opcao is emptied below. Checks with a short prefix such as
@@ -402,9 +403,9 @@ Partial Module SR_LOAD
             Else
             End If
 
-            ' With one company or none, the company button is hidden. Nothing here shows it again
-            ' when there are more.
+            ' With one company or none, the company button is hidden; with more it opens another.
             If QtdReg1_Empresas > 1 Then
+                Frm200x.cmdEmpresas.Visible = True : Frm200x.cmdEmpresas.Enabled = True
             Else
                 Frm200x.cmdEmpresas.Visible = False
             End If

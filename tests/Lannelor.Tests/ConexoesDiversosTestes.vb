@@ -394,4 +394,26 @@ Public Class ConexoesDiversosTestes
         Dim wFicam = IO.Directory.GetFiles(".", "*.zip").Select(Function(f) Right(f, 19)).OrderBy(Function(f) f).ToArray()
         Assert.Equal(Enumerable.Range(3, 10).Select(Function(d) "202401" & Format(d, "00") & "_120000.zip").ToArray(), wFicam)
     End Sub
+
+    ' "Outra Empresa" (shown when the client has more than one company): the company chosen opens
+    ' with its own base and payroll.
+    <Fact>
+    Public Sub Outra_Empresa_abre_a_empresa_escolhida()
+        Gravar("INSERT INTO tabempresas (codigo, razaosocial, nomefantasia, cnpj_tipo, cnpj, folhaatual, folhatipo, folhaseq) VALUES (2, 'CONFEITARIA DOIS LTDA', 'CONFEITARIA', '1', '11222333000262', 202402, 'N', 1)", "tabempresas", "folhafix")
+        Declara.NomeBaseFOLHA = "F999999_0002"
+        Gravar("INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao) VALUES (202402, 'N', 1, 'X')", "tabfolhas", "FOLHAnnn")
+        Declara.NomeBaseFOLHA = "F999999_0001"
+        Call Fechar_Telas()
+        Dim wMenu As Frm200 = Abrir_Menu_Principal()
+        Assert.True(wMenu.cmdEmpresas.Visible)
+        wMenu.cmdEmpresas.PerformClick()
+        Using Responder("OK", "OK")
+            Escolher_na_Lista("000002 - ")
+        End Using
+        Assert.Equal("0002 - CONFEITARIA", wMenu.LBLEmpresa.Text)
+        Assert.Equal("F999999_0002", Declara.NomeBaseFOLHA)
+        Assert.Equal(202402, Declara.FolhaUSU)
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcad", "tabcad", "FOLHAnnn")
+        Assert.Equal(0, Declara.xTabCAD.Rows.Count)
+    End Sub
 End Class
