@@ -101,6 +101,8 @@ Partial Public Class Frm200
     End Sub
 
     Private Sub cmdGarvelor_Click(sender As Object, e As EventArgs) Handles cmdGarvelor_HelpDesk.Click
+        ' "Suporte: Enviar Mensagem": the support's screen, whose Iniciar sends the text of line 7.
+        Call cmd_Suporte_Click(sender, e)
     End Sub
 
     Private Sub cmdComprar_Click(sender As Object, e As EventArgs) Handles cmdComprar.Click

@@ -365,6 +365,13 @@ Partial Public Class Frm400
 
             '----- Conexões (7) e Diversos (9)
             Case Opcao = "BANCO_CREDITO" : Call Gravacao_BANCO_Credito()
+            Case Opcao = "SUPORTE"
+                If RTrim(lbl407b.Text) = "" Then
+                    Call MSGBOX_ROTINA("2000", "Escreva na Linha 7 o Problema ou a Dúvida")
+                Else
+                    Call eMail_Suporte(lbl407b.Text)
+                    If ERRO <> "E" Then Call MSGBOX_ROTINA("0090", "Mensagem enviada para o SUPORTE")
+                End If
 
             '----- eSocial
             Case Opcao = "EVENTOS_ESOCIAL_NAO_PERIODICOS", Opcao = "EVENTOS_ESOCIAL_NAO_PERIODICOS_1005", Opcao = "EVENTOS_ESOCIAL_EMPRESA_ALTERAR"

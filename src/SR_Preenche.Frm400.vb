@@ -322,6 +322,9 @@ Partial Module SR_Preenche
             Case "CONEXAO_INTEGRACAO_CONTABIL"
                 P400_Padrao(False, False, False)
                 P400_Linha(405, "Local do Arquivo de Integração Contábil", "C:\001\")
+            Case "SUPORTE"
+                P400_Padrao(False, False, False)
+                P400_Linha(407, "Texto do Problema ou Dúvida", "")
             Case "QUALITY"
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Tipo do Arquivo", "N - FOLHA")

@@ -56,4 +56,20 @@ Partial Module SR_eMail
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' The message to the support ("Preciso de SUPORTE", "Suporte: Enviar Mensagem"): the client,
+    ''' the company, the payroll, the user and the text typed, to the support's address.
+    ''' </summary>
+    Public Sub eMail_Suporte(ByVal wTexto As String)
+        EL = 0
+        EL += 1 : mWW(EL) = "Cliente Lannelor: " & F10Cliente & "   Empresa: " & Empresa_Atual
+        EL += 1 : mWW(EL) = "Folha: " & RTrim(Frm200x.LBLFolhaAtual.Text) & "   Versão: " & Versao_Prog
+        If xRow_USU IsNot Nothing Then EL += 1 : mWW(EL) = "Usuário: " & RTrim(xRow_USU("login") & "")
+        EL += 1 : mWW(EL) = ""
+        For Each wLinha As String In Split(Replace(wTexto, vbCr, ""), vbLf)
+            EL += 1 : mWW(EL) = wLinha
+        Next
+        Call eMail_Envio("Lannelor - SUPORTE para o Cliente " & F10Cliente, "suporte@atualizacao-sistema.example")
+    End Sub
+
 End Module

@@ -416,4 +416,38 @@ Public Class ConexoesDiversosTestes
         Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcad", "tabcad", "FOLHAnnn")
         Assert.Equal(0, Declara.xTabCAD.Rows.Count)
     End Sub
+
+    ' "Preciso de SUPORTE": the problem typed in line 7 goes by e-mail to the support, with the
+    ' client and the company.
+    <Fact>
+    Public Sub Preciso_de_Suporte_manda_o_texto_ao_suporte_por_email()
+        Dim wPasta As String = IO.Path.Combine(Environment.CurrentDirectory, "eMail_Recebidos")
+        Dim wServidor As Process = ProgramasExternosTestes.Servidor_SMTP(wPasta)
+        Try
+            Menu.chkSuporte.Checked = True
+            Menu.cmd_Suporte.PerformClick()
+            Linha(407)
+            Declara.FrmTextoGx.TxtTexto1.Text = "O contracheque da ANA não imprime"
+            Declara.FrmTextoGx.cmdVoltar.PerformClick()
+            Using Responder("OK")
+                Declara.Frm400x.cmdIniciar.PerformClick()
+            End Using
+        Finally
+            ProgramasExternosTestes.Servidor_SMTP_Fim(wServidor)
+        End Try
+        Dim wTexto As String = Net.WebUtility.HtmlDecode(ProgramasExternosTestes.Mensagem_Texto(IO.Directory.GetFiles(wPasta, "*.eml").Single()))
+        Assert.Contains("To: suporte@atualizacao-sistema.example", wTexto)
+        Assert.Contains("Cliente Lannelor: 999999   Empresa: 0001 - PADARIA EXEMPLO", wTexto)
+        Assert.Contains("O contracheque da ANA não imprime", wTexto)
+    End Sub
+
+    ' "Suporte: Enviar Mensagem" opens the same screen, line 7 for the text.
+    <Fact>
+    Public Sub Suporte_Enviar_Mensagem_abre_a_tela_do_suporte()
+        Menu.cmdGarvelor_HelpDesk.Visible = True
+        Menu.cmdGarvelor_HelpDesk.PerformClick()
+        Assert.True(Declara.Frm400x.Visible)
+        Assert.Equal("SUPORTE", Declara.Opcao)
+        Assert.True(Declara.Frm400x.chk407.Visible)
+    End Sub
 End Class

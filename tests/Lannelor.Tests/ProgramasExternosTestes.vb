@@ -138,7 +138,7 @@ Public Class ProgramasExternosTestes
 
     ' The SMTP receiver on a free port of 127.0.0.1, storing in wPasta; the program's mail settings
     ' (eMail_Servidor, eMail_Porta, read by eMail_Envio) point at it.
-    Private Shared Function Servidor_SMTP(wPasta As String) As Process
+    Friend Shared Function Servidor_SMTP(wPasta As String) As Process
         Dim wLivre As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         wLivre.Start()
         Dim wPorta As Integer = CType(wLivre.LocalEndpoint, Net.IPEndPoint).Port
@@ -159,7 +159,7 @@ Public Class ProgramasExternosTestes
         Return wServidor
     End Function
 
-    Private Shared Sub Servidor_SMTP_Fim(wServidor As Process)
+    Friend Shared Sub Servidor_SMTP_Fim(wServidor As Process)
         wServidor.Kill()
         wServidor.WaitForExit()
         wServidor.Dispose()
@@ -170,7 +170,7 @@ Public Class ProgramasExternosTestes
     End Sub
 
     ' A message as stored by the receiver: its headers and its body, decoded when sent in base64.
-    Private Shared Function Mensagem_Texto(wArquivo As String) As String
+    Friend Shared Function Mensagem_Texto(wArquivo As String) As String
         Dim wPartes As String() = Split(IO.File.ReadAllText(wArquivo), vbCrLf & vbCrLf, 2)
         If Not wPartes(0).Contains("Content-Transfer-Encoding: base64") Then Return wPartes(0) & vbCrLf & wPartes(1)
         Return wPartes(0) & vbCrLf & Text.Encoding.UTF8.GetString(Convert.FromBase64String(wPartes(1)))
