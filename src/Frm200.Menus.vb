@@ -2252,6 +2252,9 @@ SAI_Rotina:
     ''' experience contracts that end, the eSocial pending and the licence limit.
     ''' </summary>
     Private Sub Menus_Avisos_Importantes()
+        ' The notices are computed now (the load computes them only with eSocial remittances).
+        Call Leitura_TabREG_Contratos_Hoje()
+        Call EvitaDUP_lblLimite_Preenche()
         ListINFO.Items.Clear()
         ListINFO.Items.Add("AVISOS IMPORTANTES - " & RTrim(LBLFolhaAtual.Text))
         ListINFO.Items.Add("")

@@ -7,6 +7,7 @@ Partial Module SR_EvitaDUP
     Public Sub EvitaDUP_lblLimite_Preenche()
         Call BarraData(xRow_CLI("datafinal"), "I")
         Frm200x.lblLimite.Text = "Lannelor Liberado até " & wd
+        If wd = "" Then Frm200x.lblLimite.Text = "Lannelor SEM Licença (NÃO Registrado)"
     End Sub
 
     Public Sub EvitaDUP_Aviso_de_DataLimite_Atingida_ClienteAtivo()

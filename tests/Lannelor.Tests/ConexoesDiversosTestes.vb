@@ -450,4 +450,18 @@ Public Class ConexoesDiversosTestes
         Assert.Equal("SUPORTE", Declara.Opcao)
         Assert.True(Declara.Frm400x.chk407.Visible)
     End Sub
+
+    ' cmdAvisosI (8-4): the contracts that end and the licence computed now.
+    <Fact>
+    Public Sub Avisos_Importantes_com_os_contratos_e_a_licenca()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f, data2f) VALUES (2, 1, 167, '20240101', '" & Declara.HojeInvertido & "', '0')", "tabreg", "FOLHAnnn")
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabclientes WHERE cliente_codigo = 999999", "tabclientes", "lannelorx")
+        Declara.xRow_CLI = Declara.xTabCLI.Rows(0)
+        Using Responder("OK")
+            Menu.cmdAvisosI.PerformClick()
+        End Using
+        Dim wAvisos As String() = Menu.ListINFO.Items.Cast(Of String).ToArray()
+        Assert.Contains("Contratos Amanhã: 1", wAvisos)
+        Assert.Contains("Lannelor SEM Licença (NÃO Registrado)", wAvisos)
+    End Sub
 End Class

@@ -25,6 +25,9 @@ Public Module Menu_Principal
             Declara.Acesso_TabGrupoUSU = 0
         End If
         Declara.Frm200x = wMenu
+        ' As the login leaves it (the first-time setup of another test sets it to 1, which stops
+        ' Load_Frm200's own steps, the count of the companies among them).
+        Declara.Frm200_Unload = 0
         ' The load's steps besides the checks.
         Declara.Qtd_Linhas_Papel = 95
         Declara.OK = 1
