@@ -532,12 +532,12 @@ SAI_Rotina:
     End Sub
 
     ''' <summary>
-    ''' 1-2-3 "Registro Inicial" (hidden in the menu): no screen or routine of the program does an
-    ''' initial registration apart from the inclusion (1-2-1), so only the rights are checked.
+    ''' 1-2-3 "Registro Inicial" (hidden in the menu): the initial registration of an employee is
+    ''' the inclusion's, behind the same licence checks (as 1-2-6 repeats 1-2-2 under its own code).
     ''' </summary>
     Private Sub Menu_Cadastro_Funcionarios_RegistroInicial_Click(sender As Object, e As EventArgs) Handles Menu_Cadastro_Funcionarios_RegistroInicial.Click
         If Not Menus_Liberado("CAD_FUNCIONARIO_REGISTRO_INICIAL", "1-2-3", "Registro Inicial") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        Call Rotina_Menu_Cadastro_Funcionarios_Inclusao()
     End Sub
 
     ''' <summary>
@@ -1412,11 +1412,14 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_Mov_Transferencia_Click(sender As Object, e As EventArgs) Handles Menu_Mov_Transferencia.Click
-        ' 3-3: movement of another payroll (or verba) copied into this one; Frm400 asks for the
-        ' origin payroll, the verbas and the factor.
+        ' 3-3: movement of another payroll (or verba) copied into this one; FrmMovT asks for the
+        ' origin payroll, the verbas, the factor and the lote.
         Call Ordem_Servico()
-        ELselREG = 0
-        Call Menus_Frm400("MOV_TRANSFERENCIA", "3-3", "Transferência de Movimento")
+        If Not Menus_Liberado("MOV_TRANSFERENCIA", "3-3", "Transferência de Movimento") Then Exit Sub
+        Call Preenche_FrmMovT()
+        Call Unload_Menu_Principal()
+        FrmMovTx.Show()
+        FrmMovTx.Focus()
     End Sub
 
     Private Sub Menu_Mov_OutrasFontes_Click(sender As Object, e As EventArgs) Handles Menu_Mov_OutrasFontes.Click
@@ -2606,6 +2609,11 @@ SAI_Rotina:
         End If
         If Not Menus_Liberado("ESOCIAL_PAINEL", "E", "eSocial - Painel de Controle") Then Exit Sub
         Call Unload_Menu_Principal()
+        ' The panel's buttons of the remittance of all registers, the verba packages and the
+        ' layout pre-selected are shown with the others (their menu items stay as they are).
+        For Each wBotao As Control In {Frm300x.cmdeSocial_NAO_Periodico_Remessa, Frm300x.Button3, Frm300x.cmdAjuste_VerbasNovoLayout202204, Frm300x.Button1, Frm300x.cmdeSocial_Gerencia_Layout_PreSelecionado, Frm300x.lblLayout_Pre_Selecionado}
+            wBotao.Visible = True
+        Next
         Frm300x.Show()
         Frm300x.Focus()
     End Sub

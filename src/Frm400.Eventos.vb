@@ -315,6 +315,7 @@ Partial Public Class Frm400
             '----- Cadastro (menu 1): listagens das verbas e das mensagens do contracheque
             Case Opcao = "CAD_VERBA_LISTA" : Call Imprimir_Relato_Verbas()
             Case Opcao = "CAD_MENSAGENS_LISTAGEM" : Call Imprimir_Relato_Mensagens_Contracheque()
+            Case Opcao = "CAD_HORA_LISTA" : Call Imprimir_Relato_Horarios()
 
             '----- Listagens dos eventos registrados na TABREG
             Case Opcao = "EVENTOS_FALTAS_LISTAGEM" : Call Frm400_Listagem_TabREG(21, "Faltas")
@@ -363,6 +364,9 @@ Partial Public Class Frm400
             Case Opcao = "CALC_ADIANTA_APAGAR" : Call Calculo_Adiantamento_Apagar()
             Case Opcao = "RESCISAO_HOMOLOGNET" : Call Gravacao_HomologNet_XML()
 
+            '----- Eventuais: férias, afastamentos, rescisão (2-1 ... 2-3)
+            Case Opcao = "RESCISAO_AVISOPREVIO_REGISTRO" : Call Gravacao_AvisoPrevio_Registro()
+
             '----- Conexões (7) e Diversos (9)
             Case Opcao = "BANCO_CREDITO" : Call Gravacao_BANCO_Credito()
             Case Opcao = "SUPORTE"
@@ -388,6 +392,11 @@ Partial Public Class Frm400
             Case Opcao = "MOV_FIXO_INTERROMPER" : Call EvitaDUP_MovFixo_Interromper()
             Case Opcao = "MOV_FIXO_LISTAGEM" : Call Imprimir_MovFixo_Listagem()
             Case Opcao = "CALC_ADIANTA_LISTA" : Call Imprimir_Adiantamento_Listagem()
+            Case Opcao = "CALCULO_VISUALIZA" : Call EvitaDUP_Calculo_Visualiza()
+            Case Opcao = "CAD_OUTRASFONTES_LISTAGEM" : Call Imprimir_OutrasFontes_Listagem()
+
+            '----- Relatórios (menu 6): the report routines of SR_Imprimir.25 to 27
+            Case Opcao = "RELATO_DARF_PIS", Opcao = "RELATO_DARF_SALARIO" : Call Imprimir_Relato_DARF()
 
             Case Else
                 ' The jobs of this option have no routine in this version (see the notice).

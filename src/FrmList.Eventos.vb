@@ -25,6 +25,15 @@ Partial Public Class FrmList
         End If
         If wItens.Count = 0 Then GoTo SAI_Rotina
 
+        ' ----- Eventuais: the leave's motive (2-2-1, 2-2-2) goes to FrmAfasta, which asks the dates.
+        If mParaForm(20) = "AFASTA_MOTIVOS" Then
+            FrmAfastax.lblMotivo2.Text = RTrim(Mid(wItens(0), 1, 200))
+            FrmListx.Hide()
+            FrmAfastax.Show()
+            FrmAfastax.txtDataAfasta.Focus()
+            GoTo SAI_Rotina
+        End If
+
         '----- Operações do menu que agem sobre os registros escolhidos
         Select Case Opcao
             Case "CAD_DEP_PENSAO_CANCELAR"
@@ -54,7 +63,7 @@ Partial Public Class FrmList
                 GoTo SAI_Rotina
 
             Case "EVENTUAIS_ESOCIAL_ASO_EXCLUIR", "EVENTUAIS_ESOCIAL_CONDICAO_DIFERENCIADA_EXCLUIR", "EVENTOS_ADVERTENCIAS_CANCELAR",
-                 "EVENTOS_SUSPENSOES_CANCELAR", "BEM_CANCELAR", "EVENTUAIS_ESTABILIDADE_EXCLUIR", "FERIAS_CANCELAR", "AJUSTE_FERIAS_ANTIGAS_EXCLUINDO"
+                 "EVENTOS_SUSPENSOES_CANCELAR", "BEM_CANCELAR", "EVENTUAIS_ESTABILIDADE_EXCLUIR", "FERIAS_CANCELAR", "AJUSTE_FERIAS_ANTIGAS_EXCLUINDO", "EVENTOS_AFASTA_CANCELAR"
                 Call MSGBOX_ROTINA("1022", Str(wItens.Count) & " Registro(s)")
                 If Resposta <> vbYes Then GoTo SAI_Rotina
                 For Each wItem As String In wItens
@@ -133,6 +142,18 @@ Partial Public Class FrmList
                 GoTo SAI_Rotina
 
             '----- Movimento, Mov Fixo e Cálculo (3, 4 e 5)
+            Case "CAD_OUTRASFONTES_PARADA", "CAD_OUTRASFONTES_EXCLUSAO"
+                ' The other source marked goes to FrmOutrasFontes, whose Gravar stops or deletes it.
+                FrmOutrasFontesx.ListJaExiste.Items.Clear()
+                FrmOutrasFontesx.ListJaExiste.Items.Add(wItens(0))
+                FrmOutrasFontesx.lblJaExiste.Visible = True
+                FrmOutrasFontesx.ListJaExiste.Visible = True
+                FrmOutrasFontesx.cmdGravar.Visible = True
+                FrmListx.Hide()
+                FrmOutrasFontesx.Show()
+                FrmOutrasFontesx.Focus()
+                GoTo SAI_Rotina
+
             Case "MOV_FIXO_INTERROMPER"
                 ' The fixed movements marked stop from this payroll on.
                 For Each wItem As String In wItens
@@ -229,6 +250,26 @@ Partial Public Class FrmList
                 Call Imprimir_Suspensao(Lista_Chave(wItens(0)))
                 GoTo SAI_Rotina
 
+            Case "AFASTA_DATARETORNO"
+                ' The new return of the leave chosen (the selected line, its OS from column 201)
+                ' is typed in FrmTexto, whose step records it.
+                FrmListx.Hide()
+                mParaForm(1) = "*"
+                mParaForm(2) = "*"
+                mParaForm(3) = "*"
+                mParaForm(4) = "*"
+                mParaForm(11) = "Nova Data do RETORNO (DDMMAAAA)"
+                mParaForm(101) = mParaForm(11)
+                mParaForm(103) = 10
+                mParaForm(20) = "DATA1"
+                Call Configura_FrmTexto(0)
+                GoTo SAI_Rotina
+
+            Case "AFASTA_TROCAR_P3_P1"
+                Call Gravacao_Afastamento_P3_P1(Lista_Chave(wItens(0)))
+                Call Lista_Fim("Afastamento trocado de P3 para P1")
+                GoTo SAI_Rotina
+
             Case "AJUDA_TEXTO"
                 FrmListx.Hide()
                 w1s = "C:\Lannelor\Magic Briefcase\Lannelor\Textos\" & RTrim(Mid(wItens(0), 1, 200))
@@ -314,6 +355,36 @@ Partial Public Class FrmList
             FrmListx.Hide()
             FrmFun5x.Show()
             FrmFun5x.Focus()
+            GoTo SAI_Rotina
+        End If
+
+        '----- Cadastro de funcionários (i21): the choice goes to its line of FrmFun2's lists, in the
+        ' positions Gravacao_Funcionario_Inclusao reads (code first; hours at 24-26 and 28-29).
+        If Mid(wPasso, 1, 8) = "FRMFUN2_" Then
+            Dim wEscolha As String = RTrim(Mid(wItens(0), 1, 200))
+            Dim wHoras As String = FrmFun2x.ListVariavel2.Items(3)
+            Select Case wPasso
+                Case "FRMFUN2_FILIAL" : FrmFun2x.ListVariavel1.Items(0) = wEscolha
+                Case "FRMFUN2_CC" : FrmFun2x.ListVariavel1.Items(1) = wEscolha
+                Case "FRMFUN2_LT" : FrmFun2x.ListVariavel1.Items(2) = wEscolha
+                Case "FRMFUN2_HORARIO" : FrmFun2x.ListVariavel1.Items(3) = wEscolha
+                Case "FRMFUN2_SINDICATO" : FrmFun2x.ListVariavel2.Items(0) = wEscolha
+                Case "FRMFUN2_FUNCAO" : FrmFun2x.ListVariavel2.Items(1) = wEscolha
+                Case "FRMFUN2_HORASTRAB"
+                    Call ZeroAntes(Val(wEscolha), 3)
+                    FrmFun2x.ListVariavel2.Items(3) = Mid(wHoras, 1, 23) & CampoZero & Mid(wHoras, 27)
+                Case "FRMFUN2_HORASTRAB_SEMANAL"
+                    Call ZeroAntes(Val(wEscolha), 2)
+                    FrmFun2x.ListVariavel2.Items(3) = Mid(wHoras, 1, 27) & CampoZero
+                Case "FRMFUN2_VINCULO" : FrmFun2x.ListOutros.Items(0) = wEscolha
+                Case "FRMFUN2_AGENTENOCIVO" : FrmFun2x.ListOutros.Items(1) = wEscolha
+                Case "FRMFUN2_CATEGORIA" : FrmFun2x.ListEsocial.Items(0) = wEscolha
+            End Select
+            Opcao1(ELop) = ""
+            ELop -= 1
+            FrmListx.Hide()
+            FrmFun2x.Show()
+            FrmFun2x.Focus()
             GoTo SAI_Rotina
         End If
 
@@ -404,6 +475,43 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        '----- Movimento, Mov Fixo e Cálculo (3, 4 e 5)
+        If wPasso = "MOV_TRA_FOLHA_ORIGEM" Then
+            ' The origin payroll of the transfer (3-3).
+            FrmMovTx.lblFolhaOrigem.Text = Preenche_Folha_Origem(wItens(0))
+            ELop -= 1
+            FrmListx.Hide()
+            FrmMovTx.Show()
+            FrmMovTx.Focus()
+            GoTo SAI_Rotina
+        End If
+
+        If wPasso = "MOV_DISSIDIO_DIF" Then
+            ' The base payroll of the dissídio (3-D, line 6).
+            Frm400x.lbl406b.Text = Preenche_Folha_Origem(wItens(0))
+            ELop -= 1
+            Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
+        If wPasso = "AVISO_PREVIO=QUEM" Then
+            ' Who gave the notice (2-3-1-1, line 9): E, F or A is what the notice records.
+            Frm400x.lbl409b.Text = RTrim(Mid(wItens(0), 1, 200))
+            ELop -= 1
+            Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
+        If wPasso = "ESOCIAL_TAB18_MOTIVO_AFASTAMENTO" Then
+            ' The leave's eSocial motive (table 18) in FrmAfasta, whose Gravar records its code.
+            FrmAfastax.lblMotivo3.Text = RTrim(Mid(wItens(0), 1, 200))
+            ELop -= 1
+            FrmListx.Hide()
+            FrmAfastax.Show()
+            FrmAfastax.Focus()
+            GoTo SAI_Rotina
+        End If
+
         '----- Cadastro (menu 1): companies, auxiliary tables, verbas and users
         If wPasso = "VERBA_ESOCIAL_TAB03" Then
             ' The eSocial nature of the verba (FrmVerba's yellow button): "codigo - nome".
@@ -426,6 +534,33 @@ Partial Public Class FrmList
             If wPasso = "FRM400_SALARIOS_GRUPO_ADMITIDOS_ANO" Then ELop -= 1
             ELop -= 1
             Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
+        If Opcao = "CAD_HORA_ALT" Or Opcao = "CAD_HORA_DES" Or Opcao = "CAD_HORA_REA" Or
+           Opcao = "CAD_SIND_ALT" Or Opcao = "CAD_SIND_DES" Or Opcao = "CAD_SIND_REA" Then
+            ' The schedule or union chosen comes to its screen to be changed, or shown for its
+            ' Gravar to deactivate or reactivate it.
+            FrmListx.Hide()
+            If Mid(Opcao, 1, 8) = "CAD_HORA" Then
+                Acesso_TabHORA = Val(Mid(wItens(0), 1, 6))
+                Call Leitura_TabHora()
+                xRow_Hora = xTabHora.Rows(0)
+                Call Preenche_FrmHora()
+                Call Posicao_FrmHora(1)
+                Call Posicao_FrmHora(IIf(Opcao = "CAD_HORA_ALT", 11, 10))
+                FrmHorax.cmdGravar.Enabled = True
+                FrmHorax.cmdVoltar.Text = "&Cancelar"
+                FrmHorax.Show()
+            Else
+                Acesso_TabSIND = Val(Mid(wItens(0), 1, 6))
+                Call Preenche_FrmSind()
+                Call Posicao_FrmSind(1)
+                Call Posicao_FrmSind(IIf(Opcao = "CAD_SIND_ALT", 11, 10))
+                FrmSindX.cmdGravar.Enabled = True
+                FrmSindX.cmdVoltar.Text = "&Cancelar"
+                FrmSindX.Show()
+            End If
             GoTo SAI_Rotina
         End If
 

@@ -1,0 +1,154 @@
+''' <summary>
+''' The state every job rests on (issue 20): the payroll month and the company's parameters the
+''' login loads, HOJE, the employee flag of the main menu, the print window, the calculation's
+''' open mark, the payroll month switched, the reference seeds.
+''' </summary>
+Public Class EstadoTestes
+
+    Public Sub New()
+        Call Empresa_com_Dois_Funcionarios()
+    End Sub
+
+    ' The login (Frm000u) opens the company with its payroll month and parameters loaded, before
+    ' the main menu's load: that load (the expiry and licence checks) is kept from running by the
+    ' missing client row, on which it stops at its first line.
+    <Fact>
+    Public Sub Login_carrega_a_folha_atual_e_os_parametros_da_empresa()
+        Declara.FolhaUSU_DataI = "" : Declara.FolhaUSU_DataF = "" : Declara.FolhaUSU_Situacao = ""
+        Declara.mPara1(41) = ""
+        Declara.xRow_CLI = Nothing
+        Dim wUsuario As New Frm000u
+        wUsuario.Show()
+        wUsuario.txtUsuario.Text = "ADMIN"
+        wUsuario.txtSenha.Text = "ADMIN"
+        Assert.ThrowsAny(Of Exception)(Sub() wUsuario.cmdOK.PerformClick())
+        Assert.Equal("20240301", Declara.FolhaUSU_DataI)
+        Assert.Equal("20240331", Declara.FolhaUSU_DataF)
+        Assert.Equal("X", Declara.FolhaUSU_Situacao)
+        ' Parameter 041 (one advance a month) of the seeds.
+        Assert.Equal("1", Declara.mPara1(41))
+        Declara.Frm001x.Hide()
+        ' The menu window that failed to load leaves its messages in the queue.
+        System.Windows.Forms.Application.DoEvents()
+    End Sub
+
+    ' Enter in the program's text box (FrmTexto) and its timer's turn.
+    Private Sub Digitar_no_FrmTexto(wTexto As String)
+        Declara.FrmTextox.txtTexto.Text = wTexto
+        GetType(FrmTexto).GetMethod("txtTexto_KeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Declara.FrmTextox, {Declara.FrmTextox.txtTexto, New System.Windows.Forms.KeyPressEventArgs(ChrW(13))})
+        Do While Declara.Resposta = 10301
+            System.Windows.Forms.Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
+
+    ' HOJE as the start sets it (day first): 9-9-S-1 seals the open payroll with the support's
+    ' code, the day and the hour; the hour alone is refused.
+    <Fact>
+    Public Sub Lacrar_pelo_suporte_com_dia_e_hora_de_HOJE()
+        Dim wFecha As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler wFecha.Tick, Sub()
+                                    wFecha.Stop()
+                                    Declara.Frm000x.Close()
+                                End Sub
+        wFecha.Start()
+        Call Frm000.Main()
+        Assert.Equal(Format(Now, "ddMMyyyy"), Declara.HOJE)
+
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Diversos__Especiais_Suporte_Lacrar.PerformClick()
+        Assert.True(Declara.FrmTextox.Visible)
+        Using Responder("OK")
+            Digitar_no_FrmTexto(Mid(TimeOfDay.ToString("HH:mm:ss"), 1, 2))
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("ERRADA"))
+
+        wMenu.Menu_Diversos__Especiais_Suporte_Lacrar.PerformClick()
+        Using Responder("OK")
+            Digitar_no_FrmTexto(Format(Now, "dd") & TimeOfDay.ToString("HH"))
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("Folha Fechada Diretamente"))
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabfolhas WHERE folha = 202403", "tabfolhas", "FOLHAnnn")
+        Assert.Equal("L", Declara.xTabFolhas.Rows(0)("situacao"))
+        Call Fechar_Telas()
+    End Sub
+
+    ' The employee check of the main menu runs when the menu is shown (no GotFocus under Mono):
+    ' with employees the eSocial panel opens; a company without employees hides the menus and
+    ' its calculation asks for them first.
+    <Fact>
+    Public Sub Menu_libera_as_opcoes_quando_ha_funcionarios()
+        Declara.Flag(2) = 0
+        Dim wMenu = Abrir_Menu_Principal()
+        Assert.Equal(1, CInt(Declara.Flag(2)))
+        Assert.True(wMenu.gb_eSocial.Visible)
+        wMenu.cmdeSocial200.PerformClick()
+        Assert.True(Declara.Frm300x.Visible)
+        Call Fechar_Telas()
+
+        Gravar("DELETE FROM tabcad", "tabcad", "FOLHAnnn")
+        Declara.Flag(2) = 0
+        wMenu = Abrir_Menu_Principal()
+        Assert.False(wMenu.gb_eSocial.Visible)
+        Assert.Equal("Próxima Etapa: Cadastrar os Funcionários - Menu 1-2-1", wMenu.LBLMENSAG.Text)
+        Using Responder("OK")
+            wMenu.Menu_Calculo_Calculo.PerformClick()
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("Cadastre primeiro os Funcionários"))
+        Call Fechar_Telas()
+    End Sub
+
+    ' A calculated payroll reopened by 1-1-7 carries the open mark that 5-2 calculates: the same
+    ' figures again, the payroll calculated once more.
+    <Fact>
+    Public Sub Folha_reaberta_e_calculada_de_novo_pelo_menu_5_2()
+        Using Responder("OK", "OK", "OK")
+            Call Calcular_Folha()
+        End Using
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Cadastro_Folha_Reabrir_Calculada.PerformClick()
+        Assert.Contains("Aberta", wMenu.LBLFolhaAtual_Situacao.Text)
+        Using Responder("OK", "OK", "OK")
+            wMenu.Menu_Calculo_Calculo.PerformClick()
+        End Using
+        Assert.DoesNotContain(Mensagens, Function(m) m.Contains("NÃO SERÁ PROCESSADO"))
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabfolhas WHERE folha = 202403", "tabfolhas", "FOLHAnnn")
+        Assert.Equal("C", Declara.xTabFolhas.Rows(0)("situacao"))
+        Assert.Equal(2, CInt(Declara.xTabFolhas.Rows(0)("calculo_qtd")))
+        Assert.Equal(51881L, Verbas(1, "N")(101))
+        Assert.Equal(193333L, Verbas(2, "N")(2))
+        Call Fechar_Telas()
+    End Sub
+
+    ' Two days of FALTAS (verba 90) on R$ 4.800,00: 2 x 160,00; the day's salary is not counted
+    ' twice.
+    <Fact>
+    Public Sub Faltas_em_dias_pelo_valor_do_dia()
+        Gravar("UPDATE tabcad SET salariow = 480000 WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Gravar("INSERT INTO tabmov (situacao, registro, folha, folhatipo, folhaseq, verba, qtd, valor, origem) VALUES ('A', 1, 202403, 'N', 1, 90, 2, 0, 'M')", "tabmov", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK")
+            wMenu.Menu_Calculo_Calculo.PerformClick()
+        End Using
+        Assert.Equal(32000L, Verbas(1, "N")(90))
+        Call Fechar_Telas()
+    End Sub
+
+    ' 9-1 lists the parameters of the seeds; Enter on a line takes its new answer, which the
+    ' company's parameters (mPara1) then hold.
+    <Fact>
+    Public Sub Parametros_listados_e_alterados_pelo_menu_9_1()
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Diversos_Parametros.PerformClick()
+        Dim wLista = Declara.FrmParax.ListPara
+        Dim wLinha = wLista.Items.Cast(Of String).ToList().FindIndex(Function(l) l.StartsWith("0002"))
+        Assert.Contains("CENTROS DE CUSTO", CStr(wLista.Items(wLinha)))
+        wLista.SelectedIndex = wLinha
+        GetType(FrmPara).GetMethod("ListPara_KeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Declara.FrmParax, {wLista, New System.Windows.Forms.KeyPressEventArgs(ChrW(13))})
+        Assert.Equal(1, Declara.FrmTextox.txtTexto.MaxLength)
+        Digitar_no_FrmTexto("S")
+        Assert.Equal("S", Declara.mPara1(2))
+        Assert.StartsWith("0002  =  S ", CStr(wLista.Items(wLinha)))
+        Call Fechar_Telas()
+    End Sub
+End Class
