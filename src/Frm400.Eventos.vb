@@ -329,7 +329,7 @@ Partial Public Class Frm400
             Case Opcao = "GRAVA_BEM" : Call Gravacao_BEM_Covid19()
             Case Opcao = "FGTS_SEFIP" : Call Gravacao_SEFIP()
             Case Opcao = "NIS_CAIXA" : Call Gravacao_NIS_Caixa()
-            Case Opcao = "DESFAZER" : Call Gravacao_TABREG_DESFAZER()
+            Case Opcao = "DESFAZER" : Call Gravacao_TABREG_DESFAZER_Lista()
             Case Opcao = "EVENTOS_TRANSFERENCIA"
                 Call Teste_Erro_Frm400_EVENTOS_TRANSFERENCIA(999)
                 If ERRO <> "E" Then Call Gravacao_Transferencia_Funcionario_Entre_Empresas()

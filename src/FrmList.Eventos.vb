@@ -132,6 +132,17 @@ Partial Public Class FrmList
                 Call Lista_Fim("Suspensão(ões)/Redução(ões) INTERROMPIDA(S): " & Str(wItens.Count))
                 GoTo SAI_Rotina
 
+            Case "DESFAZER_SALARIO"
+                ' 9-4: the salary change marked is undone, its previous salary (ref1) back in tabcad.
+                nTabREG = 0
+                Call ACCESS_DATASET("SELECT * FROM tabreg WHERE acesso = ?", "tabreg", "FOLHAnnn", Lista_Chave(wItens(0)))
+                wwsNew(100) = CStr(CLng(Val(xTabREG.Rows(0)("ref1") & "")))
+                ListSele.SelectedIndex = ListSele.Items.IndexOf(wItens(0))
+                Call Gravacao_TABREG_DESFAZER()
+                Opcao = "DESFAZER"
+                Call Lista_Fim("Alteração de Salário DESFEITA")
+                GoTo SAI_Rotina
+
             Case "MOV_FIXO_INTERROMPER_CANCELAR"
                 For Each wItem As String In wItens
                     SQLTEXTO = "UPDATE tabfix SET folhaparada = 0 WHERE acesso = ?"
@@ -309,6 +320,13 @@ Partial Public Class FrmList
         If wPasso = "BANCO_CREDITO" Or wPasso = "BANCO_CREDITO_LIQUIDO" Then
             If wPasso = "BANCO_CREDITO" Then Frm400x.lbl405b.Text = RTrim(Mid(wItens(0), 1, 200)) Else Frm400x.lbl409b.Text = RTrim(Mid(wItens(0), 1, 200))
             ELop -= 1
+            Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
+        '----- Desfazer (9-4): o que desfazer (linha 5)
+        If Opcao = "DESFAZER" And mParaForm(20) = "DESFAZER" Then
+            Frm400x.lbl405b.Text = RTrim(Mid(wItens(0), 1, 200))
             Call Lista_Volta_Frm400()
             GoTo SAI_Rotina
         End If

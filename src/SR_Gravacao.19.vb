@@ -75,6 +75,39 @@ Partial Module SR_Gravacao
         End If
     End Sub
 
+    ''' <summary>
+    ''' 9-4: the changes of the kind of line 5 (1 = salaries) of the employee of line 2 recorded in
+    ''' this payroll, in FrmList (Opcao DESFAZER_SALARIO); the one marked is undone by
+    ''' Gravacao_TABREG_DESFAZER when the list returns.
+    ''' </summary>
+    Public Sub Gravacao_TABREG_DESFAZER_Lista()
+        If ELselREG = 0 Or Val(Mid(Frm400x.lbl405b.Text, 1, 1)) <> 1 Then
+            Call MSGBOX_ROTINA("2000", "Escolha o Funcionário na Linha 2 e o que Desfazer na Linha 5")
+            Exit Sub
+        End If
+        Acesso_TabCAD = mselREG(1)
+        Opcao = "DESFAZER_SALARIO"
+        mParaForm(1) = "CENTRO"
+        mParaForm(2) = "*"
+        mParaForm(3) = "120"
+        mParaForm(4) = "300"
+        mParaForm(11) = "Lannelor - Desfazer Ações"
+        mParaForm(12) = "Escolha a Alteração de Salário para DESFAZER"
+        mParaForm(20) = "DESFAZER_SALARIO"
+        mParaForm(41) = "LISTSELE"
+        mParaForm(80) = "1"
+        mParaForm(82) = "0"
+        mParaForm(83) = "0"
+        Call LOAD_FrmLIST()
+        If FrmListx.ListSele.Items.Count = 0 Then
+            Opcao = "DESFAZER"
+            Call MSGBOX_ROTINA("0500", "Alterações de Salário deste Funcionário nesta Folha")
+            Exit Sub
+        End If
+        FrmListx.Show()
+        FrmListx.Focus()
+    End Sub
+
     Public Sub Gravacao_TABREG_DESFAZER()
         '================================================================================================
         'PASSO 000 - PREPARA SQL

@@ -414,6 +414,17 @@ Partial Module SR_LOAD
                 Call Preenche_FrmOutrasFontas_ListOutrasFontes(Acesso_TabCAD, "A")
                 LFL_Matriz(mselOutrasFontes, ELselOutrasFontes)
 
+            Case "DESFAZER_SALARIO"
+                ' 9-4: the salary changes (tabreg 5) of Acesso_TabCAD in this payroll, the previous
+                ' and the new salary.
+                Call ACCESS_DATASET("SELECT * FROM tabreg WHERE registro = ? AND op1 = 5 AND folha = ? ORDER BY acesso DESC", "tabreg", "FOLHAnnn", Acesso_TabCAD, FolhaUSU)
+                For z9 As Integer = 0 To xTabREG.Rows.Count - 1
+                    Dim wRow As System.Data.DataRow = xTabREG.Rows(z9)
+                    Call PONTUA(Val(Preenche_Campo(wRow, "ref1")), 2) : w1s = wwsNew(1)
+                    Call PONTUA(Val(Preenche_Campo(wRow, "ref2")), 2)
+                    mLoadLista.Add(LFL_ComChave(LFL_Data(Preenche_Campo(wRow, "data1i")) & "  Salário de " & w1s & " para " & wwsNew(1), Preenche_Campo(wRow, "acesso")))
+                Next
+
             Case "AFASTAMENTOS_1REG"
                 Call Leitura_TabREG(Acesso_TabCAD, 6, 0, "", "", "", "", "", "", "", "", "", "data1i DESC")
                 LFL_Registros_TabREG()

@@ -39,6 +39,16 @@ Public Class ConexoesDiversosTestes
         Next
     End Sub
 
+    ''' <summary>FrmList of one choice: the line that starts with wInicio, confirmed (Enter).</summary>
+    Private Shared Sub Escolher_na_Lista_Simples(wInicio As String)
+        ' (Which of FrmList's lists the screen fills follows the last list shown, mParaForm(41).)
+        If Declara.FrmListx.ListSele.Visible Then Escolher_na_Lista(wInicio) : Exit Sub
+        Dim wLista = Declara.FrmListx.ListList
+        wLista.SelectedIndex = wLista.Items.Cast(Of Object).ToList().FindIndex(Function(x) x.ToString().StartsWith(wInicio))
+        Call Tecla(Declara.FrmListx, "ListList", ChrW(13))
+        Call Esperar_Tela()
+    End Sub
+
     Private Shared Function Campo(wLinha As String, wInicio As Integer, wFim As Integer) As String
         Return wLinha.Substring(wInicio - 1, wFim - wInicio + 1)
     End Function
@@ -463,5 +473,31 @@ Public Class ConexoesDiversosTestes
         Dim wAvisos As String() = Menu.ListINFO.Items.Cast(Of String).ToArray()
         Assert.Contains("Contratos Amanhã: 1", wAvisos)
         Assert.Contains("Lannelor SEM Licença (NÃO Registrado)", wAvisos)
+    End Sub
+
+    ' 9-4: ANA's raise of this payroll, chosen among her changes, is undone: her previous salary
+    ' comes back and the change is marked undone (op1 10005).
+    <Fact>
+    Public Sub Desfazer_aumento_de_salario_pelo_menu()
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, ref1, ref2) VALUES (1, 202403, 5, 1, '20240301', 450000, 500000)", "tabreg", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET salario = 500000 WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Diversos_Desfazer.PerformClick()
+        End Using
+        Linha(402)
+        Escolher_Funcionario(1)
+        Linha(405)
+        Escolher_na_Lista_Simples("1 - ")
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Using Responder("OK")
+            Escolher_na_Lista("01/03/2024  Salário de 4.500,00 para 5.000,00")
+        End Using
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Assert.Equal(450000.0, CDbl(Declara.xTabCAD.Rows(0)("salario")))
+        Assert.Equal(450000.0, CDbl(Declara.xTabCAD.Rows(0)("salariow")))
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE registro = 1 AND ref2 = 500000", "tabreg", "FOLHAnnn")
+        Assert.Equal(10005, CInt(Declara.xTabREG.Rows(0)("op1")))
     End Sub
 End Class
