@@ -331,7 +331,7 @@ Partial Public Class Frm400
             Case Opcao = "GRAVA_BEM" : Call Gravacao_BEM_Covid19()
             Case Opcao = "FGTS_SEFIP" : Call Gravacao_SEFIP()
             Case Opcao = "NIS_CAIXA" : Call Gravacao_NIS_Caixa()
-            Case Opcao = "DESFAZER" : Call Gravacao_TABREG_DESFAZER()
+            Case Opcao = "DESFAZER" : Call Gravacao_TABREG_DESFAZER_Lista()
             Case Opcao = "EVENTOS_TRANSFERENCIA"
                 Call Teste_Erro_Frm400_EVENTOS_TRANSFERENCIA(999)
                 If ERRO <> "E" Then Call Gravacao_Transferencia_Funcionario_Entre_Empresas()
@@ -370,6 +370,16 @@ Partial Public Class Frm400
 
             '----- Eventuais: férias, afastamentos, rescisão (2-1 ... 2-3)
             Case Opcao = "RESCISAO_AVISOPREVIO_REGISTRO" : Call Gravacao_AvisoPrevio_Registro()
+
+            '----- Conexões (7) e Diversos (9)
+            Case Opcao = "BANCO_CREDITO" : Call Gravacao_BANCO_Credito()
+            Case Opcao = "SUPORTE"
+                If RTrim(lbl407b.Text) = "" Then
+                    Call MSGBOX_ROTINA("2000", "Escreva na Linha 7 o Problema ou a Dúvida")
+                Else
+                    Call eMail_Suporte(lbl407b.Text)
+                    If ERRO <> "E" Then Call MSGBOX_ROTINA("0090", "Mensagem enviada para o SUPORTE")
+                End If
 
             '----- eSocial
             Case Opcao = "EVENTOS_ESOCIAL_NAO_PERIODICOS", Opcao = "EVENTOS_ESOCIAL_NAO_PERIODICOS_1005", Opcao = "EVENTOS_ESOCIAL_EMPRESA_ALTERAR"

@@ -415,6 +415,17 @@ Partial Module SR_LOAD
                 Call Preenche_FrmOutrasFontas_ListOutrasFontes(Acesso_TabCAD, "A")
                 LFL_Matriz(mselOutrasFontes, ELselOutrasFontes)
 
+            Case "DESFAZER_SALARIO"
+                ' 9-4: the salary changes (tabreg 5) of Acesso_TabCAD in this payroll, the previous
+                ' and the new salary.
+                Call ACCESS_DATASET("SELECT * FROM tabreg WHERE registro = ? AND op1 = 5 AND folha = ? ORDER BY acesso DESC", "tabreg", "FOLHAnnn", Acesso_TabCAD, FolhaUSU)
+                For z9 As Integer = 0 To xTabREG.Rows.Count - 1
+                    Dim wRow As System.Data.DataRow = xTabREG.Rows(z9)
+                    Call PONTUA(Val(Preenche_Campo(wRow, "ref1")), 2) : w1s = wwsNew(1)
+                    Call PONTUA(Val(Preenche_Campo(wRow, "ref2")), 2)
+                    mLoadLista.Add(LFL_ComChave(LFL_Data(Preenche_Campo(wRow, "data1i")) & "  Salário de " & w1s & " para " & wwsNew(1), Preenche_Campo(wRow, "acesso")))
+                Next
+
             Case "AFASTAMENTOS_1REG"
                 Call Leitura_TabREG(Acesso_TabCAD, 6, 0, "", "", "", "", "", "", "", "", "", "data1i DESC")
                 LFL_Registros_TabREG()
@@ -503,7 +514,7 @@ Partial Module SR_LOAD
                 LFL_Itens("1 - Em todas as Folhas", "2 - Apenas na Folha Atual", "3 - Apenas nas Férias", "4 - Apenas no 13º Salário")
 
             Case "LIQUIDO"
-                LFL_Itens("1 - Líquido da Folha", "2 - Líquido do Adiantamento", "3 - Líquido das Férias", "4 - Líquido do 13º Salário", "5 - Líquido da Rescisão")
+                LFL_Itens("1 - Líquido da Folha", "2 - Líquido das Férias", "4 - Adiantamento Salarial (Verba 161)", "5 - Adiantamento Salarial 2 (Verba 162)", "6 - Líquido da Rescisão")
 
             Case "TOTAIS"
                 LFL_Itens("01 - Total de Proventos", "02 - Total de Descontos", "03 - Líquido", "04 - Base do INSS", "05 - Base do FGTS", "06 - Valor do FGTS", "07 - Base do IRRF")

@@ -300,6 +300,7 @@ Partial Module SR_Preenche
                 P400_Linha(407, "Local do Arquivo de Crédito", "C:\001\")
                 P400_Linha(408, "Número da Remessa", "")
                 P400_Linha(409, "Líquido a Creditar", "1 - Líquido da Folha")
+                P400_Linha(411, "Nome do Arquivo de Crédito", "CREDITO_" & CStr(FolhaUSU) & ".REM")
             Case "GRAVACAO_SODEXO"
                 P400_Padrao(False, True, False)
                 P400_Linha(406, "SODEXO - Data da Entrega", "")
@@ -321,6 +322,9 @@ Partial Module SR_Preenche
             Case "CONEXAO_INTEGRACAO_CONTABIL"
                 P400_Padrao(False, False, False)
                 P400_Linha(405, "Local do Arquivo de Integração Contábil", "C:\001\")
+            Case "SUPORTE"
+                P400_Padrao(False, False, False)
+                P400_Linha(407, "Texto do Problema ou Dúvida", "")
             Case "QUALITY"
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Tipo do Arquivo", "N - FOLHA")
