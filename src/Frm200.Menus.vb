@@ -2184,15 +2184,15 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_eSocial_Testes_Anteriores_Gera1050_TabeSocial_Click(sender As Object, e As EventArgs) Handles Menu_eSocial_Testes_Anteriores_Gera1050_TabeSocial.Click
-        ' E-X-C-5: the S1050 table (working hours) is no longer sent (layout S-1.1); the notice for
-        ' options not available is shown.
+        ' E-X-C-5: the waiting list of the S1050 (working hours).
         If Not Menus_Liberado("ESOCIAL_TESTE", "E-X-C-5", "") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        Call EvitaDUP_eSocial_Gera_Remessas_1050()
     End Sub
 
     Private Sub Menu_eSocial_Testes_Anteriores_Limpar_no_eSocial_Click(sender As Object, e As EventArgs) Handles Menu_eSocial_Testes_Anteriores_Limpar_no_eSocial.Click
+        ' E-X-L: the employer's remittances deleted in the eSocial's test environment.
         If Not Menus_Liberado("ESOCIAL_TESTE", "E-X-L", "") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        Call eSocial_Limpeza_Producao_Restrita()
     End Sub
 
     Private Sub Menu_eSocial_Testes_Anteriores_Qualificacao_Click(sender As Object, e As EventArgs) Handles Menu_eSocial_Testes_Anteriores_Qualificacao.Click
@@ -2208,8 +2208,13 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_eSocial_Testes_Anteriores_Recomecar_Base_Lannelor_Click(sender As Object, e As EventArgs) Handles Menu_eSocial_Testes_Anteriores_Recomecar_Base_Lannelor.Click
+        ' E-X-R: the remittances with a receipt of the test environment go back to pending.
         If Not Menus_Liberado("ESOCIAL_TESTE", "E-X-R", "") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        Call MSGBOX_ROTINA("2102", "Recomeçar os Testes: as Remessas com Recibo de TESTE voltam a Pendentes")
+        If Resposta <> vbYes Then Exit Sub
+        Call eSocial_Base_Lannelor_Zerada()
+        Call Gravacao_LOG(wwTimer3x, 0, "eSocial: Base do Lannelor na Posição Inicial dos Testes")
+        Call MSGBOX_ROTINA("0090", "Remessas com Recibo de TESTE voltaram a Pendentes")
     End Sub
 
     Private Sub Menu_eSocial_Testes_Anteriores_Teste_Caixa_Click(sender As Object, e As EventArgs) Handles Menu_eSocial_Testes_Anteriores_Teste_Caixa.Click

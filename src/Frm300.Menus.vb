@@ -215,6 +215,8 @@ Partial Public Class Frm300
 
     Private Sub Menu_F300_Gerenciamento_Diversos_Recibo_Manual_Click(sender As Object, e As EventArgs) Handles Menu_F300_Gerenciamento_Diversos_Recibo_Manual.Click
         Call Ordem_Servico()
+        ' The environment the receipt typed is checked against (FrmTexto).
+        Call SR_eSocial_2022.eSocial_Leitura_Tabreg_op1_101()
         ELselREG = 0
         Call Menus300_Frm400("ESOCIAL_RECIBO_MANUAL", "E-G-9-R", "eSocial - Informar Recibo Manualmente")
     End Sub
@@ -298,27 +300,40 @@ Partial Public Class Frm300
     End Sub
 
     Private Sub Menu_F300_Gerenciamento_Suporte_LimparBase_Click(sender As Object, e As EventArgs) Handles Menu_F300_Gerenciamento_Suporte_LimparBase.Click
-        ' S-1: cleaning the base of the test environment is done by the support only; the notice
-        ' for options not available is shown.
-        Call MSGBOX_ROTINA("0999", "")
+        ' S-1: the employer's remittances deleted in the test environment of the eSocial and the
+        ' receipts of the tests back to pending in the base.
+        If Not Menus300_Liberado("E-G-S-1") Then Exit Sub
+        Call eSocial_Limpeza_Producao_Restrita()
+        If ERRO = "E" Then Exit Sub
+        Call eSocial_Base_Lannelor_Zerada()
+        Call MSGBOX_ROTINA("0090", "Ambiente de TESTE limpo: Remessas voltaram a Pendentes")
     End Sub
 
     Private Sub Menu_F300_Gerenciamento_Suporte_NAO_PERIODICOS_SEM_RECIBO_Click(sender As Object, e As EventArgs) Handles Menu_F300_Gerenciamento_Suporte_NAO_PERIODICOS_SEM_RECIBO.Click
-        Call MSGBOX_ROTINA("0999", "")
+        ' S-2: the admissions without receipt to the waiting list.
+        If Not Menus300_Liberado("E-G-S-2") Then Exit Sub
+        Call EvitaDUP_eSocial_Gera_Remessas_Sem_Recibo()
     End Sub
 
     Private Sub Menu_F300_Gerenciamento_Suporte_PERIODICOS_FOLHA_Click(sender As Object, e As EventArgs) Handles Menu_F300_Gerenciamento_Suporte_PERIODICOS_FOLHA.Click
         ' S-3: the waiting list of the s1200 and s1210 of this payroll.
-        Timer3x = 1
-        wwTimer3x = "E-G-S-3"
-        Call SR_Folha.GrupoUsuario_Menu_Liberado()
-        If ERRO = "E" Then Exit Sub
+        If Not Menus300_Liberado("E-G-S-3") Then Exit Sub
         Call EvitaDUP_eSocial_Gera_Remessas_Periodicos()
     End Sub
 
     Private Sub Menu_F300_Gerenciamento_Suporte_VERBAS_0281_0120_TOT_Click(sender As Object, e As EventArgs) Handles Menu_F300_Gerenciamento_Suporte_VERBAS_0281_0120_TOT.Click
-        Call MSGBOX_ROTINA("0999", "")
+        ' S-4: the s1010 of the verbas 0281 and 0120 to the waiting list.
+        If Not Menus300_Liberado("E-G-S-4") Then Exit Sub
+        Call EvitaDUP_eSocial_Gera_Remessas_Verbas_Ajuste()
     End Sub
+
+    ' The group check of a support item (Timer3x / wwTimer3x as the menu's code).
+    Private Function Menus300_Liberado(ByVal wNavega As String) As Boolean
+        Timer3x = 1
+        wwTimer3x = wNavega
+        Call SR_Folha.GrupoUsuario_Menu_Liberado()
+        Return ERRO <> "E"
+    End Function
 
     Private Sub cmdTeste_s2200_Click(sender As Object, e As EventArgs) Handles cmdTeste_s2200.Click
         ' "eSocial - FUNCIONÁRIOS - Teste Aqui": the register checks the s2200 needs, listed.

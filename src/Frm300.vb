@@ -148,6 +148,9 @@ Partial Public Class Frm300
 
     Private Sub cmdeSocial_NAO_Periodico_Remessa_Click(sender As Object, e As EventArgs) Handles cmdeSocial_NAO_Periodico_Remessa.Click
 
+        ' "Remessa: Verifica Todos Layouts NÃO Periódicos": every layout (0) from Frm400.
+        Call Menus300_NaoPeriodico(0, "E-1")
+
     End Sub
 
     Private Sub Menu_F300_Remessa_s2206_Click(sender As Object, e As EventArgs) Handles Menu_F300_Remessa_s2206.Click
@@ -461,6 +464,7 @@ Partial Public Class Frm300
 
         Call SR_Preenche.Preenche_Help_MENU()
         Call SR_Preenche.Preenche_Frm400()
+        If Val(lblLayout_Pre_Selecionado.Text) > 0 Then Frm400x.lbl405b.Text = lblLayout_Pre_Selecionado.Text
         Call SR_LOAD.Unload_Menu_Principal()
 
         Frm400x.Show()
@@ -497,6 +501,7 @@ Partial Public Class Frm300
 
             Call SR_Preenche.Preenche_Help_MENU()
             Call SR_Preenche.Preenche_Frm400()
+            If Val(lblLayout_Pre_Selecionado.Text) > 0 Then Frm400x.lbl405b.Text = lblLayout_Pre_Selecionado.Text
             Call SR_LOAD.Unload_Menu_Principal()
 
             Frm400x.Show()

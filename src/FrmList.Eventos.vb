@@ -154,6 +154,15 @@ Partial Public Class FrmList
                 Call Lista_Fim("Registro(s) EXCLUÍDO(S) da Lista de Espera: " & Str(wItens.Count))
                 GoTo SAI_Rotina
 
+            '----- eSocial
+            Case "LAYOUT_PRE_SELECIONADO"
+                ' The layout the panel's manual remittances start with (Frm300's label).
+                FrmListx.Hide()
+                Frm300x.lblLayout_Pre_Selecionado.Text = RTrim(Mid(wItens(0), 1, 200))
+                Frm300x.lblLayout_Pre_Selecionado.Visible = True
+                Frm300x.Show()
+                GoTo SAI_Rotina
+
             Case "CAD_FOLHA_NOVOMES"
                 ' The month of the new payroll (MM/AAAA): FrmFolha takes it with its tables, and
                 ' EvitaDUP_Todas_Empresas creates it in the open company, then the main menu.

@@ -234,4 +234,77 @@ Partial Module SR_EvitaDUP
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' E-X-C-5: a lista de espera do s1050 (os horários de trabalho, TabTab 60), um registro para cada
+    ''' horário, como a remessa manual do leiaute 1050 os grava.
+    ''' </summary>
+    Public Sub EvitaDUP_eSocial_Gera_Remessas_1050()
+        ELLocal += 1 : LocalPro(ELLocal) = "SR_EvitaDUP: EvitaDUP_eSocial_Gera_Remessas_1050"
+
+        Dim wQtd As Integer = 0
+        TabTab = 60 : Acesso_TABTAB = 0
+        Call Leitura_TABTAB("", "acesso")
+        TabTab = 0
+        For Each xRow_TABTAB In xTabTab.Rows.Cast(Of DataRow).ToList()
+            If xRow_TABTAB("tabela") <> 60 Then Continue For
+            Call ZeroAntes(xRow_TABTAB("acesso"), 6)
+            Call Preenche_eSocial_ID_Inicial("1050", CampoZero)
+            Call Gravacao_TabeSocial(wwsNew(1), "0", "1050", xRow_TABTAB("acesso"), "0", "I=" & HojeInvertido, "0")
+            wQtd += 1
+        Next
+        Call MSGBOX_ROTINA("0090", "eSocial - s1050 (Horários):" & Str(wQtd) & " Remessa(s) Gravada(s) na Lista de Espera")
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>
+    ''' S-2 (Gerador de Remessa NÃO PERIÓDICOS SEM RECIBO): a admissão (s2200, ou s2300 nas categorias
+    ''' acima de 700) de cada funcionário ativo que ainda não tem remessa dela com recibo deste ambiente
+    ''' nem pendente.
+    ''' </summary>
+    Public Sub EvitaDUP_eSocial_Gera_Remessas_Sem_Recibo()
+        ELLocal += 1 : LocalPro(ELLocal) = "SR_EvitaDUP: EvitaDUP_eSocial_Gera_Remessas_Sem_Recibo"
+
+        Call SR_eSocial_2022.eSocial_Leitura_Tabreg_op1_101()
+        Dim wQtd As Integer = 0
+        Call ACCESS_DATASET("SELECT * FROM tabcad WHERE situacao <> 'D' ORDER BY registro", "tabcad", "FOLHAnnn")
+        For Each xRow_CAD In xTabCAD.Rows.Cast(Of DataRow).ToList()
+            Dim wLayout As String = IIf(Val(xRow_CAD("esocial_tab01_categoriaw") & "") > 700, "2300", "2200")
+            SQLTEXTO = "SELECT * FROM tabesocial WHERE (layout = '2200' OR layout = '2300') AND codigo1 = ? AND (resultado LIKE ? OR lote = 0)"
+            nTABeSocial = 2
+            Call ACCESS_DATASET(SQLTEXTO, "tabesocial", "FOLHAnnn", xRow_CAD("registro"), "_." & eSocial_Ambiente & ".%")
+            nTABeSocial = 0
+            If xTabeSocial2.Rows.Count > 0 Then Continue For
+            Call ZeroAntes(xRow_CAD("registro"), 6)
+            Call Preenche_eSocial_ID_Inicial(wLayout, CampoZero)
+            Call Gravacao_TabeSocial(wwsNew(1), "0", wLayout, xRow_CAD("registro"), "0", "I=" & HojeInvertido, "0")
+            wQtd += 1
+        Next
+        ERRO = ""
+        Call MSGBOX_ROTINA("0090", "eSocial - Admissões sem Recibo:" & Str(wQtd) & " Remessa(s) Gravada(s) na Lista de Espera")
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>
+    ''' S-4 (Gerador de Remessa Ajuste de VERBAS 0281/0120/TOT): o s1010 das verbas 0281 e 0120 para cada
+    ''' folha (-FOL, -FER, -RES, -13S) e o total (-TOT), na lista de espera.
+    ''' </summary>
+    Public Sub EvitaDUP_eSocial_Gera_Remessas_Verbas_Ajuste()
+        ELLocal += 1 : LocalPro(ELLocal) = "SR_EvitaDUP: EvitaDUP_eSocial_Gera_Remessas_Verbas_Ajuste"
+
+        Dim wQtd As Integer = 0
+        For Each wVerba As Integer In {281, 120}
+            For Each wSufixo As String In {"-FOL", "-FER", "-RES", "-13S", "-TOT"}
+                Call ZeroAntes(wVerba, 4)
+                Call Preenche_eSocial_ID_Inicial("1010", CampoZero & wSufixo)
+                Call Gravacao_TabeSocial(wwsNew(1), "0", "1010", wVerba, CampoZero & wSufixo, "I=" & HojeInvertido, "0")
+                wQtd += 1
+            Next
+        Next
+        Call MSGBOX_ROTINA("0090", "eSocial - s1010 Ajuste das Verbas 0281 e 0120:" & Str(wQtd) & " Remessa(s) Gravada(s) na Lista de Espera")
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

@@ -350,6 +350,19 @@ Partial Module SR_Preenche
                 P400_Padrao(False, True, True)
                 Frm400x.lbl404b.Text = ""
                 P400_Linha(405, "Layout do eSocial", "0000 = TODOS")
+            Case "ESOCIAL_RECIBO_MANUAL"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Layout do eSocial", "")
+                P400_Linha(406, "Número do Recibo no eSocial", "")
+            Case "ESOCIAL_RECUPERAR_RECIBO"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Layout do eSocial", "0000 = TODOS")
+            Case "ESOCIAL_LOCALIZAR_XML"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Layout do eSocial", "1210")
+            Case "ESOCIAL_REMESSA_S3000_EXCLUSAO"
+                P400_Padrao(False, True, False)
+                P400_Linha(407, "Layout do Evento a Excluir", "0000 = TODOS")
             Case "ESOCIAL_INCLUSAO_MANUAL_REMESSA"
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Layout do eSocial", "0000 = TODOS")

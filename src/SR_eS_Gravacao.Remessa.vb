@@ -101,6 +101,65 @@ Module SR_eS_Gravacao
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' X (Exclusão de Eventos, S-3000): para cada funcionário escolhido (linhas 2 e 3), o último evento
+    ''' com recibo deste ambiente do leiaute da linha 7 (nos periódicos, o da folha atual) é
+    ''' registrado para exclusão em tabesocial (leiaute 3000, codigo2 = o leiaute, flag1 = o recibo)
+    ''' e o lote do S-3000 é assinado, transmitido e consultado.
+    ''' </summary>
+    Public Sub Gravacao_eSocial_XML_Exclusao()
+        ELLocal += 1 : LocalPro(ELLocal) = "SR_eS_Gravacao: Gravacao_eSocial_XML_Exclusao"
+
+        Call eSocial_Leitura_Tabreg_op1_101()
+        Dim wLayout As String = Mid(Frm400x.lbl407b.Text, 1, 4)
+        If ERRO <> "E" And (Val(wLayout) = 0 Or ELselREG = 0) Then Call MSGBOX_ROTINA("2200", "Layout a Excluir (Linha 7) e Funcionário (Linha 2)") : ERRO = "E"
+        If ERRO <> "E" Then
+            Call Localiza_eSocial_Ultimo_Lote_Remessa()
+            Call EvitaDUP_eSocial_Layout_MesSIM(wLayout)
+            For z1 = 1 To ELselREG
+                If Funcao_eSocial_Verifica_Se_Remessa_Foi_Apagada_Pelo_3000(Val(wLayout), mselREG(z1), w1, "") Then
+                    Call ZeroAntes(mselREG(z1), 6)
+                    Call Preenche_eSocial_ID_Inicial("3000", CampoZero)
+                    Call Gravacao_TabeSocial(wwsNew(1), xRow_eSocial2("id") & "", "3000", mselREG(z1), wLayout, "I=" & HojeInvertido, Trim(xRow_eSocial2("resultado")))
+                Else
+                    Call ZeroAntes(mselREG(z1), 6)
+                    Call MSGBOX_ROTINA("0500", "Evento s" & wLayout & " com Recibo do Funcionário " & CampoZero)
+                End If
+            Next
+            eSocial_Layout1 = 3000
+            ELww = 0
+            Arquivo = ""
+            Call Gravacao_eSocial_2022_S3000_Exclusao()
+            If ELww > 0 AndAlso System.IO.File.Exists(Arquivo) Then Call eSocial_Remessa_Transmitir(Arquivo)
+        End If
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>
+    ''' E-X-L: limpeza das remessas do empregador no servidor do eSocial (só na produção restrita,
+    ''' ambiente 2): o S-1000 da limpeza assinado, transmitido e consultado.
+    ''' </summary>
+    Public Sub eSocial_Limpeza_Producao_Restrita()
+        ELLocal += 1 : LocalPro(ELLocal) = "SR_eS_Gravacao: eSocial_Limpeza_Producao_Restrita"
+
+        Call eSocial_Leitura_Tabreg_op1_101()
+        If ERRO <> "E" And eSocial_Ambiente <> "2" Then
+            MsgBox("A Limpeza das Remessas só é feita no Ambiente de TESTES (Produção Restrita)", vbCritical, "Mensagem 12825: eSocial - Limpeza CANCELADA")
+            ERRO = "E"
+        End If
+        If ERRO <> "E" Then
+            Call Localiza_eSocial_Ultimo_Lote_Remessa()
+            eSocial_Layout1 = 1000
+            ELww = 0
+            Arquivo = ""
+            Call Gravacao_eSocial_2022_S1000_Limpeza()
+            If ELww > 0 AndAlso System.IO.File.Exists(Arquivo) Then Call eSocial_Remessa_Transmitir(Arquivo)
+        End If
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
     ' Texto do primeiro elemento de nome wNome dentro de wXML ("" quando não há).
     Private Function eSocial_Valor_XML(ByVal wXML As System.Xml.Linq.XElement, ByVal wNome As String) As String
         If wXML Is Nothing Then Return ""
@@ -258,7 +317,7 @@ Saida:
                 wValores.Add(wAcesso)
                 Call Gravacao_BANCODADOS(SQLTEXTO, "tabesocial", "FOLHAnnn", wValores.ToArray())
                 ' O S-1000 não tem registro em tabesocial: o recibo é o da empresa.
-                If Mid(mWW(z), 1, 5) = "1000=" And wTipo <> "" Then
+                If Mid(mWW(z), 1, 5) = "1000=" And Val(Mid(mWW(z), 6, 4)) > 0 And wTipo <> "" Then
                     Call Gravacao_BANCODADOS("UPDATE tabempresas SET esocial_recibo = ? WHERE codigo = ?", "tabempresas", "folhafix", w1s & "", Val(Mid(mWW(z), 6, 4)))
                     Call Leitura_TabEmpresas(Val(Mid(mWW(z), 6, 4)), "codigo")
                     xRow_EMP = xTabEmpresas.Rows(0)

@@ -55,14 +55,11 @@ Partial Module SR_eSocial_2022
         w.WriteEndElement()
     End Sub
 
-    ' Operação do evento de tabela pelo resultado da remessa: A = alteração, X = exclusão, as outras
-    ' (I, E = reenvio de erro, D) inclusão.
+    ' Operação do evento de tabela pelo resultado da remessa: A = alteração, as outras (I, E =
+    ' reenvio de erro, D) inclusão.
     Private Function eSocial_Operacao_Tabela() As String
-        Select Case Mid(xRow_eSocial("resultado"), 1, 1)
-            Case "A" : Return "alteracao"
-            Case "X" : Return "exclusao"
-            Case Else : Return "inclusao"
-        End Select
+        If Mid(xRow_eSocial("resultado"), 1, 1) = "A" Then Return "alteracao"
+        Return "inclusao"
     End Function
 
     ' Início da validade (aaaa-mm) de um evento de tabela: a data do resultado da remessa
@@ -143,6 +140,45 @@ Saida:
     End Sub
 
     ''' <summary>
+    ''' S-1000 da limpeza da produção restrita: a inclusão com a classificação tributária 00, que o
+    ''' eSocial aceita só no ambiente de testes para apagar tudo o que o empregador enviou. A remessa
+    ''' fica em tabesocial (leiaute 1000, codigo2 LIMPEZA).
+    ''' </summary>
+    Public Sub Gravacao_eSocial_2022_S1000_Limpeza()
+        ELLocal += 1 : LocalPro(ELLocal) = "SR_eSocial_2022: Gravacao_eSocial_2022_S1000_Limpeza"
+
+        Contador_1000 = 0
+        Call Preenche_eSocial_ID_Inicial("1000", "LIMPEZA")
+        Call Gravacao_TabeSocial(wwsNew(1), "0", "1000", 0, "LIMPEZA", "I=" & HojeInvertido, "0")
+        Call Leitura_TabeSocial("0", "1000", 0, "LIMPEZA", "", 0, "acesso DESC")
+        xRow_eSocial = xTabeSocial.Rows(0)
+
+        Call Evita_DUP_eSocial_Nome_XML("", eSocial_Lote, "1000", 1, "1")
+        Dim wXML As New XmlTextWriter(Arquivo, Nothing)
+        Call eSocial_XML_Cabecalho_EnviarLoteEventos(wXML, "1")
+        Contador_1000 += 1
+        Call eSocial_Evento_Abrir(wXML, Contador_1000, "evtInfoEmpregador")
+        Call EvitaDUP_eSocial_XML_9992_IdeEvento(wXML)
+        Call eSocial_ideEmpregador(wXML)
+        wXML.WriteStartElement("infoEmpregador")
+        wXML.WriteStartElement("inclusao")
+        wXML.WriteStartElement("idePeriodo")
+        wXML.WriteElementString("iniValid", Mid(FolhaUSU_DataI, 1, 4) & "-" & Mid(FolhaUSU_DataI, 5, 2))
+        wXML.WriteEndElement()
+        wXML.WriteStartElement("infoCadastro")
+        wXML.WriteElementString("classTrib", "00")
+        wXML.WriteElementString("indDesFolha", "0")
+        wXML.WriteElementString("indOptRegEletron", "0")
+        wXML.WriteEndElement()
+        wXML.WriteEndElement()
+        wXML.WriteEndElement()
+        Call eSocial_Evento_Fechar(wXML, "1000=LIMPEZA", xRow_eSocial("acesso"))
+        Call eSocial_Lote_Fechar(wXML, Contador_1000)
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>
     ''' S-1010 (Tabela de Rubricas) das remessas pendentes do leiaute 1010 (codigo1 = verba, codigo2
     ''' = rubrica, "0001-FOL"): descrição, natureza (esocial_tab03), tipo pelo sinal e as incidências
     ''' de INSS, IRRF e FGTS da verba (incidencia 1-3; receita 1 dedução da previdência, 3 pensão, 6
@@ -186,30 +222,28 @@ Saida:
             wXML.WriteElementString("ideTabRubr", wRubrica)
             wXML.WriteElementString("iniValid", eSocial_IniValid())
             wXML.WriteEndElement()
-            If wOperacao <> "exclusao" Then
-                wXML.WriteStartElement("dadosRubrica")
-                Call Troca_Cedilha_Acento(Trim(xRow_Verba("nomec") & ""))
-                wXML.WriteElementString("dscRubr", wwsNew(1))
-                Call ZeroAntes(Val(xRow_Verba("esocial_tab03") & ""), 4)
-                wXML.WriteElementString("natRubr", CampoZero)
-                If wSinal = "+" Then
-                    wXML.WriteElementString("tpRubr", "1")
-                    wXML.WriteElementString("codIncCP", IIf(Mid(wIncide, 1, 1) = "S", IIf(wSufixo = "13S", "12", "11"), "00"))
-                    wXML.WriteElementString("codIncIRRF", IIf(Mid(wIncide, 2, 1) = "S", IIf(wSufixo = "13S", "12", IIf(wSufixo = "FER", "13", "11")), "9"))
-                    wXML.WriteElementString("codIncFGTS", IIf(Mid(wIncide, 3, 1) = "S", IIf(wSufixo = "13S", "12", "11"), "00"))
-                ElseIf wSinal = "-" Then
-                    wXML.WriteElementString("tpRubr", "2")
-                    wXML.WriteElementString("codIncCP", IIf(Mid(wReceita, 1, 1) = "S", "31", "00"))
-                    wXML.WriteElementString("codIncIRRF", IIf(Mid(wReceita, 6, 1) = "S", "31", IIf(Mid(wReceita, 1, 1) = "S", "41", IIf(Mid(wReceita, 3, 1) = "S", "51", "9"))))
-                    wXML.WriteElementString("codIncFGTS", "00")
-                Else
-                    wXML.WriteElementString("tpRubr", "3")
-                    wXML.WriteElementString("codIncCP", "00")
-                    wXML.WriteElementString("codIncIRRF", "9")
-                    wXML.WriteElementString("codIncFGTS", "00")
-                End If
-                wXML.WriteEndElement()
+            wXML.WriteStartElement("dadosRubrica")
+            Call Troca_Cedilha_Acento(Trim(xRow_Verba("nomec") & ""))
+            wXML.WriteElementString("dscRubr", wwsNew(1))
+            Call ZeroAntes(Val(xRow_Verba("esocial_tab03") & ""), 4)
+            wXML.WriteElementString("natRubr", CampoZero)
+            If wSinal = "+" Then
+                wXML.WriteElementString("tpRubr", "1")
+                wXML.WriteElementString("codIncCP", IIf(Mid(wIncide, 1, 1) = "S", IIf(wSufixo = "13S", "12", "11"), "00"))
+                wXML.WriteElementString("codIncIRRF", IIf(Mid(wIncide, 2, 1) = "S", IIf(wSufixo = "13S", "12", IIf(wSufixo = "FER", "13", "11")), "9"))
+                wXML.WriteElementString("codIncFGTS", IIf(Mid(wIncide, 3, 1) = "S", IIf(wSufixo = "13S", "12", "11"), "00"))
+            ElseIf wSinal = "-" Then
+                wXML.WriteElementString("tpRubr", "2")
+                wXML.WriteElementString("codIncCP", IIf(Mid(wReceita, 1, 1) = "S", "31", "00"))
+                wXML.WriteElementString("codIncIRRF", IIf(Mid(wReceita, 6, 1) = "S", "31", IIf(Mid(wReceita, 1, 1) = "S", "41", IIf(Mid(wReceita, 3, 1) = "S", "51", "9"))))
+                wXML.WriteElementString("codIncFGTS", "00")
+            Else
+                wXML.WriteElementString("tpRubr", "3")
+                wXML.WriteElementString("codIncCP", "00")
+                wXML.WriteElementString("codIncIRRF", "9")
+                wXML.WriteElementString("codIncFGTS", "00")
             End If
+            wXML.WriteEndElement()
             wXML.WriteEndElement()
             wXML.WriteEndElement()
             Call eSocial_Evento_Fechar(wXML, "1010=" & wRubrica, xRow_eSocial("acesso"))
@@ -255,21 +289,19 @@ Saida:
             wXML.WriteElementString("codLotacao", Trim(xRow_CC("codigo")))
             wXML.WriteElementString("iniValid", eSocial_IniValid())
             wXML.WriteEndElement()
-            If wOperacao <> "exclusao" Then
-                wXML.WriteStartElement("dadosLotacao")
-                wXML.WriteElementString("tpLotacao", wTipo)
-                If wTipo <> "01" And Val(xRow_CC("tomador") & "") > 0 Then
-                    wXML.WriteElementString("tpInsc", IIf(Len(Trim(xRow_CC("tomador"))) = 11, "2", "1"))
-                    wXML.WriteElementString("nrInsc", Trim(xRow_CC("tomador")))
-                End If
-                wXML.WriteStartElement("fpasLotacao")
-                Call ZeroAntes(xRow_EMP("gps_fpas"), 3)
-                wXML.WriteElementString("fpas", CampoZero)
-                Call ZeroAntes(Total_Terceiros_SEFIP, 4)
-                wXML.WriteElementString("codTercs", CampoZero)
-                wXML.WriteEndElement()
-                wXML.WriteEndElement()
+            wXML.WriteStartElement("dadosLotacao")
+            wXML.WriteElementString("tpLotacao", wTipo)
+            If wTipo <> "01" And Val(xRow_CC("tomador") & "") > 0 Then
+                wXML.WriteElementString("tpInsc", IIf(Len(Trim(xRow_CC("tomador"))) = 11, "2", "1"))
+                wXML.WriteElementString("nrInsc", Trim(xRow_CC("tomador")))
             End If
+            wXML.WriteStartElement("fpasLotacao")
+            Call ZeroAntes(xRow_EMP("gps_fpas"), 3)
+            wXML.WriteElementString("fpas", CampoZero)
+            Call ZeroAntes(Total_Terceiros_SEFIP, 4)
+            wXML.WriteElementString("codTercs", CampoZero)
+            wXML.WriteEndElement()
+            wXML.WriteEndElement()
             wXML.WriteEndElement()
             wXML.WriteEndElement()
             Call eSocial_Evento_Fechar(wXML, "1020=" & Trim(xRow_CC("codigo")), xRow_eSocial("acesso"))
@@ -377,28 +409,26 @@ Saida:
             wXML.WriteElementString("nrProc", Trim(xRow_REG("campotxt24") & ""))
             wXML.WriteElementString("iniValid", Mid(xRow_REG("data1i") & "", 1, 4) & "-" & Mid(xRow_REG("data1i") & "", 5, 2))
             wXML.WriteEndElement()
-            If wOperacao <> "exclusao" Then
-                wXML.WriteStartElement("dadosProc")
-                wXML.WriteElementString("indAutoria", IIf(Mid(wProc, 7, 1) = "2", "2", "1"))
-                wXML.WriteElementString("indMatProc", IIf(Val(Mid(wProc, 12, 1)) > 0, Mid(wProc, 12, 1), "1"))
-                If wTipo = "2" Then
-                    wXML.WriteStartElement("dadosProcJud")
-                    wXML.WriteElementString("ufVara", Trim(Mid(wProc, 1, 2)))
-                    TabTab = 1 : Acesso_TABTAB = Val(Mid(xRow_REG("comentario") & "", 1, 6))
-                    Call Leitura_TABTAB("", "")
-                    TabTab = 0 : Acesso_TABTAB = 0
-                    If xTabTab.Rows.Count > 0 Then wXML.WriteElementString("codMunic", Trim(xTabTab.Rows(0)("codigo") & ""))
-                    wXML.WriteElementString("idVara", Trim(Mid(wProc, 3, 4)))
-                    wXML.WriteEndElement()
-                End If
-                wXML.WriteStartElement("infoSusp")
-                wXML.WriteElementString("codSusp", "1")
-                wXML.WriteElementString("indSusp", IIf(Val(Mid(wProc, 9, 2)) > 0, Mid(wProc, 9, 2), "92"))
-                wXML.WriteElementString("dtDecisao", eSocial_Data(xRow_REG("data1i")))
-                wXML.WriteElementString("indDeposito", IIf(Mid(wProc, 11, 1) = "S", "S", "N"))
-                wXML.WriteEndElement()
+            wXML.WriteStartElement("dadosProc")
+            wXML.WriteElementString("indAutoria", IIf(Mid(wProc, 7, 1) = "2", "2", "1"))
+            wXML.WriteElementString("indMatProc", IIf(Val(Mid(wProc, 12, 1)) > 0, Mid(wProc, 12, 1), "1"))
+            If wTipo = "2" Then
+                wXML.WriteStartElement("dadosProcJud")
+                wXML.WriteElementString("ufVara", Trim(Mid(wProc, 1, 2)))
+                TabTab = 1 : Acesso_TABTAB = Val(Mid(xRow_REG("comentario") & "", 1, 6))
+                Call Leitura_TABTAB("", "")
+                TabTab = 0 : Acesso_TABTAB = 0
+                If xTabTab.Rows.Count > 0 Then wXML.WriteElementString("codMunic", Trim(xTabTab.Rows(0)("codigo") & ""))
+                wXML.WriteElementString("idVara", Trim(Mid(wProc, 3, 4)))
                 wXML.WriteEndElement()
             End If
+            wXML.WriteStartElement("infoSusp")
+            wXML.WriteElementString("codSusp", "1")
+            wXML.WriteElementString("indSusp", IIf(Val(Mid(wProc, 9, 2)) > 0, Mid(wProc, 9, 2), "92"))
+            wXML.WriteElementString("dtDecisao", eSocial_Data(xRow_REG("data1i")))
+            wXML.WriteElementString("indDeposito", IIf(Mid(wProc, 11, 1) = "S", "S", "N"))
+            wXML.WriteEndElement()
+            wXML.WriteEndElement()
             wXML.WriteEndElement()
             wXML.WriteEndElement()
             Call eSocial_Evento_Fechar(wXML, "1070=" & Trim(xRow_REG("campotxt24") & ""), xRow_eSocial("acesso"))

@@ -445,4 +445,52 @@ Partial Module SR_eSocial_2022
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' S-3000 (Exclusão de Eventos) das remessas pendentes do leiaute 3000 (codigo1 = o funcionário,
+    ''' codigo2 = o leiaute excluído, flag1 = o recibo do evento excluído): o trabalhador nos eventos
+    ''' não periódicos, a folha (indApuracao, perApur) nos periódicos.
+    ''' </summary>
+    Public Sub Gravacao_eSocial_2022_S3000_Exclusao()
+        ELLocal += 1 : LocalPro(ELLocal) = "SR_eSocial_2022: Gravacao_eSocial_2022_S3000_Exclusao"
+
+        Contador_3000 = 0
+        Call Leitura_TabeSocial("0", "3000", 0, "0", "", 0, "acesso")
+        Dim wRemessas As DataTable = xTabeSocial
+        Call Evita_DUP_eSocial_Nome_XML("", eSocial_Lote, "3000", 1, "1")
+        Dim wXML As New XmlTextWriter(Arquivo, Nothing)
+        Call eSocial_XML_Cabecalho_EnviarLoteEventos(wXML, "2")
+
+        For Each xRow_eSocial In wRemessas.Rows
+            If Funcao_eSocial_Remessa_Liberada() <> 1 Or Contador_3000 >= 50 Then Continue For
+            Dim wLayout As String = Trim(xRow_eSocial("codigo2") & "")
+            Contador_3000 += 1
+            Call eSocial_Evento_Abrir(wXML, Contador_3000, "evtExclusao")
+            Call EvitaDUP_eSocial_XML_9992_IdeEvento(wXML)
+            Call eSocial_ideEmpregador(wXML)
+            wXML.WriteStartElement("infoExclusao")
+            wXML.WriteElementString("tpEvento", "S-" & wLayout)
+            wXML.WriteElementString("nrRecEvt", Trim(xRow_eSocial("flag1") & ""))
+            If wLayout = "1200" Or wLayout = "1210" Or wLayout = "1280" Then
+                wXML.WriteStartElement("ideFolhaPagto")
+                Call ZeroAntes(xRow_eSocial("folha"), 6)
+                wXML.WriteElementString("perApur", Mid(CampoZero, 1, 4) & "-" & Mid(CampoZero, 5, 2))
+                wXML.WriteEndElement()
+            End If
+            If Val(xRow_eSocial("codigo1") & "") > 0 And wLayout <> "1280" Then
+                Call Leitura_TABCAD_1REG(xRow_eSocial("codigo1"))
+                If ERRO <> "E" Then
+                    wXML.WriteStartElement("ideTrabalhador")
+                    wXML.WriteElementString("cpfTrab", Trim(xRow_CAD("cpf") & ""))
+                    wXML.WriteEndElement()
+                End If
+            End If
+            wXML.WriteEndElement()
+            Call ZeroAntes(xRow_eSocial("codigo1"), 6)
+            Call eSocial_Evento_Fechar(wXML, "3000=" & wLayout & "=" & CampoZero, xRow_eSocial("acesso"))
+        Next
+        Call eSocial_Lote_Fechar(wXML, Contador_3000)
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

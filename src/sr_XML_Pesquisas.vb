@@ -15,7 +15,7 @@ Module sr_XML_Pesquisas
         Dim interrompe As Integer
         Dim IdEvento As String
         Dim Id As eSocial_Classe_ID
-        Dim xpath1 As String = ".//*[local-name()='cpfTrab']"
+        Dim xpath1 As String = ".//*[local-name()='cpfTrab' or local-name()='cpfBenef']"
         Dim xpath2 As String = "//*[local-name()='evento']"
         Dim xpath3 As String = ".//*[local-name()='nmTrab']" 'nmTrab
         Dim xml1 As New XmlDocument
@@ -34,12 +34,14 @@ Module sr_XML_Pesquisas
 
         ' Matches only folders named exactly yyyy-MM at any depth. The company folders are then
         ' searched recursively beneath each of them.
-        Dim pastas1 As String() = IO.Directory.GetDirectories(folder_base, ano_mes, System.IO.SearchOption.AllDirectories)
+        ' The remittance folder of the month and company (Evita_DUP_eSocial_Nome_XML):
+        ' folder_base\aaaa\aaaa-mm\eeee\.
+        Dim pastas1 As String() = {folder_base & Format(ano, "0000") & "\" & ano_mes & "\"}
         For Each pasta1 In pastas1
-            Dim pastas2 As String() = IO.Directory.GetDirectories(pasta1, empresa, System.IO.SearchOption.AllDirectories)
+            Dim pastas2 As String() = {pasta1 & empresa & "\"}
             For Each pasta2 In pastas2
                 'carrega cada evento do layout
-                Dim arquivos As String() = IO.Directory.GetFiles(pasta2, pasta_AnoMes)
+                Dim arquivos As String() = Funcao_XML_Arquivos(pasta2, pasta_AnoMes)
                 For Each arquivo In arquivos
                     ' Only one object is made per file. If several events in the file match, later
                     ' matches overwrite its fields and append to ocorrencias.
@@ -165,6 +167,19 @@ Module sr_XML_Pesquisas
             Next
         Next
         Return resultado
+    End Function
+
+    ''' <summary>
+    ''' The files wPasta + a name that fits wPadrao (wildcards * and ?): in the folder wPasta where it
+    ''' is a folder (Windows); where the Windows path is a literal name (Linux) they are the files of
+    ''' the working folder whose whole name fits, named as the program wrote them.
+    ''' </summary>
+    Public Function Funcao_XML_Arquivos(ByVal wPasta As String, ByVal wPadrao As String) As String()
+        If IO.Path.GetDirectoryName(wPasta & "x") <> "" Then
+            If Not IO.Directory.Exists(wPasta) Then Return New String() {}
+            Return IO.Directory.GetFiles(wPasta, wPadrao)
+        End If
+        Return IO.Directory.GetFiles(".").Select(Function(f) IO.Path.GetFileName(f)).Where(Function(f) f Like wPasta & wPadrao).OrderBy(Function(f) f).ToArray()
     End Function
 
 End Module

@@ -5,6 +5,8 @@
 ' under it). ConsultarLoteEventos: with that protocol, checks each event (XML signature with the
 ' certificate in its KeyInfo, Id, environment, employer, worker CPF) and answers each one with a
 ' receipt number or with the errors that refused it. Numbers are computed from what was received.
+' An S-1000 with classTrib 00 in the restricted production (tpAmb 2) removes the employer's other
+' batches, as the eSocial's cleaning of its test base does.
 ' Run: mono EsocialStub.exe [prefix https://localhost:8443/] [folder for the batches]
 ' (the HTTPS certificate of the port comes from make-cert.sh).
 Imports System.IO
@@ -152,6 +154,14 @@ Module EsocialStub
                 New XElement(nsEvt + "recepcao", New XElement(nsEvt + "tpAmb", Valor(evento, "tpAmb")), New XElement(nsEvt + "dhRecepcao", recepcao),
                              New XElement(nsEvt + "versaoAppRecepcao", Versao), New XElement(nsEvt + "protocoloEnvioLote", protocolo)),
                 processamento)
+            If erros.Count = 0 And Limpeza(evento) Then
+                ' S-1000 with classTrib 00 in the restricted production: every other batch of the
+                ' employer is removed from the stand-in's store.
+                For Each outro As String In Directory.GetFiles(Pasta, "*.xml")
+                    If outro <> arquivo AndAlso Valor(Filho(Filho(XElement.Load(outro), "envioLoteEventos"), "ideEmpregador"), "nrInsc") = Valor(empregador, "nrInsc") Then File.Delete(outro)
+                Next
+                Console.WriteLine("  employer " & Valor(empregador, "nrInsc") & " removed from the restricted production")
+            End If
             If erros.Count = 0 Then
                 aceitos += 1
                 Dim textoEvento As String = evento.ToString(SaveOptions.DisableFormatting)
@@ -219,12 +229,18 @@ Module EsocialStub
 
         Dim tpAmb As String = Valor(evt, "tpAmb")
         If tpAmb <> "1" And tpAmb <> "2" Then erros.Add({"152", "Tipo de ambiente (tpAmb) inválido: '" & tpAmb & "'.", "ideEvento/tpAmb"})
+        If Limpeza(evento) And tpAmb <> "2" Then erros.Add({"1160", "Classificação tributária 00 (limpeza da base) só é aceita na produção restrita.", "infoCadastro/classTrib"})
         Dim nrInsc As String = Valor(Filho(evt, "ideEmpregador"), "nrInsc")
         If nrInsc <> nrInscLote Then erros.Add({"1005", "Empregador do evento (" & nrInsc & ") diferente do empregador do lote (" & nrInscLote & ").", "ideEmpregador/nrInsc"})
         For Each cpf As XElement In evt.Descendants().Where(Function(d) d.Name.LocalName = "cpfTrab" Or d.Name.LocalName = "cpfBenef")
             If Not CpfValido(cpf.Value.Trim()) Then erros.Add({"1021", "CPF " & cpf.Value & " inválido (dígitos verificadores).", cpf.Name.LocalName})
         Next
         Return erros
+    End Function
+
+    ' The S-1000 that cleans the employer's data (classTrib 00).
+    Private Function Limpeza(evento As XElement) As Boolean
+        Return evento.Descendants().Any(Function(d) d.Name.LocalName = "evtInfoEmpregador") AndAlso Valor(evento, "classTrib") = "00"
     End Function
 
     Private Function CpfValido(cpf As String) As Boolean

@@ -116,7 +116,7 @@ Public Class ESocialRemessasTestes
 
     ' The payroll of March calculated (5-2), its s1200/s1210 waiting list made by the support's
     ' generator (E-G-S-3), then 2-1 (s1200) of the panel: one event per employee, with the
-    ' payroll's verbas, each receipt recorded; then the payments (s1210).
+    ' payroll's verbas, each receipt recorded; then the payments (s1210) and their XML located.
     <Fact>
     Public Sub S1200_e_S1210_da_folha_calculada_enviados_com_recibos()
         Using Responder("OK", "OK", "OK")
@@ -143,6 +143,16 @@ Public Class ESocialRemessasTestes
         Assert.Equal({"52998224725", "11144477735"}, wEventos.Select(Function(e) Valor(e, "cpfBenef")))
         Assert.Equal({"00004146.04", "00001962.52"}, wEventos.Select(Function(e) Valor(e, "vrLiq")))
         Call Com_Recibo(Remessas("1210"), Servidor)
+
+        ' L (Localiza XML) of the s1210 (line 5): the XML of each employee's event with its receipt.
+        Painel_eSocial().Menu_F300_Gerenciamento_Diversos_Localiza_XML.PerformClick()
+        Call Iniciar("OK")
+        Dim wTexto As String = Imprimir_em_PDF()
+        Assert.Contains("eSocial - Localiza XML do Layout 1210", wTexto)
+        For Each wRemessa In Remessas("1210")
+            Assert.Contains("Recibo: " & wRemessa("resultado"), wTexto)
+        Next
+        Assert.Matches("Quantidade de Eventos Localizados: +2", wTexto)
         Call Fechar_Telas()
     End Sub
     ' A contributor (tabci) paid in March (tabcim), queued for the s1200 as the payment's
