@@ -327,7 +327,8 @@ Partial Module SR_eSocial_2022
                     If Val(Mid(xRow_CAD("datademissao"), 1, 6)) = FolhaUSU Then
                         writer.WriteStartElement("infoPerApur")
                         Call Leitura_TabTotal(xRow_CAD("registro"), FolhaUSU, 0, "R", "")
-                        xRow_TOTAL = xTabTOTAL.Rows(0)
+                        ' Without a calculated termination the verbas below report it.
+                        If xTabTOTAL.Rows.Count > 0 Then xRow_TOTAL = xTabTOTAL.Rows(0)
                         Call Gravacao_eSocial_S1200_ideEstabLot(writer)
 
                         '      **************************************************

@@ -444,7 +444,7 @@ Partial Module SR_eSocial_2022
                     Erro_s2200 = Erro_s2200 + 1
                     w.WriteElementString("nrLograd", wwsNew(2))
                 Else
-                    w.WriteElementString("nrLograd", "SN")
+                    w.WriteElementString("nrLograd", IIf(RTrim(wwsNew(2)) = "S/N", "SN", Trim(wwsNew(2))))
                 End If
 
                 If F10Cliente = 690 Then

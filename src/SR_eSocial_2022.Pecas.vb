@@ -524,7 +524,7 @@ Partial Module SR_eSocial_2022
     ''' <summary>
     ''' horContratual: horas semanais (horas do mês / 5), tipo de jornada (2 = escala 12x36 quando
     ''' o horário do funcionário é o da escala, wCodigoEscala; 4 = horário fixo), tempo parcial e
-    ''' a descrição do horário (TabTab 60).
+    ''' a descrição do horário do funcionário (tabhorario).
     ''' </summary>
     Public Sub s2200_horContratual_2022(ByVal w As System.Xml.XmlWriter, ByVal wCodigoEscala As String)
         ELLocal += 1 : LocalPro(ELLocal) = "SR_eSocial_2022: s2200_horContratual_2022"
@@ -550,18 +550,11 @@ Partial Module SR_eSocial_2022
         w.WriteElementString("horNoturno", "N")
 
         If Val(xRow_CAD("horariow")) > 0 Then
-            Dim wGuardaTabTab As Integer = TabTab
-            Dim wGuardaAcesso As Integer = Acesso_TABTAB
-            TabTab = 60
-            Acesso_TABTAB = xRow_CAD("horariow")
-            Call Leitura_TABTAB("", "")
-            If xTabTab.Rows.Count > 0 Then
-                xRow_TABTAB = xTabTab.Rows(0)
-                Call Troca_Cedilha_Acento(Trim(xRow_TABTAB("nome")))
+            Call ACCESS_DATASET("SELECT * FROM tabhorario WHERE acesso = ?", "tabhorario", "folhafix", Val(xRow_CAD("horariow")))
+            If xTabHora.Rows.Count > 0 Then
+                Call Troca_Cedilha_Acento(Trim(xTabHora.Rows(0)("nome") & ""))
                 If wwsNew(1) <> "" Then w.WriteElementString("dscJorn", wwsNew(1))
             End If
-            TabTab = wGuardaTabTab
-            Acesso_TABTAB = wGuardaAcesso
         End If
         w.WriteEndElement()
 

@@ -415,4 +415,62 @@ Public Class ESocialRemessasTestes
         Call Com_Recibo(Remessas("2501"), Servidor)
         Call Fechar_Telas()
     End Sub
+    ' ANA's admission (A, S-2200) and a change of her contract (C, S-2206): the working hours of
+    ' her schedule (tabhorario) in dscJorn, and the number of her address in the admission.
+    <Fact>
+    Public Sub Contrato_S2200_e_S2206_com_a_jornada_do_horario_e_o_numero()
+        Gravar("INSERT INTO tabhorario (acesso, horario, nome, situacao) VALUES (3, 1111100, 'SEG A SEX 08:00 AS 17:00', 'A')", "tabhorario", "folhafix")
+        Gravar("UPDATE tabcad SET horariow = 3 WHERE registro = 1", "tabcad", "FOLHAnnn")
+        For Each wLayout In {"2200", "2206"}
+            Call SR_Preenche.Preenche_eSocial_ID_Inicial(wLayout, "000001")
+            Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "0", wLayout, 1, "0", "I=20240306", "0")
+        Next
+        Dim wPainel As Frm300 = Painel_eSocial()
+        For Each wItem In {wPainel.Menu_F300_Remessa_s2200, wPainel.Menu_F300_Remessa_s2206}
+            wItem.PerformClick()
+            Call Iniciar("OK", "OK", "OK", "OK", "OK", "OK")
+        Next
+        Dim wAdmissao = Eventos_Assinados("2200").Single()
+        Assert.Equal("SEG A SEX 08:00 AS 17:00", Valor(wAdmissao, "dscJorn"))
+        Assert.Equal("100", Valor(wAdmissao, "nrLograd"))
+        Assert.Equal("SEG A SEX 08:00 AS 17:00", Valor(Eventos_Assinados("2206").Single(), "dscJorn"))
+        Call Com_Recibo(Remessas("2200"), Servidor)
+        Call Com_Recibo(Remessas("2206"), Servidor)
+        Call Fechar_Telas()
+    End Sub
+
+    ' ANA dismissed on 15/03/2024 with her termination calculated (2-3-3) and sent by L (S-2299)
+    ' with its verbas; without the calculation the verbas of the termination are reported missing.
+    <Fact>
+    Public Sub Desligamento_S2299_com_as_verbas_da_rescisao()
+        Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20240315', dataavisoprevio = '20240315', motivodemissao = 11 WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, campotxt16) VALUES (1, 202403, 9, 1, '20240315', 'I')", "tabreg", "FOLHAnnn")
+        Call SR_Leitura.Leitura_TABCAD_1REG(1)
+        Using Responder("OK")
+            Call SR_eSocial_2022.Gravacao_eSocial_S2299_Verbas(New System.Xml.XmlTextWriter(New IO.StringWriter()))
+        End Using
+        Assert.Equal(1, Declara.ww1(0))
+        Assert.Contains(Mensagens, Function(m) m.Contains("Rescisão SEM verbas para o eSocial"))
+
+        Call SR_EvitaDUP.EvitaDUP_Menu_Eventuais_Rescisao_Calcular()
+        Dim wForm = Declara.FrmRescisaox
+        wForm.ListREG.SelectedIndex = 0
+        Using Responder("OK", "OK", "OK")
+            Call Tecla(wForm, "ListREG", ChrW(13))
+        End Using
+        Using Responder("OK", "OK", "OK")
+            wForm.cmdGravar.PerformClick()
+        End Using
+        wForm.Hide()
+        Call SR_Preenche.Preenche_eSocial_ID_Inicial("2299", "000001")
+        Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "0", "2299", 1, "202403", "I=" & Declara.HojeInvertido, "R")
+        Dim wPainel As Frm300 = Painel_eSocial()
+        wPainel.Menu_F300_Remessa_s2299.PerformClick()
+        Call Iniciar("OK", "OK", "OK", "OK", "OK", "OK")
+        Dim wDesligamento = Eventos_Assinados("2299").Single()
+        Assert.Equal("2024-03-15", Valor(wDesligamento, "dtDeslig"))
+        Assert.Contains(wDesligamento.Descendants().Where(Function(x) x.Name.LocalName = "codRubr").Select(Function(x) x.Value), Function(c) c = "0061-RES")
+        Call Com_Recibo(Remessas("2299"), Servidor)
+        Call Fechar_Telas()
+    End Sub
 End Class
