@@ -276,6 +276,11 @@ Partial Public Class Frm300
         ELmLinhas = 0
         Linha_Atual_Pagina = 999
         Pagina = 0
+        ' The certificate registered for the eSocial (1-C, TABREG 0/101/2) is marked in the list.
+        nTabREG = 6
+        Call Leitura_TabREG("0", "101", "2", "", "", "", "", "", "", "", "", "", "acesso DESC")
+        nTabREG = 0
+        If xTabREG6.Rows.Count > 0 Then Certificado_Digital = xTabREG6.Rows(0)("comentario") & ""
         wStore.Open(System.Security.Cryptography.X509Certificates.OpenFlags.ReadOnly)
         For Each wCert As System.Security.Cryptography.X509Certificates.X509Certificate2 In wStore.Certificates
             wQtd += 1

@@ -376,6 +376,7 @@ Partial Public Class Frm400
             Case Opcao = "ESOCIAL_RECUPERAR_RECIBO" : Call Gravacao_eSocial_Recuperar_Recibos()
             Case Opcao = "ESOCIAL_LOCALIZAR_XML" : Call Imprimir_eSocial_Localiza_XML()
             Case Opcao = "ESOCIAL_REGISTROS_REMESSAS_1LAYOUT" : Call Imprimir_eSocial_Remessas_1Layout()
+            Case Opcao = "ESOCIAL_CONFERENCIA" : Call Imprimir_eSocial_Conferencia()
             Case Opcao = "ESOCIAL_INCLUSAO_MANUAL_REMESSA" : Call Gravacao_eSocial_Remessa_Manual()
             Case Opcao = "ESOCIAL_EXCLUSAO_MANUAL_REMESSA" : Call Gravacao_eSocial_Remessa_Manual_Exclusao()
 

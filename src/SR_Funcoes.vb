@@ -271,10 +271,11 @@ Module SR_Funcoes
         ' Month folders are found at any depth under folder_base, then four-digit company folders
         ' at any depth under each. Every matching S-1299 reply file across all of them competes in
         ' the comparison below.
-        For Each wfolderMesAno In System.IO.Directory.GetDirectories(folder_base, wFOLDER_ESOCIAL_1200_MENSAL, System.IO.SearchOption.AllDirectories)
-            folders = System.IO.Directory.GetDirectories(wfolderMesAno, wFOLDER_ESOCIAL_1200_EMPRESA, System.IO.SearchOption.AllDirectories)
+        ' The remittance folder of the month and company (Evita_DUP_eSocial_Nome_XML).
+        For Each wfolderMesAno In {folder_base & Mid(wFOLDER_ESOCIAL_1200_MENSAL, 1, 4) & "\" & wFOLDER_ESOCIAL_1200_MENSAL & "\"}
+            folders = {wfolderMesAno & wFOLDER_ESOCIAL_1200_EMPRESA & "\"}
             For Each wfolderEmpresa In folders
-                For Each wfile In System.IO.Directory.GetFiles(wfolderEmpresa, wFILE_1200)
+                For Each wfile In Funcao_XML_Arquivos(wfolderEmpresa, wFILE_1200)
                     wFileCount += 1
                     ' The file kept is the one with the greatest full path in plain string
                     ' comparison, not the newest by date. It is the last S-1299 only while paths
@@ -542,16 +543,17 @@ Module SR_Funcoes
         Dim INDdia As Short = 0
 
         Dim folders() As String
-        For Each wfolderMesAno In System.IO.Directory.GetDirectories(folder_base, wFOLDER_ESOCIAL_1200_MENSAL, System.IO.SearchOption.AllDirectories)
+        ' The remittance folder of the month and company (Evita_DUP_eSocial_Nome_XML).
+        For Each wfolderMesAno In {folder_base & Mid(wFOLDER_ESOCIAL_1200_MENSAL, 1, 4) & "\" & wFOLDER_ESOCIAL_1200_MENSAL & "\"}
             '
-            folders = System.IO.Directory.GetDirectories(wfolderMesAno, wFOLDER_ESOCIAL_1200_EMPRESA, System.IO.SearchOption.AllDirectories)
+            folders = {wfolderMesAno & wFOLDER_ESOCIAL_1200_EMPRESA & "\"}
             '
             For Each wfolderEmpresa In folders
                 '
                 SR_EvitaDUP.EvitaDUP_Aviso_em_Processamento(1, "Etapa 1/5 - Localizando Layout 1200")
                 Call Pbar1_Rotina()
                 Dim layout_file_1200_path As String
-                For Each layout_file_1200_path In System.IO.Directory.GetFiles(wfolderEmpresa, wFILE_1200)
+                For Each layout_file_1200_path In Funcao_XML_Arquivos(wfolderEmpresa, wFILE_1200)
                     xmlDoc.Load(layout_file_1200_path)
                     'PEGANDO PROTOCOLO PARA OBTER O recibo
                     recabase_evento_IDE = xmlDoc.SelectSingleNode(".//*[local-name()='protocoloEnvio']")
@@ -562,7 +564,7 @@ Module SR_Funcoes
                         If FolhaUSU < Data_Limite_NovoLayout_eSocial Then
                             If INDdia = 1 Then w1s = ".//*[local-name()='evtBasesTrab']"
                         Else
-                            If INDdia = 1 Then w1s = ".//*[local-name()='evtBasesBenef']"
+                            If INDdia = 1 Then w1s = ".//*[local-name()='evtBasesBenef' or local-name()='evtBasesTrab']"
                         End If
                         If INDdia = 2 Then w1s = ".//*[local-name()='evtBasesFGTS']"
                         For Each recabase_evento In xmlDoc.SelectNodes(w1s)
@@ -617,7 +619,7 @@ Module SR_Funcoes
                 'LAYOUT 1210
                 SubRot.Pbar1_Rotina()
                 SR_EvitaDUP.EvitaDUP_Aviso_em_Processamento(1, "Etapa 2/5 - Localizando Layout 1210")
-                For Each wfile_1210 In System.IO.Directory.GetFiles(wfolderEmpresa, wFILE_1210)
+                For Each wfile_1210 In Funcao_XML_Arquivos(wfolderEmpresa, wFILE_1210)
                     xmlDoc.Load(wfile_1210)
                     'PEGANDO PROTOCOLO PARA OBTER O recibo
                     recabase_evento_IDE = xmlDoc.SelectSingleNode(".//*[local-name()='protocoloEnvio']")
@@ -649,7 +651,7 @@ Module SR_Funcoes
                 SubRot.Pbar1_Rotina()
                 SR_EvitaDUP.EvitaDUP_Aviso_em_Processamento(1, "Etapa 3/5 - Localizando Layout 2299 - Rescisões")
                 'LAYOUT 2299
-                For Each wfile_2299 In System.IO.Directory.GetFiles(wfolderEmpresa, wFILE_1299)
+                For Each wfile_2299 In Funcao_XML_Arquivos(wfolderEmpresa, wFILE_1299)
                     xmlDoc.Load(wfile_2299)
                     'PEGANDO PROTOCOLO PARA OBTER O recibo
                     recabase_evento_IDE = xmlDoc.SelectSingleNode(".//*[local-name()='protocoloEnvio']")

@@ -113,4 +113,66 @@ Partial Module SR_Imprimir
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' G-C (Conferência F10 x eSocial): para cada funcionário calculado nesta folha (os escolhidos nas
+    ''' linhas 2 e 3, ou todos), as bases do INSS e do FGTS da folha (tabtotal) e as que o eSocial
+    ''' devolveu nos totalizadores das respostas do s1200 gravadas na pasta da folha
+    ''' (Funcao_CPF_Valores_Obter: infoBaseCS mensal e infoBaseFGTS), com a diferença; com "Apenas os com
+    ''' Diferença" na linha 5, só os diferentes.
+    ''' </summary>
+    Public Sub Imprimir_eSocial_Conferencia()
+        ELLocal += 1 : LocalPro(ELLocal) = "SR_Imprimir: Imprimir_eSocial_Conferencia"
+
+        Call eSocial_Leitura_Tabreg_op1_101()
+        Dim wDiferentes As Boolean = (Mid(Frm400x.lbl405b.Text, 1, 6) = "Apenas")
+        Dim wTotais As Collection = Funcao_CPF_Valores_Obter(eSocial_Path, Val(Mid(Empresa_Atual, 1, 4)), Val(Mid(FolhaUSU_DataI, 1, 4)), Val(Mid(FolhaUSU_DataI, 5, 2)), Nothing, True)
+        Dim wQtd As Integer = 0
+        Dim wErros As Integer = 0
+        Cabec0 = 0
+        Cabec1 = "eSocial - Conferência F10 x eSocial - " & RTrim(Frm200x.LBLFolhaAtual.Text)
+        Cabec2 = "REGISTRO NOME                              BASE INSS F10   BASE INSS eSocial    BASE FGTS F10   BASE FGTS eSocial"
+        Cabec3 = "*"
+        ELmLinhas = 0
+        Linha_Atual_Pagina = 999
+        Pagina = 0
+
+        Call ACCESS_DATASET("SELECT * FROM tabtotal WHERE folha = ? AND folhatipo = ? ORDER BY registro", "tabtotal", "FOLHAnnn", FolhaUSU, FolhaUSU_Tipo)
+        For Each xRow_TOTAL In xTabTOTAL.Rows.Cast(Of DataRow).ToList()
+            If ELselREG > 0 AndAlso Not mselREG.Take(ELselREG + 1).Skip(1).Contains(CLng(xRow_TOTAL("registro"))) Then Continue For
+            Call Leitura_TABCAD_1REG(xRow_TOTAL("registro"))
+            If ERRO = "E" Then ERRO = "" : Continue For
+            Dim wINSS As Long = 0
+            Dim wFGTS As Long = 0
+            For Each wCPF As eSocial_Classe_cpf_totais In wTotais
+                If wCPF.cpf <> Trim(xRow_CAD("cpf") & "") Then Continue For
+                For Each wValor As eSocial_Classe_cpf_valor In wCPF.valores
+                    If wValor.TIPO = "infoBaseCS" And wValor.ind13 = "0" Then wINSS += Val(wValor.valor)
+                    If wValor.TIPO = "infoBaseFGTS" Then wFGTS += Val(wValor.valor)
+                Next
+            Next
+            Dim wIgual As Boolean = (wINSS = Val(xRow_TOTAL("valor_base_inss2") & "") And wFGTS = Val(xRow_TOTAL("valor_base_fgts") & ""))
+            If Not wIgual Then wErros += 1
+            If wDiferentes And wIgual Then Continue For
+            wQtd += 1
+            Call ZeroAntes(xRow_CAD("registro"), 6)
+            w1s = CampoZero & "   " & Mid(RTrim(xRow_CAD("nome") & "") & Space(30), 1, 30)
+            For Each wNumero As Long In {CLng(Val(xRow_TOTAL("valor_base_inss2") & "")), wINSS, CLng(Val(xRow_TOTAL("valor_base_fgts") & "")), wFGTS}
+                Call PONTUA(wNumero, 2)
+                w1s = w1s & Space(20 - Len(wwsNew(1))) & wwsNew(1)
+            Next
+            Call Nova_Linha()
+            mLinhas(ELmLinhas) = w1s & IIf(wIgual, "   OK", "   DIFERENÇA")
+        Next
+        Call Nova_Linha()
+        mLinhas(ELmLinhas) = ""
+        Call Nova_Linha()
+        mLinhas(ELmLinhas) = ">>>  Funcionários Conferidos: " & Str(wQtd) & "   Com Diferença: " & Str(wErros)
+
+        Call Preenche_FrmPrint(0, 0, "", "", "", "", "")
+        FrmPRINTx.Text = "Lannelor - " & Cabec1
+        FrmPRINTx.Show()
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

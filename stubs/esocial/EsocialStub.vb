@@ -6,7 +6,9 @@
 ' certificate in its KeyInfo, Id, environment, employer, worker CPF) and answers each one with a
 ' receipt number or with the errors that refused it. Numbers are computed from what was received.
 ' An S-1000 with classTrib 00 in the restricted production (tpAmb 2) removes the employer's other
-' batches, as the eSocial's cleaning of its test base does.
+' batches, as the eSocial's cleaning of its test base does. The answer of an accepted S-1200 or
+' S-1299 carries the totals (S-5001/S-5003, S-5011/S-5012/S-5013) computed from the S-1200 received
+' and the incidences of the employer's S-1010.
 ' Run: mono EsocialStub.exe [prefix https://localhost:8443/] [folder for the batches]
 ' (the HTTPS certificate of the port comes from make-cert.sh).
 Imports System.IO
@@ -162,20 +164,23 @@ Module EsocialStub
                 Next
                 Console.WriteLine("  employer " & Valor(empregador, "nrInsc") & " removed from the restricted production")
             End If
+            Dim totais As New List(Of XElement)
             If erros.Count = 0 Then
                 aceitos += 1
                 Dim textoEvento As String = evento.ToString(SaveOptions.DisableFormatting)
+                Dim recibo As String = "1." & Valor(evento, "tpAmb") & "." & Digitos(textoEvento)
                 processamento.Add(New XElement(nsEvt + "cdResposta", "201"), New XElement(nsEvt + "descResposta", "Sucesso."),
                                   New XElement(nsEvt + "versaoAppProcessamento", Versao), New XElement(nsEvt + "dhProcessamento", DateTime.Now.ToString("s")))
-                retorno.Add(New XElement(nsEvt + "recibo", New XElement(nsEvt + "nrRecibo", "1." & Valor(evento, "tpAmb") & "." & Digitos(textoEvento)),
+                retorno.Add(New XElement(nsEvt + "recibo", New XElement(nsEvt + "nrRecibo", recibo),
                                          New XElement(nsEvt + "hash", Convert.ToBase64String(SHA256.Create().ComputeHash(Text.Encoding.UTF8.GetBytes(textoEvento))))))
+                totais = Totalizadores(evento, empregador, recibo)
             Else
                 processamento.Add(New XElement(nsEvt + "cdResposta", "401"), New XElement(nsEvt + "descResposta", "Evento não processado: contém erros."),
                                   New XElement(nsEvt + "versaoAppProcessamento", Versao), New XElement(nsEvt + "dhProcessamento", DateTime.Now.ToString("s")),
                                   New XElement(nsEvt + "ocorrencias", erros.Select(Function(o) New XElement(nsEvt + "ocorrencia",
                                       New XElement(nsEvt + "tipo", "1"), New XElement(nsEvt + "codigo", o(0)), New XElement(nsEvt + "descricao", o(1)), New XElement(nsEvt + "localizacao", o(2))))))
             End If
-            retornos.Add(New XElement(ns + "evento", New XAttribute("Id", If(id, "")), New XElement(ns + "retornoEvento", New XElement(nsEvt + "eSocial", retorno))))
+            retornos.Add(New XElement(ns + "evento", New XAttribute("Id", If(id, "")), New XElement(ns + "retornoEvento", New XElement(nsEvt + "eSocial", retorno)), totais))
             Console.WriteLine("  " & id & ": " & If(erros.Count = 0, "accepted", String.Join("; ", erros.Select(Function(o) o(0) & " " & o(1)))))
         Next
 
@@ -236,6 +241,114 @@ Module EsocialStub
             If Not CpfValido(cpf.Value.Trim()) Then erros.Add({"1021", "CPF " & cpf.Value & " inválido (dígitos verificadores).", cpf.Name.LocalName})
         Next
         Return erros
+    End Function
+
+    ' The totals the eSocial returns with an accepted event, each in a tot element: S-5001 (the
+    ' worker's social security bases) and S-5003 (FGTS) for an S-1200; S-5011 (the employer's
+    ' contributions), S-5012 (income tax) and S-5013 (FGTS) for an S-1299, from the S-1200 of the
+    ' period received. The bases come from the rubrics' incidences of the employer's S-1010.
+    Private Function Totalizadores(evento As XElement, empregador As XElement, recibo As String) As List(Of XElement)
+        Dim tots As New List(Of XElement)
+        Dim evt As XElement = evento.Elements().First().Elements().First()
+        Dim nrInsc As String = Valor(empregador, "nrInsc")
+        Dim perApur As String = Valor(evt, "perApur")
+        If evt.Name.LocalName = "evtRemun" Then
+            Dim doTrabalhador As List(Of Base) = Bases(evt, Rubricas(nrInsc))
+            Dim cpf As String = Valor(evt, "cpfTrab")
+            tots.Add(Tot("S5001", "evtBasesTrab", recibo, perApur, empregador, New XElement("ideTrabalhador", New XElement("cpfTrab", cpf)),
+                New XElement("infoCp", doTrabalhador.Select(Function(b) New XElement("ideEstabLot", New XElement("tpInsc", "1"), New XElement("nrInsc", b.Estab), New XElement("codLotacao", b.Lotacao),
+                    New XElement("infoCategIncid", New XElement("matricula", b.Matricula), New XElement("codCateg", b.Categ),
+                        New XElement("infoBaseCS", New XElement("ind13", "0"), New XElement("tpValor", "11"), New XElement("valor", Reais(b.Cp))),
+                        New XElement("infoBaseCS", New XElement("ind13", "1"), New XElement("tpValor", "11"), New XElement("valor", Reais(b.Cp13)))))))))
+            tots.Add(Tot("S5003", "evtBasesFGTS", recibo, perApur, empregador, New XElement("ideTrabalhador", New XElement("cpfTrab", cpf)),
+                New XElement("infoFGTS", doTrabalhador.Select(Function(b) New XElement("ideEstab", New XElement("tpInsc", "1"), New XElement("nrInsc", b.Estab),
+                    New XElement("ideLotacao", New XElement("codLotacao", b.Lotacao), New XElement("infoTrabFGTS", New XElement("matricula", b.Matricula), New XElement("codCateg", b.Categ),
+                        New XElement("infoBaseFGTS", New XElement("basePerApur", New XElement("tpValor", "11"), New XElement("remFGTS", Reais(b.Fgts)))))))))))
+        ElseIf evt.Name.LocalName = "evtFechaEvPer" Then
+            ' The last S-1200 of each worker in the period.
+            Dim remuneracoes As New Dictionary(Of String, XElement)
+            For Each arquivo As String In Directory.GetFiles(Pasta, "*.xml").OrderBy(Function(f) File.GetLastWriteTime(f))
+                Dim lote As XElement = XElement.Load(arquivo)
+                If Valor(Filho(Filho(lote, "envioLoteEventos"), "ideEmpregador"), "nrInsc") <> nrInsc Then Continue For
+                For Each r As XElement In lote.Descendants().Where(Function(d) d.Name.LocalName = "evtRemun" AndAlso Valor(d, "perApur") = perApur AndAlso Valor(d, "tpAmb") = Valor(evt, "tpAmb"))
+                    remuneracoes(Valor(r, "cpfTrab")) = r
+                Next
+            Next
+            Dim rub = Rubricas(nrInsc)
+            Dim todas = remuneracoes.Values.SelectMany(Function(r) Bases(r, rub)).ToList()
+            tots.Add(Tot("S5011", "evtCS", recibo, perApur, empregador, New XElement("infoCS", New XElement("nrRecArqBase", recibo), New XElement("indExistInfo", If(todas.Any(), "1", "3")),
+                New XElement("infoCPSeg", New XElement("vrDescCP", Reais(todas.Sum(Function(b) b.DescCp))), New XElement("vrCPSeg", Reais(todas.Sum(Function(b) b.DescCp)))),
+                todas.GroupBy(Function(b) b.Estab).Select(Function(e) New XElement("ideEstab", New XElement("tpInsc", "1"), New XElement("nrInsc", e.Key),
+                    e.GroupBy(Function(b) b.Lotacao).Select(Function(l) New XElement("ideLotacao", New XElement("codLotacao", l.Key),
+                        l.GroupBy(Function(b) b.Categ).Select(Function(c) New XElement("basesRemun", New XElement("indIncid", "1"), New XElement("codCateg", c.Key),
+                            New XElement("basesCp", New XElement("vrBcCp00", Reais(c.Sum(Function(b) b.Cp + b.Cp13))), New XElement("vrBcCp15", "0.00"), New XElement("vrBcCp20", "0.00"),
+                                New XElement("vrBcCp25", "0.00"), New XElement("vrDescSest", "0.00"), New XElement("vrDescSenat", "0.00"), New XElement("vrSalFam", "0.00"), New XElement("vrSalMat", "0.00")))))))))))
+            tots.Add(Tot("S5012", "evtIrrf", recibo, perApur, empregador, New XElement("infoIRRF", New XElement("nrRecArqBase", recibo), New XElement("indExistInfo", If(todas.Any(), "1", "3")),
+                New XElement("infoCRMen", New XElement("CRMen", "056107"), New XElement("vrCRMen", Reais(todas.Sum(Function(b) b.Irrf)))))))
+            tots.Add(Tot("S5013", "evtFGTS", recibo, perApur, empregador, New XElement("infoFGTS", New XElement("nrRecArqBase", recibo), New XElement("indExistInfo", If(todas.Any(), "1", "3")),
+                todas.GroupBy(Function(b) b.Estab).Select(Function(e) New XElement("ideEstab", New XElement("tpInsc", "1"), New XElement("nrInsc", e.Key),
+                    e.GroupBy(Function(b) b.Lotacao).Select(Function(l) New XElement("ideLotacao", New XElement("codLotacao", l.Key),
+                        New XElement("basePerApur", New XElement("tpValor", "11"), New XElement("baseFGTS", Reais(l.Sum(Function(b) b.Fgts)))))))))))
+        End If
+        Return tots
+    End Function
+
+    ' A tot element with a totalizer event of the receipt and period.
+    Private Function Tot(tipo As String, nome As String, recibo As String, perApur As String, empregador As XElement, ParamArray conteudo() As Object) As XElement
+        Dim ns As XNamespace = "http://www.esocial.gov.br/schema/evt/" & nome & "/v_S_01_02_00"
+        Dim corpo As New XElement(nome, New XAttribute("Id", "ID" & tipo & Digitos(recibo & tipo).Substring(0, 19).PadRight(34, "0"c)),
+            New XElement("ideEvento", New XElement("nrRecArqBase", recibo), New XElement("perApur", perApur)),
+            New XElement("ideEmpregador", New XElement("tpInsc", Valor(empregador, "tpInsc")), New XElement("nrInsc", Valor(empregador, "nrInsc"))), conteudo)
+        For Each e As XElement In corpo.DescendantsAndSelf()
+            e.Name = ns + e.Name.LocalName
+        Next
+        Return New XElement("tot", New XAttribute("tipo", tipo), New XElement(ns + "eSocial", corpo))
+    End Function
+
+    Private Function Reais(centavos As Long) As String
+        Return (centavos \ 100).ToString() & "." & (Math.Abs(centavos) Mod 100).ToString("00")
+    End Function
+
+    ' The rubrics of the employer's S-1010 received: code -> {tpRubr, codIncCP, codIncIRRF, codIncFGTS}.
+    Private Function Rubricas(nrInsc As String) As Dictionary(Of String, String())
+        Dim tabela As New Dictionary(Of String, String())
+        For Each arquivo As String In Directory.GetFiles(Pasta, "*.xml").OrderBy(Function(f) File.GetLastWriteTime(f))
+            Dim lote As XElement = XElement.Load(arquivo)
+            If Valor(Filho(Filho(lote, "envioLoteEventos"), "ideEmpregador"), "nrInsc") <> nrInsc Then Continue For
+            For Each r As XElement In lote.Descendants().Where(Function(d) d.Name.LocalName = "evtTabRubrica")
+                If Valor(r, "tpRubr") <> "" Then tabela(Valor(r, "codRubr")) = {Valor(r, "tpRubr"), Valor(r, "codIncCP"), Valor(r, "codIncIRRF"), Valor(r, "codIncFGTS")}
+            Next
+        Next
+        Return tabela
+    End Function
+
+    Private Class Base
+        Public Estab, Lotacao, Matricula, Categ As String
+        Public Cp, Cp13, Fgts, DescCp, Irrf As Long
+    End Class
+
+    ' The bases of each ideEstabLot of an S-1200 (in cents): social security (codIncCP 11, 12 on the
+    ' 13th), FGTS (codIncFGTS 11, 12), the contribution discounted (31) and the income tax withheld
+    ' (codIncIRRF 31); a discount (tpRubr 2) lowers its bases.
+    Private Function Bases(remun As XElement, rubricas As Dictionary(Of String, String())) As List(Of Base)
+        Dim lista As New List(Of Base)
+        For Each dmDev As XElement In remun.Descendants().Where(Function(d) d.Name.LocalName = "dmDev")
+            For Each estabLot As XElement In dmDev.Descendants().Where(Function(d) d.Name.LocalName = "ideEstabLot")
+                Dim b As New Base With {.Estab = Valor(estabLot, "nrInsc"), .Lotacao = Valor(estabLot, "codLotacao"), .Matricula = Valor(estabLot, "matricula"), .Categ = Valor(dmDev, "codCateg")}
+                For Each item As XElement In estabLot.Descendants().Where(Function(d) d.Name.LocalName = "itensRemun")
+                    Dim inc As String() = Nothing
+                    If Not rubricas.TryGetValue(Valor(item, "codRubr"), inc) Then Continue For
+                    Dim quantia As Long = CLng(Decimal.Parse(Valor(item, "vrRubr"), Globalization.CultureInfo.InvariantCulture) * 100) * If(inc(0) = "2", -1, If(inc(0) = "1", 1, 0))
+                    If inc(1) = "11" Then b.Cp += quantia
+                    If inc(1) = "12" Then b.Cp13 += quantia
+                    If inc(1) = "31" Then b.DescCp -= quantia
+                    If inc(3) = "11" Or inc(3) = "12" Then b.Fgts += quantia
+                    If inc(2) = "31" Then b.Irrf -= quantia
+                Next
+                lista.Add(b)
+            Next
+        Next
+        Return lista
     End Function
 
     ' The S-1000 that cleans the employer's data (classTrib 00).

@@ -179,4 +179,31 @@ Public Class ESocialGerenciaTestes
         Assert.Contains(Mensagens, Function(m) m.Contains("Remessas EXCLUÍDAS:  1"))
         Call Fechar_Telas()
     End Sub
+    ' The listings of the panel and of E-X on the print window and the PDF printer: E-X-Q (the
+    ' qualification tests of the register: ANA without her district), "FUNCIONÁRIOS - Teste Aqui"
+    ' and C (the certificates of this computer, the registered one marked).
+    <Fact>
+    Public Sub Listagens_de_testes_e_certificados_impressas()
+        Using Responder("OK", "OK", "OK", "OK")
+            Abrir_Menu_Principal().Menu_eSocial_Testes_Anteriores_Qualificacao.PerformClick()
+        End Using
+        Dim wTexto As String = Imprimir_em_PDF()
+        Assert.Contains("eSocial - Testes: Qualificação Cadastral dos Funcionários", wTexto)
+        Assert.Matches("000001 - ANA SOUZA +BAIRRO do Endereço NÃO INFORMADO", wTexto)
+
+        Dim wPainel As Frm300 = Painel_eSocial()
+        Using Responder("OK", "OK", "OK", "OK")
+            wPainel.cmdTeste_s2200.PerformClick()
+        End Using
+        wTexto = Imprimir_em_PDF()
+        Assert.Contains("eSocial - Testes dos Funcionários", wTexto)
+        Assert.Contains("TESTE 014 - ENDEREÇO DO FUNCIONÁRIO", wTexto)
+
+        wPainel.Menu_F300_Gerenciamento_Diversos_Mostrar_Certificados.PerformClick()
+        wTexto = Imprimir_em_PDF()
+        Assert.Contains("Certificados Digitais deste Computador", wTexto)
+        Assert.Contains("Chave Privada: SIM", wTexto)
+        Assert.Contains(">>> Certificado REGISTRADO no Lannelor para o eSocial", wTexto)
+        Call Fechar_Telas()
+    End Sub
 End Class

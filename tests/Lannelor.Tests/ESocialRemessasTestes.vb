@@ -473,4 +473,60 @@ Public Class ESocialRemessasTestes
         Call Com_Recibo(Remessas("2299"), Servidor)
         Call Fechar_Telas()
     End Sub
+    ' The payroll of March calculated and sent: the S-1010 of its verbas (1-2), the s1200 waiting
+    ' list (S-3) and the s1200 (2-1).
+    Private Function Folha_Enviada_ao_eSocial() As Frm300
+        Using Responder("OK", "OK", "OK")
+            Call Calcular_Folha()
+        End Using
+        For Each wVerba In {1, 2, 32, 101, 120}
+            Call SR_Preenche.Preenche_eSocial_ID_Inicial("1010", Format(wVerba, "0000"))
+            Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "0", "1010", wVerba, Format(wVerba, "0000") & "-FOL", "I=20240301", "0")
+        Next
+        Dim wPainel As Frm300 = Painel_eSocial()
+        wPainel.Menu_F300_Remessa_s1010.PerformClick()
+        Call Iniciar("OK", "OK", "OK", "OK", "OK", "OK", "OK")
+        Using Responder("OK")
+            wPainel.Menu_F300_Gerenciamento_Suporte_PERIODICOS_FOLHA.PerformClick()
+        End Using
+        wPainel.Menu_F300_Remessa_s1200_Funcionario.PerformClick()
+        Call Iniciar("OK", "OK", "OK", "OK", "OK")
+        Call Com_Recibo(Remessas("1200"), Servidor, Declara.eSocial_Ambiente)
+        Return wPainel
+    End Function
+
+    ' C (Conferência F10 x eSocial): the bases of the payroll and those of the eSocial's totals
+    ' (S-5001, S-5003) in the answers of the s1200, employee by employee, printed.
+    <Fact>
+    Public Sub Conferencia_das_bases_da_folha_com_as_do_eSocial()
+        Dim wPainel As Frm300 = Folha_Enviada_ao_eSocial()
+        wPainel.cmdeSocial_Gerencia_Conferencia.PerformClick()
+        Call Iniciar("OK")
+        Dim wTexto As String = Imprimir_em_PDF()
+        Assert.Matches("000001 +ANA SOUZA +5\.000,00 +5\.000,00 +5\.000,00 +5\.000,00 +OK", wTexto)
+        Assert.Matches("000002 +BRUNO LIMA +2\.133,33 +2\.133,33 +2\.133,33 +2\.133,33 +OK", wTexto)
+        Call Fechar_Telas()
+    End Sub
+
+    ' In production (environment 1), after the closing (F, S-1299) the button "Verificar
+    ' fechamento" finds it and compares its totals (S-5011) with the payroll's.
+    <Fact>
+    Public Sub Verificar_fechamento_compara_o_S1299_com_a_folha()
+        Gravar("UPDATE tabreg SET campotxt16 = '" & "99".PadRight(15, "0"c) & "1' WHERE op1 = 101 AND op2 = 1", "tabreg", "FOLHAnnn")
+        Call SR_eSocial_2022.eSocial_Leitura_Tabreg_op1_101()
+        Dim wPainel As Frm300 = Folha_Enviada_ao_eSocial()
+        wPainel.F300_Remessa_s1299.PerformClick()
+        Call Iniciar("OK", "OK", "OK")
+        Call Com_Recibo(Remessas("1299"), Servidor, "1")
+        Using Responder("OK", "OK", "OK")
+            wPainel.cmdVerificaFechamento.PerformClick()
+        End Using
+        Dim wTexto As String = Imprimir_em_PDF()
+        Assert.Matches("Valor Base INSS no eSocial +11222333000181 +1 +101 +7\.133,33", wTexto)
+        Assert.Matches("DIFERENÇA Base TOTAL do INSS da EMPRESA no eSocial - Lannelor\.+ +0,00 +OK", wTexto)
+        Assert.Matches("DIFERENÇA INSS DESCONTADO no eSocial - Lannelor\.+ +0,00 +OK", wTexto)
+        Assert.Matches("BASE FGTS no eSocial\.+ +7\.133,33", wTexto)
+        Assert.Matches("IRRF no eSocial - Total\.+ +335,15", wTexto)
+        Call Fechar_Telas()
+    End Sub
 End Class
