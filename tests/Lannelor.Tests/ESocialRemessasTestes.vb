@@ -239,14 +239,18 @@ Public Class ESocialRemessasTestes
         Assert.Equal({1L, 2L}, Remessas("1000").Select(Function(r) CLng(r("lote"))))
         Call Fechar_Telas()
     End Sub
-    ' The listing of the remittances (G-1): before the company's S-1000 only the notice; after the
-    ' load of the company (button 0, which also sends ANA's admission waiting) the layouts with
-    ' ANA's receipt, on the print window and the PDF printer.
+    ' The listing of the remittances (G-1): before the company's S-1000 only the notice (also
+    ' after the verbas of 04/2022 were queued, which leave p1 at 261217); after the load of the
+    ' company (button 0, which also sends what is waiting) the layouts with ANA's receipt, on the
+    ' print window and the PDF printer; the records without receipt (3-1) listed apart.
     <Fact>
     Public Sub Listagem_da_posicao_das_remessas_impressa()
         Call SR_Preenche.Preenche_eSocial_ID_Inicial("2200", "000001")
         Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "0", "2200", 1, "0", "I=20240306", "I")
         Dim wPainel As Frm300 = Painel_eSocial()
+        Using Responder("Sim")
+            wPainel.cmdAjuste_VerbasNovoLayout202204.PerformClick()
+        End Using
         wPainel.Menu_F300_Gerenciamento_Listagem.PerformClick()
         Call Iniciar("OK", "OK")
         Assert.Contains("A remessa da Empresa é a primeira", String.Join(vbLf, Declara.mLinhas.Take(Declara.ELmLinhas + 1)))
@@ -260,9 +264,39 @@ Public Class ESocialRemessasTestes
         Assert.True(Declara.FrmPRINTx.Visible)
         Dim wTexto As String = Imprimir_em_PDF()
         Assert.Contains("Layout 2200 = Cadastro de FUNCIONÁRIOS", wTexto)
-        Assert.Matches("2200 na Folha 03/2024 = 000001- -ANA SOUZA +52998224725 Lote:000002 = RECIBO: 1\.2\.\d{19}", wTexto)
+        Assert.Matches("2200 na Folha 03/2024 = 000001- -ANA SOUZA +52998224725 Lote:0000\d\d = RECIBO: 1\.2\.\d{19}", wTexto)
+        Assert.Matches("0120-FOL = IRRF .*RECIBO: 1\.2\.\d{19}", wTexto)
+
+        Painel_eSocial().Menu_F300_Gerenciamento_Verificacoes_1_SemRecibo.PerformClick()
+        Call Iniciar("OK", "OK")
+        Assert.Contains("eSocial - Listagem da Posição dos Registro das Remessas SEM RECIBO", Imprimir_em_PDF())
         Call Fechar_Telas()
     End Sub
+
+    ' The panel's button "Remessa: Verifica Todos Layouts NÃO Periódicos" (shown with the panel):
+    ' every layout waiting goes; the new employees (ANA's S-2200) wait while a table (the cost
+    ' centre's S-1020) goes in the same run, and go with the next.
+    <Fact>
+    Public Sub Remessa_de_todos_os_layouts_nao_periodicos()
+        Gravar("INSERT INTO tabcc (situacao, empresa, codigo, nome, tomador, esocial_tablotacao) VALUES ('A', 1, '1', 'LOJA', '0', '01')", "tabcc", "FOLHAnnn")
+        Call SR_Preenche.Preenche_eSocial_ID_Inicial("1020", "1")
+        Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "0", "1020", 0, "1", "I=20240301", "0")
+        Call SR_Preenche.Preenche_eSocial_ID_Inicial("2200", "000001")
+        Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "0", "2200", 1, "0", "I=20240306", "I")
+        Dim wPainel As Frm300 = Painel_eSocial()
+        Assert.True(wPainel.cmdeSocial_NAO_Periodico_Remessa.Visible)
+        wPainel.cmdeSocial_NAO_Periodico_Remessa.PerformClick()
+        Assert.Equal("0000 = TODOS", Declara.Frm400x.lbl407b.Text)
+        Call Iniciar("OK", "OK", "OK", "OK", "OK", "OK", "OK", "OK", "OK", "OK")
+        Call Com_Recibo(Remessas("1020"), Servidor)
+        Assert.Contains(Mensagens, Function(m) m.Contains("Mensagem 12003"))
+        Assert.StartsWith("I=", Remessas("2200").Single()("resultado"))
+        Painel_eSocial().cmdeSocial_NAO_Periodico_Remessa.PerformClick()
+        Call Iniciar("OK", "OK", "OK", "OK", "OK", "OK", "OK", "OK", "OK", "OK")
+        Call Com_Recibo(Remessas("2200"), Servidor)
+        Call Fechar_Telas()
+    End Sub
+
     ' The tables: the verbas of the 04/2022 layout (the panel's button, S-1010 of 0120-0122 for
     ' each payroll), the cost centre (S-1020) and the process (S-1070) queued by the manual
     ' control, the workplace (S-1060) of its menu; each sent from its menu with the receipts.
