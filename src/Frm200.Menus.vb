@@ -2141,7 +2141,10 @@ SAI_Rotina:
     End Sub
 
     Private Sub MenuItem2_Click(sender As Object, e As EventArgs) Handles MenuItem2.Click
-        ' "Gerar S1010 exceto Recibo OK": the S-1010 batch of Frm300's remessa, through Frm400.
+        ' "Gerar S1010 exceto Recibo OK": the S-1010 of the verbas without receipt to the waiting
+        ' list, then the S-1010 batch of Frm300's remessa, through Frm400.
+        If Not Menus_Liberado("EVENTOS_ESOCIAL_NAO_PERIODICOS", "E-X-V", "eSocial: S1010") Then Exit Sub
+        Call EvitaDUP_eSocial_Gera_Remessas_1010_Sem_Recibo()
         eSocial_Layout1 = 1010
         Call Menus_Frm400("EVENTOS_ESOCIAL_NAO_PERIODICOS", "E-X-V", "eSocial: S1010")
     End Sub

@@ -309,4 +309,34 @@ Partial Module SR_EvitaDUP
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' E-X-V (Gerar S1010 exceto Recibo OK): a lista de espera do s1010 de cada verba ativa em cada folha
+    ''' (-FOL, -FER, -RES, -13S) que ainda não tem remessa com recibo deste ambiente nem pendente.
+    ''' </summary>
+    Public Sub EvitaDUP_eSocial_Gera_Remessas_1010_Sem_Recibo()
+        ELLocal += 1 : LocalPro(ELLocal) = "SR_EvitaDUP: EvitaDUP_eSocial_Gera_Remessas_1010_Sem_Recibo"
+
+        Call SR_eSocial_2022.eSocial_Leitura_Tabreg_op1_101()
+        Dim wQtd As Integer = 0
+        nTABeSocial = 2
+        Call ACCESS_DATASET("SELECT * FROM tabesocial WHERE layout = '1010' AND (resultado LIKE ? OR lote = 0)", "tabesocial", "FOLHAnnn", "_." & eSocial_Ambiente & ".%")
+        nTABeSocial = 0
+        Dim wFeitas As New HashSet(Of String)(xTabeSocial2.Rows.Cast(Of DataRow).Select(Function(r) UCase(Trim(r("codigo2") & ""))))
+        Call Leitura_TABVERBA_ATIVAS("codigo")
+        For Each xRow_Verba In xTabVerba.Rows.Cast(Of DataRow).ToList()
+            If Trim(xRow_Verba("situacao") & "") = "D" Then Continue For
+            For Each wSufixo As String In {"-FOL", "-FER", "-RES", "-13S"}
+                Call ZeroAntes(xRow_Verba("codigo"), 4)
+                If wFeitas.Contains(CampoZero & wSufixo) Then Continue For
+                Call Preenche_eSocial_ID_Inicial("1010", CampoZero & wSufixo)
+                Call Gravacao_TabeSocial(wwsNew(1), "0", "1010", xRow_Verba("codigo"), CampoZero & wSufixo, "I=" & HojeInvertido, "0")
+                wQtd += 1
+            Next
+        Next
+        ERRO = ""
+        Call MSGBOX_ROTINA("0090", "eSocial - s1010 das Verbas sem Recibo:" & Str(wQtd) & " Remessa(s) Gravada(s) na Lista de Espera")
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

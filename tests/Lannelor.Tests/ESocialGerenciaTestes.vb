@@ -106,7 +106,8 @@ Public Class ESocialGerenciaTestes
     End Sub
 
     ' The waiting list made by E-X-C-5 (the working hours, s1050), S-2 (the admissions without
-    ' receipt: ANA's sent, BRUNO's not) and S-4 (the s1010 of the verbas 0281 and 0120).
+    ' receipt: ANA's sent, BRUNO's not), S-4 (the s1010 of the verbas 0281 and 0120) and E-X-V (the
+    ' s1010 of the other verbas, sent 50 a batch).
     <Fact>
     Public Sub Geradores_da_lista_de_espera()
         Gravar("INSERT INTO tabtab (acesso, situacao, tabela, codigo, nome) VALUES (6001, 'A', 60, '1', 'SEG A SEX 08:00 AS 17:00')", "tabtab", "folhafix")
@@ -122,6 +123,17 @@ Public Class ESocialGerenciaTestes
         Assert.Equal({1L, 2L}, Remessas("2200").Select(Function(r) CLng(r("codigo1"))))
         Assert.Equal({"0120-13S", "0120-FER", "0120-FOL", "0120-RES", "0120-TOT", "0281-13S", "0281-FER", "0281-FOL", "0281-RES", "0281-TOT"},
                      Remessas("1010").Select(Function(r) CStr(r("codigo2"))).OrderBy(Function(c) c))
+
+        ' E-X-V: the S-1010 of every other verba and payroll, then the first batch of 50 sent.
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabverba WHERE nomec NOT LIKE 'LIVRE%' AND situacao <> 'D'", "tabverba", "folhafix")
+        Dim wVerbas As Integer = Declara.xTabVerba.Rows.Count
+        Using Responder("OK")
+            Abrir_Menu_Principal().MenuItem2.PerformClick()
+        End Using
+        Assert.Equal(wVerbas * 4 + 2, Remessas("1010").Length)
+        Call Iniciar("OK", "OK", "OK", "OK", "OK", "OK", "OK", "OK", "OK", "OK")
+        Assert.Equal(50, Eventos_Assinados("1010").Length)
+        Call Com_Recibo(Remessas("1010").Where(Function(r) CLng(r("lote")) > 0), Servidor)
         Call Fechar_Telas()
     End Sub
 
