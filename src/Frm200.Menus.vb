@@ -2141,7 +2141,10 @@ SAI_Rotina:
     End Sub
 
     Private Sub MenuItem2_Click(sender As Object, e As EventArgs) Handles MenuItem2.Click
-        ' "Gerar S1010 exceto Recibo OK": the S-1010 batch of Frm300's remessa, through Frm400.
+        ' "Gerar S1010 exceto Recibo OK": the S-1010 of the verbas without receipt to the waiting
+        ' list, then the S-1010 batch of Frm300's remessa, through Frm400.
+        If Not Menus_Liberado("EVENTOS_ESOCIAL_NAO_PERIODICOS", "E-X-V", "eSocial: S1010") Then Exit Sub
+        Call EvitaDUP_eSocial_Gera_Remessas_1010_Sem_Recibo()
         eSocial_Layout1 = 1010
         Call Menus_Frm400("EVENTOS_ESOCIAL_NAO_PERIODICOS", "E-X-V", "eSocial: S1010")
     End Sub
@@ -2187,15 +2190,15 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_eSocial_Testes_Anteriores_Gera1050_TabeSocial_Click(sender As Object, e As EventArgs) Handles Menu_eSocial_Testes_Anteriores_Gera1050_TabeSocial.Click
-        ' E-X-C-5: the S1050 table (working hours) is no longer sent (layout S-1.1); the notice for
-        ' options not available is shown.
+        ' E-X-C-5: the waiting list of the S1050 (working hours).
         If Not Menus_Liberado("ESOCIAL_TESTE", "E-X-C-5", "") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        Call EvitaDUP_eSocial_Gera_Remessas_1050()
     End Sub
 
     Private Sub Menu_eSocial_Testes_Anteriores_Limpar_no_eSocial_Click(sender As Object, e As EventArgs) Handles Menu_eSocial_Testes_Anteriores_Limpar_no_eSocial.Click
+        ' E-X-L: the employer's remittances deleted in the eSocial's test environment.
         If Not Menus_Liberado("ESOCIAL_TESTE", "E-X-L", "") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        Call eSocial_Limpeza_Producao_Restrita()
     End Sub
 
     Private Sub Menu_eSocial_Testes_Anteriores_Qualificacao_Click(sender As Object, e As EventArgs) Handles Menu_eSocial_Testes_Anteriores_Qualificacao.Click
@@ -2211,8 +2214,13 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_eSocial_Testes_Anteriores_Recomecar_Base_Lannelor_Click(sender As Object, e As EventArgs) Handles Menu_eSocial_Testes_Anteriores_Recomecar_Base_Lannelor.Click
+        ' E-X-R: the remittances with a receipt of the test environment go back to pending.
         If Not Menus_Liberado("ESOCIAL_TESTE", "E-X-R", "") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        Call MSGBOX_ROTINA("2102", "Recomeçar os Testes: as Remessas com Recibo de TESTE voltam a Pendentes")
+        If Resposta <> vbYes Then Exit Sub
+        Call eSocial_Base_Lannelor_Zerada()
+        Call Gravacao_LOG(wwTimer3x, 0, "eSocial: Base do Lannelor na Posição Inicial dos Testes")
+        Call MSGBOX_ROTINA("0090", "Remessas com Recibo de TESTE voltaram a Pendentes")
     End Sub
 
     Private Sub Menu_eSocial_Testes_Anteriores_Teste_Caixa_Click(sender As Object, e As EventArgs) Handles Menu_eSocial_Testes_Anteriores_Teste_Caixa.Click
