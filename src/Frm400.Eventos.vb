@@ -370,6 +370,7 @@ Partial Public Class Frm400
 
             '----- Eventuais: férias, afastamentos, rescisão (2-1 ... 2-3)
             Case Opcao = "RESCISAO_AVISOPREVIO_REGISTRO" : Call Gravacao_AvisoPrevio_Registro()
+            Case Opcao = "RESCISAO_IMPRIMIR" : Call Imprimir_Rescisoes()
 
             '----- Conexões (7) e Diversos (9)
             Case Opcao = "BANCO_CREDITO" : Call Gravacao_BANCO_Credito()
