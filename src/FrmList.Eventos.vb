@@ -558,6 +558,9 @@ Partial Public Class FrmList
             Frm400x.lbl407b.Text = String.Join(" ", wItens.Select(Function(i) Mid(i, 1, 4)))
             ELop -= 1
             Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
         If wPasso = "RESCISAO_INFORMAR" Then
             ' The dismissal motive (2-3-2) in FrmFun5, whose Gravar records its code.
             FrmFun5x.lblNova2.Text = RTrim(Mid(wItens(0), 1, 200))
