@@ -159,7 +159,7 @@ Public Class EstadoTestes
         Gravar("INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao) VALUES (202402, 'N', 1, 'C')", "tabfolhas", "FOLHAnnn")
         Dim wMenu = Abrir_Menu_Principal()
         wMenu.Menu_Cadastro_Folha_Ativa.PerformClick()
-        RelatoriosMenuTestes.Escolher_na_Lista("02/2024")
+        Escolher_na_Lista("02/2024")
         Assert.Equal("20240229", Declara.FolhaUSU_DataF)
         Assert.Equal("Folha Atual:  2024 Mes Fevereiro", wMenu.LBLFolhaAtual.Text)
         Assert.Equal("Calculada", Trim(wMenu.LBLFolhaAtual_Situacao.Text))
@@ -167,7 +167,7 @@ Public Class EstadoTestes
         Assert.Equal(202402, CInt(Declara.xTabEmpresas.Rows(0)("folhaatual")))
 
         wMenu.Menu_Cadastro_Folha_Temporario.PerformClick()
-        RelatoriosMenuTestes.Escolher_na_Lista("03/2024")
+        Escolher_na_Lista("03/2024")
         Assert.Equal("Folha Atual:  2024 Mes Março  Uso TEMPORÁRIO", wMenu.LBLFolhaAtual.Text)
         Gravar("UPDATE tabempresas SET folhaatual = 202402", "tabempresas", "folhafix")
         Declara.FolhaUSU = 202402
@@ -184,7 +184,7 @@ Public Class EstadoTestes
         wMenu.Menu_Cadastro_Folha_NovaFolha.PerformClick()
         Dim wMes As String = Declara.FrmListx.ListSele.Items(0).ToString()
         Using Responder("OK", "OK", "OK")
-            RelatoriosMenuTestes.Escolher_na_Lista(wMes)
+            Escolher_na_Lista(wMes)
         End Using
         Assert.Equal("Folha Atual:  " & Mid(wMes, 4, 4) & " Mes " & Declara.MesesNomes(CInt(Mid(wMes, 1, 2))), wMenu.LBLFolhaAtual.Text)
         Assert.Equal("Aberta Total", Trim(wMenu.LBLFolhaAtual_Situacao.Text))
@@ -219,7 +219,7 @@ Public Class EstadoTestes
         Declara.Opcao = "CAD_EMPRESA_INCLUIR"
         Clicar(Declara.FrmEmpESocialx.lblIndDesoneracao2)
         Assert.Equal(2, Declara.FrmListx.ListSele.Items.Count)
-        RelatoriosMenuTestes.Escolher_na_Lista("1 - ")
+        Escolher_na_Lista("1 - ")
         Assert.Equal("1 - Empresa enquadrada nos Art 7 a 9 da Lei 12.546/2011", Declara.FrmEmpESocialx.lblIndDesoneracao2.Text)
 
         Gravar("DELETE FROM tabfolhas", "tabfolhas", "FOLHAnnn")
