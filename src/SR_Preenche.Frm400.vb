@@ -212,7 +212,7 @@ Partial Module SR_Preenche
                 P400_Linha(408, "Duas Vias", "NÃO")
                 P400_Linha(409, "Pular os Zerados", "NÃO")
                 P400_Linha(410, "Modelo 2016", "NÃO")
-            Case "RELATO_DARF_PIS"
+            Case "RELATO_DARF_PIS", "RELATO_DARF_SALARIO"
                 P400_Padrao(False, False, False)
                 P400_Linha(405, "Todas as Empresas", "Apenas esta Empresa")
 
@@ -303,6 +303,7 @@ Partial Module SR_Preenche
                 P400_Linha(407, "Local do Arquivo de Crédito", "C:\001\")
                 P400_Linha(408, "Número da Remessa", "")
                 P400_Linha(409, "Líquido a Creditar", "1 - Líquido da Folha")
+                P400_Linha(411, "Nome do Arquivo de Crédito", "CREDITO_" & CStr(FolhaUSU) & ".REM")
             Case "GRAVACAO_SODEXO"
                 P400_Padrao(False, True, False)
                 P400_Linha(406, "SODEXO - Data da Entrega", "")
@@ -321,16 +322,27 @@ Partial Module SR_Preenche
                 P400_Linha(406, "Listagem para Conferência", "NÃO")
             Case "QUALITY-FOLHA", "QUALITY-FERIAS", "QUALITY-RESCISAO"
                 P400_Padrao(False, True, False)
+            Case "CONEXAO_INTEGRACAO_CONTABIL"
+                P400_Padrao(False, False, False)
+                P400_Linha(405, "Local do Arquivo de Integração Contábil", "C:\001\")
+            Case "SUPORTE"
+                P400_Padrao(False, False, False)
+                P400_Linha(407, "Texto do Problema ou Dúvida", "")
+            Case "QUALITY"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Tipo do Arquivo", "N - FOLHA")
             Case "MOV_IMP_LAYOUT"
+                ' The columns (first a last) of each field, from the layout row (tabreg 31/1) or
+                ' the standard of 26 columns.
                 P400_Padrao(False, False, False)
-                P400_Linha(406, "Posição do Campo Empresa", "")
-                P400_Linha(407, "Posição do Campo Registro", "10")
-                P400_Linha(408, "Posição do Campo Verba", "")
-                P400_Linha(409, "Posição do Campo Valor", "")
-            Case "MOV_IMPESP_COMISSAO"
-                P400_Padrao(False, False, False)
-                P400_Linha(405, "Arquivo para Importar", "** Localizar Manualmente")
-            Case "MOV_IMPESP_ESCALA_MP", "MOV_IMPESP_MADISREFEITORIO"
+                Dim wLayout As String = Preenche_Layout_Importacao()
+                P400_Linha(405, "Posição do Campo Empresa", Mid(wLayout, 1, 7))
+                P400_Linha(406, "Posição do Campo Mês", Mid(wLayout, 8, 7))
+                P400_Linha(407, "Posição do Campo Ano", Mid(wLayout, 15, 7))
+                P400_Linha(408, "Posição do Campo Matrícula", Mid(wLayout, 22, 7))
+                P400_Linha(409, "Posição do Campo Verba", Mid(wLayout, 29, 7))
+                P400_Linha(410, "Posição do Campo Quantidade", Mid(wLayout, 36, 7))
+            Case "MOV_IMPESP_ESCALA_MP", "MOV_IMPESP_MADISREFEITORIO", "MOV_IMPESP_COMISSAO"
                 P400_Padrao(False, False, False)
                 P400_Linha(405, "Arquivo para Importar", "** Localizar Manualmente")
                 P400_Linha(406, "Gravação", "Listagem para Verificação")
@@ -353,6 +365,19 @@ Partial Module SR_Preenche
                 P400_Padrao(False, True, True)
                 Frm400x.lbl404b.Text = ""
                 P400_Linha(405, "Layout do eSocial", "0000 = TODOS")
+            Case "ESOCIAL_RECIBO_MANUAL"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Layout do eSocial", "")
+                P400_Linha(406, "Número do Recibo no eSocial", "")
+            Case "ESOCIAL_RECUPERAR_RECIBO"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Layout do eSocial", "0000 = TODOS")
+            Case "ESOCIAL_LOCALIZAR_XML"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Layout do eSocial", "1210")
+            Case "ESOCIAL_REMESSA_S3000_EXCLUSAO"
+                P400_Padrao(False, True, False)
+                P400_Linha(407, "Layout do Evento a Excluir", "0000 = TODOS")
             Case "ESOCIAL_INCLUSAO_MANUAL_REMESSA"
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Layout do eSocial", "0000 = TODOS")
@@ -386,10 +411,27 @@ Partial Module SR_Preenche
             Case "CALC_ADIANTA_LISTA", "CALC_ADIANTA_RECIBO"
                 P400_Padrao(True, True, False)
                 P400_Linha(405, "Adiantamento", IIf(Opcao = "CALC_ADIANTA_LISTA", "000 - Todos", "161"))
+            Case "MOV_IMP_IMP"
+                P400_Padrao(False, False, False)
+                P400_Linha(405, "Arquivo para Importar", "** Localizar Manualmente")
+                P400_Linha(406, "Gravação", "Listagem para Verificação")
+                P400_Linha(407, "Número do Lote", "33001")
+            Case "PONTO_PALAS_2021", "PONTOMAIS", "CORAL_CI_IMPORT", "MOV_IMP_NF_PREFEITURA"
+                P400_Padrao(False, False, False)
+                P400_Linha(405, "Arquivo para Importar", "** Localizar Manualmente")
+                P400_Linha(406, "Gravação", "Apenas Listagem - SEM GRAVAR")
+            Case "PE_CESTA"
+                P400_Padrao(False, False, False)
+                P400_Linha(406, "Gravação", "Apenas Listagem para Conferencia")
+            Case "NF_TOMADOR_LISTAGEM"
+                P400_Padrao(False, False, True)
             Case "MOV_FIXO_INTERROMPER", "MOV_FIXO_LISTAGEM"
                 P400_Padrao(Opcao = "MOV_FIXO_LISTAGEM", True, False)
                 P400_Linha(405, "Verba do Movimento Fixo", "0000 - TODAS")
             '----- Cadastro (menu 1): verbas e mensagens do contracheque
+            '----- Cadastro (menu 1): verbas, mensagens do contracheque e horários
+            Case "CAD_HORA_LISTA"
+                P400_Padrao(False, False, False)
             Case "CAD_VERBA_LISTA"
                 P400_Padrao(False, False, False)
                 P400_Linha(405, "Incluir as Desativadas", "NÃO")

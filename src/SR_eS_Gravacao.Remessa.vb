@@ -18,20 +18,32 @@ Module SR_eS_Gravacao
             Call Localiza_eSocial_Ultimo_Lote_Remessa()
             Contador_1005 = 0 : Contador_1020 = 0 : Contador_1030 = 0 : Contador_1040 = 0 : Contador_1050 = 0 : Contador_2190 = 0
 
-            For wGravador As Short = 1 To 9
+            For wGravador As Short = 1 To 21
                 eSocial_Layout1 = wLayout
                 ELww = 0
                 Arquivo = ""
                 Select Case wGravador
-                    Case 1 : Call Gravacao_eSocial_2022_S1005_Estabelecimentos("I")
-                    Case 2 : Call Gravacao_eSocial_2022_S2190_Admissao_Registro_Preliminar()
-                    Case 3 : Call Gravacao_eSocial_2022_S2200_Admissao()
-                    Case 4 : Call Gravacao_eSocial_2022_S2205_Alteracao_DadosCadastrais(1)
-                    Case 5 : Call Gravacao_eSocial_2022_S2206_Alteracao_ContratoTrabalho()
-                    Case 6 : Call Gravacao_eSocial_2022_S2230_Afastamento_Temporario()
-                    Case 7 : Call Gravacao_eSocial_2022_S2298_Reintegracao()
-                    Case 8 : Call Gravacao_eSocial_2022_S2299_Desligamento()
-                    Case 9 : Call Gravacao_eSocial_2022_s2306()
+                    Case 1 : Call Gravacao_eSocial_2022_S1000_Empregador()
+                    Case 2 : Call Gravacao_eSocial_2022_S1005_Estabelecimentos("I")
+                    Case 3 : Call Gravacao_eSocial_2022_S1010_Rubricas()
+                    Case 4 : Call Gravacao_eSocial_2022_S1020_Lotacoes()
+                    Case 5 : Call Gravacao_eSocial_2022_S1060_Ambientes()
+                    Case 6 : Call Gravacao_eSocial_2022_S1070_Processos()
+                    Case 7 : Call Gravacao_eSocial_2022_S2190_Admissao_Registro_Preliminar()
+                    Case 8 : Call Gravacao_eSocial_2022_S2200_Admissao()
+                    Case 9 : Call Gravacao_eSocial_2022_S2205_Alteracao_DadosCadastrais(1)
+                    Case 10 : Call Gravacao_eSocial_2022_S2206_Alteracao_ContratoTrabalho()
+                    Case 11 : Call Gravacao_eSocial_2022_S2210_CAT()
+                    Case 12 : Call Gravacao_eSocial_2022_S2220_Monitoramento_Saude()
+                    Case 13 : Call Gravacao_eSocial_2022_S2230_Afastamento_Temporario()
+                    Case 14 : Call Gravacao_eSocial_2022_S2240_Agentes_Nocivos()
+                    Case 15 : Call Gravacao_eSocial_2022_S2298_Reintegracao()
+                    Case 16 : Call Gravacao_eSocial_2022_S2299_Desligamento()
+                    Case 17 : Call Gravacao_eSocial_2022_S2300_TSV_Inicio()
+                    Case 18 : Call Gravacao_eSocial_2022_s2306()
+                    Case 19 : Call Gravacao_eSocial_2022_S2399_TSV_Termino()
+                    Case 20 : Call Gravacao_eSocial_2022_s2500()
+                    Case 21 : Call Gravacao_eSocial_2022_s2501()
                 End Select
                 If ELww > 0 And RTrim(Arquivo) <> "" Then
                     If System.IO.File.Exists(Arquivo) Then Call eSocial_Remessa_Transmitir(Arquivo)
@@ -84,6 +96,65 @@ Module SR_eS_Gravacao
             If wEventos = 0 Then MsgBox("Nenhuma Remessa do s" & wLayout & " Pendente nesta Folha", vbInformation, "Mensagem 12822: eSocial - Remessa")
             eSocial_Layout1 = wLayout
             Call EvitaDUP_Aviso_em_Processamento(0, "")
+        End If
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>
+    ''' X (Exclusão de Eventos, S-3000): para cada funcionário escolhido (linhas 2 e 3), o último evento
+    ''' com recibo deste ambiente do leiaute da linha 7 (nos periódicos, o da folha atual) é
+    ''' registrado para exclusão em tabesocial (leiaute 3000, codigo2 = o leiaute, flag1 = o recibo)
+    ''' e o lote do S-3000 é assinado, transmitido e consultado.
+    ''' </summary>
+    Public Sub Gravacao_eSocial_XML_Exclusao()
+        ELLocal += 1 : LocalPro(ELLocal) = "SR_eS_Gravacao: Gravacao_eSocial_XML_Exclusao"
+
+        Call eSocial_Leitura_Tabreg_op1_101()
+        Dim wLayout As String = Mid(Frm400x.lbl407b.Text, 1, 4)
+        If ERRO <> "E" And (Val(wLayout) = 0 Or ELselREG = 0) Then Call MSGBOX_ROTINA("2200", "Layout a Excluir (Linha 7) e Funcionário (Linha 2)") : ERRO = "E"
+        If ERRO <> "E" Then
+            Call Localiza_eSocial_Ultimo_Lote_Remessa()
+            Call EvitaDUP_eSocial_Layout_MesSIM(wLayout)
+            For z1 = 1 To ELselREG
+                If Funcao_eSocial_Verifica_Se_Remessa_Foi_Apagada_Pelo_3000(Val(wLayout), mselREG(z1), w1, "") Then
+                    Call ZeroAntes(mselREG(z1), 6)
+                    Call Preenche_eSocial_ID_Inicial("3000", CampoZero)
+                    Call Gravacao_TabeSocial(wwsNew(1), xRow_eSocial2("id") & "", "3000", mselREG(z1), wLayout, "I=" & HojeInvertido, Trim(xRow_eSocial2("resultado")))
+                Else
+                    Call ZeroAntes(mselREG(z1), 6)
+                    Call MSGBOX_ROTINA("0500", "Evento s" & wLayout & " com Recibo do Funcionário " & CampoZero)
+                End If
+            Next
+            eSocial_Layout1 = 3000
+            ELww = 0
+            Arquivo = ""
+            Call Gravacao_eSocial_2022_S3000_Exclusao()
+            If ELww > 0 AndAlso System.IO.File.Exists(Arquivo) Then Call eSocial_Remessa_Transmitir(Arquivo)
+        End If
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>
+    ''' E-X-L: limpeza das remessas do empregador no servidor do eSocial (só na produção restrita,
+    ''' ambiente 2): o S-1000 da limpeza assinado, transmitido e consultado.
+    ''' </summary>
+    Public Sub eSocial_Limpeza_Producao_Restrita()
+        ELLocal += 1 : LocalPro(ELLocal) = "SR_eS_Gravacao: eSocial_Limpeza_Producao_Restrita"
+
+        Call eSocial_Leitura_Tabreg_op1_101()
+        If ERRO <> "E" And eSocial_Ambiente <> "2" Then
+            MsgBox("A Limpeza das Remessas só é feita no Ambiente de TESTES (Produção Restrita)", vbCritical, "Mensagem 12825: eSocial - Limpeza CANCELADA")
+            ERRO = "E"
+        End If
+        If ERRO <> "E" Then
+            Call Localiza_eSocial_Ultimo_Lote_Remessa()
+            eSocial_Layout1 = 1000
+            ELww = 0
+            Arquivo = ""
+            Call Gravacao_eSocial_2022_S1000_Limpeza()
+            If ELww > 0 AndAlso System.IO.File.Exists(Arquivo) Then Call eSocial_Remessa_Transmitir(Arquivo)
         End If
 
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
@@ -245,6 +316,12 @@ Saida:
                 SQLTEXTO = SQLTEXTO & " WHERE acesso = ?"
                 wValores.Add(wAcesso)
                 Call Gravacao_BANCODADOS(SQLTEXTO, "tabesocial", "FOLHAnnn", wValores.ToArray())
+                ' O S-1000 não tem registro em tabesocial: o recibo é o da empresa.
+                If Mid(mWW(z), 1, 5) = "1000=" And Val(Mid(mWW(z), 6, 4)) > 0 And wTipo <> "" Then
+                    Call Gravacao_BANCODADOS("UPDATE tabempresas SET esocial_recibo = ? WHERE codigo = ?", "tabempresas", "folhafix", w1s & "", Val(Mid(mWW(z), 6, 4)))
+                    Call Leitura_TabEmpresas(Val(Mid(mWW(z), 6, 4)), "codigo")
+                    xRow_EMP = xTabEmpresas.Rows(0)
+                End If
             End If
         Next
     End Sub

@@ -441,7 +441,7 @@ CREATE TABLE IF NOT EXISTS tabhelpmenu (
 
 CREATE TABLE IF NOT EXISTS tabhorario (
     acesso INTEGER PRIMARY KEY AUTOINCREMENT,
-    horario INTEGER DEFAULT 0,
+    horario TEXT COLLATE NOCASE DEFAULT '',
     nome TEXT COLLATE NOCASE DEFAULT '',
     situacao TEXT COLLATE NOCASE DEFAULT ''
 );
@@ -701,7 +701,8 @@ CREATE TABLE IF NOT EXISTS tabusuario (
     login TEXT COLLATE NOCASE DEFAULT '',
     nome TEXT COLLATE NOCASE DEFAULT '',
     senha TEXT COLLATE NOCASE DEFAULT '',
-    situacao TEXT COLLATE NOCASE DEFAULT ''
+    situacao TEXT COLLATE NOCASE DEFAULT '',
+    datalimite TEXT COLLATE NOCASE DEFAULT '0'
 );
 
 CREATE TABLE IF NOT EXISTS tabvendas (
@@ -781,9 +782,9 @@ INSERT INTO tabreg (registro, op1, op2, datagravacao, horagravacao) VALUES (0, 9
 
 -- BASE: folhafix
 INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (1, 'SALARIO MES', 'SALARIO', '+', 'V', 'SSSNS', 0, 'NAO', 'SIM', 'NAO', 'NAO', 'NNNNNNNNNN', 'NNNNNNNNNNNNNNNNNNN', '0', 'A', '*', '*', 0, 0, '1000', 0);
-INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (2, 'SALARIO PROPORCIONAL (DIAS)', 'SALARIO DIAS', '+', 'D', 'SSSNS', 0, 'NAO', 'SIM', 'NAO', 'NAO', 'NNNNNNNNNN', 'NNNNNNNNNNNNNNNNNNN', '0', 'A', '*', '0001', 0, 0, '1000', 0);
+INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (2, 'SALARIO PROPORCIONAL (DIAS)', 'SALARIO DIAS', '+', 'D', 'SSSNS', 0, 'NAO', 'SIM', 'NAO', 'NAO', 'NNNNNNNNNN', 'NNNNNNNNNNNNNNNNNNN', '0', 'A', '*', '*', 0, 0, '1000', 0);
 INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (3, 'HORAS NORMAIS (HORISTA)', 'HORAS NORMAIS', '+', 'H', 'SSSNS', 0, 'NAO', 'SIM', 'NAO', 'NAO', 'NNNNNNNNNN', 'NNNNNNNNNNNNNNNNNNN', '0', 'A', '*', '*', 0, 0, '1000', 0);
-INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (10, 'SALDO DE SALARIO', 'SALDO SALARIO', '+', 'D', 'SSSNS', 0, 'NAO', 'SIM', 'NAO', 'NAO', 'NNNNNNNNNN', 'NNNNNNNNNNNNNNNNNNN', '0', 'A', '*', '0001', 0, 0, '6000', 0);
+INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (10, 'SALDO DE SALARIO', 'SALDO SALARIO', '+', 'D', 'SSSNS', 0, 'NAO', 'SIM', 'NAO', 'NAO', 'NNNNNNNNNN', 'NNNNNNNNNNNNNNNNNNN', '0', 'A', '*', '*', 0, 0, '6000', 0);
 INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (12, '13o SALARIO PROPORCIONAL', '13o PROPORCIONAL', '+', 'V', 'SSSNS', 0, 'NAO', 'SIM', 'NAO', 'NAO', 'NNNNNNNNNN', 'NNNNNNNNNNNNSNNNNNN', '0', 'A', '*', '*', 0, 0, '5001', 0);
 INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (13, '13o SALARIO S/ AVISO PREVIO INDENIZ', '13o S/AVISO INDEN', '+', 'V', 'SSSNS', 0, 'NAO', 'SIM', 'NAO', 'NAO', 'NNNNNNNNNN', 'NNNNNNNNNNNNSNNNNNN', '0', 'A', '*', '*', 0, 0, '6001', 0);
 INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (17, '13o SALARIO', '13o SALARIO', '+', 'V', 'SSSNS', 0, 'NAO', 'NAO', 'NAO', 'NAO', 'NNNNNNNNNN', 'NNNNNNNNNNNNSNNNNNN', '0', 'A', '*', '*', 0, 0, '5001', 0);
@@ -811,7 +812,7 @@ INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa,
 INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (80, 'HORAS EXTRAS 50%', 'HORAS EXTRAS 50%', '+', 'H', 'SSSNS', 0, '12U', 'SIM', '12U', '12U', 'NNNNNNNNNN', 'NNNNNNNNNNNSNNNNNNN', '0', 'A', '*', '*', 50, 0, '1003', 0);
 INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (81, 'HORAS EXTRAS 100%', 'HORAS EXTRAS 100%', '+', 'H', 'SSSNS', 0, '12U', 'SIM', '12U', '12U', 'NNNNNNNNNN', 'NNNNNNNNNNNSNNNNNNN', '0', 'A', '*', '*', 100, 0, '1003', 0);
 INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (85, 'ADICIONAL NOTURNO', 'ADICIONAL NOTURNO', '+', 'H', 'SSSNS', 0, '12U', 'SIM', '12U', '12U', 'NNNNNNNNNN', 'NNNNNNNNNNSNNNNNNNN', '0', 'A', '*', '*', 20, 0, '1205', 0);
-INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (90, 'FALTAS', 'FALTAS', '-', 'D', 'SSSNS', 0, 'NAO', 'SIM', 'NAO', 'NAO', 'NNNNNNNNNN', 'NNNNNNNNNNNNNNSNNNN', '0', 'A', '*', '0001', 0, 0, '9209', 0);
+INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (90, 'FALTAS', 'FALTAS', '-', 'D', 'SSSNS', 0, 'NAO', 'SIM', 'NAO', 'NAO', 'NNNNNNNNNN', 'NNNNNNNNNNNNNNSNNNN', '0', 'A', '*', '*', 0, 0, '9209', 0);
 INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (91, 'SALARIO FAMILIA', 'SALARIO FAMILIA', '+', 'V', 'NNNNN', 0, 'NAO', 'SIM', 'NAO', 'NAO', 'NNNNNNNNNN', 'NNNNNNNNNSNNNNNNNNN', '0', 'A', '*', '*', 0, 0, '1409', 0);
 INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (101, 'INSS', 'INSS', '-', 'V', 'NSNNN', 0, 'NAO', 'SIM', 'NAO', 'NAO', 'SNNNNNNNNN', 'NNNNNNNNNNNNNNNNNNN', '0', 'A', '*', '*', 0, 0, '9201', 0);
 INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (102, 'INSS ESTAGIARIO/APRENDIZ', 'INSS 102', '-', 'V', 'NSNNN', 0, 'NAO', 'SIM', 'NAO', 'NAO', 'SNNNNNNNNN', 'NNNNNNNNNNNNNNNNNNN', '0', 'A', '*', '*', 0, 0, '9201', 0);
@@ -821,7 +822,7 @@ INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa,
 INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (120, 'IRRF', 'IRRF', '-', 'V', 'NNNNN', 0, 'NAO', 'SIM', 'NAO', 'NAO', 'NNNNNSNNNN', 'NNNNNNNNNNNNNNNNNNN', '0', 'A', '*', '*', 0, 0, '9203', 0);
 INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (121, 'IRRF FERIAS', 'IRRF FERIAS', '-', 'V', 'NNNNN', 0, 'NAO', 'SIM', 'NAO', 'NAO', 'NNNNNSNNNN', 'NNNNNNNNNNNNNNNNNNN', '0', 'A', '*', '*', 0, 0, '9203', 0);
 INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (122, 'IRRF 13o SALARIO', 'IRRF 13o SALARIO', '-', 'V', 'NNNNN', 0, 'NAO', 'SIM', 'NAO', 'NAO', 'NNNNNSNNNN', 'NNNNNNNNNNNNNNNNNNN', '0', 'A', '*', '*', 0, 0, '9203', 0);
-INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (139, 'PERDA DO REPOUSO REMUNERADO', 'PERDA REPOUSO', '-', 'D', 'SSSNS', 0, 'NAO', 'SIM', 'NAO', 'NAO', 'NNNNNNNNNN', 'NNNNNNNNNNNNNNSNNNN', '0', 'A', '*', '0001', 0, 0, '9209', 0);
+INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (139, 'PERDA DO REPOUSO REMUNERADO', 'PERDA REPOUSO', '-', 'D', 'SSSNS', 0, 'NAO', 'SIM', 'NAO', 'NAO', 'NNNNNNNNNN', 'NNNNNNNNNNNNNNSNNNN', '0', 'A', '*', '*', 0, 0, '9209', 0);
 INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (161, 'ADIANTAMENTO SALARIAL', 'ADIANTAMENTO', '-', 'V', 'NNNNN', 0, 'NAO', 'SIM', 'NAO', 'NAO', 'NNNNNNNNNN', 'NNNNNNNNNNNNNNNNNNN', '0', 'A', '*', '*', 0, 0, '9200', 0);
 INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (162, 'ADIANTAMENTO SALARIAL 2', 'ADIANTAMENTO 2', '-', 'V', 'NNNNN', 0, 'NAO', 'SIM', 'NAO', 'NAO', 'NNNNNNNNNN', 'NNNNNNNNNNNNNNNNNNN', '0', 'A', '*', '*', 0, 0, '9200', 0);
 INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (163, 'ADIANTAMENTO SALARIAL 3', 'ADIANTAMENTO 3', '-', 'V', 'NNNNN', 0, 'NAO', 'SIM', 'NAO', 'NAO', 'NNNNNNNNNN', 'NNNNNNNNNNNNNNNNNNN', '0', 'A', '*', '*', 0, 0, '9200', 0);
@@ -986,6 +987,529 @@ INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '97', 'VI
 
 -- BASE: folhafix
 INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (40, 'FERIAS NORMAIS', 'FERIAS', '+', 'D', 'SSSNS', 0, 'NAO', 'SIM', 'NAO', 'NAO', 'NNNNNNNNNN', 'NNNNNNNNNNNNNSNNNNN', '0', 'A', '*', '0001', 0, 0, '1016', 0);
+-- =================================================================================================
+-- Reference data of issue 20 (i20): rows the screens read and no screen can make.
+-- tabparat (folhafix): the company parameters, mPara1(codigo) by Leitura_TabParaT, listed and changed in
+-- 9-1 (FrmPara); empresa 0 = every company, nivel 99 = also asked when a company is included.
+-- =================================================================================================
+
+-- BASE: folhafix
+INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (1, 'FILIAIS: A EMPRESA TRABALHA COM FILIAIS (S/N)', 0, 99, 'N', 1);
+INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (2, 'CENTROS DE CUSTO: A EMPRESA TRABALHA COM CENTROS DE CUSTO (S/N)', 0, 99, 'N', 1);
+INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (3, 'LOCAIS DE TRABALHO: A EMPRESA TRABALHA COM LOCAIS DE TRABALHO (S/N)', 0, 99, 'N', 1);
+INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (4, 'TOMADORES DE SERVICO: A EMPRESA TRABALHA COM TOMADORES (S/N)', 0, 99, 'N', 1);
+INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (7, 'INTEGRACAO CONTABIL: NOME DO SISTEMA CONTABIL (N = SEM INTEGRACAO)', 0, 0, 'N', 20);
+INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (12, 'ESTRUTURA DO CODIGO DO CENTRO DE CUSTO (X E -, EX: X-XX-XXX)', 0, 0, 'XXX', 20);
+INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (20, 'DIAS DO MES: 0 = 30 DIAS EXCETO FEVEREIRO, 2 = DIAS REAIS DO MES', 0, 0, '0', 1);
+INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (21, 'HORAS MENSAIS DOS FUNCIONARIOS (3 DIGITOS CADA, EX: 220)', 0, 0, '220', 30);
+INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (22, 'HORAS SEMANAIS DOS FUNCIONARIOS (2 DIGITOS CADA, EX: 44)', 0, 0, '44', 20);
+INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (23, 'DIA INICIAL DO PERIODO DAS FALTAS (0 = MES DA FOLHA)', 0, 0, '0', 2);
+INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (41, 'ADIANTAMENTOS NO MES: QUANTIDADE (0 A 3, VERBAS 161 A 163)', 0, 0, '1', 1);
+INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (42, 'ADIANTAMENTO DO ADMITIDO NO MES: 0 ZERADO, 1 INTEGRAL, 2 DD INTEGRAL ATE O DIA DD', 0, 0, '0', 4);
+INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (43, 'ADIANTAMENTO COM FERIAS NO MES: 0 ZERADO, 1 INTEGRAL, 2 ZERADO SE EM FERIAS HOJE', 0, 0, '0', 1);
+INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (44, 'ADIANTAMENTO COM AFASTAMENTO NO MES: 0 ZERADO, 1 INTEGRAL, 2 ZERADO SE AFASTADO HOJE', 0, 0, '0', 1);
+INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (51, 'RESCISAO: H = UM DIA DE INTERVALO NA PROJECAO DO AVISO (HORISTA)', 0, 0, 'N', 1);
+INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (61, 'INSALUBRIDADE: PERCENTUAL PADRAO (2 DECIMAIS, 2000 = 20%)', 0, 0, '2000', 4);
+INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (62, 'PERICULOSIDADE: PERCENTUAL PADRAO (2 DECIMAIS, 3000 = 30%)', 0, 0, '3000', 4);
+INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (63, 'RISCO DE VIDA: PERCENTUAL PADRAO (2 DECIMAIS, 3000 = 30%)', 0, 0, '3000', 4);
+INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (72, 'SEFIP: PASTA DO SEFIP.RE (VAZIO = PASTA DO LANNELOR)', 0, 0, '', 60);
+INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (203, 'VALE TRANSPORTE: VERBAS SOMADAS A BASE (4 DIGITOS CADA, 0000 = NENHUMA)', 0, 0, '0000', 40);
+INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (204, 'IRRF MENOR QUE R$ 10,00: DESCONTAR ASSIM MESMO (S/N)', 0, 0, 'N', 1);
+INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (301, 'TIPOS DE SALARIO: M MENSALISTA, H HORISTA, D DIARISTA (UM OU MAIS)', 0, 0, 'M', 3);
+INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (401, 'CLASSIFICACAO PADRAO DOS RELATORIOS (1 = NUMERICA)', 0, 0, '1', 2);
+
+-- tabtab tabela 8 (folhafix): the ten verba-name complements that 1-6-5 says are pre-recorded as RESERVADO
+-- (EvitaDUP_Menu_FrmTab_Incluir refuses new ones; 2-ALTERAR names them).
+INSERT INTO tabtab (situacao, tabela, codigo, nome) VALUES ('A', 8, '000001', 'RESERVADO');
+INSERT INTO tabtab (situacao, tabela, codigo, nome) VALUES ('A', 8, '000002', 'RESERVADO');
+INSERT INTO tabtab (situacao, tabela, codigo, nome) VALUES ('A', 8, '000003', 'RESERVADO');
+INSERT INTO tabtab (situacao, tabela, codigo, nome) VALUES ('A', 8, '000004', 'RESERVADO');
+INSERT INTO tabtab (situacao, tabela, codigo, nome) VALUES ('A', 8, '000005', 'RESERVADO');
+INSERT INTO tabtab (situacao, tabela, codigo, nome) VALUES ('A', 8, '000006', 'RESERVADO');
+INSERT INTO tabtab (situacao, tabela, codigo, nome) VALUES ('A', 8, '000007', 'RESERVADO');
+INSERT INTO tabtab (situacao, tabela, codigo, nome) VALUES ('A', 8, '000008', 'RESERVADO');
+INSERT INTO tabtab (situacao, tabela, codigo, nome) VALUES ('A', 8, '000009', 'RESERVADO');
+INSERT INTO tabtab (situacao, tabela, codigo, nome) VALUES ('A', 8, '000010', 'RESERVADO');
+
+-- BASE: lannelorx
+-- tabbanco: the banks (Preenche_Matriz_Bancos: Banco Pagador 1-7-P, the bank of 7-1-1 and the employee).
+INSERT INTO tabbanco (banco_numero, banco_nome) VALUES (1, 'BANCO DO BRASIL S.A.');
+INSERT INTO tabbanco (banco_numero, banco_nome) VALUES (33, 'BANCO SANTANDER (BRASIL) S.A.');
+INSERT INTO tabbanco (banco_numero, banco_nome) VALUES (41, 'BANCO DO ESTADO DO RIO GRANDE DO SUL');
+INSERT INTO tabbanco (banco_numero, banco_nome) VALUES (70, 'BRB - BANCO DE BRASILIA S.A.');
+INSERT INTO tabbanco (banco_numero, banco_nome) VALUES (77, 'BANCO INTER S.A.');
+INSERT INTO tabbanco (banco_numero, banco_nome) VALUES (104, 'CAIXA ECONOMICA FEDERAL');
+INSERT INTO tabbanco (banco_numero, banco_nome) VALUES (208, 'BANCO BTG PACTUAL S.A.');
+INSERT INTO tabbanco (banco_numero, banco_nome) VALUES (212, 'BANCO ORIGINAL S.A.');
+INSERT INTO tabbanco (banco_numero, banco_nome) VALUES (237, 'BANCO BRADESCO S.A.');
+INSERT INTO tabbanco (banco_numero, banco_nome) VALUES (260, 'NU PAGAMENTOS S.A.');
+INSERT INTO tabbanco (banco_numero, banco_nome) VALUES (336, 'BANCO C6 S.A.');
+INSERT INTO tabbanco (banco_numero, banco_nome) VALUES (341, 'ITAU UNIBANCO S.A.');
+INSERT INTO tabbanco (banco_numero, banco_nome) VALUES (389, 'BANCO MERCANTIL DO BRASIL S.A.');
+INSERT INTO tabbanco (banco_numero, banco_nome) VALUES (422, 'BANCO SAFRA S.A.');
+INSERT INTO tabbanco (banco_numero, banco_nome) VALUES (745, 'BANCO CITIBANK S.A.');
+INSERT INTO tabbanco (banco_numero, banco_nome) VALUES (748, 'BANCO COOPERATIVO SICREDI S.A.');
+INSERT INTO tabbanco (banco_numero, banco_nome) VALUES (756, 'BANCO COOPERATIVO DO BRASIL S.A. - SICOOB');
+-- eSocial tabela 10 (tabtabx 610): tipos de lotacao tributaria, the two-digit code FrmCC records.
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 610, '01', 'CLASSIFICACAO DA ATIVIDADE ECONOMICA EXERCIDA PELA PESSOA JURIDICA PARA FINS DE ATRIBUICAO DE CODIGO FPAS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 610, '02', 'OBRA DE CONSTRUCAO CIVIL - EMPREITADA PARCIAL OU SUBEMPREITADA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 610, '03', 'PESSOA FISICA TOMADORA DE SERVICOS PRESTADOS MEDIANTE CESSAO DE MAO DE OBRA, EXCETO CONTRATANTE DE COOPERATIVA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 610, '04', 'PESSOA JURIDICA TOMADORA DE SERVICOS PRESTADOS MEDIANTE CESSAO DE MAO DE OBRA, EXCETO CONTRATANTE DE COOPERATIVA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 610, '05', 'PESSOA JURIDICA TOMADORA DE SERVICOS PRESTADOS POR COOPERADOS POR INTERMEDIO DE COOPERATIVA DE TRABALHO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 610, '06', 'ENTIDADE BENEFICENTE/ISENTA TOMADORA DE SERVICOS PRESTADOS POR COOPERADOS POR INTERMEDIO DE COOPERATIVA DE TRABALHO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 610, '07', 'PESSOA FISICA TOMADORA DE SERVICOS PRESTADOS POR COOPERADOS POR INTERMEDIO DE COOPERATIVA DE TRABALHO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 610, '08', 'OPERADOR PORTUARIO TOMADOR DE SERVICOS DE TRABALHADORES AVULSOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 610, '09', 'CONTRATANTE DE TRABALHADORES AVULSOS NAO PORTUARIOS POR INTERMEDIO DE SINDICATO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 610, '10', 'EMBARCACAO INSCRITA NO REGISTRO ESPECIAL BRASILEIRO - REB');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 610, '21', 'CLASSIFICACAO DA ATIVIDADE ECONOMICA OU OBRA PROPRIA DE CONSTRUCAO CIVIL DA PESSOA FISICA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 610, '24', 'EMPREGADOR DOMESTICO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 610, '90', 'ATIVIDADES DESENVOLVIDAS NO EXTERIOR POR TRABALHADOR VINCULADO AO REGIME GERAL DE PREVIDENCIA SOCIAL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 610, '91', 'ATIVIDADES DESENVOLVIDAS POR TRABALHADOR ESTRANGEIRO VINCULADO A REGIME DE PREVIDENCIA SOCIAL ESTRANGEIRO');
+-- eSocial tabela 98 (tabtabx 698): indicativo de desoneracao da folha (FrmEmpESocial, one digit).
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 698, '0', 'NÃO TEM DESONERAÇÃO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 698, '1', 'Empresa enquadrada nos Art 7 a 9 da Lei 12.546/2011');
+-- tabtabx 514: the menus a user group can be given (1-9-2, FrmGrupoUSU): nome is the menu's number, the
+-- wwTimer3x that GrupoUsuario_Menu_Liberado compares with the group's menu_codigo; textomemo its path.
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000001', '1-1-1', 'Cadastro / Mês/Ano da Folha / Registrar NOVA FOLHA - Normal ou 13o.Salário');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000002', '1-1-3', 'Cadastro / Mês/Ano da Folha / Alterar para Outra Folha Apenas Neste Computador (Temporariamente)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000003', '1-1-4', 'Cadastro / Mês/Ano da Folha / Alterar para Outra Folha em Todos os Computadores');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000004', '1-1-5', 'Cadastro / Mês/Ano da Folha / Fechar esta Folha');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000005', '1-1-6', 'Cadastro / Mês/Ano da Folha / Reabrir esta Folha se já estiver Fechada');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000006', '1-1-7', 'Cadastro / Mês/Ano da Folha / Reabrir esta Folha se estiver Apenas Calculada');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000007', '1-1-8', 'Cadastro / Mês/Ano da Folha / Autenticação desta Folha');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000008', '1-2-1', 'Cadastro / Funcionários / Inclusão');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000009', '1-2-2', 'Cadastro / Funcionários / Alteração');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000010', '1-2-3', 'Cadastro / Funcionários / Registro Inicial');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000011', '1-2-4-1', 'Cadastro / Funcionários / Mudanças / Funções');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000012', '1-2-4-2', 'Cadastro / Funcionários / Mudanças / Centro de Custo');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000013', '1-2-4-3', 'Cadastro / Funcionários / Mudanças / Local de Trabalho');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000014', '1-2-4-4', 'Cadastro / Funcionários / Mudanças / Periculosidade');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000015', '1-2-4-5', 'Cadastro / Funcionários / Mudanças / Insalubridade');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000016', '1-2-4-6', 'Cadastro / Funcionários / Mudanças / Risco de Vida');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000017', '1-2-4-7', 'Cadastro / Funcionários / Mudanças / Faixa Salarial');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000018', '1-2-4-8', 'Cadastro / Funcionários / Mudanças / Agente Nocivo');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000019', '1-2-4-9', 'Cadastro / Funcionários / Mudanças / Adiantamento');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000020', '1-2-4-A', 'Cadastro / Funcionários / Mudanças / Aposentadoria (Registro)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000021', '1-2-4-B', 'Cadastro / Funcionários / Mudanças / Banco: Conta Crédito');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000022', '1-2-4-C', 'Cadastro / Funcionários / Mudanças / Contrato de Experiencia');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000023', '1-2-4-D', 'Cadastro / Funcionários / Mudanças / Data Admissao Especial');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000024', '1-2-4-E', 'Cadastro / Funcionários / Mudanças / Endereço');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000025', '1-2-4-F', 'Cadastro / Funcionários / Mudanças / Filial');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000026', '1-2-4-H', 'Cadastro / Funcionários / Mudanças / Horário');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000027', '1-2-4-M', 'Cadastro / Funcionários / Mudanças / Horas Trab Mes');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000028', '1-2-4-P-1', 'Cadastro / Funcionários / Mudanças / Plano de Saúde / Novos Planos MANTENDO os Atuais');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000029', '1-2-4-P-2', 'Cadastro / Funcionários / Mudanças / Plano de Saúde / Novos Planos PARANDO os Atuais');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000030', '1-2-4-P-8', 'Cadastro / Funcionários / Mudanças / Plano de Saúde / PARANDO os Planos de Saude Atuais');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000031', '1-2-4-P-9', 'Cadastro / Funcionários / Mudanças / Plano de Saúde / Listagem Planos incluindo Dependentes');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000032', '1-2-4-R', 'Cadastro / Funcionários / Mudanças / Horas Trab Semana');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000033', '1-2-4-S', 'Cadastro / Funcionários / Mudanças / Sindicato');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000034', '1-2-4-T', 'Cadastro / Funcionários / Mudanças / Tipo de Salário');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000035', '1-2-4-V', 'Cadastro / Funcionários / Mudanças / Vale Transporte');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000036', '1-2-5', 'Cadastro / Funcionários / Consulta');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000037', '1-2-6', 'Cadastro / Funcionários / Sagres - Funcionário');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000038', '1-3-1', 'Cadastro / Dependentes / Cadastramento: Incluir/Alterar/Excluir');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000039', '1-3-2-1', 'Cadastro / Dependentes / Vincular um Dependente a uma Pensionista / Registrar Vínculo');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000040', '1-3-2-2', 'Cadastro / Dependentes / Vincular um Dependente a uma Pensionista / Cancelar Vinculo');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000041', '1-3-4', 'Cadastro / Dependentes / Listagem dos Dependentes');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000042', '1-3-5-1', 'Cadastro / Dependentes / Vincular Dependente(s) a um Plano de Saúde / Registrar Vínculo');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000043', '1-3-5-2', 'Cadastro / Dependentes / Vincular Dependente(s) a um Plano de Saúde / Cancelar Vínculo');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000044', '1-3-5-5', 'Cadastro / Dependentes / Vincular Dependente(s) a um Plano de Saúde / Ficha Financeira dos Descontos');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000045', '1-4-1', 'Cadastro / Pensão Alimentícia / Incluindo uma Pensionista Nova');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000046', '1-4-2', 'Cadastro / Pensão Alimentícia / Alterando o Cadastro da Pensionista');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000047', '1-4-3', 'Cadastro / Pensão Alimentícia / Alterando a Fórmula de Cálculo de uma Pensão');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000048', '1-4-4', 'Cadastro / Pensão Alimentícia / Fechamento de uma Pensão Alimentícia');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000049', '1-4-5', 'Cadastro / Pensão Alimentícia / Vinculando um Dependente a Pensionista');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000050', '1-4-7', 'Cadastro / Pensão Alimentícia / Listagem das Pensionistas e Pensões');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000051', '1-5-1', 'Cadastro / Contribuinte Individual / Cadastro');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000052', '1-5-2', 'Cadastro / Contribuinte Individual / Movimento');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000053', '1-5-3', 'Cadastro / Contribuinte Individual / Outras Rendas');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000054', '1-5-4', 'Cadastro / Contribuinte Individual / RPA - Imprimir');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000055', '1-6-1', 'Cadastro / Verbas / Cadastramento');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000056', '1-6-2', 'Cadastro / Verbas / Desativando');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000057', '1-6-3', 'Cadastro / Verbas / Reativando');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000058', '1-6-4', 'Cadastro / Verbas / Listagem');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000059', '1-6-5', 'Cadastro / Verbas / Complemento de Nome de Verba');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000060', '1-6-6', 'Cadastro / Verbas / Verba Informativa');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000061', '1-7-2', 'Cadastro / Tabelas Auxiliares / Filiais');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000062', '1-7-3', 'Cadastro / Tabelas Auxiliares / Centros de Custo');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000063', '1-7-4', 'Cadastro / Tabelas Auxiliares / Funções');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000064', '1-7-5', 'Cadastro / Tabelas Auxiliares / Horários');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000065', '1-7-6', 'Cadastro / Tabelas Auxiliares / Local de Trabalho');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000066', '1-7-7', 'Cadastro / Tabelas Auxiliares / Sindicatos');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000067', '1-7-8', 'Cadastro / Tabelas Auxiliares / Feriados');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000068', '1-7-9-1', 'Cadastro / Tabelas Auxiliares / Mensagens no Contracheques / Inclusão');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000069', '1-7-9-2', 'Cadastro / Tabelas Auxiliares / Mensagens no Contracheques / Interromper');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000070', '1-7-9-3', 'Cadastro / Tabelas Auxiliares / Mensagens no Contracheques / Listagem');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000071', '1-7-B', 'Cadastro / Tabelas Auxiliares / Bairros');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000072', '1-7-C', 'Cadastro / Tabelas Auxiliares / Cidades');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000073', '1-7-F', 'Cadastro / Tabelas Auxiliares / Faixas Salariais');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000074', '1-7-I', 'Cadastro / Tabelas Auxiliares / Integração Contábil');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000075', '1-7-J', 'Cadastro / Tabelas Auxiliares / Justificativas de Faltas');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000076', '1-7-M', 'Cadastro / Tabelas Auxiliares / Motivo de Aumento de Salário');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000077', '1-7-P', 'Cadastro / Tabelas Auxiliares / Banco Pagador (Empresa)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000078', '1-7-R', 'Cadastro / Tabelas Auxiliares / Responsável SEFIP/RAIS/DIRF');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000079', '1-7-S', 'Cadastro / Tabelas Auxiliares / Plano de Saude');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000080', '1-7-T', 'Cadastro / Tabelas Auxiliares / Tomador de Serviço');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000081', '1-7-V', 'Cadastro / Tabelas Auxiliares / Vale Transporte (Tipos)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000082', '1-9-1', 'Cadastro / Usuários / Usuários');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000083', '1-9-2', 'Cadastro / Usuários / Grupo de Usuários');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000084', '1-C', 'Cadastro / Certificado Digital');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000085', '1-E-1', 'Cadastro / Empresas / Alterar esta Empresa');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000086', '1-E-2', 'Cadastro / Empresas / Cadastrar NOVA Empresa');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000087', '1-E-3', 'Cadastro / Empresas / Desativar esta Empresa');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000088', '1-E-4', 'Cadastro / Empresas / Listagem das Empresas');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000089', '1-E-E', 'Cadastro / Empresas / Excluir esta Empresa');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000090', '2-1-1', 'Eventuais / Férias / Informando as Férias');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000091', '2-1-2', 'Eventuais / Férias / Emissão do Aviso de Férias');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000092', '2-1-3-1', 'Eventuais / Férias / Movimento Extra / Inclusão');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000093', '2-1-3-2', 'Eventuais / Férias / Movimento Extra / Alteração/Exclusão/Listagem');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000094', '2-1-4', 'Eventuais / Férias / Cálculo das Férias');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000095', '2-1-5', 'Eventuais / Férias / Emissão do Recibo de Férias');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000096', '2-1-6-1', 'Eventuais / Férias / Relatórios sobre Férias / Funcionários de Férias');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000097', '2-1-6-2', 'Eventuais / Férias / Relatórios sobre Férias / Férias Vencidas');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000098', '2-1-6-3', 'Eventuais / Férias / Relatórios sobre Férias / Provisão de Ferias');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000099', '2-1-6-4', 'Eventuais / Férias / Relatórios sobre Férias / Extrato de Férias');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000100', '2-1-6-5', 'Eventuais / Férias / Relatórios sobre Férias / Escalonamento');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000101', '2-1-6-6', 'Eventuais / Férias / Relatórios sobre Férias / Total Dias (Aquisitivo-Gozado)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000102', '2-1-7-1', 'Eventuais / Férias / Ajustando Férias / Incluindo Férias Antigas (Datas Apenas)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000103', '2-1-7-2', 'Eventuais / Férias / Ajustando Férias / Excluindo Férias Antigas (Datas Apenas)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000104', '2-1-7-3', 'Eventuais / Férias / Ajustando Férias / Ajustando Periodo Aquisitivo');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000105', '2-1-8-1', 'Eventuais / Férias / Adiantamento p/conta das Férias / Informar');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000106', '2-1-8-2', 'Eventuais / Férias / Adiantamento p/conta das Férias / Cancelar');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000107', '2-1-8-3', 'Eventuais / Férias / Adiantamento p/conta das Férias / Listagem');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000108', '2-1-9', 'Eventuais / Férias / Cancelando umas Férias');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000109', '2-1-A', 'Eventuais / Férias / Autenticar Férias');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000110', '2-2-1', 'Eventuais / Afastamentos / Informando AFASTAMENTO com RETORNO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000111', '2-2-2', 'Eventuais / Afastamentos / Informando apenas AFASTAMENTO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000112', '2-2-3', 'Eventuais / Afastamentos / Informando apenas RETORNO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000113', '2-2-4', 'Eventuais / Afastamentos / Listagem dos Afastamentos');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000114', '2-2-5', 'Eventuais / Afastamentos / Cancelando AFASTAMENTO/RETORNO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000115', '2-2-6', 'Eventuais / Afastamentos / Alterar Data Retorno');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000116', '2-2-7', 'Eventuais / Afastamentos / Trocar Afastamento P3 para P1 (+15 dias)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000117', '2-3-1-1', 'Eventuais / Rescisão / Aviso Prévio / Registro do Aviso Prévio');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000118', '2-3-1-2', 'Eventuais / Rescisão / Aviso Prévio / Cancelar Aviso Prévio');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000119', '2-3-1-3', 'Eventuais / Rescisão / Aviso Prévio / Emissão do Aviso Prévio');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000120', '2-3-2', 'Eventuais / Rescisão / Informar Rescisão');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000121', '2-3-3', 'Eventuais / Rescisão / Calcular Rescisão');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000122', '2-3-4', 'Eventuais / Rescisão / Cancelar Rescisão');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000123', '2-3-5', 'Eventuais / Rescisão / Imprimir Rescisões');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000124', '2-3-6-1', 'Eventuais / Rescisão / Rescisão Complementar / Informar/Calcular');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000125', '2-3-6-2', 'Eventuais / Rescisão / Rescisão Complementar / Apagar');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000126', '2-3-6-3', 'Eventuais / Rescisão / Rescisão Complementar / Imprimir uma Complementar');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000127', '2-3-6-4', 'Eventuais / Rescisão / Rescisão Complementar / Listagem');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000128', '2-3-7', 'Eventuais / Rescisão / Imprimir TQRCT ou THRCT');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000129', '2-3-8', 'Eventuais / Rescisão / Emissão do Seguro Desemprego');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000130', '2-3-9', 'Eventuais / Rescisão / GRRF - Arquivo para Caixa');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000131', '2-3-A', 'Eventuais / Rescisão / Autenticar Rescisão');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000132', '2-3-H', 'Eventuais / Rescisão / HomologNet (em Teste)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000133', '2-3-I', 'Eventuais / Rescisão / Informações Adicional');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000134', '2-3-S', 'Eventuais / Rescisão / Simulação (Relatório)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000135', '2-3-W', 'Eventuais / Rescisão / Seguro Desemprego WEB');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000136', '2-4-1', 'Eventuais / Salários / Alteração Individual');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000137', '2-4-3', 'Eventuais / Salários / Alteração Valor - Valor');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000138', '2-4-4', 'Eventuais / Salários / Alteração pela CBO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000139', '2-4-5', 'Eventuais / Salários / Informação Apenas para Ficha de Registro');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000140', '2-4-6', 'Eventuais / Salários / Listagem dos Salários');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000141', '2-4-7', 'Eventuais / Salários / Guardar Salários Atuais');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000142', '2-4-8', 'Eventuais / Salários / Voltar Salários Guardados');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000143', '2-5-1', 'Eventuais / Cipa / Informar Mandato');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000144', '2-5-2', 'Eventuais / Cipa / Cancelar Mandato');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000145', '2-5-3', 'Eventuais / Cipa / Listagem CIPA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000146', '2-6-1', 'Eventuais / Faltas / Informar');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000147', '2-6-2-1', 'Eventuais / Faltas / Cancelar / Apagar Falta');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000148', '2-6-2-2', 'Eventuais / Faltas / Cancelar / Justificar Falta Lançada');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000149', '2-6-3', 'Eventuais / Faltas / Listagem');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000150', '2-7-1', 'Eventuais / Advertencias / Informar');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000151', '2-7-2', 'Eventuais / Advertencias / Cancelar');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000152', '2-7-3', 'Eventuais / Advertencias / Listagem');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000153', '2-7-4', 'Eventuais / Advertencias / Imprimir 1 Advertencia');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000154', '2-8-1', 'Eventuais / Suspensões / Informar');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000155', '2-8-2', 'Eventuais / Suspensões / Cancelar');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000156', '2-8-3', 'Eventuais / Suspensões / Listagem');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000157', '2-8-4', 'Eventuais / Suspensões / Imprimir 1 Suspensão');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000158', '2-9-1', 'Eventuais / Condições Diferenciadas de Trabalho / Incluir');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000159', '2-9-2', 'Eventuais / Condições Diferenciadas de Trabalho / Finalizar');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000160', '2-9-3', 'Eventuais / Condições Diferenciadas de Trabalho / Excluir');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000161', '2-9-4', 'Eventuais / Condições Diferenciadas de Trabalho / Listagem');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000162', '2-A', 'Eventuais / ASO = Atestado de Saude Ocupacional');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000163', '2-A-1', 'Eventuais / ASO = Atestado de Saude Ocupacional / Incluir');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000164', '2-A-3', 'Eventuais / ASO = Atestado de Saude Ocupacional / Excluir');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000165', '2-A-4', 'Eventuais / ASO = Atestado de Saude Ocupacional / Listagem dos Exames');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000166', '2-A-5', 'Eventuais / ASO = Atestado de Saude Ocupacional / Listagem dos Vencimentos');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000167', '2-C-1', 'Eventuais / Contratos / Textos / Incluir um novo Contrato/Texto');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000168', '2-C-2', 'Eventuais / Contratos / Textos / Alterar um Contrato/Texto Existente');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000169', '2-C-3', 'Eventuais / Contratos / Textos / Excluir um Contrato/Texto Existente');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000170', '2-C-7', 'Eventuais / Contratos / Textos / Copiar um Texto Existente para um Novo');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000171', '2-C-9', 'Eventuais / Contratos / Textos / Imprimir um Contrato/Texto');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000172', '2-D-T', 'Eventuais / Diversos / Trocar a Matricula de um Funcionário');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000173', '2-E-1', 'Eventuais / Estabilidade / Incluir Estabilidade');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000174', '2-E-2', 'Eventuais / Estabilidade / Finalizar Estabilidade');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000175', '2-E-3', 'Eventuais / Estabilidade / Excluir uma Estabilidade');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000176', '2-E-5', 'Eventuais / Estabilidade / Listagem das Estabilidades');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000177', '2-F-1', 'Eventuais / Processos / Incluir Processo');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000178', '2-F-2', 'Eventuais / Processos / Alterar um Processo');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000179', '2-F-3', 'Eventuais / Processos / Excluir Processos');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000180', '2-F-4', 'Eventuais / Processos / Listagem dos Processos');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000181', '2-I-1', 'Eventuais / Trabalho Intermitente / Registro da Convocação');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000182', '2-I-5', 'Eventuais / Trabalho Intermitente / Listagem das Convocações');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000183', '2-L-1', 'Eventuais / Agentes Nocivos (eSocial) - Local Trabalho / Incluir');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000184', '2-L-2', 'Eventuais / Agentes Nocivos (eSocial) - Local Trabalho / Fechar');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000185', '2-L-3', 'Eventuais / Agentes Nocivos (eSocial) - Local Trabalho / Excluir');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000186', '2-L-5', 'Eventuais / Agentes Nocivos (eSocial) - Local Trabalho / Listagem');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000187', '2-P-1', 'Eventuais / PPP / Informações do PPP sobre o Local de Trabalho');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000188', '2-P-2', 'Eventuais / PPP / Informações do PPP sobre Responsável Tecnico');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000189', '2-Q-2-1', 'Eventuais / EPI - Equipamentos de Proteção Individual / Registro da Entrega de EPI / Registro da Entrega');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000190', '2-Q-2-2', 'Eventuais / EPI - Equipamentos de Proteção Individual / Registro da Entrega de EPI / Cancelamento da Entrega');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000191', '2-Q-2-3', 'Eventuais / EPI - Equipamentos de Proteção Individual / Registro da Entrega de EPI / Devolução do EPI');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000192', '2-Q-2-5', 'Eventuais / EPI - Equipamentos de Proteção Individual / Registro da Entrega de EPI / Recibo da Entrega');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000193', '2-Q-3-1', 'Eventuais / EPI - Equipamentos de Proteção Individual / Relatórios / EPIs por Funcionário');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000194', '2-R-1', 'Eventuais / Treinamentos / Cadastro dos Cursos');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000195', '2-R-2', 'Eventuais / Treinamentos / Registro de Treinamento');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000196', '2-R-3', 'Eventuais / Treinamentos / Relatórios');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000197', '2-S-1', 'Eventuais / Seleção de Funcionários / Limpar Todas as Seleções');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000198', '2-S-2', 'Eventuais / Seleção de Funcionários / Selecionar Funcionários');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000199', '2-T-1', 'Eventuais / Tunel do Tempo / Voltar para HOJE');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000200', '2-T-2', 'Eventuais / Tunel do Tempo / Ir para Final desta Folha');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000201', '2-V', 'Eventuais / Vale Transporte (Valores)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000202', '2-X', 'Eventuais / Transferencia de Funcionários entre Empresas');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000203', '2-Z-1', 'Eventuais / Rotinas Anuais / DIRF');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000204', '2-Z-2-1', 'Eventuais / Rotinas Anuais / RAIS / Gravação do Arquivo para o GDRAIS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000205', '2-Z-2-2', 'Eventuais / Rotinas Anuais / RAIS / Multa Rescisória - Listagem');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000206', '2-Z-3', 'Eventuais / Rotinas Anuais / Ficha Anual do IRRF');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000207', '3-1', 'Movimento / Inclusão');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000208', '3-2', 'Movimento / Alteração/Exclusão/Listagem');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000209', '3-3', 'Movimento / Transferencia');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000210', '3-4', 'Movimento / Outras Fontes');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000211', '3-5', 'Movimento / Gerador de Movimento');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000212', '3-6-1', 'Movimento / NF de Tomadores / Inclusão dos Valores');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000213', '3-6-2', 'Movimento / NF de Tomadores / Valor a Compensar');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000214', '3-6-5', 'Movimento / NF de Tomadores / Listagem dos Valores');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000215', '3-6-6', 'Movimento / NF de Tomadores / Importar Prefeitura');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000216', '3-7-1', 'Movimento / Adiantamento por Conta 13 Salario / Informar');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000217', '3-7-2', 'Movimento / Adiantamento por Conta 13 Salario / Cancelar');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000218', '3-7-3', 'Movimento / Adiantamento por Conta 13 Salario / Listagem');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000219', '3-D', 'Movimento / Dissídio - Diferença');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000220', '3-E-1', 'Movimento / Importações Especiais / Refeitório Madis');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000221', '3-E-2', 'Movimento / Importações Especiais / Escala MP');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000222', '3-E-3', 'Movimento / Importações Especiais / Pelo CPF (Comissão/Farmacia)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000223', '3-E-4', 'Movimento / Importações Especiais / Ponto Palas 2021');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000224', '3-E-5', 'Movimento / Importações Especiais / PontoMais');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000225', '3-E-6', 'Movimento / Importações Especiais / Mov CI');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000226', '3-E-7', 'Movimento / Importações Especiais / Mov HBR');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000227', '3-E-8', 'Movimento / Importações Especiais / PE - Cesta Básica');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000228', '3-I-1', 'Movimento / Importar Movimento / Importar');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000229', '4-1', 'Mov Fixo / Inclusão');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000230', '4-2', 'Mov Fixo / Exclusão');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000231', '4-3', 'Mov Fixo / Interromper');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000232', '4-3-1', 'Mov Fixo / Interromper / Interromper');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000233', '4-3-2', 'Mov Fixo / Interromper / Cancelar Interrupção');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000234', '4-4', 'Mov Fixo / Alterar Valor');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000235', '4-5', 'Mov Fixo / Listagem');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000236', '5-1-1', 'Cálculo / Adiantamentos / Informação sobre Adiantamentos Calculados');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000237', '5-1-2', 'Cálculo / Adiantamentos / Calcular Novo Adiantamento');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000238', '5-1-3', 'Cálculo / Adiantamentos / Apagar um Adiantamento');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000239', '5-1-4', 'Cálculo / Adiantamentos / Lacrar um Adiantamento Pago');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000240', '5-1-5', 'Cálculo / Adiantamentos / Deslacrar um Adiantamento');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000241', '5-1-6', 'Cálculo / Adiantamentos / Listagem do(s) Adiantamento(s)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000242', '5-1-7', 'Cálculo / Adiantamentos / Recibo do Adiantamento');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000243', '5-1-A', 'Cálculo / Adiantamentos / Autenticar Adiantamento');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000244', '5-2', 'Cálculo / Cálculo da Folha');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000245', '5-3', 'Cálculo / Visualiza o Cálculo');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000246', '5-4', 'Cálculo / Calculo da Folha de 1 Registro');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000247', '5-5', 'Cálculo / Data do Pagamento desta Folha');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000248', '6-1-3', 'Relatórios / Folha do Mes / Contracheque');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000249', '6-1-4', 'Relatórios / Folha do Mes / Relação dos Líquidos');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000250', '6-1-5', 'Relatórios / Folha do Mes / Relação de n Verbas');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000251', '6-1-9-1-1', 'Relatórios / Folha do Mes / Outros Relatórios / Conta Corrente de Emprestímo Interno / Mapa Analítico');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000252', '6-1-9-1-2', 'Relatórios / Folha do Mes / Outros Relatórios / Conta Corrente de Emprestímo Interno / Extrato');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000253', '6-1-D-I', 'Relatórios / Folha do Mes / DARFs / IRRF');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000254', '6-1-D-P', 'Relatórios / Folha do Mes / DARFs / PIS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000255', '6-1-E', 'Relatórios / Folha do Mes / eMail (Contracheque)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000256', '6-1-G-1', 'Relatórios / Folha do Mes / Gerenciais / Mapa Custo da Folha');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000257', '6-1-G-2', 'Relatórios / Folha do Mes / Gerenciais / Relação da Movimentação Interna');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000258', '6-1-P', 'Relatórios / Folha do Mes / Pensionista: Listagem ou Recibo');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000259', '6-1-T', 'Relatórios / Folha do Mes / Contracheque Terminal AutoAtendimento');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000260', '6-2-1', 'Relatórios / Gerador Relatório/Arquivo / Gerador de Relatório');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000261', '6-2-2', 'Relatórios / Gerador Relatório/Arquivo / Gerador de Arquivo');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000262', '6-3', 'Relatórios / Ficha Financeira');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000263', '6-4', 'Relatórios / Listagem Simples dos Funcionários');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000264', '6-5', 'Relatórios / Listagens de Insalubridade/Periculosidade/Risco');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000265', '6-C-E', 'Relatórios / Listagem dos Cadastros / Listagem dos Endereços');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000266', '6-C-V', 'Relatórios / Listagem dos Cadastros / Listagem do Vale Transporte por Funcionário');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000267', '6-E-1', 'Relatórios / Relatórios Eventuais / Admitidos nesta Folha');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000268', '6-E-2', 'Relatórios / Relatórios Eventuais / Demitidos nesta Folha');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000269', '6-E-3', 'Relatórios / Relatórios Eventuais / Resumo Anual');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000270', '6-E-4', 'Relatórios / Relatórios Eventuais / Transferidos entre Empresas');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000271', '6-E-5', 'Relatórios / Relatórios Eventuais / Admitidos+Demitidos+Ferias+Afastados');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000272', '6-E-6', 'Relatórios / Relatórios Eventuais / Contratos de Experiencia');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000273', '6-E-7', 'Relatórios / Relatórios Eventuais / 1/3 Ferias (Covid19) Mes 12/2021 Listagem');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000274', '6-E-8', 'Relatórios / Relatórios Eventuais / Movimentação (Função/CC etc)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000275', '6-E-9', 'Relatórios / Relatórios Eventuais / Movimentação(Filial+CC+LT)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000276', '6-F-1', 'Relatórios / Formulários / Declarações / Etiqueta / Cadastro NIS (PIS) para Caixa');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000277', '6-F-A', 'Relatórios / Formulários / Declarações / Etiqueta / Ficha de Apontamento de Presença');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000278', '6-F-D', 'Relatórios / Formulários / Declarações / Etiqueta / Declaração de Dependentes para IRRF');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000279', '6-F-E-C-A', 'Relatórios / Formulários / Declarações / Etiqueta / Etiquetas / Carteira de Trabalho / Aviso Previo');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000280', '6-F-E-C-F', 'Relatórios / Formulários / Declarações / Etiqueta / Etiquetas / Carteira de Trabalho / Férias');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000281', '6-F-E-C-G', 'Relatórios / Formulários / Declarações / Etiqueta / Etiquetas / Carteira de Trabalho / Gorjeta');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000282', '6-F-E-C-S', 'Relatórios / Formulários / Declarações / Etiqueta / Etiquetas / Carteira de Trabalho / Salário');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000283', '6-F-E-E', 'Relatórios / Formulários / Declarações / Etiqueta / Etiquetas / Especiais');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000284', '6-F-E-P', 'Relatórios / Formulários / Declarações / Etiqueta / Etiquetas / Cartão de Ponto');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000285', '6-F-F', 'Relatórios / Formulários / Declarações / Etiqueta / Salário Familia - Termo de Responsabilidade');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000286', '6-F-V', 'Relatórios / Formulários / Declarações / Etiqueta / Vale Transporte - Solicitação');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000287', '6-L', 'Relatórios / LOG - Registros da Utilização');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000288', '6-M', 'Relatórios / Memória de Cálculo');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000289', '6-P-1', 'Relatórios / Provisões / Provisão de Férias');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000290', '6-P-2', 'Relatórios / Provisões / Provisão do 13o. Salário');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000291', '6-R', 'Relatórios / Ficha de Registro');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000292', '7-1-1', 'Conexões / Bancos / Crédito na Conta');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000293', '7-2-1', 'Conexões / Fgts / Inss / SEFIP');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000294', '7-2-2', 'Conexões / Fgts / Inss / Emissão da GPS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000295', '7-3', 'Conexões / Caged');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000296', '7-9-5', 'Conexões / Especiais / Mega Agricola Faltas');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000297', '7-9-6', 'Conexões / Especiais / Mega Exportação Ferias');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000298', '7-9-7', 'Conexões / Especiais / Mega Exportar Rescisões');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000299', '7-9-8', 'Conexões / Especiais / Mega Exportar Afastamentos');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000300', '7-9-B-1', 'Conexões / Especiais / Banco Mentore / Cadastro de Funcionários');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000301', '7-9-I', 'Conexões / Especiais / IndexMed');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000302', '7-9-P', 'Conexões / Especiais / Palas Cadastro');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000303', '7-9-Q', 'Conexões / Especiais / Quality Financeiro');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000304', '7-9-V', 'Conexões / Especiais / VR  ou Comprocard');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000305', '7-I', 'Conexões / Integração Contábil');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000306', '7-M', 'Conexões / Manad');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000307', '7-N', 'Conexões / NIS - Caixa');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000308', '7-V-R', 'Conexões / Vale Transporte - Pedido / Recife (VEM)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000309', '8-1', 'Verificações / Qtd Estagiários/Deficientes');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000310', '8-2', 'Verificações / Verifica Totais de cada Funcionário');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000311', '8-3', 'Verificações / Compara Bases FGTS com INSS de cada Funcionário');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000312', '8-4', 'Verificações / Avisos Importantes');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000313', '8-9', 'Verificações / Ajustes Diversos');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000314', '9-1', 'Diversos / Parametros');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000315', '9-2-1', 'Diversos / Limpeza / Limpar Funcionário');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000316', '9-2-2', 'Diversos / Limpeza / Limpar Empresa');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000317', '9-2-3', 'Diversos / Limpeza / Limpar Folha (Mes/Ano)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000318', '9-2-4-1', 'Diversos / Limpeza / Limpar Eventos / Afastamentos');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000319', '9-2-4-C', 'Diversos / Limpeza / Limpar Eventos / Centro de Custo');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000320', '9-2-4-F', 'Diversos / Limpeza / Limpar Eventos / Funções');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000321', '9-2-4-L', 'Diversos / Limpeza / Limpar Eventos / Local de Trabalho');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000322', '9-2-4-S', 'Diversos / Limpeza / Limpar Eventos / Salários');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000323', '9-3', 'Diversos / Copia de Segurança');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000324', '9-4', 'Diversos / Desfazer Ações');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000325', '9-9-1', 'Diversos / Especiais / Liberando o Lannelor');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000326', '9-9-2', 'Diversos / Especiais / Verificação de Campos Nulos');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000327', '9-9-3', 'Diversos / Especiais / Nome do Cliente Lannelor');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000328', '9-9-4', 'Diversos / Especiais / Código Definitivo do Cliente no Lannelor');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000329', '9-9-5', 'Diversos / Especiais / Regravando os Tomadores');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000330', '9-9-E-1', 'Diversos / Especiais / Exclusivo Lannelor / Senha de Liberação');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000331', '9-9-E-2', 'Diversos / Especiais / Exclusivo Lannelor / Leitura do Código de Compra');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000332', '9-9-S-1', 'Diversos / Especiais / Suporte / Lacrar Folha Aberta (NÃO Calculada)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000333', '9-C', 'Diversos / CONTRATAR Licença Lannelor ou Apenas Consultar Preços');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000334', '9-E', 'Diversos / Especial Cliente = Apenas com Suporte');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000335', 'E', 'eSocial');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000336', 'E-X-A-1', 'eSocial / Apenas com Suporte / Ajustes Provisórios / Datas RG/CTPS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000337', 'E-X-A-2', 'eSocial / Apenas com Suporte / Ajustes Provisórios / Dependentes sem CPF');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000338', 'E-X-C-5', 'eSocial / Apenas com Suporte / Correçoes / Gera Registros para S1050');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000339', 'E-X-C-D', 'eSocial / Apenas com Suporte / Correçoes / Dependentes CPF');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000340', 'E-X-C-E', 'eSocial / Apenas com Suporte / Correçoes / Endereço Funcionário');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000341', 'E-X-C-H', 'eSocial / Apenas com Suporte / Correçoes / Novo Horario');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000342', 'E-X-C-V', 'eSocial / Apenas com Suporte / Correçoes / Verbas - Código eSocial <1000');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000343', 'E-X-L', 'eSocial / Apenas com Suporte / Limpar Remessas Gravadas no Servidor do eSocial (Testes)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000344', 'E-X-Q', 'eSocial / Apenas com Suporte / Qualificação Cadastral');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000345', 'E-X-R', 'eSocial / Apenas com Suporte / Recomeçar Testes Deixando Base do Lannelor na Posição Inicial');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000346', 'E-X-T', 'eSocial / Apenas com Suporte / Teste Dados para Caixa');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000347', 'E-X-V', 'eSocial / Apenas com Suporte / Gerar S1010 exceto Recibo OK');
+-- =================================================================================================
+-- Cadastro de funcionarios (i21): the lists of the employee's screens, tabtabx in lannelorx ("codigo - nome").
+-- 504 nacionalidade and 505 grau de instrucao (2 digits, tabcad nacionalidade/grauinstrucao; 10 = brasileira,
+-- as the eSocial events read it); 509 vinculo (3 digits, tabcad vinculo; the codes EvitaDUP_Qual_Categoria
+-- knows, textomemo as SR_Folha reads it); 601 eSocial tabela 01, categoria do trabalhador (3 digits, tabcad
+-- esocial_tab01_categoria); 607 agente nocivo (1 digit, tabcad agentenocivo: the SEFIP ocorrencia, 2-4 and 6-8
+-- the special retirement at 15, 20, 25 years); 502 parentesco of the dependants (Preenche_Matriz_TabTabX:
+-- codigo, tabdep relacao, and textomemo, the eSocial tpDep).
+-- =================================================================================================
+
+-- BASE: lannelorx
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '10', 'BRASILEIRA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '20', 'NATURALIZADO BRASILEIRO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '21', 'ARGENTINA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '22', 'BOLIVIANA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '23', 'CHILENA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '24', 'PARAGUAIA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '25', 'URUGUAIA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '26', 'VENEZUELANA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '27', 'COLOMBIANA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '28', 'PERUANA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '30', 'ALEMA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '35', 'ESPANHOLA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '36', 'NORTE-AMERICANA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '37', 'FRANCESA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '39', 'ITALIANA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '40', 'HAITIANA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '41', 'JAPONESA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '42', 'CHINESA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '45', 'PORTUGUESA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 504, '50', 'OUTRAS NACIONALIDADES');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 505, '01', 'ANALFABETO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 505, '02', 'ATE O 5O. ANO INCOMPLETO DO ENSINO FUNDAMENTAL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 505, '03', '5O. ANO COMPLETO DO ENSINO FUNDAMENTAL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 505, '04', 'DO 6O. AO 9O. ANO DO ENSINO FUNDAMENTAL INCOMPLETO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 505, '05', 'ENSINO FUNDAMENTAL COMPLETO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 505, '06', 'ENSINO MEDIO INCOMPLETO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 505, '07', 'ENSINO MEDIO COMPLETO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 505, '08', 'EDUCACAO SUPERIOR INCOMPLETA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 505, '09', 'EDUCACAO SUPERIOR COMPLETA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 505, '10', 'POS-GRADUACAO COMPLETA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 505, '11', 'MESTRADO COMPLETO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 505, '12', 'DOUTORADO COMPLETO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 509, '010', 'EMPREGADO CLT - EMPREGADOR PESSOA JURIDICA - PRAZO INDETERMINADO', '010');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 509, '012', 'MENOR APRENDIZ', '012');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 509, '014', 'EMPREGADO DOMESTICO', '014');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 509, '015', 'EMPREGADO CLT - EMPREGADOR PESSOA FISICA - PRAZO INDETERMINADO', '015');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 509, '020', 'TRABALHADOR RURAL CLT - EMPREGADOR PESSOA JURIDICA', '020');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 509, '025', 'TRABALHADOR RURAL CLT - EMPREGADOR PESSOA FISICA', '025');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 509, '040', 'TRABALHADOR AVULSO', '040');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 509, '050', 'TRABALHADOR TEMPORARIO', '050');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 509, '060', 'EMPREGADO CLT - PRAZO DETERMINADO', '060');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 509, '080', 'DIRETOR SEM VINCULO EMPREGATICIO COM FGTS', '080');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 509, '081', 'DIRETOR SEM VINCULO EMPREGATICIO SEM FGTS', '081');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 509, '102', 'ESTAGIARIO', '102');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '101', 'EMPREGADO - GERAL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '102', 'EMPREGADO - TRABALHADOR RURAL POR PEQUENO PRAZO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '103', 'EMPREGADO - APRENDIZ');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '104', 'EMPREGADO - DOMESTICO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '105', 'EMPREGADO - CONTRATO A TERMO FIRMADO NOS TERMOS DA LEI 9.601/1998');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '106', 'TRABALHADOR TEMPORARIO - CONTRATO NOS TERMOS DA LEI 6.019/1974');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '111', 'EMPREGADO - CONTRATO DE TRABALHO INTERMITENTE');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '201', 'TRABALHADOR AVULSO PORTUARIO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '202', 'TRABALHADOR AVULSO NAO PORTUARIO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '701', 'CONTRIBUINTE INDIVIDUAL - AUTONOMO EM GERAL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '711', 'CONTRIBUINTE INDIVIDUAL - TRANSPORTADOR AUTONOMO DE PASSAGEIROS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '712', 'CONTRIBUINTE INDIVIDUAL - TRANSPORTADOR AUTONOMO DE CARGA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '721', 'CONTRIBUINTE INDIVIDUAL - DIRETOR NAO EMPREGADO, COM FGTS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '722', 'CONTRIBUINTE INDIVIDUAL - DIRETOR NAO EMPREGADO, SEM FGTS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '723', 'CONTRIBUINTE INDIVIDUAL - EMPRESARIO, SOCIO E MEMBRO DE CONSELHO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '731', 'CONTRIBUINTE INDIVIDUAL - COOPERADO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '741', 'CONTRIBUINTE INDIVIDUAL - MICROEMPREENDEDOR INDIVIDUAL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '781', 'MINISTRO DE CONFISSAO RELIGIOSA OU MEMBRO DE VIDA CONSAGRADA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '901', 'ESTAGIARIO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '902', 'MEDICO RESIDENTE');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 601, '903', 'BOLSISTA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 607, '1', 'NAO EXPOSICAO A AGENTE NOCIVO - JA ESTEVE EXPOSTO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 607, '2', 'EXPOSICAO A AGENTE NOCIVO - APOSENTADORIA ESPECIAL AOS 15 ANOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 607, '3', 'EXPOSICAO A AGENTE NOCIVO - APOSENTADORIA ESPECIAL AOS 20 ANOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 607, '4', 'EXPOSICAO A AGENTE NOCIVO - APOSENTADORIA ESPECIAL AOS 25 ANOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 607, '5', 'MAIS DE UM VINCULO - NAO EXPOSICAO A AGENTE NOCIVO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 607, '6', 'MAIS DE UM VINCULO - APOSENTADORIA ESPECIAL AOS 15 ANOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 607, '7', 'MAIS DE UM VINCULO - APOSENTADORIA ESPECIAL AOS 20 ANOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 607, '8', 'MAIS DE UM VINCULO - APOSENTADORIA ESPECIAL AOS 25 ANOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 502, '11', 'CONJUGE', '01');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 502, '12', 'COMPANHEIRO(A) COM FILHO OU COM VIDA EM COMUM HA MAIS DE 5 ANOS', '02');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 502, '21', 'FILHO(A) OU ENTEADO(A)', '03');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 502, '22', 'FILHO(A) OU ENTEADO(A) UNIVERSITARIO(A) ATE 24 ANOS', '04');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 502, '31', 'IRMAO(A), NETO(A) OU BISNETO(A) SOB GUARDA JUDICIAL', '06');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 502, '41', 'PAIS, AVOS E BISAVOS', '09');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 502, '51', 'MENOR POBRE SOB GUARDA JUDICIAL', '10');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 502, '61', 'PESSOA ABSOLUTAMENTE INCAPAZ SOB TUTELA OU CURATELA', '11');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 502, '71', 'EX-CONJUGE', '12');
 
 -- The leave motives (tabtabx 503, chosen in 2-2-1 / 2-2-2: "codigo - textomemo", the SEFIP code in
 -- codigo, as the leave records it in campotxt16), their eSocial motive (table 18: tabtabx 618, that
@@ -1043,3 +1567,108 @@ INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '24', 'MA
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '29', 'SERVICO MILITAR');
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '30', 'SUSPENSAO DISCIPLINAR');
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '33', 'LICENCA MATERNIDADE - 180 DIAS (LEI 13.301/2016)');
+-- BASE: lannelorx
+-- The help texts of the menu 6 options (FrmHelp through Frm400's ? button, Preenche_Help_MENU).
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-1', 'Folha de Pagamento do mes: proventos, descontos e liquido de cada funcionario, com os totais da folha.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (2, '6-1-1', 'Linhas: 1 classificacao, 5 vinculos, 6 tipo de folha (N, F, R, C), 7 bases e totais, 9 linha para assinatura.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-2', 'Resumo da Folha: totais por verba, liquidos, INSS retido e da empresa (FPAS, RAT e terceiros) e o FGTS do mes.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (2, '6-1-2', 'Linhas: 7 por centro de custo, 8 conferencia das verbas do INSS, 9 conferencia das verbas do FGTS.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-3', 'Contracheques da folha do mes (linha 10: modelo 2016); o botao eMail envia cada contracheque ao funcionario.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-4', 'Relacao dos Liquidos por banco (linha 11: 999 todos, 000 quem recebe no caixa) e tipo (linha 14: 1 folha, 2 ferias, 3 rescisao, T todos).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-5', 'Relacao de n Verbas: digite na linha 10 as verbas (0001 0101 ...) e na linha 12 os totais (01 02 ...).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-D-P', 'DARF do PIS sobre a folha do mes (1% da base do PIS das verbas com incidencia).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-D-I', 'DARF do IRRF retido dos funcionarios no mes (codigo 0561), com o vencimento.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-G-1', 'Mapa de Custo da Folha: proventos, encargos (INSS da empresa, RAT, terceiros e FGTS) e custo total por centro de custo.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-G-2', 'Relacao da Movimentacao Interna do mes.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-9-1-1', 'Conta Corrente de emprestimo interno: mapa analitico.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-9-1-2', 'Conta Corrente de emprestimo interno: extrato de cada funcionario, com os lancamentos e o saldo.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-P', 'Pensionistas: listagem ou recibo da pensao alimenticia descontada na folha.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-T', 'Contracheque para o terminal de autoatendimento: banco (linha 5), data da disponibilidade (6) e numero da remessa (7) gravam o arquivo.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-2-1', 'Gerador de Relatorio: escolha um gerador na lista, ou defina um novo com os campos, e imprima.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-2-2', 'Gerador de Arquivo: os campos do gerador escolhido gravados num arquivo texto.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-3', 'Ficha Financeira do ano (linha 5) do funcionario escolhido na linha 2 ou 3: as verbas mes a mes.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-4', 'Listagem Simples dos Funcionarios (linha 5 espaco entre as linhas, 6 situacao).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-5', 'Listagens de Insalubridade, Periculosidade e Risco de Vida dos funcionarios.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-C-E', 'Listagem dos Enderecos dos funcionarios.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-C-V', 'Listagem do Vale Transporte de cada funcionario.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-E-1', 'Funcionarios admitidos no periodo da folha (linha 4).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-E-2', 'Funcionarios demitidos no periodo da folha (linha 4).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-E-3', 'Resumo Anual: as verbas do ano (linha 5) mes a mes.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-E-4', 'Funcionarios transferidos entre empresas no periodo (linha 4).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-E-5', 'Admitidos, demitidos, ferias e afastados no periodo da folha.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-E-6', 'Contratos de experiencia: primeiro vencimento e prorrogacao de cada funcionario.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-E-8', 'Movimentacao de funcoes, centros de custo ou filiais no periodo (linha 5).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-E-9', 'Movimentacao de filial, centro de custo e local de trabalho no periodo.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-1', 'Formulario de cadastramento do NIS (PIS) na Caixa para os funcionarios sem PIS.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-A', 'Ficha de Apontamento de Presenca: um quadro por dia do periodo para cada funcionario.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-D', 'Declaracao de Dependentes para o IRRF de cada funcionario, para assinatura.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-F', 'Termo de Responsabilidade do Salario-Familia, com os filhos do funcionario.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-V', 'Solicitacao (ou renuncia) do Vale-Transporte, para assinatura do funcionario.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-E-P', 'Etiquetas para o Cartao de Ponto dos funcionarios escolhidos (linhas 2 ou 3).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-E-C-S', 'Etiquetas de anotacao de salario na CTPS.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-E-C-F', 'Etiquetas de anotacao de ferias na CTPS.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-E-C-A', 'Etiquetas de anotacao do aviso previo na CTPS (data projetada e ultimo dia trabalhado).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-E-C-G', 'Etiquetas de anotacao de gorjeta na CTPS.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-L', 'LOG: os registros da utilizacao do Lannelor no periodo (linha 4), por usuario (linha 6).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-M', 'Memoria de Calculo do funcionario escolhido na linha 2 (linha 5: folha, ferias ou rescisao).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-P-1', 'Provisao de Ferias do mes: dias e valores vencidos e proporcionais, com os encargos.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-P-2', 'Provisao do 13o Salario do mes: avos e valores, com os encargos.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-R', 'Ficha de Registro do funcionario escolhido.');
+
+-- =================================================================================================
+-- eSocial (issue 26): eSocial table 100 (the layouts, tabtabx 700) of the layout lists of Frm400
+-- and Frm300 (FrmList ESOCIAL_100_LAYOUT: the first 4 characters are the layout the routines
+-- read); table 121 (tabtabx 721, the situation of a remittance in the listing: R = with receipt);
+-- table 20 (tabtabx 620, the street types of the addresses of S-2200/S-2205, numeric codes:
+-- Preenche_Matriz_Logadouros pads them to 2 digits).
+-- =================================================================================================
+
+-- BASE: lannelorx
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1000', 'INFORMACOES DO EMPREGADOR');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1005', 'TABELA DE ESTABELECIMENTOS E OBRAS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1010', 'TABELA DE RUBRICAS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1020', 'TABELA DE LOTACOES TRIBUTARIAS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1060', 'TABELA DE AMBIENTES DE TRABALHO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1070', 'TABELA DE PROCESSOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1200', 'REMUNERACAO DO TRABALHADOR');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1210', 'PAGAMENTOS DE RENDIMENTOS DO TRABALHO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1280', 'INFORMACOES COMPLEMENTARES AOS EVENTOS PERIODICOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1298', 'REABERTURA DOS EVENTOS PERIODICOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1299', 'FECHAMENTO DOS EVENTOS PERIODICOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2190', 'REGISTRO PRELIMINAR DE TRABALHADOR');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2200', 'ADMISSAO DE TRABALHADOR');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2205', 'ALTERACAO DE DADOS CADASTRAIS DO TRABALHADOR');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2206', 'ALTERACAO DE CONTRATO DE TRABALHO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2210', 'COMUNICACAO DE ACIDENTE DE TRABALHO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2220', 'MONITORAMENTO DA SAUDE DO TRABALHADOR');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2230', 'AFASTAMENTO TEMPORARIO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2240', 'CONDICOES AMBIENTAIS DO TRABALHO - AGENTES NOCIVOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2298', 'REINTEGRACAO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2299', 'DESLIGAMENTO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2300', 'TRABALHADOR SEM VINCULO - INICIO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2306', 'TRABALHADOR SEM VINCULO - ALTERACAO CONTRATUAL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2399', 'TRABALHADOR SEM VINCULO - TERMINO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2500', 'PROCESSO TRABALHISTA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2501', 'INFORMACOES DE TRIBUTOS DECORRENTES DE PROCESSO TRABALHISTA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '3000', 'EXCLUSAO DE EVENTOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 721, 'R', 'REMESSAS COM RECIBO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 721, 'T', 'TODAS AS REMESSAS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '07', 'ALAMEDA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '08', 'AVENIDA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '14', 'BECO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '30', 'ESTRADA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '41', 'LADEIRA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '42', 'LARGO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '60', 'PRACA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '65', 'QUADRA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '74', 'RODOVIA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '81', 'RUA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '90', 'TRAVESSA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '97', 'VILA');
+-- Eventuais part 1 (vacations, leave, termination): the verba of the vacation days that the vacation
+-- calculation (2-1-4, CALCULO_FERIAS) pays with its third (verba 42, which the INSS, IRRF and FGTS
+-- take on vacations and not on the termination: indicadort pos 14) and INSS / IRRF 103 / 121.
+-- =================================================================================================
+
+-- BASE: folhafix
+INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (40, 'FERIAS NORMAIS', 'FERIAS', '+', 'D', 'SSSNS', 0, 'NAO', 'SIM', 'NAO', 'NAO', 'NNNNNNNNNN', 'NNNNNNNNNNNNNSNNNNN', '0', 'A', '*', '0001', 0, 0, '1016', 0);

@@ -215,6 +215,100 @@ Partial Module TestErro
     End Sub
 
     '----------------------------------------------------------------------------------------------
+    ' Horário (FrmHorax): o nome e cada hora dos dias em HH:MM (a primeira do dia pode ser FOLGA
+    ' ou COMPE); o horário de escala não tem horas.
+    '----------------------------------------------------------------------------------------------
+    Public Sub Teste_Erro_FrmHora(ByVal TesteNumero As Integer)
+        Dim wAnterior As String = TestErro_Inicio()
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "TestErro = Teste_Erro_FrmHora"
+        Dim I As Integer, wI As Integer, wF As Integer
+        TestErro_Passos(TesteNumero, 2, wI, wF)
+
+        For I = wI To wF
+            If I = 1 Then If TestErro_Vazio(FrmHorax.txtNome, "Nome do Horário") Then Exit For
+            If I = 2 And Not FrmHorax.chkEscala.Checked Then
+                For wCampo As Integer = 11 To 74
+                    If wCampo Mod 10 < 1 Or wCampo Mod 10 > 4 Then Continue For
+                    Dim wHora As String = UCase(RTrim(FrmHorax.Hora_Campo(wCampo \ 10, wCampo Mod 10).Text))
+                    If wHora = "" Or (wCampo Mod 10 = 1 And (wHora = "FOLGA" Or wHora = "COMPE")) Then Continue For
+                    Texto_NumeroTotal(wHora)
+                    If Len(CampoNumero) <> 4 Or Val(Mid(CampoNumero, 1, 2)) > 23 Or Val(Mid(CampoNumero, 3, 2)) > 59 Then
+                        ERRO = "E"
+                        MSGBOX_ROTINA("2200", "Hora (HH:MM) do dia " & FrmHorax.Hora_Campo(wCampo \ 10, 1).Parent.Text & ": " & wHora)
+                        FrmHorax.Hora_Campo(wCampo \ 10, wCampo Mod 10).Focus()
+                        Exit For
+                    End If
+                Next
+            End If
+        Next
+
+        TestErro_Fim(wAnterior)
+    End Sub
+
+    '----------------------------------------------------------------------------------------------
+    ' Sindicato (FrmSindX): código (sem repetir na inclusão), nome e o CNPJ quando informado
+    '----------------------------------------------------------------------------------------------
+    Public Sub Teste_Erro_FrmSind(ByVal TesteNumero As Integer)
+        Dim wAnterior As String = TestErro_Inicio()
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "TestErro = Teste_Erro_FrmSind"
+        Dim I As Integer, wI As Integer, wF As Integer
+        TestErro_Passos(TesteNumero, 4, wI, wF)
+
+        For I = wI To wF
+            If I = 1 Then If TestErro_Vazio(FrmSindX.txtSind0, "Código do Sindicato") Then Exit For
+            If I = 2 Then If TestErro_Vazio(FrmSindX.TxtSind1, "Nome do Sindicato") Then Exit For
+            If I = 3 Then
+                Texto_NumeroTotal(FrmSindX.txtSind2.Text)
+                If Val(CampoNumero) > 0 Then Digito_CNPJ(CampoNumero, "SIM")
+                If ERRO = "E" Then FrmSindX.txtSind2.Focus() : Exit For
+            End If
+            If I = 4 And Opcao = "CAD_SIND_INC" Then
+                Call ACCESS_DATASET("SELECT * FROM tabsind WHERE codigo = ?", "tabsind", "folhafix", RTrim(FrmSindX.txtSind0.Text))
+                If xTabSIND.Rows.Count > 0 Then ERRO = "E" : MSGBOX_ROTINA("2200", "Sindicato JÁ CADASTRADO: " & RTrim(FrmSindX.txtSind0.Text)) : FrmSindX.txtSind0.Focus() : Exit For
+            End If
+        Next
+
+        TestErro_Fim(wAnterior)
+    End Sub
+
+    '----------------------------------------------------------------------------------------------
+    ' Conta Contábil da Integração (FrmContabilx): o código e o nome da conta
+    '----------------------------------------------------------------------------------------------
+    Public Sub Teste_Erro_FrmContabil(ByVal TesteNumero As Integer)
+        Dim wAnterior As String = TestErro_Inicio()
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "TestErro = Teste_Erro_FrmContabil"
+        Dim I As Integer, wI As Integer, wF As Integer
+        TestErro_Passos(TesteNumero, 2, wI, wF)
+
+        For I = wI To wF
+            If I = 1 Then If TestErro_Vazio(FrmContabilx.txtCodigoConta, "Código da Conta Contábil") Then Exit For
+            If I = 2 Then If TestErro_Vazio(FrmContabilx.txtNomeConta, "Nome da Conta Contábil") Then Exit For
+        Next
+
+        TestErro_Fim(wAnterior)
+    End Sub
+
+    '----------------------------------------------------------------------------------------------
+    ' Usuário (FrmUSUx): nome, login, senha, a data limite quando informada e o grupo
+    '----------------------------------------------------------------------------------------------
+    Public Sub Teste_Erro_FrmUSU(ByVal TesteNumero As Integer)
+        Dim wAnterior As String = TestErro_Inicio()
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "TestErro = Teste_Erro_FrmUSU"
+        Dim I As Integer, wI As Integer, wF As Integer
+        TestErro_Passos(TesteNumero, 5, wI, wF)
+
+        For I = wI To wF
+            If I = 1 Then If TestErro_Vazio(FrmUSUx.txtNome, "Nome do Usuário") Then Exit For
+            If I = 2 Then If TestErro_Vazio(FrmUSUx.txtLogin, "Login do Usuário") Then Exit For
+            If I = 3 Then If TestErro_Vazio(FrmUSUx.txtSenha, "Senha do Usuário") Then Exit For
+            If I = 4 Then If TestErro_Data(FrmUSUx.txtDataLimite, "Data Limite (DDMMAAAA)", False) Then Exit For
+            If I = 5 And Val(Mid(FrmUSUx.lblGrupo2.Text, 1, 6)) = 0 Then ERRO = "E" : MSGBOX_ROTINA("2200", "Grupo do Usuário") : FrmUSUx.cmdGrupo.Focus() : Exit For
+        Next
+
+        TestErro_Fim(wAnterior)
+    End Sub
+
+    '----------------------------------------------------------------------------------------------
     ' Centro de Custo (FrmCCx)
     '----------------------------------------------------------------------------------------------
     Public Sub Teste_Erro_FrmCC(ByVal TesteNumero As Integer)
@@ -695,11 +789,13 @@ Partial Module TestErro
 
         For I = wI To wF
             If I = 1 And Opcao <> "CAD_FILIAL_FAP" Then
-                Digito_CNPJ(FrmFilialx.txtCNPJ.Text, "SIM")
-                If ERRO = "E" Then FrmFilialx.txtCNPJ.Focus() : Exit For
-                Texto_NumeroTotal(FrmFilialx.txtCNPJ.Text) : wCNPJ = CampoNumero.PadLeft(14, "0"c)
+                ' The filial's CNPJ is its termination (order and check digits, 6 digits) after
+                ' the company's root.
+                Texto_NumeroTotal(FrmFilialx.txtCNPJ.Text) : wCNPJ = CampoNumero
                 Texto_NumeroTotal(xRow_EMP("cnpj") & "")
-                If Mid(wCNPJ, 1, 8) <> Mid(CampoNumero.PadLeft(14, "0"c), 1, 8) Then ERRO = "E" : MSGBOX_ROTINA("2200", "CNPJ da Filial com RAIZ diferente da Empresa") : FrmFilialx.txtCNPJ.Focus() : Exit For
+                If Len(wCNPJ) <> 6 Then ERRO = "E" : MSGBOX_ROTINA("2200", "CNPJ da Filial (Terminação: 6 dígitos)") : FrmFilialx.txtCNPJ.Focus() : Exit For
+                Digito_CNPJ(Mid(CampoNumero.PadLeft(14, "0"c), 1, 8) & wCNPJ, "SIM")
+                If ERRO = "E" Then FrmFilialx.txtCNPJ.Focus() : Exit For
             End If
             If I = 2 And Opcao = "CAD_FILIAL_INC" Then
                 SQLTEXTO = "SELECT * FROM tabfilial WHERE cnpj = ?"

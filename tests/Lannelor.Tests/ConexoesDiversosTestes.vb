@@ -14,6 +14,8 @@ Public Class ConexoesDiversosTestes
             Call Calcular_Folha()
         End Using
         Declara.ERRO = ""
+        ' The day of the start (ddmmaaaa), which the files' names and dates take.
+        Declara.HOJE = Format(Now, "ddMMyyyy")
         Menu = Abrir_Menu_Principal()
     End Sub
 
@@ -30,6 +32,20 @@ Public Class ConexoesDiversosTestes
     Private Shared Sub Digitar(wTexto As String)
         Declara.FrmTextox.txtTexto.Text = wTexto
         Call Tecla(Declara.FrmTextox, "txtTexto", ChrW(13))
+        ' FrmTexto's timer (a second) takes it; a loaded machine may need more than one wait.
+        For wEspera As Integer = 1 To 5
+            Call Esperar_Tela()
+            If Declara.Resposta <> 10301 Then Exit For
+        Next
+    End Sub
+
+    ''' <summary>FrmList of one choice: the line that starts with wInicio, confirmed (Enter).</summary>
+    Private Shared Sub Escolher_na_Lista_Simples(wInicio As String)
+        ' (Which of FrmList's lists the screen fills follows the last list shown, mParaForm(41).)
+        If Declara.FrmListx.ListSele.Visible Then Escolher_na_Lista(wInicio) : Exit Sub
+        Dim wLista = Declara.FrmListx.ListList
+        wLista.SelectedIndex = wLista.Items.Cast(Of Object).ToList().FindIndex(Function(x) x.ToString().StartsWith(wInicio))
+        Call Tecla(Declara.FrmListx, "ListList", ChrW(13))
         Call Esperar_Tela()
     End Sub
 
@@ -114,5 +130,374 @@ Public Class ConexoesDiversosTestes
         Dim wLinhas() As String = IO.File.ReadAllLines(Arquivo_Gravado("c:\INDEXMED_LANNELOR\INDEXMED_F10_")).Where(Function(l) l <> "").ToArray()
         Assert.Equal(2, wLinhas.Length)
         Assert.Equal(Space(40) & ";142105    ;" & "GERENTE".PadRight(40) & ";10/05/1990;06/01/2020;" & Space(10) & ";F;000001;52998224725;A;", wLinhas(0))
+    End Sub
+
+    ''' <summary>Frm400's line 3: the employees ticked in FrmRegSel (by name) and its Final da Seleção.</summary>
+    Private Shared Sub Escolher_Funcionarios(ParamArray wNomes() As String)
+        Linha(403)
+        Dim wLista = Declara.FrmRegSelx.ListRegs
+        For z As Integer = 0 To wLista.Items.Count - 1
+            wLista.SetItemChecked(z, wNomes.Any(Function(n) CStr(wLista.Items(z)).Contains(n)))
+        Next
+        Using Responder("OK")
+            Declara.FrmRegSelx.cmdSelecao.PerformClick()
+        End Using
+    End Sub
+
+    ' 7-9-6: ANA's last vacation (acquisition and enjoyment dates); BRUNO, who has none, is told
+    ' and left out of the one file both go to.
+    <Fact>
+    Public Sub MEGA_Ferias_pelo_menu_exporta_as_ferias_registradas()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f, data2i, data2f, campotxt16) VALUES (1, 3, 1, '20240101', '20240130', '20220106', '20230105', '0')", "tabreg", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_ESPECIAIS_MEGA_EXPORTACAO.PerformClick()
+        End Using
+        Escolher_Funcionarios("ANA SOUZA", "BRUNO LIMA")
+        Using Responder("OK", "OK", "OK", "OK", "OK", "OK", "OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("SEM Registro de FERIAS: BRUNO LIMA"))
+        Dim wLinhas() As String = IO.File.ReadAllLines(Arquivo_Gravado("\Lannelor_Mega\MELDETRA_MEGA_LANNELOR_CADASTRO_")).Where(Function(l) l.Trim() <> "").ToArray()
+        Assert.Single(wLinhas)
+        Assert.Equal("0000010000000100000001" & "ANA SOUZA".PadRight(40) & "10/05/1990", Campo(wLinhas(0), 1, 72))
+        Assert.Equal("06/01/2020  /  /    " & "06/01/202205/01/202301/01/202430/01/2024", Campo(wLinhas(0), 300, 359))
+    End Sub
+
+    ' 7-9-8: BRUNO's last leave, its start and end.
+    <Fact>
+    Public Sub MEGA_Afastamentos_pelo_menu_exporta_o_ultimo_afastamento()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f) VALUES (2, 6, 1, '20240305', '20240320')", "tabreg", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_ESPECIAIS_MEGA_Afastamentos.PerformClick()
+        End Using
+        Linha(402)
+        Escolher_Funcionario(2)
+        Using Responder("OK", "OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinha As String = IO.File.ReadAllLines(Arquivo_Gravado("\Lannelor_Mega\MELDETRA_MEGA_LANNELOR_CADASTRO_"))(0)
+        Assert.Equal("0000020000000200000002" & "BRUNO LIMA".PadRight(40), Campo(wLinha, 1, 62))
+        Assert.Equal("01/08/2023  /  /    05/03/202420/03/2024", Campo(wLinha, 300, 339))
+    End Sub
+
+    ' 7-9-7: those dismissed in this payroll, with the dismissal date.
+    <Fact>
+    Public Sub MEGA_Rescisoes_pelo_menu_exporta_os_demitidos_do_mes()
+        Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20240315' WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_ESPECIAIS_MEGA_Demissoes.PerformClick()
+        End Using
+        Escolher_Funcionarios("BRUNO LIMA")
+        Using Responder("OK", "OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinha As String = IO.File.ReadAllLines(Arquivo_Gravado("\Lannelor_Mega\MELDETRA_MEGA_LANNELOR_CADASTRO_"))(0)
+        Assert.Equal("0000020000000200000002" & "BRUNO LIMA".PadRight(40), Campo(wLinha, 1, 62))
+        Assert.Equal("01/08/202315/03/2024" & "01/08/202331/07/2024", Campo(wLinha, 300, 339))
+    End Sub
+
+    ' 7-9-B-1: the register of each employee in three details (ANA's address, BRUNO without one,
+    ' blank), between the file's and the lot's headers and trailers.
+    <Fact>
+    Public Sub Mentore_Cadastro_pelo_menu_grava_todos_os_funcionarios()
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 2, 'A', '000901', 'BOA VIAGEM')", "tabtab", "folhafix")
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (902, 1, 'A', '2611606', 'RECIFE')", "tabtab", "folhafix")
+        Gravar("INSERT INTO tabreg (registro, op1, op2) VALUES (1, 1, 61)", "tabreg", "FOLHAnnn")
+        Call SR_BancoDados_2022.Gravacao_BANCODADOS("UPDATE tabreg SET comentario = ? WHERE op1 = 1 AND op2 = 61", "tabreg", "FOLHAnnn",
+            "RUA DO SOL".PadRight(40) & "000123" & "APTO 2".PadRight(20) & "000901" & "000902" & "51020000" & "PE" & "81" & "33334444" & Space(9) & "ana@exemplo.com.br")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_ESPECIAIS_Mentore_Cadastro.PerformClick()
+        End Using
+        Using Responder("OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinhas() As String = IO.File.ReadAllLines(Arquivo_Gravado("C:\Lannelor\ARQUIVOS\BANCOS\MENTORE_CADASTRO_0001_"))
+        Assert.Equal({"11", "21", "31", "32", "33", "31", "32", "33", "29", "19"}, wLinhas.Select(Function(l) Campo(l, 1, 2)).ToArray())
+        Assert.Equal("31F00052998224725000001        " & "ANA SOUZA".PadRight(50), Campo(wLinhas(2), 1, 81))
+        Assert.Equal("BOA VIAGEM".PadRight(40) & "RECIFE".PadRight(40) & "PE", Campo(wLinhas(3), 1 + 2 + 1 + 14 + 14 + 2 + 8 + 50 + 5 + 30, 2 + 1 + 14 + 14 + 2 + 8 + 50 + 5 + 30 + 82))
+        Assert.Equal("31F00011144477735000002        " & "BRUNO LIMA".PadRight(50), Campo(wLinhas(5), 1, 81))
+        Assert.Equal(Space(82), Campo(wLinhas(6), 1 + 2 + 1 + 14 + 14 + 2 + 8 + 50 + 5 + 30, 2 + 1 + 14 + 14 + 2 + 8 + 50 + 5 + 30 + 82))
+        Assert.Equal("29" & "00000" & "00001" & "J11222333000181" & "00001" & "00002" & "00002" & "00002", Campo(wLinhas(8), 1, 47))
+    End Sub
+
+    ' 7-9-Q: the kind chosen in line 5 (here the FGTS, 8% of each base, one line a cost centre)
+    ' names the file and its lines.
+    <Fact>
+    Public Sub Quality_pelo_menu_grava_o_tipo_escolhido_na_linha_5()
+        Using Responder("OK")
+            Menu.Menu_Conexoes_ESPECIAIS_Quality.PerformClick()
+        End Using
+        Assert.True(Declara.Frm400x.chk405.Visible)
+        Linha(405)
+        Escolher_na_Lista("7 - ")
+        Assert.Equal("7 - FGTS", Declara.Frm400x.lbl405b.Text)
+        Using Responder("OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        ' (FilePut fills the rest of a short fixed field, the blank cost centre, with NULs.)
+        Dim wArquivo As String = Arquivo_Gravado("c:\QUALITY_LANNELOR\Q_F10_")
+        Assert.EndsWith(" - FGTS.TXT", wArquivo)
+        Dim wLinhas() As String = IO.File.ReadAllLines(wArquivo).Where(Function(l) l <> "").Select(Function(l) l.Replace(vbNullChar, " ")).ToArray()
+        Assert.Equal({"FGTS  1234567890920240331000000057067000000000000000000000000000000057067" & Space(9) & "001" & "FGTS".PadRight(60)}, wLinhas)
+    End Sub
+
+    ' 7-3: BRUNO admitted in the month gets his C record (after the company's A and B), and line 9
+    ' asks for the listing for checking.
+    <Fact>
+    Public Sub CAGED_pelo_menu_grava_a_admissao_do_mes_e_a_listagem()
+        Gravar("UPDATE tabcad SET dataadmissao = '20240311', pis = '10000000002' WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_CAGED.PerformClick()
+        End Using
+        IO.Directory.CreateDirectory("C:\CAGED\")
+        Linha(407)
+        Digitar("C:\CAGED\")
+        Linha(409)
+        Using Responder("OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinhas() As String = IO.File.ReadAllLines("C:\CAGED\CAGED_202403.TXT")
+        Assert.Equal({"A", "B", "C"}, wLinhas.Select(Function(l) Campo(l, 1, 1)).ToArray())
+        Assert.Equal("A" & "L2009" & "  " & "2" & "032024" & "1" & "00001" & "1" & "11222333000181", Campo(wLinhas(0), 1, 36))
+        Assert.Equal("00001" & "00001", Campo(wLinhas(0), 139, 148))
+        Assert.Equal("B" & "1" & "11222333000181" & "00002", Campo(wLinhas(1), 1, 21))
+        Assert.Equal("00001", Campo(wLinhas(1), 139, 143))
+        Assert.Equal("C" & "1" & "11222333000181" & "00003" & "10000000002" & "1" & "20021995", Campo(wLinhas(2), 1, 41))
+        Assert.Equal("11032024" & "20" & "  " & "BRUNO LIMA".PadRight(40), Campo(wLinhas(2), 58, 109))
+        Assert.Equal("848305", Campo(wLinhas(2), 131, 136))
+        Assert.Equal("11144477735", Campo(wLinhas(2), 141, 151))
+        Assert.Contains("BRUNO LIMA", String.Join(vbLf, Declara.mLinhas.Take(Declara.ELmLinhas + 1)))
+    End Sub
+
+    ' 7-M: the year's file with the payroll masters (K250) of March: ANA with her function, BRUNO
+    ' with none registered.
+    <Fact>
+    Public Sub MANAD_pelo_menu_grava_o_mestre_da_folha_de_cada_funcionario()
+        Gravar("UPDATE tabcad SET funcaow = 0 WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_MANAD.PerformClick()
+        End Using
+        Using Responder("OK", "OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wK250() As String = IO.File.ReadAllLines("C:\MANAD\Manad_CNPJ_11222333000181_Ano_2024.TXT").Where(Function(l) l.StartsWith("K250|")).ToArray()
+        Assert.Equal(2, wK250.Length)
+        Assert.Equal("K250|11222333000181|1|0001-|0001-000001|032024|31032024|142105|0|GERENTE|0|0|00005000,00|00005000,00", wK250(0))
+        Assert.Equal("K250|11222333000181|1|0001-|0001-000002|032024|31032024||0||0|0|00002133,33|00002133,33", wK250(1))
+    End Sub
+
+    ' 7-I (parameter 7 names the accounting system): a debit and a credit of each verba's total,
+    ' with the accounts of its plan, in the file of line 5's folder.
+    <Fact>
+    Public Sub Integracao_Contabil_pelo_menu_grava_os_lancamentos_das_verbas()
+        Gravar("INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (7, 'Sistema Contabil', 1, 1, 'G', 1)", "tabparat", "folhafix")
+        Call SR_Leitura.Leitura_TabParaT(0)
+        For Each wConta In {"0001C|2101", "0001D|3101", "0002C|2101", "0002D|3101", "0032C|2101", "0032D|3102", "0101C|2102", "0101D|2101", "0120C|2103", "0120D|2101"}
+            Call SR_BancoDados_2022.Gravacao_BANCODADOS("INSERT INTO tabtab (tabela, situacao, codigo, nome) VALUES (300, 'A', ?, ?)", "tabtab", "folhafix", Split(wConta, "|")(0), Split(wConta, "|")(1))
+        Next
+        ' The company's FGTS and INSS accounts (tabreg 104: 21/22 FGTS debit/credit, 11/12 INSS).
+        For Each wConta In {"21|3201", "22|2201", "11|3202", "12|2202"}
+            Call SR_BancoDados_2022.Gravacao_BANCODADOS("INSERT INTO tabreg (registro, op1, op2, campotxt24, campotxt16) VALUES (0, 104, ?, ?, '')", "tabreg", "FOLHAnnn", Split(wConta, "|")(0), Split(wConta, "|")(1))
+        Next
+        Using Responder("OK")
+            Menu.Menu_Conexoes_Contabil.PerformClick()
+        End Using
+        Assert.True(Declara.Frm400x.chk405.Visible)
+        Linha(405)
+        Digitar("C:\CONTABIL\")
+        Using Responder("OK", "OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinhas() As String = IO.File.ReadAllLines(Arquivo_Gravado("C:\CONTABIL\INFORM Empresa ")).Where(Function(l) l <> "").ToArray()
+        ' Date, document, company, branch (10), credit, debit (20 each), value (cents) at 129, history.
+        Dim wLancamentos = wLinhas.Select(Function(l) Trim(Campo(l, 49, 68)) & "/" & Trim(Campo(l, 69, 88)) & "/" & Campo(l, 129, 143)).ToArray()
+        Assert.Equal({"2101//000000000500000", "/3101/000000000500000", "2101//000000000193333", "/3101/000000000193333",
+                      "2101//000000000020000", "/3102/000000000020000", "2102//000000000068962", "/2101/000000000068962",
+                      "2103//000000000033515", "/2101/000000000033515", "/3201/000000000057066", "2201//000000000057066",
+                      "2202//000000000000000", "/3202/000000000000000"}, wLancamentos)
+        Assert.Equal("31032024" & "202403N".PadRight(20) & "0001".PadRight(10), Campo(wLinhas(0), 1, 38))
+        Assert.StartsWith("0001 SALARIO MES 03/2024", Campo(wLinhas(0), 144, 393))
+    End Sub
+
+    ' 7-1-1: the CNAB 240 file of the paying bank chosen in line 5, a credit (segment A) and the
+    ' address (B) of each employee with his account there, of the payroll's net pay.
+    <Fact>
+    Public Sub Credito_na_Conta_pelo_menu_grava_o_arquivo_CNAB240_do_banco()
+        Gravar("INSERT INTO tabbanco (banco_nome, banco_numero) VALUES ('BANCO DO BRASIL', 1)", "tabbanco", "lannelorx")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, campotxt16, campotxt24, comentario) VALUES (0, 25, 1, '001 01234 5', '1 000000123456 7', '000123456')", "tabreg", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET banco_numerow = 1, banco_agenciaw = '4321', banco_agenciadvw = '0', banco_contaw = '98765', banco_contadacw = '1' WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET banco_numerow = 1, banco_agenciaw = '4321', banco_agenciadvw = '0', banco_contaw = '55555', banco_contadacw = '2' WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_BANCOS_Credito.PerformClick()
+        End Using
+        Linha(405)
+        Escolher_na_Lista("001 - ")
+        Linha(406)
+        Digitar("05042024")
+        IO.Directory.CreateDirectory("C:\BANCO\")
+        Linha(407)
+        Digitar("C:\BANCO\")
+        Linha(408)
+        Digitar("17")
+        Using Responder("OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinhas() As String = IO.File.ReadAllLines("C:\BANCO\CREDITO_202403.REM")
+        Assert.Equal({"0", "1", "3A", "3B", "3A", "3B", "5", "9"}, wLinhas.Select(Function(l) Campo(l, 8, 8) & If(Campo(l, 8, 8) = "3", Campo(l, 14, 14), "")).ToArray())
+        Assert.Equal("00100000         2" & "11222333000181" & "000123456".PadRight(20) & "01234" & "5" & "000000123456" & "7", Campo(wLinhas(0), 1, 71))
+        Assert.Equal("000017", Campo(wLinhas(0), 158, 163))
+        ' ANA: bank, agency and account, name, her registration, date and value of the net pay.
+        Assert.Equal("0010001300001A000000001" & "043210" & "000000098765" & "1 " & "ANA SOUZA".PadRight(30) & "000001".PadRight(20) & "05042024" & "BRL" & New String("0"c, 15) & "000000000414604", Campo(wLinhas(2), 1, 134))
+        Assert.Equal("000000000196252", Campo(wLinhas(4), 120, 134))
+        Assert.Equal("52998224725", Campo(wLinhas(3), 22, 32))
+        ' Lot trailer: 6 records (its header, 4 segments and itself) and the sum; file trailer: 8.
+        Assert.Equal("00100015         000006" & "000000000000610856", Campo(wLinhas(6), 1, 41))
+        Assert.Equal("00199999         000001000008", Campo(wLinhas(7), 1, 29))
+    End Sub
+
+    ' An employee of the paying bank with net pay but no account number: told, and no file left.
+    <Fact>
+    Public Sub Credito_na_Conta_sem_numero_da_conta_cancela_o_arquivo()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, campotxt16, campotxt24, comentario) VALUES (0, 25, 1, '001 01234 5', '1 000000123456 7', '000123456')", "tabreg", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET banco_numerow = 1, banco_agenciaw = '4321', banco_contaw = '98765' WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET banco_numerow = 1, banco_agenciaw = '4321', banco_contaw = '' WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_BANCOS_Credito.PerformClick()
+        End Using
+        Declara.Frm400x.lbl405b.Text = "001 - BANCO DO BRASIL"
+        Declara.Frm400x.lbl407b.Text = "C:\BANCO\"
+        IO.Directory.CreateDirectory("C:\BANCO\")
+        Using Responder("OK", "OK", "OK")
+            Call SR_Gravacao.Gravacao_BANCO_Credito()
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("BRUNO LIMA SEM Número da Conta"))
+        Assert.False(IO.File.Exists("C:\BANCO\CREDITO_202403.REM"))
+    End Sub
+
+    ' cmdCopiaNova then cmdCopia10_Verifica: the copy just made is listed (found where it is
+    ' written) and printed.
+    <Fact>
+    Public Sub Copia10_Verifica_lista_a_copia_feita()
+        Using Responder("OK", "OK")
+            Menu.cmdCopiaNova.PerformClick()
+        End Using
+        Dim wCopia As String = Declara.wwsNew(202)
+        Using Responder("OK")
+            Menu.cmdCopia10_Verifica.PerformClick()
+        End Using
+        Dim wTexto As String = Imprimir_em_PDF()
+        Assert.Contains(wCopia, wTexto)
+        Assert.Contains("Total de Cópias: 1", wTexto)
+    End Sub
+
+    ' cmdLimpaCopias: of 12 copies the 10 newest stay.
+    <Fact>
+    Public Sub Limpa_Copias_deixa_as_10_mais_novas()
+        For wDia As Integer = 1 To 12
+            Dim wCopia As String = "C:\Lannelor\ARQUIVOS\COPIA\CONGELADA\999999\Lannelor_999999_202401" & Format(wDia, "00") & "_120000.zip"
+            IO.File.WriteAllText(wCopia, "copia")
+            IO.File.SetLastWriteTime(wCopia, New Date(2024, 1, wDia, 12, 0, 0))
+        Next
+        Using Responder("Sim", "OK")
+            Menu.cmdLimpaCopias.PerformClick()
+        End Using
+        Dim wFicam = IO.Directory.GetFiles(".", "*.zip").Select(Function(f) Right(f, 19)).OrderBy(Function(f) f).ToArray()
+        Assert.Equal(Enumerable.Range(3, 10).Select(Function(d) "202401" & Format(d, "00") & "_120000.zip").ToArray(), wFicam)
+    End Sub
+
+    ' "Outra Empresa" (shown when the client has more than one company): the company chosen opens
+    ' with its own base and payroll.
+    <Fact>
+    Public Sub Outra_Empresa_abre_a_empresa_escolhida()
+        Gravar("INSERT INTO tabempresas (codigo, razaosocial, nomefantasia, cnpj_tipo, cnpj, folhaatual, folhatipo, folhaseq) VALUES (2, 'CONFEITARIA DOIS LTDA', 'CONFEITARIA', '1', '11222333000262', 202402, 'N', 1)", "tabempresas", "folhafix")
+        Declara.NomeBaseFOLHA = "F999999_0002"
+        Gravar("INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao) VALUES (202402, 'N', 1, 'X')", "tabfolhas", "FOLHAnnn")
+        Declara.NomeBaseFOLHA = "F999999_0001"
+        Call Fechar_Telas()
+        Dim wMenu As Frm200 = Abrir_Menu_Principal()
+        Assert.True(wMenu.cmdEmpresas.Visible)
+        wMenu.cmdEmpresas.PerformClick()
+        Using Responder("OK", "OK")
+            Escolher_na_Lista("000002 - ")
+        End Using
+        Assert.Equal("0002 - CONFEITARIA", wMenu.LBLEmpresa.Text)
+        Assert.Equal("F999999_0002", Declara.NomeBaseFOLHA)
+        Assert.Equal(202402, Declara.FolhaUSU)
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcad", "tabcad", "FOLHAnnn")
+        Assert.Equal(0, Declara.xTabCAD.Rows.Count)
+    End Sub
+
+    ' "Preciso de SUPORTE": the problem typed in line 7 goes by e-mail to the support, with the
+    ' client and the company.
+    <Fact>
+    Public Sub Preciso_de_Suporte_manda_o_texto_ao_suporte_por_email()
+        Dim wPasta As String = IO.Path.Combine(Environment.CurrentDirectory, "eMail_Recebidos")
+        Dim wServidor As Process = ProgramasExternosTestes.Servidor_SMTP(wPasta)
+        Try
+            Menu.chkSuporte.Checked = True
+            Menu.cmd_Suporte.PerformClick()
+            Linha(407)
+            Declara.FrmTextoGx.TxtTexto1.Text = "O contracheque da ANA não imprime"
+            Declara.FrmTextoGx.cmdVoltar.PerformClick()
+            Using Responder("OK")
+                Declara.Frm400x.cmdIniciar.PerformClick()
+            End Using
+        Finally
+            ProgramasExternosTestes.Servidor_SMTP_Fim(wServidor)
+        End Try
+        Dim wTexto As String = Net.WebUtility.HtmlDecode(ProgramasExternosTestes.Mensagem_Texto(IO.Directory.GetFiles(wPasta, "*.eml").Single()))
+        Assert.Contains("To: suporte@atualizacao-sistema.example", wTexto)
+        Assert.Contains("Cliente Lannelor: 999999   Empresa: 0001 - PADARIA EXEMPLO", wTexto)
+        Assert.Contains("O contracheque da ANA não imprime", wTexto)
+    End Sub
+
+    ' "Suporte: Enviar Mensagem" opens the same screen, line 7 for the text.
+    <Fact>
+    Public Sub Suporte_Enviar_Mensagem_abre_a_tela_do_suporte()
+        Menu.cmdGarvelor_HelpDesk.Visible = True
+        Menu.cmdGarvelor_HelpDesk.PerformClick()
+        Assert.True(Declara.Frm400x.Visible)
+        Assert.Equal("SUPORTE", Declara.Opcao)
+        Assert.True(Declara.Frm400x.chk407.Visible)
+    End Sub
+
+    ' cmdAvisosI (8-4): the contracts that end and the licence computed now.
+    <Fact>
+    Public Sub Avisos_Importantes_com_os_contratos_e_a_licenca()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f, data2f) VALUES (2, 1, 167, '20240101', '" & Declara.HojeInvertido & "', '0')", "tabreg", "FOLHAnnn")
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabclientes WHERE cliente_codigo = 999999", "tabclientes", "lannelorx")
+        Declara.xRow_CLI = Declara.xTabCLI.Rows(0)
+        Using Responder("OK")
+            Menu.cmdAvisosI.PerformClick()
+        End Using
+        Dim wAvisos As String() = Menu.ListINFO.Items.Cast(Of String).ToArray()
+        Assert.Contains("Contratos Amanhã: 1", wAvisos)
+        Assert.Contains("Lannelor SEM Licença (NÃO Registrado)", wAvisos)
+    End Sub
+
+    ' 9-4: ANA's raise of this payroll, chosen among her changes, is undone: her previous salary
+    ' comes back and the change is marked undone (op1 10005).
+    <Fact>
+    Public Sub Desfazer_aumento_de_salario_pelo_menu()
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, ref1, ref2) VALUES (1, 202403, 5, 1, '20240301', 450000, 500000)", "tabreg", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET salario = 500000 WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Diversos_Desfazer.PerformClick()
+        End Using
+        Linha(402)
+        Escolher_Funcionario(1)
+        Linha(405)
+        Escolher_na_Lista_Simples("1 - ")
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Using Responder("OK")
+            Escolher_na_Lista("01/03/2024  Salário de 4.500,00 para 5.000,00")
+        End Using
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Assert.Equal(450000.0, CDbl(Declara.xTabCAD.Rows(0)("salario")))
+        Assert.Equal(450000.0, CDbl(Declara.xTabCAD.Rows(0)("salariow")))
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE registro = 1 AND ref2 = 500000", "tabreg", "FOLHAnnn")
+        Assert.Equal(10005, CInt(Declara.xTabREG.Rows(0)("op1")))
     End Sub
 End Class

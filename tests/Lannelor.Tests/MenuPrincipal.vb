@@ -25,7 +25,11 @@ Public Module Menu_Principal
             Declara.Acesso_TabGrupoUSU = 0
         End If
         Declara.Frm200x = wMenu
+        ' What Frm000u does after it creates the menu: the payroll month and the company's parameters.
+        Call SR_Preenche.Preenche_LBLFOLHA()
+        Call SR_Leitura.Leitura_TabParaT(0)
         ' The load's steps besides the checks.
+        Declara.Frm200_Unload = 0
         Declara.Qtd_Linhas_Papel = 95
         Declara.OK = 1
         Declara.Versao_DB = 32
@@ -68,12 +72,24 @@ Public Module Menu_Principal
     End Sub
 
     ''' <summary>FrmFun1: the registration typed and Enter; its timer opens the job's screen.</summary>
-    Public Sub Escolher_Funcionario(wRegistro As Integer)
+    Public Sub Escolher_Funcionario(wRegistro As Integer, ParamArray wRespostas() As String)
         Dim wTela = Declara.FrmFun1x
         Assert.True(wTela.Visible, "FrmFun1 not shown")
         wTela.TxtRegistro.Text = CStr(wRegistro)
-        Call Tecla(wTela, "TxtRegistro", ChrW(13))
-        Call Esperar_Tela()
+        Using Responder(wRespostas)
+            Call Tecla(wTela, "TxtRegistro", ChrW(13))
+            Call Esperar_Tela()
+        End Using
+    End Sub
+
+    ''' <summary>FrmTexto: the text typed and Enter; its timer hands it to the job's step.</summary>
+    Public Sub Digitar(wTexto As String, ParamArray wRespostas() As String)
+        Assert.True(Declara.FrmTextox.Visible, "FrmTexto not shown " & String.Join(" | ", Mensagens))
+        Declara.FrmTextox.txtTexto.Text = wTexto
+        Using Responder(wRespostas)
+            Call Tecla(Declara.FrmTextox, "txtTexto", ChrW(13))
+            Call Esperar_Tela()
+        End Using
     End Sub
 
     ''' <summary>The timers of FrmFun1, FrmTexto and FrmList act on Resposta (10201, 10301, 10501).</summary>
@@ -81,7 +97,7 @@ Public Module Menu_Principal
         For wEspera As Integer = 1 To 100
             System.Windows.Forms.Application.DoEvents()
             If Declara.Resposta <> 10201 And Declara.Resposta <> 10301 And Declara.Resposta <> 10501 Then Exit For
-            Threading.Thread.Sleep(20)
+            Threading.Thread.Sleep(50)
         Next
         System.Windows.Forms.Application.DoEvents()
     End Sub
