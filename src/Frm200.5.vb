@@ -45,7 +45,6 @@ Partial Public Class Frm200
         Timer3x = 1 : wwTimer3x = "1-2-4-5"
         GrupoUsuario_Menu_Liberado() : If ERRO = "E" Then Exit Sub
         Preenche_Help_MENU()
-        SHOW_FrmFUN1()
         FrmFun5x.Text = "Lannelor:  Mudança de INSALUBRIDADE de Funcionários"
         FrmFun5x.lblListREG.Text = "Funcionários para Mudança de Insalubridade"
         FrmFun5x.lblData1.Visible = True

@@ -486,7 +486,6 @@ Partial Public Class Frm200
 		
 		Preenche_Help_MENU
 		' The adjustment screen is set up and shown before the employee selection opens.
-		SHOW_FrmFUN1
 		
 		FrmFun5x.Text = "Lannelor:  Mudança de ADIANTAMENTO de Funcionários"
 		FrmFun5x.lblListREG.Text = "Funcionários para Mudança do % do Adiantamento"

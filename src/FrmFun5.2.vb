@@ -116,6 +116,10 @@ Partial Public Class FrmFun5
             mParaForm(20) = "FILIAL"
 
             mParaForm(80) = "1"
+            mParaForm(41) = "LISTSELE"
+
+            ELop = ELop + 1
+            Opcao1(ELop) = "FRMFUN5_FILIAL"
 
             w1s = "999999"
 

@@ -343,7 +343,7 @@ Segue_Teste_Final:
 
             If Opcao = "CAD_FUN_ALT_FAIXASAL" Then
                 wGuardaCampo = "faixasal"
-                wGuarda_Ref2 = "faixasal"
+                wGuarda_Ref2 = "faixasalw"
                 wTabReg_OP1 = 4
                 wTabReg_OP2 = 2
                 wwTimer3x = "1-2-4-6"
@@ -480,10 +480,9 @@ Segue_Teste_Final:
                     Texto_Numero(txtNovo.Text)
                     wGuardaDadoNovo = CampoNumero
                 End If
-                ' Keeps the first 4 characters and characters 6-7, skipping the separator at 5.
-                ' Example: "0012-03" gives "001203". 471 builds the previous value the same way,
-                ' so both are 6 characters.
-                If Opcao = "CAD_FUN_ALT_FILIAL" Then wGuardaDadoNovo = Mid(lblNova2.Text, 1, 4) & Mid(lblNova2.Text, 6, 2)
+                ' The filial's 6 digits (order and check digits of its CNPJ, "000262"), as the list
+                ' of filiais shows them; the previous value comes from "0002-62" in ListREG.
+                If Opcao = "CAD_FUN_ALT_FILIAL" Then wGuardaDadoNovo = Mid(lblNova2.Text, 1, 6)
                 If Opcao = "CAD_FUN_ALT_HORARIO" Then wGuardaDadoNovo = Mid(lblNova2.Text, 1, 6)
                 If Opcao = "CAD_FUN_ALT_HORASTRABMES" Then wGuardaDadoNovo = Mid(lblNova2.Text, 1, 3)
                 If Opcao = "CAD_FUN_ALT_HORASTRABSEMANA" Then wGuardaDadoNovo = Mid(lblNova2.Text, 1, 2)

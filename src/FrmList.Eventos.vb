@@ -330,7 +330,7 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
-        If Mid(wPasso, 1, 8) = "FRMFUN5_" Then
+        If Mid(wPasso, 1, 8) = "FRMFUN5_" Or wPasso = "FAIXA_SALARIAL_1a1" Then
             ' The new value of the change (code first), which FrmFun5's Gravar reads.
             FrmFun5x.lblNova2.Text = RTrim(Mid(wItens(0), 1, 200))
             FrmFun5x.lblNova2.Visible = True
@@ -369,6 +369,14 @@ Partial Public Class FrmList
             FrmListx.Hide()
             FrmFun2x.Show()
             FrmFun2x.Focus()
+            GoTo SAI_Rotina
+        End If
+
+        If wPasso = "FRMBANCO_BANCO" Or wPasso = "FRMFUNVT_VALE" Then
+            ' The bank of FrmBanco, the voucher type of FrmFunVT (the lines stay ticked for them).
+            ELop -= 1
+            FrmListx.Hide()
+            If wPasso = "FRMBANCO_BANCO" Then Call EvitaDUP_Prepara_FrmBanco() Else Call EvitaDUP_FrmFunVT_Vale_Escolhido()
             GoTo SAI_Rotina
         End If
 

@@ -33,8 +33,9 @@ Partial Public Class FrmRegSel
 
         FrmRegSelx.Hide()
 
-        ' Seleção pedida pela tela de preferências (linha 403 do Frm400).
-        If mParaForm(333) = "FRM400" Then
+        ' Seleção pedida pela tela de preferências (linha 403 do Frm400, que pôs FRM400 em Opcao1;
+        ' a marca de uma seleção anterior não leva as mudanças de 1-2-4 para lá).
+        If mParaForm(333) = "FRM400" And Opcao1(ELop) = "FRM400" Then
             Call RegSel_Volta_Frm400(False)
             GoTo SAI_cmdSelecao
         End If
@@ -313,6 +314,14 @@ SAI_cmdSelecao:
 
         If RTrim(FrmFun5x.lblData2.Text) = "" Then FrmFun5x.lblData2.Text = FolhaUSU_DataI_Barras
         FrmFun5x.Show()
+        ' A new value chosen in the list of cmdOutra: Gravar waits for it (FrmList's FRMFUN5_ step
+        ' shows it), so nothing empty is written.
+        Select Case Opcao
+            Case "CAD_FUN_ALT_CC", "CAD_FUN_ALT_FAIXASAL", "CAD_FUN_ALT_AGENTENOCIVO", "CAD_FUN_ALT_CATEGORIA", "CAD_FUN_ALT_FILIAL", "CAD_FUN_ALT_FUNCAO", "CAD_FUN_ALT_LT",
+                 "CAD_FUN_ALT_HORARIO", "CAD_FUN_ALT_HORASTRABMES", "CAD_FUN_ALT_HORASTRABSEMANA", "CAD_FUN_ALT_SINDICATO", "CAD_FUN_ALT_TIPOSALARIO"
+                FrmFun5x.lblNova2.Text = ""
+                FrmFun5x.cmdGravar.Visible = False
+        End Select
         FrmFun5x.Focus()
         If FrmFun5x.txtNovo.Visible Then FrmFun5x.txtNovo.Focus()
     End Sub
@@ -365,6 +374,8 @@ SAI_cmdSelecao:
         End If
         If RTrim(FrmFun5x.lblData2.Text) = "" Then FrmFun5x.lblData2.Text = FolhaUSU_DataI_Barras
         FrmFun5x.Show()
+        ' A new plan waits for its choice (FrmList's FRMFUN5_ step shows Gravar).
+        If Opcao <> "CAD_FUN_ALT_PLANOSAUDE_PARAR" Then FrmFun5x.cmdGravar.Visible = False
         FrmFun5x.Focus()
     End Sub
 

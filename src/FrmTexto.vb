@@ -170,6 +170,7 @@ Public Class FrmTexto
                     Gravacao_BANCODADOS(SQLTEXTO, "tabcad", "FOLHAnnn")
                     Gravacao_LOG(wwTimer3x, Val(Mid(FrmListx.ListSele.Text, 4, 6)), w)
                 Else
+                    Linha = 9999
                     FrmTextox.txtTexto.Focus()
                 End If
             End If

@@ -432,13 +432,13 @@ Partial Module SR_LOAD
                 Next
 
             Case "FAIXASAL"
-                ' Faixas salariais: tabreg op1 4, código em campotxt16, nome em campotxt24 e o
-                ' valor em ref1.
+                ' Faixas salariais: tabreg op1 4, código em campotxt16 (até 6 colunas, que a mudança
+                ' 1-2-4-7 grava), nome em campotxt24 e o valor em ref1.
                 Call Leitura_TabREG("0", "4", "1", "", "", "", "", "", "", "", "", "", "campotxt16")
                 For z9 As Integer = 0 To xTabREG.Rows.Count - 1
                     xRow_REG = xTabREG.Rows(z9)
                     Call PONTUA(Val(Preenche_Campo(xRow_REG, "ref1")), 2)
-                    Dim wLinha As String = RTrim(Preenche_Campo(xRow_REG, "campotxt16")) & " - " & RTrim(Preenche_Campo(xRow_REG, "campotxt24")) & "  R$ " & wwsNew(1)
+                    Dim wLinha As String = Microsoft.VisualBasic.Left(RTrim(Preenche_Campo(xRow_REG, "campotxt16")) & Space(6), 6) & " - " & RTrim(Preenche_Campo(xRow_REG, "campotxt24")) & "  R$ " & wwsNew(1)
                     mLoadLista.Add(LFL_ComChave(wLinha, Preenche_Campo(xRow_REG, "acesso")))
                 Next
 

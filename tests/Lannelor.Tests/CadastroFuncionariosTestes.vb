@@ -1,10 +1,8 @@
-Imports System.Windows.Forms
-
 ''' <summary>
 ''' The company of Folha_de_Teste with what the employee's screens choose from (a union, two
 ''' schedules, two cost centres, a city and its neighbourhood), the client row the start leaves
 ''' (the licence checks of the menus read it), and the steps a user takes in the screens: a line
-''' ticked in FrmList, a value typed in FrmTexto, Enter in a box.
+''' ticked in FrmList, a value typed in FrmTexto.
 ''' </summary>
 Public Module Cadastro_de_Teste
 
@@ -24,18 +22,9 @@ Public Module Cadastro_de_Teste
         Declara.xRow_EMP = Declara.xTabEmpresas.Rows(0)
         Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabclientes WHERE cliente_codigo = 999999", "tabclientes", "lannelorx")
         Declara.xRow_CLI = Declara.xTabCLI.Rows(0)
-        ' The company's parameter 2: it uses cost centres.
-        Declara.mPara1(2) = "S"
+        ' The company's parameter 2 (read when the menu opens): it uses cost centres.
+        Gravar("UPDATE tabparat SET resposta = 'S' WHERE codigo = 2", "tabparat", "folhafix")
         Declara.ELop = 0
-    End Sub
-
-    ''' <summary>Pumps the windows' messages (the screens' timers) until wFeito or 5 seconds.</summary>
-    Public Sub Esperar(wFeito As Func(Of Boolean))
-        For wVez As Integer = 1 To 100
-            Application.DoEvents()
-            If wFeito() Then Exit Sub
-            Threading.Thread.Sleep(50)
-        Next
     End Sub
 
     ''' <summary>Ticks in FrmList the line that holds wTexto and confirms; its timer hands the line back.</summary>
@@ -47,31 +36,15 @@ Public Module Cadastro_de_Teste
         wLista.SetItemChecked(wLinha, True)
         Using Responder(wRespostas)
             Declara.FrmListx.cmdFinal.PerformClick()
-            Esperar(Function() Declara.Resposta <> 10501)
+            Call Esperar_Tela()
         End Using
     End Sub
 
     ''' <summary>Types wTexto in FrmTexto and Enter; its timer hands the value back.</summary>
-    Public Sub Digitar(wTexto As String, ParamArray wRespostas() As String)
+    Public Sub Digitar_Valor(wTexto As String)
         Declara.FrmTextox.txtTexto.Text = wTexto
-        Using Responder(wRespostas)
-            Enter(Declara.FrmTextox.txtTexto)
-            Esperar(Function() Declara.Resposta <> 10301)
-        End Using
-    End Sub
-
-    ''' <summary>The employee chosen in FrmFun1 (registration and Enter); its timer starts the job.</summary>
-    Public Sub Escolher_Funcionario(wRegistro As Integer, ParamArray wRespostas() As String)
-        Declara.FrmFun1x.TxtRegistro.Text = CStr(wRegistro)
-        Using Responder(wRespostas)
-            Enter(Declara.FrmFun1x.TxtRegistro)
-            Esperar(Function() Declara.Resposta <> 10201)
-            Application.DoEvents()
-        End Using
-    End Sub
-
-    Public Sub Enter(wCaixa As Control)
-        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wCaixa, {New KeyPressEventArgs(ChrW(13))})
+        Call Tecla(Declara.FrmTextox, "txtTexto", ChrW(13))
+        Call Esperar_Tela()
     End Sub
 
     ''' <summary>1-2-1 behind the licence notice: FrmFun2 with the registration, the dados iniciais and the address.</summary>
@@ -79,7 +52,7 @@ Public Module Cadastro_de_Teste
         Call SR_Menu.Rotina_MENU_Frm200_Cadastro_Funcionarios_Inclusao_121()
         Dim wFun2 = Declara.FrmFun2x
         wFun2.txtREG.Text = wRegistro
-        Enter(wFun2.txtREG)
+        Call Tecla(wFun2, "txtREG", ChrW(13))
         With Declara.FrmFunDadosFixosx
             .txtNome.Text = wNome
             .txtNomeMae.Text = "MARIA DIAS"
@@ -121,6 +94,10 @@ Public Class CadastroFuncionariosTestes
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Call Fechar_Telas()
+        ' The employees (and, by the list of centres, the centres) chosen here stay chosen for the
+        ' program's next operations, not for the next test's.
+        Declara.ELselREG = 0
+        Declara.ELselCC = 0
     End Sub
 
     ' 1-2-1 through the screens: the menu stops at the licence notice of the unregistered client;
@@ -140,14 +117,14 @@ Public Class CadastroFuncionariosTestes
         wFun2.Menu_Cadastro_Variaveis_CC.PerformClick() : Escolher("PROD")
         wFun2.Menu_Cadastro_Variaveis_Horario.PerformClick() : Escolher("09:00")
         wFun2.Menu_Cadastro_Variaveis_Funcao.PerformClick() : Escolher("PADEIRO")
-        wFun2.Menu_Cadastro_Variaveis_HorasTrab.PerformClick() : Escolher("220")
-        wFun2.Menu_Cadastro_Variaveis_HorasTrab_Semanal.PerformClick() : Escolher("44")
         wFun2.Menu_Cadastro_Vinculo.PerformClick() : Escolher("010 ")
         wFun2.Menu_Cadastro_Variaveis_eSocial_Categoria.PerformClick() : Escolher("101 ")
         wFun2.Menu_Cadastro_Variaveis_AgenteNocivo.PerformClick() : Escolher("4 - ")
-        wFun2.Menu_Cadastro_Variaveis_Salario.PerformClick() : Digitar("2500,00")
-        wFun2.Menu_Cadastro_Variaveis_Periculosidade.PerformClick() : Digitar("3000")
+        wFun2.Menu_Cadastro_Variaveis_Salario.PerformClick() : Digitar_Valor("2500,00")
+        wFun2.Menu_Cadastro_Variaveis_Periculosidade.PerformClick() : Digitar_Valor("3000")
+        ' The only union and the company's only hours (parameters 21 and 22) are already in.
         Assert.Equal("000001 - SIND PADEIROS", wFun2.ListVariavel2.Items(0))
+        Assert.Equal("Horas Trab Mes/Semana: 220/44", wFun2.ListVariavel2.Items(3))
         Using Responder("OK", "OK", "OK")
             wFun2.cmdGravar.PerformClick()
         End Using
@@ -188,11 +165,9 @@ Public Class CadastroFuncionariosTestes
 
         wFun2.Menu_Cadastro_Variaveis_CC.PerformClick() : Escolher("ADM")
         wFun2.Menu_Cadastro_Variaveis_Funcao.PerformClick() : Escolher("GERENTE")
-        wFun2.Menu_Cadastro_Variaveis_HorasTrab.PerformClick() : Escolher("220")
-        wFun2.Menu_Cadastro_Variaveis_HorasTrab_Semanal.PerformClick() : Escolher("44")
         wFun2.Menu_Cadastro_Vinculo.PerformClick() : Escolher("010 ")
         wFun2.Menu_Cadastro_Variaveis_eSocial_Categoria.PerformClick() : Escolher("103 ")
-        wFun2.Menu_Cadastro_Variaveis_Salario.PerformClick() : Digitar("1800,00")
+        wFun2.Menu_Cadastro_Variaveis_Salario.PerformClick() : Digitar_Valor("1800,00")
         Mensagens.Clear()
         Using Responder("OK", "OK")
             wFun2.cmdGravar.PerformClick()
@@ -296,6 +271,10 @@ Public Class CadastroDependentesTestes
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Call Fechar_Telas()
+        ' The employees (and, by the list of centres, the centres) chosen here stay chosen for the
+        ' program's next operations, not for the next test's.
+        Declara.ELselREG = 0
+        Declara.ELselCC = 0
     End Sub
 
     ' 1-3-1: BRUNO chosen, a daughter included with her kinship; saved under his registration.
@@ -349,4 +328,216 @@ Public Class CadastroDependentesTestes
         Assert.Equal(0, Declara.xTabDEP.Rows.Count)
     End Sub
 
+End Class
+
+''' <summary>
+''' Menu 1-2-4: changes of a group of employees through FrmFun5 (chosen in FrmRegSel, the new value
+''' chosen in FrmList by cmdOutra, then Gravar); the register row and its history (tabreg).
+''' </summary>
+Public Class CadastroMudancasTestes
+    Implements IDisposable
+
+    Public Sub New()
+        Call Empresa_para_Cadastro()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, campotxt16, campotxt24, ref1, data1i) VALUES (0, 4, 1, 'F01', 'FAIXA UM', 250000, '20240101')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabfilial (situacao, cnpj, nome, endereco, numero) VALUES ('A', '000262', 'FILIAL CENTRO', 'RUA A', '1')", "tabfilial", "FOLHAnnn")
+        Gravar("INSERT INTO tabtab (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 22, '1', 'UNIMED TOTAL', '30000')", "tabtab", "folhafix")
+        Gravar("UPDATE tabcad SET centrocusto = 'ADM', centrocustow = 'ADM', esocial_tab01_categoria = 101", "tabcad", "FOLHAnnn")
+        Call Abrir_Menu_Principal()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Call Fechar_Telas()
+        ' The employees (and, by the list of centres, the centres) chosen here stay chosen for the
+        ' program's next operations, not for the next test's.
+        Declara.ELselREG = 0
+        Declara.ELselCC = 0
+    End Sub
+
+    ''' <summary>Both employees chosen in FrmRegSel; FrmFun5 waits for the new value (Gravar hidden),
+    ''' cmdOutra's list gives it, Gravar writes it.</summary>
+    Private Sub Mudar(wMenu As System.Windows.Forms.MenuItem, wEscolha As String)
+        wMenu.PerformClick()
+        With Declara.FrmRegSelx
+            For i = 0 To .ListRegs.Items.Count - 1
+                .ListRegs.SetItemChecked(i, True)
+            Next
+            .cmdSelecao.PerformClick()
+        End With
+        Dim wFun5 = Declara.FrmFun5x
+        Assert.Equal(2, wFun5.ListREG.Items.Count)
+        Assert.False(wFun5.cmdGravar.Visible)
+        wFun5.cmdOutra.PerformClick()
+        Escolher(wEscolha)
+        Assert.True(wFun5.cmdGravar.Visible)
+        Using Responder("OK", "OK", "OK")
+            wFun5.cmdGravar.PerformClick()
+        End Using
+    End Sub
+
+    ' 1-2-4-2: the new cost centre written to both, the old one kept in the history (tabreg 1/11).
+    <Fact>
+    Public Sub Centro_de_custo_mudado()
+        Mudar(Declara.Frm200x.Menu_Cadastro_Funcionarios_Mudancas_CentroCusto, "PROD")
+        For Each wReg In {1, 2}
+            Assert.Equal("PROD", RTrim(Cadastro(wReg)("centrocustow")))
+        Next
+        Call SR_Leitura.Leitura_TabREG(2, 1, 11, "", "", "", "", "", "", "", "", "", "acesso")
+        Assert.Equal("ADM", RTrim(Declara.xTabREG.Rows(0)("campotxt16")))
+        Assert.Equal("PROD", RTrim(Declara.xTabREG.Rows(0)("campotxt24")))
+    End Sub
+
+    ' 1-2-4-7: the band's code (up to 6 columns) in faixasal and faixasalw.
+    <Fact>
+    Public Sub Faixa_salarial_mudada()
+        Mudar(Declara.Frm200x.Menu_Cadastro_Funcionarios_Mudancas_FaixaSalarial, "F01")
+        Assert.Equal("F01", RTrim(Cadastro(1)("faixasal")))
+        Assert.Equal("F01", RTrim(Cadastro(2)("faixasalw")))
+    End Sub
+
+    ' 1-2-4-8: the SEFIP code of the agente nocivo (4 = special retirement at 25 years).
+    <Fact>
+    Public Sub Agente_nocivo_mudado()
+        Mudar(Declara.Frm200x.Menu_Cadastro_Funcionarios_Mudancas_AgenteNocivo, "4 - ")
+        Assert.Equal("4", RTrim(Cadastro(1)("agentenocivow")))
+    End Sub
+
+    ' 1-2-4-W-1: the eSocial category from table 01.
+    <Fact>
+    Public Sub Categoria_mudada()
+        Mudar(Declara.Frm200x.Menu_Cadastro_Funcionarios_Mudancas_eSocial_Tabela01_Categoria, "111 ")
+        Assert.Equal(111, CInt(Cadastro(2)("esocial_tab01_categoria")))
+    End Sub
+
+    ' 1-2-4-F: one filial ticked is taken (no "Escolha APENAS UM"); its 6 digits are written.
+    <Fact>
+    Public Sub Filial_mudada()
+        ' The company's parameter 1: it has filiais.
+        Gravar("UPDATE tabparat SET resposta = 'S' WHERE codigo = 1", "tabparat", "folhafix")
+        Call SR_Leitura.Leitura_TabParaT(0)
+        Mudar(Declara.Frm200x.Menu_Cadastro_Funcionarios_Mudancas_Filial, "FILIAL CENTRO")
+        Assert.DoesNotContain(Mensagens, Function(m) m.Contains("APENAS UM"))
+        Assert.Equal("000262", RTrim(Cadastro(1)("filialw")))
+    End Sub
+
+    ' 1-2-4-P-1: the plan chosen linked to each employee (tabreg 32, op2 = the plan).
+    <Fact>
+    Public Sub Plano_de_saude_vinculado()
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = 22", "tabtab", "folhafix")
+        Dim wPlano As Integer = CInt(Declara.xTabTab.Rows(0)("acesso"))
+        Mudar(Declara.Frm200x.Menu_Cadastro_Funcionarios_Mudancas_PlanoSaude_Novos_Mantendo, "UNIMED TOTAL")
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 32 ORDER BY registro", "tabreg", "FOLHAnnn")
+        Assert.Equal(2, Declara.xTabREG.Rows.Count)
+        Assert.Equal(wPlano, CInt(Declara.xTabREG.Rows(1)("op2")))
+    End Sub
+
+
+    ' 1-2-4-B: BRUNO's new account (bank chosen in the list, agency, type and account typed) is
+    ' written to his register.
+    <Fact>
+    Public Sub Conta_bancaria_mudada()
+        Declara.Frm200x.Menu_Cadastro_Funcionarios_Mudancas_Banco.PerformClick()
+        Escolher_Funcionario(2)
+        Escolher("BRASIL")
+        With Declara.FrmBancox
+            Assert.True(.Visible)
+            Assert.StartsWith("001", .lblBanco2.Text)
+            .txtAgencia.Text = "1234"
+            .txtAgenciaDV.Text = "5"
+            .txtConta.Text = "98765"
+            .txtContaDAC.Text = "1"
+            .ListTipoConta.SetItemChecked(0, True)
+            Using Responder("OK", "OK", "OK")
+                .cmdGravar.PerformClick()
+            End Using
+        End With
+        Dim wCad = Cadastro(2)
+        Assert.Equal(1, CInt(Val(wCad("banco_numerow"))))
+        Assert.Equal("98765", Trim(wCad("banco_contaw")))
+    End Sub
+
+    ' 1-2-4-V: a voucher type chosen in the list, its daily quantity typed, Gravar: one voucher
+    ' row (tabreg 1/145) for each employee chosen.
+    <Fact>
+    Public Sub Vale_transporte_gravado()
+        Gravar("INSERT INTO tabtab (situacao, tabela, codigo, nome) VALUES ('A', 21, 'U1', 'ONIBUS URBANO')", "tabtab", "folhafix")
+        Gravar("UPDATE tabempresas SET pervalet = 600", "tabempresas", "folhafix")
+        Call SR_Leitura.Leitura_TabEmpresas(1, "codigo")
+        Declara.xRow_EMP = Declara.xTabEmpresas.Rows(0)
+        Declara.Frm200x.Menu_Cadastro_Funcionarios_Mudancas_ValeTransporte.PerformClick()
+        With Declara.FrmRegSelx
+            .ListRegs.SetItemChecked(1, True)
+            .cmdSelecao.PerformClick()
+        End With
+        With Declara.FrmFunVTx
+            Clicar(.chkOperacao1)
+            Escolher("ONIBUS")
+            Assert.True(.txtQtdDia.Visible)
+            .txtQtdDia.Text = "2"
+            Tecla(Declara.FrmFunVTx, "txtQtdDia", ChrW(13))
+            ' Enter moves on to Incluir: leaving the quantity shows Gravar.
+            GetType(System.Windows.Forms.Control).GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(.txtQtdDia, {EventArgs.Empty})
+            Assert.Equal("U1=2", .lblValeT2.Text)
+            Using Responder("OK", "OK")
+                .cmdGravar.PerformClick()
+            End Using
+        End With
+        Call SR_Leitura.Leitura_TabREG(2, 1, 145, "", "", "", "", "", "", "", "", "", "acesso")
+        Assert.Equal(1, Declara.xTabREG.Rows.Count)
+        Assert.Equal("U1", RTrim(Declara.xTabREG.Rows(0)("campotxt16")))
+        Assert.Equal(2.0, CDbl(Declara.xTabREG.Rows(0)("ref1")))
+    End Sub
+
+    ' 1-2-4-D: an impossible date is refused and asked again; a valid one is written as dataats.
+    <Fact>
+    Public Sub Data_admissao_especial_pergunta_de_novo_e_grava()
+        Declara.Frm200x.Menu_Cadastro_Funcionarios_Mudancas_DataAdmissaoEspecial.PerformClick()
+        Escolher_Funcionario(1)
+        Using Responder("OK")
+            Digitar_Valor("32132019")
+        End Using
+        Assert.NotEmpty(Mensagens)
+        Assert.True(Declara.FrmTextox.Visible)
+        Using Responder("OK")
+            Digitar_Valor("01012019")
+        End Using
+        Assert.Equal("20190101", CStr(Cadastro(1)("dataats")))
+    End Sub
+
+    ' 1-2-4-5: the group change opens only the selection (no empty FrmFun1 beside it); the rate
+    ' typed (2 decimals) is written.
+    <Fact>
+    Public Sub Insalubridade_mudada()
+        Declara.Frm200x.Menu_Cadastro_Funcionarios_Mudancas_Insalubridade.PerformClick()
+        Assert.False(Declara.FrmFun1x.Visible)
+        With Declara.FrmRegSelx
+            .ListRegs.SetItemChecked(1, True)
+            .cmdSelecao.PerformClick()
+        End With
+        With Declara.FrmFun5x
+            .txtNovo.Text = "2000"
+            Using Responder("OK", "OK", "OK")
+                .cmdGravar.PerformClick()
+            End Using
+        End With
+        Assert.Equal(2000.0, CDbl(Cadastro(2)("insalubridadew")))
+    End Sub
+
+    ' 1-2-4-9: likewise for the advance's percentage.
+    <Fact>
+    Public Sub Adiantamento_mudado()
+        Declara.Frm200x.Menu_Cadastro_Funcionarios_Mudancas_Adiantamento.PerformClick()
+        Assert.False(Declara.FrmFun1x.Visible)
+        With Declara.FrmRegSelx
+            .ListRegs.SetItemChecked(1, True)
+            .cmdSelecao.PerformClick()
+        End With
+        With Declara.FrmFun5x
+            .txtNovo.Text = "50"
+            Using Responder("OK", "OK", "OK")
+                .cmdGravar.PerformClick()
+            End Using
+        End With
+        Assert.Equal(50.0, CDbl(Cadastro(2)("peradiantaw")))
+    End Sub
 End Class
