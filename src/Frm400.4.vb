@@ -510,6 +510,7 @@ Partial Public Class Frm400
             mParaForm(4) = "*"
             mParaForm(12) = "Escolher a FOLHA para Diferença Dissídio"
             mParaForm(20) = "FOLHAS"
+            mParaForm(41) = "LISTSELE"
             mParaForm(80) = "*"
             mParaForm(82) = "0"
             mParaForm(83) = "0"
@@ -541,7 +542,7 @@ Partial Public Class Frm400
             mParaForm(2) = "300"
             mParaForm(3) = "120"
             mParaForm(4) = "250"
-            mParaForm(11) = "Posição Inicial/Final do Campo Empresa"
+            mParaForm(11) = "Posição Inicial/Final do Campo Mês"
             mParaForm(20) = "CAMPO1"
             ' The label shows the required format, and 103 is 7 because "XX a YY" is exactly seven
             ' characters.
@@ -549,7 +550,7 @@ Partial Public Class Frm400
             mParaForm(102) = ""
             mParaForm(103) = 7
             ELop += 1
-            Opcao1(ELop) = "MOV_IMP_LAYOUT_EMPRESA"
+            Opcao1(ELop) = "MOV_IMP_LAYOUT_MES"
             Configura_FrmTexto(0)
         End If
 
@@ -632,7 +633,7 @@ Partial Public Class Frm400
             LOAD_FrmLIST()
         End If
 
-        If Opcao = "MOV_IMP_IMP" Or Opcao = "MOV_IMPESP_MADISREFEITORIO" Or Opcao = "MOV_IMPESP_ESCALA_MP" Then
+        If Opcao = "MOV_IMP_IMP" Or Opcao = "MOV_IMPESP_MADISREFEITORIO" Or Opcao = "MOV_IMPESP_ESCALA_MP" Or Opcao = "MOV_IMPESP_COMISSAO" Then
             If chk406.Checked = True Then
                 lbl406b.Text = "Gravação: Se houver Erro(s) NÃO grava."
             Else

@@ -65,11 +65,11 @@ Partial Public Class Frm400
 
 
         If Opcao = "MOV_DISSIDIO_DIF" Then
-            If chk408.Checked = True Then
-                Frm400x.lbl408b.Text = "Gravar a Diferença e Emitir Relatório"
+            If chk409.Checked = True Then
+                Frm400x.lbl409b.Text = "Gravar a Diferença e Emitir Relatório"
                 Frm400x.chk403.Enabled = True
             Else
-                Frm400x.lbl408b.Text = "Apenas Emissão do Relatório com o Cálculo da Diferença"
+                Frm400x.lbl409b.Text = "Apenas Emissão do Relatório com o Cálculo da Diferença"
                 Frm400x.chk403.Enabled = False
                 Frm400x.lbl403b.Text = ""
             End If
@@ -203,13 +203,13 @@ Partial Public Class Frm400
             mParaForm(2) = "300"
             mParaForm(3) = "120"
             mParaForm(4) = "250"
-            mParaForm(11) = "Posição Inicial/Final do Campo Ano"
+            mParaForm(11) = "Posição Inicial/Final do Campo Verba"
             mParaForm(20) = "CAMPO1"
             mParaForm(101) = "Digite assim: XX a YY"  ''IMPORTAÇÃO/IMPUTAÇÃO
             mParaForm(102) = ""
             mParaForm(103) = 7
             ELop = ELop + 1
-            Opcao1(ELop) = "MOV_IMP_IMP_REGISTRO"
+            Opcao1(ELop) = "MOV_IMP_LAYOUT_VERBA"
             Configura_FrmTexto(0)
         End If
 

@@ -132,6 +132,17 @@ Partial Public Class FrmList
                 Call Lista_Fim("Suspensão(ões)/Redução(ões) INTERROMPIDA(S): " & Str(wItens.Count))
                 GoTo SAI_Rotina
 
+            Case "DESFAZER_SALARIO"
+                ' 9-4: the salary change marked is undone, its previous salary (ref1) back in tabcad.
+                nTabREG = 0
+                Call ACCESS_DATASET("SELECT * FROM tabreg WHERE acesso = ?", "tabreg", "FOLHAnnn", Lista_Chave(wItens(0)))
+                wwsNew(100) = CStr(CLng(Val(xTabREG.Rows(0)("ref1") & "")))
+                ListSele.SelectedIndex = ListSele.Items.IndexOf(wItens(0))
+                Call Gravacao_TABREG_DESFAZER()
+                Opcao = "DESFAZER"
+                Call Lista_Fim("Alteração de Salário DESFEITA")
+                GoTo SAI_Rotina
+
             Case "MOV_FIXO_INTERROMPER_CANCELAR"
                 For Each wItem As String In wItens
                     SQLTEXTO = "UPDATE tabfix SET folhaparada = 0 WHERE acesso = ?"
@@ -152,6 +163,11 @@ Partial Public Class FrmList
                 FrmListx.Hide()
                 FrmOutrasFontesx.Show()
                 FrmOutrasFontesx.Focus()
+                GoTo SAI_Rotina
+
+            Case "NF_TOMADOR"
+                FrmListx.Hide()
+                Call Preenche_FrmFun5_NF_Tomador(wItens(0))
                 GoTo SAI_Rotina
 
             Case "MOV_FIXO_INTERROMPER"
@@ -175,6 +191,15 @@ Partial Public Class FrmList
                 Call Lista_Fim("Registro(s) EXCLUÍDO(S) da Lista de Espera: " & Str(wItens.Count))
                 GoTo SAI_Rotina
 
+            '----- eSocial
+            Case "LAYOUT_PRE_SELECIONADO"
+                ' The layout the panel's manual remittances start with (Frm300's label).
+                FrmListx.Hide()
+                Frm300x.lblLayout_Pre_Selecionado.Text = RTrim(Mid(wItens(0), 1, 200))
+                Frm300x.lblLayout_Pre_Selecionado.Visible = True
+                Frm300x.Show()
+                GoTo SAI_Rotina
+
             Case "CAD_FOLHA_NOVOMES"
                 ' The month of the new payroll (MM/AAAA): FrmFolha takes it with its tables, and
                 ' EvitaDUP_Todas_Empresas creates it in the open company, then the main menu.
@@ -182,6 +207,22 @@ Partial Public Class FrmList
                 FrmListx.Hide()
                 ELEmpresas = 0
                 Call EvitaDUP_Todas_Empresas()
+                GoTo SAI_Rotina
+
+            ' ----- Folha em uso (i20): 1-1-3 neste computador, 1-1-4 em todos
+            Case "FOLHA_TEMPO", "FOLHA_ATIVA"
+                ' The payroll chosen (its key at column 201) becomes the one in use, and the main
+                ' menu shows it.
+                Acesso_TabFolha = Lista_Chave(wItens(0))
+                Call Leitura_TabFolhas(0, "", 0, "", "")
+                Acesso_TabFolha = 0
+                FolhaUSU = xTabFolhas.Rows(0)("folha")
+                FolhaUSU_Tipo = xTabFolhas.Rows(0)("folhatipo")
+                FolhaUSU_SEQ = xTabFolhas.Rows(0)("folhaseq")
+                FrmListx.Hide()
+                Call EvitaDUP_Trocar_Folha_AnoMes()
+                Call Load_Frm200()
+                Frm200x.Show()
                 GoTo SAI_Rotina
 
             Case "VERBA_9"
@@ -302,6 +343,29 @@ Partial Public Class FrmList
             If wPasso = "LINHA_ENTRE_REGISTROS" Then Frm400x.lbl405b.Text = RTrim(wItens(0)) Else Frm400x.lbl406b.Text = RTrim(wItens(0))
             ELop -= 1
             Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
+        '----- Conexões (7-1-1): o banco pagador (linha 5) e o líquido a creditar (linha 9)
+        If wPasso = "BANCO_CREDITO" Or wPasso = "BANCO_CREDITO_LIQUIDO" Then
+            If wPasso = "BANCO_CREDITO" Then Frm400x.lbl405b.Text = RTrim(Mid(wItens(0), 1, 200)) Else Frm400x.lbl409b.Text = RTrim(Mid(wItens(0), 1, 200))
+            ELop -= 1
+            Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
+        '----- Desfazer (9-4): o que desfazer (linha 5)
+        If Opcao = "DESFAZER" And mParaForm(20) = "DESFAZER" Then
+            Frm400x.lbl405b.Text = RTrim(Mid(wItens(0), 1, 200))
+            Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
+        '----- Outra Empresa (botão da tela principal)
+        If wPasso = "OUTRA_EMPRESA" Then
+            ELop -= 1
+            FrmListx.Hide()
+            Call Load_Outra_Empresa(Val(Mid(wItens(0), 1, 6)))
             GoTo SAI_Rotina
         End If
 
@@ -450,6 +514,17 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        '----- Cadastro (menu 1): the lotação type of a cost centre (FrmCC), whose step starts as the
+        ' company's eSocial ones
+        If wPasso = "EMPRESA_ESOCIAL_TAB10_TIPO_LOTACAO_FRMCC" Then
+            FrmCCx.lblEsocial_Tab10_TipoLotacao2.Text = RTrim(Mid(wItens(0), 1, 200))
+            ELop -= 1
+            FrmListx.Hide()
+            FrmCCx.Show()
+            FrmCCx.Focus()
+            GoTo SAI_Rotina
+        End If
+
         If Mid(wPasso, 1, 15) = "EMPRESA_ESOCIAL" Then
             ' The eSocial data of the company (FrmEmpESocial): the line chosen ("codigo - nome") goes
             ' to the label of its table, which Gravacao_TabEMPRESAS reads by position.
@@ -483,6 +558,24 @@ Partial Public Class FrmList
             Frm400x.lbl406b.Text = Preenche_Folha_Origem(wItens(0))
             ELop -= 1
             Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
+        If wPasso = "MOV_DISSIDIO_DIF = VERBA NAO" Then
+            ' The verbas left out of the dissídio (line 7), as 4-digit codes one space apart.
+            Frm400x.lbl407b.Text = String.Join(" ", wItens.Select(Function(i) Mid(i, 1, 4)))
+            ELop -= 1
+            Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
+        If wPasso = "RESCISAO_INFORMAR" Then
+            ' The dismissal motive (2-3-2) in FrmFun5, whose Gravar records its code.
+            FrmFun5x.lblNova2.Text = RTrim(Mid(wItens(0), 1, 200))
+            ELop -= 1
+            FrmListx.Hide()
+            FrmFun5x.Show()
+            FrmFun5x.Focus()
             GoTo SAI_Rotina
         End If
 
@@ -553,6 +646,99 @@ Partial Public Class FrmList
                 FrmSindX.cmdVoltar.Text = "&Cancelar"
                 FrmSindX.Show()
             End If
+            GoTo SAI_Rotina
+        End If
+
+        If wPasso = "CAD_VALET" Or wPasso = "CAD_LT" Then
+            ' The city of a transit voucher or workplace ("Vincular a uma Cidade"): FrmTabTab's
+            ' Gravar writes its code from lblExtra.
+            FrmTABTABx.lblExtra.Text = RTrim(Mid(wItens(0), 1, 200))
+            ELop -= 1
+            FrmListx.Hide()
+            FrmTABTABx.Show()
+            FrmTABTABx.Focus()
+            GoTo SAI_Rotina
+        End If
+
+        If mParaForm(20) = "TABTAB" And Mid(wPasso, 1, 5) <> "PLANO" And (Opcao = "TABTAB_ALT" Or Opcao = "TABTAB_DES" Or Opcao = "TABTAB_REA") Then
+            ' A row of the tables of FrmTabTab (cidades, bairros, motivos, complementos, locais de
+            ' trabalho, justificativas, vale-transporte, planos de saúde): the one chosen comes to
+            ' the screen for its Gravar to change it; those ticked are deactivated or reactivated
+            ' (a complement by its code).
+            FrmListx.Hide()
+            If Opcao = "TABTAB_ALT" Then
+                Acesso_TABTAB = Val(Mid(wItens(0), 1, 6))
+                Call ACCESS_DATASET("SELECT * FROM tabtab WHERE acesso = ?", "tabtab", "folhafix", Acesso_TABTAB)
+                xRow_TABTAB = xTabTab.Rows(0)
+                Call Posicao_FrmTabTab(1)
+                Call Preenche_FrmTabTab()
+                FrmTABTABx.Show()
+                GoTo SAI_Rotina
+            End If
+            For Each wItem As String In wItens
+                Acesso_TABTAB = Val(Mid(wItem, 1, 6))
+                If TabTab = 8 Then
+                    Call ACCESS_DATASET("SELECT * FROM tabtab WHERE acesso = ?", "tabtab", "folhafix", Acesso_TABTAB)
+                    Acesso_TABTAB = Val(xTabTab.Rows(0)("codigo"))
+                End If
+                If Opcao = "TABTAB_DES" Then Call Gravacao_TABTAB_DESATIVAR() Else Call Gravacao_TABTAB_REATIVAR()
+            Next
+            If Opcao = "TABTAB_DES" Then Call Gravacao_TABTAB_DESATIVAR_LOG(Str(wItens.Count)) Else Call Gravacao_TABTAB_REATIVAR_LOG(Str(wItens.Count))
+            If TabTab = 1 Then ELCidades = 0
+            If TabTab = 2 Then ELBairros = 0
+            Call MSGBOX_ROTINA("0090", IIf(Opcao = "TABTAB_DES", "Desativados: ", "Reativados: ") & Str(wItens.Count))
+            FrmTABTABx.Show()
+            GoTo SAI_Rotina
+        End If
+
+        If wPasso = "MENU_GRUPOUSU" Then
+            ' The menus ticked (their numbers, tabtabx 514) join the group's list of menus.
+            For Each wItem As String In wItens
+                FrmGrupoUSUx.ListMenu.Items.Add(RTrim(Mid(wItem, 1, 12)))
+            Next
+            ELop -= 1
+            FrmListx.Hide()
+            FrmGrupoUSUx.Show()
+            FrmGrupoUSUx.Focus()
+            GoTo SAI_Rotina
+        End If
+
+        If wPasso = "CAD_GRUPOUSU_ALT" Or wPasso = "CAD_GRUPOUSU_DES" Or wPasso = "CAD_GRUPOUSU_REA" Then
+            ' The group chosen comes to the screen with its menus (12 columns each) for Gravar;
+            ' those ticked are deactivated or reactivated.
+            ELop -= 1
+            FrmListx.Hide()
+            For Each wItem As String In wItens
+                Acesso_TabGrupoUSU = Val(Mid(wItem, 1, 6))
+                If wPasso <> "CAD_GRUPOUSU_ALT" Then
+                    FrmGrupoUSUx.txtNome.Text = RTrim(Mid(wItem, 10, 60))
+                    Call Gravacao_TabGrupoUSU()
+                End If
+            Next
+            If wPasso = "CAD_GRUPOUSU_ALT" Then
+                Call ACCESS_DATASET("SELECT * FROM tabgrupousu WHERE acesso = ?", "tabgrupousu", "folhafix", Acesso_TabGrupoUSU)
+                FrmGrupoUSUx.txtNome.Text = RTrim(Preenche_Campo(xTabGusu.Rows(0), "nome"))
+                FrmGrupoUSUx.ListMenu.Items.Clear()
+                w1s = Preenche_Campo(xTabGusu.Rows(0), "menu_codigo")
+                For z1 = 1 To Len(w1s) Step 12
+                    FrmGrupoUSUx.ListMenu.Items.Add(RTrim(Mid(w1s, z1, 12)))
+                Next
+                Call Posicao_FrmGrupoUSU(1)
+            Else
+                Acesso_TabGrupoUSU = 0
+                FrmGrupoUSUx.txtNome.Text = ""
+                Call MSGBOX_ROTINA("0090", IIf(wPasso = "CAD_GRUPOUSU_DES", "Desativados: ", "Reativados: ") & Str(wItens.Count))
+            End If
+            FrmGrupoUSUx.Show()
+            GoTo SAI_Rotina
+        End If
+
+        If Opcao = "CAD_USU_INC" And mParaForm(20) = "GRUPO_USUARIOS" Then
+            ' The group of the user (FrmUSU's Grupo button), "acesso - nome".
+            FrmUSUx.lblGrupo2.Text = RTrim(Mid(wItens(0), 1, 200))
+            FrmListx.Hide()
+            FrmUSUx.Show()
+            FrmUSUx.Focus()
             GoTo SAI_Rotina
         End If
 

@@ -517,7 +517,7 @@ Public Class FrmTabTab
     Private Sub cmdExtra_Click(sender As Object, e As EventArgs) Handles cmdExtra.Click
         ELop += 1
         Opcao1(ELop) = "CAD_VALET"
-        If Tabela_Inss1 = 9 Then
+        If TabTab = 9 Then
             Opcao1(ELop) = "CAD_LT"
         End If
         mParaForm(1) = "*"
@@ -856,7 +856,8 @@ Public Class FrmTabTab
                     End If
                 End If
             End If
-            cmdVoltar.Text = "&Tela Principal"
+            ' During the first-time setup the button keeps the caption of the next step set above.
+            If Implantando = 0 Then cmdVoltar.Text = "&Tela Principal"
             wwTimer1x = ""
         End If
     End Sub

@@ -387,19 +387,20 @@ Partial Module SR_LOAD
                 Next
 
             Case "USUARIOS"
+                ' The rows are read into a local: xRow_USU is the user logged in.
                 Call Leitura_TABUSU("", "nome")
-                For z9 As Integer = 0 To xTabUSU.Rows.Count - 1
-                    xRow_USU = xTabUSU.Rows(z9)
-                    Call ZeroAntes(Val(Preenche_Campo(xRow_USU, "acesso")), 6)
-                    mLoadLista.Add(CampoZero & " - " & RTrim(Preenche_Campo(xRow_USU, "nome")))
+                For Each wUsuario As System.Data.DataRow In xTabUSU.Rows
+                    Call ZeroAntes(Val(Preenche_Campo(wUsuario, "acesso")), 6)
+                    mLoadLista.Add(CampoZero & " - " & RTrim(Preenche_Campo(wUsuario, "nome")))
                 Next
 
             Case "GRUPO_USUARIOS"
-                Call Leitura_TABGRUPOUSU("A", "nome")
-                For z9 As Integer = 0 To xTabGusu.Rows.Count - 1
-                    xRow_gUSU = xTabGusu.Rows(z9)
-                    Call ZeroAntes(Val(Preenche_Campo(xRow_gUSU, "acesso")), 6)
-                    mLoadLista.Add(CampoZero & " - " & RTrim(Preenche_Campo(xRow_gUSU, "nome")))
+                ' The rows are read into a local: xRow_gUSU is the group of the user logged in, whose
+                ' menus GrupoUsuario_Menu_Liberado checks.
+                Call Leitura_TABGRUPOUSU(IIf(Opcao = "CAD_GRUPOUSU_REA", "D", "A"), "nome")
+                For Each wGrupo As System.Data.DataRow In xTabGusu.Rows
+                    Call ZeroAntes(Val(Preenche_Campo(wGrupo, "acesso")), 6)
+                    mLoadLista.Add(CampoZero & " - " & RTrim(Preenche_Campo(wGrupo, "nome")))
                 Next
 
             Case "CONTACONTABIL"
@@ -413,6 +414,17 @@ Partial Module SR_LOAD
             Case "OUTRAS_FONTES"
                 Call Preenche_FrmOutrasFontas_ListOutrasFontes(Acesso_TabCAD, "A")
                 LFL_Matriz(mselOutrasFontes, ELselOutrasFontes)
+
+            Case "DESFAZER_SALARIO"
+                ' 9-4: the salary changes (tabreg 5) of Acesso_TabCAD in this payroll, the previous
+                ' and the new salary.
+                Call ACCESS_DATASET("SELECT * FROM tabreg WHERE registro = ? AND op1 = 5 AND folha = ? ORDER BY acesso DESC", "tabreg", "FOLHAnnn", Acesso_TabCAD, FolhaUSU)
+                For z9 As Integer = 0 To xTabREG.Rows.Count - 1
+                    Dim wRow As System.Data.DataRow = xTabREG.Rows(z9)
+                    Call PONTUA(Val(Preenche_Campo(wRow, "ref1")), 2) : w1s = wwsNew(1)
+                    Call PONTUA(Val(Preenche_Campo(wRow, "ref2")), 2)
+                    mLoadLista.Add(LFL_ComChave(LFL_Data(Preenche_Campo(wRow, "data1i")) & "  Salário de " & w1s & " para " & wwsNew(1), Preenche_Campo(wRow, "acesso")))
+                Next
 
             Case "AFASTAMENTOS_1REG"
                 Call Leitura_TabREG(Acesso_TabCAD, 6, 0, "", "", "", "", "", "", "", "", "", "data1i DESC")
@@ -502,7 +514,7 @@ Partial Module SR_LOAD
                 LFL_Itens("1 - Em todas as Folhas", "2 - Apenas na Folha Atual", "3 - Apenas nas Férias", "4 - Apenas no 13º Salário")
 
             Case "LIQUIDO"
-                LFL_Itens("1 - Líquido da Folha", "2 - Líquido do Adiantamento", "3 - Líquido das Férias", "4 - Líquido do 13º Salário", "5 - Líquido da Rescisão")
+                LFL_Itens("1 - Líquido da Folha", "2 - Líquido das Férias", "4 - Adiantamento Salarial (Verba 161)", "5 - Adiantamento Salarial 2 (Verba 162)", "6 - Líquido da Rescisão")
 
             Case "TOTAIS"
                 LFL_Itens("01 - Total de Proventos", "02 - Total de Descontos", "03 - Líquido", "04 - Base do INSS", "05 - Base do FGTS", "06 - Valor do FGTS", "07 - Base do IRRF")
@@ -689,7 +701,8 @@ Partial Module SR_LOAD
     ''' <summary>
     ''' Prepara a tela de mudanças do funcionário (FrmFun5x) para a operação em Opcao: centralizada,
     ''' com a área de dados e o botão de gravar à vista e o aviso escondido. Nas faltas a lista de
-    ''' dados recebe as datas informadas.
+    ''' dados recebe as datas informadas (quem abre as faltas a esvazia: esta rotina roda também no
+    ''' Load da tela, depois da primeira data).
     ''' </summary>
     Public Sub LOAD_FrmFun5()
         ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_LOAD = LOAD_FrmFun5"
@@ -708,7 +721,6 @@ Partial Module SR_LOAD
             FrmFun5x.lblListDados.Text = "Datas das Faltas"
             FrmFun5x.lblListDados.Visible = True
             FrmFun5x.ListDados.Visible = True
-            FrmFun5x.ListDados.Items.Clear()
         End If
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0

@@ -272,6 +272,43 @@ Partial Module TestErro
     End Sub
 
     '----------------------------------------------------------------------------------------------
+    ' Conta Contábil da Integração (FrmContabilx): o código e o nome da conta
+    '----------------------------------------------------------------------------------------------
+    Public Sub Teste_Erro_FrmContabil(ByVal TesteNumero As Integer)
+        Dim wAnterior As String = TestErro_Inicio()
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "TestErro = Teste_Erro_FrmContabil"
+        Dim I As Integer, wI As Integer, wF As Integer
+        TestErro_Passos(TesteNumero, 2, wI, wF)
+
+        For I = wI To wF
+            If I = 1 Then If TestErro_Vazio(FrmContabilx.txtCodigoConta, "Código da Conta Contábil") Then Exit For
+            If I = 2 Then If TestErro_Vazio(FrmContabilx.txtNomeConta, "Nome da Conta Contábil") Then Exit For
+        Next
+
+        TestErro_Fim(wAnterior)
+    End Sub
+
+    '----------------------------------------------------------------------------------------------
+    ' Usuário (FrmUSUx): nome, login, senha, a data limite quando informada e o grupo
+    '----------------------------------------------------------------------------------------------
+    Public Sub Teste_Erro_FrmUSU(ByVal TesteNumero As Integer)
+        Dim wAnterior As String = TestErro_Inicio()
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "TestErro = Teste_Erro_FrmUSU"
+        Dim I As Integer, wI As Integer, wF As Integer
+        TestErro_Passos(TesteNumero, 5, wI, wF)
+
+        For I = wI To wF
+            If I = 1 Then If TestErro_Vazio(FrmUSUx.txtNome, "Nome do Usuário") Then Exit For
+            If I = 2 Then If TestErro_Vazio(FrmUSUx.txtLogin, "Login do Usuário") Then Exit For
+            If I = 3 Then If TestErro_Vazio(FrmUSUx.txtSenha, "Senha do Usuário") Then Exit For
+            If I = 4 Then If TestErro_Data(FrmUSUx.txtDataLimite, "Data Limite (DDMMAAAA)", False) Then Exit For
+            If I = 5 And Val(Mid(FrmUSUx.lblGrupo2.Text, 1, 6)) = 0 Then ERRO = "E" : MSGBOX_ROTINA("2200", "Grupo do Usuário") : FrmUSUx.cmdGrupo.Focus() : Exit For
+        Next
+
+        TestErro_Fim(wAnterior)
+    End Sub
+
+    '----------------------------------------------------------------------------------------------
     ' Centro de Custo (FrmCCx)
     '----------------------------------------------------------------------------------------------
     Public Sub Teste_Erro_FrmCC(ByVal TesteNumero As Integer)
@@ -752,11 +789,13 @@ Partial Module TestErro
 
         For I = wI To wF
             If I = 1 And Opcao <> "CAD_FILIAL_FAP" Then
-                Digito_CNPJ(FrmFilialx.txtCNPJ.Text, "SIM")
-                If ERRO = "E" Then FrmFilialx.txtCNPJ.Focus() : Exit For
-                Texto_NumeroTotal(FrmFilialx.txtCNPJ.Text) : wCNPJ = CampoNumero.PadLeft(14, "0"c)
+                ' The filial's CNPJ is its termination (order and check digits, 6 digits) after
+                ' the company's root.
+                Texto_NumeroTotal(FrmFilialx.txtCNPJ.Text) : wCNPJ = CampoNumero
                 Texto_NumeroTotal(xRow_EMP("cnpj") & "")
-                If Mid(wCNPJ, 1, 8) <> Mid(CampoNumero.PadLeft(14, "0"c), 1, 8) Then ERRO = "E" : MSGBOX_ROTINA("2200", "CNPJ da Filial com RAIZ diferente da Empresa") : FrmFilialx.txtCNPJ.Focus() : Exit For
+                If Len(wCNPJ) <> 6 Then ERRO = "E" : MSGBOX_ROTINA("2200", "CNPJ da Filial (Terminação: 6 dígitos)") : FrmFilialx.txtCNPJ.Focus() : Exit For
+                Digito_CNPJ(Mid(CampoNumero.PadLeft(14, "0"c), 1, 8) & wCNPJ, "SIM")
+                If ERRO = "E" Then FrmFilialx.txtCNPJ.Focus() : Exit For
             End If
             If I = 2 And Opcao = "CAD_FILIAL_INC" Then
                 SQLTEXTO = "SELECT * FROM tabfilial WHERE cnpj = ?"

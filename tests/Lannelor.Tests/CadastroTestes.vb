@@ -6,8 +6,10 @@ Public Class CadastroTestes
     Implements IDisposable
 
     Public Sub New()
-        ' The company parameters (tabparat) another test of the class may have left set.
+        ' The company parameters (tabparat) and the setup step other tests may have left set.
         Array.Clear(Declara.mPara1, 0, Declara.mPara1.Length)
+        Declara.Implantando = 0
+        Declara.TabTabG = 0
         Call Empresa_com_Dois_Funcionarios()
         Call Abrir_Menu_Principal()
     End Sub
@@ -16,35 +18,6 @@ Public Class CadastroTestes
         For Each wForm As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form).ToArray()
             wForm.Close()
         Next
-    End Sub
-
-    ' A key on a field: the form's own KeyPress handler.
-    Private Shared Sub Tecla(wForm As System.Windows.Forms.Form, wHandler As String, wCampo As Object, Optional wTecla As Char = ChrW(13))
-        wForm.GetType().GetMethod(wHandler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
-            .Invoke(wForm, {wCampo, New System.Windows.Forms.KeyPressEventArgs(wTecla)})
-    End Sub
-
-    ' FrmList: ticks the lines that start with each text, OK, and waits for its timer to hand the
-    ' choice back.
-    Private Shared Sub Escolher(ParamArray wInicios() As String)
-        Dim wLista = Declara.FrmListx
-        Assert.True(wLista.Visible, "FrmList not shown " & String.Join(" | ", Mensagens))
-        For Each wInicio In wInicios
-            Dim i = wLista.ListSele.Items.Cast(Of Object).ToList().FindIndex(Function(x) x.ToString().StartsWith(wInicio))
-            Assert.True(i >= 0, wInicio & " not in " & String.Join(" | ", wLista.ListSele.Items.Cast(Of Object)))
-            wLista.ListSele.SetItemChecked(i, True)
-        Next
-        wLista.cmdFinal.PerformClick()
-        Esperar(10501)
-    End Sub
-
-    ' The timer of FrmList (10501) or FrmTexto (10301) hands the value on.
-    Private Shared Sub Esperar(wResposta As Integer)
-        Dim wFim = Now.AddSeconds(5)
-        Do While Declara.Resposta = wResposta And Now < wFim
-            System.Windows.Forms.Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
     End Sub
 
     ' The rows of a SELECT on a base, read through the program's own connection to it.
@@ -68,24 +41,53 @@ Public Class CadastroTestes
         Return wLinhas(0)
     End Function
 
-    ' A check box or label of a form clicked as the user does (a check box changes its mark).
-    Private Shared Sub Clicar(wControle As System.Windows.Forms.Control)
-        GetType(System.Windows.Forms.Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wControle, {EventArgs.Empty})
+    ' FrmList: each line that starts with one of wInicios clicked as the mouse does (selected and
+    ' ticked), then OK.
+    Private Shared Sub Clicar_na_Lista(ParamArray wInicios() As String)
+        Dim wLista = Declara.FrmListx.ListSele
+        Assert.True(Declara.FrmListx.Visible, "FrmList not shown " & String.Join(" | ", Mensagens))
+        For Each wInicio In wInicios
+            Dim i = wLista.Items.Cast(Of Object).ToList().FindIndex(Function(x) x.ToString().StartsWith(wInicio))
+            Assert.True(i >= 0, wInicio & " not in " & String.Join(" | ", wLista.Items.Cast(Of Object)))
+            wLista.SelectedIndex = i
+            wLista.SetItemChecked(i, True)
+        Next
+        Declara.FrmListx.cmdFinal.PerformClick()
+        Esperar_Tela()
     End Sub
 
-    ' A value typed in FrmTexto and Enter.
-    Private Shared Sub Digitar(wTexto As String)
-        Dim wTela = Declara.FrmTextox
-        Assert.True(wTela.Visible, "FrmTexto not shown " & String.Join(" | ", Mensagens))
-        wTela.txtTexto.Text = wTexto
-        Tecla(wTela, "txtTexto_KeyPress", wTela.txtTexto)
-        Esperar(10301)
+    ' The company parameters 1 to 4 of every company (tabparat empresa 0, as the seeds have them),
+    ' and the open company's own answer for wCodigo, read as the login reads them.
+    Private Shared Sub Parametros(wCodigo As Integer, wResposta As String)
+        For wParametro = 1 To 4
+            Gravar("INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) SELECT " & wParametro & ", 'PARAMETRO " & wParametro & " (S/N)', 0, 99, 'N', 1 WHERE NOT EXISTS (SELECT 1 FROM tabparat WHERE codigo = " & wParametro & " AND empresa = 0)", "tabparat", "folhafix")
+        Next
+        If wCodigo > 0 Then Gravar("INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (" & wCodigo & ", '', 1, 99, '" & wResposta & "', 1)", "tabparat", "folhafix")
+        Call SR_Leitura.Leitura_TabParaT(0)
     End Sub
+
+    ' FrmList opened as a dialog (ShowDialog): while the returned timer runs, the line that starts
+    ' with wInicio is clicked and OK pressed.
+    Private Shared Function Escolher_no_Dialogo(wInicio As String) As System.Windows.Forms.Timer
+        Dim wTimer As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler wTimer.Tick,
+            Sub()
+                Dim wLista = Declara.FrmListx
+                If Not (wLista.Visible And wLista.Modal) Then Exit Sub
+                wTimer.Stop()
+                Dim i = wLista.ListSele.Items.Cast(Of Object).ToList().FindIndex(Function(x) x.ToString().StartsWith(wInicio))
+                wLista.ListSele.SelectedIndex = i
+                wLista.ListSele.SetItemChecked(i, True)
+                wLista.cmdFinal.PerformClick()
+            End Sub
+        wTimer.Start()
+        Return wTimer
+    End Function
 
     Private Shared Sub Escolher_Verba(wCodigo As String)
         Dim wEscolha = Declara.FrmVerba0x
         wEscolha.TxtVerba.Text = wCodigo
-        Tecla(wEscolha, "TxtVerba_KeyPress", wEscolha.TxtVerba)
+        Tecla(wEscolha, "TxtVerba", ChrW(13))
     End Sub
 
     ' 1-6-1: a new verba 1050 (percentual left empty, verba 0030 in its base, eSocial nature 1000
@@ -111,7 +113,7 @@ Public Class CadastroTestes
         wTela.chkOutras05.Checked = False
         wTela.ListVerbasBase.Items.Add("0030 - ADICIONAL DE INSALUBRIDADE")
         wTela.cmdEsocial.PerformClick()
-        Escolher("1000")
+        Marcar_e_Confirmar("1000")
         Assert.Equal("1000 - Salário, vencimento, soldo", wTela.lblEsocial.Text)
         Using Responder("OK", "OK")
             wTela.cmdGravar.PerformClick()
@@ -211,10 +213,10 @@ Public Class CadastroTestes
             Assert.True(wLinha.Visible And wLinha.Enabled)
         Next
         Clicar(wTela.chk407)
-        Digitar("122024")
+        Digitar_FrmTexto("122024")
         Assert.Equal("12/2024", wTela.lbl407b.Text)
         Clicar(wTela.chk408)
-        Escolher("1 - ")
+        Marcar_e_Confirmar("1 - ")
         Assert.Equal("1 - Em todas as Folhas", wTela.lbl408b.Text)
         Using Responder("OK")
             wTela.cmdIniciar.PerformClick()
@@ -222,7 +224,7 @@ Public Class CadastroTestes
         Assert.Contains("Texto da Mensagem", Mensagens.Single())
         Assert.Empty(Ler("SELECT * FROM tabreg WHERE op1 = 11", "FOLHAnnn"))
         Clicar(wTela.chk409)
-        Digitar("FELIZ NATAL")
+        Digitar_FrmTexto("FELIZ NATAL")
         Mensagens.Clear()
         Using Responder("OK", "OK")
             wTela.cmdIniciar.PerformClick()
@@ -276,7 +278,7 @@ Public Class CadastroTestes
         Assert.Equal(String.Concat(Enumerable.Repeat("08:00 12:00 13:00 17:00 ", 5)) & "08:00 12:00 " & Space(12) & "FOLGA" & Space(19), CStr(wHorario("horario")))
 
         wTela.Menu_FrmHora_Alterar.PerformClick()
-        Escolher(Format(CInt(wHorario("acesso")), "000000"))
+        Marcar_e_Confirmar(Format(CInt(wHorario("acesso")), "000000"))
         Assert.Equal("COMERCIAL", wTela.txtNome.Text)
         Assert.Equal("17:00", wTela.Hora_Campo(5, 4).Text)
         wTela.Hora_Campo(6, 1).Text = "FOLGA" : wTela.Hora_Campo(6, 2).Text = ""
@@ -331,7 +333,7 @@ Public Class CadastroTestes
             Declara.FrmListx.cmdFinal.PerformClick()
         End Using
         Assert.Contains("Escolha o SINDICATO para ALTERAR", Mensagens.Last())
-        Escolher(Format(CInt(wSind("acesso")), "000000"))
+        Marcar_e_Confirmar(Format(CInt(wSind("acesso")), "000000"))
         Assert.Equal("SEAAC", wTela.txtSind0.Text)
         Assert.Equal("000902 - CENTRO", RTrim(wEndereco.lblBairro1.Text))
         wTela.TxtSind1.Text = "SIND EMPREGADOS COMERCIO"
@@ -344,5 +346,420 @@ Public Class CadastroTestes
 
         wTela.Menu_FrmSind_Listagem.PerformClick()
         Assert.Contains("SIND EMPREGADOS COMERCIO", Imprimir_em_PDF())
+    End Sub
+    ' 1-7-C Cidades (as the other tables of FrmTabTab): one chosen in the list comes to the screen
+    ' and its change is written; two ticked are deactivated, and one of them reactivated.
+    <Fact>
+    Public Sub Cidades_alteradas_desativadas_e_reativadas_pelo_menu_1_7_C()
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (902, 1, 'A', '3304557', 'RIO DE JANEIRO')", "tabtab", "folhafix")
+        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Cidades.PerformClick()
+        Dim wTela = Declara.FrmTABTABx
+        wTela.Menu_FrmTab_Alterar.PerformClick()
+        Clicar_na_Lista("000902")
+        Assert.Equal("3304557|RIO DE JANEIRO", wTela.txtTAB1.Text & "|" & wTela.txtTAB2.Text)
+        Assert.True(wTela.cmdGravar.Visible)
+        wTela.txtTAB2.Text = "RIO DE JANEIRO (CAPITAL)"
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Equal("RIO DE JANEIRO (CAPITAL)", Linha("SELECT * FROM tabtab WHERE acesso = 902", "folhafix")("nome"))
+
+        wTela.Menu_FrmTab_Desativar.PerformClick()
+        Using Responder("OK")
+            Clicar_na_Lista("000901", "000902")
+        End Using
+        Assert.Equal(2, Ler("SELECT * FROM tabtab WHERE tabela = 1 AND situacao = 'D'", "folhafix").Length)
+        wTela.Menu_FrmTab_Reativar.PerformClick()
+        Assert.Equal(2, Declara.FrmListx.ListSele.Items.Count)
+        Using Responder("OK")
+            Clicar_na_Lista("000901")
+        End Using
+        Assert.Equal("A", Linha("SELECT * FROM tabtab WHERE acesso = 901", "folhafix")("situacao"))
+        Assert.Equal("D", Linha("SELECT * FROM tabtab WHERE acesso = 902", "folhafix")("situacao"))
+    End Sub
+
+    ' 1-7-6 and 1-7-V: "Vincular a uma Cidade" gives a new workplace and a new transit voucher
+    ' their city (the workplace's code is the city; the voucher's "code-city"); the workplace
+    ' changed later shows it.
+    <Fact>
+    Public Sub Local_de_trabalho_e_vale_transporte_vinculados_a_uma_cidade_1_7_6_e_1_7_V()
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
+        Declara.ELCidades = 0
+        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_LocalTrab.PerformClick()
+        Dim wTela = Declara.FrmTABTABx
+        wTela.Menu_FrmTab_Inclusao.PerformClick()
+        wTela.txtTAB2.Text = "LOJA CENTRO"
+        wTela.cmdExtra.PerformClick()
+        Clicar_na_Lista("000901")
+        Assert.StartsWith("000901 - SAO PAULO", wTela.lblExtra.Text)
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Dim wLocal = Linha("SELECT * FROM tabtab WHERE tabela = 9", "folhafix")
+        Assert.Equal("000901|LOJA CENTRO", wLocal("codigo") & "|" & wLocal("nome"))
+        wTela.Menu_FrmTab_Alterar.PerformClick()
+        Clicar_na_Lista(Format(CInt(wLocal("acesso")), "000000"))
+        Assert.StartsWith("000901 - SAO PAULO", wTela.lblExtra.Text)
+        Assert.Equal("LOJA CENTRO", wTela.txtTAB2.Text)
+        wTela.Hide()
+
+        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_ValeT.PerformClick()
+        wTela.Menu_FrmTab_Inclusao.PerformClick()
+        wTela.txtTAB1.Text = "B1"
+        wTela.txtTAB2.Text = "ONIBUS MUNICIPAL"
+        wTela.cmdExtra.PerformClick()
+        Clicar_na_Lista("000901")
+        Using Responder("OK", "OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Equal("B1-000901", Linha("SELECT * FROM tabtab WHERE tabela = 21", "folhafix")("codigo"))
+    End Sub
+    ' 1-7-2: a branch included with its address (the Endereço button opens the address screen, its
+    ' Voltar brings it back); the CNPJ is the termination after the company's root, a wrong check
+    ' digit refused; its FAP record (tabreg 34) and the eSocial S-1005 are recorded.
+    <Fact>
+    Public Sub Filial_incluida_com_endereco_pelo_menu_1_7_2()
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (902, 2, 'A', '000901', 'CENTRO')", "tabtab", "folhafix")
+        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Filial.PerformClick()
+        Dim wTela = Declara.FrmFilialx
+        wTela.Menu_FILIAL_INC.PerformClick()
+        wTela.txtCNPJ.Text = "000263"
+        wTela.txtNome.Text = "PADARIA FILIAL CENTRO"
+        wTela.cmdEndereco.PerformClick()
+        Dim wEndereco = Declara.FrmEnderecox
+        Assert.True(wEndereco.Visible)
+        wEndereco.txtEndereco.Text = "RUA DIREITA"
+        wEndereco.txtNumero.Text = "200"
+        wEndereco.lblBairro1.Text = "000902 - CENTRO"
+        wEndereco.lblCidade1.Text = "000901 - SAO PAULO"
+        wEndereco.txtUF.Text = "SP"
+        wEndereco.txtCEP.Text = "01002000"
+        wEndereco.cmdVoltar.PerformClick()
+        Assert.True(wTela.Visible)
+        Assert.Contains("RUA DIREITA", wTela.lblEndereco1.Text)
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Single(Mensagens)
+        Assert.Empty(Ler("SELECT * FROM tabfilial", "FOLHAnnn"))
+        wTela.txtCNPJ.Text = "000262"
+        Mensagens.Clear()
+        Using Responder("OK", "OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Dim wFilial = Linha("SELECT * FROM tabfilial", "FOLHAnnn")
+        Assert.Equal("000262|PADARIA FILIAL CENTRO|RUA DIREITA|200|902|901|SP|A", String.Join("|", {"cnpj", "nome", "endereco", "numero", "bairro", "cidade", "estado", "situacao"}.Select(Function(c) CStr(wFilial(c)))))
+        Assert.Single(Ler("SELECT * FROM tabreg WHERE op1 = 34 AND op2 = 262", "FOLHAnnn"))
+        Assert.Single(Ler("SELECT * FROM tabesocial WHERE layout = '1005'", "FOLHAnnn"))
+    End Sub
+    ' 1-7-I: an account of the accounting integration with its code and name is written (tabreg
+    ' 104) and listed; an empty Gravar is refused and writes nothing.
+    <Fact>
+    Public Sub Conta_contabil_incluida_pelo_menu_1_7_I()
+        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_IntegracaoContabil.PerformClick()
+        Dim wTela = Declara.FrmContabilx
+        Assert.True(wTela.Visible)
+        wTela.Menu_ContaContabil_INC.PerformClick()
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Contains("Código da Conta Contábil", Mensagens.Single())
+        Assert.Empty(Ler("SELECT * FROM tabreg WHERE op1 = 104", "FOLHAnnn"))
+        wTela.txtCodigoConta.Text = "3.1.01"
+        wTela.txtNomeConta.Text = "SALARIOS"
+        Mensagens.Clear()
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Empty(Mensagens)
+        Dim wConta = Linha("SELECT * FROM tabreg WHERE op1 = 104", "FOLHAnnn")
+        Assert.Equal("3.1.01|SALARIOS", wConta("campotxt24") & "|" & RTrim(wConta("comentario")))
+        Assert.StartsWith("3.1.01", wTela.ListContas.Items(0).ToString())
+    End Sub
+    ' 1-9-1: a user with name, login, password and group (the date limit left empty; without a
+    ' password the check refuses it) is written, and the login window lets the new user in.
+    <Fact>
+    Public Sub Usuario_incluido_pelo_menu_1_9_1_entra_no_programa()
+        Gravar("INSERT INTO tabgrupousu (acesso, situacao, nome, menu_codigo) VALUES (2, 'A', 'CONSULTA', '6-1-1       ')", "tabgrupousu", "folhafix")
+        Declara.Frm200x.Menu_Cadastro_Usuarios_Usuarios.PerformClick()
+        Dim wTela = Declara.FrmUSUx
+        Assert.True(wTela.Visible)
+        wTela.txtNome.Text = "MARIA DO RH"
+        wTela.txtLogin.Text = "MARIA"
+        wTela.cmdGrupo.PerformClick()
+        Marcar_e_Confirmar("000001")
+        Assert.Equal("000001 - ADMINISTRADORES", wTela.lblGrupo2.Text)
+        ' The list of groups leaves the group of the user logged in as it was.
+        Assert.Equal("9999", Declara.xRow_gUSU("menu_codigo"))
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Contains("Senha do Usuário", Mensagens.Single())
+        wTela.txtSenha.Text = "1234"
+        Mensagens.Clear()
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Empty(Mensagens)
+        Dim wUsuario = Linha("SELECT * FROM tabusuario WHERE login = 'MARIA'", "folhafix")
+        Assert.Equal("MARIA DO RH|1234|1|0|A", String.Join("|", {"nome", "senha", "grupo", "datalimite", "situacao"}.Select(Function(c) CStr(wUsuario(c)))))
+
+        ' The login window (a base without company, so it stops at the first-company setup
+        ' instead of the main menu's expiry check).
+        Gravar("DELETE FROM tabempresas", "tabempresas", "folhafix")
+        Dim wLogin As New Frm000u
+        wLogin.Show()
+        wLogin.txtUsuario.Text = "maria"
+        wLogin.txtSenha.Text = "1234"
+        Using Responder("Sim", "OK")
+            wLogin.cmdOK.PerformClick()
+        End Using
+        Declara.Implantando = 0
+        Assert.Equal("MARIA DO RH", Declara.xRow_USU("nome"))
+        Assert.Equal("ADMINISTRADORES", Declara.xRow_gUSU("nome"))
+    End Sub
+    ' 1-E-2: a new company whose address gets a new city and neighbourhood from the address screen
+    ' (Nova Cidade / Novo Bairro include them in the tables and bring them back); Gravar is refused
+    ' while the neighbourhood is not chosen; the company is written as 0002, its matriz in its own
+    ' base, and the company open in the menu stays 0001 (1-E-1 then alters that one).
+    <Fact>
+    Public Sub Empresa_nova_com_cidade_e_bairro_novos_pelo_menu_1_E_2()
+        Call Parametros(0, "")
+        Declara.Frm200x.Menu_Cadastro_Empresas_Incluir.PerformClick()
+        Dim wEmp = Declara.FrmEmpx
+        Assert.True(wEmp.Visible)
+        wEmp.chkFiliais.Checked = True
+        wEmp.chkCC.Checked = True
+        wEmp.chkTomador.Checked = True
+        Using Responder("OK", "OK", "OK")
+            wEmp.Menu_Empresas_DadosIniciais.PerformClick()
+            With Declara.FrmEmpDadosIniciaisx
+                .txtNome.Text = "CONFEITARIA NOVA LTDA"
+                .txtInscricao.Text = "11444777000161"
+                .txtNomeFantasia.Text = "CONFEITARIA"
+                .txtCNAE.Text = "1091102"
+                .ListMes.SelectedIndex = 4
+                .txtDataAbertura.Text = "01012020"
+                .cmdVoltarcomTeste.PerformClick()
+            End With
+            wEmp.Menu_Empresas_ESocial.PerformClick()
+            With Declara.FrmEmpESocialx
+                .txtDataInfo.Text = "01012020"
+                .lblEsocial_Tab08_ClassTrib2.Text = "99 - PESSOAS JURIDICAS EM GERAL"
+                .lblEsocial_Tabela_Natureza_Juridica2.Text = "206-2 - SOCIEDADE EMPRESARIA LIMITADA"
+                .cmdVoltarcomTeste.PerformClick()
+            End With
+        End Using
+        Declara.FrmEmpRespx.txtRespEmp_Nome.Text = "JOSE DA SILVA"
+        Declara.FrmEmpRespx.txtRespEmp_CPF.Text = "52998224725"
+        Declara.FrmEmpINSS2x.txtCodigoFPAS.Text = "515"
+        Declara.FrmEmpINSS2x.txtCodPag.Text = "2100"
+
+        wEmp.Menu_Empresas_Endereco.PerformClick()
+        Dim wEndereco = Declara.FrmEnderecox
+        wEndereco.txtEndereco.Text = "RUA NOVA"
+        wEndereco.txtNumero.Text = "5"
+        wEndereco.txtUF.Text = "SP"
+        wEndereco.txtCEP.Text = "01001000"
+        wEndereco.cmdCidade.PerformClick()
+        Dim wTabela = Declara.FrmTABTABx
+        Assert.True(wTabela.Visible And wTabela.cmdGravar.Visible)
+        wTabela.txtTAB1.Text = "3509502"
+        wTabela.txtTAB2.Text = "CAMPINAS"
+        Using Responder("OK")
+            wTabela.cmdGravar.PerformClick()
+        End Using
+        Assert.True(wEndereco.Visible)
+        Assert.Matches("^\d{6} - CAMPINAS", wEndereco.lblCidade1.Text)
+        Using Responder("OK")
+            wEmp.cmdGravar.PerformClick()
+        End Using
+        Assert.Contains("Bairro", Mensagens.Last())
+        wEndereco.cmdBairro.PerformClick()
+        wTabela.txtTAB2.Text = "CAMBUI"
+        Using Responder("OK")
+            wTabela.cmdGravar.PerformClick()
+        End Using
+        Assert.Matches("^\d{6} - CAMBUI", wEndereco.lblBairro1.Text)
+        Dim wBairro = Linha("SELECT * FROM tabtab WHERE tabela = 2", "folhafix")
+        Assert.Equal(Mid(wEndereco.lblCidade1.Text, 1, 6), CStr(wBairro("codigo")))
+
+        Using Responder("OK", "OK", "OK")
+            wEmp.cmdGravar.PerformClick()
+        End Using
+        Dim wNova = Linha("SELECT * FROM tabempresas WHERE codigo = 2", "folhafix")
+        Assert.Equal("CONFEITARIA NOVA LTDA|RUA NOVA", wNova("razaosocial") & "|" & wNova("endereco"))
+        Assert.Equal(CInt(wBairro("acesso")), CInt(wNova("bairro")))
+        Assert.Equal("0001", Declara.Empresa_Codigo)
+        Assert.Equal("F999999_0001", Declara.NomeBaseFOLHA)
+        Assert.Empty(Ler("SELECT * FROM tabfilial", "FOLHAnnn"))
+        Declara.NomeBaseFOLHA = "F999999_0002"
+        Assert.Equal("MATRIZ", Linha("SELECT * FROM tabfilial", "FOLHAnnn")("nome"))
+        Declara.NomeBaseFOLHA = "F999999_0001"
+
+        Declara.Frm200x.Menu_Cadastro_Empresas_Alterar.PerformClick()
+        Assert.StartsWith("0001 - PADARIA EXEMPLO", wEmp.lblNumeroEmp.Text)
+
+        ' Its "Tem Filiais / Centros de Custo / Tomadores" are its parameters 1, 2 and 4 when it is
+        ' opened (the open company's stay "N").
+        Assert.Equal("NNNN", String.Concat(Enumerable.Range(1, 4).Select(Function(c) Declara.mPara1(c))))
+        Declara.Empresa_Codigo = "0002"
+        Call SR_Leitura.Leitura_TabParaT(0)
+        Assert.Equal("SSNS", String.Concat(Enumerable.Range(1, 4).Select(Function(c) Declara.mPara1(c))))
+        Declara.Empresa_Codigo = "0001"
+    End Sub
+    ' 1-7-3: with the company's parameter 2 "S" the cost centres open; the lotação type is chosen in
+    ' the list of eSocial table 10 and comes back to FrmCC, whose Gravar writes it.
+    <Fact>
+    Public Sub Centro_de_custo_com_tipo_de_lotacao_da_lista_pelo_menu_1_7_3()
+        Gravar("INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 610, '01', 'CLASSIFICACAO DA ATIVIDADE ECONOMICA')", "tabtabx", "lannelorx")
+        Gravar("INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 610, '04', 'PESSOA JURIDICA TOMADORA DE SERVICOS')", "tabtabx", "lannelorx")
+        Declara.ELeSocial(10) = 0
+        Call Parametros(2, "S")
+        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_CentroCusto.PerformClick()
+        Dim wTela = Declara.FrmCCx
+        Assert.True(wTela.Visible)
+        wTela.Menu_CC_INC.PerformClick()
+        wTela.txtCodigo.Text = "OBRA1"
+        wTela.txtNome.Text = "OBRA DO CENTRO"
+        Clicar(wTela.lblEsocial_Tab10_TipoLotacao2)
+        Marcar_e_Confirmar("04 - ")
+        Assert.True(wTela.Visible)
+        Assert.StartsWith("04 - PESSOA JURIDICA", wTela.lblEsocial_Tab10_TipoLotacao2.Text)
+        Using Responder("OK", "OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Dim wCC = Linha("SELECT * FROM tabcc WHERE codigo = 'OBRA1'", "FOLHAnnn")
+        Assert.Equal("OBRA DO CENTRO|04", wCC("nome") & "|" & wCC("esocial_tablotacao"))
+    End Sub
+
+    ' 1-7-T: with the company's parameter 4 "S" the service takers open; one included with its
+    ' address keeps the neighbourhood chosen.
+    <Fact>
+    Public Sub Tomador_incluido_com_bairro_pelo_menu_1_7_T()
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (902, 2, 'A', '000901', 'CENTRO')", "tabtab", "folhafix")
+        Call Parametros(4, "S")
+        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Tomador.PerformClick()
+        Dim wTela = Declara.FrmTomax
+        Assert.True(wTela.Visible)
+        wTela.cmdIncluir.PerformClick()
+        wTela.txtCNPJ.Text = "11.444.777/0001-61"
+        wTela.txtNome.Text = "CONSTRUTORA ALFA"
+        wTela.cmdEndereco.PerformClick()
+        Dim wEndereco = Declara.FrmEnderecox
+        wEndereco.txtEndereco.Text = "AV BRASIL"
+        wEndereco.txtNumero.Text = "900"
+        wEndereco.lblBairro1.Text = "000902 - CENTRO"
+        wEndereco.lblCidade1.Text = "000901 - SAO PAULO"
+        wEndereco.txtUF.Text = "SP"
+        wEndereco.txtCEP.Text = "01002000"
+        wEndereco.cmdVoltar.PerformClick()
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Dim wToma = Linha("SELECT * FROM tabtoma", "folhafix")
+        Assert.Equal("11444777000161|CONSTRUTORA ALFA|AV BRASIL|902|901", String.Join("|", {"cnpj", "nome", "endereco", "bairro", "cidade"}.Select(Function(c) CStr(wToma(c)))))
+    End Sub
+    ' 1-7-P: the company's paying bank chosen among the banks, its agency and account typed (the
+    ' convênio left empty), written as tabreg 25 of that bank.
+    <Fact>
+    Public Sub Banco_pagador_gravado_pelo_menu_1_7_P()
+        Gravar("INSERT INTO tabbanco (banco_numero, banco_nome) VALUES (1, 'BANCO DO BRASIL S.A.')", "tabbanco", "lannelorx")
+        Gravar("INSERT INTO tabbanco (banco_numero, banco_nome) VALUES (341, 'ITAU UNIBANCO S.A.')", "tabbanco", "lannelorx")
+        Declara.ELBanco = 0
+        Using Escolher_no_Dialogo("341")
+            Declara.Frm200x.Menu_Cadastro_TabAuxiliares_BancoPagador.PerformClick()
+        End Using
+        Esperar_Tela()
+        Dim wTela = Declara.FrmBancox
+        Assert.True(wTela.Visible)
+        Assert.StartsWith("341 - ITAU", wTela.lblBanco2.Text)
+        Assert.True(wTela.cmdGravar.Visible)
+        wTela.txtAgencia.Text = "1234"
+        wTela.txtAgenciaDV.Text = "5"
+        wTela.txtConta.Text = "56789"
+        wTela.txtContaDAC.Text = "0"
+        wTela.ListTipoConta.SetItemChecked(0, True)
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Dim wConta = Linha("SELECT * FROM tabreg WHERE op1 = 25", "FOLHAnnn")
+        Assert.Equal(341, CInt(wConta("op2")))
+        ' Bank, agency and its digit; account type, account and its digit (the fixed columns of the line).
+        Assert.Equal("341  1234 5|1        56789 0", CStr(wConta("campotxt16")) & "|" & RTrim(CStr(wConta("campotxt24"))))
+        Assert.False(wTela.Visible)
+    End Sub
+    ' 1-6-5: the ten complements are pre-recorded as RESERVADO, so a new one is refused; Alterar
+    ' names one of them.
+    <Fact>
+    Public Sub Complemento_de_verba_alterado_pelo_menu_1_6_5()
+        For Each wCodigo In {"000001", "000002"}
+            Gravar("INSERT INTO tabtab (situacao, tabela, codigo, nome) SELECT 'A', 8, '" & wCodigo & "', 'RESERVADO' WHERE NOT EXISTS (SELECT 1 FROM tabtab WHERE tabela = 8 AND codigo = '" & wCodigo & "')", "tabtab", "folhafix")
+        Next
+        Declara.Frm200x.Menu_Cadastro_Verbas_Complemento.PerformClick()
+        Dim wTela = Declara.FrmTABTABx
+        Using Responder("OK")
+            wTela.Menu_FrmTab_Inclusao.PerformClick()
+        End Using
+        Assert.Contains("RESERVADO", Mensagens.Single())
+        Dim wComplemento = Linha("SELECT * FROM tabtab WHERE tabela = 8 AND codigo = '000002'", "folhafix")
+        wTela.Menu_FrmTab_Alterar.PerformClick()
+        Clicar_na_Lista(Format(CInt(wComplemento("acesso")), "000000"))
+        Assert.Equal("RESERVADO", wTela.txtTAB2.Text)
+        wTela.txtTAB2.Text = "NOTURNO"
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Equal("NOTURNO", Linha("SELECT * FROM tabtab WHERE tabela = 8 AND codigo = '000002'", "folhafix")("nome"))
+        Assert.Equal("RESERVADO", Linha("SELECT * FROM tabtab WHERE tabela = 8 AND codigo = '000001'", "folhafix")("nome"))
+    End Sub
+    ' 1-9-2: a group with the menus chosen in the list of menus (tabtabx 514) is written; a user of
+    ' that group opens those menus and is refused the others (GrupoUsuario_Menu_Liberado). The
+    ' group is then deactivated.
+    <Fact>
+    Public Sub Grupo_de_usuarios_com_seus_menus_pelo_menu_1_9_2()
+        For Each wMenu In {"1-6-1", "1-9-1", "6-1-1"}
+            Gravar("INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '00000" & Mid(wMenu, 5, 1) & "', '" & wMenu & "', '')", "tabtabx", "lannelorx")
+        Next
+        Declara.ELtabtabx_514_Menu = 0
+        Declara.Frm200x.Menu_Cadastro_Usuarios_GrupoUsu.PerformClick()
+        Dim wTela = Declara.FrmGrupoUSUx
+        wTela.Menu_GrupoUSU_INC.PerformClick()
+        wTela.txtNome.Text = "RECURSOS HUMANOS"
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Contains("Menu Liberado", Mensagens.Single())
+        wTela.cmdMenu.PerformClick()
+        Assert.Equal(3, Declara.FrmListx.ListSele.Items.Count)
+        Marcar_e_Confirmar("1-9-1", "6-1-1")
+        Assert.Equal({"1-9-1", "6-1-1"}, wTela.ListMenu.Items.Cast(Of String).ToArray())
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Dim wGrupo = Linha("SELECT * FROM tabgrupousu WHERE nome = 'RECURSOS HUMANOS'", "folhafix")
+        Assert.Equal("1-9-1       6-1-1", RTrim(wGrupo("menu_codigo")))
+
+        Dim wAdministradores = Declara.xRow_gUSU
+        Declara.xRow_gUSU = wGrupo
+        Mensagens.Clear()
+        Using Responder("OK")
+            Declara.Frm200x.Menu_Cadastro_Verbas_Cadastramento.PerformClick()
+        End Using
+        Assert.Contains("NÃO LIBERADA", Mensagens.Single())
+        Assert.False(Declara.FrmVerba0x.Visible)
+        Declara.Frm200x.Menu_Cadastro_Usuarios_Usuarios.PerformClick()
+        Assert.True(Declara.FrmUSUx.Visible)
+        Declara.FrmUSUx.Hide()
+        Declara.xRow_gUSU = wAdministradores
+
+        wTela.Menu_GrupoUSU_DES.PerformClick()
+        Using Responder("OK")
+            Marcar_e_Confirmar(Format(CInt(wGrupo("acesso")), "000000"))
+        End Using
+        Assert.Equal("D", Linha("SELECT * FROM tabgrupousu WHERE nome = 'RECURSOS HUMANOS'", "folhafix")("situacao"))
     End Sub
 End Class

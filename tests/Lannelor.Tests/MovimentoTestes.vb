@@ -292,6 +292,229 @@ Public Class MovimentoTestes
         Call Fechar_Telas()
         Assert.Matches("00000001 +ANA SOUZA +11.222.333/0001-81 +01/2024 a \(em aberto\) +3.000,00 +300,00", wTexto)
     End Sub
+    ' 3-6-1: the taker chosen in FrmList, the value of its invoice typed in FrmFun5 and recorded.
+    <Fact>
+    Public Sub NF_Tomador_3_6_1_valor_gravado()
+        Gravar("INSERT INTO tabtoma (situacao, empresa, cnpj, cnpj_tipo, nome) VALUES ('A', 0, '33444555000166', '1', 'CONSTRUTORA ALFA')", "tabtoma", "folhafix")
+        Call Abrir_Menu_Principal()
+        Declara.Frm200x.Menu_Mov_NF_Tomador_Inclusao_Valor.PerformClick()
+        Declara.FrmListx.ListSele.SetItemChecked(0, True)
+        Call Confirmar_Lista()
+        Dim wTela = Declara.FrmFun5x
+        Assert.True(wTela.Visible)
+        wTela.txtNovo.Text = "1.500,00"
+        Using Responder("OK", "OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Call Fechar_Telas()
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 27", "tabreg", "FOLHAnnn")
+        Assert.Equal({"33444555000166", "150000", "202403"}, {CStr(Declara.xTabREG.Rows(0)("campotxt16")), CStr(Declara.xTabREG.Rows(0)("ref1")), CStr(Declara.xTabREG.Rows(0)("folha"))})
+    End Sub
+    ' 3-6-5: the invoice values of the payroll's takers, printed.
+    <Fact>
+    Public Sub NF_Tomador_3_6_5_listagem()
+        Gravar("INSERT INTO tabtoma (situacao, empresa, cnpj, cnpj_tipo, nome) VALUES ('A', 0, '33444555000166', '1', 'CONSTRUTORA ALFA')", "tabtoma", "folhafix")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, ref1, campotxt16) VALUES (0, 202403, 27, 1, 150000, '33444555000166')", "tabreg", "FOLHAnnn")
+        Call Abrir_Menu_Principal()
+        Declara.Frm200x.Menu_Mov_NF_Tomador_Listagem.PerformClick()
+        Declara.Frm400x.cmdIniciar.PerformClick()
+        Dim wTexto = Imprimir_em_PDF()
+        Call Fechar_Telas()
+        Assert.Matches("03/2024 +33.444.555/0001-66 +CONSTRUTORA ALFA +1.500,00", wTexto)
+    End Sub
+    ' 3-D: without the verba (line 5) Iniciar asks for it; with verba 28, February as the base
+    ' (BRUNO R$ 1.800,00 then, R$ 2.000,00 now: 11,11%) and line 9 (Gravar), BRUNO gets 200,00
+    ' over his February salary and ANA, with no raise, nothing.
+    <Fact>
+    Public Sub Dissidio_3_D_diferenca_gravada()
+        Gravar("INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao) VALUES (202402, 'N', 1, 'L')", "tabfolhas", "FOLHAnnn")
+        For Each wSalario In {({1, 500000}), ({2, 180000})}
+            Gravar("INSERT INTO tabtotal (registro, folha, folhatipo, folhaseq, valor_salario) VALUES (" & wSalario(0) & ", 202402, 'N', 1, " & wSalario(1) & ")", "tabtotal", "FOLHAnnn")
+            Gravar("INSERT INTO tabmov (empresa, situacao, registro, folha, verba, folhatipo, folhaseq, complemento, qtd, valor, lote, origem) VALUES (1, 'A', " & wSalario(0) & ", 202402, 1, 'N', 1, 0, 30, " & wSalario(1) & ", 0, 'C')", "tabmov", "FOLHAnnn")
+        Next
+        Call Abrir_Menu_Principal()
+        Using Responder("Sim")
+            Declara.Frm200x.Menu_Mov_DissidioDiferenca.PerformClick()
+        End Using
+        Dim wTela = Declara.Frm400x
+        Using Responder("OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("Verba do Dissídio (Linha 5)"))
+        Call Clicar(wTela.chk405)
+        Call Teclar(Declara.FrmVerba0x, "TxtVerba", "28")
+        Call Clicar(wTela.chk406)
+        Dim wLista = Declara.FrmListx.ListSele
+        wLista.SetItemChecked(wLista.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.ToString().StartsWith("02/2024")), True)
+        Call Confirmar_Lista()
+        Assert.Equal("2024 - Fevereiro", wTela.lbl406b.Text)
+        Call Clicar(wTela.chk409)
+        Assert.Equal("Gravar a Diferença e Emitir Relatório", wTela.lbl409b.Text)
+        Using Responder("OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Call Fechar_Telas()
+        Assert.Equal(20000L, Verbas(2, "N")(28))
+        Assert.False(Verbas(1, "N").ContainsKey(28))
+    End Sub
+    ' 3-I-3 with no layout yet: the import shows the standard layout (26 columns); the
+    ' registration typed again through line 8, Iniciar records the layout row.
+    <Fact>
+    Public Sub Importacao_3_I_3_layout_gravado()
+        Call Abrir_Menu_Principal()
+        Using Responder("OK")
+            Declara.Frm200x.Menu_Mov_Importar_Layout.PerformClick()
+        End Using
+        Dim wTela = Declara.Frm400x
+        Assert.Equal({"01 a 02", "03 a 04", "05 a 08", "09 a 14", "15 a 18", "19 a 26"}, {wTela.lbl405b.Text, wTela.lbl406b.Text, wTela.lbl407b.Text, wTela.lbl408b.Text, wTela.lbl409b.Text, wTela.lbl410b.Text})
+        Call Clicar(wTela.chk408)
+        Call Teclar(Declara.FrmTextox, "txtTexto", "09 a 14")
+        Assert.Equal("09 a 14", wTela.lbl408b.Text)
+        Using Responder("OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Call Fechar_Telas()
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 31 AND op2 = 1", "tabreg", "FOLHAnnn")
+        Assert.Equal({"0102 0304 0508", "0914 1518 1926"}, {CStr(Declara.xTabREG.Rows(0)("campotxt16")), CStr(Declara.xTabREG.Rows(0)("campotxt24"))})
+    End Sub
+
+    ' 3-I-1: the file chosen in FrmFile (one line: company 1, March 2024, ANA, verba 32, 150,00),
+    ' line 6 Gravação; the listing has no error and the movement is written with lote 33001.
+    <Fact>
+    Public Sub Importacao_3_I_1_movimento_gravado()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, campotxt16, campotxt24) VALUES (0, 31, 1, '0102 0304 0508', '0914 1518 1926')", "tabreg", "FOLHAnnn")
+        Dim wArquivo = IO.Path.Combine(Environment.CurrentDirectory, "movimento.txt")
+        IO.File.WriteAllText(wArquivo, "01032024000001003200015000" & vbCrLf)
+        Call Abrir_Menu_Principal()
+        Declara.Frm200x.Menu_Mov_Importar_Importar.PerformClick()
+        Dim wTela = Declara.Frm400x
+        Call Clicar(wTela.chk405)
+        Declara.FrmFilex.TxtArquivo.Text = wArquivo
+        Declara.FrmFilex.cmdFinal.PerformClick()
+        Assert.Equal(wArquivo, wTela.lbl405b.Text)
+        Call Clicar(wTela.chk406)
+        Using Responder("Sim", "OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Call Fechar_Telas()
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabmov WHERE registro = 1 AND verba = 32", "tabmov", "FOLHAnnn")
+        Assert.Equal({"15000", "33001"}, {CStr(Declara.xTabMOV.Rows(0)("valor")), CStr(Declara.xTabMOV.Rows(0)("lote"))})
+    End Sub
+
+    ' 3-I-2: the imported lotes (33001 and the PIS credit's 201009) erased, a typed one kept.
+    <Fact>
+    Public Sub Importacao_3_I_2_apaga_importados()
+        For Each wLote In {33001, 201009, 0}
+            Gravar("INSERT INTO tabmov (empresa, situacao, registro, folha, verba, folhatipo, folhaseq, complemento, qtd, valor, lote, origem) VALUES (1, 'A', 1, 202403, 32, 'N', 1, 0, 0, 1000, " & wLote & ", 'M')", "tabmov", "FOLHAnnn")
+        Next
+        Call Abrir_Menu_Principal()
+        Using Responder("Sim", "OK")
+            Declara.Frm200x.Menu_Mov_Importar_Cancelar_Ultima.PerformClick()
+        End Using
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabmov", "tabmov", "FOLHAnnn")
+        Assert.Equal({"0"}, Declara.xTabMOV.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("lote"))).ToArray())
+    End Sub
+    ' 3-E-1 and 3-E-2: the file chosen in FrmFile, Gravação; Madis writes the meals (verba 341)
+    ' of each employee, Escala MP the change of cost centre (tabreg 1/11) of its second record
+    ' (each file ends with a trailer record that is not read).
+    <Theory>
+    <InlineData("Madis")>
+    <InlineData("EscalaMP")>
+    Public Sub Importacao_especial_3_E_1_e_3_E_2(wImportacao As String)
+        Dim wArquivo = IO.Path.Combine(Environment.CurrentDirectory, wImportacao & ".txt")
+        If wImportacao = "Madis" Then
+            IO.File.WriteAllText(wArquivo, String.Join("", {"01", "01"}.Select(Function(q) "01" & "0000000000000002" & Space(6) & q & vbCrLf)) & "01" & New String("9"c, 24) & vbCrLf)
+        Else
+            Dim wLinha = Function(r As String) "001" & "01032024" & "0800" & r & "001001" & "01032024" & "31032024" & "001" & "1.01".PadRight(16) & "1.02".PadRight(16) & Space(48) & vbCrLf
+            IO.File.WriteAllText(wArquivo, wLinha("00000001") & wLinha("00000002") & wLinha("00000002"))
+        End If
+        Call Abrir_Menu_Principal()
+        If wImportacao = "Madis" Then Declara.Frm200x.Menu_Mov_ImportarEspecial_MadisRefeitorio.PerformClick() Else Declara.Frm200x.Menu_Mov_ImportarEspecial_EscalaMP.PerformClick()
+        Dim wTela = Declara.Frm400x
+        Call Clicar(wTela.chk405)
+        Declara.FrmFilex.TxtArquivo.Text = wArquivo
+        Declara.FrmFilex.cmdFinal.PerformClick()
+        Call Clicar(wTela.chk406)
+        Using Responder("Sim", "OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Call Fechar_Telas()
+        If wImportacao = "Madis" Then
+            Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabmov WHERE verba = 341", "tabmov", "FOLHAnnn")
+            Assert.Equal({"2", "2"}, {CStr(Declara.xTabMOV.Rows(0)("registro")), CStr(Declara.xTabMOV.Rows(0)("qtd"))})
+        Else
+            Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 1 AND op2 = 11", "tabreg", "FOLHAnnn")
+            Assert.Equal({"2", "20240301", "1.01", "1.02"}, {CStr(Declara.xTabREG.Rows(0)("registro")), CStr(Declara.xTabREG.Rows(0)("data1i")), CStr(Declara.xTabREG.Rows(0)("campotxt16")), CStr(Declara.xTabREG.Rows(0)("campotxt24"))})
+        End If
+    End Sub
+    ' 3-E-3: the file of commissions by CPF chosen in FrmFile (ANA, R$ 123,45), Gravação; the
+    ' commission (verba 15) is written to ANA.
+    <Fact>
+    Public Sub Importacao_especial_3_E_3_comissao_pelo_CPF()
+        Dim wArquivo = IO.Path.Combine(Environment.CurrentDirectory, "comissao.txt")
+        IO.File.WriteAllText(wArquivo, "529.982.247-25 " & Space(3) & "000000012345" & vbCrLf)
+        Call Abrir_Menu_Principal()
+        Declara.Frm200x.Menu_Mov_ImportarEspecial_Comissao.PerformClick()
+        Dim wTela = Declara.Frm400x
+        Call Clicar(wTela.chk405)
+        Declara.FrmFilex.TxtArquivo.Text = wArquivo
+        Declara.FrmFilex.cmdFinal.PerformClick()
+        Call Clicar(wTela.chk406)
+        Using Responder("Sim", "OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Call Fechar_Telas()
+        Assert.Equal(12345L, Verbas(1, "N")(15))
+    End Sub
+    ' 3-E-4 and 3-E-5: the file chosen in FrmFile, Gravação; Ponto Palas (a workbook: ANA with 2
+    ' absences, verba 132, and R$ 50,00 in verba 202) and PontoMais (the company's CNPJ, ANA, 10
+    ' hours of verba 80) write ANA's movement.
+    <Theory>
+    <InlineData("Palas")>
+    <InlineData("PontoMais")>
+    Public Sub Importacao_especial_3_E_4_e_3_E_5(wImportacao As String)
+        Dim wArquivo = IO.Path.Combine(Environment.CurrentDirectory, wImportacao & ".xml")
+        If wImportacao = "Palas" Then
+            IO.File.WriteAllText(wArquivo, "<?xml version=""1.0""?><Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet""><Worksheet ss:Name=""WorkSheet""><Table>" &
+                "<Row ss:Index=""2""><Cell ss:Index=""1""><Data ss:Type=""String"">ANA SOUZA</Data></Cell><Cell ss:Index=""2""><Data ss:Type=""Number"">1</Data></Cell>" &
+                "<Cell ss:Index=""5""><Data ss:Type=""String"">2</Data></Cell><Cell ss:Index=""8""><Data ss:Type=""String"">50,00</Data></Cell></Row></Table></Worksheet></Workbook>")
+        Else
+            IO.File.WriteAllText(wArquivo, "11222333000181" & "000001" & "0080" & "0000001000" & Space(8) & vbCrLf)
+        End If
+        Call Abrir_Menu_Principal()
+        If wImportacao = "Palas" Then Declara.Frm200x.Menu_Mov_ImportarEspecial_PontoPalas2021.PerformClick() Else Declara.Frm200x.Menu_Mov_ImportarEspecial_PontoMais.PerformClick()
+        Dim wTela = Declara.Frm400x
+        Call Clicar(wTela.chk405)
+        Declara.FrmFilex.TxtArquivo.Text = wArquivo
+        Declara.FrmFilex.cmdFinal.PerformClick()
+        Call Clicar(wTela.chk406)
+        Assert.Equal("GRAVAR no Lannelor", wTela.lbl406b.Text)
+        Using Responder("Sim", "OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Call Fechar_Telas()
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabmov WHERE registro = 1 ORDER BY verba", "tabmov", "FOLHAnnn")
+        Dim wMov = String.Join(" ", Declara.xTabMOV.Rows.Cast(Of DataRow).Select(Function(r) r("verba") & ":" & r("qtd") & "/" & r("valor")))
+        Assert.Equal(If(wImportacao = "Palas", "132:2/0 202:0/5000", "80:1000/0"), wMov)
+    End Sub
+
+    ' 3-E-8: the food basket (R$ 132,14, no absence last month) of the employees of union 2 (ANA),
+    ' written in verba 1036 with line 6.
+    <Fact>
+    Public Sub Importacao_especial_3_E_8_cesta_basica()
+        Gravar("UPDATE tabcad SET sindicatow = 2 WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Call Abrir_Menu_Principal()
+        Declara.Frm200x.Menu_Mov_ImportarEspecial_PE_Cesta.PerformClick()
+        Dim wTela = Declara.Frm400x
+        Call Clicar(wTela.chk406)
+        Assert.Equal("Listagem com GRAVAÇÃO", wTela.lbl406b.Text)
+        Using Responder("OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Call Fechar_Telas()
+        Assert.Equal(New Dictionary(Of Integer, Long) From {{1036, 13214}}, Verbas(1, "N"))
+        Assert.Empty(Verbas(2, "N"))
+    End Sub
 End Class
 
 ''' <summary>The steps of the screens the menu opens, as a user does them.</summary>
