@@ -25,7 +25,11 @@ Public Module Cadastro_de_Teste
         Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabclientes WHERE cliente_codigo = 999999", "tabclientes", "lannelorx")
         Declara.xRow_CLI = Declara.xTabCLI.Rows(0)
         ' The company's parameter 2: it uses cost centres.
-        Declara.mPara1(2) = "S"
+        Gravar("UPDATE tabparat SET resposta = 'S' WHERE codigo = 2", "tabparat", "folhafix")
+        ' Parameters 21 and 22: the monthly and weekly hours the company's employees work.
+        Gravar("UPDATE tabparat SET resposta = '220180' WHERE codigo = 21", "tabparat", "folhafix")
+        Gravar("UPDATE tabparat SET resposta = '4436' WHERE codigo = 22", "tabparat", "folhafix")
+        Call SR_Leitura.Leitura_TabParaT(0)
         Declara.ELop = 0
     End Sub
 
