@@ -278,6 +278,9 @@ Partial Public Class Frm400
 
         Select Case True
 
+            '----- Relatórios (menu 6): the terminal's pay slips are a file, ahead of the pay slips below
+            Case Opcao = "RELATO_CONTRACHEQUE_TERMINAL" : Call Gravacao_ContraCheque_Terminal()
+
             '----- Folha, contracheques, listagens e gravações que rodam empresa por empresa
             Case Mid(Opcao, 1, 19) = "RELATO_CONTRACHEQUE", Mid(Opcao, 1, 5) = "CAGED",
                  Opcao = "CALC_ADIANTA_CALCULAR", Opcao = "CALC_ADIANTA_RECIBO", Opcao = "FERIAS_RELATO_LISTA",
@@ -387,6 +390,19 @@ Partial Public Class Frm400
 
             '----- Relatórios (menu 6): the report routines of SR_Imprimir.25 to 27
             Case Opcao = "RELATO_DARF_PIS", Opcao = "RELATO_DARF_SALARIO" : Call Imprimir_Relato_DARF()
+            Case Opcao = "RELATO_GERENCIAL_MAPA_CUSTO" : Call Imprimir_Relato_Mapa_Custo()
+            Case Opcao = "RELATO_PROVISAO_FERIAS", Opcao = "RELATO_PROVISAO_13SAL" : Call Imprimir_Relato_Provisao()
+            Case Opcao = "RELATO_RESUMO_ANUAL" : Call Imprimir_Relato_Resumo_Anual()
+            Case Opcao = "RELATO_CONTACORRENTE_EXTRATO" : Call Imprimir_Relato_ContaCorrente_Extrato()
+            Case Opcao = "RELATO_RECIBO_PENSAO" : Call Imprimir_Relato_Recibo_Pensao()
+            Case Opcao = "LISTAGEM_FUNCIONARIOS_ENDERECOS" : Call Imprimir_Relato_Funcionarios_Enderecos()
+            Case Opcao = "LISTAGEM_FUNCIONARIOS_VT" : Call Imprimir_Relato_Funcionarios_VT()
+            Case Opcao = "LISTAGEM_INS_PER_RISCO" : Call Imprimir_Relato_Ins_Per_Risco()
+            Case Opcao = "LISTAGEM_EVENTUAIS_ADMITIDOS", Opcao = "LISTAGEM_EVENTUAIS_DEMITIDOS", Opcao = "LISTAGEM_EVENTUAIS_TRANSFERIDOS",
+                 Opcao = "LISTAGEM_EVENTUAIS_ADMITIDOS_DEMITIDOS_FERIAS" : Call Imprimir_Relato_Eventuais()
+            Case Opcao = "LISTAGEM_EVENTUAIS_MOVIMENTACAO", Opcao = "LISTAGEM_EVENTUAIS_MOVIMENTACAO_FILIAL_CC_LT" : Call Imprimir_Relato_Movimentacao()
+            Case Opcao = "RELATO_CONTRATO_EXPERIENCIA" : Call Imprimir_Relato_Contratos_Experiencia()
+            Case Opcao = "RELATO_LOG" : Call Imprimir_Relato_LOG()
 
             Case Else
                 ' The jobs of this option have no routine in this version (see the notice).

@@ -252,6 +252,16 @@ Partial Module SR_LOAD
 
         ELop = 0
 
+        ' The active companies, for the all-companies boxes of the jobs (those marked
+        ' 550000000000 in fax are skipped by EvitaDUP_Todas_Empresas).
+        nTabEMP = 2
+        Call Leitura_TabEmpresas(0, "codigo")
+        nTabEMP = 0
+        QtdEmpresas_Ativas = 0
+        For Each wEmpresa As DataRow In xTabEmpresas2.Rows
+            If RTrim(wEmpresa("fax") & "") <> "550000000000" Then QtdEmpresas_Ativas += 1
+        Next
+
         If Frm200_Unload = 0 Then
             Timer1x = 0
             Timer2x = 0
@@ -292,15 +302,6 @@ Partial Module SR_LOAD
             Frm200x.PBar2.Value = 0
             Frm200x.Text = "Lannelor - Menu Principal"
 
-            ' The active companies, for the all-companies boxes of the jobs (those marked
-            ' 550000000000 in fax are skipped by EvitaDUP_Todas_Empresas).
-            nTabEMP = 2
-            Call Leitura_TabEmpresas(0, "codigo")
-            nTabEMP = 0
-            QtdEmpresas_Ativas = 0
-            For Each wEmpresa As DataRow In xTabEmpresas2.Rows
-                If RTrim(wEmpresa("fax") & "") <> "550000000000" Then QtdEmpresas_Ativas += 1
-            Next
 
             ' Opcao still names the screen last used, so its form is cleared here. These checks
             ' must come before Opcao is emptied below. Checks with a short prefix such as

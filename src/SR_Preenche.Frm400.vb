@@ -124,9 +124,11 @@ Partial Module SR_Preenche
             Case "EPI_RELATORIO_FUNCIONARIO"
                 P400_Padrao(True, True, True)
                 P400_Linha(405, "Incluir EPIs já Devolvidos", "SIM")
-            Case "LISTAGEM_EVENTUAIS_MOVIMENTACAO_FILIAL_CC_LT"
+            Case "LISTAGEM_EVENTUAIS_MOVIMENTACAO"
                 P400_Padrao(True, True, True)
                 P400_Linha(405, "Movimentação de", "1 - Funções")
+            Case "LISTAGEM_EVENTUAIS_MOVIMENTACAO_FILIAL_CC_LT"
+                P400_Padrao(True, True, True)
             Case "LISTAGEM_EVENTUAIS_ADMITIDOS"
                 P400_Padrao(True, True, True)
                 P400_Linha(405, "Incluir os Demitidos", "NÃO")
@@ -153,7 +155,7 @@ Partial Module SR_Preenche
                 P400_Linha(405, "Período dos Descontos", "MENSAL")
             Case "RELATO_CONTRATO_EXPERIENCIA"
                 P400_Padrao(True, True, True)
-                P400_Linha(405, "Apenas os Contratos que Vencem no Período", "NÃO")
+                P400_Linha(405, "Apenas os que Vencem no Período", "NÃO")
             Case "RELATO_FICHAREGISTRO"
                 P400_Padrao(True, True, False)
                 P400_Linha(405, "Imprimir a Foto", "NÃO")
@@ -251,6 +253,40 @@ Partial Module SR_Preenche
             Case "RELATO_FF"
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Ano", Mid(FolhaUSU_DataF, 1, 4))
+            Case "LISTAGEM_INS_PER_RISCO"
+                P400_Padrao(True, True, False)
+                P400_Linha(405, "Insalubridade", "SIM") : Frm400x.chk405.Checked = True
+                P400_Linha(406, "Periculosidade", "SIM") : Frm400x.chk406.Checked = True
+                P400_Linha(407, "Risco de Vida", "SIM") : Frm400x.chk407.Checked = True
+            Case "RELATO_LOG"
+                P400_Padrao(False, False, True)
+                P400_Linha(405, "Espaço entre as Linhas", "0 - SEM ESPAÇO entre as Linhas")
+                P400_Linha(406, "Usuários", "TODOS")
+                P400_Linha(408, "Folhas", "TODAS")
+            Case "RELATO_GERENCIAL_MAPA_CUSTO"
+                P400_Padrao(True, False, False)
+            Case "RELATO_CONTACORRENTE_EXTRATO"
+                P400_Padrao(True, True, False)
+            Case "RELATO_PROVISAO_FERIAS", "RELATO_PROVISAO_13SAL"
+                P400_Padrao(True, True, False)
+                P400_Linha(406, "Apenas os Totais", "Imprimir Linhas dos Funcionários")
+                P400_Linha(407, "Nome dos Funcionários", "Sim - Mostrar o Nome dos Funcionários")
+                If Opcao = "RELATO_PROVISAO_FERIAS" Then P400_Linha(408, "Afastados há mais de 6 Meses", "NAO - Afastado com mais de 6 meses NÃO é incluido")
+            Case "RELATO_RESUMO_ANUAL"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Ano", Mid(FolhaUSU_DataF, 1, 4))
+                P400_Linha(406, "Tipo de Folha", "TODOS")
+                P400_Linha(407, "Por Centro de Custo", "NÃO")
+            Case "RELATO_RECIBO_PENSAO"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Pensionista", "TODOS")
+                P400_Linha(406, "Imprimir o Recibo", "NÃO")
+                P400_Linha(407, "Dados Bancários", "NÃO")
+            Case "RELATO_CONTRACHEQUE_TERMINAL"
+                P400_Padrao(True, True, False)
+                P400_Linha(405, "Banco", "999 - TODOS os Bancos")
+                P400_Linha(406, "Data da Disponibilidade", Hoje_com_Barras)
+                P400_Linha(407, "Número da Remessa", "1")
             Case "RELATO_FORMULARIO_ETIQUETA_CARTAOPONTO", "RELATO_FORMULARIO_ETIQUETA_ESPECIAL", "RELATO_FORMULARIO_ETIQUETA_CTPS_AVISOPREVIO",
                  "RELATO_FORMULARIO_ETIQUETA_CTPS_GORJETA", "RELATO_FORMULARIO_ETIQUETA_CTPS_FERIAS", "RELATO_FORMULARIO_ETIQUETA_CTPS_SALARIO"
                 P400_Padrao(True, True, False)

@@ -80,6 +80,8 @@ Partial Module sr_Diversos
 
         mParaForm(333) = ""
         ELselREG = 0
+        ' The lists chosen in the lines (cost centres, branches, workplaces, links) start empty too.
+        ELselCC = 0 : ELselFilial = 0 : ELselLT = 0 : ELselVINC = 0
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub

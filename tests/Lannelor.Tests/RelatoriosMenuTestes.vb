@@ -13,14 +13,6 @@ Public Module Relatorios_de_Teste
         End Using
     End Sub
 
-    ''' <summary>The main menu behind the checks, with the payroll month on its label (what the login
-    ''' leaves on it; the titles of the reports take it).</summary>
-    Public Function Menu() As Frm200
-        Dim wMenu = Abrir_Menu_Principal()
-        Call SR_Preenche.Preenche_LBLFOLHA()
-        Return wMenu
-    End Function
-
     ''' <summary>The menu item, then Frm400's Iniciar (after wLinhas fills lines); the PDF's text.</summary>
     Public Function Relatorio(wItem As System.Windows.Forms.MenuItem, Optional wLinhas As Action = Nothing) As String
         Using Responder("OK", "OK", "OK")
@@ -65,9 +57,7 @@ Public Module Relatorios_de_Teste
     ''' <summary>A typed line of Frm400 (FrmTexto), confirmed with Enter.</summary>
     Public Sub Digitar_Linha(wCaixa As System.Windows.Forms.CheckBox, wValor As String, wRotulo As System.Windows.Forms.Label)
         Clicar(wCaixa)
-        Declara.FrmTextox.txtTexto.Text = wValor
-        Tecla(Declara.FrmTextox, "txtTexto", ChrW(13))
-        Esperar_Tela()
+        Digitar(wValor)
         Assert.Equal(wValor, wRotulo.Text)
     End Sub
 End Module
@@ -86,7 +76,7 @@ Public Class RelatoriosMenuTestes
 
     <Fact>
     Public Sub Folha_de_Pagamento_pelo_menu()
-        Dim wMenu = Menu()
+        Dim wMenu = Abrir_Menu_Principal()
         Dim wTexto = Relatorio(wMenu.Menu_Relatorios_FolhaMes_Folha)
         For Each wEsperado In {"FOLHA DE PAGAMENTO", "ANA SOUZA", "BRUNO LIMA", "CARLOS NUNES", "GERENTE", "PADEIRO", "5.000,00", "4.146,04", "1.962,52", "Vínculos", "TODOS"}
             Assert.Contains(wEsperado, wTexto)
@@ -97,7 +87,7 @@ Public Class RelatoriosMenuTestes
     ' Line 1 (classificação) of the Folha: by função and name, CARLOS (no função) comes first.
     <Fact>
     Public Sub Folha_classificada_pela_linha_1()
-        Dim wMenu = Menu()
+        Dim wMenu = Abrir_Menu_Principal()
         Dim wTexto = Relatorio(wMenu.Menu_Relatorios_FolhaMes_Folha, Sub()
                                                                        Clicar(Declara.Frm400x.chk401)
                                                                        Escolher_na_Lista("21")
@@ -112,7 +102,7 @@ Public Class RelatoriosMenuTestes
     <Fact>
     Public Sub Listagem_Simples_com_a_situacao_escolhida()
         Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20240220' WHERE registro = 3", "tabcad", "FOLHAnnn")
-        Dim wMenu = Menu()
+        Dim wMenu = Abrir_Menu_Principal()
         Dim wTexto = Relatorio(wMenu.Menu_Relatorios_ListaFuncionario)
         Assert.DoesNotContain("CARLOS NUNES", wTexto)
         Call SR_LOAD.Load_Frm200() ' back to the main menu
@@ -132,7 +122,7 @@ Public Class RelatoriosMenuTestes
     <Fact>
     Public Sub Frm400_todas_as_empresas_PDF_e_ajuda()
         Gravar("INSERT INTO tabempresas (codigo, razaosocial, nomefantasia, folhaatual, folhatipo, folhaseq) VALUES (2, 'CONFEITARIA DOIS LTDA', 'CONFEITARIA', 202403, 'N', 1)", "tabempresas", "folhafix")
-        Dim wMenu = Menu()
+        Dim wMenu = Abrir_Menu_Principal()
         Using Responder("OK", "OK", "OK")
             wMenu.Menu_Relatorios_FolhaMes_Resumo.PerformClick()
         End Using
@@ -146,7 +136,7 @@ Public Class RelatoriosMenuTestes
 
     <Fact>
     Public Sub Liquidos_pelo_menu_por_banco()
-        Dim wMenu = Menu()
+        Dim wMenu = Abrir_Menu_Principal()
         Dim wTexto = Relatorio(wMenu.Menu_Relatorios_FolhaMes_Liquido)
         For Each wEsperado In {"ANA SOUZA", "BRUNO LIMA", "CARLOS NUNES", "4.146,04", "1.962,52"}
             Assert.Contains(wEsperado, wTexto)
@@ -161,7 +151,7 @@ Public Class RelatoriosMenuTestes
 
     <Fact>
     Public Sub N_Verbas_pelo_menu()
-        Dim wMenu = Menu()
+        Dim wMenu = Abrir_Menu_Principal()
         Dim wTexto = Relatorio(wMenu.Menu_Relatorios_FolhaMes_nVerba, Sub() Digitar_Linha(Declara.Frm400x.chk410, "0101 0120", Declara.Frm400x.lbl410b))
         For Each wEsperado In {"0101 0120", "ANA SOUZA", "BRUNO LIMA", "518,81", "335,15", "170,81"}
             Assert.Contains(wEsperado, wTexto)
@@ -171,7 +161,7 @@ Public Class RelatoriosMenuTestes
 
     <Fact>
     Public Sub Ficha_Financeira_pelo_menu()
-        Dim wMenu = Menu()
+        Dim wMenu = Abrir_Menu_Principal()
         Dim wTexto = Relatorio(wMenu.Menu_Relatorios_FF, Sub() Um_Funcionario(1))
         For Each wEsperado In {"FICHA FINANCEIRA - ANO: 2024", "ANA SOUZA", "5.000,00", "518,81"}
             Assert.Contains(wEsperado, wTexto)
@@ -182,7 +172,7 @@ Public Class RelatoriosMenuTestes
     ' 6-1-3 with line 10 (Modelo 2016): each slip drawn and sent to the printer; CARLOS has no função.
     <Fact>
     Public Sub Contracheques_modelo_2016_pelo_menu()
-        Dim wMenu = Menu()
+        Dim wMenu = Abrir_Menu_Principal()
         Dim wTexto = PDF_Impresso(Sub()
                                       Using Responder("OK", "OK", "OK")
                                           wMenu.Menu_Relatorios_FolhaMes_ContraCheque.PerformClick()
@@ -199,7 +189,7 @@ Public Class RelatoriosMenuTestes
     ' 6-F-E-P for CARLOS, with no função and no cost centre.
     <Fact>
     Public Sub Etiqueta_Cartao_de_Ponto_pelo_menu()
-        Dim wMenu = Menu()
+        Dim wMenu = Abrir_Menu_Principal()
         Dim wTexto = Relatorio(wMenu.Menu_Relatorios_Etiquetas_CartaoPonto, Sub() Um_Funcionario(3))
         For Each wEsperado In {"000003 - CARLOS NUNES", "Funçao:", "CentroCusto:", "01/03/2024 até 31/03/2024"}
             Assert.Contains(wEsperado, wTexto)
@@ -214,7 +204,7 @@ Public Class RelatoriosMenuTestes
         Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20240315' WHERE registro = 2", "tabcad", "FOLHAnnn")
         Gravar("INSERT INTO tabmov (situacao, registro, folha, folhatipo, folhaseq, verba, qtd, valor) VALUES ('A', 2, 202403, 'R', 1, 61, 30, 200000)", "tabmov", "FOLHAnnn")
         Gravar("INSERT INTO tabmov (situacao, registro, folha, folhatipo, folhaseq, verba, qtd, valor) VALUES ('A', 2, 202403, 'R', 1, 69, 3, 20000)", "tabmov", "FOLHAnnn")
-        Dim wMenu = Menu()
+        Dim wMenu = Abrir_Menu_Principal()
         Dim wTexto = PDF_Impresso(Sub()
                                       Using Responder("OK", "OK", "OK")
                                           wMenu.Menu_Relatorios_Etiquetas_CTPS_AvisoPrevio.PerformClick()
@@ -230,7 +220,7 @@ Public Class RelatoriosMenuTestes
 
     <Fact>
     Public Sub Memoria_de_Calculo_pelo_menu()
-        Dim wMenu = Menu()
+        Dim wMenu = Abrir_Menu_Principal()
         Dim wTexto = Relatorio(wMenu.Menu_Relatorios_MEMORIA, Sub() Um_Funcionario(2))
         For Each wEsperado In {"MEMÓRIA DE CÁLCULO", "BRUNO LIMA", "1.933,33", "170,66"}
             Assert.Contains(wEsperado, wTexto)

@@ -15,7 +15,7 @@ Public Class RelatoriosNovosTestes
         Gravar("UPDATE tabempresas SET pis = 100, ddd = '11', telefone = '33334444'", "tabempresas", "folhafix")
         Call SR_Leitura.Leitura_TabEmpresas(1, "codigo")
         Declara.xRow_EMP = Declara.xTabEmpresas.Rows(0)
-        Dim wMenu = Menu()
+        Dim wMenu = Abrir_Menu_Principal()
         Dim wTexto = Relatorio(wMenu.Menu_Relatorios_FolhaMes_DARF_PIS)
         For Each wEsperado In {"8301", "11.222.333/0001-81", "25/04/2024", "8.633,33", "86,33", "CARLOS NUNES"}
             Assert.Contains(wEsperado, wTexto)
@@ -26,6 +26,239 @@ Public Class RelatoriosNovosTestes
             Assert.Contains(wEsperado, wTexto)
         Next
         Assert.DoesNotContain("BRUNO LIMA", wTexto)
+        Fechar_Telas()
+    End Sub
+    ' FPAS 20% + RAT 2% (200) = 22% of each INSS base: 1.100,00 + 469,33 + 330,00; FGTS 8% of the
+    ' FGTS bases: 400,00 + 170,66 + 120,00; proventos 8.633,33; cost 11.223,32.
+    <Fact>
+    Public Sub Mapa_de_Custo_pelo_menu()
+        Gravar("UPDATE tabempresas SET gps_fpasper = 2000, risco = 200, fap_codigo = 10000", "tabempresas", "folhafix")
+        Call SR_Leitura.Leitura_TabEmpresas(1, "codigo")
+        Declara.xRow_EMP = Declara.xTabEmpresas.Rows(0)
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_FolhaMes_Gerenciais_Mapa01)
+        For Each wEsperado In {"MAPA DE CUSTO DA FOLHA", "SEM CENTRO DE CUSTO", "8.633,33", "1.899,33", "690,66", "11.223,32", "22,00%"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
+
+    ' At 31/03/2024: BRUNO (since 01/08/2023, 2.000,00) 8 avos of vacation 1.333,33 + a third
+    ' 444,44, FGTS 142,22; ANA (since 06/01/2020, 5.000,00, no vacation taken) four whole
+    ' periods (120 days) and 3 avos: 21.250,00. 13th: 3 avos each, 500,00, 1.250,00 and 375,00.
+    <Fact>
+    Public Sub Provisoes_de_Ferias_e_13_pelo_menu()
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_Provisao_Ferias)
+        For Each wEsperado In {"PROVISÃO DE FÉRIAS EM 31/03/2024", "BRUNO LIMA", "1.333,33", "444,44", "142,22", "21.250,00", "7.083,33"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Call SR_LOAD.Load_Frm200()
+        wTexto = Relatorio(wMenu.Menu_Relatorios_Provisao13)
+        For Each wEsperado In {"PROVISÃO DO 13o. SALÁRIO", "500,00", "1.250,00", "375,00", "2.125,00"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
+
+    <Fact>
+    Public Sub Resumo_Anual_pelo_menu()
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_Eventuais_ResumoAnual)
+        For Each wEsperado In {"RESUMO ANUAL - ANO: 2024", "0001-SALARIO", "6.500,00", "0101-INSS", "803,44", "TOTAL DOS PROVENTOS", "8.633,33", "LIQUIDO", "7.494,74"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
+
+    ' A loan to ANA of 5 x 1.000,00 from 02/2024 (verba 17, a loan verba: indicator 18), discounted
+    ' in 02/2024 and 03/2024: 3.000,00 left.
+    <Fact>
+    Public Sub Extrato_da_Conta_Corrente_pelo_menu()
+        Gravar("INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, receita, indicadort, situacao, formula, verbasbase) VALUES (17, 'EMPRESTIMO INTERNO', 'EMPRESTIMO', '-', 'V', 'NNNNN', 'NNNNNNNNNN', 'NNNNNNNNNNNNNNNNNSN', 'A', '*', '*')", "tabverba", "folhafix")
+        Gravar("INSERT INTO tabfix (situacao, registro, verba, valor, qtd, folhai, folhaf) VALUES ('A', 1, 17, 100000, 5, 202402, 202406)", "tabfix", "FOLHAnnn")
+        Gravar("INSERT INTO tabmov (situacao, registro, folha, folhatipo, folhaseq, verba, qtd, valor) VALUES ('A', 1, 202402, 'N', 1, 17, 0, 100000)", "tabmov", "FOLHAnnn")
+        Gravar("INSERT INTO tabmov (situacao, registro, folha, folhatipo, folhaseq, verba, qtd, valor) VALUES ('A', 1, 202403, 'N', 1, 17, 0, 100000)", "tabmov", "FOLHAnnn")
+        Call SR_Preenche.Preenche_Matriz_TabVERBA()
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_FolhaMes_Outros_ContaCorrente_Extrato)
+        For Each wEsperado In {"EXTRATO DA CONTA CORRENTE", "ANA SOUZA", "0017-EMPRESTIMO", "5.000,00", "4.000,00", "3.000,00", "Empréstimos Listados: 1"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
+
+    ' BRUNO's pension to MARIA (his first active pension, so verba 281) of 300,00, printed as a
+    ' receipt (line 6) with her bank (line 7).
+    <Fact>
+    Public Sub Recibo_de_Pensionista_pelo_menu()
+        Gravar("INSERT INTO tabpensao (registro, pensionista_codigo, nome, cpf, datainicial, datafinal, formula, banco, agencia, conta) VALUES (2, 1, 'MARIA LIMA', '52998224725', '20230101', '0', 1, '104', '0001', '12345-6')", "tabpensao", "FOLHAnnn")
+        Gravar("INSERT INTO tabmov (situacao, registro, folha, folhatipo, folhaseq, verba, qtd, valor) VALUES ('A', 2, 202403, 'N', 1, 281, 0, 30000)", "tabmov", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_FolhaMes_ReciboPensionista, Sub()
+                                                                                      Clicar(Declara.Frm400x.chk406)
+                                                                                      Clicar(Declara.Frm400x.chk407)
+                                                                                  End Sub)
+        For Each wEsperado In {"RECIBO DE PENSÃO ALIMENTÍCIA", "MARIA LIMA, CPF 529.982.247-25, recebi de PADARIA EXEMPLO LTDA a importância de R$ 300,00", "000002 - BRUNO LIMA", "MARIA LIMA", "Conta: 12345-6"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
+
+    ' 6-1-T with the default lines (all banks, today, remittance 1): the terminal's file with the
+    ' company, the three slips and their verbas, and the trailer; the listing shown.
+    <Fact>
+    Public Sub Contracheque_Terminal_grava_o_arquivo()
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_FolhaMes_ContraCheque_Terminal)
+        Assert.Contains("Contracheques Gravados: 3", wTexto)
+        Dim wArquivo = "C:\Lannelor\ARQUIVOS\BANCOS\CONTRACHEQUE_TERMINAL_0001_999_000001.TXT"
+        Dim wLinhas = IO.File.ReadAllLines(wArquivo)
+        Assert.StartsWith("011222333000181PADARIA EXEMPLO LTDA", wLinhas(0))
+        Assert.Contains(wLinhas, Function(l) l.StartsWith("15299822472500000001ANA SOUZA") And l.Contains("341") And l.EndsWith("000000000414604"))
+        Assert.Contains(wLinhas, Function(l) l.StartsWith("20120IRRF") And l.EndsWith("-000000000033515"))
+        Assert.Equal("9000003", Mid(wLinhas.Last(), 1, 7))
+        Assert.EndsWith("000000000749474", wLinhas.Last())
+        Fechar_Telas()
+    End Sub
+    ' ANA's address (tabreg 1/61, the fixed columns of the address screen).
+    <Fact>
+    Public Sub Enderecos_dos_Funcionarios_pelo_menu()
+        Dim wEndereco = "RUA DAS FLORES".PadRight(40) & "100".PadRight(6) & "APTO 12".PadRight(20) & "000000000000" & "01001000" & "SP" & "11" & "33334444" & "999998888" & "ana@exemplo.com"
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, comentario) VALUES (1, 1, 61, '20200106', '" & wEndereco & "')", "tabreg", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_Cadastros_Enderecos)
+        For Each wEsperado In {"ANA SOUZA", "RUA DAS FLORES, 100 - APTO 12", "CEP: 01001-000", "1133334444", "ana@exemplo.com", "BRUNO LIMA", "Total de Funcionários: 3"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
+
+    ' BRUNO's 2 fares a day of voucher A1 at 5,50 (tabreg 145 of the company): 11,00 a day.
+    <Fact>
+    Public Sub Vale_Transporte_dos_Funcionarios_pelo_menu()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f, campotxt16, ref1) VALUES (2, 1, 145, '20240101', '0', 'A1', 2)", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f, campotxt16, ref1) VALUES (0, 145, 0, '20240101', '0', 'A1', 550)", "tabreg", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_Cadastros_VT)
+        For Each wEsperado In {"BRUNO LIMA", "A1=2", "11,00", "Funcionários com Vale-Transporte: 1"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Assert.DoesNotContain("ANA SOUZA", wTexto)
+        Fechar_Telas()
+    End Sub
+
+    ' CARLOS has 20% of insalubridade; BRUNO a risco de vida of 200,00, paid in the month (verba 32).
+    <Fact>
+    Public Sub Insalubridade_Periculosidade_Risco_pelo_menu()
+        Gravar("UPDATE tabcad SET insalubridadew = 20 WHERE registro = 3", "tabcad", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET riscovidaw = 20000 WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_ListaSituacoes)
+        For Each wEsperado In {"INSALUBRIDADE", "CARLOS NUNES", "20%", "RISCO DE VIDA", "BRUNO LIMA", "PADEIRO", "200,00", "Funcionários com PERICULOSIDADE: 0"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
+
+    ' 6-E-1 on the period typed in line 4 (a wrong date first, refused, then the right one):
+    ' admitted from 01/01/2022 to 31/03/2024, CARLOS and BRUNO.
+    <Fact>
+    Public Sub Admitidos_no_periodo_digitado_na_linha_4()
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_Eventuais_Admitidos_na_Folha, Sub()
+                                                                                        Clicar(Declara.Frm400x.chk404)
+                                                                                        Using Responder("OK")
+                                                                                            Declara.FrmData2x.txtData2_DataI.Text = "31022022"
+                                                                                            Tecla(Declara.FrmData2x, "txtData2_DataI", ChrW(13))
+                                                                                        End Using
+                                                                                        Declara.FrmData2x.txtData2_DataI.Text = "01012022"
+                                                                                        Tecla(Declara.FrmData2x, "txtData2_DataI", ChrW(13))
+                                                                                        Declara.FrmData2x.txtData2_DataF.Text = "31032024"
+                                                                                        Tecla(Declara.FrmData2x, "txtData2_DataF", ChrW(13))
+                                                                                    End Sub)
+        Assert.Contains(Mensagens, Function(m) m.Contains("Data Inicial"))
+        For Each wEsperado In {"FUNCIONÁRIOS ADMITIDOS NO PERÍODO 01/01/2022 a 31/03/2024", "CARLOS NUNES", "Admissão 01/03/2022", "BRUNO LIMA", "PADEIRO", "Quantidade: 2"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Assert.DoesNotContain("ANA SOUZA", wTexto)
+        Fechar_Telas()
+    End Sub
+
+    ' CARLOS dismissed on 15/03/2024 (reason 2), BRUNO on vacation 18 to 27/03, ANA away since 05/03.
+    <Fact>
+    Public Sub Demitidos_e_Admitidos_Demitidos_Ferias_pelo_menu()
+        Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20240315', motivodemissao = 2 WHERE registro = 3", "tabcad", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f, data2i, data2f) VALUES (2, 3, 1, '20240318', '20240327', '20230801', '20240731')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f, comentario) VALUES (1, 6, 1, '20240305', '0', 'LICENCA')", "tabreg", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_Eventuais_Demitidos_na_Folha)
+        For Each wEsperado In {"FUNCIONÁRIOS DEMITIDOS", "CARLOS NUNES", "Demissão 15/03/2024", "Motivo 2", "Quantidade: 1"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Call SR_LOAD.Load_Frm200()
+        wTexto = Relatorio(wMenu.Menu_Relatorios_Eventuais_Admitidos_Demitidos_Ferias_na_Folha)
+        For Each wEsperado In {"DEMITIDOS", "FÉRIAS", "18/03/2024 a 27/03/2024", "AFASTAMENTOS", "05/03/2024 a (sem retorno)", "LICENCA"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
+
+    ' CARLOS transferred on 10/03/2024 to company 2, where he is registration 7.
+    <Fact>
+    Public Sub Transferidos_pelo_menu()
+        Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20240310', motivodemissao = 31, datatransf = '20240310', empresatransf = 2, registrotransf = 7 WHERE registro = 3", "tabcad", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_Eventuais_Transferidos)
+        Assert.Contains("Transferido em 10/03/2024 PARA Empresa 2, Registro 7", wTexto)
+        Assert.DoesNotContain("ANA SOUZA", wTexto)
+        Fechar_Telas()
+    End Sub
+
+    ' BRUNO from GERENTE to PADEIRO on 10/03/2024 (6-E-8, functions); ANA from cost centre 001 to
+    ' 002 and to workplace 5 (6-E-9).
+    <Fact>
+    Public Sub Movimentacao_pelo_menu()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, ref1, ref2) VALUES (2, 1, 1, '20240310', 1, 2)", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, campotxt16, campotxt24) VALUES (1, 1, 11, '20240312', '001', '002')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, ref1, ref2) VALUES (1, 1, 21, '20240312', 0, 5)", "tabreg", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_Eventuais_Movimentacao)
+        For Each wEsperado In {"FUNÇÕES", "BRUNO LIMA", "10/03/2024", "1 - GERENTE", "2 - PADEIRO"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Call SR_LOAD.Load_Frm200()
+        wTexto = Relatorio(wMenu.Menu_Relatorios_Eventuais_Movimentacao_Filial_CC_LT)
+        For Each wEsperado In {"CENTROS DE CUSTO", "ANA SOUZA", "001", "002", "LOCAIS DE TRABALHO"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Assert.DoesNotContain("GERENTE", wTexto)
+        Fechar_Telas()
+    End Sub
+
+    ' BRUNO's contract ended in 2023; CARLOS's extension ends on 20/03/2024, in this payroll.
+    <Fact>
+    Public Sub Contratos_de_Experiencia_pelo_menu()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f, data2i, data2f, ref1) VALUES (2, 1, 167, '20230801', '20230914', '20230915', '20231029', 45)", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f, data2i, data2f, ref1) VALUES (3, 1, 167, '20240120', '20240219', '20240220', '20240320', 30)", "tabreg", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_Eventuais_ContratoExperiencia)
+        For Each wEsperado In {"BRUNO LIMA", "01/08/2023 a 14/09/2023", "ENCERRADO", "CARLOS NUNES", "20/02/2024 a 20/03/2024", "VENCE NESTA FOLHA", "Contratos Listados: 2"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
+
+    <Fact>
+    Public Sub LOG_da_utilizacao_pelo_menu()
+        Gravar("INSERT INTO tablog (datausu, horausu, usuario, registro, folha, menu, historico) VALUES ('20240315', '1030', 1, 2, 202403, '2-7-1', 'ADVERTENCIA INFORMADA')", "tablog", "FOLHAnnn")
+        Gravar("INSERT INTO tablog (datausu, horausu, usuario, registro, folha, menu, historico) VALUES ('20240415', '0900', 1, 1, 202404, '5-2', 'FORA DO PERIODO')", "tablog", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_LOG)
+        For Each wEsperado In {"15/03/2024 10:30", "ADMIN", "2-7-1", "ADVERTENCIA INFORMADA", "Registros do LOG: 1"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Assert.DoesNotContain("FORA DO PERIODO", wTexto)
         Fechar_Telas()
     End Sub
 End Class

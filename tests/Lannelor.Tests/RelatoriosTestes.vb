@@ -39,7 +39,7 @@ Public Class RelatoriosTestes
         Gravar("UPDATE tabempresas SET risco = 200, fap_codigo = 10000, gps_fpasper = 2000", "tabempresas", "folhafix")
         Call SR_Leitura.Leitura_TabEmpresas(1, "codigo")
         Declara.xRow_EMP = Declara.xTabEmpresas.Rows(0)
-        Dim wMenu = Menu()
+        Dim wMenu = Abrir_Menu_Principal()
         Dim wTexto As String = Relatorio(wMenu.Menu_Relatorios_FolhaMes_Resumo)
         ' Totals by verba of the two employees: earnings 5.000,00 + 1.933,33 + 200,00, INSS
         ' 518,81 + 170,81, IRRF 335,15, net 4.146,04 + 1.962,52; RAT 2% of 7.133,33 = 142,66;
