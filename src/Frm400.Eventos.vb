@@ -403,6 +403,11 @@ Partial Public Class Frm400
             Case Opcao = "LISTAGEM_EVENTUAIS_MOVIMENTACAO", Opcao = "LISTAGEM_EVENTUAIS_MOVIMENTACAO_FILIAL_CC_LT" : Call Imprimir_Relato_Movimentacao()
             Case Opcao = "RELATO_CONTRATO_EXPERIENCIA" : Call Imprimir_Relato_Contratos_Experiencia()
             Case Opcao = "RELATO_LOG" : Call Imprimir_Relato_LOG()
+            Case Opcao = "RELATO_FORMULARIO_NIS", Opcao = "RELATO_FORMULARIO_DEPENDENTES_IRRF", Opcao = "RELATO_FORMULARIO_SALARIOFAMILIA",
+                 Opcao = "RELATO_FORMULARIO_VALETRANSPORTE" : Call Imprimir_Relato_Formularios()
+            Case Opcao = "RELATO_FORMULARIO_FICHAAPONTAMENTO" : Call Imprimir_Relato_Ficha_Apontamento()
+            Case Opcao = "RELATO_FORMULARIO_ETIQUETA_CTPS_SALARIO" : Call Imprimir_Etiqueta_CTPS_Salario()
+            Case Opcao = "RELATO_FICHAREGISTRO" : Call Imprimir_Relato_FichaRegistro()
 
             Case Else
                 ' The jobs of this option have no routine in this version (see the notice).

@@ -263,6 +263,17 @@ Partial Module SR_Preenche
                 P400_Linha(405, "Espaço entre as Linhas", "0 - SEM ESPAÇO entre as Linhas")
                 P400_Linha(406, "Usuários", "TODOS")
                 P400_Linha(408, "Folhas", "TODAS")
+            Case "RELATO_FORMULARIO_NIS"
+                P400_Padrao(True, True, False)
+                P400_Linha(407, "Certidão Civil - Linha 1", "")
+                P400_Linha(408, "Certidão Civil - Linha 2", "")
+            Case "RELATO_FORMULARIO_DEPENDENTES_IRRF", "RELATO_FORMULARIO_SALARIOFAMILIA", "RELATO_FORMULARIO_VALETRANSPORTE"
+                P400_Padrao(True, True, False)
+            Case "RELATO_FORMULARIO_FICHAAPONTAMENTO"
+                P400_Padrao(True, True, False)
+                P400_Linha(405, "Período", FolhaUSU_DataI_Barras & "  a  " & FolhaUSU_DataF_Barras)
+                P400_Linha(406, "Marcar os Domingos", "NÃO")
+                P400_Linha(407, "Coluna de Hora Extra", "NÃO")
             Case "RELATO_GERENCIAL_MAPA_CUSTO"
                 P400_Padrao(True, False, False)
             Case "RELATO_CONTACORRENTE_EXTRATO"

@@ -261,4 +261,67 @@ Public Class RelatoriosNovosTestes
         Assert.DoesNotContain("FORA DO PERIODO", wTexto)
         Fechar_Telas()
     End Sub
+    ' BRUNO's son JOAO, a dependent for the IRRF and the salário-família: the IRRF declaration and
+    ' the salário-família statement, each for BRUNO (line 2), with his signature.
+    <Fact>
+    Public Sub Declaracao_de_Dependentes_e_Termo_do_Salario_Familia_pelo_menu()
+        Gravar("INSERT INTO tabdep (situacao, registro, nome, datanasc, relacao, descir, descsf, cpf) VALUES ('A', 2, 'JOAO LIMA', '20150510', 21, 'S', 'S', '11144477735')", "tabdep", "FOLHAnnn")
+        Gravar("INSERT INTO tabdep (situacao, registro, nome, datanasc, relacao, descir, descsf, cpf) VALUES ('A', 2, 'RITA LIMA', '19950101', 11, 'N', 'N', '')", "tabdep", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_Formularios_DeclaracaoDependentesIRRF, Sub() Um_Funcionario(2))
+        For Each wEsperado In {"DECLARAÇÃO DE DEPENDENTES", "000002 - BRUNO LIMA", "JOAO LIMA", "10/05/2015", "FILHO(A) OU ENTEADO(A)", "Assinatura do Funcionário: BRUNO LIMA"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Assert.DoesNotContain("RITA LIMA", wTexto)
+        Assert.DoesNotContain("ANA SOUZA", wTexto)
+        Call SR_LOAD.Load_Frm200()
+        wTexto = Relatorio(wMenu.Menu_Relatorios_Formularios_SalarioFamilia_TermoResponsabilidade, Sub() Um_Funcionario(2))
+        For Each wEsperado In {"TERMO DE RESPONSABILIDADE - SALÁRIO-FAMÍLIA", "JOAO LIMA"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
+
+    ' A line a day of March 2024 for ANA, Sundays marked (line 6).
+    <Fact>
+    Public Sub Ficha_de_Apontamento_pelo_menu()
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_Formularios_FichaApontamento, Sub()
+                                                                                         Um_Funcionario(1)
+                                                                                         Clicar(Declara.Frm400x.chk406)
+                                                                                     End Sub)
+        For Each wEsperado In {"FICHA DE APONTAMENTO DE PRESENÇA", "01/03/2024 a 31/03/2024", "ANA SOUZA", "01/03 SEX", "30/03 SAB", "31/03 DOM", "DESCANSO SEMANAL"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
+
+    ' ANA's raise to 5.000,00 on 01/03/2024 (tabreg 5), on her CTPS label.
+    <Fact>
+    Public Sub Etiqueta_CTPS_Salario_pelo_menu()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, ref1, ref2, motivo) VALUES (1, 5, 1, '11110101', 0, 450000, 0)", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, ref1, ref2, motivo) VALUES (1, 5, 1, '20240301', 450000, 500000, 1)", "tabreg", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_Etiquetas_CartaoPonto_Salario, Sub() Um_Funcionario(1))
+        For Each wEsperado In {"000001 - ANA SOUZA", "ALTERAÇÃO DE SALÁRIO", "Salário na admissão em 06/01/2020: R$ 4.500,00", "A partir de 01/03/2024: R$ 5.000,00"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
+
+    ' 6-R for ANA with her salary history (line 6).
+    <Fact>
+    Public Sub Ficha_de_Registro_pelo_menu()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, ref1, ref2, motivo) VALUES (1, 5, 1, '20240301', 450000, 500000, 1)", "tabreg", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_FichaRegistro, Sub()
+                                                                      Um_Funcionario(1)
+                                                                      Clicar(Declara.Frm400x.chk406)
+                                                                  End Sub)
+        For Each wEsperado In {"FICHA DE REGISTRO DO EMPREGADO", "PADARIA EXEMPLO LTDA", "ANA SOUZA", "529.982.247-25", "Admissão: 06/01/2020", "GERENTE", "HISTÓRICO DE SALÁRIOS", "01/03/2024", "R$ 5.000,00"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Assert.DoesNotContain("BRUNO LIMA", wTexto)
+        Fechar_Telas()
+    End Sub
 End Class
