@@ -1734,6 +1734,7 @@ SAI_Rotina:
         Call Rotina_Menu_Frm200_Menu_Relatorios_GeraR_Relatorio()
         If ERRO = "E" Then Exit Sub
         Opcao = "GERADOR_ARQUIVOS"
+        Call LOAD_FrmLIST()
         Timer2x = 1
         wwTimer2x = "GERADOR DE ARQUIVO"
         Timer3x = 1

@@ -297,6 +297,39 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        If Opcao = "GERADOR_RELATORIOS" Or Opcao = "GERADOR_ARQUIVOS" Then
+            ' Relatórios: the report generator (FrmGeraR): its columns, a filter's column (its
+            ' value is typed in FrmTexto), its classification, or the generator chosen to open.
+            Select Case wPasso
+                Case "GERAR_CAMPOS"
+                    For Each wItem As String In wItens
+                        FrmGeraRx.ListCampos.Items.Add(RTrim(wItem))
+                        FrmGeraRx.ListEspaco.Items.Add(CStr(Math.Max(20, Len(RTrim(wItem)))))
+                        FrmGeraRx.lblTotalEspaco2.Text = Str(Val(FrmGeraRx.lblTotalEspaco2.Text) + Math.Max(20, Len(RTrim(wItem))))
+                    Next
+                    ELop -= 1
+                Case "GERAR_FILTROS"
+                    wwsNew(163) = RTrim(wItens(0))
+                    FrmListx.Hide()
+                    mParaForm(1) = "*" : mParaForm(2) = "*" : mParaForm(3) = "*" : mParaForm(4) = "*"
+                    mParaForm(11) = "Filtro: " & wwsNew(163) & " ="
+                    mParaForm(101) = mParaForm(11)
+                    mParaForm(103) = 40
+                    mParaForm(20) = "CAMPO1"
+                    Call Configura_FrmTexto(0)
+                    GoTo SAI_Rotina
+                Case "FRM400_CLASSIFICA"
+                    FrmGeraRx.lblCla2.Text = RTrim(wItens(0))
+                    ELop -= 1
+                Case Else
+                    Call Preenche_FrmGeraR(Val(Mid(wItens(0), 1, 6)))
+            End Select
+            FrmListx.Hide()
+            FrmGeraRx.Show()
+            FrmGeraRx.Focus()
+            GoTo SAI_Rotina
+        End If
+
         If wPasso = "LINHA_ENTRE_REGISTROS" Or wPasso = "LISTAGEM_FUNCIONARIOS_SITUACAO" Then
             ' Relatórios: the spacing (line 5) and the situation (line 6) of the listings.
             If wPasso = "LINHA_ENTRE_REGISTROS" Then Frm400x.lbl405b.Text = RTrim(wItens(0)) Else Frm400x.lbl406b.Text = RTrim(wItens(0))

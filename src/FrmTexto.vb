@@ -749,6 +749,13 @@ Public Class FrmTexto
             End If
         End If
 
+        If Opcao1(ELop) = "GERAR_FILTROS" Then
+            ' Relatórios: the value of the report generator's filter on the column chosen in FrmList.
+            ELop = ELop - 1
+            FrmGeraRx.ListFiltros.Items.Add(wwsNew(163) & " = " & RTrim(FrmTextox.txtTexto.Text))
+            FrmGeraRx.Show()
+        End If
+
         If Opcao1(ELop) = "GERADOR_ARQUIVO_TEXTO_COLUNAFIXA_CABEC" Then
             ELop = ELop - 1
             wwsNew(163) = RTrim(FrmTextox.txtTexto.Text)
@@ -1232,6 +1239,8 @@ Public Class FrmTexto
 
         If Opcao1(ELop) = "GERADOR_ARQUIVO_TEXTO" Then 'AC-1876
             Imprimir_Gerador_Relatorio()
+            ' The file is written: the generator's next print is a report again.
+            ELop = ELop - 1
 
         End If
 

@@ -275,7 +275,13 @@ Partial Module SR_LOAD
                 LFL_TabTab(200, "A")
 
             Case "GERADOR_RELATORIOS"
-                LFL_TabTab(110, "")
+                ' A new generator, then one line per generator saved: its code and title (row 01
+                ' of tabtab 110, or 111 for the file generators).
+                mLoadLista.Add("000000 - NOVO GERADOR")
+                Call ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = ? AND nome = '01' ORDER BY codigo", "tabtab", "folhafix", IIf(Opcao = "GERADOR_ARQUIVOS", 111, 110))
+                For z9 As Integer = 0 To xTabTab.Rows.Count - 1
+                    mLoadLista.Add(RTrim(Preenche_Campo(xTabTab.Rows(z9), "codigo")) & " - " & RTrim(Preenche_Campo(xTabTab.Rows(z9), "textomemo")))
+                Next
 
             Case "MOTIVO_AUMENTO"
                 LFL_TabTab(3, "A")

@@ -3,13 +3,15 @@ Partial Module SR_Preenche
         ELLocal = ELLocal + 1
         LocalPro(ELLocal) = "SR_Preenche: Preenche_Frm400_ListCLA"
         FrmListx.ListSele.Items.Clear()
+        If RTrim(mCLA(1) & "") = "" Then P400_Classificacoes()
         Dim mNN, mCC As Integer
         ' wClaOpcoes holds two-character codes, each an index into mCLA. For example, "0311" adds
         ' mCLA(3) and then mCLA(11).
         Dim mMM As Integer = Len(RTrim(wClaOpcoes)) / 2
         For mNN = 1 To mMM
             mCC = Val(Mid(wClaOpcoes, 1 + ((mNN - 1) * 2), 2))
-            FrmListx.ListSele.Items.Add(mCLA(mCC))
+            ' A code with no classification text (none offered for it) is left out of the list.
+            If RTrim(mCLA(mCC) & "") <> "" Then FrmListx.ListSele.Items.Add(mCLA(mCC))
         Next
 
         ELLocal = ELLocal - 1

@@ -23,6 +23,14 @@ Public Module Relatorios_de_Teste
         Return Imprimir_em_PDF()
     End Function
 
+    ''' <summary>The button wMostrar fills the print window; its text printed to the PDF printer.</summary>
+    Public Function PDF_da_Janela(wMostrar As Action) As String
+        Using Responder("OK", "OK", "OK")
+            wMostrar()
+        End Using
+        Return Imprimir_em_PDF()
+    End Function
+
     ''' <summary>The text of the PDFs that wImprimir sends straight to the printer (no print window),
     ''' one a page, once no new one comes for three seconds.</summary>
     Public Function PDF_Impresso(wImprimir As Action) As String

@@ -324,4 +324,68 @@ Public Class RelatoriosNovosTestes
         Assert.DoesNotContain("BRUNO LIMA", wTexto)
         Fechar_Telas()
     End Sub
+    ' 6-2-1: a new generator defined in FrmGeraR (name and salary columns, a filter on the
+    ' situation), saved and printed; then chosen again from the list and printed as saved.
+    <Fact>
+    Public Sub Gerador_de_Relatorio_definido_gravado_e_reaberto()
+        Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20240310' WHERE registro = 3", "tabcad", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK")
+            wMenu.Menu_Relatorios_GeraR_Relatorio.PerformClick()
+        End Using
+        Escolher_na_Lista("000000")
+        Dim wGera = Declara.FrmGeraRx
+        Assert.True(wGera.Visible)
+        wGera.txtCabecalho.Text = "SALARIOS DOS ATIVOS"
+        For Each wColuna In {"NOME", "SALARIOW"}
+            wGera.cmdCampos.PerformClick()
+            Escolher_na_Lista(wColuna)
+        Next
+        wGera.cmdFiltro.PerformClick()
+        Escolher_na_Lista("SITUACAO")
+        Digitar("A")
+        Assert.Equal("SITUACAO = A", wGera.ListFiltros.Items(0))
+        wGera.chkGravar.Checked = True
+        Dim wTexto = PDF_da_Janela(Sub() wGera.cmdImprimir.PerformClick())
+        For Each wEsperado In {"SALARIOS DOS ATIVOS", "ANA SOUZA", "5.000,00", "BRUNO LIMA", "2.000,00", "Quantidade de Funcionários: 2"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Assert.DoesNotContain("CARLOS NUNES", wTexto)
+
+        Using Responder("OK", "OK")
+            wGera.cmdVoltar.PerformClick()
+            wMenu.Menu_Relatorios_GeraR_Relatorio.PerformClick()
+        End Using
+        Escolher_na_Lista("000001 - SALARIOS DOS ATIVOS")
+        Assert.Equal(2, wGera.ListCampos.Items.Count)
+        wTexto = PDF_da_Janela(Sub() wGera.cmdImprimir.PerformClick())
+        Assert.Contains("BRUNO LIMA", wTexto)
+        Assert.DoesNotContain("CARLOS NUNES", wTexto)
+        Fechar_Telas()
+    End Sub
+    ' 6-2-2: a new file generator (name and salary, separated by commas) written to the file typed.
+    <Fact>
+    Public Sub Gerador_de_Arquivo_grava_o_arquivo()
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK")
+            wMenu.Menu_Relatorios_GeraR_Arquivo.PerformClick()
+        End Using
+        Escolher_na_Lista("000000")
+        Dim wGera = Declara.FrmGeraRx
+        Assert.True(wGera.cmdGravar.Visible)
+        wGera.txtCabecalho.Text = "SALARIOS"
+        For Each wColuna In {"NOME", "SALARIOW"}
+            wGera.cmdCampos.PerformClick()
+            Escolher_na_Lista(wColuna)
+        Next
+        wGera.chkTXT4.Checked = True
+        Using Responder("Sim")
+            wGera.cmdGravar.PerformClick()
+        End Using
+        Digitar("SALARIOS.TXT", "OK")
+        Dim wLinhas = IO.File.ReadAllLines("SALARIOS.TXT")
+        Assert.Contains("ANA SOUZA,5.000,00", wLinhas)
+        Assert.Contains("CARLOS NUNES,1.500,00", wLinhas)
+        Fechar_Telas()
+    End Sub
 End Class
