@@ -429,8 +429,7 @@ Partial Module SR_Preenche
             If Val(w1s) > 0 Then w1s = Mid(w1s, 7, 2) & "/" & Mid(w1s, 5, 2) & "/" & Mid(w1s, 1, 4) Else w1s = Space(10)
             FrmDEPx.ListDep.Items.Add(CampoZero & " - " & Preenche_Ajusta(Preenche_Campo(xRow_DEP, "nome"), 40) & " " & w1s & "  CPF " & RTrim(Preenche_Campo(xRow_DEP, "cpf")))
         Next
-        Call ZeroAntes(Acesso_TabCAD, 6)
-        FrmDEPx.lblREG.Text = "Registro: " & CampoZero
+        ' lblREG keeps the employee as FrmFun1 wrote it, registration in columns 1-8 (Gravacao_TabDEP).
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
@@ -1393,6 +1392,37 @@ Partial Module SR_Preenche
             Call Leitura_Unica_Encontra_CIDADE()
             If ELselCidade > 0 Then FrmEnderecox.lblCidade1.Text = RTrim(Mid(mCidades(ELselCidade), 1, 39))
         End If
+
+        ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>
+    ''' Tela de tabelas (FrmTABTABx) com a linha de xRow_TABTAB para ser alterada: código e nome, o
+    ''' CNPJ do plano de saúde (22), a cidade do local de trabalho (9, código = cidade) ou do vale
+    ''' transporte (21, código "XX-cidade") e os dados do local (textomemo: CNPJ/CPF 1-20, descrição
+    ''' 21-220, fator de risco a partir de 221).
+    ''' </summary>
+    Public Sub Preenche_FrmTabTab()
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_Preenche = Preenche_FrmTabTab"
+
+        Dim wCodigo As String = RTrim(Preenche_Campo(xRow_TABTAB, "codigo"))
+        Dim wMemo As String = Preenche_Campo(xRow_TABTAB, "textomemo")
+        With FrmTABTABx
+            .txtTAB1.Text = IIf(TabTab = 21, RTrim(Mid(wCodigo, 1, 2)), wCodigo)
+            .txtTAB2.Text = RTrim(Preenche_Campo(xRow_TABTAB, "nome"))
+            .txtTAB3.Text = IIf(TabTab = 22, RTrim(wMemo), "")
+            If TabTab = 9 Or TabTab = 21 Then
+                Acesso_Cidade1 = Val(IIf(TabTab = 9, wCodigo, Mid(wCodigo, 4, 6)))
+                Call Leitura_Unica_Encontra_CIDADE()
+                If Acesso_Cidade1 > 0 And ELselCidade > 0 Then .lblExtra.Text = RTrim(Mid(mCidades(ELselCidade), 1, 39))
+            End If
+            If TabTab = 9 Then
+                .txtCNPJ_CPF.Text = RTrim(Mid(wMemo, 1, 20))
+                .chkLocal.Checked = (.txtCNPJ_CPF.Text <> "")
+                .txtDescLocal.Text = RTrim(Mid(wMemo, 21, 200))
+                If RTrim(Mid(wMemo, 221)) <> "" Then .lblFatorRisco.Text = RTrim(Mid(wMemo, 221))
+            End If
+        End With
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub

@@ -701,7 +701,8 @@ CREATE TABLE IF NOT EXISTS tabusuario (
     login TEXT COLLATE NOCASE DEFAULT '',
     nome TEXT COLLATE NOCASE DEFAULT '',
     senha TEXT COLLATE NOCASE DEFAULT '',
-    situacao TEXT COLLATE NOCASE DEFAULT ''
+    situacao TEXT COLLATE NOCASE DEFAULT '',
+    datalimite TEXT COLLATE NOCASE DEFAULT '0'
 );
 
 CREATE TABLE IF NOT EXISTS tabvendas (
@@ -1566,3 +1567,108 @@ INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '24', 'MA
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '29', 'SERVICO MILITAR');
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '30', 'SUSPENSAO DISCIPLINAR');
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '33', 'LICENCA MATERNIDADE - 180 DIAS (LEI 13.301/2016)');
+-- BASE: lannelorx
+-- The help texts of the menu 6 options (FrmHelp through Frm400's ? button, Preenche_Help_MENU).
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-1', 'Folha de Pagamento do mes: proventos, descontos e liquido de cada funcionario, com os totais da folha.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (2, '6-1-1', 'Linhas: 1 classificacao, 5 vinculos, 6 tipo de folha (N, F, R, C), 7 bases e totais, 9 linha para assinatura.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-2', 'Resumo da Folha: totais por verba, liquidos, INSS retido e da empresa (FPAS, RAT e terceiros) e o FGTS do mes.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (2, '6-1-2', 'Linhas: 7 por centro de custo, 8 conferencia das verbas do INSS, 9 conferencia das verbas do FGTS.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-3', 'Contracheques da folha do mes (linha 10: modelo 2016); o botao eMail envia cada contracheque ao funcionario.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-4', 'Relacao dos Liquidos por banco (linha 11: 999 todos, 000 quem recebe no caixa) e tipo (linha 14: 1 folha, 2 ferias, 3 rescisao, T todos).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-5', 'Relacao de n Verbas: digite na linha 10 as verbas (0001 0101 ...) e na linha 12 os totais (01 02 ...).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-D-P', 'DARF do PIS sobre a folha do mes (1% da base do PIS das verbas com incidencia).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-D-I', 'DARF do IRRF retido dos funcionarios no mes (codigo 0561), com o vencimento.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-G-1', 'Mapa de Custo da Folha: proventos, encargos (INSS da empresa, RAT, terceiros e FGTS) e custo total por centro de custo.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-G-2', 'Relacao da Movimentacao Interna do mes.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-9-1-1', 'Conta Corrente de emprestimo interno: mapa analitico.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-9-1-2', 'Conta Corrente de emprestimo interno: extrato de cada funcionario, com os lancamentos e o saldo.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-P', 'Pensionistas: listagem ou recibo da pensao alimenticia descontada na folha.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-T', 'Contracheque para o terminal de autoatendimento: banco (linha 5), data da disponibilidade (6) e numero da remessa (7) gravam o arquivo.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-2-1', 'Gerador de Relatorio: escolha um gerador na lista, ou defina um novo com os campos, e imprima.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-2-2', 'Gerador de Arquivo: os campos do gerador escolhido gravados num arquivo texto.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-3', 'Ficha Financeira do ano (linha 5) do funcionario escolhido na linha 2 ou 3: as verbas mes a mes.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-4', 'Listagem Simples dos Funcionarios (linha 5 espaco entre as linhas, 6 situacao).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-5', 'Listagens de Insalubridade, Periculosidade e Risco de Vida dos funcionarios.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-C-E', 'Listagem dos Enderecos dos funcionarios.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-C-V', 'Listagem do Vale Transporte de cada funcionario.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-E-1', 'Funcionarios admitidos no periodo da folha (linha 4).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-E-2', 'Funcionarios demitidos no periodo da folha (linha 4).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-E-3', 'Resumo Anual: as verbas do ano (linha 5) mes a mes.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-E-4', 'Funcionarios transferidos entre empresas no periodo (linha 4).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-E-5', 'Admitidos, demitidos, ferias e afastados no periodo da folha.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-E-6', 'Contratos de experiencia: primeiro vencimento e prorrogacao de cada funcionario.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-E-8', 'Movimentacao de funcoes, centros de custo ou filiais no periodo (linha 5).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-E-9', 'Movimentacao de filial, centro de custo e local de trabalho no periodo.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-1', 'Formulario de cadastramento do NIS (PIS) na Caixa para os funcionarios sem PIS.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-A', 'Ficha de Apontamento de Presenca: um quadro por dia do periodo para cada funcionario.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-D', 'Declaracao de Dependentes para o IRRF de cada funcionario, para assinatura.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-F', 'Termo de Responsabilidade do Salario-Familia, com os filhos do funcionario.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-V', 'Solicitacao (ou renuncia) do Vale-Transporte, para assinatura do funcionario.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-E-P', 'Etiquetas para o Cartao de Ponto dos funcionarios escolhidos (linhas 2 ou 3).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-E-C-S', 'Etiquetas de anotacao de salario na CTPS.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-E-C-F', 'Etiquetas de anotacao de ferias na CTPS.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-E-C-A', 'Etiquetas de anotacao do aviso previo na CTPS (data projetada e ultimo dia trabalhado).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-F-E-C-G', 'Etiquetas de anotacao de gorjeta na CTPS.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-L', 'LOG: os registros da utilizacao do Lannelor no periodo (linha 4), por usuario (linha 6).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-M', 'Memoria de Calculo do funcionario escolhido na linha 2 (linha 5: folha, ferias ou rescisao).');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-P-1', 'Provisao de Ferias do mes: dias e valores vencidos e proporcionais, com os encargos.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-P-2', 'Provisao do 13o Salario do mes: avos e valores, com os encargos.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-R', 'Ficha de Registro do funcionario escolhido.');
+
+-- =================================================================================================
+-- eSocial (issue 26): eSocial table 100 (the layouts, tabtabx 700) of the layout lists of Frm400
+-- and Frm300 (FrmList ESOCIAL_100_LAYOUT: the first 4 characters are the layout the routines
+-- read); table 121 (tabtabx 721, the situation of a remittance in the listing: R = with receipt);
+-- table 20 (tabtabx 620, the street types of the addresses of S-2200/S-2205, numeric codes:
+-- Preenche_Matriz_Logadouros pads them to 2 digits).
+-- =================================================================================================
+
+-- BASE: lannelorx
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1000', 'INFORMACOES DO EMPREGADOR');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1005', 'TABELA DE ESTABELECIMENTOS E OBRAS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1010', 'TABELA DE RUBRICAS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1020', 'TABELA DE LOTACOES TRIBUTARIAS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1060', 'TABELA DE AMBIENTES DE TRABALHO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1070', 'TABELA DE PROCESSOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1200', 'REMUNERACAO DO TRABALHADOR');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1210', 'PAGAMENTOS DE RENDIMENTOS DO TRABALHO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1280', 'INFORMACOES COMPLEMENTARES AOS EVENTOS PERIODICOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1298', 'REABERTURA DOS EVENTOS PERIODICOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '1299', 'FECHAMENTO DOS EVENTOS PERIODICOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2190', 'REGISTRO PRELIMINAR DE TRABALHADOR');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2200', 'ADMISSAO DE TRABALHADOR');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2205', 'ALTERACAO DE DADOS CADASTRAIS DO TRABALHADOR');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2206', 'ALTERACAO DE CONTRATO DE TRABALHO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2210', 'COMUNICACAO DE ACIDENTE DE TRABALHO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2220', 'MONITORAMENTO DA SAUDE DO TRABALHADOR');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2230', 'AFASTAMENTO TEMPORARIO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2240', 'CONDICOES AMBIENTAIS DO TRABALHO - AGENTES NOCIVOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2298', 'REINTEGRACAO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2299', 'DESLIGAMENTO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2300', 'TRABALHADOR SEM VINCULO - INICIO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2306', 'TRABALHADOR SEM VINCULO - ALTERACAO CONTRATUAL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2399', 'TRABALHADOR SEM VINCULO - TERMINO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2500', 'PROCESSO TRABALHISTA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '2501', 'INFORMACOES DE TRIBUTOS DECORRENTES DE PROCESSO TRABALHISTA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 700, '3000', 'EXCLUSAO DE EVENTOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 721, 'R', 'REMESSAS COM RECIBO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 721, 'T', 'TODAS AS REMESSAS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '07', 'ALAMEDA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '08', 'AVENIDA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '14', 'BECO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '30', 'ESTRADA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '41', 'LADEIRA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '42', 'LARGO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '60', 'PRACA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '65', 'QUADRA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '74', 'RODOVIA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '81', 'RUA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '90', 'TRAVESSA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '97', 'VILA');
+-- Eventuais part 1 (vacations, leave, termination): the verba of the vacation days that the vacation
+-- calculation (2-1-4, CALCULO_FERIAS) pays with its third (verba 42, which the INSS, IRRF and FGTS
+-- take on vacations and not on the termination: indicadort pos 14) and INSS / IRRF 103 / 121.
+-- =================================================================================================
+
+-- BASE: folhafix
+INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (40, 'FERIAS NORMAIS', 'FERIAS', '+', 'D', 'SSSNS', 0, 'NAO', 'SIM', 'NAO', 'NAO', 'NNNNNNNNNN', 'NNNNNNNNNNNNNSNNNNN', '0', 'A', '*', '0001', 0, 0, '1016', 0);

@@ -14,6 +14,8 @@ Public Class ConexoesDiversosTestes
             Call Calcular_Folha()
         End Using
         Declara.ERRO = ""
+        ' The day of the start (ddmmaaaa), which the files' names and dates take.
+        Declara.HOJE = Format(Now, "ddMMyyyy")
         Menu = Abrir_Menu_Principal()
     End Sub
 
@@ -30,6 +32,20 @@ Public Class ConexoesDiversosTestes
     Private Shared Sub Digitar(wTexto As String)
         Declara.FrmTextox.txtTexto.Text = wTexto
         Call Tecla(Declara.FrmTextox, "txtTexto", ChrW(13))
+        ' FrmTexto's timer (a second) takes it; a loaded machine may need more than one wait.
+        For wEspera As Integer = 1 To 5
+            Call Esperar_Tela()
+            If Declara.Resposta <> 10301 Then Exit For
+        Next
+    End Sub
+
+    ''' <summary>FrmList of one choice: the line that starts with wInicio, confirmed (Enter).</summary>
+    Private Shared Sub Escolher_na_Lista_Simples(wInicio As String)
+        ' (Which of FrmList's lists the screen fills follows the last list shown, mParaForm(41).)
+        If Declara.FrmListx.ListSele.Visible Then Escolher_na_Lista(wInicio) : Exit Sub
+        Dim wLista = Declara.FrmListx.ListList
+        wLista.SelectedIndex = wLista.Items.Cast(Of Object).ToList().FindIndex(Function(x) x.ToString().StartsWith(wInicio))
+        Call Tecla(Declara.FrmListx, "ListList", ChrW(13))
         Call Esperar_Tela()
     End Sub
 
@@ -301,5 +317,187 @@ Public Class ConexoesDiversosTestes
                       "2202//000000000000000", "/3202/000000000000000"}, wLancamentos)
         Assert.Equal("31032024" & "202403N".PadRight(20) & "0001".PadRight(10), Campo(wLinhas(0), 1, 38))
         Assert.StartsWith("0001 SALARIO MES 03/2024", Campo(wLinhas(0), 144, 393))
+    End Sub
+
+    ' 7-1-1: the CNAB 240 file of the paying bank chosen in line 5, a credit (segment A) and the
+    ' address (B) of each employee with his account there, of the payroll's net pay.
+    <Fact>
+    Public Sub Credito_na_Conta_pelo_menu_grava_o_arquivo_CNAB240_do_banco()
+        Gravar("INSERT INTO tabbanco (banco_nome, banco_numero) VALUES ('BANCO DO BRASIL', 1)", "tabbanco", "lannelorx")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, campotxt16, campotxt24, comentario) VALUES (0, 25, 1, '001 01234 5', '1 000000123456 7', '000123456')", "tabreg", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET banco_numerow = 1, banco_agenciaw = '4321', banco_agenciadvw = '0', banco_contaw = '98765', banco_contadacw = '1' WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET banco_numerow = 1, banco_agenciaw = '4321', banco_agenciadvw = '0', banco_contaw = '55555', banco_contadacw = '2' WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_BANCOS_Credito.PerformClick()
+        End Using
+        Linha(405)
+        Escolher_na_Lista("001 - ")
+        Linha(406)
+        Digitar("05042024")
+        IO.Directory.CreateDirectory("C:\BANCO\")
+        Linha(407)
+        Digitar("C:\BANCO\")
+        Linha(408)
+        Digitar("17")
+        Using Responder("OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinhas() As String = IO.File.ReadAllLines("C:\BANCO\CREDITO_202403.REM")
+        Assert.Equal({"0", "1", "3A", "3B", "3A", "3B", "5", "9"}, wLinhas.Select(Function(l) Campo(l, 8, 8) & If(Campo(l, 8, 8) = "3", Campo(l, 14, 14), "")).ToArray())
+        Assert.Equal("00100000         2" & "11222333000181" & "000123456".PadRight(20) & "01234" & "5" & "000000123456" & "7", Campo(wLinhas(0), 1, 71))
+        Assert.Equal("000017", Campo(wLinhas(0), 158, 163))
+        ' ANA: bank, agency and account, name, her registration, date and value of the net pay.
+        Assert.Equal("0010001300001A000000001" & "043210" & "000000098765" & "1 " & "ANA SOUZA".PadRight(30) & "000001".PadRight(20) & "05042024" & "BRL" & New String("0"c, 15) & "000000000414604", Campo(wLinhas(2), 1, 134))
+        Assert.Equal("000000000196252", Campo(wLinhas(4), 120, 134))
+        Assert.Equal("52998224725", Campo(wLinhas(3), 22, 32))
+        ' Lot trailer: 6 records (its header, 4 segments and itself) and the sum; file trailer: 8.
+        Assert.Equal("00100015         000006" & "000000000000610856", Campo(wLinhas(6), 1, 41))
+        Assert.Equal("00199999         000001000008", Campo(wLinhas(7), 1, 29))
+    End Sub
+
+    ' An employee of the paying bank with net pay but no account number: told, and no file left.
+    <Fact>
+    Public Sub Credito_na_Conta_sem_numero_da_conta_cancela_o_arquivo()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, campotxt16, campotxt24, comentario) VALUES (0, 25, 1, '001 01234 5', '1 000000123456 7', '000123456')", "tabreg", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET banco_numerow = 1, banco_agenciaw = '4321', banco_contaw = '98765' WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET banco_numerow = 1, banco_agenciaw = '4321', banco_contaw = '' WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_BANCOS_Credito.PerformClick()
+        End Using
+        Declara.Frm400x.lbl405b.Text = "001 - BANCO DO BRASIL"
+        Declara.Frm400x.lbl407b.Text = "C:\BANCO\"
+        IO.Directory.CreateDirectory("C:\BANCO\")
+        Using Responder("OK", "OK", "OK")
+            Call SR_Gravacao.Gravacao_BANCO_Credito()
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("BRUNO LIMA SEM Número da Conta"))
+        Assert.False(IO.File.Exists("C:\BANCO\CREDITO_202403.REM"))
+    End Sub
+
+    ' cmdCopiaNova then cmdCopia10_Verifica: the copy just made is listed (found where it is
+    ' written) and printed.
+    <Fact>
+    Public Sub Copia10_Verifica_lista_a_copia_feita()
+        Using Responder("OK", "OK")
+            Menu.cmdCopiaNova.PerformClick()
+        End Using
+        Dim wCopia As String = Declara.wwsNew(202)
+        Using Responder("OK")
+            Menu.cmdCopia10_Verifica.PerformClick()
+        End Using
+        Dim wTexto As String = Imprimir_em_PDF()
+        Assert.Contains(wCopia, wTexto)
+        Assert.Contains("Total de Cópias: 1", wTexto)
+    End Sub
+
+    ' cmdLimpaCopias: of 12 copies the 10 newest stay.
+    <Fact>
+    Public Sub Limpa_Copias_deixa_as_10_mais_novas()
+        For wDia As Integer = 1 To 12
+            Dim wCopia As String = "C:\Lannelor\ARQUIVOS\COPIA\CONGELADA\999999\Lannelor_999999_202401" & Format(wDia, "00") & "_120000.zip"
+            IO.File.WriteAllText(wCopia, "copia")
+            IO.File.SetLastWriteTime(wCopia, New Date(2024, 1, wDia, 12, 0, 0))
+        Next
+        Using Responder("Sim", "OK")
+            Menu.cmdLimpaCopias.PerformClick()
+        End Using
+        Dim wFicam = IO.Directory.GetFiles(".", "*.zip").Select(Function(f) Right(f, 19)).OrderBy(Function(f) f).ToArray()
+        Assert.Equal(Enumerable.Range(3, 10).Select(Function(d) "202401" & Format(d, "00") & "_120000.zip").ToArray(), wFicam)
+    End Sub
+
+    ' "Outra Empresa" (shown when the client has more than one company): the company chosen opens
+    ' with its own base and payroll.
+    <Fact>
+    Public Sub Outra_Empresa_abre_a_empresa_escolhida()
+        Gravar("INSERT INTO tabempresas (codigo, razaosocial, nomefantasia, cnpj_tipo, cnpj, folhaatual, folhatipo, folhaseq) VALUES (2, 'CONFEITARIA DOIS LTDA', 'CONFEITARIA', '1', '11222333000262', 202402, 'N', 1)", "tabempresas", "folhafix")
+        Declara.NomeBaseFOLHA = "F999999_0002"
+        Gravar("INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao) VALUES (202402, 'N', 1, 'X')", "tabfolhas", "FOLHAnnn")
+        Declara.NomeBaseFOLHA = "F999999_0001"
+        Call Fechar_Telas()
+        Dim wMenu As Frm200 = Abrir_Menu_Principal()
+        Assert.True(wMenu.cmdEmpresas.Visible)
+        wMenu.cmdEmpresas.PerformClick()
+        Using Responder("OK", "OK")
+            Escolher_na_Lista("000002 - ")
+        End Using
+        Assert.Equal("0002 - CONFEITARIA", wMenu.LBLEmpresa.Text)
+        Assert.Equal("F999999_0002", Declara.NomeBaseFOLHA)
+        Assert.Equal(202402, Declara.FolhaUSU)
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcad", "tabcad", "FOLHAnnn")
+        Assert.Equal(0, Declara.xTabCAD.Rows.Count)
+    End Sub
+
+    ' "Preciso de SUPORTE": the problem typed in line 7 goes by e-mail to the support, with the
+    ' client and the company.
+    <Fact>
+    Public Sub Preciso_de_Suporte_manda_o_texto_ao_suporte_por_email()
+        Dim wPasta As String = IO.Path.Combine(Environment.CurrentDirectory, "eMail_Recebidos")
+        Dim wServidor As Process = ProgramasExternosTestes.Servidor_SMTP(wPasta)
+        Try
+            Menu.chkSuporte.Checked = True
+            Menu.cmd_Suporte.PerformClick()
+            Linha(407)
+            Declara.FrmTextoGx.TxtTexto1.Text = "O contracheque da ANA não imprime"
+            Declara.FrmTextoGx.cmdVoltar.PerformClick()
+            Using Responder("OK")
+                Declara.Frm400x.cmdIniciar.PerformClick()
+            End Using
+        Finally
+            ProgramasExternosTestes.Servidor_SMTP_Fim(wServidor)
+        End Try
+        Dim wTexto As String = Net.WebUtility.HtmlDecode(ProgramasExternosTestes.Mensagem_Texto(IO.Directory.GetFiles(wPasta, "*.eml").Single()))
+        Assert.Contains("To: suporte@atualizacao-sistema.example", wTexto)
+        Assert.Contains("Cliente Lannelor: 999999   Empresa: 0001 - PADARIA EXEMPLO", wTexto)
+        Assert.Contains("O contracheque da ANA não imprime", wTexto)
+    End Sub
+
+    ' "Suporte: Enviar Mensagem" opens the same screen, line 7 for the text.
+    <Fact>
+    Public Sub Suporte_Enviar_Mensagem_abre_a_tela_do_suporte()
+        Menu.cmdGarvelor_HelpDesk.Visible = True
+        Menu.cmdGarvelor_HelpDesk.PerformClick()
+        Assert.True(Declara.Frm400x.Visible)
+        Assert.Equal("SUPORTE", Declara.Opcao)
+        Assert.True(Declara.Frm400x.chk407.Visible)
+    End Sub
+
+    ' cmdAvisosI (8-4): the contracts that end and the licence computed now.
+    <Fact>
+    Public Sub Avisos_Importantes_com_os_contratos_e_a_licenca()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f, data2f) VALUES (2, 1, 167, '20240101', '" & Declara.HojeInvertido & "', '0')", "tabreg", "FOLHAnnn")
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabclientes WHERE cliente_codigo = 999999", "tabclientes", "lannelorx")
+        Declara.xRow_CLI = Declara.xTabCLI.Rows(0)
+        Using Responder("OK")
+            Menu.cmdAvisosI.PerformClick()
+        End Using
+        Dim wAvisos As String() = Menu.ListINFO.Items.Cast(Of String).ToArray()
+        Assert.Contains("Contratos Amanhã: 1", wAvisos)
+        Assert.Contains("Lannelor SEM Licença (NÃO Registrado)", wAvisos)
+    End Sub
+
+    ' 9-4: ANA's raise of this payroll, chosen among her changes, is undone: her previous salary
+    ' comes back and the change is marked undone (op1 10005).
+    <Fact>
+    Public Sub Desfazer_aumento_de_salario_pelo_menu()
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, ref1, ref2) VALUES (1, 202403, 5, 1, '20240301', 450000, 500000)", "tabreg", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET salario = 500000 WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Diversos_Desfazer.PerformClick()
+        End Using
+        Linha(402)
+        Escolher_Funcionario(1)
+        Linha(405)
+        Escolher_na_Lista_Simples("1 - ")
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Using Responder("OK")
+            Escolher_na_Lista("01/03/2024  Salário de 4.500,00 para 5.000,00")
+        End Using
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Assert.Equal(450000.0, CDbl(Declara.xTabCAD.Rows(0)("salario")))
+        Assert.Equal(450000.0, CDbl(Declara.xTabCAD.Rows(0)("salariow")))
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE registro = 1 AND ref2 = 500000", "tabreg", "FOLHAnnn")
+        Assert.Equal(10005, CInt(Declara.xTabREG.Rows(0)("op1")))
     End Sub
 End Class

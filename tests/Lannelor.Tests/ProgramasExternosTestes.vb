@@ -100,14 +100,18 @@ Public Class ProgramasExternosTestes
     End Sub
 
     <Fact>
-    Public Sub Copia10_Teste_empacota_pelo_WinRAR_as_bases_da_pasta_copia1()
-        Gravar("INSERT INTO tabcad (situacao, registro, nome) VALUES ('A', 1, 'ANA SOUZA')", "tabcad", "FOLHAnnn")
+    Public Sub Copia10_Teste_empacota_pelo_WinRAR_as_bases()
+        Call Empresa_com_Dois_Funcionarios()
         Call SR_BancoDados_2022.BANCODADOS_FECHAR_2022("S", "S", "S")
-        IO.File.Copy(Declara.Base_Local & "\F999999_0001.ACCDB", "c:\lannelor\arquivos\copia1\F999999_0001.ACCDB")
         Call Executar("bash", """" & IO.Path.Combine(Raiz(), "scripts", "layout.sh") & """")
 
-        ' Frm200's "Copia10 = TESTE": WinRAR started without waiting; the archive gets ".rar".
-        Call SR_Zip.Zipar()
+        ' Frm200's "Copia10 = TESTE": WinRAR started without waiting on the bases where they are;
+        ' the archive gets ".rar".
+        ' (Its designer hides the button; it is clicked as if shown.)
+        Dim wMenu As Frm200 = Abrir_Menu_Principal()
+        wMenu.cmdCopia10Teste.Visible = True
+        wMenu.cmdCopia10Teste.PerformClick()
+        Call Fechar_Telas()
         Dim wArquivo As String = "c:\lannelor\arquivos\copia1\Arquivo.rar"
         For wEspera As Integer = 1 To 100
             If IO.File.Exists(wArquivo) Then Exit For
@@ -134,7 +138,7 @@ Public Class ProgramasExternosTestes
 
     ' The SMTP receiver on a free port of 127.0.0.1, storing in wPasta; the program's mail settings
     ' (eMail_Servidor, eMail_Porta, read by eMail_Envio) point at it.
-    Private Shared Function Servidor_SMTP(wPasta As String) As Process
+    Friend Shared Function Servidor_SMTP(wPasta As String) As Process
         Dim wLivre As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         wLivre.Start()
         Dim wPorta As Integer = CType(wLivre.LocalEndpoint, Net.IPEndPoint).Port
@@ -155,7 +159,7 @@ Public Class ProgramasExternosTestes
         Return wServidor
     End Function
 
-    Private Shared Sub Servidor_SMTP_Fim(wServidor As Process)
+    Friend Shared Sub Servidor_SMTP_Fim(wServidor As Process)
         wServidor.Kill()
         wServidor.WaitForExit()
         wServidor.Dispose()
@@ -166,7 +170,7 @@ Public Class ProgramasExternosTestes
     End Sub
 
     ' A message as stored by the receiver: its headers and its body, decoded when sent in base64.
-    Private Shared Function Mensagem_Texto(wArquivo As String) As String
+    Friend Shared Function Mensagem_Texto(wArquivo As String) As String
         Dim wPartes As String() = Split(IO.File.ReadAllText(wArquivo), vbCrLf & vbCrLf, 2)
         If Not wPartes(0).Contains("Content-Transfer-Encoding: base64") Then Return wPartes(0) & vbCrLf & wPartes(1)
         Return wPartes(0) & vbCrLf & Text.Encoding.UTF8.GetString(Convert.FromBase64String(wPartes(1)))
