@@ -2653,13 +2653,16 @@ SAI_Rotina:
     End Sub
 
     Private Sub cmdINSS2024_Click(sender As Object, e As EventArgs) Handles cmdINSS2024.Click
-        ' Hidden: the adjustment verbas of INSS 2023/2024 are not part of this version.
-        Call MSGBOX_ROTINA("0999", "")
+        ' "INSS 2023/2024 - Incluir Verbas de Ajuste": the verbas 0560, 0561 and 0562 and their
+        ' S-1010 remittances, as the employee screen includes them (Gravacao_Altera_BaseDados).
+        Opcao = "INSS_2024_VERBAS"
+        Call Gravacao_Altera_BaseDados()
+        Call MSGBOX_ROTINA("0090", "Verbas 0560, 0561 e 0562 de Ajuste do INSS 2023/2024 incluídas")
     End Sub
 
     Private Sub cmdINSS_2020_Click(sender As Object, e As EventArgs) Handles cmdINSS_2020.Click
-        ' Hidden: the 2019/2020 INSS comparison is not part of this version.
-        Call MSGBOX_ROTINA("0999", "")
+        ' "INSS 2019/2020 - Comparativo": the INSS of this payroll by bands and by the former rule.
+        Call Imprimir_INSS_2020_Comparativo()
     End Sub
 
     Private Sub cmdInvisivel_Click(sender As Object, e As EventArgs) Handles cmdInvisivel.Click

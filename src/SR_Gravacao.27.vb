@@ -143,7 +143,8 @@ Partial Module SR_Gravacao
         '-------------------------------------------------------------------------------------------------
         'Alteração da base de dados: Tabverba
 
-        If HojeInvertido < "20240210" Then
+        ' Also whenever the main menu's "INSS 2023/2024 - Incluir Verbas de Ajuste" asks for them.
+        If HojeInvertido < "20240210" Or Opcao = "INSS_2024_VERBAS" Then
 
             OK = 0
             z = 1

@@ -500,4 +500,44 @@ Public Class ConexoesDiversosTestes
         Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE registro = 1 AND ref2 = 500000", "tabreg", "FOLHAnnn")
         Assert.Equal(10005, CInt(Declara.xTabREG.Rows(0)("op1")))
     End Sub
+
+    ' 9-9-E-2: a purchase code whose two check-digit groups hold is answered valid with the buyer's
+    ' CNPJ; a wrong digit is refused.
+    <Fact>
+    Public Sub Leitura_do_Codigo_de_Compra_responde_valido_ou_invalido()
+        For Each wCodigo In {"112223330001" & "114447770001" & "81" & "61", "112223330001" & "114447770001" & "81" & "62"}
+            Using Responder("OK")
+                Menu.Menu_Diversos_Especiais_Exclusivo_LeituraCodigoCompra.PerformClick()
+                Digitar(wCodigo)
+            End Using
+        Next
+        Assert.Equal(2, Mensagens.Count)
+        Assert.Contains("CÓDIGO DE COMPRA VÁLIDO - CNPJ 11.222.333/0001-81", Mensagens(0))
+        Assert.Contains("CÓDIGO DE COMPRA INVÁLIDO", Mensagens(1))
+    End Sub
+
+    ' "INSS 2023/2024 - Incluir Verbas de Ajuste": the three verbas and their S-1010 remittances.
+    <Fact>
+    Public Sub INSS_2024_inclui_as_verbas_de_ajuste()
+        Menu.cmdINSS2024.Visible = True
+        Using Responder("OK", "OK")
+            Menu.cmdINSS2024.PerformClick()
+        End Using
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabverba WHERE codigo IN (560, 561, 562) ORDER BY codigo", "tabverba", "folhafix")
+        Assert.Equal({"560+SNNNN", "561-NNNNN", "562-NNNNN"}, Declara.xTabVerba.Rows.Cast(Of DataRow).Select(Function(r) r("codigo") & r("sinal") & r("incidencia")).ToArray())
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabesocial WHERE layout = '1010' ORDER BY codigo1", "tabesocial", "FOLHAnnn")
+        Assert.Equal({560, 561, 562}, Declara.xTabeSocial.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("codigo1"))).ToArray())
+    End Sub
+
+    ' "INSS 2019/2020 - Comparativo": ANA (5.000,00) pays 518,81 by bands and 14% = 700,00 by the
+    ' former rule; BRUNO (2.133,33) 170,81 and 9% = 191,99.
+    <Fact>
+    Public Sub INSS_2020_Comparativo_da_folha()
+        Menu.cmdINSS_2020.Visible = True
+        Menu.cmdINSS_2020.PerformClick()
+        Dim wTexto As String = Imprimir_em_PDF()
+        Assert.Matches("ANA SOUZA +5\.000,00 +518,81 +700,00 +-181,19", wTexto)
+        Assert.Matches("BRUNO LIMA +2\.133,33 +170,81 +191,99 +-21,18", wTexto)
+        Assert.Matches("Total de Funcionários: +2 +7\.133,33 +689,62 +891,99 +-202,37", wTexto)
+    End Sub
 End Class
