@@ -1994,20 +1994,35 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_Diversos_Limpeza_Funcionario_Click(sender As Object, e As EventArgs) Handles Menu_Diversos_Limpeza_Funcionario.Click
-        ' 9-2-1: no routine says which records of an employee are "old" enough to go, so nothing is
-        ' deleted here (the 9-2-4 cleanings remove each kind of event).
-        If Not Menus_Liberado("DIVERSOS_LIMPEZA_FUNCIONARIO", "9-2-1", "Limpar Funcionário") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        ' 9-2-1: the employees chosen in FrmRegSel go with all their records
+        ' (Gravacao_Limpeza_Funcionarios when the selection is confirmed).
+        Call Menus_Limpeza("DIVERSOS_LIMPEZA_FUNCIONARIO", "9-2-1", "LIMPAR FUNCIONÁRIOS E TODOS OS SEUS REGISTROS")
     End Sub
 
     Private Sub Menu_Diversos_Limpeza_Empresa_Click(sender As Object, e As EventArgs) Handles Menu_Diversos_Limpeza_Empresa.Click
+        ' 9-2-2: the company's employees and all their records go; the company and its payrolls stay.
         If Not Menus_Liberado("DIVERSOS_LIMPEZA_EMPRESA", "9-2-2", "Limpar Empresa") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        Call Gravacao_Limpeza_Empresa()
     End Sub
 
     Private Sub Menu_Diversos_Limpeza_Folha_Click(sender As Object, e As EventArgs) Handles Menu_Diversos_Limpeza_Folha.Click
+        ' 9-2-3: a payroll month chosen in FrmList goes with its movement and totals
+        ' (Gravacao_Limpeza_Folha when the list returns).
         If Not Menus_Liberado("DIVERSOS_LIMPEZA_FOLHA", "9-2-3", "Limpar Folha") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        mParaForm(1) = "CENTRO"
+        mParaForm(2) = "*"
+        mParaForm(3) = "120"
+        mParaForm(4) = "300"
+        mParaForm(11) = "Lannelor - Limpar Folha"
+        mParaForm(12) = "Escolha o Mês/Ano da Folha para LIMPAR"
+        mParaForm(20) = "MESES"
+        mParaForm(41) = "LISTSELE"
+        mParaForm(80) = "1"
+        mParaForm(82) = "0"
+        mParaForm(83) = "0"
+        Call LOAD_FrmLIST()
+        FrmListx.Show()
+        FrmListx.Focus()
     End Sub
 
     Private Sub Menu_Diversos_Limpeza_Eventos_CC_Click(sender As Object, e As EventArgs) Handles Menu_Diversos_Limpeza_Eventos_CC.Click

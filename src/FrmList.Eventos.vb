@@ -132,6 +132,12 @@ Partial Public Class FrmList
                 Call Lista_Fim("Suspensão(ões)/Redução(ões) INTERROMPIDA(S): " & Str(wItens.Count))
                 GoTo SAI_Rotina
 
+            Case "DIVERSOS_LIMPEZA_FOLHA"
+                FrmListx.Hide()
+                Call Gravacao_Limpeza_Folha(RTrim(Mid(wItens(0), 1, 7)))
+                Call Load_Frm200()
+                GoTo SAI_Rotina
+
             Case "DESFAZER_SALARIO"
                 ' 9-4: the salary change marked is undone, its previous salary (ref1) back in tabcad.
                 nTabREG = 0

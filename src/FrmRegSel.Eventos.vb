@@ -78,6 +78,10 @@ Partial Public Class FrmRegSel
             Case Mid(Opcao, 1, 25) = "DIVERSOS_LIMPEZA_EVENTOS_"
                 Call RegSel_Limpeza()
 
+            Case Opcao = "DIVERSOS_LIMPEZA_FUNCIONARIO"
+                Call Gravacao_Limpeza_Funcionarios()
+                Call Load_Frm200()
+
             Case Opcao = "FERIAS_INFO"
                 Call RegSel_Ferias_Info()
 

@@ -540,4 +540,61 @@ Public Class ConexoesDiversosTestes
         Assert.Matches("BRUNO LIMA +2\.133,33 +170,81 +191,99 +-21,18", wTexto)
         Assert.Matches("Total de Funcionários: +2 +7\.133,33 +689,62 +891,99 +-202,37", wTexto)
     End Sub
+
+    ''' <summary>Registros of the company base's table.</summary>
+    Private Shared Function Registros(wTabela As String) As Integer()
+        Call SR_Leitura.ACCESS_DATASET("SELECT registro FROM " & wTabela & " ORDER BY registro", wTabela, "FOLHAnnn")
+        Dim wTab As DataTable = If(wTabela = "tabcad", Declara.xTabCAD, If(wTabela = "tabmov", Declara.xTabMOV, If(wTabela = "tabtotal", Declara.xTabTOTAL, Declara.xTabREG)))
+        Return wTab.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("registro"))).Distinct().ToArray()
+    End Function
+
+    ' 9-2-1: BRUNO, chosen, goes with his movement, totals and events; ANA stays.
+    <Fact>
+    Public Sub Limpar_Funcionario_apaga_o_funcionario_e_seus_registros()
+        Using Responder("OK")
+            Menu.Menu_Diversos_Limpeza_Funcionario.PerformClick()
+        End Using
+        Dim wLista = Declara.FrmRegSelx.ListRegs
+        wLista.SetItemChecked(Enumerable.Range(0, wLista.Items.Count).First(Function(i) CStr(wLista.Items(i)).Contains("BRUNO LIMA")), True)
+        Using Responder("Sim", "OK")
+            Declara.FrmRegSelx.cmdSelecao.PerformClick()
+        End Using
+        For Each wTabela In {"tabcad", "tabmov", "tabtotal", "tabreg"}
+            Assert.DoesNotContain(2, Registros(wTabela))
+        Next
+        Assert.Equal({1}, Registros("tabcad"))
+        Assert.Equal({1}, Registros("tabtotal"))
+    End Sub
+
+    ' 9-2-2: after two confirmations the employees and their records go; the payroll stays.
+    <Fact>
+    Public Sub Limpar_Empresa_apaga_os_funcionarios_e_mantem_a_folha()
+        Using Responder("Sim", "Sim", "OK")
+            Menu.Menu_Diversos_Limpeza_Empresa.PerformClick()
+        End Using
+        Assert.Empty(Registros("tabcad"))
+        Assert.Empty(Registros("tabmov"))
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabfolhas", "tabfolhas", "FOLHAnnn")
+        Assert.Equal(1, Declara.xTabFolhas.Rows.Count)
+    End Sub
+
+    ' 9-2-3: the payroll of 02/2024 chosen goes with its movement and totals; the open one is
+    ' refused.
+    <Fact>
+    Public Sub Limpar_Folha_apaga_a_folha_escolhida_e_recusa_a_aberta()
+        Gravar("INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao) VALUES (202402, 'N', 1, 'L')", "tabfolhas", "FOLHAnnn")
+        Gravar("INSERT INTO tabmov (situacao, registro, folha, verba, folhatipo, folhaseq, valor) VALUES ('A', 1, 202402, 1, 'N', 1, 500000)", "tabmov", "FOLHAnnn")
+        Gravar("INSERT INTO tabtotal (registro, folha, folhatipo, folhaseq, valor_liquido) VALUES (1, 202402, 'N', 1, 414604)", "tabtotal", "FOLHAnnn")
+        For Each wMes In {"03/2024", "02/2024"}
+            Menu.Menu_Diversos_Limpeza_Folha.PerformClick()
+            Using Responder("Sim", "OK")
+                Escolher_na_Lista(wMes)
+            End Using
+        Next
+        Assert.Contains(Mensagens, Function(m) m.Contains("A Folha ABERTA (03/2024) NÃO pode ser Limpa"))
+        Call SR_Leitura.ACCESS_DATASET("SELECT DISTINCT folha FROM tabtotal", "tabtotal", "FOLHAnnn")
+        Assert.Equal({202403}, Declara.xTabTOTAL.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("folha"))).ToArray())
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabfolhas", "tabfolhas", "FOLHAnnn")
+        Assert.Equal(1, Declara.xTabFolhas.Rows.Count)
+    End Sub
 End Class
