@@ -374,6 +374,9 @@ Partial Public Class Frm400
 
             '----- Conexões (7) e Diversos (9)
             Case Opcao = "BANCO_CREDITO" : Call Gravacao_BANCO_Credito()
+            Case Opcao = "GRAVACAO_SODEXO"
+                Call Teste_Erro_Frm400_SODEXO(999)
+                If ERRO <> "E" Then Call Gravacao_SODEXO()
             Case Opcao = "SUPORTE"
                 If RTrim(lbl407b.Text) = "" Then
                     Call MSGBOX_ROTINA("2000", "Escreva na Linha 7 o Problema ou a Dúvida")

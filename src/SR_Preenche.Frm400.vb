@@ -307,6 +307,7 @@ Partial Module SR_Preenche
                 P400_Linha(407, "SODEXO - Data do Crédito", "")
                 P400_Linha(408, "Código Cliente", "")
                 P400_Linha(409, "SODEXO - Tipo do Pedido", "1 - Pedido Normal")
+                P400_Linha(410, "SODEXO - Valor do Crédito", "")
             Case "GRAVACAO_SAGRES"
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Incluir os Demitidos", "NÃO")

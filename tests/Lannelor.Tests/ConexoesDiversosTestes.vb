@@ -597,4 +597,30 @@ Public Class ConexoesDiversosTestes
         Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabfolhas", "tabfolhas", "FOLHAnnn")
         Assert.Equal(1, Declara.xTabFolhas.Rows.Count)
     End Sub
+
+    ' 7-9-4: the SODEXO order: header (client, kind of order, dates), the company as the place of
+    ' delivery, one record an active employee with the value of line 10, trailer.
+    <Fact>
+    Public Sub SODEXO_pelo_menu_grava_o_pedido()
+        Using Responder("OK")
+            Menu.Menu_Conexoes_ESPECIAIS_SODEXO.PerformClick()
+        End Using
+        Linha(406) : Digitar("01042024")
+        Linha(407) : Digitar("05042024")
+        Linha(408) : Digitar("1234567")
+        Linha(409) : Escolher_na_Lista("2 - ")
+        Linha(410) : Digitar("15000")
+        Using Responder("OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinhas() As String = IO.File.ReadAllLines("C:\Lannelor\ARQUIVOS\SODEXO_0001_" & Declara.HojeInvertido & ".TXT")
+        Assert.Equal({"0", "3", "4", "4", "9"}, wLinhas.Select(Function(l) Campo(l, 1, 1)).ToArray())
+        Assert.All(wLinhas, Sub(l) Assert.Equal(1000, l.Length))
+        Assert.Equal("001234567" & "PADARIA EXEMPLO LTDA".PadRight(40), Campo(wLinhas(0), 1, 49))
+        Assert.Equal("032024" & "005" & "002" & " " & Declara.HOJE & "01042024" & "05042024", Campo(wLinhas(0), 56, 92))
+        Assert.Equal("0000000001" & "ANA SOUZA".PadRight(40) & " " & "10051990" & "52998224725", Campo(wLinhas(2), 38, 107))
+        Assert.Equal("000000015000", Campo(wLinhas(2), 122, 133))
+        Assert.Equal("0000000002" & "BRUNO LIMA".PadRight(40), Campo(wLinhas(3), 38, 87))
+        Assert.Equal("GERENTE".PadRight(40), Campo(wLinhas(2), 520, 559))
+    End Sub
 End Class
