@@ -138,4 +138,67 @@ Partial Module SR_Gravacao
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ' Amount in cents as text with two decimals and comma, right-aligned in wTamanho.
+    Private Function Especial_Valor(ByVal wValor As Double, ByVal wTamanho As Integer) As String
+        Return Format(wValor / 100, "0.00").Replace(".", ",").PadLeft(wTamanho)
+    End Function
+
+    ''' <summary>
+    ''' Argos / Gestor Financeiro (7-9-2): the net pay of this payroll of the employees chosen in
+    ''' lines 2 and 3 (or all) as payables of the financial system, in C:\Lannelor\ARQUIVOS: a
+    ''' document (C) an employee, due on the payroll's last day, its apportionment (R) to his cost
+    ''' centre, and the trailer (T) with the count and the total.
+    ''' </summary>
+    Public Sub Gravacao_GestorFin()
+        ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_GestorFin"
+
+        Dim wTabTotal As DataTable
+        Dim wQtd As Integer = 0
+        Dim wTotal As Double = 0
+
+        Arquivo = "C:\Lannelor\ARQUIVOS\GESTORFIN_" & Empresa_Codigo & "_" & CStr(FolhaUSU) & ".TXT"
+        FileClose(30)
+        If System.IO.File.Exists(Arquivo) Then Kill(Arquivo)
+        FileOpen(30, Arquivo, OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Shared, Len(ArgosFSegC))
+
+        Call Leitura_TabTotal(0, FolhaUSU, 0, FolhaUSU_Tipo, "registro")
+        wTabTotal = xTabTOTAL
+        For Each wRow As DataRow In wTabTotal.Rows
+            If ELselREG > 0 And Not mselREG.Skip(1).Take(ELselREG).Contains(Val(wRow("registro"))) Then Continue For
+            If Val(wRow("valor_liquido") & "") <= 0 Then Continue For
+            Call ZeroAntes(wRow("registro"), 6)
+            ArgosFSegC.TipoSeg = "C "
+            ArgosFSegC.TipoDoc = Left("FOLHA" & Space(20), 20)
+            ArgosFSegC.Documento = Especial_Texto(CampoZero & " " & Frm200.Menus_Nome(wRow("registro")), 20)
+            Call BarraData(HojeInvertido, "I") : ArgosFSegC.DataEmissao = wd
+            ArgosFSegC.DataVencimento = FolhaUSU_DataF_Barras
+            ArgosFSegC.Valor = Especial_Valor(wRow("valor_liquido"), 29)
+            ArgosFSegC.Empresa = Right(Empresa_Codigo, 2)
+            ArgosFSegC.Final = vbCrLf
+            FilePut(30, ArgosFSegC)
+            ArgosFSegR.TipoSeg = "R "
+            ArgosFSegR.CentroCusto = Especial_Texto(wRow("centrocusto"), 20)
+            ArgosFSegR.Valor = Especial_Valor(wRow("valor_liquido"), 29)
+            ArgosFSegR.Percentual = Especial_Valor(10000, 21)
+            ArgosFSegR.Brancos21 = Space(21)
+            ArgosFSegR.Final = vbCrLf
+            FilePut(30, ArgosFSegR)
+            wQtd += 1
+            wTotal += Val(wRow("valor_liquido") & "")
+        Next
+        ArgosFSegT.TipoSeg = "T "
+        Call ZeroAntes(wQtd * 2 + 1, 6) : ArgosFSegT.QtdLinhasArquivo = CampoZero
+        Call ZeroAntes(wQtd, 14) : ArgosFSegT.QtdLancamentos = CampoZero
+        ArgosFSegT.TotalArquivo = Especial_Valor(wTotal, 29)
+        ArgosFSegT.Brancos42 = Space(42)
+        ArgosFSegT.Final = vbCrLf
+        FilePut(30, ArgosFSegT)
+        FileClose(30)
+
+        Call Gravacao_LOG(wwTimer3x, 0, "Gestor Financeiro: " & Str(wQtd) & " Lançamento(s) em " & Arquivo)
+        Call MSGBOX_ROTINA("0091", Arquivo)
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

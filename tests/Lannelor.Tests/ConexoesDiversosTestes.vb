@@ -623,4 +623,23 @@ Public Class ConexoesDiversosTestes
         Assert.Equal("0000000002" & "BRUNO LIMA".PadRight(40), Campo(wLinhas(3), 38, 87))
         Assert.Equal("GERENTE".PadRight(40), Campo(wLinhas(2), 520, 559))
     End Sub
+
+    ' 7-9-2: each employee's net pay as a document due on the payroll's last day, its cost centre's
+    ' apportionment, and the trailer with the count and the total.
+    <Fact>
+    Public Sub Gestor_Financeiro_pelo_menu_grava_os_liquidos()
+        Gravar("UPDATE tabtotal SET centrocusto = 'ADM'", "tabtotal", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_ESPECIAIS_ArgosFin.PerformClick()
+        End Using
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinhas() As String = IO.File.ReadAllLines("C:\Lannelor\ARQUIVOS\GESTORFIN_0001_202403.TXT")
+        Assert.Equal({"C ", "R ", "C ", "R ", "T "}, wLinhas.Select(Function(l) Campo(l, 1, 2)).ToArray())
+        Assert.Equal("FOLHA".PadRight(20) & "000001 ANA SOUZA".PadRight(20) & Format(Now, "dd/MM/yyyy") & "31/03/2024" & "4146,04".PadLeft(29) & "01", Campo(wLinhas(0), 3, 93))
+        Assert.Equal("ADM".PadRight(20) & "4146,04".PadLeft(29) & "100,00".PadLeft(21), Campo(wLinhas(1), 3, 72))
+        Assert.Equal("1962,52".PadLeft(29), Campo(wLinhas(2), 63, 91))
+        Assert.Equal("000005" & "00000000000002" & "6108,56".PadLeft(29), Campo(wLinhas(4), 3, 51))
+    End Sub
 End Class
