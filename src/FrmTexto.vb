@@ -785,6 +785,11 @@ Public Class FrmTexto
                 wwsNew(20) = wwsNew(20) & Mid(CampoNumero, 7, 4)
                 wwsNew(20) = wwsNew(20) & Mid(CampoNumero, 11, 4)
                 wwsNew(20) = wwsNew(20) & Mid(CampoNumero, 1, 6)
+                ' The answer: the code is valid, and whose it is (the buyer's CNPJ it carries).
+                w1s = CampoNumero
+                Pontua_CNPJ_CEI_CPF_PIS(Mid(w1s, 1, 12) & Mid(w1s, 25, 2), "CNPJ")
+                CampoNumero = w1s
+                MSGBOX_ROTINA("0090", "CÓDIGO DE COMPRA VÁLIDO - CNPJ " & wwsNew(1))
             End If
         End If
         wwsNew(20) = wwsNew(20) & Mid(CampoNumero, 1, 6)
