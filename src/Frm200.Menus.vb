@@ -1876,10 +1876,9 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_Conexoes_FGTSINSS_GPS_Click(sender As Object, e As EventArgs) Handles Menu_Conexoes_FGTSINSS_GPS.Click
-        ' 7-2-2 (hidden): the GPS is no longer printed by the program (the contributions go by the
-        ' DCTFWeb); the notice for options not available is shown.
-        If Not Menus_Liberado("RELATO_GPS", "7-2-2", "") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        ' 7-2-2 (hidden by its designer): the GPS of this payroll's month (Imprimir_GPS).
+        If Not Menus_Liberado("RELATO_GPS", "7-2-2", "Emissão da GPS") Then Exit Sub
+        Call Imprimir_GPS()
     End Sub
 
     Private Sub Menu_Conexoes_CAGED_Click(sender As Object, e As EventArgs) Handles Menu_Conexoes_CAGED.Click

@@ -642,4 +642,20 @@ Public Class ConexoesDiversosTestes
         Assert.Equal("1962,52".PadLeft(29), Campo(wLinhas(2), 63, 91))
         Assert.Equal("000005" & "00000000000002" & "6108,56".PadLeft(29), Campo(wLinhas(4), 3, 51))
     End Sub
+
+    ' 7-2-2: the GPS of 03/2024 on the base of 7.133,33: retained 689,62, company 20% 1.426,66,
+    ' risk 2% (FAP 1) 142,66, third parties 5,8% 413,73.
+    <Fact>
+    Public Sub GPS_pelo_menu_com_o_INSS_e_as_outras_entidades()
+        Gravar("UPDATE tabempresas SET gps_cod_pg = 2100, gps_fpasper = 2000, risco = 200, fap_codigo = 10000, gps_saleduc = 250, gps_incra = 20, gps_senac = 100, gps_sesc = 150, gps_sebrae = 60", "tabempresas", "folhafix")
+        Call SR_Leitura.Leitura_TabEmpresas(1, "codigo")
+        Declara.xRow_EMP = Declara.xTabEmpresas.Rows(0)
+        Menu.Menu_Conexoes_FGTSINSS_GPS.PerformClick()
+        Dim wTexto As String = Imprimir_em_PDF()
+        For Each wEsperado In {"CÓDIGO DE PAGAMENTO \.+ 2100", "COMPETÊNCIA \.+ 03/2024", "IDENTIFICADOR \.+ 11\.222\.333/0001-81",
+                               "VALOR DO INSS \.+ +2\.258,94", "Segurados \(Retido\) \.+ +689,62", "Empresa \(FPAS\) \.+ +1\.426,66",
+                               "Empresa \(Risco\) \.+ +142,66", "OUTRAS ENTIDADES \.+ +413,73", "11- TOTAL \.+ +2\.672,67"}
+            Assert.Matches(wEsperado, wTexto)
+        Next
+    End Sub
 End Class
