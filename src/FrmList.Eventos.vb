@@ -132,6 +132,12 @@ Partial Public Class FrmList
                 Call Lista_Fim("Suspensão(ões)/Redução(ões) INTERROMPIDA(S): " & Str(wItens.Count))
                 GoTo SAI_Rotina
 
+            Case "DIVERSOS_LIMPEZA_FOLHA"
+                FrmListx.Hide()
+                Call Gravacao_Limpeza_Folha(RTrim(Mid(wItens(0), 1, 7)))
+                Call Load_Frm200()
+                GoTo SAI_Rotina
+
             Case "DESFAZER_SALARIO"
                 ' 9-4: the salary change marked is undone, its previous salary (ref1) back in tabcad.
                 nTabREG = 0
@@ -387,9 +393,9 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
-        '----- Desfazer (9-4): o que desfazer (linha 5)
-        If Opcao = "DESFAZER" And mParaForm(20) = "DESFAZER" Then
-            Frm400x.lbl405b.Text = RTrim(Mid(wItens(0), 1, 200))
+        '----- Desfazer (9-4): o que desfazer (linha 5); SODEXO: o tipo do pedido (linha 9)
+        If (Opcao = "DESFAZER" And mParaForm(20) = "DESFAZER") Or (Opcao = "GRAVACAO_SODEXO" And mParaForm(20) = "SODEXO-TIPO-PEDIDO") Then
+            If Opcao = "DESFAZER" Then Frm400x.lbl405b.Text = RTrim(Mid(wItens(0), 1, 200)) Else Frm400x.lbl409b.Text = RTrim(Mid(wItens(0), 1, 200))
             Call Lista_Volta_Frm400()
             GoTo SAI_Rotina
         End If
