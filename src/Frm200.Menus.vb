@@ -1733,6 +1733,7 @@ SAI_Rotina:
         Call Rotina_Menu_Frm200_Menu_Relatorios_GeraR_Relatorio()
         If ERRO = "E" Then Exit Sub
         Opcao = "GERADOR_ARQUIVOS"
+        Call LOAD_FrmLIST()
         Timer2x = 1
         wwTimer2x = "GERADOR DE ARQUIVO"
         Timer3x = 1
@@ -1875,10 +1876,9 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_Conexoes_FGTSINSS_GPS_Click(sender As Object, e As EventArgs) Handles Menu_Conexoes_FGTSINSS_GPS.Click
-        ' 7-2-2 (hidden): the GPS is no longer printed by the program (the contributions go by the
-        ' DCTFWeb); the notice for options not available is shown.
-        If Not Menus_Liberado("RELATO_GPS", "7-2-2", "") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        ' 7-2-2 (hidden by its designer): the GPS of this payroll's month (Imprimir_GPS).
+        If Not Menus_Liberado("RELATO_GPS", "7-2-2", "Emissão da GPS") Then Exit Sub
+        Call Imprimir_GPS()
     End Sub
 
     Private Sub Menu_Conexoes_CAGED_Click(sender As Object, e As EventArgs) Handles Menu_Conexoes_CAGED.Click
@@ -1993,20 +1993,35 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_Diversos_Limpeza_Funcionario_Click(sender As Object, e As EventArgs) Handles Menu_Diversos_Limpeza_Funcionario.Click
-        ' 9-2-1: no routine says which records of an employee are "old" enough to go, so nothing is
-        ' deleted here (the 9-2-4 cleanings remove each kind of event).
-        If Not Menus_Liberado("DIVERSOS_LIMPEZA_FUNCIONARIO", "9-2-1", "Limpar Funcionário") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        ' 9-2-1: the employees chosen in FrmRegSel go with all their records
+        ' (Gravacao_Limpeza_Funcionarios when the selection is confirmed).
+        Call Menus_Limpeza("DIVERSOS_LIMPEZA_FUNCIONARIO", "9-2-1", "LIMPAR FUNCIONÁRIOS E TODOS OS SEUS REGISTROS")
     End Sub
 
     Private Sub Menu_Diversos_Limpeza_Empresa_Click(sender As Object, e As EventArgs) Handles Menu_Diversos_Limpeza_Empresa.Click
+        ' 9-2-2: the company's employees and all their records go; the company and its payrolls stay.
         If Not Menus_Liberado("DIVERSOS_LIMPEZA_EMPRESA", "9-2-2", "Limpar Empresa") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        Call Gravacao_Limpeza_Empresa()
     End Sub
 
     Private Sub Menu_Diversos_Limpeza_Folha_Click(sender As Object, e As EventArgs) Handles Menu_Diversos_Limpeza_Folha.Click
+        ' 9-2-3: a payroll month chosen in FrmList goes with its movement and totals
+        ' (Gravacao_Limpeza_Folha when the list returns).
         If Not Menus_Liberado("DIVERSOS_LIMPEZA_FOLHA", "9-2-3", "Limpar Folha") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        mParaForm(1) = "CENTRO"
+        mParaForm(2) = "*"
+        mParaForm(3) = "120"
+        mParaForm(4) = "300"
+        mParaForm(11) = "Lannelor - Limpar Folha"
+        mParaForm(12) = "Escolha o Mês/Ano da Folha para LIMPAR"
+        mParaForm(20) = "MESES"
+        mParaForm(41) = "LISTSELE"
+        mParaForm(80) = "1"
+        mParaForm(82) = "0"
+        mParaForm(83) = "0"
+        Call LOAD_FrmLIST()
+        FrmListx.Show()
+        FrmListx.Focus()
     End Sub
 
     Private Sub Menu_Diversos_Limpeza_Eventos_CC_Click(sender As Object, e As EventArgs) Handles Menu_Diversos_Limpeza_Eventos_CC.Click
@@ -2652,13 +2667,16 @@ SAI_Rotina:
     End Sub
 
     Private Sub cmdINSS2024_Click(sender As Object, e As EventArgs) Handles cmdINSS2024.Click
-        ' Hidden: the adjustment verbas of INSS 2023/2024 are not part of this version.
-        Call MSGBOX_ROTINA("0999", "")
+        ' "INSS 2023/2024 - Incluir Verbas de Ajuste": the verbas 0560, 0561 and 0562 and their
+        ' S-1010 remittances, as the employee screen includes them (Gravacao_Altera_BaseDados).
+        Opcao = "INSS_2024_VERBAS"
+        Call Gravacao_Altera_BaseDados()
+        Call MSGBOX_ROTINA("0090", "Verbas 0560, 0561 e 0562 de Ajuste do INSS 2023/2024 incluídas")
     End Sub
 
     Private Sub cmdINSS_2020_Click(sender As Object, e As EventArgs) Handles cmdINSS_2020.Click
-        ' Hidden: the 2019/2020 INSS comparison is not part of this version.
-        Call MSGBOX_ROTINA("0999", "")
+        ' "INSS 2019/2020 - Comparativo": the INSS of this payroll by bands and by the former rule.
+        Call Imprimir_INSS_2020_Comparativo()
     End Sub
 
     Private Sub cmdInvisivel_Click(sender As Object, e As EventArgs) Handles cmdInvisivel.Click

@@ -132,6 +132,12 @@ Partial Public Class FrmList
                 Call Lista_Fim("Suspensão(ões)/Redução(ões) INTERROMPIDA(S): " & Str(wItens.Count))
                 GoTo SAI_Rotina
 
+            Case "DIVERSOS_LIMPEZA_FOLHA"
+                FrmListx.Hide()
+                Call Gravacao_Limpeza_Folha(RTrim(Mid(wItens(0), 1, 7)))
+                Call Load_Frm200()
+                GoTo SAI_Rotina
+
             Case "DESFAZER_SALARIO"
                 ' 9-4: the salary change marked is undone, its previous salary (ref1) back in tabcad.
                 nTabREG = 0
@@ -338,6 +344,39 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        If Opcao = "GERADOR_RELATORIOS" Or Opcao = "GERADOR_ARQUIVOS" Then
+            ' Relatórios: the report generator (FrmGeraR): its columns, a filter's column (its
+            ' value is typed in FrmTexto), its classification, or the generator chosen to open.
+            Select Case wPasso
+                Case "GERAR_CAMPOS"
+                    For Each wItem As String In wItens
+                        FrmGeraRx.ListCampos.Items.Add(RTrim(wItem))
+                        FrmGeraRx.ListEspaco.Items.Add(CStr(Math.Max(20, Len(RTrim(wItem)))))
+                        FrmGeraRx.lblTotalEspaco2.Text = Str(Val(FrmGeraRx.lblTotalEspaco2.Text) + Math.Max(20, Len(RTrim(wItem))))
+                    Next
+                    ELop -= 1
+                Case "GERAR_FILTROS"
+                    wwsNew(163) = RTrim(wItens(0))
+                    FrmListx.Hide()
+                    mParaForm(1) = "*" : mParaForm(2) = "*" : mParaForm(3) = "*" : mParaForm(4) = "*"
+                    mParaForm(11) = "Filtro: " & wwsNew(163) & " ="
+                    mParaForm(101) = mParaForm(11)
+                    mParaForm(103) = 40
+                    mParaForm(20) = "CAMPO1"
+                    Call Configura_FrmTexto(0)
+                    GoTo SAI_Rotina
+                Case "FRM400_CLASSIFICA"
+                    FrmGeraRx.lblCla2.Text = RTrim(wItens(0))
+                    ELop -= 1
+                Case Else
+                    Call Preenche_FrmGeraR(Val(Mid(wItens(0), 1, 6)))
+            End Select
+            FrmListx.Hide()
+            FrmGeraRx.Show()
+            FrmGeraRx.Focus()
+            GoTo SAI_Rotina
+        End If
+
         If wPasso = "LINHA_ENTRE_REGISTROS" Or wPasso = "LISTAGEM_FUNCIONARIOS_SITUACAO" Then
             ' Relatórios: the spacing (line 5) and the situation (line 6) of the listings.
             If wPasso = "LINHA_ENTRE_REGISTROS" Then Frm400x.lbl405b.Text = RTrim(wItens(0)) Else Frm400x.lbl406b.Text = RTrim(wItens(0))
@@ -354,9 +393,9 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
-        '----- Desfazer (9-4): o que desfazer (linha 5)
-        If Opcao = "DESFAZER" And mParaForm(20) = "DESFAZER" Then
-            Frm400x.lbl405b.Text = RTrim(Mid(wItens(0), 1, 200))
+        '----- Desfazer (9-4): o que desfazer (linha 5); SODEXO: o tipo do pedido (linha 9)
+        If (Opcao = "DESFAZER" And mParaForm(20) = "DESFAZER") Or (Opcao = "GRAVACAO_SODEXO" And mParaForm(20) = "SODEXO-TIPO-PEDIDO") Then
+            If Opcao = "DESFAZER" Then Frm400x.lbl405b.Text = RTrim(Mid(wItens(0), 1, 200)) Else Frm400x.lbl409b.Text = RTrim(Mid(wItens(0), 1, 200))
             Call Lista_Volta_Frm400()
             GoTo SAI_Rotina
         End If
@@ -394,7 +433,7 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
-        If Mid(wPasso, 1, 8) = "FRMFUN5_" Then
+        If Mid(wPasso, 1, 8) = "FRMFUN5_" Or wPasso = "FAIXA_SALARIAL_1a1" Then
             ' The new value of the change (code first), which FrmFun5's Gravar reads.
             FrmFun5x.lblNova2.Text = RTrim(Mid(wItens(0), 1, 200))
             FrmFun5x.lblNova2.Visible = True
@@ -433,6 +472,14 @@ Partial Public Class FrmList
             FrmListx.Hide()
             FrmFun2x.Show()
             FrmFun2x.Focus()
+            GoTo SAI_Rotina
+        End If
+
+        If wPasso = "FRMBANCO_BANCO" Or wPasso = "FRMFUNVT_VALE" Then
+            ' The bank of FrmBanco, the voucher type of FrmFunVT (the lines stay ticked for them).
+            ELop -= 1
+            FrmListx.Hide()
+            If wPasso = "FRMBANCO_BANCO" Then Call EvitaDUP_Prepara_FrmBanco() Else Call EvitaDUP_FrmFunVT_Vale_Escolhido()
             GoTo SAI_Rotina
         End If
 

@@ -170,6 +170,7 @@ Public Class FrmTexto
                     Gravacao_BANCODADOS(SQLTEXTO, "tabcad", "FOLHAnnn")
                     Gravacao_LOG(wwTimer3x, Val(Mid(FrmListx.ListSele.Text, 4, 6)), w)
                 Else
+                    Linha = 9999
                     FrmTextox.txtTexto.Focus()
                 End If
             End If
@@ -749,6 +750,13 @@ Public Class FrmTexto
             End If
         End If
 
+        If Opcao1(ELop) = "GERAR_FILTROS" Then
+            ' Relatórios: the value of the report generator's filter on the column chosen in FrmList.
+            ELop = ELop - 1
+            FrmGeraRx.ListFiltros.Items.Add(wwsNew(163) & " = " & RTrim(FrmTextox.txtTexto.Text))
+            FrmGeraRx.Show()
+        End If
+
         If Opcao1(ELop) = "GERADOR_ARQUIVO_TEXTO_COLUNAFIXA_CABEC" Then
             ELop = ELop - 1
             wwsNew(163) = RTrim(FrmTextox.txtTexto.Text)
@@ -785,6 +793,11 @@ Public Class FrmTexto
                 wwsNew(20) = wwsNew(20) & Mid(CampoNumero, 7, 4)
                 wwsNew(20) = wwsNew(20) & Mid(CampoNumero, 11, 4)
                 wwsNew(20) = wwsNew(20) & Mid(CampoNumero, 1, 6)
+                ' The answer: the code is valid, and whose it is (the buyer's CNPJ it carries).
+                w1s = CampoNumero
+                Pontua_CNPJ_CEI_CPF_PIS(Mid(w1s, 1, 12) & Mid(w1s, 25, 2), "CNPJ")
+                CampoNumero = w1s
+                MSGBOX_ROTINA("0090", "CÓDIGO DE COMPRA VÁLIDO - CNPJ " & wwsNew(1))
             End If
         End If
         wwsNew(20) = wwsNew(20) & Mid(CampoNumero, 1, 6)
@@ -1234,6 +1247,8 @@ Public Class FrmTexto
 
         If Opcao1(ELop) = "GERADOR_ARQUIVO_TEXTO" Then 'AC-1876
             Imprimir_Gerador_Relatorio()
+            ' The file is written: the generator's next print is a report again.
+            ELop = ELop - 1
 
         End If
 

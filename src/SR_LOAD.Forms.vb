@@ -275,7 +275,13 @@ Partial Module SR_LOAD
                 LFL_TabTab(200, "A")
 
             Case "GERADOR_RELATORIOS"
-                LFL_TabTab(110, "")
+                ' A new generator, then one line per generator saved: its code and title (row 01
+                ' of tabtab 110, or 111 for the file generators).
+                mLoadLista.Add("000000 - NOVO GERADOR")
+                Call ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = ? AND nome = '01' ORDER BY codigo", "tabtab", "folhafix", IIf(Opcao = "GERADOR_ARQUIVOS", 111, 110))
+                For z9 As Integer = 0 To xTabTab.Rows.Count - 1
+                    mLoadLista.Add(RTrim(Preenche_Campo(xTabTab.Rows(z9), "codigo")) & " - " & RTrim(Preenche_Campo(xTabTab.Rows(z9), "textomemo")))
+                Next
 
             Case "MOTIVO_AUMENTO"
                 LFL_TabTab(3, "A")
@@ -444,13 +450,13 @@ Partial Module SR_LOAD
                 Next
 
             Case "FAIXASAL"
-                ' Faixas salariais: tabreg op1 4, código em campotxt16, nome em campotxt24 e o
-                ' valor em ref1.
+                ' Faixas salariais: tabreg op1 4, código em campotxt16 (até 6 colunas, que a mudança
+                ' 1-2-4-7 grava), nome em campotxt24 e o valor em ref1.
                 Call Leitura_TabREG("0", "4", "1", "", "", "", "", "", "", "", "", "", "campotxt16")
                 For z9 As Integer = 0 To xTabREG.Rows.Count - 1
                     xRow_REG = xTabREG.Rows(z9)
                     Call PONTUA(Val(Preenche_Campo(xRow_REG, "ref1")), 2)
-                    Dim wLinha As String = RTrim(Preenche_Campo(xRow_REG, "campotxt16")) & " - " & RTrim(Preenche_Campo(xRow_REG, "campotxt24")) & "  R$ " & wwsNew(1)
+                    Dim wLinha As String = Microsoft.VisualBasic.Left(RTrim(Preenche_Campo(xRow_REG, "campotxt16")) & Space(6), 6) & " - " & RTrim(Preenche_Campo(xRow_REG, "campotxt24")) & "  R$ " & wwsNew(1)
                     mLoadLista.Add(LFL_ComChave(wLinha, Preenche_Campo(xRow_REG, "acesso")))
                 Next
 
