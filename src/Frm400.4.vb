@@ -38,6 +38,9 @@ Partial Public Class Frm400
             Configura_FrmTexto(0)
         End If
 
+        ' 2-3-S: the motive of the simulated termination, from the list of table 508.
+        If Opcao = "RESCISAO_SIMULACAO" Then Frm400_Linha_Lista(406, "MOTIVO_DEMISSAO", "Motivo da Rescisão")
+
         If Opcao = "ESOCIAL_REGISTROS_REMESSAS_1LAYOUT" Then
             If chk406.Checked = True Then
                 Frm400x.lbl406b.Text = "TODAS"

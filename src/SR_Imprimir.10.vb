@@ -307,6 +307,15 @@ Partial Module SR_Imprimir
 
                 EvitaDUP_LinhaCC_LinhaLT("", uCC, uLT, uTomador, 1)
 
+                ' The date, motive and notice of lines 5 to 7 stand as the employee's dismissal, in
+                ' the row read only (nothing is written); the vacations due are found as for 2-3-3.
+                Texto_Numero(Frm400x.lbl405b.Text)
+                RescData = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
+                xRow_CAD("datademissao") = RescData
+                xRow_CAD("motivodemissao") = Val(Frm400x.lbl406b.Text)
+                xRow_CAD("dataavisoprevio") = IIf(Frm400x.chk407.Checked, RescData, "0")
+                Rescisao_Preenche_Antes_do_Calculo()
+
                 ' Simulacao stays 1 for every selected employee's severance calculation and is
                 ' cleared once after the loop.
                 Simulacao = 1

@@ -133,7 +133,7 @@ Partial Module SR_Imprimir
 
     ''' <summary>
     ''' 2-3-5: the TRCT (Rescisao2016_Imprimir) of each dismissed employee chosen in Frm400 (lines
-    ''' 2 and 3), one after the other; line 5 adds the TQRCT/THRCT to each.
+    ''' 2 and 3), one after the other; line 5 adds the TQRCT/THRCT to each (2-3-7: that alone).
     ''' </summary>
     Public Sub Imprimir_Rescisoes()
 
@@ -148,10 +148,20 @@ Partial Module SR_Imprimir
         End If
         ELmLinhas = 0
         RespostaTHTQ = IIf(Frm400x.chk405.Checked, 6, 0)
+        ' 2-3-7: only the Termo de Quitação / Homologação of each one.
+        If Opcao = "RESCISAO_TQ_TH" Then
+            If RTrim(mVerbas(1)) = "" Then Call Preenche_Matriz_TabVERBA()
+            Call Print_LineRetTXT_TRTQ()
+        End If
         For iR = 1 To ELselREG
             Call Leitura_TABCAD_1REG(mselREG(iR))
             If ERRO = "E" Then ERRO = "" : Continue For
             If RTrim(xRow_CAD("situacao") & "") <> "D" Then Continue For
+            If Opcao = "RESCISAO_TQ_TH" Then
+                wQtd += 1
+                Call Rescisao_THTQ()
+                Continue For
+            End If
             If wQtd > 0 Then ELmLinhas += 1 : mLinhas(ELmLinhas) = Space(120) & Marca_Nova_Pagina
             wQtd += 1
             ww1(77) = 77

@@ -505,6 +505,12 @@ Partial Module SR_Preenche
                 P400_Linha(408, "Data do Aviso Prévio", "")
                 P400_Linha(409, "Quem Deu o Aviso", "E - Empresa")
                 P400_Linha(411, "Tipo do Aviso Prévio (1 2 3 4 9)", "?")
+            Case "RESCISAO_SIMULACAO"
+                ' Line 5 the date (FrmTexto), line 6 the motive (table 508), line 7 the notice.
+                P400_Padrao(True, True, False)
+                P400_Linha(405, "Data da Rescisão Simulada", "")
+                P400_Linha(406, "Motivo da Rescisão", "")
+                P400_Linha(407, "Com Aviso Prévio Indenizado", "NÃO")
             Case "RESCISAO_IMPRIMIR"
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Imprimir também o Termo de Quitação/Homologação", "NÃO")

@@ -426,7 +426,7 @@ Final_Rescisao:
         Dim wLinha As String
         Dim wTabMOV As DataTable
 
-        Call Nova_Linha() : mLinhas(ELmLinhas) = "SMV = PULAR_PAGINA_CABECALHO"
+        If ELmLinhas > 0 Then Call Nova_Linha() : mLinhas(ELmLinhas) = Space(120) & Marca_Nova_Pagina
         Call Nova_Linha() : mLinhas(ELmLinhas) = Linha_Tracos_II_126
         If xRow_CAD("motivodemissao") = 20 Or Val(Mid(Rescisao_Campo("datademissao"), 1, 8)) - Val(Mid(Rescisao_Campo("dataadmissao"), 1, 8)) < 10000 Then
             wLinha = "TERMO DE QUITAÇÃO DE RESCISÃO DO CONTRATO DE TRABALHO"

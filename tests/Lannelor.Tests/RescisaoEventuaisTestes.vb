@@ -185,4 +185,50 @@ Public Class RescisaoEventuaisTestes
         Assert.Equal({"0"}, Avisos(1))
         Fechar_Telas()
     End Sub
+    ' 2-3-7: the Termo de Quitação / Homologação of ANA's recorded termination (more than a year
+    ' of service: homologação) with its verbas and net.
+    <Fact>
+    Public Sub Termo_de_homologacao_impresso()
+        Call Ana_Demitida()
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK", "OK", "OK")
+            Call Calcular_Rescisao(wMenu)
+            wMenu.Menu_Eventuais_Rescisao_TQ_TH.PerformClick()
+            Call Clicar(Declara.Frm400x.chk402)
+            Call Escolher_Funcionario(1)
+            Call Clicar(Declara.Frm400x.cmdIniciar)
+        End Using
+        Dim wTexto As String = Imprimir_em_PDF()
+        For Each wEsperado In {"TERMO DE HOMOLOGAÇÃO", "ANA SOUZA", "SEM JUSTA CAUSA", "2.500,00", "5.000,00"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
+
+    ' 2-3-S: ANA, still active, simulated dismissed without cause (11) on 15/03/2024 with an
+    ' indemnified notice (the verbas of the recorded termination); nothing is written.
+    <Fact>
+    Public Sub Rescisao_simulada()
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK", "OK", "OK")
+            wMenu.Menu_Eventuais_Rescisao_Simulacao.PerformClick()
+            Dim wTela = Declara.Frm400x
+            Call Clicar(wTela.chk402)
+            Call Escolher_Funcionario(1)
+            Call Clicar(wTela.chk405)
+            Call Digitar_FrmTexto("15032024")
+            Call Clicar(wTela.chk406)
+            Call Marcar_e_Confirmar("11 - ")
+            Call Clicar(wTela.chk407)
+            Call Clicar(wTela.cmdIniciar)
+        End Using
+        Dim wTexto As String = Imprimir_em_PDF()
+        ' The same INSS as the recorded termination (203,82 + 128,82) and FGTS 8% of 10, 12, 13, 61
+        ' and 69 (11.166,67); the net also withholds the IRRF the simulation reckons (1.647,93).
+        Assert.Matches("ANA SOUZA +37\.519,43 +332,64 +0,00 +893,33", wTexto)
+        Assert.Empty(Verbas(1, "R"))
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Assert.Equal("A", RTrim(CStr(Declara.xTabCAD.Rows(0)("situacao"))))
+        Fechar_Telas()
+    End Sub
 End Class
