@@ -83,6 +83,88 @@ Partial Module SR_Imprimir
     End Sub
 
     ''' <summary>
+    ''' 2-3-1-3: the letter of prior notice of each employee selected (mselREG) with a notice
+    ''' recorded (tabreg 9/1, 2-3-1-1): given by the company or by the employee, worked (with the
+    ''' reduction of type 1 or 2) or indemnified, from its date to its end (line 8's days, when
+    ''' typed, instead of the length of service), and the homologation's date and place (lines 5
+    ''' and 6) when given; one per page, shown on the print window.
+    ''' </summary>
+    Public Sub Imprimir_Aviso_Previo()
+
+        ELLocal += 1 : LocalPro(ELLocal) = "SR_Imprimir: Imprimir_Aviso_Previo"
+
+        Dim iR As Integer
+        Dim wQtd As Integer = 0
+        Dim wRow As DataRow
+        Dim wTipo As String
+
+        Cabec0 = 999
+        ELmLinhas = 0
+        For iR = 1 To ELselREG
+            Call Leitura_TABCAD_1REG(mselREG(iR))
+            If ERRO = "E" Then ERRO = "" : Continue For
+            nTabREG = 0
+            Call ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 9 AND op2 = 1 AND registro = ? ORDER BY data1i DESC", "tabreg", "FOLHAnnn", mselREG(iR))
+            If xTabREG.Rows.Count = 0 Then Continue For
+            wRow = xTabREG.Rows(0)
+            wTipo = UCase(RTrim(wRow("campotxt16") & "")) & "   "
+            wQtd += 1
+            If wQtd > 1 Then ELmLinhas += 1 : mLinhas(ELmLinhas) = Space(120) & Marca_Nova_Pagina
+            Call BarraData(wRow("data1i"), "I") : wwsNew(21) = wd
+            If Val(Frm400x.lbl408b.Text) > 0 Then
+                Call Data_Xdias_Data(wRow("data1i"), Val(Frm400x.lbl408b.Text) - 1, "I")
+            Else
+                wd = wRow("data1f")
+            End If
+            Call BarraData(wd, "I") : wwsNew(22) = wd
+            ELmLinhas += 1 : mLinhas(ELmLinhas) = RTrim(xRow_EMP("razaosocial"))
+            ELmLinhas += 1 : mLinhas(ELmLinhas) = ""
+            ELmLinhas += 1 : mLinhas(ELmLinhas) = Space(45) & "AVISO PRÉVIO"
+            ELmLinhas += 1 : mLinhas(ELmLinhas) = ""
+            Call ZeroAntes(xRow_CAD("registro"), 6)
+            If Mid(wTipo, 2, 1) = "F" Then
+                ELmLinhas += 1 : mLinhas(ELmLinhas) = "À " & RTrim(xRow_EMP("razaosocial"))
+                ELmLinhas += 1 : mLinhas(ELmLinhas) = ""
+                ELmLinhas += 1 : mLinhas(ELmLinhas) = "Eu, " & RTrim(xRow_CAD("nome")) & ", registro " & CampoZero & ", comunico que a partir de " & wwsNew(21) & " deixarei"
+                ELmLinhas += 1 : mLinhas(ELmLinhas) = "o emprego, cumprindo o aviso prévio até " & wwsNew(22) & "."
+            Else
+                ELmLinhas += 1 : mLinhas(ELmLinhas) = "Ao(À) Sr(a). " & RTrim(xRow_CAD("nome")) & "   Registro: " & CampoZero & "   CTPS: " & RTrim(xRow_CAD("ctps_numero") & "") & " " & RTrim(xRow_CAD("ctps_serie") & "")
+                ELmLinhas += 1 : mLinhas(ELmLinhas) = ""
+                ELmLinhas += 1 : mLinhas(ELmLinhas) = "Comunicamos que a partir de " & wwsNew(21) & " não mais necessitaremos dos seus serviços, e que o seu"
+                If Mid(wTipo, 1, 1) = "T" Then
+                    ELmLinhas += 1 : mLinhas(ELmLinhas) = "contrato de trabalho termina em " & wwsNew(22) & ", cumprindo o aviso prévio trabalhado"
+                    If Mid(wTipo, 3, 1) = "2" Then
+                        ELmLinhas += 1 : mLinhas(ELmLinhas) = "com a falta ao serviço de 7 (sete) dias corridos (art. 488 da CLT)."
+                    Else
+                        ELmLinhas += 1 : mLinhas(ELmLinhas) = "com a redução de 2 (duas) horas diárias na jornada (art. 488 da CLT)."
+                    End If
+                Else
+                    ELmLinhas += 1 : mLinhas(ELmLinhas) = "contrato de trabalho termina nesta data, com o aviso prévio indenizado até " & wwsNew(22) & "."
+                End If
+            End If
+            If RTrim(Frm400x.lbl405b.Text) <> "" And Mid(Frm400x.lbl405b.Text, 1, 6) <> "Aguard" Then
+                ELmLinhas += 1 : mLinhas(ELmLinhas) = ""
+                ELmLinhas += 1 : mLinhas(ELmLinhas) = "A homologação da rescisão será em " & RTrim(Frm400x.lbl405b.Text) & IIf(RTrim(Frm400x.lbl406b.Text) <> "", ", " & RTrim(Frm400x.lbl406b.Text), "") & "."
+            End If
+            Call Imprimir_Carta_Assinaturas(wwsNew(21))
+        Next
+
+        If wQtd = 0 Then
+            Call MSGBOX_ROTINA("2051", "Aviso Prévio")
+        Else
+            Cabec1 = "AVISO PRÉVIO"
+            Cabec2 = "*"
+            Cabec3 = "*"
+            Call Preenche_FrmPrint(0, 0, "", "", "", "", "")
+            FrmPRINTx.Text = "Lannelor - Aviso Prévio"
+            FrmPRINTx.Show()
+            FrmPRINTx.Focus()
+        End If
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>
     ''' Letter of disciplinary suspension (menu 2-8-4) of the suspension (tabreg 23) wAcesso: the
     ''' days, the period, the day of return and the reason; shown on the print window.
     ''' </summary>

@@ -505,6 +505,11 @@ Partial Module SR_Preenche
                 P400_Linha(408, "Data do Aviso Prévio", "")
                 P400_Linha(409, "Quem Deu o Aviso", "E - Empresa")
                 P400_Linha(411, "Tipo do Aviso Prévio (1 2 3 4 9)", "?")
+            Case "RESCISAO_AVISOPREVIO_EMISSAO"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Data e Hora da Homologação", "")
+                P400_Linha(406, "Local da Homologação", "")
+                P400_Linha(408, "Qtd Dias do Aviso Prévio", "De Acordo com o Tempo de Trabalho variando de 30 a 90 dias.")
             Case "RESCISAO_SIMULACAO"
                 ' Line 5 the date (FrmTexto), line 6 the motive (table 508), line 7 the notice.
                 P400_Padrao(True, True, False)

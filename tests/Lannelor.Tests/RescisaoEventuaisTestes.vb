@@ -231,4 +231,25 @@ Public Class RescisaoEventuaisTestes
         Assert.Equal("A", RTrim(CStr(Declara.xTabCAD.Rows(0)("situacao"))))
         Fechar_Telas()
     End Sub
+    ' 2-3-1-3: the letter of ANA's notice (indemnified by the company, 15/03 to 26/04/2024) with
+    ' the homologation's date typed in line 5.
+    <Fact>
+    Public Sub Aviso_previo_emitido()
+        Call Aviso_da_Ana()
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK")
+            wMenu.Menu_Eventuais_Rescisao_AvisoPrevio_Emissao.PerformClick()
+            Dim wTela = Declara.Frm400x
+            Call Clicar(wTela.chk402)
+            Call Escolher_Funcionario(1)
+            Call Clicar(wTela.chk405)
+            Call Digitar_FrmTexto("29/04/2024 10:00")
+            Call Clicar(wTela.cmdIniciar)
+        End Using
+        Dim wTexto As String = Imprimir_em_PDF()
+        For Each wEsperado In {"AVISO PRÉVIO", "ANA SOUZA", "a partir de 15/03/2024", "indenizado até 26/04/2024", "será em 29/04/2024 10:00"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
 End Class
