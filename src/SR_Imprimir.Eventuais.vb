@@ -326,4 +326,130 @@ Final_Rescisoes:
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' 2-1-6-4 Extrato, 2-1-6-5 Escalonamento and 2-1-6-6 Total de Dias das Férias at the end of the
+    ''' open payroll, for the active employees chosen (lines 2 and 3, or all) in the order of line 1:
+    ''' each acquisition period since the admission has 30 days (less the days lost by absences,
+    ''' ref2) and the current one 2,5 days an avo; the vacations registered (tabreg 3) are taken
+    ''' from their acquisition period (the oldest not complete when they have none). The extract
+    ''' lists each period and its vacations; the scheduling, the periods with days left and the
+    ''' last day to grant them (a page for each cost centre when line 6 says so); the total, the
+    ''' days acquired, taken and left. Shown on the print window.
+    ''' </summary>
+    Public Sub Imprimir_Relato_Ferias_Periodos()
+
+        ELLocal += 1 : LocalPro(ELLocal) = "SR_Imprimir: Imprimir_Relato_Ferias_Periodos"
+
+        Dim wRef As String = FolhaUSU_DataF
+        Dim wTabCAD As DataTable
+        Dim wAdm As String
+        Dim wAnos As Integer
+        Dim wAvos As Integer
+        Dim iP As Integer
+        Dim iFe As Integer
+        Dim wQtd As Integer = 0
+        Dim wUltCC As String = Nothing
+        Dim wIniPA() As String
+        Dim wGozados() As Double
+        Dim wDireito() As Double
+        Dim wDias As Integer
+        Dim wTotDireito As Double
+        Dim wTotGozados As Double
+        Dim wTitulo As String
+
+        Select Case Opcao
+            Case "FERIAS_RELATO_EXTRATO"
+                wTitulo = "Extrato de Férias"
+                Call Relato_Inicio("EXTRATO DE FÉRIAS EM " & FolhaUSU_DataF_Barras, "Registro Nome" & Space(33) & "Período Aquisitivo        Direito  Gozados    Saldo   Limite p/Gozo")
+            Case "FERIAS_RELATO_ESCALONAMENTO"
+                wTitulo = "Escalonamento de Férias"
+                Call Relato_Inicio("ESCALONAMENTO DE FÉRIAS EM " & FolhaUSU_DataF_Barras, "Registro Nome" & Space(33) & "Período Aquisitivo        Dias a Gozar   Gozar até")
+            Case Else
+                wTitulo = "Férias: Total de Dias"
+                Call Relato_Inicio("FÉRIAS - TOTAL DE DIAS EM " & FolhaUSU_DataF_Barras, "Registro Nome" & Space(33) & "Admissão      Direito  Gozados    Saldo")
+        End Select
+
+        Call SQLTexto_Frm400_TabCAD()
+        wTabCAD = xTabCAD
+        For Each wRowCAD As DataRow In wTabCAD.Rows
+            xRow_CAD = wRowCAD
+            wAdm = RTrim(xRow_CAD("dataadmissao") & "")
+            If RTrim(xRow_CAD("situacao") & "") = "D" Or Val(wAdm) = 0 Or wAdm > wRef Then Continue For
+            If Not Relato_Escolhido(xRow_CAD("registro")) Then Continue For
+
+            ' The periods: whole ones and the current one, with its avos (15 days make one).
+            Call Data_Qtd_AnoMes_Entre_2Datas(wAdm, wRef, "II", "S")
+            wAnos = Val(wwsNew(1))
+            wAvos = Val(wwsNew(2)) + IIf(Val(wwsNew(3)) >= 15, 1, 0)
+            ReDim wIniPA(wAnos + 1) : ReDim wGozados(wAnos + 1) : ReDim wDireito(wAnos + 1)
+            For iP = 1 To wAnos + 1
+                Call Data_Xmeses_Data(wAdm, (iP - 1) * 12, "I") : wIniPA(iP) = wd
+                wDireito(iP) = IIf(iP <= wAnos, 30, wAvos * 2.5)
+            Next
+
+            ' The vacations of the employee, each in its acquisition period.
+            Acesso_TabCAD = xRow_CAD("registro")
+            Call Verifica_FERIAS("19000101", "99991231", "II")
+            For iFe = 1 To ELFerias
+                Call Data_Juliana(Mid(mFeriasDatas(iFe), 9, 8), "I") : wDias = ww1(0)
+                Call Data_Juliana(Mid(mFeriasDatas(iFe), 1, 8), "I") : wDias = wDias - ww1(0) + 1
+                For iP = 1 To wAnos + 1
+                    If Mid(mFeriasDatas(iFe), 17, 8) = wIniPA(iP) Then Exit For
+                Next
+                If iP > wAnos + 1 Then
+                    For iP = 1 To wAnos
+                        If wGozados(iP) < wDireito(iP) Then Exit For
+                    Next
+                End If
+                If iP <= wAnos Then wDireito(iP) = 30 - Val(Mid(mFeriasDatas(iFe), 45, 2))
+                wGozados(iP) += wDias
+            Next
+
+            wQtd += 1
+            Call ZeroAntes(xRow_CAD("registro"), 6)
+            wwsNew(10) = CampoZero & "   " & Mid(RTrim(xRow_CAD("nome")) & Space(36), 1, 36)
+            If Opcao = "FERIAS_RELATO_ESCALONAMENTO" And Frm400x.chk406.Checked And Not wUltCC Is Nothing AndAlso wUltCC <> RTrim(xRow_CAD("centrocustow") & "") Then
+                Call Nova_Linha() : mLinhas(ELmLinhas) = Space(120) & Marca_Nova_Pagina
+            End If
+            wUltCC = RTrim(xRow_CAD("centrocustow") & "")
+            wTotDireito = 0 : wTotGozados = 0
+            For iP = 1 To wAnos + 1
+                wTotDireito += wDireito(iP) : wTotGozados += wGozados(iP)
+                If Opcao = "FERIAS_RELATO_TOTALDIAS" Then Continue For
+                If Opcao = "FERIAS_RELATO_ESCALONAMENTO" And (iP > wAnos OrElse wGozados(iP) >= wDireito(iP)) Then Continue For
+                Call BarraData(wIniPA(iP), "I") : wwsNew(11) = wd
+                Call Data_Xmeses_Data(wIniPA(iP), 12, "I")
+                Call Data_Xdias_Data(wd, -1, "I") : wwsNew(20) = wd
+                Call BarraData(wwsNew(20), "I") : wwsNew(11) = wwsNew(11) & " a " & wd
+                Call Data_Xmeses_Data(wwsNew(20), 12, "I") : wwsNew(20) = wd
+                Call BarraData(wwsNew(20), "I") : wwsNew(12) = wd
+                If iP > wAnos Then wwsNew(12) = CStr(wAvos) & "/12 avos"
+                Call Nova_Linha()
+                If Opcao = "FERIAS_RELATO_EXTRATO" Then
+                    mLinhas(ELmLinhas) = wwsNew(10) & "  " & wwsNew(11) & Format(wDireito(iP), "0.0").Replace(".", ",").PadLeft(10) & Format(wGozados(iP), "0").PadLeft(9) & Format(wDireito(iP) - wGozados(iP), "0.0").Replace(".", ",").PadLeft(9) & "   " & wwsNew(12)
+                    If iP <= wAnos AndAlso wGozados(iP) < wDireito(iP) And wwsNew(20) < wRef Then mLinhas(ELmLinhas) = mLinhas(ELmLinhas) & "  DOBRA"
+                Else
+                    mLinhas(ELmLinhas) = wwsNew(10) & "  " & wwsNew(11) & Format(wDireito(iP) - wGozados(iP), "0").PadLeft(10) & Space(7) & wwsNew(12)
+                End If
+                wwsNew(10) = Space(45)
+            Next
+            If Opcao = "FERIAS_RELATO_TOTALDIAS" Then
+                Call BarraData(wAdm, "I")
+                Call Nova_Linha()
+                mLinhas(ELmLinhas) = wwsNew(10) & "  " & wd & Format(wTotDireito, "0.0").Replace(".", ",").PadLeft(11) & Format(wTotGozados, "0").PadLeft(9) & Format(wTotDireito - wTotGozados, "0.0").Replace(".", ",").PadLeft(9)
+            End If
+        Next
+        Acesso_TabCAD = 0
+
+        Call Nova_Linha()
+        mLinhas(ELmLinhas) = ""
+        Call Nova_Linha()
+        mLinhas(ELmLinhas) = "Quantidade de Funcionários:" & Str(wQtd)
+        Call Relato_Fim(wTitulo)
+        FrmPRINTx.Show()
+        FrmPRINTx.Focus()
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

@@ -505,6 +505,11 @@ Partial Module SR_Preenche
                 P400_Linha(408, "Data do Aviso Prévio", "")
                 P400_Linha(409, "Quem Deu o Aviso", "E - Empresa")
                 P400_Linha(411, "Tipo do Aviso Prévio (1 2 3 4 9)", "?")
+            Case "FERIAS_RELATO_EXTRATO", "FERIAS_RELATO_TOTALDIAS"
+                P400_Padrao(True, True, False)
+            Case "FERIAS_RELATO_ESCALONAMENTO"
+                P400_Padrao(True, True, False)
+                P400_Linha(406, "Pular Página a cada Centro de Custo", "NÃO")
             Case "RESCISAO_AVISOPREVIO_EMISSAO"
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Data e Hora da Homologação", "")

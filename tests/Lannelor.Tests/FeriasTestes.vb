@@ -209,4 +209,27 @@ Public Class FeriasTestes
         Next
         Fechar_Telas()
     End Sub
+
+    ' 2-1-6-4, 2-1-6-5, 2-1-6-6 at 31/03/2024: ANA (since 06/01/2020) took 30 days of her first
+    ' period; her periods 2 to 4 have 30 days each (the second past its limit, 05/01/2023: DOBRA)
+    ' and the current one 3 avos (7,5 days): 127,5 acquired, 97,5 left. BRUNO (since 01/08/2023)
+    ' has only his current period, 8 avos (20 days), nothing to schedule.
+    <Fact>
+    Public Sub Extrato_escalonamento_e_total_de_dias_das_ferias()
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (1, 202102, 3, 1, '20210201', '20210302', '20200106', '20210105')", "tabreg", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Eventuais_FERIAS_RELATORIOS_Extrato)
+        For Each wEsperado In {"EXTRATO DE FÉRIAS EM 31/03/2024", "06/01/2020 a 05/01/2021 30,0 30 0,0 05/01/2022", "06/01/2021 a 05/01/2022 30,0 0 30,0 05/01/2023 DOBRA",
+                               "06/01/2024 a 05/01/2025 7,5 0 7,5 3/12 avos", "01/08/2023 a 31/07/2024 20,0 0 20,0 8/12 avos"}
+            Assert.Contains(wEsperado, System.Text.RegularExpressions.Regex.Replace(wTexto, " +", " "))
+        Next
+        wTexto = Relatorio(wMenu.Menu_Eventuais_FERIAS_RELATORIOS_Escalonamento)
+        Assert.Contains("06/01/2023 a 05/01/2024 30 05/01/2025", System.Text.RegularExpressions.Regex.Replace(wTexto, " +", " "))
+        Assert.DoesNotContain("BRUNO", wTexto)
+        Assert.DoesNotContain("06/01/2020 a", wTexto)
+        wTexto = Relatorio(wMenu.Menu_Eventuais_FERIAS_RELATORIOS_TotalDias)
+        Assert.Contains("ANA SOUZA 06/01/2020 127,5 30 97,5", System.Text.RegularExpressions.Regex.Replace(wTexto, " +", " "))
+        Assert.Contains("BRUNO LIMA 01/08/2023 20,0 0 20,0", System.Text.RegularExpressions.Regex.Replace(wTexto, " +", " "))
+        Fechar_Telas()
+    End Sub
 End Class
