@@ -377,6 +377,7 @@ Partial Public Class Frm400
             '----- Eventuais: férias, afastamentos, rescisão (2-1 ... 2-3)
             Case Opcao = "RESCISAO_AVISOPREVIO_REGISTRO" : Call Gravacao_AvisoPrevio_Registro()
             Case Opcao = "RESCISAO_AVISOPREVIO_EMISSAO" : Call Imprimir_Aviso_Previo()
+            Case Opcao = "RESCISAO_GRRF" : Call Gravacao_GRRF()
             Case Opcao = "FERIAS_RELATO_EXTRATO", Opcao = "FERIAS_RELATO_ESCALONAMENTO", Opcao = "FERIAS_RELATO_TOTALDIAS" : Call Imprimir_Relato_Ferias_Periodos()
             Case Opcao = "RESCISAO_IMPRIMIR", Opcao = "RESCISAO_TQ_TH" : Call Imprimir_Rescisoes()
             Case Opcao = "EVENTOS_SALARIOS_LISTAGEM" : Call Imprimir_Relato_Salarios()

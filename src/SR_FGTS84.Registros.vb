@@ -369,6 +369,26 @@ Partial Module SR_FGTS84
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ' Código de movimentação da SEFIP/GRRF do motivo da rescisão (tabtabx 508).
+    Private Function SEFIP_Codigo_Movimento(ByVal wMotivo As Integer) As String
+        Select Case wMotivo
+            Case 10 : Return "H"
+            Case 11, 14, 20 : Return "I1"
+            Case 17 : Return "I2"
+            Case 12 : Return "I3"
+            Case 90 : Return "I5"
+            Case 13, 21 : Return "J"
+            Case 30 : Return "N2"
+            Case 31 : Return "N1"
+            Case 40 : Return "M"
+            Case 60 : Return "S2"
+            Case 62, 64 : Return "S3"
+            Case 70, 72, 76, 78 : Return "U1"
+            Case 73, 74 : Return "U3"
+            Case Else : Return "L"
+        End Select
+    End Function
+
     '----------------------------------------------------------------------------------------------
     ' REG32: movimentação do trabalhador de xRow_CAD.  wMov = "A" + código (2) + data AAAAMMDD
     ' (afastamento: data do início, vai o dia anterior; retorno Z*: data do retorno, vai o último
@@ -385,22 +405,7 @@ Partial Module SR_FGTS84
         SEFIP_Trabalhador(wPIS, wAdm, wCat, wNome, wTT, wTN)
 
         If Mid(wMov, 1, 1) = "D" Then
-            Select Case Val(Preenche_Campo(xRow_CAD, "motivodemissao"))
-                Case 10 : wCodigo = "H"
-                Case 11, 14, 20 : wCodigo = "I1"
-                Case 17 : wCodigo = "I2"
-                Case 12 : wCodigo = "I3"
-                Case 90 : wCodigo = "I5"
-                Case 13, 21 : wCodigo = "J"
-                Case 30 : wCodigo = "N2"
-                Case 31 : wCodigo = "N1"
-                Case 40 : wCodigo = "M"
-                Case 60 : wCodigo = "S2"
-                Case 62, 64 : wCodigo = "S3"
-                Case 70, 72, 76, 78 : wCodigo = "U1"
-                Case 73, 74 : wCodigo = "U3"
-                Case Else : wCodigo = "L"
-            End Select
+            wCodigo = SEFIP_Codigo_Movimento(Val(Preenche_Campo(xRow_CAD, "motivodemissao")))
             wData = SEFIP_Data(Preenche_Campo(xRow_CAD, "datademissao"))
             ' Rescisões com FGTS rescisório: o recolhimento já foi feito pela GRRF
             If wCodigo = "I1" Or wCodigo = "I2" Or wCodigo = "I3" Or wCodigo = "I5" Or wCodigo = "L" Then wIndicador = "S"

@@ -336,6 +336,7 @@ Partial Module SR_Preenche
                 P400_Linha(407, "Listar para Conferência", "NÃO")
                 P400_Linha(408, "Saldo do FGTS para a Multa", "")
                 P400_Linha(409, "Todas as Empresas", "NÃO")
+                P400_Linha(410, "Local do Arquivo para a GRRF", "C:\001\")
             Case "CAGED"
                 P400_Padrao(False, True, True)
                 P400_Linha(405, "Todas as Empresas", "NÃO - Apenas está Empresa")

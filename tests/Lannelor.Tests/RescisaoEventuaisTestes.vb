@@ -252,4 +252,45 @@ Public Class RescisaoEventuaisTestes
         Next
         Fechar_Telas()
     End Sub
+
+    ' 2-3-9: the GRRF of ANA's recorded termination, paid on 05/04/2024, with her FGTS balance of
+    ' 12.000,00 for the fine typed in line 8 (kept in tabreg 1/156): movement I1 and withdrawal 01
+    ' on 15/03/2024, notice indemnified (2) of 7.000,00 (61 and 69).
+    <Fact>
+    Public Sub GRRF_gravada()
+        Call Ana_Demitida()
+        Gravar("UPDATE tabcad SET codigosaque = 1, pis = '10000000001' WHERE registro = 1", "tabcad", "FOLHAnnn")
+        IO.Directory.CreateDirectory("C:\GRRF\")
+        IO.File.Delete("C:\GRRF\GRRF.RE")
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK", "OK", "OK", "OK")
+            Call Calcular_Rescisao(wMenu)
+            wMenu.Menu_Eventuais_Rescisao_GRRF.PerformClick()
+            Dim wTela = Declara.Frm400x
+            Call Clicar(wTela.chk402)
+            Call Escolher_Funcionario(1)
+            Call Clicar(wTela.chk405)
+            Call Digitar_FrmTexto("05042024")
+            Call Clicar(wTela.chk408)
+            Call Digitar_FrmTexto("12000,00")
+            Call Clicar(wTela.chk410)
+            Call Digitar_FrmTexto("C:\GRRF\")
+            Call Clicar(wTela.cmdIniciar)
+        End Using
+        Assert.Contains("GRRF gravado", Mensagens.Last())
+        Dim wLinhas() As String = IO.File.ReadAllLines("C:\GRRF\GRRF.RE")
+        Assert.Equal(4, wLinhas.Length)
+        Assert.Equal("00", wLinhas(0).Substring(0, 2))
+        Assert.Equal("05042024", wLinhas(0).Substring(291, 8))
+        Assert.Equal("10111222333000181", wLinhas(1).Substring(0, 17))
+        Assert.Equal("40111222333000181", wLinhas(2).Substring(0, 17))
+        Assert.Equal("10000000001", wLinhas(2).Substring(32, 11))
+        Assert.Equal("ANA SOUZA".PadRight(70), wLinhas(2).Substring(53, 70))
+        Assert.Equal("I115032024" & "01 " & "215032024", wLinhas(2).Substring(162, 22))
+        Assert.Equal("000000000700000", wLinhas(2).Substring(238, 15))
+        Assert.Equal("000000001200000", wLinhas(2).Substring(305, 15))
+        Assert.Equal("*", wLinhas(2).Substring(359, 1))
+        Assert.Equal("90", wLinhas(3).Substring(0, 2))
+        Fechar_Telas()
+    End Sub
 End Class
