@@ -511,6 +511,9 @@ Partial Module SR_Preenche
             Case "FERIAS_RELATO_ESCALONAMENTO"
                 P400_Padrao(True, True, False)
                 P400_Linha(406, "Pular Página a cada Centro de Custo", "NÃO")
+            Case "RESCISAO_HOMOLOGNET"
+                P400_Padrao(False, True, False)
+                P400_Linha(410, "Local do Arquivo para o HomologNet", "C:\001\")
             Case "RESCISAO_AVISOPREVIO_EMISSAO"
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Data e Hora da Homologação", "")

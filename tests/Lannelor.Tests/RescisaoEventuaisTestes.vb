@@ -293,4 +293,30 @@ Public Class RescisaoEventuaisTestes
         Assert.Equal("90", wLinhas(3).Substring(0, 2))
         Fechar_Telas()
     End Sub
+
+    ' 2-3-H: the HomologNet XML of ANA's recorded termination: the contract (motive 11, notice
+    ' indemnified), her verbas and the totals of the TRCT (39.500,00 - 332,64 = 39.167,36).
+    <Fact>
+    Public Sub HomologNet_gravado()
+        Call Ana_Demitida()
+        IO.Directory.CreateDirectory("C:\HOMOLOG\")
+        IO.File.Delete("C:\HOMOLOG\HomologNet_000001.xml")
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK", "OK", "OK", "OK")
+            Call Calcular_Rescisao(wMenu)
+            wMenu.Menu_Eventuais_Rescisao_HomologNet.PerformClick()
+            Dim wTela = Declara.Frm400x
+            Call Clicar(wTela.chk402)
+            Call Escolher_Funcionario(1)
+            Call Clicar(wTela.chk410)
+            Call Digitar_FrmTexto("C:\HOMOLOG\")
+            Call Clicar(wTela.cmdIniciar)
+        End Using
+        Dim wXML = System.Xml.Linq.XElement.Load("C:\HOMOLOG\HomologNet_000001.xml")
+        Dim wContrato = wXML.Element("contrato")
+        Assert.Equal({"20240315", "11", "INDENIZADO"}, {wContrato.Attribute("dataAfastamento").Value, wContrato.Attribute("motivo").Value, wContrato.Attribute("avisoPrevio").Value})
+        Assert.Contains(wXML.Element("verbas").Elements(), Function(v) v.Attribute("codigo").Value = "61" And v.Attribute("valor").Value = "5.000,00" And v.Attribute("tipo").Value = "P")
+        Assert.Equal({"39500,00", "332,64", "39167,36"}, {"bruto", "deducoes", "liquido"}.Select(Function(a) wXML.Element("totais").Attribute(a).Value))
+        Fechar_Telas()
+    End Sub
 End Class
