@@ -511,6 +511,16 @@ Partial Module SR_Preenche
             Case "FERIAS_RELATO_ESCALONAMENTO"
                 P400_Padrao(True, True, False)
                 P400_Linha(406, "Pular Página a cada Centro de Custo", "NÃO")
+            Case "RESCISAO_SEGURO_DESEMPREGO", "RESCISAO_SEGURO_DESEMPREGO_WEB"
+                ' Lines 5 and 6 place the print on the form; 8 to 10 the salaries when typed.
+                P400_Padrao(False, True, False)
+                If Opcao = "RESCISAO_SEGURO_DESEMPREGO" Then P400_Linha(405, "Linhas antes do Formulário", "0")
+                If Opcao = "RESCISAO_SEGURO_DESEMPREGO" Then P400_Linha(406, "Espaços antes do Formulário", "0")
+                P400_Linha(407, "Recebeu Salário nos Últimos 6 Meses", "SIM")
+                P400_Linha(408, "Salário 3 Meses Antes", "Deixar Calcular")
+                P400_Linha(409, "Salário 2 Meses Antes", "Deixar Calcular")
+                P400_Linha(410, "Último Salário", "Deixar Calcular")
+                If Opcao = "RESCISAO_SEGURO_DESEMPREGO_WEB" Then P400_Linha(412, "Local do Arquivo para o Empregador Web", "C:\001\")
             Case "RESCISAO_HOMOLOGNET"
                 P400_Padrao(False, True, False)
                 P400_Linha(410, "Local do Arquivo para o HomologNet", "C:\001\")

@@ -319,4 +319,66 @@ Public Class RescisaoEventuaisTestes
         Assert.Equal({"39500,00", "332,64", "39167,36"}, {"bruto", "deducoes", "liquido"}.Select(Function(a) wXML.Element("totais").Attribute(a).Value))
         Fechar_Telas()
     End Sub
+
+    ''' <summary>The Seguro-Desemprego screen of the menu item for ANA (dismissed on 15/03/2024,
+    ''' notice indemnified), her salaries of 4.800,00, 4.900,00 and 5.000,00 typed in lines 8 to
+    ''' 10; wLinhas fills the item's own lines; Iniciar.</summary>
+    Private Sub Seguro_Desemprego_da_Ana(wItem As Func(Of Frm200, System.Windows.Forms.MenuItem), wLinhas As Action)
+        Call Ana_Demitida()
+        Gravar("UPDATE tabcad SET cpf = '12345678909', pis = '10000000001' WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK")
+            wItem(wMenu).PerformClick()
+            Dim wTela = Declara.Frm400x
+            Call Clicar(wTela.chk402)
+            Call Escolher_Funcionario(1)
+            Call Clicar(wTela.chk408)
+            Call Digitar_FrmTexto("4800,00")
+            Call Clicar(wTela.chk409)
+            Call Digitar_FrmTexto("4900,00")
+            Call Clicar(wTela.chk410)
+            Call Digitar_FrmTexto("5000,00")
+            wLinhas()
+            Call Clicar(wTela.cmdIniciar)
+        End Using
+    End Sub
+
+    ' 2-3-8: the requerimento printed two lines down and three spaces in, with her 36 months.
+    <Fact>
+    Public Sub Seguro_desemprego_impresso()
+        Call Seguro_Desemprego_da_Ana(Function(m) m.Menu_Eventuais_Rescisao_SeguroDesemprego,
+            Sub()
+                Call Clicar(Declara.Frm400x.chk405)
+                Call Digitar_FrmTexto("2")
+                Call Clicar(Declara.Frm400x.chk406)
+                Call Digitar_FrmTexto("3")
+            End Sub)
+        Dim wTexto As String = Imprimir_em_PDF()
+        wTexto = System.Text.RegularExpressions.Regex.Replace(wTexto, " +", " ")
+        For Each wEsperado In {"Nome: ANA SOUZA", "CPF: 12345678909", "Dispensa: 15/03/2024 Meses Trabalhados (36): 36", "Antepenúltimo 4.800,00 Penúltimo 4.900,00 Último 5.000,00 Soma 14.700,00", "Aviso Prévio Indenizado: SIM"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
+
+    ' 2-3-W: the file for the Empregador Web in line 12's folder: header, ANA's record, trailer.
+    <Fact>
+    Public Sub Seguro_desemprego_web_gravado()
+        IO.Directory.CreateDirectory("C:\SD\")
+        IO.File.Delete("C:\SD\SEGURO_DESEMPREGO.SD")
+        Call Seguro_Desemprego_da_Ana(Function(m) m.Menu_Eventuais_Rescisao_SeguroDesemprego_WEB,
+            Sub()
+                Call Clicar(Declara.Frm400x.chk412)
+                Call Digitar_FrmTexto("C:\SD\")
+            End Sub)
+        Dim wLinhas() As String = IO.File.ReadAllLines("C:\SD\SEGURO_DESEMPREGO.SD")
+        Assert.Equal(3, wLinhas.Length)
+        Assert.Equal("00111222333000181001", wLinhas(0).Substring(0, 20))
+        Assert.Equal("0112345678909ANA SOUZA", wLinhas(1).Substring(0, 22))
+        Assert.Equal("10000000001", wLinhas(1).Substring(169, 11))
+        Assert.Equal("0601202015032024", wLinhas(1).Substring(201, 16))
+        Assert.Equal("0000480000" & "0000490000" & "0000500000" & "36" & "1" & "1", wLinhas(1).Substring(230, 34))
+        Assert.Equal("9900001", wLinhas(2).Substring(0, 7))
+        Fechar_Telas()
+    End Sub
 End Class
