@@ -75,6 +75,41 @@ Final_AvisoPrevio:
     End Sub
 
     ''' <summary>
+    ''' 2-3-I: the additional information of line 5 for the employees chosen (lines 2 and 3), kept
+    ''' in TABREG 99 (one a employee, the former replaced), which the TRCT prints for a dismissal
+    ''' for just cause.
+    ''' </summary>
+    Public Sub Gravacao_Rescisao_INFO()
+        ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_Rescisao_INFO"
+
+        Dim iR As Integer
+
+        If ELselREG = 0 Or RTrim(Frm400x.lbl405b.Text) = "" Then
+            Call MSGBOX_ROTINA("2000", "Escolha o Funcionário na Linha 2 ou 3 e escreva a Informação na Linha 5")
+            GoTo Final_INFO
+        End If
+        For iR = 1 To ELselREG
+            Call Gravacao_BANCODADOS("DELETE FROM tabreg WHERE op1 = 99 AND registro = ?", "tabreg", "FOLHAnnn", mselREG(iR))
+            wTabReg_Registro = mselREG(iR)
+            wTabReg_OP1 = 99
+            wTabReg_OP2 = 1
+            wTabReg_data1i = HojeInvertido : wTabReg_data1f = "0"
+            wTabReg_data2i = "0" : wTabReg_data2f = "0"
+            wTabReg_Ref1 = 0 : wTabReg_Ref2 = 0 : wTabReg_Ref3 = 0
+            wTabReg_campotxt16 = "0" : wTabReg_campotxt24 = "0"
+            wTabReg_Comentario = RTrim(Frm400x.lbl405b.Text)
+            wTabReg_Motivo = 0
+            wTabReg_OS = nOS
+            Call Gravacao_TabREG()
+            Call Gravacao_LOG(wwTimer3x, mselREG(iR), "Rescisão - Informação: " & wTabReg_Comentario)
+        Next
+        Call MSGBOX_ROTINA("0090", "Informação de" & Str(ELselREG) & " Funcionário(s)")
+
+Final_INFO:
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>
     ''' 2-3-4 (Opcao RESCISAO_CANCELAR): the termination of the employees selected (mselREG) is
     ''' undone: its movement, totals and memory of this payroll are deleted and the employee is
     ''' active again, still under notice. 2-3-1-2 (RESCISAO_AVISOPREVIO_CANCELAR): the notice of

@@ -521,6 +521,9 @@ Partial Module SR_Preenche
                 P400_Linha(409, "Salário 2 Meses Antes", "Deixar Calcular")
                 P400_Linha(410, "Último Salário", "Deixar Calcular")
                 If Opcao = "RESCISAO_SEGURO_DESEMPREGO_WEB" Then P400_Linha(412, "Local do Arquivo para o Empregador Web", "C:\001\")
+            Case "RESCISAO_INFO"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Informação Especial sobre o Funcionário", "")
             Case "RESCISAO_HOMOLOGNET"
                 P400_Padrao(False, True, False)
                 P400_Linha(410, "Local do Arquivo para o HomologNet", "C:\001\")

@@ -381,4 +381,27 @@ Public Class RescisaoEventuaisTestes
         Assert.Equal("9900001", wLinhas(2).Substring(0, 7))
         Fechar_Telas()
     End Sub
+
+    ' 2-3-I: the information typed for ANA, dismissed for just cause (10), is kept and her TRCT
+    ' (2-3-5, printed without values) shows it as the reason of the just cause.
+    <Fact>
+    Public Sub Informacao_da_rescisao_no_TRCT()
+        Call Ana_Demitida()
+        Gravar("UPDATE tabcad SET motivodemissao = 10, dataavisoprevio = '0' WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "Sim", "OK", "OK")
+            wMenu.Menu_Eventuais_Rescisao_INFO.PerformClick()
+            Call Clicar(Declara.Frm400x.chk402)
+            Call Escolher_Funcionario(1)
+            Call Clicar(Declara.Frm400x.chk405)
+            Call Digitar_FrmTexto("ABANDONO DE EMPREGO")
+            Call Clicar(Declara.Frm400x.cmdIniciar)
+            wMenu.Menu_Eventuais_Rescisao_Imprimir.PerformClick()
+            Call Clicar(Declara.Frm400x.chk402)
+            Call Escolher_Funcionario(1)
+            Call Clicar(Declara.Frm400x.cmdIniciar)
+        End Using
+        Assert.Contains("Motivo da Justa Causa: ABANDONO DE EMPREGO", Imprimir_em_PDF())
+        Fechar_Telas()
+    End Sub
 End Class
