@@ -1,6 +1,6 @@
 ''' <summary>
-''' Menus 2-6 (faltas), 2-7 (advertências) and 2-8 (suspensões) from the main menu, on
-''' Folha_de_Teste's company (whose city is named here, for the letters' place and date).
+''' Menus 2-6 (faltas), 2-7 (advertências) and 2-8 (suspensões), and the listings of menu 2,
+''' from the main menu, on Folha_de_Teste's company (whose city is named here, for the letters' place and date).
 ''' </summary>
 Public Class AdvertenciasSuspensoesTestes
 
@@ -98,6 +98,32 @@ Public Class AdvertenciasSuspensoesTestes
         End Using
         Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 21 AND registro = 1 ORDER BY data1i", "tabreg", "FOLHAnnn")
         Assert.Equal({"20240313", "20240314"}, Declara.xTabREG.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("data1i"))))
+        Fechar_Telas()
+    End Sub
+
+    ' The listings of menu 2 in the print window and on the PDF printer, from the rows of ANA's
+    ' March 2024: 2-1-6-1 her vacation (18 to 27/03, of 06/01/2023 a 05/01/2024), 2-1-6-2 the
+    ' three periods still due, 2-1-8-3 the vacation advance, 2-2-4 the leave, 2-6-3 the absence,
+    ' 2-7-3 the warning and 2-8-3 the suspension.
+    <Fact>
+    Public Sub Listagens_dos_eventuais()
+        For Each wSQL In {"(1, 202403, 3, 1, '20240318', '20240327', '20230106', '20240105', 0, 'P1', '')",
+                          "(1, 202403, 201, 1, '20240320', '20240320', '0', '0', 100000, '', 'ADIANTAMENTO')",
+                          "(1, 202403, 6, 1, '20240305', '20240308', '0', '0', 0, 'P3', 'DOENCA')",
+                          "(1, 202403, 21, 1, '20240311', '20240311', '0', '0', 1, '', 'FALTA')",
+                          "(1, 202403, 22, 1, '20240312', '20240312', '0', '0', 0, '', 'ATRASOS')",
+                          "(1, 202403, 23, 1, '20240313', '20240314', '0', '0', 2, '', 'BRIGA')"}
+            Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f, ref1, campotxt16, comentario) VALUES " & wSQL, "tabreg", "FOLHAnnn")
+        Next
+        Dim wMenu = Abrir_Menu_Principal()
+        For Each wListagem In {(wMenu.Menu_Eventuais_FERIAS_RELATORIOS_ListaFerias, "18/03/2024 a 27/03/2024"), (wMenu.Menu_Eventuais_FERIAS_RELATORIOS_Vencidas, "06/01/2021 a 05/01/2022"),
+                               (wMenu.Menu_Eventuais_FERIAS_Adiantamento_Listagem, "20/03/2024"), (wMenu.Menu_Eventuais_Afasta_Listagem, "05/03/2024"),
+                               (wMenu.Menu_Eventuais_Faltas_Listagem, "11/03/2024"), (wMenu.Menu_Eventuais_Advertencias_Listagem, "ATRASOS"), (wMenu.Menu_Eventuais_Suspensoes_Listagem, "BRIGA")}
+            Dim wTexto = Relatorio(wListagem.Item1)
+            Assert.Contains("ANA SOUZA", wTexto)
+            Assert.Contains(wListagem.Item2, wTexto)
+            Call SR_LOAD.Load_Frm200()
+        Next
         Fechar_Telas()
     End Sub
 End Class
