@@ -379,6 +379,7 @@ Partial Public Class Frm400
             Case Opcao = "RESCISAO_AVISOPREVIO_EMISSAO" : Call Imprimir_Aviso_Previo()
             Case Opcao = "RESCISAO_GRRF" : Call Gravacao_GRRF()
             Case Opcao = "RESCISAO_INFO" : Call Gravacao_Rescisao_INFO()
+            Case Opcao = "RESCISAO_COMPLEMENTAR_LISTAGEM" : Call Imprimir_Rescisoes_Complementares()
             Case Opcao = "RESCISAO_SEGURO_DESEMPREGO", Opcao = "RESCISAO_SEGURO_DESEMPREGO_WEB" : Call Gravacao_Seguro_Desemprego()
             Case Opcao = "FERIAS_RELATO_EXTRATO", Opcao = "FERIAS_RELATO_ESCALONAMENTO", Opcao = "FERIAS_RELATO_TOTALDIAS" : Call Imprimir_Relato_Ferias_Periodos()
             Case Opcao = "RESCISAO_IMPRIMIR", Opcao = "RESCISAO_TQ_TH" : Call Imprimir_Rescisoes()

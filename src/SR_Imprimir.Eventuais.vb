@@ -452,4 +452,66 @@ Final_Rescisoes:
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' 2-3-6-4: the complementary terminations of the open payroll: the employees chosen (lines 2
+    ''' and 3, or all) dismissed before it with a termination movement in it (tabmov R), each
+    ''' verba with its value and the employee's net; shown on the print window.
+    ''' </summary>
+    Public Sub Imprimir_Rescisoes_Complementares()
+
+        ELLocal += 1 : LocalPro(ELLocal) = "SR_Imprimir: Imprimir_Rescisoes_Complementares"
+
+        Dim wTabCAD As DataTable
+        Dim wQtd As Integer = 0
+        Dim wLiquido As Long
+        Dim wTotal As Long = 0
+
+        Call Relato_Inicio("RESCISÕES COMPLEMENTARES EM " & FolhaUSU_DataI_Barras & " a " & FolhaUSU_DataF_Barras, "Registro Nome" & Space(33) & "Demissão    Verba" & Space(41) & "Proventos     Descontos")
+        nTabCAD = 0
+        Call ACCESS_DATASET("SELECT * FROM tabcad WHERE situacao = 'D' AND datademissao > '0' AND datademissao < ? ORDER BY nome", "tabcad", "FOLHAnnn", FolhaUSU_DataI)
+        wTabCAD = xTabCAD
+        For Each wRowCAD As DataRow In wTabCAD.Rows
+            If Not Relato_Escolhido(wRowCAD("registro")) Then Continue For
+            nTabMOV = 0
+            Call Leitura_TABMOV(0, 0, wRowCAD("registro"), FolhaUSU, FolhaUSU, 0, "R", 0, "", -1, "verba")
+            If xTabMOV.Rows.Count = 0 Then Continue For
+            wQtd += 1
+            wLiquido = 0
+            Call ZeroAntes(wRowCAD("registro"), 6)
+            wwsNew(10) = CampoZero & "   " & Mid(RTrim(wRowCAD("nome")) & Space(36), 1, 36)
+            Call BarraData(wRowCAD("datademissao"), "I") : wwsNew(10) = wwsNew(10) & "  " & wd
+            For Each wRowMOV As DataRow In xTabMOV.Rows
+                If wRowMOV("valor") <= 0 Or wRowMOV("verba") >= 9900 Then Continue For
+                Call ZeroAntes(wRowMOV("verba"), 4)
+                Call PONTUA(wRowMOV("valor"), 2)
+                wwsNew(11) = CampoZero & "-" & Mid(RTrim(Mid(mVerbas(wRowMOV("verba")), 5, 40)) & Space(40), 1, 40)
+                If Mid(mVerbas(wRowMOV("verba")), 66, 1) = "-" Then
+                    wLiquido -= wRowMOV("valor")
+                    wwsNew(11) = wwsNew(11) & Space(14) & Space(14 - Len(wwsNew(1))) & wwsNew(1)
+                Else
+                    wLiquido += wRowMOV("valor")
+                    wwsNew(11) = wwsNew(11) & Space(14 - Len(wwsNew(1))) & wwsNew(1)
+                End If
+                Call Nova_Linha()
+                mLinhas(ELmLinhas) = wwsNew(10) & "  " & wwsNew(11)
+                wwsNew(10) = Space(57)
+            Next
+            wTotal += wLiquido
+            Call PONTUA(wLiquido, 2)
+            Call Nova_Linha()
+            mLinhas(ELmLinhas) = Space(59) & "Líquido da Rescisão Complementar: " & Space(14 - Len(wwsNew(1))) & wwsNew(1)
+        Next
+
+        Call Nova_Linha()
+        mLinhas(ELmLinhas) = Linha_Tracos
+        Call PONTUA(wTotal, 2)
+        Call Nova_Linha()
+        mLinhas(ELmLinhas) = "Quantidade de Rescisões Complementares:" & Str(wQtd) & "     Total Líquido: " & wwsNew(1)
+        Call Relato_Fim("Rescisões Complementares")
+        FrmPRINTx.Show()
+        FrmPRINTx.Focus()
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

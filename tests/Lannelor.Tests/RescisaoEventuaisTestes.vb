@@ -404,4 +404,19 @@ Public Class RescisaoEventuaisTestes
         Assert.Contains("Motivo da Justa Causa: ABANDONO DE EMPREGO", Imprimir_em_PDF())
         Fechar_Telas()
     End Sub
+
+    ' 2-3-6-4: ANA, dismissed on 15/02/2024, has in March a complementary termination (a
+    ' difference of salary balance of 300,00 and its INSS of 22,50): net 277,50.
+    <Fact>
+    Public Sub Rescisoes_complementares_listadas()
+        Call Ana_Demitida()
+        Gravar("UPDATE tabcad SET datademissao = '20240215', dataavisoprevio = '20240215' WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Gravar("INSERT INTO tabmov (situacao, registro, folha, folhatipo, verba, qtd, valor, origem) VALUES ('A', 1, 202403, 'R', 10, 0, 30000, 'M'), ('A', 1, 202403, 'R', 101, 0, 2250, 'C')", "tabmov", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = System.Text.RegularExpressions.Regex.Replace(Relatorio(wMenu.Menu_Eventuais_Rescisao_Complementar_Listagem), " +", " ")
+        For Each wEsperado In {"RESCISÕES COMPLEMENTARES EM 01/03/2024 a 31/03/2024", "000001 ANA SOUZA 15/02/2024 0010-SALDO DE SALARIO 300,00", "0101-INSS 22,50", "Líquido da Rescisão Complementar: 277,50", "Quantidade de Rescisões Complementares: 1"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
 End Class
