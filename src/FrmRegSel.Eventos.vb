@@ -92,6 +92,8 @@ Partial Public Class FrmRegSel
                 Call Load_Frm200()
             Case Opcao = "FERIAS_AVISO"
                 Call Imprimir_Aviso_Ferias()
+            Case Opcao = "RESCISAO_COMPLEMENTAR"
+                Call EvitaDUP_Rescisao_Complementar_Lista()
             Case Opcao = "RESCISAO_CANCELAR", Opcao = "RESCISAO_AVISOPREVIO_CANCELAR"
                 Call Gravacao_Rescisao_Cancelar()
                 Call Load_Frm200()

@@ -133,7 +133,7 @@ Partial Module SR_Rescisao
         Dim wJustaCausa As Boolean = (wMotivo = 10)
         Dim wDiasAviso As Integer = 0
 
-        If Opcao <> "RESCISAO_SIMULACAO" Then Opcao = "RESCISAO_CALCULAR"
+        If Opcao <> "RESCISAO_SIMULACAO" And Opcao <> "RESCISAO_COMPLEMENTAR" Then Opcao = "RESCISAO_CALCULAR"
         ERRO = ""
         Acesso_TabCAD = xRow_CAD("registro")
         If Val(RescData) = 0 Then RescData = Rescisao_Campo("datademissao")
@@ -190,6 +190,9 @@ Partial Module SR_Rescisao
                 mselMovAcesso(xRow_MOV("verba"), 0) = xRow_MOV("acesso")
             End If
         Next
+
+        ' A complementary termination (2-3-6-1) has only the verbas typed.
+        If Opcao = "RESCISAO_COMPLEMENTAR" Then GoTo Bases_Rescisao
 
         '--- Salary balance (10)
         wDias = QtdDiasTrabMes + QtdDiasAfastaAtestado
@@ -308,6 +311,7 @@ Partial Module SR_Rescisao
         End If
 
         '--- Bases, INSS, IRRF, FGTS, salário família, alimony and totals
+Bases_Rescisao:
         FrmRescisaox.ListProventos.Items.Clear()
         FrmRescisaox.ListDescontos.Items.Clear()
         FrmRescisaox.ListBases.Items.Clear()

@@ -419,4 +419,31 @@ Public Class RescisaoEventuaisTestes
         Next
         Fechar_Telas()
     End Sub
+
+    ' 2-3-6-1: ANA, dismissed on 15/02/2024, gets in March a complementary termination of 300,00
+    ' of verba 32 typed on the termination screen, with its INSS (7,5%), and nothing else.
+    <Fact>
+    Public Sub Rescisao_complementar_informada()
+        Call Ana_Demitida()
+        Gravar("UPDATE tabcad SET datademissao = '20240215', dataavisoprevio = '20240215' WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK", "OK", "OK", "OK", "OK")
+            Call Selecionar_Ana(wMenu.Menu_Eventuais_Rescisao_Complementar_Informar)
+            Dim wForm = Declara.FrmRescisaox
+            Assert.Equal("000001 - ANA SOUZA", wForm.ListREG.Items(0))
+            wForm.ListREG.SelectedIndex = 0
+            Call Tecla(wForm, "ListREG", ChrW(13))
+            wForm.cmdVerba.PerformClick()
+            Declara.FrmVerba0x.TxtVerba.Text = "32"
+            Call Tecla(Declara.FrmVerba0x, "TxtVerba", ChrW(13))
+            Call Digitar_FrmTexto("300,00")
+            wForm.cmdGravar.PerformClick()
+            wForm.Hide()
+        End Using
+        Dim wMov = Verbas(1, "R")
+        Assert.Equal(30000L, wMov(32))
+        Assert.Equal(2250L, wMov(101))
+        Assert.False(wMov.ContainsKey(61))
+        Fechar_Telas()
+    End Sub
 End Class
