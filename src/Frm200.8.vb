@@ -312,7 +312,7 @@ Partial Public Class Frm200
 
             LinkCodigoCliente.Text = "http://www.payroll-site.example/index.php?option=com_codcliente"
             LinkCodigoCliente.LinkVisited = True
-            Process.Start(LinkCodigoCliente.Text)
+            Call Abrir_Arquivo_Endereco(LinkCodigoCliente.Text)
 
             ' The link is hidden once the site has been opened.
             LinkCodigoCliente.Visible = False

@@ -320,13 +320,13 @@ Partial Public Class FrmList
             Case "AJUDA_TEXTO"
                 FrmListx.Hide()
                 w1s = "C:\Lannelor\Magic Briefcase\Lannelor\Textos\" & RTrim(Mid(wItens(0), 1, 200))
-                If System.IO.File.Exists(w1s) Then Process.Start(w1s) Else Call MSGBOX_ROTINA("0033", w1s)
+                If System.IO.File.Exists(w1s) Then Call Abrir_Arquivo_Endereco(w1s) Else Call MSGBOX_ROTINA("0033", w1s)
                 GoTo SAI_Rotina
 
             Case "VIDEOS"
                 FrmListx.Hide()
                 w1s = "C:\Lannelor\Magic Briefcase\Lannelor\Videos\" & RTrim(wItens(0)) & ".mp4"
-                If System.IO.File.Exists(w1s) Then Process.Start(w1s) Else Call MSGBOX_ROTINA("0025", "")
+                If System.IO.File.Exists(w1s) Then Call Abrir_Arquivo_Endereco(w1s) Else Call MSGBOX_ROTINA("0025", "")
                 Call Load_Frm200()
                 GoTo SAI_Rotina
         End Select

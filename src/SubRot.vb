@@ -259,6 +259,15 @@ Partial Module SubRot
     End Sub
 
 
+    ' Abre um arquivo ou endereço (site) do programa como o Windows abre um documento: pelo
+    ' programa que abre arquivos da área de trabalho (xdg-open; BROWSER indica o navegador). O
+    ' Process.Start de um documento ou endereço não abre no Mono e encerraria o Lannelor.
+    Public Sub Abrir_Arquivo_Endereco(ByVal wArquivo As String)
+        Dim wInfo As New Diagnostics.ProcessStartInfo("xdg-open", """" & wArquivo.Replace("\", "\\").Replace("""", "\""") & """")
+        wInfo.UseShellExecute = False
+        Diagnostics.Process.Start(wInfo)
+    End Sub
+
     ' ========================================================================================
     ' ATENCAO: Esta rotina necessita de AUTOMACAO pois foi desenvolvida e funcionou em Folha40
     ' ========================================================================================

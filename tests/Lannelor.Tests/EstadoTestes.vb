@@ -231,4 +231,60 @@ Public Class EstadoTestes
         Declara.Implantando = 0
         Call Fechar_Telas()
     End Sub
+
+    ' cmdCodigoCliente (client 999999): the site of the definitive code opens through the desktop's
+    ' opener (the browser stand-in, which records it) and the program goes on.
+    <Fact>
+    Public Sub Site_do_codigo_de_cliente_aberto_pelo_navegador()
+        Environment.SetEnvironmentVariable("BROWSER", IO.Path.Combine(Raiz(), "stubs", "opener", "navegador"))
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.cmdCodigoCliente.Visible = True
+        Using Responder("OK")
+            wMenu.cmdCodigoCliente.PerformClick()
+        End Using
+        For wEspera As Integer = 1 To 50
+            If IO.File.Exists("stubs.log") Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Environment.SetEnvironmentVariable("BROWSER", Nothing)
+        Assert.Contains("opener" & vbTab & "http://www.payroll-site.example/index.php?option=com_codcliente", IO.File.ReadAllText("stubs.log"))
+        Assert.False(wMenu.LinkCodigoCliente.Visible)
+        Call Fechar_Telas()
+    End Sub
+
+    ' Teste de email (cmdemail) sends to localhost's default SMTP port: the stand-in's start
+    ' (stubs/smtp/start.sh) receives there too, and the test message arrives.
+    <Fact>
+    Public Sub Teste_de_email_recebido_pelo_servidor_do_stand_in()
+        Dim wPasta As String = IO.Path.Combine(Environment.CurrentDirectory, "eMail_Recebidos")
+        Dim wLivre As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        wLivre.Start()
+        Dim wPorta As Integer = CType(wLivre.LocalEndpoint, Net.IPEndPoint).Port
+        wLivre.Stop()
+        Using wInicio As Process = Process.Start(New ProcessStartInfo("bash", """" & IO.Path.Combine(Raiz(), "stubs", "smtp", "start.sh") & """ """ & wPasta & """ " & wPorta) With {.UseShellExecute = False})
+            wInicio.WaitForExit()
+            Assert.Equal(0, wInicio.ExitCode)
+        End Using
+        Try
+            Dim wMenu = Abrir_Menu_Principal()
+            ' The support's buttons (gb_Extra), shown on the support's machines.
+            wMenu.gb_Extra.Visible = True
+            Using Responder("OK", "OK")
+                Clicar(wMenu.cmdemail)
+            End Using
+            Assert.DoesNotContain(Mensagens, Function(m) m.Contains("ERRO NO ENVIO"))
+            Assert.Contains(Mensagens, Function(m) m.Contains("e-mail de Teste enviado"))
+            For wEspera As Integer = 1 To 50
+                If IO.Directory.GetFiles(wPasta, "*.eml").Length > 0 Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+            Dim wMensagem As String = IO.Directory.GetFiles(wPasta, "*.eml").Single()
+            Assert.Contains("Subject: Testando email para Clinica Modelo", IO.File.ReadAllText(wMensagem))
+            Call Fechar_Telas()
+        Finally
+            For Each wPid In IO.File.ReadAllLines(IO.Path.Combine(wPasta, "receiver.pid"))
+                Process.GetProcessById(CInt(wPid)).Kill()
+            Next
+        End Try
+    End Sub
 End Class
