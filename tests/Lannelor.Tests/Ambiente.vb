@@ -27,6 +27,8 @@ Public Module Ambiente
         Declara.Frm200_Unload = 0
         Declara.ELselREG = 0
         Mensagens.Clear()
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
     End Sub
 
     ''' <summary>

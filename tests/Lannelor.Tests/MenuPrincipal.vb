@@ -9,6 +9,10 @@ Public Module Menu_Principal
     ''' <summary>Frm200 shown as Frm000u leaves it (the globals of the company set first, e.g. by
     ''' Empresa_com_Dois_Funcionarios), its Load (the checks) detached.</summary>
     Public Function Abrir_Menu_Principal() As Frm200
+        ' The screens of earlier tests are finalized here, while no other step draws: Mono frees
+        ' their X pixmaps in the finalizer, and doing it beside the drawing thread crashed the run.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         Dim wMenu As New Frm200
         Dim wChave = GetType(System.Windows.Forms.Form).GetField("EVENT_LOAD", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
         If wChave Is Nothing Then wChave = GetType(System.Windows.Forms.Form).GetField("LoadEvent", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
