@@ -180,6 +180,9 @@ Partial Public Class Frm400
         ' Lines with a step of their own in FrmTexto.
         If (Opcao = "EVENTOS_SALARIOS_GRUPO" Or Opcao = "EVENTOS_SALARIOS_CBO") And nLinha = 410 Then wPasso = "FRM400_SALARIOS_GRUPO_PERCENTUAL"
         If (Opcao = "EVENTOS_SALARIOS_GRUPO" Or Opcao = "EVENTOS_SALARIOS_CBO") And nLinha = 413 Then wPasso = "FRM400=LINHA13"
+        If (Opcao = "EVENTOS_SALARIOS_GRUPO" Or Opcao = "EVENTOS_SALARIOS_CBO") And nLinha = 405 Then wPasso = "FRM400_SALARIOS_GRUPO_LIMITE_INFERIOR"
+        If (Opcao = "EVENTOS_SALARIOS_GRUPO" Or Opcao = "EVENTOS_SALARIOS_CBO") And nLinha = 406 Then wPasso = "FRM400_SALARIOS_GRUPO_LIMITE_SUPERIOR"
+        If (Opcao = "EVENTOS_SALARIOS_GRUPO" Or Opcao = "EVENTOS_SALARIOS_CBO") And nLinha = 407 Then wPasso = "FRM400_SALARIOS_GRUPO_DATA_AUMENTO"
         If Opcao = "GRAVACAO_SODEXO" And nLinha = 410 Then wPasso = "FRM400_SODEXO_VALOR_CREDITO"
         If Opcao = "FGTS_SEFIP" And nLinha = 410 Then wPasso = "FGTS_SEFIP_DATAPG_INSS"
         If Opcao = "FGTS_SEFIP" And nLinha = 413 Then wPasso = "FGTS_SEFIP_LOCAL_GRAVA"
@@ -373,7 +376,14 @@ Partial Public Class Frm400
 
             '----- Eventuais: férias, afastamentos, rescisão (2-1 ... 2-3)
             Case Opcao = "RESCISAO_AVISOPREVIO_REGISTRO" : Call Gravacao_AvisoPrevio_Registro()
-            Case Opcao = "RESCISAO_IMPRIMIR" : Call Imprimir_Rescisoes()
+            Case Opcao = "RESCISAO_AVISOPREVIO_EMISSAO" : Call Imprimir_Aviso_Previo()
+            Case Opcao = "RESCISAO_GRRF" : Call Gravacao_GRRF()
+            Case Opcao = "RESCISAO_INFO" : Call Gravacao_Rescisao_INFO()
+            Case Opcao = "RESCISAO_COMPLEMENTAR_LISTAGEM" : Call Imprimir_Rescisoes_Complementares()
+            Case Opcao = "RESCISAO_SEGURO_DESEMPREGO", Opcao = "RESCISAO_SEGURO_DESEMPREGO_WEB" : Call Gravacao_Seguro_Desemprego()
+            Case Opcao = "FERIAS_RELATO_EXTRATO", Opcao = "FERIAS_RELATO_ESCALONAMENTO", Opcao = "FERIAS_RELATO_TOTALDIAS" : Call Imprimir_Relato_Ferias_Periodos()
+            Case Opcao = "RESCISAO_IMPRIMIR", Opcao = "RESCISAO_TQ_TH" : Call Imprimir_Rescisoes()
+            Case Opcao = "EVENTOS_SALARIOS_LISTAGEM" : Call Imprimir_Relato_Salarios()
 
             '----- Conexões (7) e Diversos (9)
             Case Opcao = "BANCO_CREDITO" : Call Gravacao_BANCO_Credito()

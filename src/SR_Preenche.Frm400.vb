@@ -174,14 +174,17 @@ Partial Module SR_Preenche
             Case "EVENTOS_SALARIOS_LISTAGEM"
                 P400_Padrao(True, True, True)
                 P400_Linha(405, "Apenas o Salário Atual", "NÃO  (Serão listados todos os salários dos funcionários)")
-            Case "EVENTOS_SALARIOS_GRUPO"
-                P400_Padrao(False, True, False)
-                P400_Linha(405, "Limite Inferior do Salário Atual", "")
-                P400_Linha(406, "Limite Superior do Salário Atual", "")
+            Case "EVENTOS_SALARIOS_GRUPO", "EVENTOS_SALARIOS_CBO"
+                P400_Padrao(False, Opcao = "EVENTOS_SALARIOS_GRUPO", False)
+                P400_Linha(405, "Limite Inferior do Salário Atual", "R$ 0,00")
+                P400_Linha(406, "Limite Superior do Salário Atual", "R$ 99.999.999,99")
                 P400_Linha(407, "Data do Aumento do Salário", "")
                 P400_Linha(408, "Arredondamento", "0 - NÃO ARREDONDAR")
                 P400_Linha(409, "Admitidos no Período", "1 - Aumento Integral")
                 P400_Linha(410, "Percentual do Aumento", "")
+                P400_Linha(411, "Motivo do Aumento", "")
+                If Opcao = "EVENTOS_SALARIOS_CBO" Then P400_Linha(413, "CBO das Funções", "")
+                P400_Linha(414, "Gravar os Novos Salários", "NÃO")
             Case "EVENTOS_TRANSFERENCIA"
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Empresa Destino", "")
@@ -333,6 +336,7 @@ Partial Module SR_Preenche
                 P400_Linha(407, "Listar para Conferência", "NÃO")
                 P400_Linha(408, "Saldo do FGTS para a Multa", "")
                 P400_Linha(409, "Todas as Empresas", "NÃO")
+                P400_Linha(410, "Local do Arquivo para a GRRF", "C:\001\")
             Case "CAGED"
                 P400_Padrao(False, True, True)
                 P400_Linha(405, "Todas as Empresas", "NÃO - Apenas está Empresa")
@@ -495,13 +499,45 @@ Partial Module SR_Preenche
             '----- Eventuais: férias, afastamentos, rescisão (2-1 ... 2-3)
             Case "RESCISAO_AVISOPREVIO_REGISTRO"
                 ' Line 5 turns to Trabalhado when ticked; line 11 is the type Teste_Erro_AVISOPREVIO_REGISTRO
-                ' asks for (3 or 4 when the employee gives notice).
+                ' asks for: 1 or 2 (reduced hours or days), 3 or 4 (given by the employee), 9 indemnified.
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Aviso Prévio", "Indenizado")
                 P400_Linha(407, "Final de Contrato de Experiência", "NÃO")
                 P400_Linha(408, "Data do Aviso Prévio", "")
                 P400_Linha(409, "Quem Deu o Aviso", "E - Empresa")
-                P400_Linha(411, "Tipo do Aviso Prévio (1, 2: redução de horas ou dias; 3, 4: pedido do empregado; 9: indenizado)", "?")
+                P400_Linha(411, "Tipo do Aviso Prévio (1 2 3 4 9)", "?")
+            Case "FERIAS_RELATO_EXTRATO", "FERIAS_RELATO_TOTALDIAS"
+                P400_Padrao(True, True, False)
+            Case "FERIAS_RELATO_ESCALONAMENTO"
+                P400_Padrao(True, True, False)
+                P400_Linha(406, "Pular Página a cada Centro de Custo", "NÃO")
+            Case "RESCISAO_SEGURO_DESEMPREGO", "RESCISAO_SEGURO_DESEMPREGO_WEB"
+                ' Lines 5 and 6 place the print on the form; 8 to 10 the salaries when typed.
+                P400_Padrao(False, True, False)
+                If Opcao = "RESCISAO_SEGURO_DESEMPREGO" Then P400_Linha(405, "Linhas antes do Formulário", "0")
+                If Opcao = "RESCISAO_SEGURO_DESEMPREGO" Then P400_Linha(406, "Espaços antes do Formulário", "0")
+                P400_Linha(407, "Recebeu Salário nos Últimos 6 Meses", "SIM")
+                P400_Linha(408, "Salário 3 Meses Antes", "Deixar Calcular")
+                P400_Linha(409, "Salário 2 Meses Antes", "Deixar Calcular")
+                P400_Linha(410, "Último Salário", "Deixar Calcular")
+                If Opcao = "RESCISAO_SEGURO_DESEMPREGO_WEB" Then P400_Linha(412, "Local do Arquivo para o Empregador Web", "C:\001\")
+            Case "RESCISAO_INFO"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Informação Especial sobre o Funcionário", "")
+            Case "RESCISAO_HOMOLOGNET"
+                P400_Padrao(False, True, False)
+                P400_Linha(410, "Local do Arquivo para o HomologNet", "C:\001\")
+            Case "RESCISAO_AVISOPREVIO_EMISSAO"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Data e Hora da Homologação", "")
+                P400_Linha(406, "Local da Homologação", "")
+                P400_Linha(408, "Qtd Dias do Aviso Prévio", "De Acordo com o Tempo de Trabalho variando de 30 a 90 dias.")
+            Case "RESCISAO_SIMULACAO"
+                ' Line 5 the date (FrmTexto), line 6 the motive (table 508), line 7 the notice.
+                P400_Padrao(True, True, False)
+                P400_Linha(405, "Data da Rescisão Simulada", "")
+                P400_Linha(406, "Motivo da Rescisão", "")
+                P400_Linha(407, "Com Aviso Prévio Indenizado", "NÃO")
             Case "RESCISAO_IMPRIMIR"
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Imprimir também o Termo de Quitação/Homologação", "NÃO")

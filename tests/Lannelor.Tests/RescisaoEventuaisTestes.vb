@@ -185,4 +185,238 @@ Public Class RescisaoEventuaisTestes
         Assert.Equal({"0"}, Avisos(1))
         Fechar_Telas()
     End Sub
+    ' 2-3-7: the Termo de Quitação / Homologação of ANA's recorded termination (more than a year
+    ' of service: homologação) with its verbas and net.
+    <Fact>
+    Public Sub Termo_de_homologacao_impresso()
+        Call Ana_Demitida()
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK", "OK", "OK")
+            Call Calcular_Rescisao(wMenu)
+            wMenu.Menu_Eventuais_Rescisao_TQ_TH.PerformClick()
+            Call Clicar(Declara.Frm400x.chk402)
+            Call Escolher_Funcionario(1)
+            Call Clicar(Declara.Frm400x.cmdIniciar)
+        End Using
+        Dim wTexto As String = Imprimir_em_PDF()
+        For Each wEsperado In {"TERMO DE HOMOLOGAÇÃO", "ANA SOUZA", "SEM JUSTA CAUSA", "2.500,00", "5.000,00"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
+
+    ' 2-3-S: ANA, still active, simulated dismissed without cause (11) on 15/03/2024 with an
+    ' indemnified notice (the verbas of the recorded termination); nothing is written.
+    <Fact>
+    Public Sub Rescisao_simulada()
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK", "OK", "OK")
+            wMenu.Menu_Eventuais_Rescisao_Simulacao.PerformClick()
+            Dim wTela = Declara.Frm400x
+            Call Clicar(wTela.chk402)
+            Call Escolher_Funcionario(1)
+            Call Clicar(wTela.chk405)
+            Call Digitar_FrmTexto("15032024")
+            Call Clicar(wTela.chk406)
+            Call Marcar_e_Confirmar("11 - ")
+            Call Clicar(wTela.chk407)
+            Call Clicar(wTela.cmdIniciar)
+        End Using
+        Dim wTexto As String = Imprimir_em_PDF()
+        ' The same INSS as the recorded termination (203,82 + 128,82) and FGTS 8% of 10, 12, 13, 61
+        ' and 69 (11.166,67); the net also withholds the IRRF the simulation reckons (1.647,93).
+        Assert.Matches("ANA SOUZA +37\.519,43 +332,64 +0,00 +893,33", wTexto)
+        Assert.Empty(Verbas(1, "R"))
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Assert.Equal("A", RTrim(CStr(Declara.xTabCAD.Rows(0)("situacao"))))
+        Fechar_Telas()
+    End Sub
+    ' 2-3-1-3: the letter of ANA's notice (indemnified by the company, 15/03 to 26/04/2024) with
+    ' the homologation's date typed in line 5.
+    <Fact>
+    Public Sub Aviso_previo_emitido()
+        Call Aviso_da_Ana()
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK")
+            wMenu.Menu_Eventuais_Rescisao_AvisoPrevio_Emissao.PerformClick()
+            Dim wTela = Declara.Frm400x
+            Call Clicar(wTela.chk402)
+            Call Escolher_Funcionario(1)
+            Call Clicar(wTela.chk405)
+            Call Digitar_FrmTexto("29/04/2024 10:00")
+            Call Clicar(wTela.cmdIniciar)
+        End Using
+        Dim wTexto As String = Imprimir_em_PDF()
+        For Each wEsperado In {"AVISO PRÉVIO", "ANA SOUZA", "a partir de 15/03/2024", "indenizado até 26/04/2024", "será em 29/04/2024 10:00"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
+
+    ' 2-3-9: the GRRF of ANA's recorded termination, paid on 05/04/2024, with her FGTS balance of
+    ' 12.000,00 for the fine typed in line 8 (kept in tabreg 1/156): movement I1 and withdrawal 01
+    ' on 15/03/2024, notice indemnified (2) of 7.000,00 (61 and 69).
+    <Fact>
+    Public Sub GRRF_gravada()
+        Call Ana_Demitida()
+        Gravar("UPDATE tabcad SET codigosaque = 1, pis = '10000000001' WHERE registro = 1", "tabcad", "FOLHAnnn")
+        IO.Directory.CreateDirectory("C:\GRRF\")
+        IO.File.Delete("C:\GRRF\GRRF.RE")
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK", "OK", "OK", "OK")
+            Call Calcular_Rescisao(wMenu)
+            wMenu.Menu_Eventuais_Rescisao_GRRF.PerformClick()
+            Dim wTela = Declara.Frm400x
+            Call Clicar(wTela.chk402)
+            Call Escolher_Funcionario(1)
+            Call Clicar(wTela.chk405)
+            Call Digitar_FrmTexto("05042024")
+            Call Clicar(wTela.chk408)
+            Call Digitar_FrmTexto("12000,00")
+            Call Clicar(wTela.chk410)
+            Call Digitar_FrmTexto("C:\GRRF\")
+            Call Clicar(wTela.cmdIniciar)
+        End Using
+        Assert.Contains("GRRF gravado", Mensagens.Last())
+        Dim wLinhas() As String = IO.File.ReadAllLines("C:\GRRF\GRRF.RE")
+        Assert.Equal(4, wLinhas.Length)
+        Assert.Equal("00", wLinhas(0).Substring(0, 2))
+        Assert.Equal("05042024", wLinhas(0).Substring(291, 8))
+        Assert.Equal("10111222333000181", wLinhas(1).Substring(0, 17))
+        Assert.Equal("40111222333000181", wLinhas(2).Substring(0, 17))
+        Assert.Equal("10000000001", wLinhas(2).Substring(32, 11))
+        Assert.Equal("ANA SOUZA".PadRight(70), wLinhas(2).Substring(53, 70))
+        Assert.Equal("I115032024" & "01 " & "215032024", wLinhas(2).Substring(162, 22))
+        Assert.Equal("000000000700000", wLinhas(2).Substring(238, 15))
+        Assert.Equal("000000001200000", wLinhas(2).Substring(305, 15))
+        Assert.Equal("*", wLinhas(2).Substring(359, 1))
+        Assert.Equal("90", wLinhas(3).Substring(0, 2))
+        Fechar_Telas()
+    End Sub
+
+    ' 2-3-H: the HomologNet XML of ANA's recorded termination: the contract (motive 11, notice
+    ' indemnified), her verbas and the totals of the TRCT (39.500,00 - 332,64 = 39.167,36).
+    <Fact>
+    Public Sub HomologNet_gravado()
+        Call Ana_Demitida()
+        IO.Directory.CreateDirectory("C:\HOMOLOG\")
+        IO.File.Delete("C:\HOMOLOG\HomologNet_000001.xml")
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK", "OK", "OK", "OK")
+            Call Calcular_Rescisao(wMenu)
+            wMenu.Menu_Eventuais_Rescisao_HomologNet.PerformClick()
+            Dim wTela = Declara.Frm400x
+            Call Clicar(wTela.chk402)
+            Call Escolher_Funcionario(1)
+            Call Clicar(wTela.chk410)
+            Call Digitar_FrmTexto("C:\HOMOLOG\")
+            Call Clicar(wTela.cmdIniciar)
+        End Using
+        Dim wXML = System.Xml.Linq.XElement.Load("C:\HOMOLOG\HomologNet_000001.xml")
+        Dim wContrato = wXML.Element("contrato")
+        Assert.Equal({"20240315", "11", "INDENIZADO"}, {wContrato.Attribute("dataAfastamento").Value, wContrato.Attribute("motivo").Value, wContrato.Attribute("avisoPrevio").Value})
+        Assert.Contains(wXML.Element("verbas").Elements(), Function(v) v.Attribute("codigo").Value = "61" And v.Attribute("valor").Value = "5.000,00" And v.Attribute("tipo").Value = "P")
+        Assert.Equal({"39500,00", "332,64", "39167,36"}, {"bruto", "deducoes", "liquido"}.Select(Function(a) wXML.Element("totais").Attribute(a).Value))
+        Fechar_Telas()
+    End Sub
+
+    ''' <summary>The Seguro-Desemprego screen of the menu item for ANA (dismissed on 15/03/2024,
+    ''' notice indemnified), her salaries of 4.800,00, 4.900,00 and 5.000,00 typed in lines 8 to
+    ''' 10; wLinhas fills the item's own lines; Iniciar.</summary>
+    Private Sub Seguro_Desemprego_da_Ana(wItem As Func(Of Frm200, System.Windows.Forms.MenuItem), wLinhas As Action)
+        Call Ana_Demitida()
+        Gravar("UPDATE tabcad SET cpf = '12345678909', pis = '10000000001' WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK")
+            wItem(wMenu).PerformClick()
+            Dim wTela = Declara.Frm400x
+            Call Clicar(wTela.chk402)
+            Call Escolher_Funcionario(1)
+            Call Clicar(wTela.chk408)
+            Call Digitar_FrmTexto("4800,00")
+            Call Clicar(wTela.chk409)
+            Call Digitar_FrmTexto("4900,00")
+            Call Clicar(wTela.chk410)
+            Call Digitar_FrmTexto("5000,00")
+            wLinhas()
+            Call Clicar(wTela.cmdIniciar)
+        End Using
+    End Sub
+
+    ' 2-3-8: the requerimento printed two lines down and three spaces in, with her 36 months.
+    <Fact>
+    Public Sub Seguro_desemprego_impresso()
+        Call Seguro_Desemprego_da_Ana(Function(m) m.Menu_Eventuais_Rescisao_SeguroDesemprego,
+            Sub()
+                Call Clicar(Declara.Frm400x.chk405)
+                Call Digitar_FrmTexto("2")
+                Call Clicar(Declara.Frm400x.chk406)
+                Call Digitar_FrmTexto("3")
+            End Sub)
+        Dim wTexto As String = Imprimir_em_PDF()
+        wTexto = System.Text.RegularExpressions.Regex.Replace(wTexto, " +", " ")
+        For Each wEsperado In {"Nome: ANA SOUZA", "CPF: 12345678909", "Dispensa: 15/03/2024 Meses Trabalhados (36): 36", "Antepenúltimo 4.800,00 Penúltimo 4.900,00 Último 5.000,00 Soma 14.700,00", "Aviso Prévio Indenizado: SIM"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
+
+    ' 2-3-W: the file for the Empregador Web in line 12's folder: header, ANA's record, trailer.
+    <Fact>
+    Public Sub Seguro_desemprego_web_gravado()
+        IO.Directory.CreateDirectory("C:\SD\")
+        IO.File.Delete("C:\SD\SEGURO_DESEMPREGO.SD")
+        Call Seguro_Desemprego_da_Ana(Function(m) m.Menu_Eventuais_Rescisao_SeguroDesemprego_WEB,
+            Sub()
+                Call Clicar(Declara.Frm400x.chk412)
+                Call Digitar_FrmTexto("C:\SD\")
+            End Sub)
+        Dim wLinhas() As String = IO.File.ReadAllLines("C:\SD\SEGURO_DESEMPREGO.SD")
+        Assert.Equal(3, wLinhas.Length)
+        Assert.Equal("00111222333000181001", wLinhas(0).Substring(0, 20))
+        Assert.Equal("0112345678909ANA SOUZA", wLinhas(1).Substring(0, 22))
+        Assert.Equal("10000000001", wLinhas(1).Substring(169, 11))
+        Assert.Equal("0601202015032024", wLinhas(1).Substring(201, 16))
+        Assert.Equal("0000480000" & "0000490000" & "0000500000" & "36" & "1" & "1", wLinhas(1).Substring(230, 34))
+        Assert.Equal("9900001", wLinhas(2).Substring(0, 7))
+        Fechar_Telas()
+    End Sub
+
+    ' 2-3-I: the information typed for ANA, dismissed for just cause (10), is kept and her TRCT
+    ' (2-3-5, printed without values) shows it as the reason of the just cause.
+    <Fact>
+    Public Sub Informacao_da_rescisao_no_TRCT()
+        Call Ana_Demitida()
+        Gravar("UPDATE tabcad SET motivodemissao = 10, dataavisoprevio = '0' WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "Sim", "OK", "OK")
+            wMenu.Menu_Eventuais_Rescisao_INFO.PerformClick()
+            Call Clicar(Declara.Frm400x.chk402)
+            Call Escolher_Funcionario(1)
+            Call Clicar(Declara.Frm400x.chk405)
+            Call Digitar_FrmTexto("ABANDONO DE EMPREGO")
+            Call Clicar(Declara.Frm400x.cmdIniciar)
+            wMenu.Menu_Eventuais_Rescisao_Imprimir.PerformClick()
+            Call Clicar(Declara.Frm400x.chk402)
+            Call Escolher_Funcionario(1)
+            Call Clicar(Declara.Frm400x.cmdIniciar)
+        End Using
+        Assert.Contains("Motivo da Justa Causa: ABANDONO DE EMPREGO", Imprimir_em_PDF())
+        Fechar_Telas()
+    End Sub
+
+    ' 2-3-6-4: ANA, dismissed on 15/02/2024, has in March a complementary termination (a
+    ' difference of salary balance of 300,00 and its INSS of 22,50): net 277,50.
+    <Fact>
+    Public Sub Rescisoes_complementares_listadas()
+        Call Ana_Demitida()
+        Gravar("UPDATE tabcad SET datademissao = '20240215', dataavisoprevio = '20240215' WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Gravar("INSERT INTO tabmov (situacao, registro, folha, folhatipo, verba, qtd, valor, origem) VALUES ('A', 1, 202403, 'R', 10, 0, 30000, 'M'), ('A', 1, 202403, 'R', 101, 0, 2250, 'C')", "tabmov", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = System.Text.RegularExpressions.Regex.Replace(Relatorio(wMenu.Menu_Eventuais_Rescisao_Complementar_Listagem), " +", " ")
+        For Each wEsperado In {"RESCISÕES COMPLEMENTARES EM 01/03/2024 a 31/03/2024", "000001 ANA SOUZA 15/02/2024 0010-SALDO DE SALARIO 300,00", "0101-INSS 22,50", "Líquido da Rescisão Complementar: 277,50", "Quantidade de Rescisões Complementares: 1"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
 End Class
