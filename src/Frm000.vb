@@ -12,6 +12,7 @@ Public Class Frm000
         LocalDB = Base_Local
         HojeInvertido = Format(Now, "yyyyMMdd")
         HOJE = Format(Now, "ddMMyyyy")
+        Hoje_com_Barras = Format(Now, "dd/MM/yyyy")
         Frm000x = My.Forms.Frm000
         Frm000ux = My.Forms.Frm000u
         Frm001x = My.Forms.Frm001

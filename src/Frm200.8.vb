@@ -236,11 +236,23 @@ Partial Public Class Frm200
 
             Preenche_Help_MENU()
             Preenche_FrmProcessos()
-            ' The employee picker is relabelled for this use before it is shown.
-            FrmFun1x.lblMotivo.Text = "Escolher FUNCIONÁRIO para ALTERAR um PROCESSO"
-            FrmFun1x.Activate()
-            FrmFun1x.Show()
-            FrmFun1x.TxtRegistro.Focus()
+            ' The processes are the company's (2-F-1 writes them with registro 0): the one to
+            ' change is chosen in the list of 2-F-3, which opens it in FrmProcessos.
+            mParaForm(1) = "CENTRO"
+            mParaForm(2) = "600"
+            mParaForm(3) = "050"
+            mParaForm(4) = "800"
+            mParaForm(20) = "eSocial_Processos"
+            mParaForm(11) = "Lannelor - Escolher PROCESSO para ALTERAR"
+            mParaForm(12) = "PROCESSOS ATIVOS"
+            mParaForm(41) = "LISTSELE"
+            mParaForm(80) = "1"
+            mParaForm(82) = "2"
+            mParaForm(83) = "2"
+            LOAD_FrmLIST()
+            Unload_Menu_Principal()
+            FrmListx.Show()
+            FrmListx.Focus()
         End If
 
         ELLocal -= 1

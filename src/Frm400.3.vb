@@ -405,6 +405,8 @@ Partial Public Class Frm400
                 mParaForm(82) = "0"
                 mParaForm(83) = "0"
                 mParaForm(90) = "0"
+                ' One company, chosen in the simple list.
+                mParaForm(41) = ""
                 ELop = ELop + 1 : Opcao1(ELop) = "FRM400=LINHA05"
                 LOAD_FrmLIST()
             Else

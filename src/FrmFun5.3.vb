@@ -79,7 +79,7 @@ Segue_Teste_Final:
         lblAviso.Text = ""
 
         ' Return of equipment stamps data2f on each listed row. The key is in ListREG columns
-        ' 108-115, and execution then continues into the general flow below.
+        ' 108-115; nothing else is written.
         If Opcao = "EPI_DEVOLUCAO" Then
             For z1 = 0 To ListREG.Items.Count - 1
                 Pbar1_Rotina()
@@ -90,6 +90,7 @@ Segue_Teste_Final:
                 SQLTEXTO = "UPDATE tabreg SET data2f = '" & wd & "' WHERE acesso = " & Str(Acesso_TabREG)
                 ACCESS_DATASET(SQLTEXTO, "tabreg", "FOLHAnnn")
             Next z1
+            GoTo Segue_Teste_Final2
         End If
 
         If Opcao = "EPI_ENTREGA_ENTREGA" Then

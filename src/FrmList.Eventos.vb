@@ -63,7 +63,8 @@ Partial Public Class FrmList
                 GoTo SAI_Rotina
 
             Case "EVENTUAIS_ESOCIAL_ASO_EXCLUIR", "EVENTUAIS_ESOCIAL_CONDICAO_DIFERENCIADA_EXCLUIR", "EVENTOS_ADVERTENCIAS_CANCELAR",
-                 "EVENTOS_SUSPENSOES_CANCELAR", "BEM_CANCELAR", "EVENTUAIS_ESTABILIDADE_EXCLUIR", "FERIAS_CANCELAR", "AJUSTE_FERIAS_ANTIGAS_EXCLUINDO", "EVENTOS_AFASTA_CANCELAR"
+                 "EVENTOS_SUSPENSOES_CANCELAR", "BEM_CANCELAR", "EVENTUAIS_ESTABILIDADE_EXCLUIR", "FERIAS_CANCELAR", "AJUSTE_FERIAS_ANTIGAS_EXCLUINDO", "EVENTOS_AFASTA_CANCELAR",
+                 "EVENTUAIS_ESOCIAL_PROCESSOS_EXCLUIR"
                 Call MSGBOX_ROTINA("1022", Str(wItens.Count) & " Registro(s)")
                 If Resposta <> vbYes Then GoTo SAI_Rotina
                 For Each wItem As String In wItens
@@ -76,6 +77,23 @@ Partial Public Class FrmList
                 Else
                     Call Lista_Fim("Registro(s) EXCLUÍDO(S): " & Str(wItens.Count))
                 End If
+                GoTo SAI_Rotina
+
+            Case "EPI_RECIBO"
+                ' 2-Q-2-5: the deliveries ticked, one receipt an employee.
+                FrmListx.Hide()
+                Call Imprimir_EPI_RECIBO()
+                GoTo SAI_Rotina
+
+            Case "EVENTUAIS_ESOCIAL_PROCESSOS_ALTERAR"
+                ' 2-F-2: the process chosen opens in FrmProcessos, whose Gravar rewrites it.
+                nTabREG = 0
+                Call ACCESS_DATASET("SELECT * FROM tabreg WHERE acesso = ?", "tabreg", "FOLHAnnn", Lista_Chave(wItens(0)))
+                xRow_REG = xTabREG.Rows(0)
+                Acesso_TabREG = xRow_REG("acesso")
+                Call Preenche_FrmProcessos_com_Dados()
+                FrmListx.Hide()
+                FrmProcessosx.Show()
                 GoTo SAI_Rotina
 
             Case "EVENTOS_FERIAS_ADIANTA_CANCELAR", "EVENTOS_13SAL_ADIANTA_CANCELAR"

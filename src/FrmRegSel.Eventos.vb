@@ -50,10 +50,13 @@ Partial Public Class FrmRegSel
             Case Opcao = "CAD_FUN_ALT_VALET"
                 Call RegSel_FrmFunVT()
 
-            Case Opcao = "CAD_FUN_ALT_MULTIPLAS", Opcao = "EPI_RECIBO"
-                ' As escolhas (horário, função ...) ou o recibo seguem na tela de preferências.
+            Case Opcao = "CAD_FUN_ALT_MULTIPLAS"
+                ' As escolhas (horário, função ...) seguem na tela de preferências.
                 Call Preenche_Frm400()
                 Call RegSel_Volta_Frm400(True)
+
+            Case Opcao = "EPI_RECIBO"
+                Call RegSel_EPI_Recibo()
 
             Case Mid(Opcao, 1, 17) = "CAD_FUN_ALT_PLANO"
                 Call RegSel_FrmFun5_Plano(wItens)
@@ -591,6 +594,55 @@ SAI_cmdSelecao:
         FrmFun5x.cmdGravar.Visible = True
         FrmFun5x.Show()
         FrmFun5x.Focus()
+    End Sub
+
+    ''' <summary>
+    ''' Recibo de EPI (2-Q-2-5): as entregas (tabreg op1 250) dos funcionários escolhidos vão para a
+    ''' FrmList no layout que Imprimir_EPI_RECIBO lê: registro nas colunas 1-6, validade na 57,
+    ''' entrega na 78, fabricação na 101, CA na 116 e o acesso do EPI na 201; as marcadas entram no
+    ''' recibo.
+    ''' </summary>
+    Private Sub RegSel_EPI_Recibo()
+        mParaForm(1) = "CENTRO" : mParaForm(2) = "900" : mParaForm(3) = "050" : mParaForm(4) = "440"
+        mParaForm(11) = "Lannelor - Escolher os EPIs do RECIBO"
+        mParaForm(12) = "EPIs ENTREGUES"
+        mParaForm(20) = ""
+        mParaForm(41) = "LISTSELE"
+        mParaForm(80) = ""
+        Call LOAD_FrmLIST()
+        For z9 As Integer = 1 To ELselREG
+            Call Leitura_TABCAD_1REG(mselREG(z9))
+            If ERRO = "E" Then ERRO = "" : Continue For
+            Dim wNome As String = RTrim(Preenche_Campo(xRow_CAD, "nome"))
+            Call Leitura_TabREG(CStr(mselREG(z9)), "250", "", "", "", "", "", "", "", "", "", "", "data1i")
+            Dim wEntregas As DataTable = xTabREG
+            For Each wRow As DataRow In wEntregas.Rows
+                Dim wLinha As String = Space(208)
+                Call ZeroAntes(mselREG(z9), 6)
+                Call RegSel_Poe(wLinha, 1, Microsoft.VisualBasic.Left(CampoZero & " - " & wNome & Space(50), 50))
+                Call BarraData(Preenche_Campo(wRow, "data2i"), "I")
+                Call RegSel_Poe(wLinha, 57, wd)
+                Call BarraData(Preenche_Campo(wRow, "data1i"), "I")
+                Call RegSel_Poe(wLinha, 78, wd)
+                Call BarraData(Preenche_Campo(wRow, "data1f"), "I")
+                Call RegSel_Poe(wLinha, 101, wd)
+                TabTab = 0
+                Acesso_TABTAB = Val(Preenche_Campo(wRow, "ref1"))
+                Call Leitura_TABTAB("", "")
+                Acesso_TABTAB = 0
+                If xTabTab.Rows.Count > 0 Then Call RegSel_Poe(wLinha, 116, RTrim(Preenche_Campo(xTabTab.Rows(0), "codigo")) & "  " & RTrim(Preenche_Campo(xTabTab.Rows(0), "textomemo")))
+                Call ZeroAntes(Val(Preenche_Campo(wRow, "ref1")), 8)
+                Call RegSel_Poe(wLinha, 201, CampoZero)
+                FrmListx.ListSele.Items.Add(wLinha)
+            Next
+        Next
+        If FrmListx.ListSele.Items.Count = 0 Then
+            Call MSGBOX_ROTINA("0500", "EPIs ENTREGUES")
+            Call Load_Frm200()
+            Exit Sub
+        End If
+        FrmListx.Show()
+        FrmListx.Focus()
     End Sub
 
     ''' <summary>

@@ -678,7 +678,7 @@ Public Class FrmTexto
 
                     If FrmListx.ListSele.GetItemCheckState(z2) = CheckState.Checked Then
                         FrmListx.ListSele.SelectedIndex = z2
-                        Acesso_TabREG = Val(Mid(FrmListx.ListSele.Text, 301, 8))
+                        Acesso_TabREG = Val(Mid(FrmListx.ListSele.Text, 201, 8))
                         SQLTEXTO = "UPDATE tabreg SET data1f = " & CampoNumero & " WHERE acesso = " & Str(Acesso_TabREG)
                         ACCESS_DATASET(SQLTEXTO, "tabreg", "FOLHAnnn")
                         Gravacao_LOG(wwTimer3x, Val(Mid(FrmListx.ListSele.Text, 1, 6)), "Final da Estabilidade em  " & wd)

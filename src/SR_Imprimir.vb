@@ -254,7 +254,7 @@ Partial Module SR_Imprimir
 		End If
 		x03 = ELselREG
 		For xii = 1 To x03
-			Leitura_TABCAD_1REG(mRegCAD(xii))
+			Leitura_TABCAD_1REG(mselREG(xii))
 			ELww = 0
 			For lin = 0 To FrmListx.ListSele.Items.Count - 1
 				If FrmListx.ListSele.GetItemCheckState(lin) = System.Windows.Forms.CheckState.Checked Then

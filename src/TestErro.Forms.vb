@@ -1218,7 +1218,7 @@ Partial Module TestErro
                 If Val(Mid(wTela.lblTipoContrato2.Text, 1, 1)) = 0 Then ERRO = "E" : MSGBOX_ROTINA("2200", "Tipo de Contrato") : Exit For
             End If
             If I = 6 Then
-                For Each wCampo As TextBox In New TextBox() {wTela.txt_Periodo_MesAnoI, wTela.txt_Periodo_MesAnoF}
+                For Each wCampo As TextBox In New TextBox() {wTela.txtMesAnoI, wTela.txtMesAnoF}
                     Texto_NumeroTotal(wCampo.Text)
                     If Len(CampoNumero) <> 6 Or Val(Mid(CampoNumero, 1, 2)) < 1 Or Val(Mid(CampoNumero, 1, 2)) > 12 Then ERRO = "E" : MSGBOX_ROTINA("2200", "Período (MM/AAAA)") : wCampo.Focus() : Exit For
                 Next
@@ -1368,7 +1368,7 @@ Partial Module TestErro
         Dim wAnterior As String = TestErro_Inicio()
         ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "TestErro = Teste_Erro_Eventuais_Esocial_Estabilidade"
 
-        TestErro_Finaliza_Eventual(301, "da Estabilidade")
+        TestErro_Finaliza_Eventual(201, "da Estabilidade")
 
         TestErro_Fim(wAnterior)
     End Sub

@@ -79,7 +79,8 @@ Partial Module sr_Diversos
         Frm400x.lblAguarde.Visible = False
 
         mParaForm(333) = ""
-        ELselREG = 0
+        ' The employees chosen (mselREG, ELselREG) stay for the next operations (menu 2-S-2); the
+        ' lines 402/403 and 2-S-1 empty them.
         ' The lists chosen in the lines (cost centres, branches, workplaces, links) start empty too.
         ELselCC = 0 : ELselFilial = 0 : ELselLT = 0 : ELselVINC = 0
 

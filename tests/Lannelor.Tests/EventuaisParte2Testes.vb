@@ -1,0 +1,137 @@
+''' <summary>
+''' Eventuais part 2 (stability, processes, EPI, selection, s2500 ...) from the main menu, on
+''' Folha_de_Teste's company (its city named here, for the receipts' place).
+''' </summary>
+Public Class EventuaisParte2Testes
+
+    Public Sub New()
+        Call Empresa_com_Dois_Funcionarios()
+        ' What the start leaves beside HojeInvertido.
+        Declara.Hoje_com_Barras = Format(Now, "dd/MM/yyyy")
+        Gravar("INSERT INTO tabtab (situacao, tabela, codigo, nome) VALUES ('A', 1, '2611606', 'RECIFE')", "tabtab", "folhafix")
+        Gravar("UPDATE tabempresas SET cidade = (SELECT acesso FROM tabtab WHERE tabela = 1 AND codigo = '2611606') WHERE codigo = 1", "tabempresas", "folhafix")
+        Call SR_Leitura.Leitura_TabEmpresas(1, "codigo")
+        Declara.xRow_EMP = Declara.xTabEmpresas.Rows(0)
+    End Sub
+
+    Private Function Linhas(wSQL As String, Optional wBase As String = "FOLHAnnn") As DataRow()
+        Call SR_Leitura.ACCESS_DATASET(wSQL, "tabreg", wBase)
+        Return Declara.xTabREG.Rows.Cast(Of DataRow).ToArray()
+    End Function
+
+    ''' <summary>FrmRegSel: the employees whose line has wNome ticked, then Final da Seleção.</summary>
+    Private Sub Selecionar_na_FrmRegSel(wNome As String)
+        Dim wSel = Declara.FrmRegSelx
+        Assert.True(wSel.Visible, "FrmRegSel not shown " & String.Join(" | ", Mensagens))
+        For i = 0 To wSel.ListRegs.Items.Count - 1
+            wSel.ListRegs.SetItemChecked(i, wSel.ListRegs.Items(i).ToString().Contains(wNome))
+        Next
+        wSel.cmdSelecao.PerformClick()
+        System.Windows.Forms.Application.DoEvents()
+    End Sub
+
+    ' 2-E-2: BRUNO's stability (key at column 201 of the list) ends on the date typed; ANA's
+    ' stays open.
+    <Fact>
+    Public Sub Estabilidade_finalizada_na_data_digitada()
+        For Each wReg In {1, 2}
+            Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, comentario) VALUES (" & wReg & ", 202403, 103, 1, '20240301', '0', 'CIPA')", "tabreg", "FOLHAnnn")
+        Next
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK")
+            wMenu.Menu_Eventuais_Estabilidade_Finalizar.PerformClick()
+            Call Marcar_e_Confirmar("BRUNO")
+            Call Digitar_FrmTexto("31032024")
+        End Using
+        Assert.Equal({"0", "20240331"}, Linhas("SELECT * FROM tabreg WHERE op1 = 103 ORDER BY registro").Select(Function(r) CStr(r("data1f"))))
+        Fechar_Telas()
+    End Sub
+
+    ' 2-S-2: the employee chosen stays chosen after the return to the main menu, and the next
+    ' listing (2-E-5, stabilities) lists only him.
+    <Fact>
+    Public Sub Selecao_de_funcionarios_vale_para_a_listagem_seguinte()
+        For Each wReg In {1, 2}
+            Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, comentario) VALUES (" & wReg & ", 202403, 103, 1, '20240301', '0', 'CIPA')", "tabreg", "FOLHAnnn")
+        Next
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK")
+            wMenu.Menu_Eventuais_Selecao_Selecao.PerformClick()
+            Call Selecionar_na_FrmRegSel("BRUNO")
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("1 Funcionário(s) Selecionado(s)"))
+        wMenu.Menu_Eventuais_Estabilidade_Listagem.PerformClick()
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wTexto As String = Imprimir_em_PDF()
+        Assert.Contains("BRUNO LIMA", wTexto)
+        Assert.DoesNotContain("ANA SOUZA", wTexto)
+        Fechar_Telas()
+    End Sub
+
+    ' 2-Q-2-1, 2-Q-2-3 and 2-Q-2-5: an EPI given to BRUNO on the date offered (today), returned
+    ' on a day of the open payroll (only the return date written) and its receipt printed.
+    <Fact>
+    Public Sub EPI_entregue_devolvido_e_recibo()
+        Gravar("INSERT INTO tabtab (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 444, '12345', '202601010060', 'LUVA DE RASPA')", "tabtab", "folhafix")
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK")
+            wMenu.Menu_Eventuais_EPI_Registro_Registro.PerformClick()
+            Call Selecionar_na_FrmRegSel("BRUNO")
+            Assert.Equal(Format(Now, "dd/MM/yyyy"), Declara.FrmFun5x.lblData2.Text)
+            Declara.FrmFun5x.cmdGravar.PerformClick()
+        End Using
+        Dim wEntrega = Linhas("SELECT * FROM tabreg WHERE op1 = 250").Single()
+        Assert.Equal({"2", Format(Now, "yyyyMMdd"), "20260101", "20310101"}, {"registro", "data1i", "data1f", "data2i"}.Select(Function(c) CStr(wEntrega(c))))
+
+        Using Responder("OK", "OK", "OK")
+            wMenu.Menu_Eventuais_EPI_Registro_Retorno.PerformClick()
+            Call Selecionar_na_FrmRegSel("BRUNO")
+            Assert.Equal(1, Declara.FrmFun5x.ListREG.Items.Count)
+            Declara.FrmFun5x.cmdOutra_Data.PerformClick()
+            Call Digitar_FrmTexto("20032024")
+            Declara.FrmFun5x.cmdGravar.PerformClick()
+        End Using
+        Assert.Equal("20240320", CStr(Linhas("SELECT * FROM tabreg WHERE op1 = 250").Single()("data2f")))
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Assert.Equal("BRUNO LIMA", RTrim(Declara.xTabCAD.Rows(0)("nome")))
+
+        Using Responder("OK")
+            wMenu.Menu_Eventuais_EPI_Registro_Recibo.PerformClick()
+            Call Selecionar_na_FrmRegSel("BRUNO")
+            Call Marcar_e_Confirmar("BRUNO")
+        End Using
+        Dim wTexto As String = Imprimir_em_PDF()
+        For Each wEsperado In {"RECIBO DE ENTREGA DE EPI", "BRUNO LIMA", Format(Now, "dd/MM/yyyy"), "12345", "LUVA DE RASPA", "RECIFE"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
+
+    ' 2-F-2 and 2-F-3: the company's process (registro 0, as 2-F-1 writes it) is chosen in the
+    ' list, changed in FrmProcessos, then deleted.
+    <Fact>
+    Public Sub Processo_alterado_e_excluido()
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, campotxt16, campotxt24, comentario) VALUES (0, 202403, 102, 2, '20240110', '0', 'PE01  11010N1', '00012345620245170001', 'RECIFE')", "tabreg", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK")
+            wMenu.Menu_Eventuais_Esocial_Processos_Alterar.PerformClick()
+            Call Marcar_e_Confirmar("00012345620245170001")
+            Dim wTela = Declara.FrmProcessosx
+            Assert.True(wTela.Visible, "FrmProcessos not shown " & String.Join(" | ", Mensagens))
+            Assert.Equal("PE", wTela.txtUF.Text)
+            wTela.txtData.Text = "15012024"
+            wTela.txtCodIndSusp.Text = "01"
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Equal("20240115", CStr(Linhas("SELECT * FROM tabreg WHERE op1 = 102").Single()("data1i")))
+
+        Using Responder("Sim", "OK")
+            wMenu.Menu_Eventuais_Esocial_Processos_Excluir.PerformClick()
+            Call Marcar_e_Confirmar("00012345620245170001")
+        End Using
+        Assert.Empty(Linhas("SELECT * FROM tabreg WHERE op1 = 102"))
+        Fechar_Telas()
+    End Sub
+End Class
