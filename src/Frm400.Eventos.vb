@@ -351,8 +351,10 @@ Partial Public Class Frm400
             Case Opcao = "CONEXAO_INTEGRACAO_CONTABIL" : Call Gravacao_Integracao_Contabil()
             Case Opcao = "MANAD" : Call Frm400_MANAD()
             Case Opcao = "ROTINA_ANUAL_DIRF"
-                AnoDirf = Mid(Trim(lbl405b.Text), 1, 4)
-                If Val(AnoDirf) < 2000 Then AnoDirf = Mid(FolhaUSU_DataI, 1, 4)
+                ' Line 5 is the base year, whose months the DIRF reads; the DIRF is of the next year.
+                AnoBase = Mid(Trim(lbl405b.Text), 1, 4)
+                If Val(AnoBase) < 2000 Then AnoBase = Mid(FolhaUSU_DataI, 1, 4)
+                AnoDirf = CStr(Val(AnoBase) + 1)
                 Call Grava_DIRF()
             Case Opcao = "INDEXMED" : Call Gravacao_INDEXMED()
             Case Opcao = "PALAS_CADASTRO" : Call Gravacao_PALAS_Cadastro()

@@ -506,6 +506,13 @@ Partial Module SR_Preenche
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Imprimir também o Termo de Quitação/Homologação", "NÃO")
 
+            '----- Eventuais part 2: rotinas anuais (2-Z)
+            Case "ROTINA_ANUAL_DIRF"
+                ' Line 5 is the base year (the DIRF is the next year's), line 14 the folder of the file.
+                P400_Padrao(False, False, False)
+                P400_Linha(405, "Ano Base", Mid(FolhaUSU_DataI, 1, 4))
+                P400_Linha(414, "Pasta do Arquivo", "C:\Lannelor\DIRF\")
+
             Case Else
                 P400_Padrao(True, True, True)
 

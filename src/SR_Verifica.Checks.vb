@@ -784,7 +784,8 @@ Partial Module SR_Verifica
             Pbar1_Rotina()
             xRow_TOTAL = xTabTOTAL.Rows(z)
             wFGTS = Val(xRow_TOTAL("valor_base_fgts") & "")
-            wINSS = Val(xRow_TOTAL("valor_base_inss1") & "") + Val(xRow_TOTAL("valor_base_inss2") & "")
+            ' valor_base_inss2 is the full INSS base (valor_base_inss1 the part up to the ceiling).
+            wINSS = Val(xRow_TOTAL("valor_base_inss2") & "")
             If wFGTS <> wINSS Then
                 wDif += 1
                 ZeroAntes(xRow_TOTAL("registro"), 8) : wwsNew(21) = CampoZero

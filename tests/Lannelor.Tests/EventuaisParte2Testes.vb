@@ -134,4 +134,60 @@ Public Class EventuaisParte2Testes
         Assert.Empty(Linhas("SELECT * FROM tabreg WHERE op1 = 102"))
         Fechar_Telas()
     End Sub
+    ' 8-2 on the calculated payroll: the totals agree with the entries, until ANA's total of
+    ' proventos is changed by hand.
+    <Fact>
+    Public Sub Totais_da_folha_conferidos()
+        Using Responder("OK", "OK", "OK")
+            Call Calcular_Folha()
+        End Using
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Verificacoes_Totais_Folha.PerformClick()
+        Assert.Contains("Totais da Folha conferem", Imprimir_em_PDF())
+        Gravar("UPDATE tabtotal SET valor_proventos = 510000 WHERE registro = 1", "tabtotal", "FOLHAnnn")
+        wMenu.Menu_Verificacoes_Totais_Folha.PerformClick()
+        Dim wTexto As String = Imprimir_em_PDF()
+        Assert.Contains("ANA SOUZA", wTexto)
+        Assert.Contains("DIFERENÇA: PROVENTOS LIQUIDO", wTexto)
+        Fechar_Telas()
+    End Sub
+
+    ' 8-3 on the calculated payroll: the FGTS base is compared with the full INSS base; only
+    ' BRUNO, whose FGTS base is changed by hand, is listed.
+    <Fact>
+    Public Sub Bases_FGTS_x_INSS_so_a_diferenca_listada()
+        Using Responder("OK", "OK", "OK")
+            Call Calcular_Folha()
+        End Using
+        Gravar("UPDATE tabtotal SET valor_base_fgts = 200000 WHERE registro = 2", "tabtotal", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Verificacoes_Bases_INSS_FGTS.PerformClick()
+        Dim wTexto As String = Imprimir_em_PDF()
+        Assert.Contains("BRUNO LIMA", wTexto)
+        Assert.Contains("-133,33", wTexto)
+        Assert.DoesNotContain("ANA SOUZA", wTexto)
+        Fechar_Telas()
+    End Sub
+    ' 2-Z-1 on the calculated payroll of 03/2024 (ANA's IRRF withheld): base year 2024 on line 5,
+    ' DIRF 2025, the file written in the folder of line 14 with both employees' months (ANA's
+    ' income, INSS and IRRF).
+    <Fact>
+    Public Sub DIRF_do_ano_base_gravada()
+        Using Responder("OK", "OK", "OK")
+            Call Calcular_Folha()
+        End Using
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Eventuais_RotinasAnuais_DIRF.PerformClick()
+        Assert.Equal("2024", Declara.Frm400x.lbl405b.Text)
+        Using Responder("OK", "OK", "OK", "Não", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wArquivo As String = "C:\Lannelor\DIRF\DIRF_CNPJ_11222333000181_PADARIA EXEMPLO.TXT"
+        Assert.True(IO.File.Exists(wArquivo), String.Join(" | ", Mensagens))
+        Dim wTexto As String = IO.File.ReadAllText(wArquivo).Replace(vbCr, "")
+        Assert.StartsWith("Dirf|2025|2024|", wTexto)
+        Assert.Contains("BPFDEC|52998224725|ANA SOUZA||N|N|" & vbLf & "RTRT|||500000|||||||||||" & vbLf & "RTPO|||51881|||||||||||" & vbLf & "RTIRF|||33515|", wTexto)
+        Assert.Contains(Mensagens, Function(m) m.Contains("Quantidade de Funcionários Gravados = 2"))
+        Fechar_Telas()
+    End Sub
 End Class
