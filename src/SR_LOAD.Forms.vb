@@ -358,7 +358,8 @@ Partial Module SR_LOAD
                 For z9 As Integer = 0 To xTabEmpresas.Rows.Count - 1
                     Dim wRow As System.Data.DataRow = xTabEmpresas.Rows(z9)
                     If Preenche_Campo(wRow, "situacao") = "D" Then Continue For
-                    Call ZeroAntes(Val(Preenche_Campo(wRow, "codigo")), 6)
+                    ' The company's code in 4 digits, as Empresa_Codigo and its readers (1 to 4) take it.
+                    Call ZeroAntes(Val(Preenche_Campo(wRow, "codigo")), 4)
                     mLoadLista.Add(CampoZero & " - " & RTrim(Preenche_Campo(wRow, "razaosocial")) & "  CNPJ " & RTrim(Preenche_Campo(wRow, "cnpj")))
                 Next
 

@@ -418,7 +418,7 @@ Public Class ConexoesDiversosTestes
         Assert.True(wMenu.cmdEmpresas.Visible)
         wMenu.cmdEmpresas.PerformClick()
         Using Responder("OK", "OK")
-            Escolher_na_Lista("000002 - ")
+            Escolher_na_Lista("0002 - ")
         End Using
         Assert.Equal("0002 - CONFEITARIA", wMenu.LBLEmpresa.Text)
         Assert.Equal("F999999_0002", Declara.NomeBaseFOLHA)

@@ -190,4 +190,74 @@ Public Class EventuaisParte2Testes
         Assert.Contains(Mensagens, Function(m) m.Contains("Quantidade de Funcionários Gravados = 2"))
         Fechar_Telas()
     End Sub
+    ' 2-G-1: BRUNO's labour lawsuit typed in FrmES2500 (a sentence, the court, the contract type
+    ' and the period in the visible MM/AAAA boxes) is saved and its S-2500 queued; an empty
+    ' period is refused.
+    <Fact>
+    Public Sub Processo_trabalhista_s2500_salvo()
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Eventuais_Esocial_Processos_Trabalhistas_Incluir.PerformClick()
+        Call Escolher_Funcionario(2)
+        Dim wTela = Declara.FrmES2500X
+        Assert.True(wTela.Visible, "FrmES2500 not shown " & String.Join(" | ", Mensagens))
+        wTela.chkOrigem1.Checked = True
+        wTela.chkOrigem2.Checked = False
+        wTela.txtNumProcesso.Text = "00012345620245060001"
+        wTela.txtDtSentenca.Text = "20/02/2024"
+        wTela.txtVaraUF.Text = "PE"
+        wTela.txtCodMunic.Text = "2611606"
+        wTela.txtVaraID.Text = "12"
+        wTela.lblTipoContrato2.Text = "1 - Trabalhador com vínculo formalizado"
+        wTela.txtMesAnoI.Text = ""
+        wTela.txtMesAnoF.Text = "12/2023"
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Contains("Período (MM/AAAA)", Mensagens.Last())
+        Assert.Empty(Linhas("SELECT * FROM tabreg WHERE op1 = 400"))
+
+        wTela.txtMesAnoI.Text = "06/2023"
+        Using Responder("OK", "OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Dim wProcesso = Linhas("SELECT * FROM tabreg WHERE op1 = 400 AND op2 = 1").Single()
+        Assert.Equal({"2", "20240220", "00012345620245060001"}, {"registro", "data1i", "campotxt24"}.Select(Function(c) RTrim(CStr(wProcesso(c)))))
+        Assert.Equal({"202306", "202312"}, {"data1i", "data1f"}.Select(Function(c) CStr(Linhas("SELECT * FROM tabreg WHERE op1 = 400 AND op2 = 100").Single()(c))))
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabesocial WHERE layout = '2500' AND codigo1 = 2", "tabesocial", "FOLHAnnn")
+        Assert.Equal(1, Declara.xTabeSocial.Rows.Count)
+        Fechar_Telas()
+    End Sub
+    ' 2-X: BRUNO transferred on 20/03/2024 to company 0002, chosen in the list of line 5, under
+    ' registration 7 there.
+    <Fact>
+    Public Sub Transferencia_para_a_empresa_escolhida()
+        Gravar("INSERT INTO tabempresas (codigo, razaosocial, nomefantasia, cnpj_tipo, cnpj, folhaatual, folhatipo, folhaseq) VALUES (2, 'CONFEITARIA DOIS LTDA', 'CONFEITARIA', '1', '11222333000262', 202403, 'N', 1)", "tabempresas", "folhafix")
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Eventuais_Transferencia.PerformClick()
+        Dim wTela = Declara.Frm400x
+        Call Clicar(wTela.chk402)
+        Call Escolher_Funcionario(2)
+        Call Clicar(wTela.chk405)
+        Dim wLista = Declara.FrmListx.ListList
+        Assert.True(wLista.Visible, "simple list not shown")
+        wLista.SelectedIndex = wLista.Items.Cast(Of Object).ToList().FindIndex(Function(x) x.ToString().StartsWith("0002 - "))
+        Call Tecla(Declara.FrmListx, "ListList", ChrW(13))
+        Call Esperar_Tela()
+        Assert.StartsWith("0002 - CONFEITARIA", wTela.lbl405b.Text)
+        Call Clicar(wTela.chk406)
+        Call Digitar_FrmTexto("20032024")
+        Call Clicar(wTela.chk407)
+        Call Digitar_FrmTexto("7")
+        Using Responder("OK", "OK", "OK", "OK", "OK", "OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Assert.DoesNotContain(Mensagens, Function(m) m.Contains("CANCELADA"))
+        Declara.NomeBaseFOLHA = "F999999_0002"
+        Call SR_BancoDados_2022.BANCODADOS_FECHAR_2022("S", "S", "S")
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcad", "tabcad", "FOLHAnnn")
+        Assert.Equal({"7 BRUNO LIMA"}, Declara.xTabCAD.Rows.Cast(Of DataRow).Select(Function(r) r("registro") & " " & RTrim(r("nome"))))
+        Declara.NomeBaseFOLHA = "F999999_0001"
+        Call SR_BancoDados_2022.BANCODADOS_FECHAR_2022("S", "S", "S")
+        Fechar_Telas()
+    End Sub
 End Class
