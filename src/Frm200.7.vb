@@ -62,6 +62,9 @@ Partial Public Class Frm200
 		Preenche_Help_MENU
 		
 		mParaForm(20) = "CIPA"
+		mParaForm(41) = "LISTSELE"
+		mParaForm(11) = "Lannelor - Escolher Mandato(s) da CIPA para CANCELAR"
+		mParaForm(12) = "MANDATOS DA CIPA"
 		
 		FrmListx.Activate()
 		LOAD_FrmLIST

@@ -329,6 +329,10 @@ Partial Public Class Frm400
             Case Opcao = "EVENTOS_FERIAS_ADIANTA_LISTAGEM" : Call Frm400_Listagem_TabREG(201, "Adiantamentos por Conta de Férias")
             Case Opcao = "EVENTOS_13S_ADIANTA_LISTAGEM" : Call Frm400_Listagem_TabREG(202, "Adiantamentos por Conta do 13o Salário")
             Case Opcao = "EVENTUAIS_ESTABILIDADE_LISTAGEM" : Call Frm400_Listagem_TabREG(103, "Estabilidades")
+            Case Opcao = "EVENTOS_CIPA_LISTAGEM" : Call Frm400_Listagem_TabREG(8, "Mandatos da CIPA")
+
+            '----- Eventuais part 2 (2-Q, 2-5, 2-L ...)
+            Case Opcao = "EPI_CANCELAR_ENTREGA" : Call Frm400_EPI_Cancelar_Entrega()
 
             '----- Gravações e arquivos
             Case Opcao = "GRAVA_BEM" : Call Gravacao_BEM_Covid19()

@@ -64,7 +64,7 @@ Partial Public Class FrmList
 
             Case "EVENTUAIS_ESOCIAL_ASO_EXCLUIR", "EVENTUAIS_ESOCIAL_CONDICAO_DIFERENCIADA_EXCLUIR", "EVENTOS_ADVERTENCIAS_CANCELAR",
                  "EVENTOS_SUSPENSOES_CANCELAR", "BEM_CANCELAR", "EVENTUAIS_ESTABILIDADE_EXCLUIR", "FERIAS_CANCELAR", "AJUSTE_FERIAS_ANTIGAS_EXCLUINDO", "EVENTOS_AFASTA_CANCELAR",
-                 "EVENTUAIS_ESOCIAL_PROCESSOS_EXCLUIR"
+                 "EVENTUAIS_ESOCIAL_PROCESSOS_EXCLUIR", "EPI_CANCELAR_ENTREGA"
                 Call MSGBOX_ROTINA("1022", Str(wItens.Count) & " Registro(s)")
                 If Resposta <> vbYes Then GoTo SAI_Rotina
                 For Each wItem As String In wItens
@@ -77,6 +77,15 @@ Partial Public Class FrmList
                 Else
                     Call Lista_Fim("Registro(s) EXCLUÍDO(S): " & Str(wItens.Count))
                 End If
+                GoTo SAI_Rotina
+
+            Case "EVENTOS_CIPA_CANCELAR"
+                ' 2-5-2: the mandates ticked end today (data2f; the stability ends the day before).
+                For Each wItem As String In wItens
+                    Call Gravacao_BANCODADOS("UPDATE tabreg SET data2f = ?, os = ? WHERE acesso = ?", "tabreg", "FOLHAnnn", HojeInvertido, nOS, Lista_Chave(wItem))
+                    Call Gravacao_LOG(wwTimer3x, Val(Mid(wItem, 1, 6)), "Mandato CIPA Cancelado em " & Hoje_com_Barras)
+                Next
+                Call Lista_Fim("Mandato(s) da CIPA CANCELADO(S): " & Str(wItens.Count))
                 GoTo SAI_Rotina
 
             Case "EPI_RECIBO"

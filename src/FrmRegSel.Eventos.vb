@@ -58,6 +58,16 @@ Partial Public Class FrmRegSel
             Case Opcao = "EPI_RECIBO"
                 Call RegSel_EPI_Recibo()
 
+            Case Opcao = "EVENTOS_CIPA_INFORMAR"
+                ' The mandate's dates are typed in FrmTexto (its CIPA_MANDATO steps write them).
+                mParaForm(1) = "*" : mParaForm(2) = "*" : mParaForm(3) = "*" : mParaForm(4) = "*"
+                mParaForm(11) = "Início do Mandato da CIPA (DDMMAAAA)"
+                mParaForm(101) = mParaForm(11)
+                mParaForm(103) = 8
+                mParaForm(20) = "DATA1"
+                ELop = ELop + 1 : Opcao1(ELop) = "CIPA_MANDATO_INICIO"
+                Call Configura_FrmTexto(0)
+
             Case Mid(Opcao, 1, 17) = "CAD_FUN_ALT_PLANO"
                 Call RegSel_FrmFun5_Plano(wItens)
 

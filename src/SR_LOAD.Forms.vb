@@ -441,6 +441,12 @@ Partial Module SR_LOAD
                 Call Leitura_TabREG(Acesso_TabCAD, 3, 0, "", "", "", "", "", "", "", "", "", "data1i DESC")
                 LFL_Registros_TabREG()
 
+            Case "CIPA"
+                ' 2-5-2: the CIPA mandates not cancelled (TABREG 8/1, data2f 0).
+                nTabREG = 0
+                Call ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 8 AND op2 = 1 AND (data2f = '0' OR data2f = '') ORDER BY registro, data1i", "tabreg", "FOLHAnnn")
+                LFL_Registros_TabREG()
+
             Case "eSocial_Processos"
                 Call Leitura_TabREG("0", "102", "", "", "", "", "", "", "", "", "", "", "data1i")
                 For z9 As Integer = 0 To xTabREG.Rows.Count - 1

@@ -260,4 +260,49 @@ Public Class EventuaisParte2Testes
         Call SR_BancoDados_2022.BANCODADOS_FECHAR_2022("S", "S", "S")
         Fechar_Telas()
     End Sub
+    ' 2-5-1, 2-5-3 and 2-5-2: BRUNO's CIPA mandate from 01/03/2024 (stability to 28/02/2026) is
+    ' recorded, listed, then cancelled today.
+    <Fact>
+    Public Sub CIPA_mandato_informado_listado_e_cancelado()
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK")
+            wMenu.Menu_Eventuais_Cipa_Informar.PerformClick()
+            Call Selecionar_na_FrmRegSel("BRUNO")
+            Call Digitar_FrmTexto("01032024")
+            Call Digitar_FrmTexto("28022026")
+        End Using
+        Dim wMandato = Linhas("SELECT * FROM tabreg WHERE op1 = 8").Single()
+        Assert.Equal({"2", "1", "20240301", "20260228", "0"}, {"registro", "op2", "data1i", "data1f", "data2f"}.Select(Function(c) CStr(wMandato(c))))
+
+        wMenu.Menu_Eventuais_Cipa_Listagem.PerformClick()
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wTexto As String = Imprimir_em_PDF()
+        Assert.Contains("BRUNO LIMA", wTexto)
+        Assert.Contains("01/03/2024", wTexto)
+
+        Using Responder("OK")
+            wMenu.Menu_Eventuais_Cipa_Cancelar.PerformClick()
+            Call Marcar_e_Confirmar("BRUNO")
+        End Using
+        Assert.Equal(Format(Now, "yyyyMMdd"), CStr(Linhas("SELECT * FROM tabreg WHERE op1 = 8").Single()("data2f")))
+        Fechar_Telas()
+    End Sub
+
+    ' 2-Q-2-2: of the two deliveries of March, the one ticked is cancelled.
+    <Fact>
+    Public Sub EPI_entrega_cancelada()
+        For Each wReg In {1, 2}
+            Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f, ref1) VALUES (" & wReg & ", 202403, 250, 1, '20240305', '20240101', '20260101', '0', 1)", "tabreg", "FOLHAnnn")
+        Next
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Eventuais_EPI_Registro_Cancelamento.PerformClick()
+        Using Responder("Sim", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+            Call Marcar_e_Confirmar("BRUNO")
+        End Using
+        Assert.Equal({"1"}, Linhas("SELECT * FROM tabreg WHERE op1 = 250").Select(Function(r) CStr(r("registro"))))
+        Fechar_Telas()
+    End Sub
 End Class
