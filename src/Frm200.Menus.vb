@@ -1141,16 +1141,16 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_Eventuais_Relatorios_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Relatorios.Click
-        ' 2-R-3: the training records have no report in this version; the program's notice for
-        ' options not available is shown.
-        If Not Menus_Liberado("TREINA_RELATORIOS", "2-R-3", "") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        ' 2-R-3: the trainings registered (TABREG 450) in the period, by employee.
+        Call Menus_Frm400("TREINA_RELATORIOS", "2-R-3", "Treinamentos - Relatório")
     End Sub
 
     Private Sub Menu_Eventuais_Treina_Treina_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Treina_Treina.Click
-        ' 2-R-2: no registration of trainings per employee exists in this version.
-        If Not Menus_Liberado("TREINA_TREINA", "2-R-2", "") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        ' 2-R-2: the employees trained, then the course (TABREG 450 of 2-R-1) and the date.
+        If Not Menus_Liberado("TREINA_TREINA", "2-R-2", "Registro de Treinamento") Then Exit Sub
+        ELselREG = 0
+        Call Unload_Menu_Principal()
+        Call Menus_FrmRegSel("para REGISTRAR TREINAMENTO")
     End Sub
 
     Private Sub Menu_Eventuais_Rescisao_Autenticacao_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Rescisao_Autenticacao.Click

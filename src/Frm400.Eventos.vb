@@ -333,6 +333,7 @@ Partial Public Class Frm400
 
             '----- Eventuais part 2 (2-Q, 2-5, 2-L ...)
             Case Opcao = "EPI_CANCELAR_ENTREGA" : Call Frm400_EPI_Cancelar_Entrega()
+            Case Opcao = "TREINA_RELATORIOS" : Call Frm400_Listagem_TabREG(450, "Treinamentos")
 
             '----- Gravações e arquivos
             Case Opcao = "GRAVA_BEM" : Call Gravacao_BEM_Covid19()

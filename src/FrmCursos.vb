@@ -11,8 +11,27 @@ Public Class FrmCursos
         Opcao = "CURSO_INC"
         ListCursos.Visible = False
         gb1.Visible = True
+        cmdGravar.Visible = True
         ' gb1 must be made visible before this call, because Focus has no effect on a hidden
         ' control. txtCargaH is the start of the Enter chain.
+        txtCargaH.Focus()
+    End Sub
+
+    ''' <summary>
+    ''' 2-R-1 Inclusão: the course goes to TABTAB 450 (nome = the name, which the list of courses
+    ''' shows; codigo = the workload in hours; textomemo = the description).
+    ''' </summary>
+    Private Sub cmdGravar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdGravar.Click
+        If Trim(txtNome.Text) = "" Then
+            MSGBOX_ROTINA("2200", "Nome do Curso")
+            txtNome.Focus()
+            Exit Sub
+        End If
+        SQLTEXTO = "INSERT INTO tabtab (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 450, ?, ?, ?)"
+        Gravacao_BANCODADOS(SQLTEXTO, "tabtab", "folhafix", Trim(txtCargaH.Text), Trim(txtNome.Text), Trim(txtDescricao.Text))
+        Gravacao_LOG(wwTimer3x, 0, "Inclusão de Curso: " & Trim(txtNome.Text))
+        MSGBOX_ROTINA("0090", "Curso Gravado: " & Trim(txtNome.Text))
+        txtCargaH.Text = "" : txtNome.Text = "" : txtDescricao.Text = ""
         txtCargaH.Focus()
     End Sub
 

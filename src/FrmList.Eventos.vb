@@ -79,6 +79,19 @@ Partial Public Class FrmList
                 End If
                 GoTo SAI_Rotina
 
+            Case "TREINA_TREINA"
+                ' 2-R-2: the course chosen; the date of the training is typed next.
+                wwsNew(152) = RTrim(Mid(wItens(0), 1, 200))
+                FrmListx.Hide()
+                mParaForm(1) = "*" : mParaForm(2) = "*" : mParaForm(3) = "*" : mParaForm(4) = "*"
+                mParaForm(11) = "Data do Treinamento (DDMMAAAA)"
+                mParaForm(101) = mParaForm(11)
+                mParaForm(103) = 8
+                mParaForm(20) = "DATA1"
+                ELop = ELop + 1 : Opcao1(ELop) = "TREINA_DATA"
+                Call Configura_FrmTexto(0)
+                GoTo SAI_Rotina
+
             Case "EVENTOS_CIPA_CANCELAR"
                 ' 2-5-2: the mandates ticked end today (data2f; the stability ends the day before).
                 For Each wItem As String In wItens

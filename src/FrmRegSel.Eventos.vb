@@ -58,6 +58,17 @@ Partial Public Class FrmRegSel
             Case Opcao = "EPI_RECIBO"
                 Call RegSel_EPI_Recibo()
 
+            Case Opcao = "TREINA_TREINA"
+                ' The course is chosen in FrmList (its TREINA_TREINA case asks the date).
+                mParaForm(1) = "CENTRO" : mParaForm(2) = "600" : mParaForm(3) = "050" : mParaForm(4) = "400"
+                mParaForm(11) = "Lannelor - Escolher o CURSO"
+                mParaForm(12) = "CURSOS"
+                mParaForm(20) = "CURSOS"
+                mParaForm(41) = ""
+                Call LOAD_FrmLIST()
+                FrmListx.Show()
+                FrmListx.Focus()
+
             Case Opcao = "EVENTOS_CIPA_INFORMAR"
                 ' The mandate's dates are typed in FrmTexto (its CIPA_MANDATO steps write them).
                 mParaForm(1) = "*" : mParaForm(2) = "*" : mParaForm(3) = "*" : mParaForm(4) = "*"

@@ -2000,6 +2000,25 @@ Public Class FrmTexto
 
         End If
 
+        ' 2-R-2: the training of the employees selected: TABREG 450, ref1 = the course (TABTAB 450),
+        ' data1i = the date, comentario = the course, as 2-R-3 lists it.
+        If Opcao1(ELop) = "TREINA_DATA" Then
+            Texto_NumeroTotal(txtTexto.Text)
+            ERRO = "" : Data_Teste(CampoNumero, "DDMMAAAA")
+            If ERRO <> "E" Then
+                ELop = ELop - 1
+                wwsNew(2) = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
+                For z1 = 1 To ELselREG
+                    SQLTEXTO = "INSERT INTO tabreg (datagravacao, usuario, registro, folha, op1, op2, data1i, data1f, data2i, data2f, ref1, os, empresa, comentario) VALUES (?, ?, ?, ?, 450, 1, ?, '0', '0', '0', ?, ?, ?, ?)"
+                    Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", HojeInvertido, AcessoFixo_TabUSU, mselREG(z1), FolhaUSU, wwsNew(2), Val(Mid(wwsNew(152), 1, 6)), nOS, Empresa_Codigo, Mid(wwsNew(152), 10))
+                    Gravacao_LOG(wwTimer3x, mselREG(z1), "Treinamento: " & wwsNew(152))
+                Next z1
+                Linha = 0
+                MSGBOX_ROTINA("0090", Str(ELselREG) & " Treinamento(s) Registrado(s)")
+                LOAD_Frm200()
+            End If
+        End If
+
         ' 2-5-1: the CIPA mandate of the employees selected (mselREG): its start, then the end of
         ' the stability it gives (TABREG 8/1, data1i and data1f, as the notice checks read them).
         If Opcao1(ELop) = "CIPA_MANDATO_FINAL" Then

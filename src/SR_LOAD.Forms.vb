@@ -441,6 +441,10 @@ Partial Module SR_LOAD
                 Call Leitura_TabREG(Acesso_TabCAD, 3, 0, "", "", "", "", "", "", "", "", "", "data1i DESC")
                 LFL_Registros_TabREG()
 
+            Case "CURSOS"
+                ' 2-R-2: the courses of 2-R-1 (TABTAB 450).
+                LFL_TabTab(450, "A")
+
             Case "CIPA"
                 ' 2-5-2: the CIPA mandates not cancelled (TABREG 8/1, data2f 0).
                 nTabREG = 0

@@ -305,4 +305,48 @@ Public Class EventuaisParte2Testes
         Assert.Equal({"1"}, Linhas("SELECT * FROM tabreg WHERE op1 = 250").Select(Function(r) CStr(r("registro"))))
         Fechar_Telas()
     End Sub
+    ' 2-R-1: a course without a name is refused, the complete one is recorded in TABTAB 450; 2-R-2
+    ' registers it for BRUNO on 14/03/2024 and 2-R-3 lists it.
+    <Fact>
+    Public Sub Curso_cadastrado_treinamento_registrado_e_listado()
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Eventuais_Treina_Cursos.PerformClick()
+        Dim wCursos = Declara.FrmCursosx
+        wCursos.InclusãoToolStripMenuItem.PerformClick()
+        wCursos.txtCargaH.Text = "8"
+        wCursos.txtNome.Text = ""
+        Using Responder("OK")
+            wCursos.cmdGravar.PerformClick()
+        End Using
+        Assert.Contains("Nome do Curso", Mensagens.Last())
+        wCursos.txtNome.Text = "NR-35 TRABALHO EM ALTURA"
+        wCursos.txtDescricao.Text = "RECICLAGEM"
+        Using Responder("OK")
+            wCursos.cmdGravar.PerformClick()
+        End Using
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = 450", "tabtab", "folhafix")
+        Assert.Equal({"8", "NR-35 TRABALHO EM ALTURA", "RECICLAGEM"}, {"codigo", "nome", "textomemo"}.Select(Function(c) RTrim(CStr(Declara.xTabTab.Rows.Cast(Of DataRow).Single()(c)))))
+        wCursos.cmdVoltar.PerformClick()
+
+        Using Responder("OK")
+            wMenu.Menu_Eventuais_Treina_Treina.PerformClick()
+            Call Selecionar_na_FrmRegSel("BRUNO")
+            Dim wLista = Declara.FrmListx.ListList
+            wLista.SelectedIndex = wLista.Items.Cast(Of Object).ToList().FindIndex(Function(x) x.ToString().Contains("NR-35"))
+            Call Tecla(Declara.FrmListx, "ListList", ChrW(13))
+            Call Esperar_Tela()
+            Call Digitar_FrmTexto("14032024")
+        End Using
+        Dim wTreino = Linhas("SELECT * FROM tabreg WHERE op1 = 450").Single()
+        Assert.Equal({"2", "20240314", "NR-35 TRABALHO EM ALTURA"}, {"registro", "data1i", "comentario"}.Select(Function(c) RTrim(CStr(wTreino(c)))))
+
+        wMenu.Menu_Eventuais_Relatorios.PerformClick()
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wTexto As String = Imprimir_em_PDF()
+        Assert.Contains("Treinamentos", wTexto)
+        Assert.Matches("BRUNO LIMA +14/03/2024 .*NR-35 TRABALHO EM ALTURA", wTexto)
+        Fechar_Telas()
+    End Sub
 End Class
