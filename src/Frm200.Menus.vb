@@ -930,13 +930,11 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_Eventuais_Condicoes_Incluir_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Condicoes_Incluir.Click
-        ' 2-9-1: the differentiated working condition (date, intensity) in FrmCondTrab.
-        Call Ordem_Servico()
-        If Not Menus_Liberado("EVENTUAIS_ESOCIAL_CONDICAO_DIFERENCIADA", "2-9-1", "Condições Diferenciadas de Trabalho") Then Exit Sub
+        ' 2-9-1: the employee in FrmFun1, then the differentiated working condition (date,
+        ' intensity) in FrmCondTrab.
         FrmCondTrabx.lblData2.Text = "Clique para Informar a Data"
         FrmCondTrabx.txtIntensidade.Text = ""
-        FrmCondTrabx.Show()
-        FrmCondTrabx.Focus()
+        Call Menus_FrmFun1("EVENTUAIS_ESOCIAL_CONDICAO_DIFERENCIADA", "2-9-1", "Escolher FUNCIONÁRIO para as CONDIÇÕES DIFERENCIADAS de Trabalho")
     End Sub
 
     Private Sub Menu_Eventuais_Condicoes_Finalizar_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Condicoes_Finalizar.Click

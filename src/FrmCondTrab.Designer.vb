@@ -28,7 +28,27 @@ Partial Class FrmCondTrab
         Me.lblIntensidade = New System.Windows.Forms.Label()
         Me.txtIntensidade = New System.Windows.Forms.TextBox()
         Me.cmdVoltar = New System.Windows.Forms.Button()
+        Me.cmdGravar = New System.Windows.Forms.Button()
+        Me.lblFuncionario = New System.Windows.Forms.Label()
         Me.SuspendLayout()
+        '
+        'lblFuncionario
+        '
+        Me.lblFuncionario.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblFuncionario.Location = New System.Drawing.Point(20, 84)
+        Me.lblFuncionario.Name = "lblFuncionario"
+        Me.lblFuncionario.Size = New System.Drawing.Size(480, 18)
+        Me.lblFuncionario.TabIndex = 6
+        '
+        'cmdGravar
+        '
+        Me.cmdGravar.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdGravar.Location = New System.Drawing.Point(250, 110)
+        Me.cmdGravar.Name = "cmdGravar"
+        Me.cmdGravar.Size = New System.Drawing.Size(120, 36)
+        Me.cmdGravar.TabIndex = 5
+        Me.cmdGravar.Text = "&Gravar"
+        Me.cmdGravar.UseVisualStyleBackColor = True
         '
         'lblData1
         '
@@ -85,6 +105,8 @@ Partial Class FrmCondTrab
         Me.ClientSize = New System.Drawing.Size(520, 160)
         Me.ControlBox = False
         Me.Controls.Add(Me.cmdVoltar)
+        Me.Controls.Add(Me.cmdGravar)
+        Me.Controls.Add(Me.lblFuncionario)
         Me.Controls.Add(Me.txtIntensidade)
         Me.Controls.Add(Me.lblIntensidade)
         Me.Controls.Add(Me.lblData2)
@@ -105,4 +127,6 @@ Partial Class FrmCondTrab
     Friend WithEvents lblIntensidade As System.Windows.Forms.Label
     Friend WithEvents txtIntensidade As System.Windows.Forms.TextBox
     Friend WithEvents cmdVoltar As System.Windows.Forms.Button
+    Friend WithEvents cmdGravar As System.Windows.Forms.Button
+    Friend WithEvents lblFuncionario As System.Windows.Forms.Label
 End Class

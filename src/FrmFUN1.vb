@@ -669,6 +669,16 @@ Public Class FrmFUN1
                 Call Configura_FrmTexto(104)            ' Configurar o FrmTexto  calcular Altura e Largura
             End If
 
+            '   Eventuais part 2: 2-9-1 the conditions of the employee chosen go to FrmCondTrab.
+            If Opcao = "EVENTUAIS_ESOCIAL_CONDICAO_DIFERENCIADA" Then
+                Acesso_TabCAD = xRow_CAD("registro")
+                Call ZeroAntes(Acesso_TabCAD, 6)
+                FrmCondTrabx.lblFuncionario.Text = CampoZero & " - " & RTrim(xRow_CAD("nome"))
+                FrmFun1x.Hide()
+                FrmCondTrabx.Show()
+                FrmCondTrabx.Focus()
+            End If
+
             '--------------------------------------------------------------------------------------------------------------
             '   EVENTOS ESPECIAIS        EVENTOS ESPECIAIS           EVENTOS ESPECIAIS       EVENTOS ESPECIAIS
             '   ALTERAR RETORNO DE UM AFASTAMENTO

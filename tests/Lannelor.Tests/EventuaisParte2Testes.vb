@@ -349,4 +349,23 @@ Public Class EventuaisParte2Testes
         Assert.Matches("BRUNO LIMA +14/03/2024 .*NR-35 TRABALHO EM ALTURA", wTexto)
         Fechar_Telas()
     End Sub
+    ' 2-9-1: BRUNO chosen in FrmFun1, the date clicked and typed, the intensity, Gravar: TABREG 105.
+    <Fact>
+    Public Sub Condicao_diferenciada_incluida()
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Eventuais_Condicoes_Incluir.PerformClick()
+        Call Escolher_Funcionario(2)
+        Dim wTela = Declara.FrmCondTrabx
+        Assert.True(wTela.Visible, "FrmCondTrab not shown " & String.Join(" | ", Mensagens))
+        Assert.Equal("000002 - BRUNO LIMA", wTela.lblFuncionario.Text)
+        Call Clicar(wTela.lblData2)
+        Call Digitar_FrmTexto("01032024")
+        wTela.txtIntensidade.Text = "85 DB(A)"
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Dim wCondicao = Linhas("SELECT * FROM tabreg WHERE op1 = 105").Single()
+        Assert.Equal({"2", "20240301", "0", "85 DB(A)"}, {"registro", "data1i", "data1f", "comentario"}.Select(Function(c) RTrim(CStr(wCondicao(c)))))
+        Fechar_Telas()
+    End Sub
 End Class
