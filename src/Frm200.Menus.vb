@@ -833,14 +833,16 @@ SAI_Rotina:
     Private Sub Menu_Eventuais_AG_Nocivo_Incluir_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_AG_Nocivo_Incluir.Click
         ' 2-L-1: the environmental conditions (s2240) of a workplace: exposure date, place,
         ' harmful agents (table 24) and the responsible professional.
+        ' The employees exposed are selected first (FrmRegSel), then FrmES2240 opens.
         Call Ordem_Servico()
         If Not Menus_Liberado("EVENTUAIS_LT_AG_NOC_INCLUIR", "2-L-1", "Agentes Nocivos - Local de Trabalho") Then Exit Sub
         FrmES2240x.txtDataI.Text = ""
         FrmES2240x.txt_DescLocal.Text = ""
         FrmES2240x.txtAgNoc.Text = ""
         FrmES2240x.ListAgNoc.Items.Clear()
-        FrmES2240x.Show()
-        FrmES2240x.txtDataI.Focus()
+        ELselREG = 0
+        Call Unload_Menu_Principal()
+        Call Menus_FrmRegSel("para AGENTES NOCIVOS")
     End Sub
 
     Private Sub Menu_Eventuais_AG_Nocivo_Fechar_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_AG_Nocivo_Fechar.Click
@@ -849,10 +851,9 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_Eventuais_AG_Nocivo_Excluir_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_AG_Nocivo_Excluir.Click
-        ' 2-L-3: no exclusion of the workplace agents exists in this version; the program's notice
-        ' for options not available is shown.
-        If Not Menus_Liberado("EVENTUAIS_LT_AG_NOC_EXCLUIR", "2-L-3", "") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        ' 2-L-3: the exposures (TABREG 301/10) are listed; those ticked are deleted.
+        If Not Menus_Liberado("EVENTUAIS_LT_AG_NOC_EXCLUIR", "2-L-3", "Agentes Nocivos - Excluir") Then Exit Sub
+        Call Menus_FrmList_TabREG("SELECT * FROM tabreg WHERE op1 = 301 AND op2 = 10 ORDER BY registro, data1i", "Escolher Agente(s) Nocivo(s) para EXCLUIR", "AGENTES NOCIVOS", False)
     End Sub
 
     Private Sub Menu_Eventuais_AG_Nocivo_Listagem_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_AG_Nocivo_Listagem.Click

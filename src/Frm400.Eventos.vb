@@ -334,6 +334,8 @@ Partial Public Class Frm400
             '----- Eventuais part 2 (2-Q, 2-5, 2-L ...)
             Case Opcao = "EPI_CANCELAR_ENTREGA" : Call Frm400_EPI_Cancelar_Entrega()
             Case Opcao = "TREINA_RELATORIOS" : Call Frm400_Listagem_TabREG(450, "Treinamentos")
+            Case Opcao = "EVENTUAIS_LT_AG_NOC_LISTAGEM" : Call Frm400_Listagem_TabREG(301, "Agentes Nocivos")
+            Case Opcao = "EVENTUAIS_LT_AG_NOC_FECHAR" : Call Frm400_Agentes_Nocivos_Fechar()
 
             '----- Gravações e arquivos
             Case Opcao = "GRAVA_BEM" : Call Gravacao_BEM_Covid19()
@@ -524,7 +526,9 @@ Partial Public Class Frm400
                 w1s = w1s & Space(12)
             End If
             Call PONTUA(Val(xRow_REG("ref2") & ""), 2)
-            w1s = w1s & Space(13 - Len(Mid(wwsNew(1), 1, 13))) & Mid(wwsNew(1), 1, 13) & "  " & RTrim(xRow_REG("comentario") & "")
+            ' The observation fits the rest of the line (a padded comentario, as of the harmful
+            ' agents, would run over the page).
+            w1s = w1s & Space(13 - Len(Mid(wwsNew(1), 1, 13))) & Mid(wwsNew(1), 1, 13) & "  " & Mid(Trim(xRow_REG("comentario") & ""), 1, 40)
             Call Nova_Linha()
             mLinhas(ELmLinhas) = w1s
         Next

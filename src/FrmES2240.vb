@@ -109,7 +109,37 @@ Public Class FrmES2240
             e.Handled = True
             Teste_Erro_FrmES2240(6)
             If ERRO <> "E" Then Teste_Erro_FrmES2240(999)
+            If ERRO <> "E" Then Call Gravar_Agentes_Nocivos()
         End If
+    End Sub
+
+    ''' <summary>
+    ''' 2-L-1: the exposure of each employee selected (mselREG) as the S-2240 writer reads it:
+    ''' TABREG 301/10, data1i the start, campotxt16 the agents (table 24) separated by spaces,
+    ''' comentario the place (1-100) and the responsible's CPF (101-111), number (112-119) and UF
+    ''' (120-121); the S-2240 of each is queued.
+    ''' </summary>
+    Private Sub Gravar_Agentes_Nocivos()
+        Texto_NumeroTotal(txtDataI.Text)
+        wwsNew(2) = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
+        wwsNew(3) = ""
+        For Each wAgente As Object In ListAgNoc.Items
+            wwsNew(3) = Trim(wwsNew(3) & " " & Trim(Mid(wAgente.ToString(), 3, 9)))
+        Next
+        wwsNew(4) = Mid(Trim(txt_DescLocal.Text) & Space(100), 1, 100) & Mid(Trim(txt_Medico_CPF.Text) & Space(11), 1, 11) & Mid(Trim(txt_Medico_CRM.Text) & Space(8), 1, 8) & Mid(Trim(txt_Medico_CRM_UF.Text) & Space(2), 1, 2)
+        For z1 = 1 To ELselREG
+            SQLTEXTO = "INSERT INTO tabreg (datagravacao, usuario, registro, folha, op1, op2, data1i, data1f, data2i, data2f, campotxt16, os, empresa, comentario) VALUES (?, ?, ?, ?, 301, 10, ?, '0', '0', '0', ?, ?, ?, ?)"
+            Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", HojeInvertido, AcessoFixo_TabUSU, mselREG(z1), FolhaUSU, wwsNew(2), wwsNew(3), nOS, Empresa_Codigo, wwsNew(4))
+            ZeroAntes(mselREG(z1), 6)
+            Preenche_eSocial_ID_Inicial("2240", CampoZero)
+            Gravacao_TabeSocial(wwsNew(1), "0", "2240", mselREG(z1), Str(nOS), "I=" & HojeInvertido, "0")
+            Gravacao_LOG(wwTimer3x, mselREG(z1), "Agentes Nocivos desde " & txtDataI.Text & ": " & wwsNew(3))
+        Next
+        MSGBOX_ROTINA("0090", Str(ELselREG) & " Funcionário(s) com Agentes Nocivos Gravados")
+        wwTimer1x = ""
+        Timer1x = 0
+        Me.Hide()
+        Load_Frm200()
     End Sub
 
     Private Sub cmdVoltar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdVoltar.Click

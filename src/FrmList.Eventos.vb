@@ -64,7 +64,7 @@ Partial Public Class FrmList
 
             Case "EVENTUAIS_ESOCIAL_ASO_EXCLUIR", "EVENTUAIS_ESOCIAL_CONDICAO_DIFERENCIADA_EXCLUIR", "EVENTOS_ADVERTENCIAS_CANCELAR",
                  "EVENTOS_SUSPENSOES_CANCELAR", "BEM_CANCELAR", "EVENTUAIS_ESTABILIDADE_EXCLUIR", "FERIAS_CANCELAR", "AJUSTE_FERIAS_ANTIGAS_EXCLUINDO", "EVENTOS_AFASTA_CANCELAR",
-                 "EVENTUAIS_ESOCIAL_PROCESSOS_EXCLUIR", "EPI_CANCELAR_ENTREGA"
+                 "EVENTUAIS_ESOCIAL_PROCESSOS_EXCLUIR", "EPI_CANCELAR_ENTREGA", "EVENTUAIS_LT_AG_NOC_EXCLUIR"
                 Call MSGBOX_ROTINA("1022", Str(wItens.Count) & " Registro(s)")
                 If Resposta <> vbYes Then GoTo SAI_Rotina
                 For Each wItem As String In wItens
@@ -77,6 +77,22 @@ Partial Public Class FrmList
                 Else
                     Call Lista_Fim("Registro(s) EXCLUÍDO(S): " & Str(wItens.Count))
                 End If
+                GoTo SAI_Rotina
+
+            Case "EVENTUAIS_LT_AG_NOC_FECHAR"
+                ' 2-L-2: the exposures ticked end on the date of line 10; their S-2240 is queued.
+                Call Texto_NumeroTotal(Frm400x.lbl410b.Text)
+                wwsNew(2) = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
+                For Each wItem As String In wItens
+                    nTabREG = 0
+                    Call ACCESS_DATASET("SELECT * FROM tabreg WHERE acesso = ?", "tabreg", "FOLHAnnn", Lista_Chave(wItem))
+                    Call Gravacao_BANCODADOS("UPDATE tabreg SET data1f = ? WHERE acesso = ?", "tabreg", "FOLHAnnn", wwsNew(2), Lista_Chave(wItem))
+                    Call ZeroAntes(xTabREG.Rows(0)("registro"), 6)
+                    Call Preenche_eSocial_ID_Inicial("2240", CampoZero)
+                    Call Gravacao_TabeSocial(wwsNew(1), "0", "2240", xTabREG.Rows(0)("registro"), Str(xTabREG.Rows(0)("os")), "I=" & HojeInvertido, "0")
+                    Call Gravacao_LOG(wwTimer3x, xTabREG.Rows(0)("registro"), "Agentes Nocivos até " & Frm400x.lbl410b.Text)
+                Next
+                Call Lista_Fim("Agente(s) Nocivo(s) FECHADO(S): " & Str(wItens.Count))
                 GoTo SAI_Rotina
 
             Case "TREINA_TREINA"

@@ -58,6 +58,10 @@ Partial Public Class FrmRegSel
             Case Opcao = "EPI_RECIBO"
                 Call RegSel_EPI_Recibo()
 
+            Case Opcao = "EVENTUAIS_LT_AG_NOC_INCLUIR"
+                FrmES2240x.Show()
+                FrmES2240x.txtDataI.Focus()
+
             Case Opcao = "TREINA_TREINA"
                 ' The course is chosen in FrmList (its TREINA_TREINA case asks the date).
                 mParaForm(1) = "CENTRO" : mParaForm(2) = "600" : mParaForm(3) = "050" : mParaForm(4) = "400"

@@ -506,7 +506,10 @@ Partial Module SR_Preenche
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Imprimir também o Termo de Quitação/Homologação", "NÃO")
 
-            '----- Eventuais part 2: rotinas anuais (2-Z)
+            '----- Eventuais part 2: agentes nocivos (2-L) and rotinas anuais (2-Z)
+            Case "EVENTUAIS_LT_AG_NOC_FECHAR"
+                P400_Padrao(False, True, False)
+                P400_Linha(410, "Data do Fechamento", Hoje_com_Barras)
             Case "ROTINA_ANUAL_DIRF"
                 ' Line 5 is the base year (the DIRF is the next year's), line 14 the folder of the file.
                 P400_Padrao(False, False, False)

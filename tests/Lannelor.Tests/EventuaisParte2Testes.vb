@@ -368,4 +368,53 @@ Public Class EventuaisParte2Testes
         Assert.Equal({"2", "20240301", "0", "85 DB(A)"}, {"registro", "data1i", "data1f", "comentario"}.Select(Function(c) RTrim(CStr(wCondicao(c)))))
         Fechar_Telas()
     End Sub
+    ' 2-L-1 for BRUNO (selected first): exposure from 01/03/2024 to two agents, the responsible
+    ' engineer; its S-2240 queued. 2-L-2 closes it on 31/03/2024, 2-L-5 lists it, 2-L-3 deletes it.
+    <Fact>
+    Public Sub Agentes_nocivos_incluido_fechado_listado_e_excluido()
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Eventuais_AG_Nocivo_Incluir.PerformClick()
+        Call Selecionar_na_FrmRegSel("BRUNO")
+        Dim wTela = Declara.FrmES2240x
+        Assert.True(wTela.Visible, "FrmES2240 not shown " & String.Join(" | ", Mensagens))
+        wTela.txtDataI.Text = "01/03/2024"
+        wTela.txt_DescLocal.Text = "FORNOS DA PADARIA"
+        wTela.ListAgNoc.Items.Add("  02.01.003")
+        wTela.ListAgNoc.Items.Add("  09.01.001")
+        wTela.txt_Medico_Nome.Text = "CARLOS ENGENHEIRO"
+        wTela.lbl_Medico_OC_Tipo2.Text = "4 - CREA"
+        wTela.txt_Medico_CRM.Text = "123456"
+        wTela.txt_Medico_CRM_UF.Text = "PE"
+        wTela.txt_Medico_CPF.Text = "52998224725"
+        Using Responder("OK")
+            Call Tecla(wTela, "txt_Medico_CPF", ChrW(13))
+        End Using
+        Dim wExposicao = Linhas("SELECT * FROM tabreg WHERE op1 = 301 AND op2 = 10").Single()
+        Assert.Equal({"2", "20240301", "0", "02.01.003 09.01.001"}, {"registro", "data1i", "data1f", "campotxt16"}.Select(Function(c) RTrim(CStr(wExposicao(c)))))
+        Assert.Equal("52998224725123456  PE", Mid(CStr(wExposicao("comentario")), 101, 21))
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabesocial WHERE layout = '2240' AND codigo1 = 2", "tabesocial", "FOLHAnnn")
+        Assert.Equal(1, Declara.xTabeSocial.Rows.Count)
+
+        wMenu.Menu_Eventuais_AG_Nocivo_Fechar.PerformClick()
+        Call Clicar(Declara.Frm400x.chk410)
+        Call Digitar_FrmTexto("31032024")
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+            Call Marcar_e_Confirmar("BRUNO")
+        End Using
+        Assert.Equal("20240331", CStr(Linhas("SELECT * FROM tabreg WHERE op1 = 301").Single()("data1f")))
+
+        wMenu.Menu_Eventuais_AG_Nocivo_Listagem.PerformClick()
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Assert.Matches("BRUNO LIMA +01/03/2024 +31/03/2024 .*FORNOS DA PADARIA", Imprimir_em_PDF())
+
+        Using Responder("Sim", "OK")
+            wMenu.Menu_Eventuais_AG_Nocivo_Excluir.PerformClick()
+            Call Marcar_e_Confirmar("BRUNO")
+        End Using
+        Assert.Empty(Linhas("SELECT * FROM tabreg WHERE op1 = 301"))
+        Fechar_Telas()
+    End Sub
 End Class
