@@ -515,6 +515,10 @@ Partial Module SR_Preenche
                 P400_Padrao(False, False, False)
                 P400_Linha(405, "Ano Base", Mid(FolhaUSU_DataI, 1, 4))
                 P400_Linha(414, "Pasta do Arquivo", "C:\Lannelor\DIRF\")
+            Case "RELATO_FF_IRRF"
+                ' Line 5: the year whose payrolls the ficha reads (a list of years when ticked).
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Ano", Mid(FolhaUSU_DataI, 1, 4))
 
             Case Else
                 P400_Padrao(True, True, True)

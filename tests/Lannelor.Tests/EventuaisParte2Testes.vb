@@ -417,4 +417,22 @@ Public Class EventuaisParte2Testes
         Assert.Empty(Linhas("SELECT * FROM tabreg WHERE op1 = 301"))
         Fechar_Telas()
     End Sub
+    ' 2-Z-3 on the calculated payroll of 03/2024: the year of line 5 (2024) gives ANA's ficha with
+    ' March's income and IRRF.
+    <Fact>
+    Public Sub Ficha_anual_do_IRRF_do_ano()
+        Using Responder("OK", "OK", "OK")
+            Call Calcular_Folha()
+        End Using
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Eventuais_RotinasAnuais_Ficha_IRRF.PerformClick()
+        Assert.Equal("2024", Declara.Frm400x.lbl405b.Text)
+        Using Responder("OK", "OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wTexto As String = Imprimir_em_PDF()
+        Assert.Contains("ANA SOUZA", wTexto)
+        Assert.Contains("335,15", wTexto)
+        Fechar_Telas()
+    End Sub
 End Class
