@@ -890,6 +890,8 @@ Partial Public Class Frm400
             mParaForm(82) = "0"
             mParaForm(83) = "0"
             LOAD_FrmLIST()
+            FrmListx.Show()
+            FrmListx.Focus()
         End If
 
         If Opcao = "MOV_IMP_LAYOUT" Then

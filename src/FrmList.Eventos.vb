@@ -79,6 +79,12 @@ Partial Public Class FrmList
                 End If
                 GoTo SAI_Rotina
 
+            Case "CAD_TEXTOS_IMP"
+                ' 2-C-9: the text chosen goes to line 5 of the preferences screen.
+                Frm400x.lbl405b.Text = RTrim(Mid(wItens(0), 1, 200))
+                Call Lista_Volta_Frm400()
+                GoTo SAI_Rotina
+
             Case "EVENTUAIS_LT_AG_NOC_FECHAR"
                 ' 2-L-2: the exposures ticked end on the date of line 10; their S-2240 is queued.
                 Call Texto_NumeroTotal(Frm400x.lbl410b.Text)

@@ -272,7 +272,12 @@ Partial Module SR_LOAD
                 LFL_TabTab(22, "A")
 
             Case "TEXTOS_CONTRATOS"
-                LFL_TabTab(200, "A")
+                ' One line a text: its code and title (the title row, nome 000000, of table 200).
+                nTABTAB = 0
+                Call ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = '200' AND nome = '000000' AND situacao = 'A' ORDER BY codigo", "tabtab", "folhafix")
+                For z9 As Integer = 0 To xTabTab.Rows.Count - 1
+                    mLoadLista.Add(RTrim(Preenche_Campo(xTabTab.Rows(z9), "codigo")) & " - " & RTrim(Preenche_Campo(xTabTab.Rows(z9), "textomemo")))
+                Next
 
             Case "GERADOR_RELATORIOS"
                 ' A new generator, then one line per generator saved: its code and title (row 01

@@ -515,6 +515,10 @@ Partial Module SR_Preenche
                 P400_Padrao(False, False, False)
                 P400_Linha(405, "Ano Base", Mid(FolhaUSU_DataI, 1, 4))
                 P400_Linha(414, "Pasta do Arquivo", "C:\Lannelor\DIRF\")
+            Case "CAD_TEXTOS_IMP"
+                ' Line 5: the text, chosen in the list its click opens.
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Texto/Contrato", "")
             Case "RELATO_FF_IRRF"
                 ' Line 5: the year whose payrolls the ficha reads (a list of years when ticked).
                 P400_Padrao(False, True, False)

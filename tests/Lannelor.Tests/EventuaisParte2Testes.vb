@@ -435,4 +435,28 @@ Public Class EventuaisParte2Testes
         Assert.Contains("335,15", wTexto)
         Fechar_Telas()
     End Sub
+    ' 2-C-9: the contract chosen in line 5's list, printed for BRUNO (chosen in line 2) with his
+    ' data.
+    <Fact>
+    Public Sub Texto_impresso_com_os_dados_do_funcionario()
+        Gravar("INSERT INTO tabtab (situacao, tabela, codigo, nome, textomemo) VALUES ('A', '200', '000005', '000000', 'CONTRATO DE EXPERIENCIA')", "tabtab", "folhafix")
+        Gravar("INSERT INTO tabtab (situacao, tabela, codigo, nome, textomemo) VALUES ('A', '200', '000005', '00001', 'O EMPREGADO CUMPRIRA 90 DIAS DE EXPERIENCIA.')", "tabtab", "folhafix")
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Eventuais_Texto_Imprimir.PerformClick()
+        Dim wTela = Declara.Frm400x
+        Call Clicar(wTela.chk405)
+        Call Marcar_e_Confirmar("CONTRATO DE EXPERIENCIA")
+        Assert.Equal("000005 - CONTRATO DE EXPERIENCIA", wTela.lbl405b.Text)
+        Call Clicar(wTela.chk402)
+        Call Escolher_Funcionario(2)
+        Using Responder("OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Dim wTexto As String = Imprimir_em_PDF()
+        For Each wEsperado In {"CONTRATO DE EXPERIENCIA", "000002 - BRUNO LIMA", "111.444.777-35", "01/08/2023", "PADEIRO", "O EMPREGADO CUMPRIRA 90 DIAS DE EXPERIENCIA.", "RECIFE"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Assert.DoesNotContain("ANA SOUZA", wTexto)
+        Fechar_Telas()
+    End Sub
 End Class
