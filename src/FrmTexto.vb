@@ -2000,6 +2000,21 @@ Public Class FrmTexto
 
         End If
 
+        ' 2-V: the new fare of the voucher chosen in FrmVT (Frm400's line 5), from the open payroll,
+        ' in this company or in those chosen (FrmVT's box).
+        If Opcao1(ELop) = "VT_NOVO_VALOR" Then
+            ELop = ELop - 1
+            Texto_NumeroTotal(txtTexto.Text)
+            PONTUA(Val(CampoNumero), 2)
+            Frm400x.lbl406b.Text = wwsNew(1)
+            Opcao = "VALET_VALOR_VALOR"
+            If FrmVTx.chkTodasEmpresas.Checked = False Then ELEmpresas = 0
+            ELmLinhas = 0
+            EvitaDUP_Todas_Empresas()
+            Opcao = "VALET_VALOR"
+            MSGBOX_ROTINA("0090", "Vale " & Frm400x.lbl405b.Text & ": Novo Valor R$ " & Frm400x.lbl406b.Text)
+        End If
+
         ' 2-R-2: the training of the employees selected: TABREG 450, ref1 = the course (TABTAB 450),
         ' data1i = the date, comentario = the course, as 2-R-3 lists it.
         If Opcao1(ELop) = "TREINA_DATA" Then

@@ -459,4 +459,25 @@ Public Class EventuaisParte2Testes
         Assert.DoesNotContain("ANA SOUZA", wTexto)
         Fechar_Telas()
     End Sub
+    ' 2-V: Enter on the voucher 01 and its new fare typed: recorded from the open payroll (TABREG
+    ' 145, registro 0), as the calculation reads it.
+    <Fact>
+    Public Sub Vale_transporte_novo_valor_gravado()
+        Gravar("UPDATE tabempresas SET pervalet = 600 WHERE codigo = 1", "tabempresas", "folhafix")
+        Call SR_Leitura.Leitura_TabEmpresas(1, "codigo")
+        Declara.xRow_EMP = Declara.xTabEmpresas.Rows(0)
+        Gravar("INSERT INTO tabtab (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 21, '01', 'URBANO RECIFE', '450')", "tabtab", "folhafix")
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Eventuais_VT_Valores.PerformClick()
+        Dim wTela = Declara.FrmVTx
+        Assert.True(wTela.Visible, "FrmVT not shown " & String.Join(" | ", Mensagens))
+        wTela.ListValeT.SelectedIndex = 0
+        Call Tecla(wTela, "ListValeT", ChrW(13))
+        Using Responder("OK")
+            Call Digitar_FrmTexto("5,50")
+        End Using
+        Dim wValor = Linhas("SELECT * FROM tabreg WHERE op1 = 145").Single()
+        Assert.Equal({"0", "01", "550", "20240301", "0"}, {"registro", "campotxt16", "ref1", "data1i", "data1f"}.Select(Function(c) RTrim(CStr(wValor(c)))))
+        Fechar_Telas()
+    End Sub
 End Class
