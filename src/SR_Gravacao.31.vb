@@ -51,8 +51,8 @@ Partial Module SR_Gravacao
 
         Call Pbar1_Prepara(ELselREG)
 
-        If xTabCAD.Rows.Count > 0 Then
-            Call Pbar1_Prepara(xTabCAD.Rows.Count)
+        ' The employees are those chosen (lines 2 and 3); none chosen writes no line.
+        If ELselREG > 0 Then
             For A00 = 1 To ELselREG
 
                 Call Pbar1_Rotina()
@@ -303,6 +303,13 @@ Partial Module SR_Gravacao
                     If Val(wwsNew(121)) = 0 Then wwsNew(121) = Trim(Str(xRow_CAD("salariow")))
                     If Val(wwsNew(122)) = 0 Then wwsNew(122) = Trim(Str(xRow_CAD("salariow")))
 
+                    ' The salaries in reais ("2500,00"), as the other money columns of the layout.
+                    For Z1 = 120 To 122
+                        Call PONTUA(Val(wwsNew(Z1)), 2)
+                        wwsNew(Z1) = Replace(wwsNew(1), ".", "")
+                    Next Z1
+                    Call Gravacao_BEM_Registro()
+
                     ' Each data row starts with the line break because Print adds none, so the
                     ' file has no final line break.
                     A03 = vbCrLf
@@ -331,4 +338,28 @@ Saida2:
         ELLocal = ELLocal - 1
         If ELLocal < 0 Then ELLocal = 0
     End Sub
+    ''' <summary>
+    ''' The agreement of the employee in xRow_CAD as the BEM listing, Interromper, Cancelar and the
+    ''' calculation read it: a reduction is TABREG 19 (op2 = the percent, ref1 = the salary), a
+    ''' suspension TABREG 6 with campotxt16 X (motivo = the months); data1i is the agreement's date
+    ''' and data1f the first day after its days.
+    ''' </summary>
+    Private Sub Gravacao_BEM_Registro()
+        Call Texto_NumeroTotal(Trim(Frm400x.lbl406b.Text))
+        wwsNew(131) = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
+        wwsNew(132) = "0"
+        If Val(Frm400x.lbl408b.Text) > 0 Then
+            Call Data_Xdias_Data(wwsNew(131), Val(Frm400x.lbl408b.Text), "I")
+            wwsNew(132) = wd
+        End If
+        If Mid(Frm400x.lbl405b.Text, 1, 1) = "0" Then
+            SQLTEXTO = "INSERT INTO tabreg (datagravacao, usuario, registro, folha, op1, op2, data1i, data1f, data2i, data2f, campotxt16, motivo, os, empresa, comentario) VALUES (?, ?, ?, ?, 6, 1, ?, ?, '0', '0', 'X', ?, ?, ?, 'BEM - SUSPENSAO DO CONTRATO')"
+            Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", HojeInvertido, AcessoFixo_TabUSU, xRow_CAD("registro"), FolhaUSU, wwsNew(131), wwsNew(132), Int(Val(Frm400x.lbl408b.Text) / 30), nOS, Empresa_Codigo)
+        Else
+            SQLTEXTO = "INSERT INTO tabreg (datagravacao, usuario, registro, folha, op1, op2, data1i, data1f, data2i, data2f, ref1, os, empresa, comentario) VALUES (?, ?, ?, ?, 19, ?, ?, ?, '0', '0', ?, ?, ?, 'BEM - REDUCAO')"
+            Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", HojeInvertido, AcessoFixo_TabUSU, xRow_CAD("registro"), FolhaUSU, Val(Frm400x.lbl407b.Text), wwsNew(131), wwsNew(132), xRow_CAD("salariow"), nOS, Empresa_Codigo)
+        End If
+        Call Gravacao_LOG(wwTimer3x, xRow_CAD("registro"), "BEM: " & Frm400x.lbl405b.Text & " em " & Frm400x.lbl406b.Text)
+    End Sub
+
 End Module

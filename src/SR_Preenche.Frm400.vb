@@ -515,6 +515,14 @@ Partial Module SR_Preenche
                 P400_Padrao(False, False, False)
                 P400_Linha(405, "Ano Base", Mid(FolhaUSU_DataI, 1, 4))
                 P400_Linha(414, "Pasta do Arquivo", "C:\Lannelor\DIRF\")
+            Case "GRAVA_BEM"
+                ' BEM: the type (line 5), the agreement's date, percent and days (lines 6 to 8)
+                ' that Gravacao_BEM_Covid19 writes.
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Tipo do Acordo", "1 = Redução da Carga Horária")
+                P400_Linha(406, "Data do Acordo", "")
+                P400_Linha(407, "Percentual de Redução (25/50/70)", "")
+                P400_Linha(408, "Dias de Duração", "")
             Case "CAD_TEXTOS_IMP"
                 ' Line 5: the text, chosen in the list its click opens.
                 P400_Padrao(False, True, False)

@@ -480,4 +480,47 @@ Public Class EventuaisParte2Testes
         Assert.Equal({"0", "01", "550", "20240301", "0"}, {"registro", "campotxt16", "ref1", "data1i", "data1f"}.Select(Function(c) RTrim(CStr(wValor(c)))))
         Fechar_Telas()
     End Sub
+    ' BEM "REDUÇÃO": Iniciar with nobody chosen writes no employee (message 0900); with BRUNO
+    ' (line 3), agreement of 01/03/2024, 50% for 60 days: his CSV line has the date, percent, days
+    ' and salaries in reais, and the reduction is recorded (TABREG 19), which "CANCELAR" lists.
+    <Fact>
+    Public Sub BEM_reducao_gravada_e_cancelavel()
+        Dim wMenu = Abrir_Menu_Principal()
+        Call Clicar(wMenu.cmdBEM1)
+        Dim wTela = Declara.Frm400x
+        Using Responder("OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Assert.Contains("Arquivo BEM", Mensagens.Last())
+        Assert.Contains("0900", Mensagens.Last())
+        Call Clicar(wTela.chk403)
+        Call Selecionar_na_FrmRegSel("BRUNO")
+        Call Clicar(wTela.chk406)
+        Call Digitar_FrmTexto("01032024")
+        Call Clicar(wTela.chk407)
+        Call Digitar_FrmTexto("50")
+        Call Clicar(wTela.chk408)
+        Call Digitar_FrmTexto("60")
+        Using Responder("OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinha = IO.Directory.GetFiles(".", "C:\LANNELOR_Covid19\COVID19_REDUCAO_*.CSV").SelectMany(Function(f) IO.File.ReadAllLines(f)).Single(Function(l) l.Contains("BRUNO"))
+        Assert.Equal({"'BRUNO LIMA'", "1", "'01/03/2024'", "50", "60", "2000,00", "2000,00", "2000,00"}, wLinha.Split(";"c).Where(Function(c, i) {6, 9, 10, 11, 12, 19, 20, 21}.Contains(i)))
+        Dim wReducao = Linhas("SELECT * FROM tabreg WHERE op1 = 19").Single()
+        Assert.Equal({"2", "50", "20240301", "20240430", "200000"}, {"registro", "op2", "data1i", "data1f", "ref1"}.Select(Function(c) CStr(wReducao(c))))
+
+        Call Clicar(wMenu.cmdBEM_Cancela)
+        Assert.Contains(Declara.FrmListx.ListSele.Items.Cast(Of Object), Function(i) i.ToString().Contains("BRUNO LIMA"))
+        Fechar_Telas()
+    End Sub
+    ' "TRANSFERE 1/3 Férias para Folha 13" opens the movement transfer (3-3) with its origin
+    ' payroll and verbas to choose.
+    <Fact>
+    Public Sub BEM_transfere_um_terco_de_ferias_abre_a_transferencia()
+        Dim wMenu = Abrir_Menu_Principal()
+        Call Clicar(wMenu.cmdBEM_Ferias2012_F13)
+        Assert.True(Declara.FrmMovTx.Visible, "FrmMovT not shown " & String.Join(" | ", Mensagens))
+        Assert.DoesNotContain(Mensagens, Function(m) m.Contains("0999"))
+        Fechar_Telas()
+    End Sub
 End Class
