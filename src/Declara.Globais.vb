@@ -318,6 +318,17 @@ Partial Module Declara
         End Set
     End Property
 
+    ' Eventuais part 2: the ASO screen (2-A-1).
+    Private _FrmASOx As FrmASO
+    Public Property FrmASOx As FrmASO
+        Get
+            Return Form_Instancia(_FrmASOx)
+        End Get
+        Set(value As FrmASO)
+            _FrmASOx = value
+        End Set
+    End Property
+
     Private _FrmCondTrabx As FrmCondTrab
     Public Property FrmCondTrabx As FrmCondTrab
         Get

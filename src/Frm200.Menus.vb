@@ -861,10 +861,8 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_Eventuais_ASO_Incluir_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_ASO_Incluir.Click
-        ' 2-A-1: there is no ASO entry screen in this version; the program's notice for options not
-        ' available is shown.
-        If Not Menus_Liberado("EVENTUAIS_ESOCIAL_ASO_INCLUIR", "2-A-1", "") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        ' 2-A-1: the employee in FrmFun1, then the examination in FrmASO.
+        Call Menus_FrmFun1("EVENTUAIS_ESOCIAL_ASO_INCLUIR", "2-A-1", "Escolher FUNCIONÁRIO para INCLUIR um ASO")
     End Sub
 
     Private Sub Menu_Eventuais_ASO_Excluir_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_ASO_Excluir.Click

@@ -669,6 +669,18 @@ Public Class FrmFUN1
                 Call Configura_FrmTexto(104)            ' Configurar o FrmTexto  calcular Altura e Largura
             End If
 
+            '   Eventuais part 2: 2-A-1 the ASO of the employee chosen goes to FrmASO.
+            If Opcao = "EVENTUAIS_ESOCIAL_ASO_INCLUIR" Then
+                Acesso_TabCAD = xRow_CAD("registro")
+                Call ZeroAntes(Acesso_TabCAD, 6)
+                FrmASOx.lblFuncionario.Text = CampoZero & " - " & RTrim(xRow_CAD("nome"))
+                For Each wCampo As TextBox In {FrmASOx.txtData, FrmASOx.txtTipo, FrmASOx.txtProcedimento, FrmASOx.txtResultado, FrmASOx.txtMedico, FrmASOx.txtCRM, FrmASOx.txtUF}
+                    wCampo.Text = ""
+                Next
+                FrmFun1x.Hide()
+                FrmASOx.Show()
+                FrmASOx.txtData.Focus()
+            End If
             '   Eventuais part 2: 2-9-1 the conditions of the employee chosen go to FrmCondTrab.
             If Opcao = "EVENTUAIS_ESOCIAL_CONDICAO_DIFERENCIADA" Then
                 Acesso_TabCAD = xRow_CAD("registro")

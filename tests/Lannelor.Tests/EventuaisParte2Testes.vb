@@ -523,4 +523,36 @@ Public Class EventuaisParte2Testes
         Assert.DoesNotContain(Mensagens, Function(m) m.Contains("0999"))
         Fechar_Telas()
     End Sub
+    ' 2-A-1: BRUNO's periodic examination of 05/03/2024 (a type outside the table refused), fit,
+    ' procedure 0295, with the doctor: TABREG 106 as the listings and 2-A-3 read it, S-2220 queued.
+    <Fact>
+    Public Sub ASO_incluido()
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Eventuais_ASO_Incluir.PerformClick()
+        Call Escolher_Funcionario(2)
+        Dim wTela = Declara.FrmASOx
+        Assert.True(wTela.Visible, "FrmASO not shown " & String.Join(" | ", Mensagens))
+        Assert.Equal("000002 - BRUNO LIMA", wTela.lblFuncionario.Text)
+        wTela.txtData.Text = "05032024"
+        wTela.txtTipo.Text = "7"
+        wTela.txtProcedimento.Text = "295"
+        wTela.txtResultado.Text = "1"
+        wTela.txtMedico.Text = "MARIA MEDICA"
+        wTela.txtCRM.Text = "12345"
+        wTela.txtUF.Text = "PE"
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Contains("Tipo do Exame", Mensagens.Last())
+        wTela.txtTipo.Text = "1"
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Dim wASO = Linhas("SELECT * FROM tabreg WHERE op1 = 106").Single()
+        Assert.Equal({"2", "1", "20240305", "1", "0295   1"}, {"registro", "op2", "data1i", "campotxt24", "campotxt16"}.Select(Function(c) RTrim(CStr(wASO(c)))))
+        Assert.Equal({"MARIA MEDICA", "12345", "PE"}, {Trim(Mid(CStr(wASO("comentario")), 1, 40)), Trim(Mid(CStr(wASO("comentario")), 51, 8)), Mid(CStr(wASO("comentario")), 71, 2)})
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabesocial WHERE layout = '2220' AND codigo1 = 2", "tabesocial", "FOLHAnnn")
+        Assert.Equal(CStr(wASO("os")), Trim(CStr(Declara.xTabeSocial.Rows.Cast(Of DataRow).Single()("codigo2"))))
+        Fechar_Telas()
+    End Sub
 End Class
