@@ -79,6 +79,26 @@ Partial Public Class FrmList
                 End If
                 GoTo SAI_Rotina
 
+            Case "PPP_LOCALTRABALHO"
+                ' 2-P-1: the workplaces chosen go to FrmPPPCAD, whose form takes their PPP data.
+                For Each wForm As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms
+                    If TypeOf wForm Is FrmPPPCAD Then
+                        With DirectCast(wForm, FrmPPPCAD)
+                            .ListLT.Items.Clear()
+                            For Each wItem As String In wItens
+                                .ListLT.Items.Add(RTrim(Mid(wItem, 1, 200)))
+                            Next
+                            If .ListTipoRisco.Items.Count = 0 Then .ListTipoRisco.Items.AddRange({"1 - Físico", "2 - Químico", "3 - Biológico", "4 - Ergonômico", "5 - Mecânico/Acidente"})
+                            .gbForm.Visible = True
+                            .cmdGravar.Visible = True
+                            FrmListx.Hide()
+                            .Show()
+                            .txtDataI.Focus()
+                        End With
+                    End If
+                Next
+                GoTo SAI_Rotina
+
             Case "CAD_TEXTOS_IMP"
                 ' 2-C-9: the text chosen goes to line 5 of the preferences screen.
                 Frm400x.lbl405b.Text = RTrim(Mid(wItens(0), 1, 200))

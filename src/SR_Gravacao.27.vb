@@ -1,10 +1,52 @@
 Partial Module SR_Gravacao
 
+    ''' <summary>
+    ''' 2-P-1: the PPP information of each workplace listed in FrmPPPCAD (ListLT, its TABTAB 9 key in
+    ''' the first 6 columns), beside the responsible of 2-P-2 (TABREG 152): TABREG 151, registro 0,
+    ''' ref1 the workplace, op2 the risk type, data1i/data1f the exposure, campotxt16 the
+    ''' intensity, campotxt24 EPC and EPI effective (S/N) and the certificates, comentario the risk
+    ''' factor (1-40) and the technique (41-80).
+    ''' </summary>
     Sub Gravar_PPP()
 
-        ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_Processos_eSocial"
+        ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravar_PPP"
 
         Ordem_Servico()
+
+        Dim wTela As FrmPPPCAD = Nothing
+        For Each wForm As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms
+            If TypeOf wForm Is FrmPPPCAD Then wTela = DirectCast(wForm, FrmPPPCAD) : Exit For
+        Next
+        wTabReg_OP1 = 151
+        wTabReg_OP2 = wTela.ListTipoRisco.SelectedIndex + 1
+        wTabReg_Ref2 = 0
+        wTabReg_Ref3 = 0
+        wTabReg_Hora = RTrim(Mid(Date.Now, 12, 2) & Mid(Date.Now, 15, 2))
+        wTabReg_Registro = 0
+        Texto_NumeroTotal(wTela.txtDataI.Text)
+        wTabReg_data1i = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
+        wTabReg_data1f = "0"
+        Texto_NumeroTotal(wTela.txtDataF.Text)
+        If Val(CampoNumero) > 0 Then wTabReg_data1f = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
+        wTabReg_data2i = "0"
+        wTabReg_data2f = "0"
+        wTabReg_campotxt16 = Trim(wTela.txtIntensidade.Text)
+        wTabReg_campotxt24 = IIf(wTela.chkEPPsim.Checked, "S", "N") & IIf(wTela.chkEPIsim.Checked, "S", "N")
+        For Each wCertificado As System.Windows.Forms.TextBox In {wTela.txtCertificado01, wTela.txtCertificado02, wTela.txtCertificado03, wTela.txtCertificado04, wTela.txtCertificado05, wTela.txtCertificado06, wTela.txtCertificado07, wTela.txtCertificado08, wTela.txtCertificado09, wTela.txtCertificado10, wTela.txtCertificado11, wTela.txtCertificado12}
+            If Trim(wCertificado.Text) <> "" Then wTabReg_campotxt24 = wTabReg_campotxt24 & " " & Trim(wCertificado.Text)
+        Next
+        wTabReg_Comentario = Mid(Trim(wTela.txtFatorRisco.Text) & Space(40), 1, 40) & Trim(wTela.txtTecnica.Text)
+        wTabReg_Motivo = 0
+        wTabReg_OS = nOS
+        For z1 = 0 To wTela.ListLT.Items.Count - 1
+            wTabReg_Ref1 = Val(Mid(wTela.ListLT.Items(z1).ToString(), 1, 6))
+            Gravacao_TabREG()
+            Gravacao_LOG(wwTimer3x, 0, "PPP Local de Trabalho: " & wTela.ListLT.Items(z1).ToString())
+        Next
+        MSGBOX_ROTINA("0090", "Informações do PPP Gravadas: " & Str(wTela.ListLT.Items.Count) & " Local(is) de Trabalho")
+        wTela.ListLT.Items.Clear()
+        wTela.gbForm.Visible = False
+        wTela.cmdGravar.Visible = False
 
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
 

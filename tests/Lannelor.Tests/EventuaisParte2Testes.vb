@@ -555,4 +555,33 @@ Public Class EventuaisParte2Testes
         Assert.Equal(CStr(wASO("os")), Trim(CStr(Declara.xTabeSocial.Rows.Cast(Of DataRow).Single()("codigo2"))))
         Fechar_Telas()
     End Sub
+    ' 2-P-1: the workplace FORNOS chosen in the list, its PPP data typed and saved (TABREG 151).
+    <Fact>
+    Public Sub PPP_local_de_trabalho_gravado()
+        Gravar("INSERT INTO tabtab (situacao, tabela, codigo, nome) VALUES ('A', 9, '01', 'FORNOS')", "tabtab", "folhafix")
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Eventuais_PPP_LocalTrabalho.PerformClick()
+        Dim wTela = System.Windows.Forms.Application.OpenForms.OfType(Of FrmPPPCAD)().Single()
+        wTela.Menu_PPP_Inclusao.PerformClick()
+        Call Marcar_e_Confirmar("FORNOS")
+        Assert.True(wTela.gbForm.Visible, "PPP form not shown " & String.Join(" | ", Mensagens))
+        wTela.ListTipoRisco.SelectedIndex = 0
+        wTela.txtFatorRisco.Text = "CALOR"
+        wTela.txtDataI.Text = "01/03/2024"
+        wTela.txtIntensidade.Text = "28 IBUTG"
+        wTela.txtTecnica.Text = "NHO 06"
+        wTela.chkEPIsim.Checked = True
+        wTela.chkEPPnao.Checked = True
+        wTela.txtCertificado01.Text = "12345"
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = 9", "tabtab", "folhafix")
+        Dim wLocal = CStr(Declara.xTabTab.Rows(0)("acesso"))
+        Dim wPPP = Linhas("SELECT * FROM tabreg WHERE op1 = 151").Single()
+        Assert.Equal({"0", "1", wLocal, "20240301", "0", "28 IBUTG", "NS 12345"}, {"registro", "op2", "ref1", "data1i", "data1f", "campotxt16", "campotxt24"}.Select(Function(c) RTrim(CStr(wPPP(c)))))
+        Assert.Equal("CALOR", Trim(Mid(CStr(wPPP("comentario")), 1, 40)))
+        Assert.Equal("NHO 06", Trim(Mid(CStr(wPPP("comentario")), 41)))
+        Fechar_Telas()
+    End Sub
 End Class
