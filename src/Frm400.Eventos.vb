@@ -337,6 +337,7 @@ Partial Public Class Frm400
             Case Opcao = "EVENTUAIS_LT_AG_NOC_LISTAGEM" : Call Frm400_Listagem_TabREG(301, "Agentes Nocivos")
             Case Opcao = "EVENTUAIS_LT_AG_NOC_FECHAR" : Call Frm400_Agentes_Nocivos_Fechar()
             Case Opcao = "CAD_TEXTOS_IMP" : Call Imprimir_Texto_Contrato()
+            Case Opcao = "ROTINA_ANUAL_RAIS" : Call Gravacao_RAIS()
 
             '----- Gravações e arquivos
             Case Opcao = "GRAVA_BEM" : Call Gravacao_BEM_Covid19()

@@ -527,6 +527,14 @@ Partial Module SR_Preenche
                 ' Line 5: the text, chosen in the list its click opens.
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Texto/Contrato", "")
+            Case "ROTINA_ANUAL_RAIS"
+                ' Lines 5 to 7 as the first commit's boxes set them; 14 the base year, 15 the folder.
+                P400_Padrao(False, False, False)
+                P400_Linha(405, "Declaração", "ORIGINAL")
+                P400_Linha(406, "Qtd de Proprietários", "0")
+                P400_Linha(407, "Porte da Empresa", "3 - Empresa de Porte Normal")
+                P400_Linha(414, "Ano Base", Mid(FolhaUSU_DataI, 1, 4))
+                P400_Linha(415, "Pasta do Arquivo", "C:\Lannelor\RAIS\")
             Case "RELATO_FF_IRRF"
                 ' Line 5: the year whose payrolls the ficha reads (a list of years when ticked).
                 P400_Padrao(False, True, False)

@@ -584,4 +584,28 @@ Public Class EventuaisParte2Testes
         Assert.Equal("NHO 06", Trim(Mid(CStr(wPPP("comentario")), 41)))
         Fechar_Telas()
     End Sub
+    ' 2-Z-2-1 on the calculated payroll of 03/2024: the RAIS of 2024 in the folder of line 15,
+    ' records 0, 1, one 2 for each employee (ANA: CPF, admission, CBO, March's remuneration) and 9,
+    ' each of the layout's 584 columns.
+    <Fact>
+    Public Sub RAIS_gravada_do_ano_base()
+        Using Responder("OK", "OK", "OK")
+            Call Calcular_Folha()
+        End Using
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Eventuais_RotinasAnuais_RAIS_Gravacao.PerformClick()
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinhas = IO.File.ReadAllLines("C:\Lannelor\RAIS\RAIS_11222333000181_2024.TXT")
+        Assert.Equal({"0", "1", "2", "2", "9"}, wLinhas.Select(Function(l) l.Substring(22, 1)))
+        Assert.All(wLinhas, Sub(l) Assert.Equal(584, l.Length))
+        Dim wAna = wLinhas.Single(Function(l) l.Contains("ANA SOUZA"))
+        Assert.Equal("52998224725", wAna.Substring(102, 11))
+        Assert.Equal("06012020", wAna.Substring(126, 8))
+        Assert.Equal("142105", wAna.Substring(148, 6))
+        Assert.Equal("000500000", wAna.Substring(180, 9))
+        Assert.Equal("000002", wLinhas.Last().Substring(29, 6))
+        Fechar_Telas()
+    End Sub
 End Class
