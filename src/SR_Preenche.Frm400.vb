@@ -65,6 +65,9 @@ Partial Module SR_Preenche
         If Not wFuncionarios Then
             Frm400x.lbl402b.Text = "NÃO SE APLICA"
             Frm400x.lbl403b.Text = "NÃO SE APLICA"
+        ElseIf ELselREG > 0 Then
+            ' The selection kept for the next operations (2-S-2) is the one this option takes.
+            Frm400x.lbl403b.Text = CStr(ELselREG) & " Funcionário(s) Selecionado(s)"
         End If
         Frm400x.chk404.Enabled = wPeriodo
         If Not wPeriodo Then Frm400x.lbl404b.Text = FolhaUSU_DataI_Barras & " a " & FolhaUSU_DataF_Barras

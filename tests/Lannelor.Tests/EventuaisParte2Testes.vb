@@ -61,6 +61,7 @@ Public Class EventuaisParte2Testes
         End Using
         Assert.Contains(Mensagens, Function(m) m.Contains("1 Funcionário(s) Selecionado(s)"))
         wMenu.Menu_Eventuais_Estabilidade_Listagem.PerformClick()
+        Assert.Equal("1 Funcionário(s) Selecionado(s)", Declara.Frm400x.lbl403b.Text)
         Using Responder("OK")
             Declara.Frm400x.cmdIniciar.PerformClick()
         End Using
