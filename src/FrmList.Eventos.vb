@@ -79,6 +79,7 @@ Partial Public Class FrmList
                 End If
                 GoTo SAI_Rotina
 
+            '----- Eventuais part 2 (2-5 CIPA, 2-C, 2-F, 2-L, 2-P, 2-Q EPI, 2-R)
             Case "PPP_LOCALTRABALHO"
                 ' 2-P-1: the workplaces chosen go to FrmPPPCAD, whose form takes their PPP data.
                 For Each wForm As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms
