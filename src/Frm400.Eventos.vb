@@ -338,6 +338,7 @@ Partial Public Class Frm400
             Case Opcao = "EVENTUAIS_LT_AG_NOC_FECHAR" : Call Frm400_Agentes_Nocivos_Fechar()
             Case Opcao = "CAD_TEXTOS_IMP" : Call Imprimir_Texto_Contrato()
             Case Opcao = "ROTINA_ANUAL_RAIS" : Call Gravacao_RAIS()
+            Case Opcao = "RAIS_MULTARESCISORIA" : Call Imprimir_RAIS_Multa_Rescisoria()
 
             '----- Gravações e arquivos
             Case Opcao = "GRAVA_BEM" : Call Gravacao_BEM_Covid19()

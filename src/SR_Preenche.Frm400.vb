@@ -530,6 +530,10 @@ Partial Module SR_Preenche
                 ' Line 5: the text, chosen in the list its click opens.
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Texto/Contrato", "")
+            Case "RAIS_MULTARESCISORIA"
+                ' Line 5: the year of the dismissals (a list of years when ticked).
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Ano", Mid(FolhaUSU_DataI, 1, 4))
             Case "ROTINA_ANUAL_RAIS"
                 ' Lines 5 to 7 as the first commit's boxes set them; 14 the base year, 15 the folder.
                 P400_Padrao(False, False, False)

@@ -609,4 +609,21 @@ Public Class EventuaisParte2Testes
         Assert.Equal("000002", wLinhas.Last().Substring(29, 6))
         Fechar_Telas()
     End Sub
+    ' 2-Z-2-2: ANA, dismissed on 15/03/2024 with an FGTS balance of 10.000,00 in her GRRF, has a
+    ' fine of 4.000,00; BRUNO, not dismissed, is not listed.
+    <Fact>
+    Public Sub RAIS_multa_rescisoria_listada()
+        Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20240315', motivodemissao = 11 WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f, ref1) VALUES (1, 1, 156, '0', '0', 1000000)", "tabreg", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Eventuais_RotinasAnuais_RAIS_MultaRescisoria.PerformClick()
+        Assert.Equal("2024", Declara.Frm400x.lbl405b.Text)
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wTexto As String = Imprimir_em_PDF()
+        Assert.Matches("00000001 +ANA SOUZA +15/03/2024 +10\.000,00 +4\.000,00", wTexto)
+        Assert.DoesNotContain("BRUNO LIMA", wTexto)
+        Fechar_Telas()
+    End Sub
 End Class
