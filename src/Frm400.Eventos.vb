@@ -332,6 +332,16 @@ Partial Public Class Frm400
             Case Opcao = "EVENTOS_FERIAS_ADIANTA_LISTAGEM" : Call Frm400_Listagem_TabREG(201, "Adiantamentos por Conta de Férias")
             Case Opcao = "EVENTOS_13S_ADIANTA_LISTAGEM" : Call Frm400_Listagem_TabREG(202, "Adiantamentos por Conta do 13o Salário")
             Case Opcao = "EVENTUAIS_ESTABILIDADE_LISTAGEM" : Call Frm400_Listagem_TabREG(103, "Estabilidades")
+            Case Opcao = "EVENTOS_CIPA_LISTAGEM" : Call Frm400_Listagem_TabREG(8, "Mandatos da CIPA")
+
+            '----- Eventuais part 2 (2-Q, 2-5, 2-L ...)
+            Case Opcao = "EPI_CANCELAR_ENTREGA" : Call Frm400_EPI_Cancelar_Entrega()
+            Case Opcao = "TREINA_RELATORIOS" : Call Frm400_Listagem_TabREG(450, "Treinamentos")
+            Case Opcao = "EVENTUAIS_LT_AG_NOC_LISTAGEM" : Call Frm400_Listagem_TabREG(301, "Agentes Nocivos")
+            Case Opcao = "EVENTUAIS_LT_AG_NOC_FECHAR" : Call Frm400_Agentes_Nocivos_Fechar()
+            Case Opcao = "CAD_TEXTOS_IMP" : Call Imprimir_Texto_Contrato()
+            Case Opcao = "ROTINA_ANUAL_RAIS" : Call Gravacao_RAIS()
+            Case Opcao = "RAIS_MULTARESCISORIA" : Call Imprimir_RAIS_Multa_Rescisoria()
 
             '----- Gravações e arquivos
             Case Opcao = "GRAVA_BEM" : Call Gravacao_BEM_Covid19()
@@ -354,8 +364,10 @@ Partial Public Class Frm400
             Case Opcao = "CONEXAO_INTEGRACAO_CONTABIL" : Call Gravacao_Integracao_Contabil()
             Case Opcao = "MANAD" : Call Frm400_MANAD()
             Case Opcao = "ROTINA_ANUAL_DIRF"
-                AnoDirf = Mid(Trim(lbl405b.Text), 1, 4)
-                If Val(AnoDirf) < 2000 Then AnoDirf = Mid(FolhaUSU_DataI, 1, 4)
+                ' Line 5 is the base year, whose months the DIRF reads; the DIRF is of the next year.
+                AnoBase = Mid(Trim(lbl405b.Text), 1, 4)
+                If Val(AnoBase) < 2000 Then AnoBase = Mid(FolhaUSU_DataI, 1, 4)
+                AnoDirf = CStr(Val(AnoBase) + 1)
                 Call Grava_DIRF()
             Case Opcao = "INDEXMED" : Call Gravacao_INDEXMED()
             Case Opcao = "PALAS_CADASTRO" : Call Gravacao_PALAS_Cadastro()
@@ -527,7 +539,9 @@ Partial Public Class Frm400
                 w1s = w1s & Space(12)
             End If
             Call PONTUA(Val(xRow_REG("ref2") & ""), 2)
-            w1s = w1s & Space(13 - Len(Mid(wwsNew(1), 1, 13))) & Mid(wwsNew(1), 1, 13) & "  " & RTrim(xRow_REG("comentario") & "")
+            ' The observation fits the rest of the line (a padded comentario, as of the harmful
+            ' agents, would run over the page).
+            w1s = w1s & Space(13 - Len(Mid(wwsNew(1), 1, 13))) & Mid(wwsNew(1), 1, 13) & "  " & Mid(Trim(xRow_REG("comentario") & ""), 1, 40)
             Call Nova_Linha()
             mLinhas(ELmLinhas) = w1s
         Next

@@ -63,7 +63,8 @@ Partial Public Class FrmList
                 GoTo SAI_Rotina
 
             Case "EVENTUAIS_ESOCIAL_ASO_EXCLUIR", "EVENTUAIS_ESOCIAL_CONDICAO_DIFERENCIADA_EXCLUIR", "EVENTOS_ADVERTENCIAS_CANCELAR",
-                 "EVENTOS_SUSPENSOES_CANCELAR", "BEM_CANCELAR", "EVENTUAIS_ESTABILIDADE_EXCLUIR", "FERIAS_CANCELAR", "AJUSTE_FERIAS_ANTIGAS_EXCLUINDO", "EVENTOS_AFASTA_CANCELAR"
+                 "EVENTOS_SUSPENSOES_CANCELAR", "BEM_CANCELAR", "EVENTUAIS_ESTABILIDADE_EXCLUIR", "FERIAS_CANCELAR", "AJUSTE_FERIAS_ANTIGAS_EXCLUINDO", "EVENTOS_AFASTA_CANCELAR",
+                 "EVENTUAIS_ESOCIAL_PROCESSOS_EXCLUIR", "EPI_CANCELAR_ENTREGA", "EVENTUAIS_LT_AG_NOC_EXCLUIR"
                 Call MSGBOX_ROTINA("1022", Str(wItens.Count) & " Registro(s)")
                 If Resposta <> vbYes Then GoTo SAI_Rotina
                 For Each wItem As String In wItens
@@ -76,6 +77,88 @@ Partial Public Class FrmList
                 Else
                     Call Lista_Fim("Registro(s) EXCLUÍDO(S): " & Str(wItens.Count))
                 End If
+                GoTo SAI_Rotina
+
+            '----- Eventuais part 2 (2-5 CIPA, 2-C, 2-F, 2-L, 2-P, 2-Q EPI, 2-R)
+            Case "PPP_LOCALTRABALHO"
+                ' 2-P-1: the workplaces chosen go to FrmPPPCAD, whose form takes their PPP data.
+                For Each wForm As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms
+                    If TypeOf wForm Is FrmPPPCAD Then
+                        With DirectCast(wForm, FrmPPPCAD)
+                            .ListLT.Items.Clear()
+                            For Each wItem As String In wItens
+                                .ListLT.Items.Add(RTrim(Mid(wItem, 1, 200)))
+                            Next
+                            If .ListTipoRisco.Items.Count = 0 Then .ListTipoRisco.Items.AddRange({"1 - Físico", "2 - Químico", "3 - Biológico", "4 - Ergonômico", "5 - Mecânico/Acidente"})
+                            .gbForm.Visible = True
+                            .cmdGravar.Visible = True
+                            FrmListx.Hide()
+                            .Show()
+                            .txtDataI.Focus()
+                        End With
+                    End If
+                Next
+                GoTo SAI_Rotina
+
+            Case "CAD_TEXTOS_IMP"
+                ' 2-C-9: the text chosen goes to line 5 of the preferences screen.
+                Frm400x.lbl405b.Text = RTrim(Mid(wItens(0), 1, 200))
+                Call Lista_Volta_Frm400()
+                GoTo SAI_Rotina
+
+            Case "EVENTUAIS_LT_AG_NOC_FECHAR"
+                ' 2-L-2: the exposures ticked end on the date of line 10; their S-2240 is queued.
+                Call Texto_NumeroTotal(Frm400x.lbl410b.Text)
+                wwsNew(2) = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
+                For Each wItem As String In wItens
+                    nTabREG = 0
+                    Call ACCESS_DATASET("SELECT * FROM tabreg WHERE acesso = ?", "tabreg", "FOLHAnnn", Lista_Chave(wItem))
+                    Call Gravacao_BANCODADOS("UPDATE tabreg SET data1f = ? WHERE acesso = ?", "tabreg", "FOLHAnnn", wwsNew(2), Lista_Chave(wItem))
+                    Call ZeroAntes(xTabREG.Rows(0)("registro"), 6)
+                    Call Preenche_eSocial_ID_Inicial("2240", CampoZero)
+                    Call Gravacao_TabeSocial(wwsNew(1), "0", "2240", xTabREG.Rows(0)("registro"), Str(xTabREG.Rows(0)("os")), "I=" & HojeInvertido, "0")
+                    Call Gravacao_LOG(wwTimer3x, xTabREG.Rows(0)("registro"), "Agentes Nocivos até " & Frm400x.lbl410b.Text)
+                Next
+                Call Lista_Fim("Agente(s) Nocivo(s) FECHADO(S): " & Str(wItens.Count))
+                GoTo SAI_Rotina
+
+            Case "TREINA_TREINA"
+                ' 2-R-2: the course chosen; the date of the training is typed next.
+                wwsNew(152) = RTrim(Mid(wItens(0), 1, 200))
+                FrmListx.Hide()
+                mParaForm(1) = "*" : mParaForm(2) = "*" : mParaForm(3) = "*" : mParaForm(4) = "*"
+                mParaForm(11) = "Data do Treinamento (DDMMAAAA)"
+                mParaForm(101) = mParaForm(11)
+                mParaForm(103) = 8
+                mParaForm(20) = "DATA1"
+                ELop = ELop + 1 : Opcao1(ELop) = "TREINA_DATA"
+                Call Configura_FrmTexto(0)
+                GoTo SAI_Rotina
+
+            Case "EVENTOS_CIPA_CANCELAR"
+                ' 2-5-2: the mandates ticked end today (data2f; the stability ends the day before).
+                For Each wItem As String In wItens
+                    Call Gravacao_BANCODADOS("UPDATE tabreg SET data2f = ?, os = ? WHERE acesso = ?", "tabreg", "FOLHAnnn", HojeInvertido, nOS, Lista_Chave(wItem))
+                    Call Gravacao_LOG(wwTimer3x, Val(Mid(wItem, 1, 6)), "Mandato CIPA Cancelado em " & Hoje_com_Barras)
+                Next
+                Call Lista_Fim("Mandato(s) da CIPA CANCELADO(S): " & Str(wItens.Count))
+                GoTo SAI_Rotina
+
+            Case "EPI_RECIBO"
+                ' 2-Q-2-5: the deliveries ticked, one receipt an employee.
+                FrmListx.Hide()
+                Call Imprimir_EPI_RECIBO()
+                GoTo SAI_Rotina
+
+            Case "EVENTUAIS_ESOCIAL_PROCESSOS_ALTERAR"
+                ' 2-F-2: the process chosen opens in FrmProcessos, whose Gravar rewrites it.
+                nTabREG = 0
+                Call ACCESS_DATASET("SELECT * FROM tabreg WHERE acesso = ?", "tabreg", "FOLHAnnn", Lista_Chave(wItens(0)))
+                xRow_REG = xTabREG.Rows(0)
+                Acesso_TabREG = xRow_REG("acesso")
+                Call Preenche_FrmProcessos_com_Dados()
+                FrmListx.Hide()
+                FrmProcessosx.Show()
                 GoTo SAI_Rotina
 
             Case "EVENTOS_FERIAS_ADIANTA_CANCELAR", "EVENTOS_13SAL_ADIANTA_CANCELAR"

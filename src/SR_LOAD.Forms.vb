@@ -272,7 +272,12 @@ Partial Module SR_LOAD
                 LFL_TabTab(22, "A")
 
             Case "TEXTOS_CONTRATOS"
-                LFL_TabTab(200, "A")
+                ' One line a text: its code and title (the title row, nome 000000, of table 200).
+                nTABTAB = 0
+                Call ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = '200' AND nome = '000000' AND situacao = 'A' ORDER BY codigo", "tabtab", "folhafix")
+                For z9 As Integer = 0 To xTabTab.Rows.Count - 1
+                    mLoadLista.Add(RTrim(Preenche_Campo(xTabTab.Rows(z9), "codigo")) & " - " & RTrim(Preenche_Campo(xTabTab.Rows(z9), "textomemo")))
+                Next
 
             Case "GERADOR_RELATORIOS"
                 ' A new generator, then one line per generator saved: its code and title (row 01
@@ -358,7 +363,8 @@ Partial Module SR_LOAD
                 For z9 As Integer = 0 To xTabEmpresas.Rows.Count - 1
                     Dim wRow As System.Data.DataRow = xTabEmpresas.Rows(z9)
                     If Preenche_Campo(wRow, "situacao") = "D" Then Continue For
-                    Call ZeroAntes(Val(Preenche_Campo(wRow, "codigo")), 6)
+                    ' The company's code in 4 digits, as Empresa_Codigo and its readers (1 to 4) take it.
+                    Call ZeroAntes(Val(Preenche_Campo(wRow, "codigo")), 4)
                     mLoadLista.Add(CampoZero & " - " & RTrim(Preenche_Campo(wRow, "razaosocial")) & "  CNPJ " & RTrim(Preenche_Campo(wRow, "cnpj")))
                 Next
 
@@ -438,6 +444,16 @@ Partial Module SR_LOAD
 
             Case "FERIAS_AJUSTE"
                 Call Leitura_TabREG(Acesso_TabCAD, 3, 0, "", "", "", "", "", "", "", "", "", "data1i DESC")
+                LFL_Registros_TabREG()
+
+            Case "CURSOS"
+                ' 2-R-2: the courses of 2-R-1 (TABTAB 450).
+                LFL_TabTab(450, "A")
+
+            Case "CIPA"
+                ' 2-5-2: the CIPA mandates not cancelled (TABREG 8/1, data2f 0).
+                nTabREG = 0
+                Call ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 8 AND op2 = 1 AND (data2f = '0' OR data2f = '') ORDER BY registro, data1i", "tabreg", "FOLHAnnn")
                 LFL_Registros_TabREG()
 
             Case "eSocial_Processos"

@@ -65,6 +65,9 @@ Partial Module SR_Preenche
         If Not wFuncionarios Then
             Frm400x.lbl402b.Text = "NÃO SE APLICA"
             Frm400x.lbl403b.Text = "NÃO SE APLICA"
+        ElseIf ELselREG > 0 Then
+            ' The selection kept for the next operations (2-S-2) is the one this option takes.
+            Frm400x.lbl403b.Text = CStr(ELselREG) & " Funcionário(s) Selecionado(s)"
         End If
         Frm400x.chk404.Enabled = wPeriodo
         If Not wPeriodo Then Frm400x.lbl404b.Text = FolhaUSU_DataI_Barras & " a " & FolhaUSU_DataF_Barras
@@ -541,6 +544,44 @@ Partial Module SR_Preenche
             Case "RESCISAO_IMPRIMIR"
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Imprimir também o Termo de Quitação/Homologação", "NÃO")
+
+            '----- Eventuais part 2: agentes nocivos (2-L) and rotinas anuais (2-Z)
+            Case "EVENTUAIS_LT_AG_NOC_FECHAR"
+                P400_Padrao(False, True, False)
+                P400_Linha(410, "Data do Fechamento", Hoje_com_Barras)
+            Case "ROTINA_ANUAL_DIRF"
+                ' Line 5 is the base year (the DIRF is the next year's), line 14 the folder of the file.
+                P400_Padrao(False, False, False)
+                P400_Linha(405, "Ano Base", Mid(FolhaUSU_DataI, 1, 4))
+                P400_Linha(414, "Pasta do Arquivo", "C:\Lannelor\DIRF\")
+            Case "GRAVA_BEM"
+                ' BEM: the type (line 5), the agreement's date, percent and days (lines 6 to 8)
+                ' that Gravacao_BEM_Covid19 writes.
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Tipo do Acordo", "1 = Redução da Carga Horária")
+                P400_Linha(406, "Data do Acordo", "")
+                P400_Linha(407, "Percentual de Redução (25/50/70)", "")
+                P400_Linha(408, "Dias de Duração", "")
+            Case "CAD_TEXTOS_IMP"
+                ' Line 5: the text, chosen in the list its click opens.
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Texto/Contrato", "")
+            Case "RAIS_MULTARESCISORIA"
+                ' Line 5: the year of the dismissals (a list of years when ticked).
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Ano", Mid(FolhaUSU_DataI, 1, 4))
+            Case "ROTINA_ANUAL_RAIS"
+                ' Lines 5 to 7 as the first commit's boxes set them; 14 the base year, 15 the folder.
+                P400_Padrao(False, False, False)
+                P400_Linha(405, "Declaração", "ORIGINAL")
+                P400_Linha(406, "Qtd de Proprietários", "0")
+                P400_Linha(407, "Porte da Empresa", "3 - Empresa de Porte Normal")
+                P400_Linha(414, "Ano Base", Mid(FolhaUSU_DataI, 1, 4))
+                P400_Linha(415, "Pasta do Arquivo", "C:\Lannelor\RAIS\")
+            Case "RELATO_FF_IRRF"
+                ' Line 5: the year whose payrolls the ficha reads (a list of years when ticked).
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Ano", Mid(FolhaUSU_DataI, 1, 4))
 
             Case Else
                 P400_Padrao(True, True, True)
