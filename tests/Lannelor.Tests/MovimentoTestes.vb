@@ -216,6 +216,22 @@ Public Class MovimentoTestes
         Call Fechar_Telas()
         Assert.False(Verbas(1, "N").ContainsKey(161))
     End Sub
+    ' cmdMenu_6_R Consulta Rápida: the employee typed in FrmFun1, his registration card printed.
+    <Fact>
+    Public Sub Consulta_Rapida_6_R_ficha_de_registro()
+        Call Abrir_Menu_Principal()
+        Declara.Frm200x.cmdMenu_6_R.PerformClick()
+        Call Escolher_Funcionario(1)
+        Assert.True(Declara.Frm400x.Visible)
+        Using Responder("OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wTexto = Imprimir_em_PDF()
+        Call Fechar_Telas()
+        Assert.Contains("FICHA DE REGISTRO DO EMPREGADO", wTexto)
+        Assert.Contains("ANA SOUZA", wTexto)
+        Assert.DoesNotContain("BRUNO LIMA", wTexto)
+    End Sub
     ' 3-3: ANA's verba 32 of February (R$ 100,00) goes to verba 31 of March, lote 90001.
     <Fact>
     Public Sub Movimento_3_3_transferencia()
