@@ -1574,15 +1574,25 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_Calculo_Adiantamento_Lacrar_Click(sender As Object, e As EventArgs) Handles Menu_Calculo_Adiantamento_Lacrar.Click
-        ' 5-1-4: advances have no seal of their own in this version (only the authentication of
-        ' 5-1-A); the notice for options not available is shown.
-        If Not Menus_Liberado("CALC_ADIANTA_LACRAR", "5-1-4", "") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        ' 5-1-4: the last advance of this payroll not yet sealed is shown; Iniciar seals it.
+        Call Ordem_Servico()
+        If Not Menus_Liberado("CALC_ADIANTA_LACRAR", "5-1-4", "Lacrar um Adiantamento Pago") Then Exit Sub
+        w1 = Calculo_Adiantamento_Lacre_Procura(False)
+        If w1 = 0 Then Call MSGBOX_ROTINA("6101", "NADA PARA LACRAR") : Exit Sub
+        Call Preenche_Frm400()
+        Call Unload_Menu_Principal()
+        Frm400x.Show()
     End Sub
 
     Private Sub Menu_Calculo_Adiantamento_Deslacrar_Click(sender As Object, e As EventArgs) Handles Menu_Calculo_Adiantamento_Deslacrar.Click
-        If Not Menus_Liberado("CALC_ADIANTA_DESLACRAR", "5-1-5", "") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        ' 5-1-5: the last sealed advance is shown; Iniciar takes its seal off.
+        Call Ordem_Servico()
+        If Not Menus_Liberado("CALC_ADIANTA_DESLACRAR", "5-1-5", "Deslacrar um Adiantamento") Then Exit Sub
+        w1 = Calculo_Adiantamento_Lacre_Procura(True)
+        If w1 = 0 Then Call MSGBOX_ROTINA("6101", "NENHUM ADIANTAMENTO LACRADO") : Exit Sub
+        Call Preenche_Frm400()
+        Call Unload_Menu_Principal()
+        Frm400x.Show()
     End Sub
 
     Private Sub Menu_Calculo_Adiantamento_Listagem_Click(sender As Object, e As EventArgs) Handles Menu_Calculo_Adiantamento_Listagem.Click

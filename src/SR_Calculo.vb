@@ -46,6 +46,39 @@ Partial Module SR_Calculo
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
+    ''' <summary>
+    ''' The last advance of this payroll (verbas 161 to 160 + parameter 041) whose calculated rows
+    ''' carry a seal (wLacrado) or none: its verba, or 0. The seal is tabmov.controle, the service
+    ''' order of 5-1-4.
+    ''' </summary>
+    Public Function Calculo_Adiantamento_Lacre_Procura(wLacrado As Boolean) As Integer
+        For z1 = 160 + Val(mPara1(41)) To 161 Step -1
+            Call ACCESS_DATASET("SELECT * FROM tabmov WHERE folha = ? AND folhatipo = 'N' AND folhaseq = ? AND verba = ? AND origem = 'A' AND " & IIf(wLacrado, "controle > 0", "controle = 0"), "tabmov", "FOLHAnnn", FolhaUSU, FolhaUSU_SEQ, z1)
+            If xTabMOV.Rows.Count > 0 Then Return z1
+        Next z1
+        Return 0
+    End Function
+
+    ''' <summary>
+    ''' 5-1-4 seals the calculated rows of the advance of line 5 (5-1-3 then keeps them); 5-1-5
+    ''' takes the seal off.
+    ''' </summary>
+    Public Sub Calculo_Adiantamento_Lacrar()
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_Calculo = Calculo_Adiantamento_Lacrar"
+
+        Dim VerbaEsta As Integer = Val(Frm400x.lbl405b.Text)
+        Dim wLacre As Integer = IIf(Opcao = "CALC_ADIANTA_LACRAR", nOS, 0)
+
+        Gravacao_BANCODADOS("UPDATE tabmov SET controle = ? WHERE folha = ? AND folhatipo = 'N' AND folhaseq = ? AND verba = ? AND origem = 'A'", "tabmov", "FOLHAnnn", wLacre, FolhaUSU, FolhaUSU_SEQ, VerbaEsta)
+
+        ww1s = IIf(wLacre > 0, "Adiantamento Lacrado.   Lacre Numero:" & Str(wLacre), "Adiantamento Deslacrado.") & "   Verba " & Str(VerbaEsta)
+        Gravacao_LOG(wwTimer3x, 0, ww1s)
+        Call MSGBOX_ROTINA("0090", ww1s)
+
+        Call Load_Frm200()
+
+        ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
     Public Sub Calculo_Vinculo_Intermitente()
 
         ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_Calculo = Calculo_Vinculo_Intermitente"

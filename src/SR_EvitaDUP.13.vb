@@ -401,6 +401,11 @@ Partial Module SR_EvitaDUP
             Call MSGBOX_ROTINA("6101", "NADA PARA APAGAR")
             Exit Sub
         End If
+        ' An advance sealed by 5-1-4 is kept until 5-1-5 takes the seal off.
+        If Calculo_Adiantamento_Lacre_Procura(True) = nRetorno Then
+            Call MSGBOX_ROTINA("6101", "ADIANTAMENTO LACRADO - Deslacre pelo menu 5-1-5")
+            Exit Sub
+        End If
 
         ' w1 carries the code found to Preenche_Frm400.
         w1 = nRetorno

@@ -456,6 +456,10 @@ Partial Module SR_Preenche
             Case "CALC_ADIANTA_LISTA", "CALC_ADIANTA_RECIBO"
                 P400_Padrao(True, True, False)
                 P400_Linha(405, "Adiantamento", IIf(Opcao = "CALC_ADIANTA_LISTA", "000 - Todos", "161"))
+            Case "CALC_ADIANTA_LACRAR", "CALC_ADIANTA_DESLACRAR"
+                ' The advance found by Calculo_Adiantamento_Lacre_Procura (w1).
+                P400_Padrao(False, False, False)
+                P400_Linha(405, IIf(Opcao = "CALC_ADIANTA_LACRAR", "Adiantamento a Lacrar", "Adiantamento a Deslacrar"), Str(w1) & " - Adiantamento Número" & Str(w1 - 160))
             Case "MOV_IMP_IMP"
                 P400_Padrao(False, False, False)
                 P400_Linha(405, "Arquivo para Importar", "** Localizar Manualmente")

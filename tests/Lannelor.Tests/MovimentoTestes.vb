@@ -216,6 +216,35 @@ Public Class MovimentoTestes
         Call Fechar_Telas()
         Assert.False(Verbas(1, "N").ContainsKey(161))
     End Sub
+    ' 5-1-4 seals the advance calculated, 5-1-3 then keeps it; 5-1-5 takes the seal off.
+    <Fact>
+    Public Sub Adiantamento_5_1_4_lacrado_e_5_1_5_deslacrado()
+        Call Calcular_Adiantamento()
+        Declara.Frm200x.Menu_Calculo_Adiantamento_Lacrar.PerformClick()
+        Assert.StartsWith(" 161", Declara.Frm400x.lbl405b.Text)
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Assert.True(Lacre_do_Adiantamento() > 0)
+        Mensagens.Clear()
+        Using Responder("OK")
+            Declara.Frm200x.Menu_Calculo_Adiantamento_Apagar.PerformClick()
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("ADIANTAMENTO LACRADO"))
+        Declara.Frm200x.Menu_Calculo_Adiantamento_Deslacrar.PerformClick()
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Call Fechar_Telas()
+        Assert.Equal(0L, Lacre_do_Adiantamento())
+        Assert.Equal(200000L, Verbas(1, "N")(161))
+    End Sub
+
+    Private Function Lacre_do_Adiantamento() As Long
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabmov WHERE verba = 161 AND registro = 1", "tabmov", "FOLHAnnn")
+        Return CLng(Declara.xTabMOV.Rows(0)("controle"))
+    End Function
+
     ' cmdMenu_6_R Consulta Rápida: the employee typed in FrmFun1, his registration card printed.
     <Fact>
     Public Sub Consulta_Rapida_6_R_ficha_de_registro()
