@@ -216,6 +216,30 @@ Public Class MovimentoTestes
         Call Fechar_Telas()
         Assert.False(Verbas(1, "N").ContainsKey(161))
     End Sub
+    ' 3-E-6 Mov CI: the file chosen (date, CPF, value, branch) gives the contributor's payment of
+    ' this payroll, recorded after the listing is confirmed.
+    <Fact>
+    Public Sub Importacao_especial_3_E_6_movimento_de_CI()
+        Gravar("INSERT INTO tabci (situacao, nome, cpf, categoria, cbo, centrocusto, datanascimento) VALUES ('A', 'CARLOS PINTOR', '39053344705', 701, '716610', '1', '19800101')", "tabci", "folhafix")
+        Dim wArquivo = IO.Path.Combine(Environment.CurrentDirectory, "MovCI.txt")
+        IO.File.WriteAllText(wArquivo, "20240315" & "00039053344705" & "0000150000" & Space(8) & "000140" & vbCrLf)
+        Call Abrir_Menu_Principal()
+        Declara.Frm200x.Menu_Mov_ImportarEspecial_Coral_CI_Lojas.PerformClick()
+        Dim wTela = Declara.Frm400x
+        Call Clicar(wTela.chk405)
+        Declara.FrmFilex.TxtArquivo.Text = wArquivo
+        Declara.FrmFilex.cmdFinal.PerformClick()
+        Call Clicar(wTela.chk406)
+        Using Responder("Sim", "OK", "OK", "OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Call Fechar_Telas()
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcim", "tabcim", "FOLHAnnn")
+        Dim wCim = Declara.xTabcim.Rows.Cast(Of DataRow).Single()
+        Assert.Equal(150000.0, CDbl(wCim("valor")))
+        Assert.Equal(202403L, CLng(wCim("folha")))
+    End Sub
+
     ' 5-1-4 seals the advance calculated, 5-1-3 then keeps it; 5-1-5 takes the seal off.
     <Fact>
     Public Sub Adiantamento_5_1_4_lacrado_e_5_1_5_deslacrado()
