@@ -416,6 +416,7 @@ Partial Public Class Frm400
             Case Opcao = "NF_TOMADOR_LISTAGEM" : Call Imprimir_NF_Tomador_Listagem()
             Case Opcao = "MOV_IMP_LAYOUT" : Call Gravacao_TabREG_Layout_Importacao()
             Case Opcao = "CALC_ADIANTA_LACRAR", Opcao = "CALC_ADIANTA_DESLACRAR" : Call Calculo_Adiantamento_Lacrar()
+            Case Opcao = "MOV_IMP_NF_PREFEITURA" : Call Gravacao_NF_Prefeitura_ComERRO_VERNOVO()
 
             '----- Relatórios (menu 6): the report routines of SR_Imprimir.25 to 27
             Case Opcao = "RELATO_DARF_PIS", Opcao = "RELATO_DARF_SALARIO" : Call Imprimir_Relato_DARF()

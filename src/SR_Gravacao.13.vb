@@ -426,8 +426,65 @@ Partial Module SR_Gravacao
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
         Exit Sub
     End Sub
+    ''' <summary>
+    ''' 3-6-6: the NFS-e that the city hall's site gives (XML of the ABRASF layout, the file of
+    ''' line 5): the service value of each invoice summed by the taker's CNPJ/CPF and listed; with
+    ''' line 6 the sums become the takers' invoice values of this payroll (tabreg 27, as 3-6-1).
+    ''' </summary>
     Sub Gravacao_NF_Prefeitura_ComERRO_VERNOVO()
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_NF_Prefeitura"
 
+        If Not System.IO.File.Exists(Frm400x.lbl405b.Text) Then
+            MSGBOX_ROTINA("0033", Frm400x.lbl405b.Text)
+            ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
+            Exit Sub
+        End If
+        Call Ordem_Servico()
+
+        Dim wNotas As New SortedDictionary(Of String, Long)
+        For Each wNota In XDocument.Load(Frm400x.lbl405b.Text).Descendants().Where(Function(x) x.Name.LocalName = "InfNfse")
+            Dim wTomador = wNota.Descendants().FirstOrDefault(Function(x) x.Name.LocalName = "TomadorServico" Or x.Name.LocalName = "Tomador")
+            Dim wValor = wNota.Descendants().FirstOrDefault(Function(x) x.Name.LocalName = "ValorServicos")
+            If wTomador Is Nothing Or wValor Is Nothing Then Continue For
+            Dim wCNPJ = wTomador.Descendants().FirstOrDefault(Function(x) x.Name.LocalName = "Cnpj" Or x.Name.LocalName = "Cpf")
+            If wCNPJ Is Nothing Then Continue For
+            If Not wNotas.ContainsKey(wCNPJ.Value) Then wNotas(wCNPJ.Value) = 0
+            wNotas(wCNPJ.Value) += CLng(Math.Round(Val(wValor.Value) * 100))
+        Next
+
+        Cabec0 = 0
+        Cabec1 = "NF de Tomadores - Importação da Prefeitura - " & IIf(Frm400x.chk406.Checked, "COM GRAVAÇÃO NA FOLHA", "APENAS PARA CONFERENCIA")
+        Cabec2 = "CNPJ/CPF DO TOMADOR   NOME DO TOMADOR                                   VALOR DA NOTA FISCAL"
+        Cabec3 = "*"
+        ELmLinhas = 0
+        Linha_Atual_Pagina = 999
+        Pagina = 0
+        Dim wGravados As Integer = 0
+        For Each wNota In wNotas
+            Call ACCESS_DATASET("SELECT * FROM tabtoma WHERE cnpj = ?", "tabtoma", "folhafix", wNota.Key)
+            Call Pontua_CNPJ_CEI_CPF_PIS(wNota.Key, IIf(Len(wNota.Key) <= 11, "CPF", "CNPJ"))
+            w1s = Mid(wwsNew(1) & Space(20), 1, 20) & "  "
+            If xTabTOMA.Rows.Count > 0 Then w1s = w1s & Mid(RTrim(xTabTOMA.Rows(0)("nome") & "") & Space(48), 1, 48) Else w1s = w1s & "** TOMADOR NÃO CADASTRADO - Menu 1-7-T          "
+            Call PONTUA(wNota.Value, 2)
+            Call Nova_Linha()
+            mLinhas(ELmLinhas) = w1s & Space(20 - Len(wwsNew(1))) & wwsNew(1)
+            If Frm400x.chk406.Checked And xTabTOMA.Rows.Count > 0 Then
+                Gravacao_BANCODADOS("DELETE FROM tabreg WHERE registro = 0 AND op1 = 27 AND op2 = 1 AND folha = ? AND campotxt16 = ?", "tabreg", "FOLHAnnn", FolhaUSU, wNota.Key)
+                Gravacao_BANCODADOS("INSERT INTO tabreg (datagravacao, usuario, registro, folha, op1, op2, ref1, campotxt16, os, empresa) VALUES (?, ?, 0, ?, 27, 1, ?, ?, ?, ?)", "tabreg", "FOLHAnnn", HojeInvertido, AcessoFixo_TabUSU, FolhaUSU, wNota.Value, wNota.Key, nOS, Empresa_Codigo)
+                wGravados = wGravados + 1
+            End If
+        Next
+
+        If Frm400x.chk406.Checked Then
+            ww1s = "NF de Tomadores Importadas da Prefeitura: " & Str(wGravados)
+            Gravacao_LOG(wwTimer3x, 0, ww1s)
+            MSGBOX_ROTINA("0090", ww1s)
+        End If
+        Call Preenche_FrmPrint(0, 0, "", "", "", "NF de Tomadores - Importação da Prefeitura", "")
+        FrmPRINTx.Show()
+        FrmPRINTx.Focus()
+
+        ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
 End Module

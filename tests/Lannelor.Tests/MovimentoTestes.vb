@@ -240,6 +240,32 @@ Public Class MovimentoTestes
         Assert.Equal(202403L, CLng(wCim("folha")))
     End Sub
 
+    ' 3-6-6: the city hall's NFS-e file (ABRASF XML) chosen in line 5; two invoices of the taker
+    ' registered are summed and recorded as its invoice value of this payroll, the unregistered
+    ' taker only listed.
+    <Fact>
+    Public Sub NF_Tomador_3_6_6_importada_da_prefeitura()
+        Gravar("INSERT INTO tabtoma (situacao, empresa, cnpj, cnpj_tipo, nome) VALUES ('A', 0, '33444555000166', '1', 'CONSTRUTORA ALFA')", "tabtoma", "folhafix")
+        Dim wArquivo = IO.Path.Combine(Environment.CurrentDirectory, "NFSe.xml")
+        Dim wNota = Function(wCNPJ As String, wValor As String) "<CompNfse><Nfse><InfNfse><Servico><Valores><ValorServicos>" & wValor & "</ValorServicos></Valores></Servico><TomadorServico><IdentificacaoTomador><CpfCnpj><Cnpj>" & wCNPJ & "</Cnpj></CpfCnpj></IdentificacaoTomador></TomadorServico></InfNfse></Nfse></CompNfse>"
+        IO.File.WriteAllText(wArquivo, "<ConsultarNfseResposta xmlns=""http://www.abrasf.org.br/nfse.xsd""><ListaNfse>" & wNota("33444555000166", "1000.00") & wNota("33444555000166", "500.50") & wNota("11222333000181", "80.00") & "</ListaNfse></ConsultarNfseResposta>")
+        Call Abrir_Menu_Principal()
+        Declara.Frm200x.Menu_Mov_NF_Tomador_Importar.PerformClick()
+        Dim wTela = Declara.Frm400x
+        Call Clicar(wTela.chk405)
+        Declara.FrmFilex.TxtArquivo.Text = wArquivo
+        Declara.FrmFilex.cmdFinal.PerformClick()
+        Call Clicar(wTela.chk406)
+        Using Responder("OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Dim wTexto = Imprimir_em_PDF()
+        Call Fechar_Telas()
+        Assert.Matches("11.222.333/0001-81 +\*\* TOMADOR NÃO CADASTRADO.* 80,00", wTexto)
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 27", "tabreg", "FOLHAnnn")
+        Assert.Equal({"33444555000166", "150050", "202403"}, {CStr(Declara.xTabREG.Rows.Cast(Of DataRow).Single()("campotxt16")), CStr(Declara.xTabREG.Rows(0)("ref1")), CStr(Declara.xTabREG.Rows(0)("folha"))})
+    End Sub
+
     ' 5-1-4 seals the advance calculated, 5-1-3 then keeps it; 5-1-5 takes the seal off.
     <Fact>
     Public Sub Adiantamento_5_1_4_lacrado_e_5_1_5_deslacrado()
