@@ -448,6 +448,7 @@ Public Class MovimentoTestes
         Using Responder("OK")
             wTela.cmdIniciar.PerformClick()
         End Using
+        Assert.True(Declara.FrmPRINTx.Visible)
         Call Fechar_Telas()
         Assert.Equal(20000L, Verbas(2, "N")(28))
         Assert.False(Verbas(1, "N").ContainsKey(28))
