@@ -481,8 +481,6 @@ Partial Module SR_Gravacao
             MSGBOX_ROTINA("0090", ww1s)
         End If
         Call Preenche_FrmPrint(0, 0, "", "", "", "NF de Tomadores - Importação da Prefeitura", "")
-        FrmPRINTx.Show()
-        FrmPRINTx.Focus()
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
