@@ -47,12 +47,12 @@ Partial Module SR_Calculo
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
     ''' <summary>
-    ''' The last advance of this payroll (verbas 161 to 160 + parameter 041) whose calculated rows
-    ''' carry a seal (wLacrado) or none: its verba, or 0. The seal is tabmov.controle, the service
-    ''' order of 5-1-4.
+    ''' The last advance of this payroll (verbas 161 to 160 + parameter 041, at least one, as the
+    ''' calculation counts them) whose calculated rows carry a seal (wLacrado) or none: its verba,
+    ''' or 0. The seal is tabmov.controle, the service order of 5-1-4.
     ''' </summary>
     Public Function Calculo_Adiantamento_Lacre_Procura(wLacrado As Boolean) As Integer
-        For z1 = 160 + Val(mPara1(41)) To 161 Step -1
+        For z1 = 160 + Math.Max(1, Val(mPara1(41))) To 161 Step -1
             Call ACCESS_DATASET("SELECT * FROM tabmov WHERE folha = ? AND folhatipo = 'N' AND folhaseq = ? AND verba = ? AND origem = 'A' AND " & IIf(wLacrado, "controle > 0", "controle = 0"), "tabmov", "FOLHAnnn", FolhaUSU, FolhaUSU_SEQ, z1)
             If xTabMOV.Rows.Count > 0 Then Return z1
         Next z1
