@@ -42,7 +42,7 @@ Public Class FrmMovA
             ZeroAntes(xRow_MOV("verba"), 4)
             wwsNew(2) = CampoZero
             If RTrim(mVerbas(xRow_MOV("verba"))) <> "" And RTrim(mVerbas(xRow_MOV("verba"))) <> "*" Then
-                wwsNew(2) = wwsNew(2) & " - " & Mid(RTrim(mVerbas(xRow_MOV("verba"))), 1, 20)
+                wwsNew(2) = wwsNew(2) & " - " & RTrim(Mid(mVerbas(xRow_MOV("verba")), 5, 20))
             End If
             PONTUA(xRow_MOV("valor"), 2)
             wwsNew(3) = wwsNew(1)

@@ -43,6 +43,7 @@ Public Class MovimentoTestes
         Assert.Equal("00000001 - ANA SOUZA", wTela.ListREGS.Items(0))
         wTela.cmdMostrar.PerformClick()
         Assert.Equal(2, wTela.ListChkMOV.Items.Count)
+        Assert.StartsWith("0032 - ADICIONAL DE RISCO", wTela.ListChkMOV.Items(0).ToString())
         wTela.ListChkMOV.SetItemChecked(0, True)
         wTela.lblMOV_Valor.Text = "R$ 250,00"
         wTela.cmdAlterarValor.PerformClick()
