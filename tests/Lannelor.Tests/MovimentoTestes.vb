@@ -43,6 +43,7 @@ Public Class MovimentoTestes
         Assert.Equal("00000001 - ANA SOUZA", wTela.ListREGS.Items(0))
         wTela.cmdMostrar.PerformClick()
         Assert.Equal(2, wTela.ListChkMOV.Items.Count)
+        Assert.StartsWith("0032 - ADICIONAL DE RISCO", wTela.ListChkMOV.Items(0).ToString())
         wTela.ListChkMOV.SetItemChecked(0, True)
         wTela.lblMOV_Valor.Text = "R$ 250,00"
         wTela.cmdAlterarValor.PerformClick()
@@ -216,6 +217,101 @@ Public Class MovimentoTestes
         Call Fechar_Telas()
         Assert.False(Verbas(1, "N").ContainsKey(161))
     End Sub
+    ' 3-E-6 Mov CI: the file chosen (date, CPF, value, branch) gives the contributor's payment of
+    ' this payroll, recorded after the listing is confirmed.
+    <Fact>
+    Public Sub Importacao_especial_3_E_6_movimento_de_CI()
+        Gravar("INSERT INTO tabci (situacao, nome, cpf, categoria, cbo, centrocusto, datanascimento) VALUES ('A', 'CARLOS PINTOR', '39053344705', 701, '716610', '1', '19800101')", "tabci", "folhafix")
+        Dim wArquivo = IO.Path.Combine(Environment.CurrentDirectory, "MovCI.txt")
+        IO.File.WriteAllText(wArquivo, "20240315" & "00039053344705" & "0000150000" & Space(8) & "000140" & vbCrLf)
+        Call Abrir_Menu_Principal()
+        Declara.Frm200x.Menu_Mov_ImportarEspecial_Coral_CI_Lojas.PerformClick()
+        Dim wTela = Declara.Frm400x
+        Call Clicar(wTela.chk405)
+        Declara.FrmFilex.TxtArquivo.Text = wArquivo
+        Declara.FrmFilex.cmdFinal.PerformClick()
+        Call Clicar(wTela.chk406)
+        Using Responder("Sim", "OK", "OK", "OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Call Fechar_Telas()
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcim", "tabcim", "FOLHAnnn")
+        Dim wCim = Declara.xTabcim.Rows.Cast(Of DataRow).Single()
+        Assert.Equal(150000.0, CDbl(wCim("valor")))
+        Assert.Equal(202403L, CLng(wCim("folha")))
+    End Sub
+
+    ' 3-6-6: the city hall's NFS-e file (ABRASF XML) chosen in line 5; two invoices of the taker
+    ' registered are summed and recorded as its invoice value of this payroll, the unregistered
+    ' taker only listed.
+    <Fact>
+    Public Sub NF_Tomador_3_6_6_importada_da_prefeitura()
+        Gravar("INSERT INTO tabtoma (situacao, empresa, cnpj, cnpj_tipo, nome) VALUES ('A', 0, '33444555000166', '1', 'CONSTRUTORA ALFA')", "tabtoma", "folhafix")
+        Dim wArquivo = IO.Path.Combine(Environment.CurrentDirectory, "NFSe.xml")
+        Dim wNota = Function(wCNPJ As String, wValor As String) "<CompNfse><Nfse><InfNfse><Servico><Valores><ValorServicos>" & wValor & "</ValorServicos></Valores></Servico><TomadorServico><IdentificacaoTomador><CpfCnpj><Cnpj>" & wCNPJ & "</Cnpj></CpfCnpj></IdentificacaoTomador></TomadorServico></InfNfse></Nfse></CompNfse>"
+        IO.File.WriteAllText(wArquivo, "<ConsultarNfseResposta xmlns=""http://www.abrasf.org.br/nfse.xsd""><ListaNfse>" & wNota("33444555000166", "1000.00") & wNota("33444555000166", "500.50") & wNota("11222333000181", "80.00") & "</ListaNfse></ConsultarNfseResposta>")
+        Call Abrir_Menu_Principal()
+        Declara.Frm200x.Menu_Mov_NF_Tomador_Importar.PerformClick()
+        Dim wTela = Declara.Frm400x
+        Call Clicar(wTela.chk405)
+        Declara.FrmFilex.TxtArquivo.Text = wArquivo
+        Declara.FrmFilex.cmdFinal.PerformClick()
+        Call Clicar(wTela.chk406)
+        Using Responder("OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Dim wTexto = Imprimir_em_PDF()
+        Call Fechar_Telas()
+        Assert.Matches("11.222.333/0001-81 +\*\* TOMADOR NÃO CADASTRADO.* 80,00", wTexto)
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 27", "tabreg", "FOLHAnnn")
+        Assert.Equal({"33444555000166", "150050", "202403"}, {CStr(Declara.xTabREG.Rows.Cast(Of DataRow).Single()("campotxt16")), CStr(Declara.xTabREG.Rows(0)("ref1")), CStr(Declara.xTabREG.Rows(0)("folha"))})
+    End Sub
+
+    ' 5-1-4 seals the advance calculated, 5-1-3 then keeps it; 5-1-5 takes the seal off.
+    <Fact>
+    Public Sub Adiantamento_5_1_4_lacrado_e_5_1_5_deslacrado()
+        Call Calcular_Adiantamento()
+        Declara.Frm200x.Menu_Calculo_Adiantamento_Lacrar.PerformClick()
+        Assert.StartsWith(" 161", Declara.Frm400x.lbl405b.Text)
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Assert.True(Lacre_do_Adiantamento() > 0)
+        Mensagens.Clear()
+        Using Responder("OK")
+            Declara.Frm200x.Menu_Calculo_Adiantamento_Apagar.PerformClick()
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("ADIANTAMENTO LACRADO"))
+        Declara.Frm200x.Menu_Calculo_Adiantamento_Deslacrar.PerformClick()
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Call Fechar_Telas()
+        Assert.Equal(0L, Lacre_do_Adiantamento())
+        Assert.Equal(200000L, Verbas(1, "N")(161))
+    End Sub
+
+    Private Function Lacre_do_Adiantamento() As Long
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabmov WHERE verba = 161 AND registro = 1", "tabmov", "FOLHAnnn")
+        Return CLng(Declara.xTabMOV.Rows(0)("controle"))
+    End Function
+
+    ' cmdMenu_6_R Consulta Rápida: the employee typed in FrmFun1, his registration card printed.
+    <Fact>
+    Public Sub Consulta_Rapida_6_R_ficha_de_registro()
+        Call Abrir_Menu_Principal()
+        Declara.Frm200x.cmdMenu_6_R.PerformClick()
+        Call Escolher_Funcionario(1)
+        Assert.True(Declara.Frm400x.Visible)
+        Using Responder("OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wTexto = Imprimir_em_PDF()
+        Call Fechar_Telas()
+        Assert.Contains("FICHA DE REGISTRO DO EMPREGADO", wTexto)
+        Assert.Contains("ANA SOUZA", wTexto)
+        Assert.DoesNotContain("BRUNO LIMA", wTexto)
+    End Sub
     ' 3-3: ANA's verba 32 of February (R$ 100,00) goes to verba 31 of March, lote 90001.
     <Fact>
     Public Sub Movimento_3_3_transferencia()
@@ -353,6 +449,7 @@ Public Class MovimentoTestes
         Using Responder("OK")
             wTela.cmdIniciar.PerformClick()
         End Using
+        Assert.True(Declara.FrmPRINTx.Visible)
         Call Fechar_Telas()
         Assert.Equal(20000L, Verbas(2, "N")(28))
         Assert.False(Verbas(1, "N").ContainsKey(28))
