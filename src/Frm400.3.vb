@@ -726,8 +726,11 @@ Partial Public Class Frm400
                 mParaForm(2) = "*"
                 mParaForm(3) = "*"
                 mParaForm(4) = "*"
+                mParaForm(41) = "LISTSELE"
+                ELop = ELop + 1 : Opcao1(ELop) = "FRM400_VINCULOS"
                 LOAD_FrmLIST()
                 LOAD_FrmLIST()
+                FrmListx.Show()
             Else
                 ELselVINC = 0
                 Me.chkTodasEmpresas.Enabled = True

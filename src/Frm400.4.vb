@@ -766,8 +766,11 @@ Partial Public Class Frm400
                 mParaForm(4) = "*"
                 mParaForm(80) = "0"
                 mParaForm(20) = "TIPO_FOLHA"
+                mParaForm(41) = "LISTSELE"
+                ELop = ELop + 1 : Opcao1(ELop) = "FRM400_TIPO_FOLHA"
                 LOAD_FrmLIST()
                 LOAD_FrmLIST()
+                FrmListx.Show()
             Else
                 chkTodasEmpresas.Enabled = True
                 lbl406b.Text = "TODOS"

@@ -371,6 +371,25 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        If wPasso = "FRM400_VINCULOS" Or wPasso = "FRM400_TIPO_FOLHA" Then
+            ' Relatórios: the links chosen for line 5 (codes of 3 digits, one every 4 characters,
+            ' and mselVINC) or the types of payroll for line 6 (their letters: N,F ...).
+            w1s = ""
+            ELselVINC = 0
+            For Each wItem As String In wItens
+                If wPasso = "FRM400_VINCULOS" Then
+                    ELselVINC += 1 : mselVINC(ELselVINC) = CStr(Val(wItem))
+                    w1s = w1s & CStr(Val(wItem)).PadLeft(3, "0"c) & " "
+                Else
+                    w1s = w1s & Mid(wItem, 1, 1) & ","
+                End If
+            Next
+            If wPasso = "FRM400_VINCULOS" Then Frm400x.lbl405b.Text = RTrim(w1s) Else Frm400x.lbl406b.Text = Mid(w1s, 1, Len(w1s) - 1)
+            ELop -= 1
+            Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
         If wPasso = "LINHA_ENTRE_REGISTROS" Or wPasso = "LISTAGEM_FUNCIONARIOS_SITUACAO" Then
             ' Relatórios: the spacing (line 5) and the situation (line 6) of the listings.
             If wPasso = "LINHA_ENTRE_REGISTROS" Then Frm400x.lbl405b.Text = RTrim(wItens(0)) Else Frm400x.lbl406b.Text = RTrim(wItens(0))

@@ -106,6 +106,24 @@ Public Class RelatoriosMenuTestes
         Fechar_Telas()
     End Sub
 
+    ' Lines 5 and 6 of the Folha chosen in their lists: BRUNO's link, 012 (apprentice), and the
+    ' normal payroll: only BRUNO is listed.
+    <Fact>
+    Public Sub Folha_com_vinculo_e_tipo_escolhidos()
+        Gravar("UPDATE tabtotal SET vinculo = 12 WHERE registro = 2", "tabtotal", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_FolhaMes_Folha, Sub()
+                                                                       Clicar(Declara.Frm400x.chk405)
+                                                                       Escolher_na_Lista("012")
+                                                                       Clicar(Declara.Frm400x.chk406)
+                                                                       Escolher_na_Lista("N")
+                                                                   End Sub)
+        Assert.Contains("BRUNO LIMA", wTexto)
+        Assert.DoesNotContain("ANA SOUZA", wTexto)
+        Assert.Contains("012", wTexto)
+        Fechar_Telas()
+    End Sub
+
     ' 6-4 with line 6 (situação) chosen in its list: all, so the dismissed CARLOS is listed too.
     <Fact>
     Public Sub Listagem_Simples_com_a_situacao_escolhida()
