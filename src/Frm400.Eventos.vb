@@ -227,8 +227,11 @@ Partial Public Class Frm400
         mParaForm(103) = 60
         mParaForm(20) = "CAMPO1"
         ELop = ELop + 1 : Opcao1(ELop) = wPasso
+        ' The box shows the line's value when it takes the focus (txtTexto_GotFocus).
+        mParaForm(102) = ""
+        If Mid(UCase(wLblB.Text), 1, 3) <> "SIM" And Mid(UCase(wLblB.Text), 1, 3) <> "NÃO" Then mParaForm(102) = RTrim(wLblB.Text)
         Call Configura_FrmTexto(0)
-        If Mid(UCase(wLblB.Text), 1, 3) <> "SIM" And Mid(UCase(wLblB.Text), 1, 3) <> "NÃO" Then FrmTextox.txtTexto.Text = RTrim(wLblB.Text)
+        FrmTextox.txtTexto.Text = mParaForm(102)
     End Sub
 
     ''' <summary>

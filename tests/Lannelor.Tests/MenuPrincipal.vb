@@ -85,6 +85,13 @@ Public Module Menu_Principal
     ''' <summary>FrmTexto: the text typed and Enter; its timer hands it to the job's step.</summary>
     Public Sub Digitar(wTexto As String, ParamArray wRespostas() As String)
         Assert.True(Declara.FrmTextox.Visible, "FrmTexto not shown " & String.Join(" | ", Mensagens))
+        ' The box takes the focus first (its GotFocus puts the line's value in it), as before a
+        ' user types.
+        For wEspera As Integer = 1 To 40
+            System.Windows.Forms.Application.DoEvents()
+            If Declara.FrmTextox.txtTexto.Focused Then Exit For
+            Threading.Thread.Sleep(50)
+        Next
         Declara.FrmTextox.txtTexto.Text = wTexto
         Using Responder(wRespostas)
             Call Tecla(Declara.FrmTextox, "txtTexto", ChrW(13))
