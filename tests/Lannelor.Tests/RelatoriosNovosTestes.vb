@@ -282,6 +282,29 @@ Public Class RelatoriosNovosTestes
         Fechar_Telas()
     End Sub
 
+    ' NIS for CARLOS, who has no PIS (ANA has one), with the civil certificate typed in lines 7
+    ' and 8; the transport voucher request for BRUNO with his vouchers A1 (2 a day) in use.
+    <Fact>
+    Public Sub Cadastramento_NIS_e_Solicitacao_de_Vale_Transporte_pelo_menu()
+        Gravar("UPDATE tabcad SET pis = '12345678919' WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f, campotxt16, ref1) VALUES (2, 1, 145, '20240101', '0', 'A1', 2)", "tabreg", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_Formularios_NIS, Sub()
+                                                                        Digitar_Linha(Declara.Frm400x.chk407, "NASCIMENTO 1234 LIVRO A", Declara.Frm400x.lbl407b)
+                                                                        Digitar_Linha(Declara.Frm400x.chk408, "FOLHA 56 CARTORIO 1", Declara.Frm400x.lbl408b)
+                                                                    End Sub)
+        For Each wEsperado In {"CADASTRAMENTO DO TRABALHADOR NO NIS", "CARLOS NUNES", "Data de Nascimento: 01/01/1980", "Certidão Civil: NASCIMENTO 1234 LIVRO A", "FOLHA 56 CARTORIO 1"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Assert.DoesNotContain("ANA SOUZA", wTexto)
+        Call SR_LOAD.Load_Frm200()
+        wTexto = Relatorio(wMenu.Menu_Relatorios_Formularios_ValeTransporte_Solicitacao, Sub() Um_Funcionario(2))
+        For Each wEsperado In {"SOLICITAÇÃO DE VALE-TRANSPORTE", "BRUNO LIMA", "Vales em uso (código=quantidade por dia): A1=2"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
+
     ' A line a day of March 2024 for ANA, Sundays marked (line 6).
     <Fact>
     Public Sub Ficha_de_Apontamento_pelo_menu()
