@@ -336,7 +336,7 @@ Partial Public Class FrmList
             ELEmpresas = 0
             For Each wItem As String In wItens
                 ELEmpresas += 1
-                mEmpresas(ELEmpresas) = Val(Mid(wItem, 1, 4))
+                mEmpresas(ELEmpresas) = Val(Mid(wItem, 1, 6))
             Next
             If wPasso = "CAGED_EMPRESAS" Then Frm400x.lbl405b.Text = "SIM - " & Str(ELEmpresas) & " Empresa(s)"
             ELop -= 1

@@ -143,20 +143,26 @@ Public Class RelatoriosMenuTestes
         Fechar_Telas()
     End Sub
 
-    ' Frm400 of the Resumo with a second active company: the all-companies box, the PDF box and the
-    ' help button with the menu's text.
+    ' Frm400 of the Resumo with a second active company (a copy of this one's base): the
+    ' all-companies box, the PDF box and the help button with the menu's text; both companies
+    ' chosen in the list, a resumo for each.
     <Fact>
     Public Sub Frm400_todas_as_empresas_PDF_e_ajuda()
         Gravar("INSERT INTO tabempresas (codigo, razaosocial, nomefantasia, folhaatual, folhatipo, folhaseq) VALUES (2, 'CONFEITARIA DOIS LTDA', 'CONFEITARIA', 202403, 'N', 1)", "tabempresas", "folhafix")
+        IO.File.Copy(Declara.Base_Local & "\F999999_0001.ACCDB", Declara.Base_Local & "\F999999_0002.ACCDB")
         Dim wMenu = Abrir_Menu_Principal()
-        Using Responder("OK", "OK", "OK")
-            wMenu.Menu_Relatorios_FolhaMes_Resumo.PerformClick()
-        End Using
-        Assert.True(Declara.Frm400x.chkTodasEmpresas.Visible)
-        Assert.True(Declara.Frm400x.chkPDF.Visible)
-        Declara.Frm400x.cmdHelp1.PerformClick()
-        Assert.True(Declara.FrmHelpx.Visible)
-        Assert.Contains(Declara.FrmHelpx.ListHelp.Items.Cast(Of Object), Function(i) i.ToString().Contains("FPAS, RAT e terceiros"))
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_FolhaMes_Resumo, Sub()
+                                                                        Assert.True(Declara.Frm400x.chkTodasEmpresas.Visible)
+                                                                        Assert.True(Declara.Frm400x.chkPDF.Visible)
+                                                                        Declara.Frm400x.cmdHelp1.PerformClick()
+                                                                        Assert.True(Declara.FrmHelpx.Visible)
+                                                                        Assert.Contains(Declara.FrmHelpx.ListHelp.Items.Cast(Of Object), Function(i) i.ToString().Contains("FPAS, RAT e terceiros"))
+                                                                        Clicar(Declara.Frm400x.chkTodasEmpresas)
+                                                                        Declara.FrmListx.cmdFinal.PerformClick()
+                                                                        Esperar_Tela()
+                                                                    End Sub)
+        Assert.Contains("PADARIA EXEMPLO LTDA", wTexto)
+        Assert.Contains("CONFEITARIA DOIS LTDA", wTexto)
         Fechar_Telas()
     End Sub
 
