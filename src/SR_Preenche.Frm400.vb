@@ -240,6 +240,13 @@ Partial Module SR_Preenche
                 P400_Linha(412, "Mostrar a Conta Bancária", "NÃO")
                 P400_Linha(413, "Mostrar o CPF", "NÃO")
                 P400_Linha(414, "Tipo (1, 2, 3, T, A a D)", "1 - Líquido da Folha")
+            Case "RELATO_GERENCIAL_MOV_INTERNA"
+                ' The movements listed: each box one kind (tabreg 1/111, 1/11, 1/21 and 1/1).
+                P400_Padrao(True, True, True)
+                P400_Linha(405, "Filiais", "NÃO")
+                P400_Linha(406, "Centros de Custo", "NÃO")
+                P400_Linha(407, "Locais de Trabalho", "NÃO")
+                P400_Linha(408, "Funções", "NÃO")
             Case "RELATO_nVERBAS"
                 P400_Padrao(True, False, False)
                 P400_Linha(405, "Vínculos", "TODOS")

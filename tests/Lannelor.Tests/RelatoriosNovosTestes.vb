@@ -236,6 +236,25 @@ Public Class RelatoriosNovosTestes
         Fechar_Telas()
     End Sub
 
+    ' 6-1-G-2 with lines 6 (cost centres) and 8 (functions): BRUNO from GERENTE to PADEIRO and
+    ' ANA from cost centre 001 to 002 in March; ANA's workplace (line 7, not chosen) left out.
+    <Fact>
+    Public Sub Movimentacao_Interna_pelo_menu()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, datagravacao, ref1, ref2) VALUES (2, 1, 1, '20240310', '20240311', 1, 2)", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, datagravacao, campotxt16, campotxt24) VALUES (1, 1, 11, '20240312', '20240312', '001', '002')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, datagravacao, ref1, ref2) VALUES (1, 1, 21, '20240312', '20240312', 0, 5)", "tabreg", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_FolhaMes_Gerenciais_Movimentacao_Interna, Sub()
+                                                                                                 Clicar(Declara.Frm400x.chk406)
+                                                                                                 Clicar(Declara.Frm400x.chk408)
+                                                                                             End Sub)
+        For Each wEsperado In {"000002 - BRUNO LIMA", "FUNÇÃO = 000001-GERENTE", "para 000002-PADEIRO", "000001 - ANA SOUZA", "001 para 002", "Quantidade Movimentações Listadas:   2"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Assert.DoesNotContain("LT =", wTexto)
+        Fechar_Telas()
+    End Sub
+
     ' BRUNO's contract ended in 2023; CARLOS's extension ends on 20/03/2024, in this payroll.
     <Fact>
     Public Sub Contratos_de_Experiencia_pelo_menu()
