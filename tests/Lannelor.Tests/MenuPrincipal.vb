@@ -75,6 +75,7 @@ Public Module Menu_Principal
     Public Sub Escolher_Funcionario(wRegistro As Integer, ParamArray wRespostas() As String)
         Dim wTela = Declara.FrmFun1x
         Assert.True(wTela.Visible, "FrmFun1 not shown")
+        Call Esperar_Foco(wTela.TxtRegistro)
         wTela.TxtRegistro.Text = CStr(wRegistro)
         Using Responder(wRespostas)
             Call Tecla(wTela, "TxtRegistro", ChrW(13))
@@ -85,18 +86,23 @@ Public Module Menu_Principal
     ''' <summary>FrmTexto: the text typed and Enter; its timer hands it to the job's step.</summary>
     Public Sub Digitar(wTexto As String, ParamArray wRespostas() As String)
         Assert.True(Declara.FrmTextox.Visible, "FrmTexto not shown " & String.Join(" | ", Mensagens))
-        ' The box takes the focus first (its GotFocus puts the line's value in it), as before a
-        ' user types.
-        For wEspera As Integer = 1 To 40
-            System.Windows.Forms.Application.DoEvents()
-            If Declara.FrmTextox.txtTexto.Focused Then Exit For
-            Threading.Thread.Sleep(50)
-        Next
+        Call Esperar_Foco(Declara.FrmTextox.txtTexto)
         Declara.FrmTextox.txtTexto.Text = wTexto
         Using Responder(wRespostas)
             Call Tecla(Declara.FrmTextox, "txtTexto", ChrW(13))
             Call Esperar_Tela()
         End Using
+    End Sub
+
+    ''' <summary>The box takes the focus before a user types in it: its GotFocus (FrmTexto puts the
+    ''' line's value in it, FrmFun1 forgets the employee chosen before), arriving late under load,
+    ''' would undo what was typed.</summary>
+    Private Sub Esperar_Foco(wCaixa As System.Windows.Forms.Control)
+        For wEspera As Integer = 1 To 40
+            System.Windows.Forms.Application.DoEvents()
+            If wCaixa.Focused Then Exit For
+            Threading.Thread.Sleep(50)
+        Next
     End Sub
 
     ''' <summary>The timers of FrmFun1, FrmTexto and FrmList act on Resposta (10201, 10301, 10501).</summary>
