@@ -895,6 +895,7 @@ INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-D-P', 'DARF do PIS 
 INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-D-I', 'DARF do IRRF retido dos funcionarios no mes (codigo 0561), com o vencimento.');
 INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-G-1', 'Mapa de Custo da Folha: proventos, encargos (INSS da empresa, RAT, terceiros e FGTS) e custo total por centro de custo.');
 INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-G-2', 'Relacao da Movimentacao Interna do mes.');
+INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (2, '6-1-G-2', 'Linhas: 5 filiais, 6 centros de custo, 7 locais de trabalho, 8 funcoes (as movimentacoes de cada tipo marcado no periodo da linha 4).');
 INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-9-1-1', 'Conta Corrente de emprestimo interno: mapa analitico.');
 INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-9-1-2', 'Conta Corrente de emprestimo interno: extrato de cada funcionario, com os lancamentos e o saldo.');
 INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-1-P', 'Pensionistas: listagem ou recibo da pensao alimenticia descontada na folha.');
