@@ -106,6 +106,24 @@ Public Class RelatoriosMenuTestes
         Fechar_Telas()
     End Sub
 
+    ' Lines 5 and 6 of the Folha chosen in their lists: BRUNO's link, 012 (apprentice), and the
+    ' normal payroll: only BRUNO is listed.
+    <Fact>
+    Public Sub Folha_com_vinculo_e_tipo_escolhidos()
+        Gravar("UPDATE tabtotal SET vinculo = 12 WHERE registro = 2", "tabtotal", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_FolhaMes_Folha, Sub()
+                                                                       Clicar(Declara.Frm400x.chk405)
+                                                                       Escolher_na_Lista("012")
+                                                                       Clicar(Declara.Frm400x.chk406)
+                                                                       Escolher_na_Lista("N")
+                                                                   End Sub)
+        Assert.Contains("BRUNO LIMA", wTexto)
+        Assert.DoesNotContain("ANA SOUZA", wTexto)
+        Assert.Contains("012", wTexto)
+        Fechar_Telas()
+    End Sub
+
     ' 6-4 with line 6 (situação) chosen in its list: all, so the dismissed CARLOS is listed too.
     <Fact>
     Public Sub Listagem_Simples_com_a_situacao_escolhida()
@@ -125,20 +143,26 @@ Public Class RelatoriosMenuTestes
         Fechar_Telas()
     End Sub
 
-    ' Frm400 of the Resumo with a second active company: the all-companies box, the PDF box and the
-    ' help button with the menu's text.
+    ' Frm400 of the Resumo with a second active company (a copy of this one's base): the
+    ' all-companies box, the PDF box and the help button with the menu's text; both companies
+    ' chosen in the list, a resumo for each.
     <Fact>
     Public Sub Frm400_todas_as_empresas_PDF_e_ajuda()
         Gravar("INSERT INTO tabempresas (codigo, razaosocial, nomefantasia, folhaatual, folhatipo, folhaseq) VALUES (2, 'CONFEITARIA DOIS LTDA', 'CONFEITARIA', 202403, 'N', 1)", "tabempresas", "folhafix")
+        IO.File.Copy(Declara.Base_Local & "\F999999_0001.ACCDB", Declara.Base_Local & "\F999999_0002.ACCDB")
         Dim wMenu = Abrir_Menu_Principal()
-        Using Responder("OK", "OK", "OK")
-            wMenu.Menu_Relatorios_FolhaMes_Resumo.PerformClick()
-        End Using
-        Assert.True(Declara.Frm400x.chkTodasEmpresas.Visible)
-        Assert.True(Declara.Frm400x.chkPDF.Visible)
-        Declara.Frm400x.cmdHelp1.PerformClick()
-        Assert.True(Declara.FrmHelpx.Visible)
-        Assert.Contains(Declara.FrmHelpx.ListHelp.Items.Cast(Of Object), Function(i) i.ToString().Contains("FPAS, RAT e terceiros"))
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_FolhaMes_Resumo, Sub()
+                                                                        Assert.True(Declara.Frm400x.chkTodasEmpresas.Visible)
+                                                                        Assert.True(Declara.Frm400x.chkPDF.Visible)
+                                                                        Declara.Frm400x.cmdHelp1.PerformClick()
+                                                                        Assert.True(Declara.FrmHelpx.Visible)
+                                                                        Assert.Contains(Declara.FrmHelpx.ListHelp.Items.Cast(Of Object), Function(i) i.ToString().Contains("FPAS, RAT e terceiros"))
+                                                                        Clicar(Declara.Frm400x.chkTodasEmpresas)
+                                                                        Declara.FrmListx.cmdFinal.PerformClick()
+                                                                        Esperar_Tela()
+                                                                    End Sub)
+        Assert.Contains("PADARIA EXEMPLO LTDA", wTexto)
+        Assert.Contains("CONFEITARIA DOIS LTDA", wTexto)
         Fechar_Telas()
     End Sub
 
