@@ -658,4 +658,16 @@ Public Class ConexoesDiversosTestes
             Assert.Matches(wEsperado, wTexto)
         Next
     End Sub
+
+    ' Button2 "Pesquisa em XML": the Localiza XML screen of the eSocial (its search is the eSocial
+    ' part's, ESOCIAL_LOCALIZAR_XML).
+    <Fact>
+    Public Sub Pesquisa_em_XML_abre_o_Localiza_XML()
+        Using Responder("OK")
+            Menu.Button2.PerformClick()
+        End Using
+        Assert.Equal("ESOCIAL_LOCALIZAR_XML", Declara.Opcao)
+        Assert.True(Declara.Frm400x.Visible)
+        Assert.Equal("1210", Declara.Frm400x.lbl405b.Text)
+    End Sub
 End Class
