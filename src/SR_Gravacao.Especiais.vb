@@ -201,4 +201,77 @@ Partial Module SR_Gravacao
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' VR ou Comprocard (7-9-V): the order of the meal vouchers of the employees chosen in lines 2
+    ''' and 3 (or all the active ones), in a spreadsheet (the program's Excel) in
+    ''' C:\Lannelor\ARQUIVOS: the working days of line 5 times the daily value of line 6, or what
+    ''' the client's own routine reckons (clients 801, 768 and 1688), with the kind of line 8 and
+    ''' the date of the credit of line 7; line 9 also lists it for checking.
+    ''' </summary>
+    Public Sub Gravacao_VR()
+        ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_VR"
+
+        Dim XL As Object = CreateObject("Excel.Application")
+        Dim WBK As Object = XL.Workbooks.Add()
+        Dim WSH As Object = WBK.Worksheets(1)
+        Dim wTabCAD As DataTable
+        Dim wDia, wValor, wTotal As Long
+        Dim wLinha As Integer = 1
+
+        Dim wColunas As String() = {"MATRICULA", "NOME", "CPF", "NASCIMENTO", "DIAS", "VALOR", "TIPO", "CREDITO"}
+        For wColuna As Integer = 0 To wColunas.Length - 1
+            WSH.Cells(1, wColuna + 1).Value = wColunas(wColuna)
+        Next
+        Call Texto_NumeroTotal(Frm400x.lbl406b.Text) : wDia = Val(CampoNumero)
+        Cabec0 = 0
+        Cabec1 = "Pedido VR ou Comprocard (" & RTrim(Frm400x.lbl408b.Text) & ") - " & RTrim(Frm200x.LBLEmpresa.Text) & "   Crédito: " & Frm400x.lbl407b.Text
+        Cabec2 = "REGISTRO  NOME                                      DIAS         VALOR"
+        Cabec3 = "*"
+        ELmLinhas = 0
+        Linha_Atual_Pagina = 999
+        Pagina = 0
+
+        Call ACCESS_DATASET("SELECT * FROM tabcad WHERE situacao <> 'D' ORDER BY registro", "tabcad", "FOLHAnnn")
+        wTabCAD = xTabCAD
+        For Each wRow As DataRow In wTabCAD.Rows
+            xRow_CAD = wRow
+            If ELselREG > 0 And Not mselREG.Skip(1).Take(ELselREG).Contains(Val(xRow_CAD("registro"))) Then Continue For
+            QtdDiasUteisTrabMes = Val(Frm400x.lbl405b.Text)
+            Select Case F10CliN
+                Case 801 : Call Cliente_000801_Valor_VR() : wValor = ww1(0)
+                Case 768 : Call Cliente_000768_Valor_VR() : wValor = ww1(0)
+                Case 1688 : Call Cliente_001688_Valor_VR() : wValor = ww1(77)
+                Case Else : wValor = wDia * QtdDiasUteisTrabMes
+            End Select
+            If wValor <= 0 Then Continue For
+            wLinha += 1
+            wTotal += wValor
+            WSH.Cells(wLinha, 1).Value = xRow_CAD("registro")
+            WSH.Cells(wLinha, 2).Value = RTrim(xRow_CAD("nome"))
+            WSH.Cells(wLinha, 3).Value = RTrim(xRow_CAD("cpf"))
+            Call BarraData(xRow_CAD("datanascimento"), "I") : WSH.Cells(wLinha, 4).Value = wd
+            WSH.Cells(wLinha, 5).Value = QtdDiasUteisTrabMes
+            WSH.Cells(wLinha, 6).Value = wValor / 100
+            WSH.Cells(wLinha, 7).Value = RTrim(Frm400x.lbl408b.Text)
+            WSH.Cells(wLinha, 8).Value = Frm400x.lbl407b.Text
+            Call ZeroAntes(xRow_CAD("registro"), 8)
+            Call PONTUA(wValor, 2)
+            Call Nova_Linha()
+            mLinhas(ELmLinhas) = CampoZero & "  " & Mid(RTrim(xRow_CAD("nome")) & Space(40), 1, 40) & Str(QtdDiasUteisTrabMes).PadLeft(6) & Space(14 - Len(wwsNew(1))) & wwsNew(1)
+        Next
+        Arquivo = "C:\Lannelor\ARQUIVOS\VR_" & Empresa_Codigo & "_" & CStr(FolhaUSU) & ".xls"
+        WBK.SaveAs(Arquivo)
+        WBK.Close()
+        XL.Quit()
+
+        Call PONTUA(wTotal, 2)
+        Call Gravacao_LOG(wwTimer3x, 0, "Pedido VR: " & Str(wLinha - 1) & " Funcionário(s) R$ " & wwsNew(1) & " em " & Arquivo)
+        Call Nova_Linha()
+        mLinhas(ELmLinhas) = Space(10) & ">>  Total:" & Str(wLinha - 1) & " Funcionário(s)   R$ " & wwsNew(1)
+        Call MSGBOX_ROTINA("0091", Arquivo)
+        If Mid(Frm400x.lbl409b.Text, 1, 1) = "S" Then Call Preenche_FrmPrint(0, 0, "", "", "", "", "") : FrmPRINTx.Text = "Lannelor - Pedido VR"
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

@@ -323,6 +323,13 @@ Partial Module SR_Preenche
             Case "CONEXAO_INTEGRACAO_CONTABIL"
                 P400_Padrao(False, False, False)
                 P400_Linha(405, "Local do Arquivo de Integração Contábil", "C:\001\")
+            Case "VR"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Dias Úteis no Mês da Compra", "")
+                P400_Linha(406, "Valor do Vale por Dia", "")
+                P400_Linha(407, "Data do Crédito", "")
+                P400_Linha(408, "Tipo do Vale", "ALIMENTAÇÃO")
+                P400_Linha(409, "Listagem para Conferência", "NAO")
             Case "SUPORTE"
                 P400_Padrao(False, False, False)
                 P400_Linha(407, "Texto do Problema ou Dúvida", "")

@@ -670,4 +670,31 @@ Public Class ConexoesDiversosTestes
         Assert.True(Declara.Frm400x.Visible)
         Assert.Equal("1210", Declara.Frm400x.lbl405b.Text)
     End Sub
+
+    ' 7-9-V: the VR order of the active employees, 22 days of 25,00 (REFEIÇÃO, credit on
+    ' 05/04/2024), in the spreadsheet read back as the program reads spreadsheets.
+    <Fact>
+    Public Sub VR_pelo_menu_grava_o_pedido_na_planilha()
+        Using Responder("OK")
+            Menu.Menu_Conexoes_ESPECIAIS_VR.PerformClick()
+        End Using
+        Linha(405) : Digitar("22")
+        Linha(406) : Digitar("2500")
+        Linha(407) : Digitar("05042024")
+        Linha(408)
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim XL As Object = CreateObject("Excel.Application")
+        Dim WKS As Object = XL.Workbooks.Open("C:\Lannelor\ARQUIVOS\VR_0001_202403.xls").Worksheets(1)
+        Dim wLinhas As New List(Of String)
+        For wLinha As Integer = 1 To 3
+            Dim wL As Integer = wLinha
+            wLinhas.Add(String.Join(";", Enumerable.Range(1, 8).Select(Function(c) CStr(WKS.Cells(wL, c).Text))))
+        Next
+        XL.Quit()
+        Assert.Equal({"MATRICULA;NOME;CPF;NASCIMENTO;DIAS;VALOR;TIPO;CREDITO",
+                      "1;ANA SOUZA;52998224725;10/05/1990;22;550;REFEIÇÃO;05/04/2024",
+                      "2;BRUNO LIMA;11144477735;20/02/1995;22;550;REFEIÇÃO;05/04/2024"}, wLinhas)
+    End Sub
 End Class
