@@ -137,7 +137,8 @@ Public Class ConexoesDiversosTestes
         Linha(403)
         Dim wLista = Declara.FrmRegSelx.ListRegs
         For z As Integer = 0 To wLista.Items.Count - 1
-            wLista.SetItemChecked(z, wNomes.Any(Function(n) CStr(wLista.Items(z)).Contains(n)))
+            Dim wItem As String = CStr(wLista.Items(z))
+            wLista.SetItemChecked(z, wNomes.Any(Function(n) wItem.Contains(n)))
         Next
         Using Responder("OK")
             Declara.FrmRegSelx.cmdSelecao.PerformClick()
