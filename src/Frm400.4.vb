@@ -331,6 +331,7 @@ Partial Public Class Frm400
            Opcao = "GRAVACAO_SAGRES" Or
            Opcao = "EVENTUAIS_ESOCIAL_GRAVACAO" Or
            Opcao = "GRAVACAO_GESTORFIN" Or
+           Opcao = "GRAVACAO_SIOPE" Or
            Opcao = "SUPORTE" Or
            Opcao = "CAD_DEP_LISTA" Then
             If chk406.Checked = True Then

@@ -382,6 +382,7 @@ Partial Public Class Frm400
                 If ERRO <> "E" Then Call Gravacao_SODEXO()
             Case Opcao = "GRAVACAO_GESTORFIN" : Call Gravacao_GestorFin()
             Case Opcao = "VR" : Call Gravacao_VR()
+            Case Opcao = "GRAVACAO_SIOPE" : Call Gravacao_SIOPE()
             Case Opcao = "SUPORTE"
                 If RTrim(lbl407b.Text) = "" Then
                     Call MSGBOX_ROTINA("2000", "Escreva na Linha 7 o Problema ou a Dúvida")

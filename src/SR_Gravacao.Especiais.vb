@@ -274,4 +274,72 @@ Partial Module SR_Gravacao
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' SIOPE - Prefeituras (7-9-3): the pay of the employees of the open payroll chosen in lines 2 and 3
+    ''' (or all), a record each in the columns of TypeSiope, a comma between them, in
+    ''' C:\Lannelor\ARQUIVOS\SIOPE: situation, registration, vínculo, CPF, name, cost centre (the place
+    ''' of work) and its name, monthly hours, sex, function, month, the company, and the base salary,
+    ''' earnings, deductions, net pay and INSS base (a point before the cents); line 6 also lists it for
+    ''' checking.
+    ''' </summary>
+    Public Sub Gravacao_SIOPE()
+        ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_SIOPE"
+
+        Dim wTabTotal As DataTable
+        Dim wQtd As Integer = 0
+
+        Arquivo = "C:\Lannelor\ARQUIVOS\SIOPE_" & Empresa_Codigo & "_" & CStr(FolhaUSU) & ".TXT"
+        FileClose(30)
+        If System.IO.File.Exists(Arquivo) Then Kill(Arquivo)
+        FileOpen(30, Arquivo, OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Shared, Len(Siope))
+        Cabec0 = 0
+        Cabec1 = "SIOPE - " & RTrim(Frm200x.LBLEmpresa.Text) & "   Folha: " & Mid(CStr(FolhaUSU), 5, 2) & "/" & Mid(CStr(FolhaUSU), 1, 4)
+        Cabec2 = "REGISTRO  NOME                                         PROVENTOS     DESCONTOS       LIQUIDO"
+        Cabec3 = "*"
+        ELmLinhas = 0 : Linha_Atual_Pagina = 999 : Pagina = 0
+
+        Call Leitura_TabTotal(0, FolhaUSU, 0, FolhaUSU_Tipo, "registro")
+        wTabTotal = xTabTOTAL
+        For Each wRow As DataRow In wTabTotal.Rows
+            If ELselREG > 0 And Not mselREG.Skip(1).Take(ELselREG).Contains(Val(wRow("registro"))) Then Continue For
+            Call ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = ?", "tabcad", "FOLHAnnn", wRow("registro"))
+            If xTabCAD.Rows.Count = 0 Then Continue For
+            xRow_CAD = xTabCAD.Rows(0)
+            Call Leitura_TabCC("", xRow_CAD("centrocustow") & "", "")
+            Call Leitura_TabFuncao(Val(xRow_CAD("funcaow") & ""))
+            Siope.VirgA = "," : Siope.VirgB = "," : Siope.VirgC = "," : Siope.VirgD = "," : Siope.VirgE = "," : Siope.VirgF = ","
+            Siope.VirgG = "," : Siope.VirgH = "," : Siope.VirgI = "," : Siope.VirgJ = "," : Siope.VirgK = "," : Siope.VirgL = ","
+            Siope.VirgM = "," : Siope.VirgN = "," : Siope.VirgO = "," : Siope.VirgP = ","
+            Siope.ColunaA = Especial_Texto(xRow_CAD("situacao"), 1)
+            Call ZeroAntes(xRow_CAD("registro"), 5) : Siope.ColunaB = CampoZero
+            Call ZeroAntes(Val(xRow_CAD("vinculo") & ""), 3) : Siope.ColunaC = CampoZero
+            Call ZeroAntes(Val(xRow_CAD("cpf") & ""), 11) : Siope.ColunaD = CampoZero
+            Siope.ColunaE = Especial_Texto(xRow_CAD("nome"), 40)
+            Siope.ColunaF = Especial_Texto(xRow_CAD("centrocustow"), 16)
+            Siope.ColunaG = Especial_Texto(If(xTabCC.Rows.Count > 0, xTabCC.Rows(0)("nome"), ""), 100)
+            Call ZeroAntes(Val(xRow_CAD("horastrabw") & ""), 4) : Siope.ColunaH = CampoZero
+            Siope.ColunaI = Especial_Texto(xRow_CAD("sexo"), 1)
+            Siope.ColunaJ = Especial_Texto(If(Acesso_TabFUN > 0, xRow_Funcao("nome"), ""), 40)
+            Siope.ColunaK = Mid(CStr(FolhaUSU), 5, 2)
+            Siope.ColunaL = Especial_Texto(xRow_EMP("razaosocial"), 150)
+            Siope.ColunaM = Especial_Valor(Val(wRow("valor_salario_base") & ""), 15).Replace(",", ".")
+            Siope.ColunaN = Especial_Valor(Val(wRow("valor_proventos") & ""), 15).Replace(",", ".")
+            Siope.ColunaO = Especial_Valor(Val(wRow("valor_descontos") & ""), 15).Replace(",", ".")
+            Siope.ColunaP = Especial_Valor(Val(wRow("valor_liquido") & ""), 15).Replace(",", ".")
+            Siope.ColunaQ = Especial_Valor(Val(wRow("valor_base_inss1") & ""), 15).Replace(",", ".")
+            Siope.Final = vbCrLf
+            FilePut(30, Siope)
+            wQtd += 1
+            Call Nova_Linha()
+            mLinhas(ELmLinhas) = Siope.ColunaB & "     " & Siope.ColunaE & Siope.ColunaN.Substring(1) & Siope.ColunaO.Substring(1) & Siope.ColunaP.Substring(1)
+        Next
+        FileClose(30)
+
+        Call Gravacao_LOG(wwTimer3x, 0, "SIOPE: " & Str(wQtd) & " Funcionário(s) em " & Arquivo)
+        Call MSGBOX_ROTINA("0091", Arquivo)
+        If Mid(Frm400x.lbl406b.Text, 1, 1) = "S" Then Call Preenche_FrmPrint(0, 0, "", "", "", "", "") : FrmPRINTx.Text = "Lannelor - SIOPE"
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

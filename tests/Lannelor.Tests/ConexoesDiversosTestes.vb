@@ -698,4 +698,25 @@ Public Class ConexoesDiversosTestes
                       "1;ANA SOUZA;52998224725;10/05/1990;22;550;REFEIÇÃO;05/04/2024",
                       "2;BRUNO LIMA;11144477735;20/02/1995;22;550;REFEIÇÃO;05/04/2024"}, wLinhas)
     End Sub
+
+    ' 7-9-3: SIOPE, a record each employee of the payroll in TypeSiope's columns (a comma between
+    ' them), with the calculation's values; line 6 lists them.
+    <Fact>
+    Public Sub SIOPE_pelo_menu_grava_a_remuneracao_de_cada_funcionario()
+        Using Responder("OK")
+            Menu.Menu_Conexoes_ESPECIAIS_SIOPE.PerformClick()
+        End Using
+        Linha(406)
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinhas() As String = IO.File.ReadAllLines("C:\Lannelor\ARQUIVOS\SIOPE_0001_202403.TXT")
+        Assert.Equal(2, wLinhas.Length)
+        Assert.Equal("A,00001,010,52998224725," & "ANA SOUZA".PadRight(40), Campo(wLinhas(0), 1, 64))
+        Assert.Equal(",0220, ," & "GERENTE".PadRight(40) & ",03," & "PADARIA EXEMPLO LTDA", Campo(wLinhas(0), 183, 254))
+        Assert.Equal(String.Join(",", {"5000.00", "5000.00", "853.96", "4146.04", "5000.00"}.Select(Function(v) v.PadLeft(15))), Campo(wLinhas(0), 386, 464))
+        Assert.Equal("1962.52".PadLeft(15), Campo(wLinhas(1), 434, 448))
+        Assert.Matches("00001 +ANA SOUZA", Imprimir_em_PDF())
+    End Sub
+
 End Class
