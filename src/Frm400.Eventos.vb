@@ -383,6 +383,7 @@ Partial Public Class Frm400
             Case Opcao = "GRAVACAO_GESTORFIN" : Call Gravacao_GestorFin()
             Case Opcao = "VR" : Call Gravacao_VR()
             Case Opcao = "GRAVACAO_SIOPE" : Call Gravacao_SIOPE()
+            Case Opcao = "VT_PEDIDO_RECIFE" : Call Gravacao_VEM_Recife()
             Case Opcao = "SUPORTE"
                 If RTrim(lbl407b.Text) = "" Then
                     Call MSGBOX_ROTINA("2000", "Escreva na Linha 7 o Problema ou a Dúvida")

@@ -393,6 +393,15 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        '----- Conexões (7-V-R): os centros de custo do pedido VEM (linha 5)
+        If wPasso = "CC_VEM" Then
+            Call Lista_Selecoes(wItens) : ELcc = ELselCC
+            Frm400x.lbl405b.Text = IIf(wItens.Count = 1, RTrim(Mid(wItens(0), 1, 200)), Str(wItens.Count) & " Selecionados")
+            ELop -= 1
+            Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
         '----- Desfazer (9-4): o que desfazer (linha 5); SODEXO: o tipo do pedido (linha 9)
         If (Opcao = "DESFAZER" And mParaForm(20) = "DESFAZER") Or (Opcao = "GRAVACAO_SODEXO" And mParaForm(20) = "SODEXO-TIPO-PEDIDO") Then
             If Opcao = "DESFAZER" Then Frm400x.lbl405b.Text = RTrim(Mid(wItens(0), 1, 200)) Else Frm400x.lbl409b.Text = RTrim(Mid(wItens(0), 1, 200))

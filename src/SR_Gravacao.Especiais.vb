@@ -342,4 +342,57 @@ Partial Module SR_Gravacao
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' Vale Transporte - Pedido Recife (VEM) (7-V-R): the order of the fares of the month of the active
+    ''' employees chosen in lines 2 and 3 (or all) of the cost centres of line 5 (or all) who have
+    ''' vouchers (tabreg 1/145), in C:\Lannelor\ARQUIVOS\VEM: the company (H), one record an employee
+    ''' (D: CPF, name, birth, registration, the working days of the month and the value of his fares
+    ''' in them, at the percentage of line 7 if one is given) and the count with the total (T).
+    ''' </summary>
+    Public Sub Gravacao_VEM_Recife()
+        ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_VEM_Recife"
+
+        Dim wTabCAD As DataTable
+        Dim wQtd As Integer = 0
+        Dim wValor, wTotal As Long
+        Dim wPercentual As Double = 100
+        If InStr(Frm400x.lbl407b.Text, "%") > 0 Then Call Texto_NumeroTotal(Frm400x.lbl407b.Text) : wPercentual = Val(CampoNumero) / 10000
+
+        Arquivo = "C:\Lannelor\ARQUIVOS\VEM_" & Empresa_Codigo & "_" & CStr(FolhaUSU) & ".TXT"
+        FileClose(30)
+        FileOpen(30, Arquivo, OpenMode.Output)
+        Call Texto_NumeroTotal(xRow_EMP("cnpj"))
+        PrintLine(30, "H;" & CampoNumero & ";" & Especial_Texto(xRow_EMP("razaosocial"), 40).TrimEnd() & ";" & Mid(FolhaUSU_DataI_Barras, 4, 7))
+        Call SQLTexto_Frm400_TabCAD()
+        wTabCAD = xTabCAD
+        For Each wRow As DataRow In wTabCAD.Rows
+            xRow_CAD = wRow
+            If xRow_CAD("situacao") = "D" Then Continue For
+            If ELselREG > 0 And Not mselREG.Skip(1).Take(ELselREG).Contains(Val(xRow_CAD("registro"))) Then Continue For
+            If ELcc > 0 And Not mselCC.Skip(1).Take(ELcc).Any(Function(c) RTrim(c) = RTrim(wRow("centrocustow") & "")) Then Continue For
+            nTabREG = 0
+            Call Leitura_TabREG(xRow_CAD("registro"), "1", "145", "", "", "", "", "", "", "", "", "", "data1i")
+            Call EvitaDup_ValeTransporte_Localiza_Atual()
+            If wwsNew(54) = "" Then Continue For
+            wwsNew(154) = wwsNew(54)
+            Call Calculo_Qtd_Dias_Uteis_Trabalhados_Mes()
+            Call EvitaDup_ValorVT()
+            wValor = Int(ww1(111) * wPercentual / 100 + 0.5)
+            Call Texto_NumeroTotal(xRow_CAD("datanascimento"))
+            wwsNew(2) = Mid(CampoNumero, 7, 2) & Mid(CampoNumero, 5, 2) & Mid(CampoNumero, 1, 4)
+            Call ZeroAntes(Val(xRow_CAD("cpf") & ""), 11)
+            PrintLine(30, "D;" & CampoZero & ";" & Especial_Texto(xRow_CAD("nome"), 40).TrimEnd() & ";" & wwsNew(2) & ";" & CStr(xRow_CAD("registro")) & ";" & CStr(QtdDiasUteisTrabMes) & ";" & Format(wValor / 100, "0.00").Replace(",", "."))
+            wQtd += 1
+            wTotal += wValor
+        Next
+        PrintLine(30, "T;" & CStr(wQtd) & ";" & Format(wTotal / 100, "0.00").Replace(",", "."))
+        FileClose(30)
+
+        Call PONTUA(wTotal, 2)
+        Call Gravacao_LOG(wwTimer3x, 0, "Pedido VEM: " & Str(wQtd) & " Funcionário(s) R$ " & wwsNew(1) & " em " & Arquivo)
+        Call MSGBOX_ROTINA("0091", Arquivo)
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

@@ -377,6 +377,10 @@ Partial Module SR_Preenche
                 P400_Linha(407, "Data do Crédito", "")
                 P400_Linha(408, "Tipo do Vale", "ALIMENTAÇÃO")
                 P400_Linha(409, "Listagem para Conferência", "NAO")
+            Case "VT_PEDIDO_RECIFE"
+                P400_Padrao(True, True, False)
+                P400_Linha(405, "Centros de Custo", "TODOS")
+                P400_Linha(407, "% para Aplicar ao Valor", "NENHUM - VALOR NORMAL")
             Case "SUPORTE"
                 P400_Padrao(False, False, False)
                 P400_Linha(407, "Texto do Problema ou Dúvida", "")

@@ -719,4 +719,24 @@ Public Class ConexoesDiversosTestes
         Assert.Matches("00001 +ANA SOUZA", Imprimir_em_PDF())
     End Sub
 
+    ' 7-V-R: the VEM order of the cost centre chosen in line 5 (ANA's ADM, not BRUNO's LOJA): ANA's
+    ' 2 fares a day of voucher A1 at 5,50 in the month's 31 days (no schedule registered), at the
+    ' 50% of line 7.
+    <Fact>
+    Public Sub VT_Pedido_Recife_pelo_menu_grava_o_pedido_VEM()
+        Gravar("INSERT INTO tabcc (situacao, codigo, nome) VALUES ('A', 'ADM', 'ADMINISTRACAO'), ('A', 'LOJA', 'LOJA')", "tabcc", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET centrocustow = CASE registro WHEN 1 THEN 'ADM' ELSE 'LOJA' END", "tabcad", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f, campotxt16, ref1) VALUES (1, 1, 145, '20240101', '0', 'A1', 2), (2, 1, 145, '20240101', '0', 'A1', 2), (0, 145, 0, '20240101', '0', 'A1', 550)", "tabreg", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_VT_Pedido_Recife.PerformClick()
+        End Using
+        Linha(405) : Escolher_na_Lista("ADM")
+        Linha(407) : Digitar("500000")
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinhas() As String = IO.File.ReadAllLines("C:\Lannelor\ARQUIVOS\VEM_0001_202403.TXT")
+        Assert.Equal({"H;11222333000181;PADARIA EXEMPLO LTDA;03/2024", "D;52998224725;ANA SOUZA;10051990;1;31;170.50", "T;1;170.50"}, wLinhas)
+    End Sub
+
 End Class
