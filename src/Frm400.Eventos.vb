@@ -384,6 +384,13 @@ Partial Public Class Frm400
             Case Opcao = "VR" : Call Gravacao_VR()
             Case Opcao = "GRAVACAO_SIOPE" : Call Gravacao_SIOPE()
             Case Opcao = "VT_PEDIDO_RECIFE" : Call Gravacao_VEM_Recife()
+            Case Opcao = "GRAVACAO_SAGRES"
+                ' Line 9: all the client's companies, each its own file.
+                If Mid(lbl409b.Text, 1, 1) = "S" Then
+                    Call Leitura_TabEmpresas(0, "codigo") : ELEmpresas = 0
+                    For Each wEmpresa As DataRow In xTabEmpresas.Rows : ELEmpresas += 1 : mEmpresas(ELEmpresas) = wEmpresa("codigo") : Next
+                End If
+                Call EvitaDUP_Todas_Empresas()
             Case Opcao = "SUPORTE"
                 If RTrim(lbl407b.Text) = "" Then
                     Call MSGBOX_ROTINA("2000", "Escreva na Linha 7 o Problema ou a Dúvida")

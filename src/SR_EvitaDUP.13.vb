@@ -115,6 +115,11 @@ Partial Module SR_EvitaDUP
             nFolhaSituacao = 0
             nFrmPrintFechar = 1
         End If
+        If Opcao = "GRAVACAO_SAGRES" Then
+            nTextoSobre1 = "Gravação do SAGRES"
+            nFolhaSituacao = 1
+            nFrmPrintFechar = IIf(Mid(Frm400x.lbl408b.Text, 1, 1) = "S", 1, 0)
+        End If
 
         ' The starting company code and database name are saved so the loop can switch databases
         ' freely and the company can be restored afterwards.
@@ -277,6 +282,7 @@ Partial Module SR_EvitaDUP
                         If Opcao = "EVENTOS_SALARIOS_CBO" Then Call Gravacao_Salarios_CBO()
 
                         If Opcao = "RELATO_FF_IRRF" Then Call Imprimir_Relato_FF_IRRF()
+                        If Opcao = "GRAVACAO_SAGRES" Then Call Gravacao_SAGRES()
 
                         ' Page state is reset after each company so the next one starts from page
                         ' 0.
@@ -302,6 +308,7 @@ Partial Module SR_EvitaDUP
         If Opcao = "VALET_VALOR_VALOR" Then FrmPRINTx.Text = "Lannelor - Novos Valores de ValeT"
         If Opcao = "EVENTOS_SALARIOS_CBO" Then FrmPRINTx.Text = "Lannelor - Alteração de Salários pela CBO"
         If Opcao = "RELATO_FF_IRRF" Then FrmPRINTx.Text = "Lannelor - Ficha Anual do IRRF"
+        If Opcao = "GRAVACAO_SAGRES" And nFrmPrintFechar = 1 Then FrmPRINTx.Text = "Lannelor - SAGRES"
 
         ' Restores the starting company. This database name is built from NomeBaseFIX characters
         ' 10 to 15, not from the name saved earlier.

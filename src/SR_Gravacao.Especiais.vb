@@ -395,4 +395,86 @@ Partial Module SR_Gravacao
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' Sagres PE (7-9-1): the payroll of the month sent to the TCE-PE, in
+    ''' C:\Lannelor\ARQUIVOS\SAGRES: one line (1) for each calculated employee chosen in lines 2 and 3
+    ''' (or all) with his registration, CPF, name, admission, function, vínculo, situation and the
+    ''' month's earnings, deductions and net pay; the dismissed only when line 5 says SIM, those on
+    ''' leave in the month only when line 6 does; line 7 adds the individual contributors (2) with the
+    ''' month's payments (tabcim); line 8 lists it. Run company by company (EvitaDUP_Todas_Empresas).
+    ''' </summary>
+    Public Sub Gravacao_SAGRES()
+        ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_SAGRES"
+
+        Dim wTabTotal As DataTable
+        Dim wQtd As Integer = 0
+        Dim wCNPJ, wMes As String
+        Dim wValores() As Double
+
+        Arquivo = "C:\Lannelor\ARQUIVOS\SAGRES_" & Empresa_Codigo & "_" & CStr(FolhaUSU) & ".TXT"
+        FileClose(30)
+        FileOpen(30, Arquivo, OpenMode.Output)
+        Call Texto_NumeroTotal(xRow_EMP("cnpj")) : wCNPJ = CampoNumero
+        wMes = Mid(FolhaUSU_DataI_Barras, 4, 7)
+        If Linha_Atual_Pagina = 999 And ELmLinhas = 0 Then
+            Cabec0 = 0
+            Cabec1 = "SAGRES - Folha de " & wMes
+            Cabec2 = "EMPRESA  REGISTRO  NOME                                       PROVENTOS     DESCONTOS       LIQUIDO"
+            Cabec3 = "*"
+        End If
+
+        Call Leitura_TabTotal(0, FolhaUSU, 0, FolhaUSU_Tipo, "registro")
+        wTabTotal = xTabTOTAL
+        For Each wRow As DataRow In wTabTotal.Rows
+            If ELselREG > 0 And Not mselREG.Skip(1).Take(ELselREG).Contains(Val(wRow("registro"))) Then Continue For
+            Call ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = ?", "tabcad", "FOLHAnnn", wRow("registro"))
+            If xTabCAD.Rows.Count = 0 Then Continue For
+            xRow_CAD = xTabCAD.Rows(0)
+            If xRow_CAD("situacao") = "D" And Mid(Frm400x.lbl405b.Text, 1, 1) <> "S" Then Continue For
+            Acesso_TabCAD = xRow_CAD("registro")
+            Call Verifica_AFASTAMENTO(FolhaUSU_DataI, FolhaUSU_DataF, "II")
+            If QtdDiasAfastaTotal > 0 And Mid(Frm400x.lbl406b.Text, 1, 1) <> "S" Then Continue For
+            Call Leitura_TabFuncao(Val(xRow_CAD("funcaow") & ""))
+            Call Texto_NumeroTotal(xRow_CAD("dataadmissao"))
+            wwsNew(2) = Mid(CampoNumero, 7, 2) & Mid(CampoNumero, 5, 2) & Mid(CampoNumero, 1, 4)
+            Call ZeroAntes(Val(xRow_CAD("cpf") & ""), 11)
+            wValores = {Val(wRow("valor_proventos") & ""), Val(wRow("valor_descontos") & ""), Val(wRow("valor_liquido") & "")}
+            Call Gravacao_SAGRES_Linha("1;" & wCNPJ & ";" & wMes & ";" & CStr(xRow_CAD("registro")) & ";" & CampoZero & ";" & Especial_Texto(xRow_CAD("nome"), 60).TrimEnd() & ";" & wwsNew(2) & ";" &
+                                       Especial_Texto(If(Acesso_TabFUN > 0, xRow_Funcao("nome"), ""), 40).TrimEnd() & ";" & RTrim(xRow_CAD("vinculo") & "") & ";" & xRow_CAD("situacao"), xRow_CAD("registro"), xRow_CAD("nome"), wValores)
+            wQtd += 1
+        Next
+
+        If Mid(Frm400x.lbl407b.Text, 1, 1) = "S" Then
+            Call ACCESS_DATASET("SELECT * FROM tabci WHERE situacao <> 'D' ORDER BY acesso", "tabci", "folhafix")
+            For Each wCI As DataRow In xtabci.Copy().Rows
+                Call Leitura_tabcim(0, wCI("acesso"), FolhaUSU, "acesso")
+                If xtabcim.Rows.Count = 0 Then Continue For
+                wValores = {0.0, 0.0, 0.0}
+                For Each wMov As DataRow In xtabcim.Rows
+                    wValores(0) += Val(wMov("valor") & "")
+                    wValores(1) += Val(wMov("valorinss") & "") + Val(wMov("valorir") & "") + Val(wMov("valoriss") & "") + Val(wMov("valorpensao") & "")
+                Next
+                wValores(2) = wValores(0) - wValores(1)
+                Call ZeroAntes(Val(wCI("cpf") & ""), 11)
+                Call Gravacao_SAGRES_Linha("2;" & wCNPJ & ";" & wMes & ";" & CStr(wCI("acesso")) & ";" & CampoZero & ";" & Especial_Texto(wCI("nome"), 60).TrimEnd() & ";;CONTRIBUINTE INDIVIDUAL;" & RTrim(wCI("categoria") & "") & ";" & wCI("situacao"), wCI("acesso"), wCI("nome"), wValores)
+                wQtd += 1
+            Next
+        End If
+        FileClose(30)
+
+        Call Gravacao_LOG(wwTimer3x, 0, "SAGRES: " & Str(wQtd) & " Registro(s) em " & Arquivo)
+        Call MSGBOX_ROTINA("0091", Arquivo)
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>A line of the SAGRES file with its three values (in cents), and of its listing.</summary>
+    Private Sub Gravacao_SAGRES_Linha(ByVal wTexto As String, ByVal wRegistro As Object, ByVal wNome As Object, ByVal wValores() As Double)
+        PrintLine(30, wTexto & ";" & String.Join(";", wValores.Select(Function(v) Format(v / 100, "0.00").Replace(",", "."))))
+        If Mid(Frm400x.lbl408b.Text, 1, 1) <> "S" Then Exit Sub
+        Call ZeroAntes(wRegistro, 6)
+        Call Nova_Linha()
+        mLinhas(ELmLinhas) = Empresa_Codigo & "     " & CampoZero & "    " & Mid(RTrim(wNome & "") & Space(40), 1, 40) & String.Join("", wValores.Select(Function(v) Especial_Valor(v, 14)))
+    End Sub
+
 End Module

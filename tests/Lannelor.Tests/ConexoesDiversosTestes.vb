@@ -739,4 +739,26 @@ Public Class ConexoesDiversosTestes
         Assert.Equal({"H;11222333000181;PADARIA EXEMPLO LTDA;03/2024", "D;52998224725;ANA SOUZA;10051990;1;31;170.50", "T;1;170.50"}, wLinhas)
     End Sub
 
+    ' 7-9-1: Sagres PE with the individual contributors (line 7) and the listing (line 8): ANA, and
+    ' CARLOS's payment of the month; BRUNO, on leave since 10/03 (line 6 NÃO), left out.
+    <Fact>
+    Public Sub Sagres_pelo_menu_grava_a_folha_sem_os_afastados()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f, campotxt16) VALUES (2, 6, 10, '20240310', '0', 'P1')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabci (situacao, empresa, nome, cpf, categoria) VALUES ('A', 1, 'CARLOS AUTONOMO', '39053344705', '701')", "tabci", "folhafix")
+        Call SR_Leitura.ACCESS_DATASET("SELECT acesso FROM tabci WHERE cpf = ?", "tabci", "folhafix", "39053344705")
+        Dim wCI As Integer = Declara.xtabci.Rows(0)("acesso")
+        Gravar("INSERT INTO tabcim (situacao, registro, folha, valor, valorinss, empresa) VALUES ('A', " & wCI & ", 202403, 100000, 11000, 1)", "tabcim", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_ESPECIAIS_SagresPE.PerformClick()
+        End Using
+        Linha(407) : Linha(408)
+        Using Responder("OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinhas() As String = IO.File.ReadAllLines("C:\Lannelor\ARQUIVOS\SAGRES_0001_202403.TXT")
+        Assert.Equal({"1;11222333000181;03/2024;1;52998224725;ANA SOUZA;06012020;GERENTE;10;A;5000.00;853.96;4146.04",
+                      "2;11222333000181;03/2024;" & wCI & ";39053344705;CARLOS AUTONOMO;;CONTRIBUINTE INDIVIDUAL;701;A;1000.00;110.00;890.00"}, wLinhas)
+        Assert.Matches("CARLOS AUTONOMO +1000,00 +110,00 +890,00", Imprimir_em_PDF())
+    End Sub
+
 End Class
