@@ -660,16 +660,21 @@ Public Class ConexoesDiversosTestes
         Next
     End Sub
 
-    ' Button2 "Pesquisa em XML": the Localiza XML screen of the eSocial (its search is the eSocial
-    ' part's, ESOCIAL_LOCALIZAR_XML).
+    ' Button2 "Pesquisa em XML": the Localiza XML screen of the eSocial (ESOCIAL_LOCALIZAR_XML,
+    ' whose search of the sent events is the eSocial part's) and its listing, here of no event.
     <Fact>
     Public Sub Pesquisa_em_XML_abre_o_Localiza_XML()
         Using Responder("OK")
             Menu.Button2.PerformClick()
         End Using
         Assert.Equal("ESOCIAL_LOCALIZAR_XML", Declara.Opcao)
-        Assert.True(Declara.Frm400x.Visible)
         Assert.Equal("1210", Declara.Frm400x.lbl405b.Text)
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wTexto As String = Imprimir_em_PDF()
+        Assert.Contains("eSocial - Localiza XML do Layout 1210", wTexto)
+        Assert.Matches("Quantidade de Eventos Localizados: +0", wTexto)
     End Sub
 
     ' 7-9-V: the VR order of the active employees, 22 days of 25,00 (REFEIÇÃO, credit on
