@@ -137,7 +137,8 @@ Public Class ConexoesDiversosTestes
         Linha(403)
         Dim wLista = Declara.FrmRegSelx.ListRegs
         For z As Integer = 0 To wLista.Items.Count - 1
-            wLista.SetItemChecked(z, wNomes.Any(Function(n) CStr(wLista.Items(z)).Contains(n)))
+            Dim wItem As String = CStr(wLista.Items(z))
+            wLista.SetItemChecked(z, wNomes.Any(Function(n) wItem.Contains(n)))
         Next
         Using Responder("OK")
             Declara.FrmRegSelx.cmdSelecao.PerformClick()
@@ -658,4 +659,111 @@ Public Class ConexoesDiversosTestes
             Assert.Matches(wEsperado, wTexto)
         Next
     End Sub
+
+    ' Button2 "Pesquisa em XML": the Localiza XML screen of the eSocial (ESOCIAL_LOCALIZAR_XML,
+    ' whose search of the sent events is the eSocial part's) and its listing, here of no event.
+    <Fact>
+    Public Sub Pesquisa_em_XML_abre_o_Localiza_XML()
+        Using Responder("OK")
+            Menu.Button2.PerformClick()
+        End Using
+        Assert.Equal("ESOCIAL_LOCALIZAR_XML", Declara.Opcao)
+        Assert.Equal("1210", Declara.Frm400x.lbl405b.Text)
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wTexto As String = Imprimir_em_PDF()
+        Assert.Contains("eSocial - Localiza XML do Layout 1210", wTexto)
+        Assert.Matches("Quantidade de Eventos Localizados: +0", wTexto)
+    End Sub
+
+    ' 7-9-V: the VR order of the active employees, 22 days of 25,00 (REFEIÇÃO, credit on
+    ' 05/04/2024), in the spreadsheet read back as the program reads spreadsheets.
+    <Fact>
+    Public Sub VR_pelo_menu_grava_o_pedido_na_planilha()
+        Using Responder("OK")
+            Menu.Menu_Conexoes_ESPECIAIS_VR.PerformClick()
+        End Using
+        Linha(405) : Digitar("22")
+        Linha(406) : Digitar("2500")
+        Linha(407) : Digitar("05042024")
+        Linha(408)
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim XL As Object = CreateObject("Excel.Application")
+        Dim WKS As Object = XL.Workbooks.Open("C:\Lannelor\ARQUIVOS\VR_0001_202403.xls").Worksheets(1)
+        Dim wLinhas As New List(Of String)
+        For wLinha As Integer = 1 To 3
+            Dim wL As Integer = wLinha
+            wLinhas.Add(String.Join(";", Enumerable.Range(1, 8).Select(Function(c) CStr(WKS.Cells(wL, c).Text))))
+        Next
+        XL.Quit()
+        Assert.Equal({"MATRICULA;NOME;CPF;NASCIMENTO;DIAS;VALOR;TIPO;CREDITO",
+                      "1;ANA SOUZA;52998224725;10/05/1990;22;550;REFEIÇÃO;05/04/2024",
+                      "2;BRUNO LIMA;11144477735;20/02/1995;22;550;REFEIÇÃO;05/04/2024"}, wLinhas)
+    End Sub
+
+    ' 7-9-3: SIOPE, a record each employee of the payroll in TypeSiope's columns (a comma between
+    ' them), with the calculation's values; line 6 lists them.
+    <Fact>
+    Public Sub SIOPE_pelo_menu_grava_a_remuneracao_de_cada_funcionario()
+        Using Responder("OK")
+            Menu.Menu_Conexoes_ESPECIAIS_SIOPE.PerformClick()
+        End Using
+        Linha(406)
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinhas() As String = IO.File.ReadAllLines("C:\Lannelor\ARQUIVOS\SIOPE_0001_202403.TXT")
+        Assert.Equal(2, wLinhas.Length)
+        Assert.Equal("A,00001,010,52998224725," & "ANA SOUZA".PadRight(40), Campo(wLinhas(0), 1, 64))
+        Assert.Equal(",0220, ," & "GERENTE".PadRight(40) & ",03," & "PADARIA EXEMPLO LTDA", Campo(wLinhas(0), 183, 254))
+        Assert.Equal(String.Join(",", {"5000.00", "5000.00", "853.96", "4146.04", "5000.00"}.Select(Function(v) v.PadLeft(15))), Campo(wLinhas(0), 386, 464))
+        Assert.Equal("1962.52".PadLeft(15), Campo(wLinhas(1), 434, 448))
+        Assert.Matches("00001 +ANA SOUZA", Imprimir_em_PDF())
+    End Sub
+
+    ' 7-V-R: the VEM order of the cost centre chosen in line 5 (ANA's ADM, not BRUNO's LOJA): ANA's
+    ' 2 fares a day of voucher A1 at 5,50 in the month's 31 days (no schedule registered), at the
+    ' 50% of line 7.
+    <Fact>
+    Public Sub VT_Pedido_Recife_pelo_menu_grava_o_pedido_VEM()
+        Gravar("INSERT INTO tabcc (situacao, codigo, nome) VALUES ('A', 'ADM', 'ADMINISTRACAO'), ('A', 'LOJA', 'LOJA')", "tabcc", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET centrocustow = CASE registro WHEN 1 THEN 'ADM' ELSE 'LOJA' END", "tabcad", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f, campotxt16, ref1) VALUES (1, 1, 145, '20240101', '0', 'A1', 2), (2, 1, 145, '20240101', '0', 'A1', 2), (0, 145, 0, '20240101', '0', 'A1', 550)", "tabreg", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_VT_Pedido_Recife.PerformClick()
+        End Using
+        Linha(405) : Escolher_na_Lista("ADM")
+        Linha(407) : Digitar("500000")
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinhas() As String = IO.File.ReadAllLines("C:\Lannelor\ARQUIVOS\VEM_0001_202403.TXT")
+        Assert.Equal({"H;11222333000181;PADARIA EXEMPLO LTDA;03/2024", "D;52998224725;ANA SOUZA;10051990;1;31;170.50", "T;1;170.50"}, wLinhas)
+    End Sub
+
+    ' 7-9-1: Sagres PE with the individual contributors (line 7) and the listing (line 8): ANA, and
+    ' CARLOS's payment of the month; BRUNO, on leave since 10/03 (line 6 NÃO), left out.
+    <Fact>
+    Public Sub Sagres_pelo_menu_grava_a_folha_sem_os_afastados()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f, campotxt16) VALUES (2, 6, 10, '20240310', '0', 'P1')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabci (situacao, empresa, nome, cpf, categoria) VALUES ('A', 1, 'CARLOS AUTONOMO', '39053344705', '701')", "tabci", "folhafix")
+        Call SR_Leitura.ACCESS_DATASET("SELECT acesso FROM tabci WHERE cpf = ?", "tabci", "folhafix", "39053344705")
+        Dim wCI As Integer = Declara.xtabci.Rows(0)("acesso")
+        Gravar("INSERT INTO tabcim (situacao, registro, folha, valor, valorinss, empresa) VALUES ('A', " & wCI & ", 202403, 100000, 11000, 1)", "tabcim", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_ESPECIAIS_SagresPE.PerformClick()
+        End Using
+        Linha(407) : Linha(408)
+        Using Responder("OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinhas() As String = IO.File.ReadAllLines("C:\Lannelor\ARQUIVOS\SAGRES_0001_202403.TXT")
+        Assert.Equal({"1;11222333000181;03/2024;1;52998224725;ANA SOUZA;06012020;GERENTE;10;A;5000.00;853.96;4146.04",
+                      "2;11222333000181;03/2024;" & wCI & ";39053344705;CARLOS AUTONOMO;;CONTRIBUINTE INDIVIDUAL;701;A;1000.00;110.00;890.00"}, wLinhas)
+        Assert.Matches("CARLOS AUTONOMO +1000,00 +110,00 +890,00", Imprimir_em_PDF())
+    End Sub
+
 End Class
