@@ -28,6 +28,10 @@ Public Module Cadastro_de_Teste
         Gravar("UPDATE tabparat SET resposta = '220180' WHERE codigo = 21", "tabparat", "folhafix")
         Gravar("UPDATE tabparat SET resposta = '4436' WHERE codigo = 22", "tabparat", "folhafix")
         Call SR_Leitura.Leitura_TabParaT(0)
+        ' Verifica_Qtd_Filial_CC_LT_Sindicato_Horario counts these once a run: they are taken
+        ' again for this test's company, not kept from an earlier test's.
+        Declara.QtdReg1_HorasSem = 0 : Declara.QtdReg1_HorasMes = 0 : Declara.QtdReg1_Filial = 0
+        Declara.QtdReg1_CC = 0 : Declara.QtdReg1_LT = 0 : Declara.QtdReg1_Horario = 0 : Declara.QtdReg1_SIND = 0
         Declara.ELop = 0
     End Sub
 
@@ -121,12 +125,14 @@ Public Class CadastroFuncionariosTestes
         wFun2.Menu_Cadastro_Variaveis_CC.PerformClick() : Escolher("PROD")
         wFun2.Menu_Cadastro_Variaveis_Horario.PerformClick() : Escolher("09:00")
         wFun2.Menu_Cadastro_Variaveis_Funcao.PerformClick() : Escolher("PADEIRO")
+        wFun2.Menu_Cadastro_Variaveis_HorasTrab.PerformClick() : Escolher("220")
+        wFun2.Menu_Cadastro_Variaveis_HorasTrab_Semanal.PerformClick() : Escolher("44")
         wFun2.Menu_Cadastro_Vinculo.PerformClick() : Escolher("010 ")
         wFun2.Menu_Cadastro_Variaveis_eSocial_Categoria.PerformClick() : Escolher("101 ")
         wFun2.Menu_Cadastro_Variaveis_AgenteNocivo.PerformClick() : Escolher("4 - ")
         wFun2.Menu_Cadastro_Variaveis_Salario.PerformClick() : Digitar_Valor("2500,00")
         wFun2.Menu_Cadastro_Variaveis_Periculosidade.PerformClick() : Digitar_Valor("3000")
-        ' The only union and the company's only hours (parameters 21 and 22) are already in.
+        ' The only union is already in; the hours chosen among the company's (parameters 21 and 22).
         Assert.Equal("000001 - SIND PADEIROS", wFun2.ListVariavel2.Items(0))
         Assert.Equal("Horas Trab Mes/Semana: 220/44", wFun2.ListVariavel2.Items(3))
         Using Responder("OK", "OK", "OK")
@@ -169,6 +175,8 @@ Public Class CadastroFuncionariosTestes
 
         wFun2.Menu_Cadastro_Variaveis_CC.PerformClick() : Escolher("ADM")
         wFun2.Menu_Cadastro_Variaveis_Funcao.PerformClick() : Escolher("GERENTE")
+        wFun2.Menu_Cadastro_Variaveis_HorasTrab.PerformClick() : Escolher("220")
+        wFun2.Menu_Cadastro_Variaveis_HorasTrab_Semanal.PerformClick() : Escolher("44")
         wFun2.Menu_Cadastro_Vinculo.PerformClick() : Escolher("010 ")
         wFun2.Menu_Cadastro_Variaveis_eSocial_Categoria.PerformClick() : Escolher("103 ")
         wFun2.Menu_Cadastro_Variaveis_Salario.PerformClick() : Digitar_Valor("1800,00")
