@@ -7,6 +7,8 @@ Public Class FrmCIO
         wwTimer3x = "1-5-3-1"
         Call Posicao_FrmCiO(0)
         mParaForm(20) = "CI"
+        mParaForm(11) = "Lannelor - Contribuintes Individuais" : mParaForm(12) = "Escolha o Contribuinte Individual"
+        mParaForm(41) = "LISTSELE" : mParaForm(80) = "1"
         If ELCI = 0 Then
             Call Preenche_Matriz_CI("ATIVO")
         End If

@@ -58,6 +58,9 @@ Public Class FrmCIm
     Private Sub Escolhe_CI()
         Posicao_FrmCIm(0)
         mParaForm(20) = "CI"
+        ' One contributor, ticked in the list (FrmList's timer hands him to EvitaDUP_CI_Escolhido).
+        mParaForm(11) = "Lannelor - Contribuintes Individuais" : mParaForm(12) = "Escolha o Contribuinte Individual"
+        mParaForm(41) = "LISTSELE" : mParaForm(80) = "1"
         If ELCI = 0 Then
             Preenche_Matriz_CI("ATIVO")
         End If
@@ -154,7 +157,7 @@ Public Class FrmCIm
                 ' After an inclusion the form stays on the same contributor for another entry.
                 txtData.Text = "" : txtValor.Text = "" : txtISS.Text = "" : txtPensao.Text = ""
                 txtINSS.Text = "" : txtIRRF.Text = "" : txtHistorico.Text = "" : lblLiquido2.Text = ""
-                txtData.Focus()
+                EvitaDUP_CI_Escolhido(lblCI.Text)
             End If
         ElseIf Opcao = "CI_MOV_ALT" Then
             Gravacao_tabcim_ALTERACAO()

@@ -27,12 +27,21 @@ Partial Class FrmFormula1
         Me.ListFormula = New System.Windows.Forms.ListBox()
         Me.cmdGravar = New System.Windows.Forms.Button()
         Me.cmdVoltar = New System.Windows.Forms.Button()
+        Me.cmdNova = New System.Windows.Forms.Button()
+        Me.lblNome = New System.Windows.Forms.Label()
+        Me.txtNome = New System.Windows.Forms.TextBox()
+        Me.lblFormula = New System.Windows.Forms.Label()
+        Me.txtFormula = New System.Windows.Forms.TextBox()
         Me.gbForm.SuspendLayout()
         Me.SuspendLayout()
         '
         'gbForm
         '
         Me.gbForm.Controls.Add(Me.ListFormula)
+        Me.gbForm.Controls.Add(Me.lblNome)
+        Me.gbForm.Controls.Add(Me.txtNome)
+        Me.gbForm.Controls.Add(Me.lblFormula)
+        Me.gbForm.Controls.Add(Me.txtFormula)
         Me.gbForm.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.gbForm.Location = New System.Drawing.Point(20, 15)
         Me.gbForm.Name = "gbForm"
@@ -48,9 +57,54 @@ Partial Class FrmFormula1
         Me.ListFormula.FormattingEnabled = True
         Me.ListFormula.Location = New System.Drawing.Point(15, 25)
         Me.ListFormula.Name = "ListFormula"
-        Me.ListFormula.Size = New System.Drawing.Size(730, 380)
+        Me.ListFormula.Size = New System.Drawing.Size(730, 300)
         Me.ListFormula.TabIndex = 0
         Me.ListFormula.Font = New System.Drawing.Font("Courier New", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        '
+        'lblNome
+        '
+        Me.lblNome.Location = New System.Drawing.Point(15, 342)
+        Me.lblNome.Name = "lblNome"
+        Me.lblNome.Size = New System.Drawing.Size(70, 17)
+        Me.lblNome.Text = "Nome:"
+        Me.lblNome.Visible = False
+        '
+        'txtNome
+        '
+        Me.txtNome.Location = New System.Drawing.Point(90, 339)
+        Me.txtNome.MaxLength = 40
+        Me.txtNome.Name = "txtNome"
+        Me.txtNome.Size = New System.Drawing.Size(400, 21)
+        Me.txtNome.TabIndex = 1
+        Me.txtNome.Visible = False
+        '
+        'lblFormula
+        '
+        Me.lblFormula.Location = New System.Drawing.Point(15, 377)
+        Me.lblFormula.Name = "lblFormula"
+        Me.lblFormula.Size = New System.Drawing.Size(70, 17)
+        Me.lblFormula.Text = "Fórmula:"
+        Me.lblFormula.Visible = False
+        '
+        'txtFormula
+        '
+        Me.txtFormula.Location = New System.Drawing.Point(90, 374)
+        Me.txtFormula.MaxLength = 250
+        Me.txtFormula.Name = "txtFormula"
+        Me.txtFormula.Size = New System.Drawing.Size(655, 21)
+        Me.txtFormula.TabIndex = 2
+        Me.txtFormula.Visible = False
+        '
+        'cmdNova
+        '
+        Me.cmdNova.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdNova.Location = New System.Drawing.Point(290, 450)
+        Me.cmdNova.Name = "cmdNova"
+        Me.cmdNova.Size = New System.Drawing.Size(150, 36)
+        Me.cmdNova.TabIndex = 3
+        Me.cmdNova.Text = "&Nova Fórmula"
+        Me.cmdNova.UseVisualStyleBackColor = True
+        Me.cmdNova.Visible = False
         '
         'cmdGravar
         '
@@ -80,6 +134,7 @@ Partial Class FrmFormula1
         Me.ClientSize = New System.Drawing.Size(800, 500)
         Me.ControlBox = False
         Me.Controls.Add(Me.cmdVoltar)
+        Me.Controls.Add(Me.cmdNova)
         Me.Controls.Add(Me.cmdGravar)
         Me.Controls.Add(Me.gbForm)
         Me.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -99,4 +154,9 @@ Partial Class FrmFormula1
     Friend WithEvents ListFormula As System.Windows.Forms.ListBox
     Friend WithEvents cmdGravar As System.Windows.Forms.Button
     Friend WithEvents cmdVoltar As System.Windows.Forms.Button
+    Friend WithEvents cmdNova As System.Windows.Forms.Button
+    Friend WithEvents lblNome As System.Windows.Forms.Label
+    Friend WithEvents txtNome As System.Windows.Forms.TextBox
+    Friend WithEvents lblFormula As System.Windows.Forms.Label
+    Friend WithEvents txtFormula As System.Windows.Forms.TextBox
 End Class

@@ -406,6 +406,13 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        '----- Contribuintes individuais (1-5-2, 1-5-3): the contributor chosen takes the movement.
+        If mParaForm(20) = "CI" And (Opcao = "CI_MOV_INC" Or Opcao = "CI_MOV_OUTRA_INC") Then
+            FrmListx.Hide()
+            Call EvitaDUP_CI_Escolhido(RTrim(Mid(wItens(0), 1, 200)))
+            GoTo SAI_Rotina
+        End If
+
         '----- Cadastro de funcionários (i21): the choice goes to its line of FrmFun2's lists, in the
         ' positions Gravacao_Funcionario_Inclusao reads (code first; hours at 24-26 and 28-29).
         If Mid(wPasso, 1, 8) = "FRMFUN2_" Then

@@ -145,7 +145,9 @@ Partial Module SR_Gravacao
         If wInicio = "" Then wInicio = FolhaUSU_DataI
         If wFinal = "" Then wFinal = "0"
         If wNasc = "" Then wNasc = "0"
-        If FrmPensaox.ListFormula.SelectedIndex >= 0 Then wFormula = Mid(FrmPensaox.ListFormula.Text, 1, 2)
+        ' The formula's 6 digits (0 fixed value, 1 minimum wages, else its tabtab 99 acesso, which
+        ' the calculation reads).
+        If FrmPensaox.ListFormula.SelectedIndex >= 0 Then wFormula = Mid(FrmPensaox.ListFormula.Text, 1, 6)
         For z = 0 To FrmPensaox.ListRelacionamento.Items.Count - 1
             If FrmPensaox.ListRelacionamento.GetItemChecked(z) Then wRelacao = Mid(FrmPensaox.ListRelacionamento.Items(z).ToString(), 1, 2) : Exit For
         Next

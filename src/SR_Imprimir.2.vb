@@ -227,12 +227,11 @@ Partial Module SR_Imprimir
                                 ' The second code comes from the TABTAB entry keyed by the
                                 ' branch's cidade.
                                 Acesso_TABTAB = xRow_Filial.Item("cidade")
-                            End If
-                            Acesso_TABTAB = xRow_Filial.Item("cidade")
-                            Call Leitura_TABTAB("", "")
-                            If xTabTab.Rows.Count > 0 Then
-                                xRow_TABTAB = xTabTab.Rows(0)
-                                wwsNew(32) = xRow_TABTAB.Item("codigo")
+                                Call Leitura_TABTAB("", "")
+                                If xTabTab.Rows.Count > 0 Then
+                                    xRow_TABTAB = xTabTab.Rows(0)
+                                    wwsNew(32) = xRow_TABTAB.Item("codigo")
+                                End If
                             End If
                         End If
                     End If

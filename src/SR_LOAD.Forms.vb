@@ -657,7 +657,6 @@ Partial Module SR_LOAD
             For Each wItem As Object In FrmGeraRx.ListCampos.Items
                 FrmFormula1x.ListFormula.Items.Add(CStr(wItem))
             Next
-            FrmFormula1x.cmdGravar.Visible = True
         Else
             FrmFormula1x.Text = "Lannelor - Cadastro de Fórmulas de Pensão"
             Dim wTab As Short = TabTab
@@ -670,6 +669,11 @@ Partial Module SR_LOAD
             Next
             TabTab = wTab
         End If
+        ' Pension formulas are included and altered here (FrmFormula1.cmdGravar_Click).
+        For Each wCampo As Control In {FrmFormula1x.lblNome, FrmFormula1x.txtNome, FrmFormula1x.lblFormula, FrmFormula1x.txtFormula, FrmFormula1x.cmdNova}
+            wCampo.Visible = (Opcao1(ELop) <> "GERAR_FORMULA")
+        Next
+        FrmFormula1x.cmdGravar.Visible = True
         FrmFormula1x.gbForm.Visible = True
         FrmFormula1x.Show()
         FrmFormula1x.Focus()

@@ -16,8 +16,6 @@ Partial Module SR_Menu
         FrmFormula1x.Show()
         FrmFormula1x.Focus()
         FrmFormula1x.gbForm.Visible = True
-        ' The save button is hidden on this screen.
-        FrmFormula1x.cmdGravar.Visible = False
         Call LOAD_FrmFormula1()
 
 SaidaUnica:

@@ -1064,6 +1064,12 @@ Partial Module SR_Preenche
             .txtPensao_Conta.Text = RTrim(Preenche_Campo(xRow_Pensao, "conta"))
             .chkPensao_Ferias.Checked = (UCase(Preenche_Campo(xRow_Pensao, "ferias")) = "S")
             .chkPensao_13Sal.Checked = (UCase(Preenche_Campo(xRow_Pensao, "13sal")) = "S")
+            ' The relationship recorded, ticked in the list the inclusion and alteration menus fill
+            ' (the formula and closing menus leave it as it was).
+            If .ListRelacionamento.Items.Count = 0 Then .ListRelacionamento.Items.AddRange({"03 - Conjugue", "04 - Filho(a)", "06 - Enteado(a)", "08 - Pai/Mãe", "10 - Agregado"})
+            For z9 As Integer = 0 To .ListRelacionamento.Items.Count - 1
+                .ListRelacionamento.SetItemChecked(z9, Mid(CStr(.ListRelacionamento.Items(z9)), 1, 2) = Mid(Preenche_Campo(xRow_Pensao, "relacionamento") & "  ", 1, 2))
+            Next
             Call Preenche_ListBancos_Pensao()
             Dim wBanco As Integer = Val(Preenche_Campo(xRow_Pensao, "banco"))
             .ListBancos.SelectedIndex = -1

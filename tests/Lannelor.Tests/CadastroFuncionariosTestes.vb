@@ -553,3 +553,256 @@ Public Class CadastroMudancasTestes
         Assert.Equal(50.0, CDbl(Cadastro(2)("peradiantaw")))
     End Sub
 End Class
+
+''' <summary>
+''' Menu 1-4: BRUNO's pensions (FrmFun1 picks him, FrmPensao takes the pension) and the pension
+''' formulas (tabtab 99, menu 1-4-6) the calculation reads by their acesso.
+''' </summary>
+Public Class CadastroPensoesTestes
+    Implements IDisposable
+
+    Private ReadOnly Formula As String
+
+    Public Sub New()
+        Call Empresa_para_Cadastro()
+        Gravar("INSERT INTO tabtab (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 99, '', 'PROVENTOS', '+TT02')", "tabtab", "folhafix")
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = 99", "tabtab", "folhafix")
+        Call SubRot.ZeroAntes(Declara.xTabTab.Rows(0)("acesso"), 6)
+        Formula = Declara.CampoZero
+        Call Abrir_Menu_Principal()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Call Fechar_Telas()
+        Declara.ELselREG = 0
+        Declara.ELselCC = 0
+    End Sub
+
+    Private Sub Pensao_de_BRUNO(wFormula As String, wRelacionamento As String)
+        Gravar("INSERT INTO tabpensao (registro, pensionista_codigo, nome, cpf, datanascimento, datainicial, datafinal, formula, valorfixo, qtdsm, perdesconto, relacionamento) VALUES (2, 1000002, 'CARLA LIMA', '52998224725', '19900510', '20240301', '0', '" & wFormula & "', 50000, 0, 0, '" & wRelacionamento & "')", "tabpensao", "FOLHAnnn")
+    End Sub
+
+    Private Function Pensao() As DataRow
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabpensao", "tabpensao", "FOLHAnnn")
+        Assert.Equal(1, Declara.xTabPensao.Rows.Count)
+        Return Declara.xTabPensao.Rows(0)
+    End Function
+
+    Private Sub Marcar(wLista As System.Windows.Forms.CheckedListBox, wInicio As String)
+        For i = 0 To wLista.Items.Count - 1
+            wLista.SetItemChecked(i, wLista.Items(i).ToString().StartsWith(wInicio))
+        Next
+    End Sub
+
+    ' 1-4-1: 30% of the proventos by the formula chosen, saved with its 6 digits; the
+    ' calculation reads the formula and discounts the pension (verba 281).
+    <Fact>
+    Public Sub Pensao_incluida_com_a_formula_e_descontada_no_calculo()
+        Declara.Frm200x.Menu_Cadastro_Pensao_Incluir.PerformClick()
+        Escolher_Funcionario(2)
+        With Declara.FrmPensaox
+            Assert.True(.Visible)
+            .txtPensao_Nome.Text = "CARLA LIMA"
+            .txtPensao_CPF.Text = "52998224725"
+            .txtPensao_DataNascimento.Text = "10/05/1990"
+            .ListFormula.SelectedIndex = .ListFormula.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.ToString().StartsWith(Formula))
+            .txtPensao_Desconto.Text = "30,00"
+            Marcar(.ListRelacionamento, "04")
+            Using Responder("OK")
+                .cmdGravar.PerformClick()
+            End Using
+        End With
+        Dim wPensao = Pensao()
+        Assert.Equal(Formula, wPensao("formula"))
+        Assert.Equal("04", wPensao("relacionamento"))
+        Assert.Equal(3000, CInt(wPensao("perdesconto")))
+
+        Call Calcular_Folha()
+        Dim wVerbas = Verbas(2, "N")
+        Assert.True(wVerbas.ContainsKey(281), String.Join(" ", wVerbas.Keys))
+        Assert.Equal(Int(CLng(Total(2, "N")("valor_proventos")) * 0.3 + 0.5), wVerbas(281))
+    End Sub
+
+    ' 1-4-2: the pension opens with its relationship ticked; a change of name keeps it.
+    <Fact>
+    Public Sub Pensao_alterada_mantem_o_parentesco()
+        Pensao_de_BRUNO("000000", "06")
+        Declara.Frm200x.Menu_Cadastro_Pensao_Alterar.PerformClick()
+        Escolher_Funcionario(2)
+        With Declara.FrmPensaox
+            Assert.True(.Visible)
+            Assert.Equal("06 - Enteado(a)", .ListRelacionamento.CheckedItems.Cast(Of Object).Single().ToString())
+            .txtPensao_Nome.Text = "CARLA LIMA SOUZA"
+            Using Responder("OK")
+                .cmdGravar.PerformClick()
+            End Using
+        End With
+        Dim wPensao = Pensao()
+        Assert.Equal("CARLA LIMA SOUZA", wPensao("nome"))
+        Assert.Equal("06", wPensao("relacionamento"))
+    End Sub
+
+    ' 1-4-3: the fixed value changed to the formula's percentage.
+    <Fact>
+    Public Sub Formula_da_pensao_alterada()
+        Pensao_de_BRUNO("000000", "04")
+        Declara.Frm200x.Menu_Cadastro_Pensao_Alterando_Formula.PerformClick()
+        Escolher_Funcionario(2)
+        With Declara.FrmPensaox
+            Assert.True(.Visible)
+            .ListFormula.SelectedIndex = .ListFormula.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.ToString().StartsWith(Formula))
+            .txtPensao_Desconto.Text = "20,00"
+            Using Responder("OK")
+                .cmdGravar.PerformClick()
+            End Using
+        End With
+        Assert.DoesNotContain(Mensagens, Function(m) m.Contains("0900"))
+        Dim wPensao = Pensao()
+        Assert.Equal(Formula, wPensao("formula"))
+        Assert.Equal(2000, CInt(wPensao("perdesconto")))
+        Assert.Equal("04", wPensao("relacionamento"))
+    End Sub
+
+    ' 1-4-4: the closing date written; the pension is no longer active.
+    <Fact>
+    Public Sub Pensao_encerrada()
+        Pensao_de_BRUNO("000000", "03")
+        Declara.Frm200x.Menu_Cadastro_Pensao_Cancelando.PerformClick()
+        Escolher_Funcionario(2)
+        With Declara.FrmPensaox
+            Assert.True(.Visible)
+            .txtPensao_DataFinal.Text = "31/03/2024"
+            Using Responder("OK")
+                .cmdGravar.PerformClick()
+            End Using
+        End With
+        Dim wPensao = Pensao()
+        Assert.Equal("20240331", wPensao("datafinal"))
+        Assert.Equal("03", wPensao("relacionamento"))
+        Declara.Acesso_TabCAD = 0
+        Call SR_Leitura.Leitura_TabPensao("ATIVA")
+        Assert.Equal(0, Declara.xTabPensao.Rows.Count)
+    End Sub
+
+    ' 1-4-6: a formula included, then altered; one a pension can't compute is refused.
+    <Fact>
+    Public Sub Formula_de_pensao_incluida_e_alterada()
+        Declara.Frm200x.Menu_Cadastro_Pensao_Formulas.PerformClick()
+        With Declara.FrmFormula1x
+            Assert.True(.Visible And .cmdGravar.Visible)
+            .cmdNova.PerformClick()
+            .txtNome.Text = "LIQUIDO"
+            .txtFormula.Text = "+TT02-TT03"
+            .cmdGravar.PerformClick()
+            Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = 99 AND nome = 'LIQUIDO'", "tabtab", "folhafix")
+            Assert.Equal("+TT02-TT03", Declara.xTabTab.Rows(0)("textomemo"))
+            Call SubRot.ZeroAntes(Declara.xTabTab.Rows(0)("acesso"), 6)
+            Dim wCodigo As String = Declara.CampoZero
+
+            .ListFormula.SelectedIndex = .ListFormula.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.ToString().StartsWith(wCodigo))
+            Assert.Equal("+TT02-TT03", .txtFormula.Text)
+            .txtFormula.Text = "+TT02-0032"
+            .cmdGravar.PerformClick()
+            Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = 99 AND nome = 'LIQUIDO'", "tabtab", "folhafix")
+            Assert.Equal("+TT02-0032", Declara.xTabTab.Rows(0)("textomemo"))
+
+            .cmdNova.PerformClick()
+            .txtNome.Text = "ERRADA"
+            .txtFormula.Text = "+TT0"
+            Using Responder("OK")
+                .cmdGravar.PerformClick()
+            End Using
+            Assert.Contains(Mensagens, Function(m) m.Contains("2200") And m.Contains("Fórmula"))
+        End With
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = 99", "tabtab", "folhafix")
+        Assert.Equal(2, Declara.xTabTab.Rows.Count)
+    End Sub
+
+End Class
+
+''' <summary>
+''' Menu 1-5: the movement of an individual contributor (CARLOS, acesso 5) in this payroll, his
+''' income from other sources, and the RPA (1-5-4).
+''' </summary>
+Public Class ContribuintesIndividuaisTestes
+    Implements IDisposable
+
+    Public Sub New()
+        Call Empresa_para_Cadastro()
+        Gravar("INSERT INTO tabci (acesso, situacao, nome, cpf, categoria, cbo, centrocusto, filial, datanascimento, datacadastro, sexo) VALUES (5, 'A', 'CARLOS PINTOR', '39053344705', '701', '716610', 'ADM', '0', '19800101', '20240301', 'M')", "tabci", "folhafix")
+        ' The contributors' list is read again for this company.
+        Declara.ELCI = 0
+        Call Abrir_Menu_Principal()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Call Fechar_Telas()
+        Declara.ELCI = 0
+        Declara.ELselCI = 0
+    End Sub
+
+    Private Function Movimentos() As DataTable
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcim ORDER BY acesso", "tabcim", "FOLHAnnn")
+        Return Declara.xtabcim
+    End Function
+
+    ' 1-5-2: CARLOS chosen in the list; his service of the 15th written to this payroll.
+    <Fact>
+    Public Sub Movimento_do_contribuinte_incluido()
+        Declara.Frm200x.Menu_Cadastro_CI_Movimento.PerformClick()
+        With Declara.FrmCImx
+            Assert.True(.Visible)
+            .Menu_FrmCIm_Incluir.PerformClick()
+            Escolher("CARLOS PINTOR")
+            Assert.True(.gb1.Visible)
+            Assert.StartsWith("000005", .lblCI.Text)
+            .txtData.Text = "15" : .txtValor.Text = "1.500,00" : .txtISS.Text = "75,00" : .txtINSS.Text = "165,00"
+            .txtHistorico.Text = "PINTURA DA LOJA"
+            .cmdGravar.PerformClick()
+            Assert.Equal(1, .ListOutrosLancamentos.Items.Count)
+        End With
+        Dim wMov = Movimentos().Rows(0)
+        Assert.Equal(5, CInt(wMov("registro")))
+        Assert.Equal(202403, CInt(wMov("folha")))
+        Assert.Equal("20240315", wMov("datamov"))
+        Assert.Equal(150000, CLng(wMov("valor")))
+        Assert.Equal(7500, CLng(wMov("valoriss")))
+        Assert.Equal(16500, CLng(wMov("valorinss")))
+        Assert.Equal("PINTURA DA LOJA", wMov("historico"))
+        Assert.Equal("39053344705", wMov("cpf"))
+    End Sub
+
+    ' 1-5-3: his pay from another company (its CNPJ) and the INSS it withheld.
+    <Fact>
+    Public Sub Outra_fonte_do_contribuinte_incluida()
+        Declara.Frm200x.Menu_Cadastro_CI_OutrasFontes.PerformClick()
+        With Declara.FrmCiOx
+            Assert.True(.Visible)
+            .Menu_FrmCiO_Incluir.PerformClick()
+            Escolher("CARLOS PINTOR")
+            Assert.True(.gb1.Visible)
+            .txtCNPJ.Text = "11222333000181" : .txtValor.Text = "2.000,00" : .txtINSS.Text = "220,00" : .txtIRRF.Text = "0,00"
+            .cmdGravar.PerformClick()
+        End With
+        Dim wMov = Movimentos().Rows(0)
+        Assert.Equal(5, CInt(wMov("registro")))
+        Assert.Equal("11222333000181", wMov("cnpj"))
+        Assert.Equal(200000, CLng(wMov("valor")))
+        Assert.Equal(22000, CLng(wMov("valorinss")))
+        Assert.Equal("OUTRAS FONTES", wMov("historico"))
+    End Sub
+
+    ' 1-5-4: the RPA printed for a movement whose branch has no row in tabfilial.
+    <Fact>
+    Public Sub RPA_impresso_com_filial_sem_cadastro()
+        Gravar("INSERT INTO tabcim (situacao, registro, folha, datamov, valor, valorinss, historico, cnpj, centrocusto, filial, cpf) VALUES ('A', 5, 202403, '20240310', 100000, 11000, 'PINTURA', '0', 'ADM', '000777', '39053344705')", "tabcim", "FOLHAnnn")
+        Using Responder("OK", "OK", "OK")
+            Declara.Frm200x.Menu_Cadastro_CI_RPA.PerformClick()
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wTexto = Imprimir_em_PDF()
+        Assert.Contains("CARLOS PINTOR", wTexto)
+        Assert.Contains("1.000,00", wTexto)
+    End Sub
+
+End Class

@@ -66,24 +66,6 @@ Public Class CadastroTestes
         Call SR_Leitura.Leitura_TabParaT(0)
     End Sub
 
-    ' FrmList opened as a dialog (ShowDialog): while the returned timer runs, the line that starts
-    ' with wInicio is clicked and OK pressed.
-    Private Shared Function Escolher_no_Dialogo(wInicio As String) As System.Windows.Forms.Timer
-        Dim wTimer As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler wTimer.Tick,
-            Sub()
-                Dim wLista = Declara.FrmListx
-                If Not (wLista.Visible And wLista.Modal) Then Exit Sub
-                wTimer.Stop()
-                Dim i = wLista.ListSele.Items.Cast(Of Object).ToList().FindIndex(Function(x) x.ToString().StartsWith(wInicio))
-                wLista.ListSele.SelectedIndex = i
-                wLista.ListSele.SetItemChecked(i, True)
-                wLista.cmdFinal.PerformClick()
-            End Sub
-        wTimer.Start()
-        Return wTimer
-    End Function
-
     Private Shared Sub Escolher_Verba(wCodigo As String)
         Dim wEscolha = Declara.FrmVerba0x
         wEscolha.TxtVerba.Text = wCodigo
@@ -670,10 +652,8 @@ Public Class CadastroTestes
         Gravar("INSERT INTO tabbanco (banco_numero, banco_nome) VALUES (1, 'BANCO DO BRASIL S.A.')", "tabbanco", "lannelorx")
         Gravar("INSERT INTO tabbanco (banco_numero, banco_nome) VALUES (341, 'ITAU UNIBANCO S.A.')", "tabbanco", "lannelorx")
         Declara.ELBanco = 0
-        Using Escolher_no_Dialogo("341")
-            Declara.Frm200x.Menu_Cadastro_TabAuxiliares_BancoPagador.PerformClick()
-        End Using
-        Esperar_Tela()
+        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_BancoPagador.PerformClick()
+        Escolher_na_Lista("341")
         Dim wTela = Declara.FrmBancox
         Assert.True(wTela.Visible)
         Assert.StartsWith("341 - ITAU", wTela.lblBanco2.Text)
