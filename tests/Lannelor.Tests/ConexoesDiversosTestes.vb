@@ -500,4 +500,162 @@ Public Class ConexoesDiversosTestes
         Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE registro = 1 AND ref2 = 500000", "tabreg", "FOLHAnnn")
         Assert.Equal(10005, CInt(Declara.xTabREG.Rows(0)("op1")))
     End Sub
+
+    ' 9-9-E-2: a purchase code whose two check-digit groups hold is answered valid with the buyer's
+    ' CNPJ; a wrong digit is refused.
+    <Fact>
+    Public Sub Leitura_do_Codigo_de_Compra_responde_valido_ou_invalido()
+        For Each wCodigo In {"112223330001" & "114447770001" & "81" & "61", "112223330001" & "114447770001" & "81" & "62"}
+            Using Responder("OK")
+                Menu.Menu_Diversos_Especiais_Exclusivo_LeituraCodigoCompra.PerformClick()
+                Digitar(wCodigo)
+            End Using
+        Next
+        Assert.Equal(2, Mensagens.Count)
+        Assert.Contains("CÓDIGO DE COMPRA VÁLIDO - CNPJ 11.222.333/0001-81", Mensagens(0))
+        Assert.Contains("CÓDIGO DE COMPRA INVÁLIDO", Mensagens(1))
+    End Sub
+
+    ' "INSS 2023/2024 - Incluir Verbas de Ajuste": the three verbas and their S-1010 remittances.
+    <Fact>
+    Public Sub INSS_2024_inclui_as_verbas_de_ajuste()
+        Menu.cmdINSS2024.Visible = True
+        Using Responder("OK", "OK")
+            Menu.cmdINSS2024.PerformClick()
+        End Using
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabverba WHERE codigo IN (560, 561, 562) ORDER BY codigo", "tabverba", "folhafix")
+        Assert.Equal({"560+SNNNN", "561-NNNNN", "562-NNNNN"}, Declara.xTabVerba.Rows.Cast(Of DataRow).Select(Function(r) r("codigo") & r("sinal") & r("incidencia")).ToArray())
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabesocial WHERE layout = '1010' ORDER BY codigo1", "tabesocial", "FOLHAnnn")
+        Assert.Equal({560, 561, 562}, Declara.xTabeSocial.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("codigo1"))).ToArray())
+    End Sub
+
+    ' "INSS 2019/2020 - Comparativo": ANA (5.000,00) pays 518,81 by bands and 14% = 700,00 by the
+    ' former rule; BRUNO (2.133,33) 170,81 and 9% = 191,99.
+    <Fact>
+    Public Sub INSS_2020_Comparativo_da_folha()
+        Menu.cmdINSS_2020.Visible = True
+        Menu.cmdINSS_2020.PerformClick()
+        Dim wTexto As String = Imprimir_em_PDF()
+        Assert.Matches("ANA SOUZA +5\.000,00 +518,81 +700,00 +-181,19", wTexto)
+        Assert.Matches("BRUNO LIMA +2\.133,33 +170,81 +191,99 +-21,18", wTexto)
+        Assert.Matches("Total de Funcionários: +2 +7\.133,33 +689,62 +891,99 +-202,37", wTexto)
+    End Sub
+
+    ''' <summary>Registros of the company base's table.</summary>
+    Private Shared Function Registros(wTabela As String) As Integer()
+        Call SR_Leitura.ACCESS_DATASET("SELECT registro FROM " & wTabela & " ORDER BY registro", wTabela, "FOLHAnnn")
+        Dim wTab As DataTable = If(wTabela = "tabcad", Declara.xTabCAD, If(wTabela = "tabmov", Declara.xTabMOV, If(wTabela = "tabtotal", Declara.xTabTOTAL, Declara.xTabREG)))
+        Return wTab.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("registro"))).Distinct().ToArray()
+    End Function
+
+    ' 9-2-1: BRUNO, chosen, goes with his movement, totals and events; ANA stays.
+    <Fact>
+    Public Sub Limpar_Funcionario_apaga_o_funcionario_e_seus_registros()
+        Using Responder("OK")
+            Menu.Menu_Diversos_Limpeza_Funcionario.PerformClick()
+        End Using
+        Dim wLista = Declara.FrmRegSelx.ListRegs
+        wLista.SetItemChecked(Enumerable.Range(0, wLista.Items.Count).First(Function(i) CStr(wLista.Items(i)).Contains("BRUNO LIMA")), True)
+        Using Responder("Sim", "OK")
+            Declara.FrmRegSelx.cmdSelecao.PerformClick()
+        End Using
+        For Each wTabela In {"tabcad", "tabmov", "tabtotal", "tabreg"}
+            Assert.DoesNotContain(2, Registros(wTabela))
+        Next
+        Assert.Equal({1}, Registros("tabcad"))
+        Assert.Equal({1}, Registros("tabtotal"))
+    End Sub
+
+    ' 9-2-2: after two confirmations the employees and their records go; the payroll stays.
+    <Fact>
+    Public Sub Limpar_Empresa_apaga_os_funcionarios_e_mantem_a_folha()
+        Using Responder("Sim", "Sim", "OK")
+            Menu.Menu_Diversos_Limpeza_Empresa.PerformClick()
+        End Using
+        Assert.Empty(Registros("tabcad"))
+        Assert.Empty(Registros("tabmov"))
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabfolhas", "tabfolhas", "FOLHAnnn")
+        Assert.Equal(1, Declara.xTabFolhas.Rows.Count)
+    End Sub
+
+    ' 9-2-3: the payroll of 02/2024 chosen goes with its movement and totals; the open one is
+    ' refused.
+    <Fact>
+    Public Sub Limpar_Folha_apaga_a_folha_escolhida_e_recusa_a_aberta()
+        Gravar("INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao) VALUES (202402, 'N', 1, 'L')", "tabfolhas", "FOLHAnnn")
+        Gravar("INSERT INTO tabmov (situacao, registro, folha, verba, folhatipo, folhaseq, valor) VALUES ('A', 1, 202402, 1, 'N', 1, 500000)", "tabmov", "FOLHAnnn")
+        Gravar("INSERT INTO tabtotal (registro, folha, folhatipo, folhaseq, valor_liquido) VALUES (1, 202402, 'N', 1, 414604)", "tabtotal", "FOLHAnnn")
+        For Each wMes In {"03/2024", "02/2024"}
+            Menu.Menu_Diversos_Limpeza_Folha.PerformClick()
+            Using Responder("Sim", "OK")
+                Escolher_na_Lista(wMes)
+            End Using
+        Next
+        Assert.Contains(Mensagens, Function(m) m.Contains("A Folha ABERTA (03/2024) NÃO pode ser Limpa"))
+        Call SR_Leitura.ACCESS_DATASET("SELECT DISTINCT folha FROM tabtotal", "tabtotal", "FOLHAnnn")
+        Assert.Equal({202403}, Declara.xTabTOTAL.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("folha"))).ToArray())
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabfolhas", "tabfolhas", "FOLHAnnn")
+        Assert.Equal(1, Declara.xTabFolhas.Rows.Count)
+    End Sub
+
+    ' 7-9-4: the SODEXO order: header (client, kind of order, dates), the company as the place of
+    ' delivery, one record an active employee with the value of line 10, trailer.
+    <Fact>
+    Public Sub SODEXO_pelo_menu_grava_o_pedido()
+        Using Responder("OK")
+            Menu.Menu_Conexoes_ESPECIAIS_SODEXO.PerformClick()
+        End Using
+        Linha(406) : Digitar("01042024")
+        Linha(407) : Digitar("05042024")
+        Linha(408) : Digitar("1234567")
+        Linha(409) : Escolher_na_Lista("2 - ")
+        Linha(410) : Digitar("15000")
+        Using Responder("OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinhas() As String = IO.File.ReadAllLines("C:\Lannelor\ARQUIVOS\SODEXO_0001_" & Declara.HojeInvertido & ".TXT")
+        Assert.Equal({"0", "3", "4", "4", "9"}, wLinhas.Select(Function(l) Campo(l, 1, 1)).ToArray())
+        Assert.All(wLinhas, Sub(l) Assert.Equal(1000, l.Length))
+        Assert.Equal("001234567" & "PADARIA EXEMPLO LTDA".PadRight(40), Campo(wLinhas(0), 1, 49))
+        Assert.Equal("032024" & "005" & "002" & " " & Declara.HOJE & "01042024" & "05042024", Campo(wLinhas(0), 56, 92))
+        Assert.Equal("0000000001" & "ANA SOUZA".PadRight(40) & " " & "10051990" & "52998224725", Campo(wLinhas(2), 38, 107))
+        Assert.Equal("000000015000", Campo(wLinhas(2), 122, 133))
+        Assert.Equal("0000000002" & "BRUNO LIMA".PadRight(40), Campo(wLinhas(3), 38, 87))
+        Assert.Equal("GERENTE".PadRight(40), Campo(wLinhas(2), 520, 559))
+    End Sub
+
+    ' 7-9-2: each employee's net pay as a document due on the payroll's last day, its cost centre's
+    ' apportionment, and the trailer with the count and the total.
+    <Fact>
+    Public Sub Gestor_Financeiro_pelo_menu_grava_os_liquidos()
+        Gravar("UPDATE tabtotal SET centrocusto = 'ADM'", "tabtotal", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_ESPECIAIS_ArgosFin.PerformClick()
+        End Using
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinhas() As String = IO.File.ReadAllLines("C:\Lannelor\ARQUIVOS\GESTORFIN_0001_202403.TXT")
+        Assert.Equal({"C ", "R ", "C ", "R ", "T "}, wLinhas.Select(Function(l) Campo(l, 1, 2)).ToArray())
+        Assert.Equal("FOLHA".PadRight(20) & "000001 ANA SOUZA".PadRight(20) & Format(Now, "dd/MM/yyyy") & "31/03/2024" & "4146,04".PadLeft(29) & "01", Campo(wLinhas(0), 3, 93))
+        Assert.Equal("ADM".PadRight(20) & "4146,04".PadLeft(29) & "100,00".PadLeft(21), Campo(wLinhas(1), 3, 72))
+        Assert.Equal("1962,52".PadLeft(29), Campo(wLinhas(2), 63, 91))
+        Assert.Equal("000005" & "00000000000002" & "6108,56".PadLeft(29), Campo(wLinhas(4), 3, 51))
+    End Sub
+
+    ' 7-2-2: the GPS of 03/2024 on the base of 7.133,33: retained 689,62, company 20% 1.426,66,
+    ' risk 2% (FAP 1) 142,66, third parties 5,8% 413,73.
+    <Fact>
+    Public Sub GPS_pelo_menu_com_o_INSS_e_as_outras_entidades()
+        Gravar("UPDATE tabempresas SET gps_cod_pg = 2100, gps_fpasper = 2000, risco = 200, fap_codigo = 10000, gps_saleduc = 250, gps_incra = 20, gps_senac = 100, gps_sesc = 150, gps_sebrae = 60", "tabempresas", "folhafix")
+        Call SR_Leitura.Leitura_TabEmpresas(1, "codigo")
+        Declara.xRow_EMP = Declara.xTabEmpresas.Rows(0)
+        Menu.Menu_Conexoes_FGTSINSS_GPS.PerformClick()
+        Dim wTexto As String = Imprimir_em_PDF()
+        For Each wEsperado In {"CÓDIGO DE PAGAMENTO \.+ 2100", "COMPETÊNCIA \.+ 03/2024", "IDENTIFICADOR \.+ 11\.222\.333/0001-81",
+                               "VALOR DO INSS \.+ +2\.258,94", "Segurados \(Retido\) \.+ +689,62", "Empresa \(FPAS\) \.+ +1\.426,66",
+                               "Empresa \(Risco\) \.+ +142,66", "OUTRAS ENTIDADES \.+ +413,73", "11- TOTAL \.+ +2\.672,67"}
+            Assert.Matches(wEsperado, wTexto)
+        Next
+    End Sub
 End Class
