@@ -437,6 +437,15 @@ Partial Public Class Frm400
             Case Opcao = "RELATO_FORMULARIO_ETIQUETA_CTPS_SALARIO" : Call Imprimir_Etiqueta_CTPS_Salario()
             Case Opcao = "RELATO_FICHAREGISTRO" : Call Imprimir_Relato_FichaRegistro()
 
+            '----- Cadastro dos funcionários, dependentes e pensões (1-2 ... 1-4)
+            Case Opcao = "CAD_DEP_LISTA" : Call Imprimir_Dependentes_Lista()
+            Case Opcao = "LISTAGEM_PENSIONISTAS" : Call Imprimir_Pensionistas_Listagem()
+            Case Opcao = "PLANOSAUDE_LISTA_DESCONTOS" : Call Imprimir_PlanoSaude_Descontos()
+            Case Opcao = "CAD_DEP_PLANOSAUDE_REGISTRO" : Call Gravacao_PlanoSaude_Dependentes()
+            Case Opcao = "CAD_FUN_ALT_APOSENTADORIA"
+                Call Teste_Erro_Aposentadoria(999)
+                If ERRO = "E" Then Call MSGBOX_ROTINA("1012", "Data da Aposentadoria: " & lbl405b.Text) Else Call Gravacao_Aposentadoria()
+
             Case Else
                 ' The jobs of this option have no routine in this version (see the notice).
                 Call MSGBOX_ROTINA("0999", "")

@@ -492,6 +492,19 @@ Partial Module SR_Preenche
                 P400_Linha(408, "Quando Imprimir", "")
                 P400_Linha(409, "Texto da Mensagem", "")
 
+            '----- Cadastro dos funcionários, dependentes e pensões (1-2 ... 1-4)
+            Case "LISTAGEM_PENSIONISTAS"
+                P400_Padrao(True, True, False)
+                P400_Linha(405, "Incluir as Pensões Encerradas", "NÃO")
+                P400_Linha(406, "Mostrar a Conta Bancária", "NÃO")
+            Case "CAD_DEP_PLANOSAUDE_REGISTRO"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Dependentes", "** Todos os Dependentes do(s) Funcionário(s) Escolhido(s)")
+                P400_Linha(406, "Plano de Saúde", "")
+            Case "CAD_FUN_ALT_APOSENTADORIA"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Data da Aposentadoria", "")
+
             '----- Eventuais: férias, afastamentos, rescisão (2-1 ... 2-3)
             Case "RESCISAO_AVISOPREVIO_REGISTRO"
                 ' Line 5 turns to Trabalhado when ticked; line 11 is the type Teste_Erro_AVISOPREVIO_REGISTRO

@@ -1,0 +1,64 @@
+Partial Module SR_Gravacao
+
+    '----------------------------------------------------------------------------------------------
+    ' Registros do cadastro dos funcionários pela tela de preferências (Frm400x), para os
+    ' funcionários escolhidos nas linhas 2 e 3.
+    '----------------------------------------------------------------------------------------------
+
+    ''' <summary>
+    ''' 1-2-4-A: a data da aposentadoria da linha 5 (já conferida por Teste_Erro_Aposentadoria) no
+    ''' histórico de cada funcionário escolhido (tabreg 1/245, data1i).
+    ''' </summary>
+    Public Sub Gravacao_Aposentadoria()
+        ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_Aposentadoria"
+
+        If ELselREG = 0 Then
+            Call MSGBOX_ROTINA("2000", "Selecione o(s) Funcionário(s)")
+        Else
+            Call Texto_NumeroTotal(Frm400x.lbl405b.Text)
+            Dim wData As String = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
+            For z9 As Integer = 1 To ELselREG
+                SQLTEXTO = "INSERT INTO tabreg (datagravacao, horagravacao, usuario, registro, folha, op1, op2, data1i, data1f, campotxt24, empresa) VALUES (?,?,?,?,?,1,245,?,'0','APOSENTADORIA',?)"
+                Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", HojeInvertido, Registros_Hora(), AcessoFixo_TabUSU, mselREG(z9), FolhaUSU, wData, Val(Empresa_Codigo))
+                Call Gravacao_LOG(wwTimer3x, mselREG(z9), "Aposentadoria em " & Frm400x.lbl405b.Text)
+            Next
+            If ERRO <> "E" Then Call MSGBOX_ROTINA("0090", "Aposentadoria Registrada:" & Str(ELselREG) & " Funcionário(s)")
+        End If
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>
+    ''' 1-3-5-1: o plano de saúde da linha 6 vinculado, desde o início da folha, ao dependente da
+    ''' linha 5 ou a todos os dependentes ativos dos funcionários escolhidos (tabreg 33: op2 o plano,
+    ''' ref1 o dependente), como o cálculo (Calculo_Plano_Saude) e o cancelamento (1-3-5-2) os leem.
+    ''' </summary>
+    Public Sub Gravacao_PlanoSaude_Dependentes()
+        ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_PlanoSaude_Dependentes"
+
+        Dim wPlano As Integer = Val(Mid(Frm400x.lbl406b.Text, 1, 6))
+        Dim wDependente As Integer = Val(Mid(Frm400x.lbl405b.Text, 1, 6))
+        Dim wQtd As Integer = 0
+
+        If ELselREG = 0 Then
+            Call MSGBOX_ROTINA("2000", "Selecione o(s) Funcionário(s)")
+        ElseIf wPlano = 0 Then
+            Call MSGBOX_ROTINA("2000", "Escolha na Linha 6 o Plano de Saúde")
+        Else
+            For z9 As Integer = 1 To ELselREG
+                Call Leitura_TabDEP(wDependente, mselREG(z9), "nome")
+                For Each wDep As DataRow In xTabDEP.Rows
+                    If Preenche_Campo(wDep, "situacao") = "D" Then Continue For
+                    SQLTEXTO = "INSERT INTO tabreg (datagravacao, horagravacao, usuario, registro, folha, op1, op2, data1i, data1f, ref1, empresa) VALUES (?,?,?,?,?,33,?,?,'0',?,?)"
+                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", HojeInvertido, Registros_Hora(), AcessoFixo_TabUSU, mselREG(z9), FolhaUSU, wPlano, FolhaUSU_DataI, wDep("acesso"), Val(Empresa_Codigo))
+                    Call Gravacao_LOG(wwTimer3x, mselREG(z9), "Plano de Saúde " & Frm400x.lbl406b.Text & " para o Dependente " & RTrim(wDep("nome") & ""))
+                    wQtd += 1
+                Next
+            Next
+            If ERRO <> "E" Then Call MSGBOX_ROTINA("0090", "Plano de Saúde Vinculado:" & Str(wQtd) & " Dependente(s)")
+        End If
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+End Module

@@ -1,0 +1,121 @@
+''' <summary>
+''' Frm400's jobs of menus 1-2-4, 1-3 and 1-4 (behind the start's checks): BRUNO's dependants,
+''' pension and health plans listed and printed, a plan linked to his son, his retirement written.
+''' </summary>
+Public Class CadastroListagensTestes
+    Implements IDisposable
+
+    Private ReadOnly Plano As Integer
+
+    Public Sub New()
+        Call Empresa_para_Cadastro()
+        Gravar("INSERT INTO tabtab (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 22, '1', 'UNIMED TOTAL', '30000')", "tabtab", "folhafix")
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = 22", "tabtab", "folhafix")
+        Plano = CInt(Declara.xTabTab.Rows(0)("acesso"))
+        Gravar("INSERT INTO tabdep (situacao, registro, nome, relacao, datanasc, sexo, descir, descsf) VALUES ('A', 2, 'PEDRO LIMA', 21, '20150101', 'M', 'S', 'S')", "tabdep", "FOLHAnnn")
+        Gravar("INSERT INTO tabdep (situacao, registro, nome, relacao, datanasc, sexo, descir, descsf) VALUES ('A', 2, 'JULIA LIMA', 11, '19960101', 'F', 'N', 'N')", "tabdep", "FOLHAnnn")
+        Call Abrir_Menu_Principal()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Call Fechar_Telas()
+        Declara.ELselREG = 0
+    End Sub
+
+    Private Function Dependente(wNome As String) As Integer
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabdep WHERE nome = ?", "tabdep", "FOLHAnnn", wNome)
+        Return CInt(Declara.xTabDEP.Rows(0)("acesso"))
+    End Function
+
+    Private Function Iniciar(ParamArray wRespostas() As String) As String
+        Using Responder(wRespostas)
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Return Imprimir_em_PDF()
+    End Function
+
+    ' 1-3-4 with line 6 (only the IRRF's): his son, not his wife, with kinship and age.
+    <Fact>
+    Public Sub Dependentes_do_IRRF_listados()
+        Declara.Frm200x.Menu_Cadastro_Dependentes_Lista.PerformClick()
+        Clicar(Declara.Frm400x.chk406)
+        Dim wTexto = Iniciar()
+        Assert.Contains("BRUNO LIMA", wTexto)
+        Assert.Matches("PEDRO LIMA +FILHO.*01/01/2015 +9", wTexto)
+        Assert.DoesNotContain("JULIA LIMA", wTexto)
+        Assert.Contains("Total de Dependentes: 1", wTexto)
+    End Sub
+
+    ' 1-4-7: the pension of 500,00 and its beneficiary; a pension closed before this payroll left out.
+    <Fact>
+    Public Sub Pensionistas_listadas()
+        Gravar("INSERT INTO tabpensao (registro, nome, cpf, datainicial, datafinal, formula, valorfixo, relacionamento) VALUES (2, 'CARLA LIMA', '52998224725', '20240301', '0', '000000', 50000, '04')", "tabpensao", "FOLHAnnn")
+        Gravar("INSERT INTO tabpensao (registro, nome, cpf, datainicial, datafinal, formula, valorfixo, relacionamento) VALUES (1, 'ROSA SOUZA', '11144477735', '20200101', '20231231', '000000', 30000, '03')", "tabpensao", "FOLHAnnn")
+        Declara.Frm200x.Menu_Cadastro_Pensao_Listagem.PerformClick()
+        Dim wTexto = Iniciar()
+        Assert.Matches("CARLA LIMA +52998224725 +01/03/2024 +R\$ 500,00 +04", wTexto)
+        Assert.DoesNotContain("ROSA SOUZA", wTexto)
+        Assert.Contains("Total de Pensões: 1", wTexto)
+    End Sub
+
+    ' 1-3-5-5: the plan discounts the calculation wrote this month (tabreg 1032), his and his son's.
+    <Fact>
+    Public Sub Descontos_dos_planos_listados()
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, ref1, ref2, campotxt16) VALUES (2, 202403, 1032, " & Plano & ", 30000, 0, 'C')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, ref1, ref2, campotxt16) VALUES (2, 202403, 1032, " & Plano & ", 12050, " & Dependente("PEDRO LIMA") & ", 'C')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, ref1, ref2, campotxt16) VALUES (2, 202402, 1032, " & Plano & ", 30000, 0, 'C')", "tabreg", "FOLHAnnn")
+        Declara.Frm200x.Menu_Cadastro_Dependentes_PlanoSaude_Listagem.PerformClick()
+        Dim wTexto = Iniciar()
+        Assert.Matches("03/2024 +UNIMED TOTAL +PEDRO LIMA +120,50", wTexto)
+        Assert.Contains("Total dos Descontos: R$ 420,50", wTexto)
+        Assert.DoesNotContain("ANA SOUZA", wTexto)
+    End Sub
+
+    ' 1-2-4-P-9: his plan, by its acesso, on his line.
+    <Fact>
+    Public Sub Planos_dos_funcionarios_listados()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f) VALUES (2, 32, " & Plano & ", '20240101', '0')", "tabreg", "FOLHAnnn")
+        Declara.Frm200x.Menu_Cadastro_Funcionarios_Mudancas_PlanoSaude_Listagem.PerformClick()
+        Dim wTexto = Iniciar()
+        Assert.Matches("BRUNO LIMA +Plano: UNIMED TOTAL +01/01/2024", wTexto)
+        Assert.Matches("ANA SOUZA +\*+ +NENHUM PLANO", wTexto)
+    End Sub
+
+    ' 1-3-5-1: BRUNO on line 2, his son on line 5, the plan on line 6: the link the calculation reads.
+    <Fact>
+    Public Sub Plano_vinculado_ao_dependente()
+        Declara.Frm200x.Menu_Cadastro_Dependentes_PlanoSaude_Registrar.PerformClick()
+        Um_Funcionario(2)
+        Clicar(Declara.Frm400x.chk405) : Escolher("PEDRO LIMA")
+        Clicar(Declara.Frm400x.chk406) : Escolher("UNIMED TOTAL")
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 33", "tabreg", "FOLHAnnn")
+        Assert.Equal(1, Declara.xTabREG.Rows.Count)
+        Assert.Equal(2, CInt(Declara.xTabREG.Rows(0)("registro")))
+        Assert.Equal(Plano, CInt(Declara.xTabREG.Rows(0)("op2")))
+        Assert.Equal(Dependente("PEDRO LIMA"), CInt(Declara.xTabREG.Rows(0)("ref1")))
+        Assert.Equal("20240301", Declara.xTabREG.Rows(0)("data1i"))
+    End Sub
+
+    ' 1-2-4-A: an invalid date refused, then the date typed written to his history.
+    <Fact>
+    Public Sub Aposentadoria_registrada()
+        Declara.Frm200x.Menu_Cadastro_Funcionarios_Mudancas_Aposentadoria.PerformClick()
+        Um_Funcionario(2)
+        Clicar(Declara.Frm400x.chk405) : Digitar("31022024")
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("1012"))
+        Clicar(Declara.Frm400x.chk405) : Clicar(Declara.Frm400x.chk405) : Digitar("15032024")
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 1 AND op2 = 245", "tabreg", "FOLHAnnn")
+        Assert.Equal(1, Declara.xTabREG.Rows.Count)
+        Assert.Equal(2, CInt(Declara.xTabREG.Rows(0)("registro")))
+        Assert.Equal("20240315", Declara.xTabREG.Rows(0)("data1i"))
+    End Sub
+End Class
