@@ -162,6 +162,8 @@ Partial Public Class Frm400
             ' Only in this Opcao does slot 80 become 1 instead of "*".
             If Opcao = "CAD_FUN_ALT_MULTIPLAS" Then
                 mParaForm(80) = 1
+                ' The schedule chosen comes back to line 38 (FrmList's LINHA= step).
+                ELop += 1 : Opcao1(ELop) = "LINHA=38"
             End If
             LOAD_FrmLIST()
             FrmListx.Show() : FrmListx.Focus()
@@ -179,6 +181,7 @@ Partial Public Class Frm400
             mParaForm(11) = "FUNÇÕES" : mParaForm(20) = "LINHA=37" : mParaForm(41) = "LISTSELE" : mParaForm(80) = "*"
             If Opcao = "CAD_FUN_ALT_MULTIPLAS" Then
                 mParaForm(80) = 1
+                ELop += 1 : Opcao1(ELop) = "LINHA=37"
             End If
             LOAD_FrmLIST()
             FrmListx.Show() : FrmListx.Focus()

@@ -442,6 +442,7 @@ Partial Public Class Frm400
             Case Opcao = "LISTAGEM_PENSIONISTAS" : Call Imprimir_Pensionistas_Listagem()
             Case Opcao = "PLANOSAUDE_LISTA_DESCONTOS" : Call Imprimir_PlanoSaude_Descontos()
             Case Opcao = "CAD_DEP_PLANOSAUDE_REGISTRO" : Call Gravacao_PlanoSaude_Dependentes()
+            Case Opcao = "CAD_FUN_ALT_MULTIPLAS" : Call Gravacao_Multiplas_Mudancas()
             Case Opcao = "CAD_FUN_ALT_APOSENTADORIA"
                 Call Teste_Erro_Aposentadoria(999)
                 If ERRO = "E" Then Call MSGBOX_ROTINA("1012", "Data da Aposentadoria: " & lbl405b.Text) Else Call Gravacao_Aposentadoria()

@@ -51,8 +51,11 @@ Partial Public Class FrmRegSel
                 Call RegSel_FrmFunVT()
 
             Case Opcao = "CAD_FUN_ALT_MULTIPLAS", Opcao = "EPI_RECIBO"
-                ' As escolhas (horário, função ...) ou o recibo seguem na tela de preferências.
+                ' As escolhas (horário, função ...) ou o recibo seguem na tela de preferências, com
+                ' os funcionários escolhidos (que a limpeza da tela zera).
+                Dim wEscolhidos As Short = ELselREG
                 Call Preenche_Frm400()
+                ELselREG = wEscolhidos
                 Call RegSel_Volta_Frm400(True)
 
             Case Mid(Opcao, 1, 17) = "CAD_FUN_ALT_PLANO"

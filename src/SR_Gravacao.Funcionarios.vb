@@ -61,4 +61,39 @@ Partial Module SR_Gravacao
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' 1-2-4-X: a função da linha 37 e o horário da linha 38 (os que foram escolhidos) passam a ser
+    ''' os de cada funcionário escolhido, com o anterior e o novo no histórico, como as mudanças
+    ''' 1-2-4 de um em um (tabreg 1/1 e 1/101: ref1 o anterior, ref2 o novo).
+    ''' </summary>
+    Public Sub Gravacao_Multiplas_Mudancas()
+        ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_Multiplas_Mudancas"
+
+        Dim wMudancas As New List(Of String())
+        If Val(Mid(Frm400x.lbl437b.Text, 1, 6)) > 0 Then wMudancas.Add({"funcao", "1", CStr(Val(Mid(Frm400x.lbl437b.Text, 1, 6))), "Função"})
+        If Val(Mid(Frm400x.lbl438b.Text, 1, 6)) > 0 Then wMudancas.Add({"horario", "101", CStr(Val(Mid(Frm400x.lbl438b.Text, 1, 6))), "Horário"})
+
+        If ELselREG = 0 Then
+            Call MSGBOX_ROTINA("2000", "Selecione o(s) Funcionário(s)")
+        ElseIf wMudancas.Count = 0 Then
+            Call MSGBOX_ROTINA("2000", "Escolha a Nova Função (Linha F) ou o Novo Horário (Linha H)")
+        Else
+            For z9 As Integer = 1 To ELselREG
+                Call Leitura_TABCAD_1REG(mselREG(z9))
+                If ERRO = "E" Then ERRO = "" : Continue For
+                For Each wMudanca As String() In wMudancas
+                    SQLTEXTO = "UPDATE tabcad SET " & wMudanca(0) & " = ?, " & wMudanca(0) & "w = ? WHERE registro = ?"
+                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabcad", "FOLHAnnn", wMudanca(2), wMudanca(2), mselREG(z9))
+                    SQLTEXTO = "INSERT INTO tabreg (datagravacao, horagravacao, usuario, registro, folha, op1, op2, data1i, data1f, ref1, ref2, os, empresa) VALUES (?,?,?,?,?,1,?,?,'0',?,?,?,?)"
+                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", HojeInvertido, Registros_Hora(), AcessoFixo_TabUSU, mselREG(z9), FolhaUSU, Val(wMudanca(1)), FolhaUSU_DataI,
+                                             Val(Preenche_Campo(xRow_CAD, wMudanca(0) & "w")), wMudanca(2), nOS, Val(Empresa_Codigo))
+                    Call Gravacao_LOG(wwTimer3x, mselREG(z9), wMudanca(3) & " de " & Preenche_Campo(xRow_CAD, wMudanca(0) & "w") & " para " & wMudanca(2))
+                Next
+            Next
+            If ERRO <> "E" Then Call MSGBOX_ROTINA("0090", "Mudanças Gravadas:" & Str(ELselREG) & " Funcionário(s)")
+        End If
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

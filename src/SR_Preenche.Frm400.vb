@@ -504,6 +504,10 @@ Partial Module SR_Preenche
             Case "CAD_FUN_ALT_APOSENTADORIA"
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Data da Aposentadoria", "")
+            Case "CAD_FUN_ALT_MULTIPLAS"
+                P400_Padrao(False, True, False)
+                P400_Linha(437, "Função", "")
+                P400_Linha(438, "Horário", "")
 
             '----- Eventuais: férias, afastamentos, rescisão (2-1 ... 2-3)
             Case "RESCISAO_AVISOPREVIO_REGISTRO"

@@ -118,4 +118,30 @@ Public Class CadastroListagensTestes
         Assert.Equal(2, CInt(Declara.xTabREG.Rows(0)("registro")))
         Assert.Equal("20240315", Declara.xTabREG.Rows(0)("data1i"))
     End Sub
+
+    ' 1-2-4-X: both employees ticked keep their selection on Frm400; the function and schedule
+    ' chosen written to each, the previous ones in the history.
+    <Fact>
+    Public Sub Multiplas_mudancas_gravadas()
+        Declara.Frm200x.Menu_Cadastro_Funcionarios_Multiplas_Mudancas.PerformClick()
+        With Declara.FrmRegSelx
+            For i = 0 To .ListRegs.Items.Count - 1
+                .ListRegs.SetItemChecked(i, True)
+            Next
+            .cmdSelecao.PerformClick()
+        End With
+        Assert.Equal("2 Funcionário(s) Selecionado(s)", Declara.Frm400x.lbl403b.Text)
+        Clicar(Declara.Frm400x.chk437) : Escolher("PADEIRO")
+        Clicar(Declara.Frm400x.chk438) : Escolher("09:00")
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        For Each wReg In {1, 2}
+            Assert.Equal(2, CInt(Cadastro(wReg)("funcaow")))
+            Assert.Equal(2, CInt(Cadastro(wReg)("horariow")))
+        Next
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 1 AND op2 = 1 AND registro = 1", "tabreg", "FOLHAnnn")
+        Assert.Equal(1, CInt(Declara.xTabREG.Rows(0)("ref1")))
+        Assert.Equal(2, CInt(Declara.xTabREG.Rows(0)("ref2")))
+    End Sub
 End Class
