@@ -877,6 +877,10 @@ SAI_Rotina:
             Case "CI"
                 For Each wItem As String In wItens : n += 1 : mselCI(n) = Mid(wItem, 1, 6) : Next
                 ELselCI = n
+            Case "DEPENDENTES"
+                ' Cadastro (i21): the dependants of line 5 of 1-3-5-1 (acesso in columns 1-6).
+                For Each wItem As String In wItens : n += 1 : mselDEP(n) = wItem : Next
+                ELselDEP = n
         End Select
     End Sub
 

@@ -29,16 +29,21 @@ Partial Module SR_Gravacao
     End Sub
 
     ''' <summary>
-    ''' 1-3-5-1: o plano de saúde da linha 6 vinculado, desde o início da folha, ao dependente da
-    ''' linha 5 ou a todos os dependentes ativos dos funcionários escolhidos (tabreg 33: op2 o plano,
-    ''' ref1 o dependente), como o cálculo (Calculo_Plano_Saude) e o cancelamento (1-3-5-2) os leem.
+    ''' 1-3-5-1: o plano de saúde da linha 6 vinculado, desde o início da folha, aos dependentes
+    ''' escolhidos na linha 5 (mselDEP) ou a todos os dependentes ativos dos funcionários escolhidos
+    ''' (tabreg 33: op2 o plano, ref1 o dependente), como o cálculo (Calculo_Plano_Saude) e o
+    ''' cancelamento (1-3-5-2) os leem.
     ''' </summary>
     Public Sub Gravacao_PlanoSaude_Dependentes()
         ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_PlanoSaude_Dependentes"
 
         Dim wPlano As Integer = Val(Mid(Frm400x.lbl406b.Text, 1, 6))
-        Dim wDependente As Integer = Val(Mid(Frm400x.lbl405b.Text, 1, 6))
+        Dim wEscolhidos As New List(Of Integer)
         Dim wQtd As Integer = 0
+
+        If Mid(Frm400x.lbl405b.Text, 1, 2) <> "**" Then
+            For z9 As Integer = 1 To ELselDEP : wEscolhidos.Add(Val(Mid(mselDEP(z9), 1, 6))) : Next
+        End If
 
         If ELselREG = 0 Then
             Call MSGBOX_ROTINA("2000", "Selecione o(s) Funcionário(s)")
@@ -46,9 +51,10 @@ Partial Module SR_Gravacao
             Call MSGBOX_ROTINA("2000", "Escolha na Linha 6 o Plano de Saúde")
         Else
             For z9 As Integer = 1 To ELselREG
-                Call Leitura_TabDEP(wDependente, mselREG(z9), "nome")
+                Call Leitura_TabDEP(0, mselREG(z9), "nome")
                 For Each wDep As DataRow In xTabDEP.Rows
                     If Preenche_Campo(wDep, "situacao") = "D" Then Continue For
+                    If wEscolhidos.Count > 0 And Not wEscolhidos.Contains(Val(wDep("acesso") & "")) Then Continue For
                     SQLTEXTO = "INSERT INTO tabreg (datagravacao, horagravacao, usuario, registro, folha, op1, op2, data1i, data1f, ref1, empresa) VALUES (?,?,?,?,?,33,?,?,'0',?,?)"
                     Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", HojeInvertido, Registros_Hora(), AcessoFixo_TabUSU, mselREG(z9), FolhaUSU, wPlano, FolhaUSU_DataI, wDep("acesso"), Val(Empresa_Codigo))
                     Call Gravacao_LOG(wwTimer3x, mselREG(z9), "Plano de Saúde " & Frm400x.lbl406b.Text & " para o Dependente " & RTrim(wDep("nome") & ""))
