@@ -51,8 +51,11 @@ Partial Public Class FrmRegSel
                 Call RegSel_FrmFunVT()
 
             Case Opcao = "CAD_FUN_ALT_MULTIPLAS"
-                ' As escolhas (horário, função ...) seguem na tela de preferências.
+                ' As escolhas (horário, função ...) seguem na tela de preferências, com
+                ' os funcionários escolhidos (que a limpeza da tela zera).
+                Dim wEscolhidos As Short = ELselREG
                 Call Preenche_Frm400()
+                ELselREG = wEscolhidos
                 Call RegSel_Volta_Frm400(True)
 
             Case Opcao = "EPI_RECIBO"
