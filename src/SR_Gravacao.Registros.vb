@@ -48,7 +48,7 @@ Partial Module SR_Gravacao
         If FrmFolhax.chkTipo1.Checked = True Then wTipo = "1"
         If FrmFolhax.chkTipoA.Checked = True Then wTipo = "A"
 
-        SQLTEXTO = "INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao, calculo_qtd, lacre_numero, lacre_data, lacre_hora, autenticacao) VALUES (?,?,1,'A',0,0,'0','0','0')"
+        SQLTEXTO = "INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao, calculo_qtd, lacre_numero, lacre_data, lacre_hora, autenticacao) VALUES (?,?,1,'X',0,0,'0','0','0')"
         Gravacao_BANCODADOS(SQLTEXTO, "tabfolhas", "FOLHAnnn", wFolha, wTipo)
 
         If ERRO <> "E" Then
@@ -76,15 +76,15 @@ Partial Module SR_Gravacao
     End Sub
 
     '----------------------------------------------------------------------------------------------
-    ' Reabertura da folha calculada (volta a Aberta) e da folha fechada (tira o lacre e volta a
-    ' Aberta, para ser recalculada).
+    ' Reabertura da folha calculada (volta a Aberta Total, "X", a marca que o cálculo 5-2 aceita) e
+    ' da folha fechada (tira o lacre e volta a Aberta, para ser recalculada).
     '----------------------------------------------------------------------------------------------
     Public Sub Gravacao_TabFolha_Calculo_Reabre()
         ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_TabFolha_Calculo_Reabre"
 
-        SQLTEXTO = "UPDATE tabfolhas SET situacao = 'A' WHERE acesso = ?"
+        SQLTEXTO = "UPDATE tabfolhas SET situacao = 'X' WHERE acesso = ?"
         Gravacao_BANCODADOS(SQLTEXTO, "tabfolhas", "FOLHAnnn", CLng(xRow_Folha("acesso")))
-        If ERRO <> "E" Then FolhaUSU_Situacao = "A"
+        If ERRO <> "E" Then FolhaUSU_Situacao = "X"
 
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
@@ -92,9 +92,9 @@ Partial Module SR_Gravacao
     Public Sub Gravacao_TabFolha_Lacrada_Reabre()
         ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_TabFolha_Lacrada_Reabre"
 
-        SQLTEXTO = "UPDATE tabfolhas SET situacao = 'A', lacre_numero = 0, lacre_data = '0', lacre_hora = '0', autenticacao = '0' WHERE acesso = ?"
+        SQLTEXTO = "UPDATE tabfolhas SET situacao = 'X', lacre_numero = 0, lacre_data = '0', lacre_hora = '0', autenticacao = '0' WHERE acesso = ?"
         Gravacao_BANCODADOS(SQLTEXTO, "tabfolhas", "FOLHAnnn", CLng(xRow_Folha("acesso")))
-        If ERRO <> "E" Then FolhaUSU_Situacao = "A"
+        If ERRO <> "E" Then FolhaUSU_Situacao = "X"
 
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
@@ -603,7 +603,7 @@ Partial Module SR_Gravacao
     ' CAGED (registros A, B e C de 240 posições) da folha aberta, um arquivo para as empresas
     ' escolhidas: a 1a empresa cria o arquivo e o registro A, cada empresa grava o seu B e um C por
     ' admissão ou desligamento do mês; a última reescreve o A com os totais.  Frm400: 406 = qtd
-    ' no dia 1 (ou calculada), 407 = pasta, 408 = data.
+    ' no dia 1 (ou calculada), 407 = pasta, 408 = data, 409 = listagem para conferência.
     '----------------------------------------------------------------------------------------------
     Private wCAGED_Arquivo As String = ""
     Private wCAGED_Seq As Integer
@@ -623,7 +623,7 @@ Partial Module SR_Gravacao
         Dim wT As String = ""
         If Not (wValor Is Nothing OrElse IsDBNull(wValor)) Then wT = CStr(wValor)
         Texto_NumeroTotal(wT)
-        wT = Replace(CampoNumero, "-", "")
+        wT = Replace(CampoNumero, "-", "") & ""
         If Len(wT) > wTamanho Then wT = Right(wT, wTamanho)
         Return wT.PadLeft(wTamanho, "0"c)
     End Function
@@ -755,6 +755,8 @@ Partial Module SR_Gravacao
                 Caged_RegC.Final = vbCrLf
                 FilePut(31, Caged_RegC, wSeqRegistro) : wSeqRegistro += 1
 
+                ' Line 9: the listing for checking, when asked.
+                If Mid(Frm400x.lbl409b.Text, 1, 3) <> "SIM" Then Continue For
                 Nova_Linha()
                 ZeroAntes(xRow_CAD("registro"), 6)
                 mLinhas(ELmLinhas) = "Empresa " & Empresa_Codigo & "  " & CampoZero & " - " & Mid(RTrim(xRow_CAD("nome")) & Space(40), 1, 40) & IIf(wVez = 1, "  ADMISSÃO    ", "  DESLIGAMENTO ") & Caged_RegC.DataAdmissao & "  Tipo " & wTipoMov
@@ -764,8 +766,12 @@ Partial Module SR_Gravacao
         If wUltima Then
             CAGED_RegistroA()
             FileClose(31)
-            Nova_Linha()
-            mLinhas(ELmLinhas) = "Arquivo CAGED gravado: " & wCAGED_Arquivo & "   Empresas:" & Str(wCAGED_Empresas) & "   Movimentações:" & Str(wCAGED_Mov)
+            If Mid(Frm400x.lbl409b.Text, 1, 3) = "SIM" Then
+                Nova_Linha()
+                mLinhas(ELmLinhas) = "Arquivo CAGED gravado: " & wCAGED_Arquivo & "   Empresas:" & Str(wCAGED_Empresas) & "   Movimentações:" & Str(wCAGED_Mov)
+            Else
+                MSGBOX_ROTINA("0091", wCAGED_Arquivo)
+            End If
             Gravacao_LOG(wwTimer3x, 0, "CAGED " & wComp & " gravado em " & wCAGED_Arquivo)
         Else
             FileClose(31)

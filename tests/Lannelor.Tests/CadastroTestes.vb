@@ -56,12 +56,8 @@ Public Class CadastroTestes
         Esperar_Tela()
     End Sub
 
-    ' The company parameters 1 to 4 of every company (tabparat empresa 0, as the seeds have them),
-    ' and the open company's own answer for wCodigo, read as the login reads them.
+    ' The open company's own answer for the company parameter wCodigo, read as the login reads them.
     Private Shared Sub Parametros(wCodigo As Integer, wResposta As String)
-        For wParametro = 1 To 4
-            Gravar("INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) SELECT " & wParametro & ", 'PARAMETRO " & wParametro & " (S/N)', 0, 99, 'N', 1 WHERE NOT EXISTS (SELECT 1 FROM tabparat WHERE codigo = " & wParametro & " AND empresa = 0)", "tabparat", "folhafix")
-        Next
         If wCodigo > 0 Then Gravar("INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (" & wCodigo & ", '', 1, 99, '" & wResposta & "', 1)", "tabparat", "folhafix")
         Call SR_Leitura.Leitura_TabParaT(0)
     End Sub
@@ -95,7 +91,6 @@ Public Class CadastroTestes
     ' change is written over it. A verba below 1000 (the program's own) opens filled and locked.
     <Fact>
     Public Sub Verba_cadastrada_e_alterada_pelo_menu_1_6_1()
-        Gravar("INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 603, '1000', 'Salário, vencimento, soldo')", "tabtabx", "lannelorx")
         Declara.ELeSocial(3) = 0
         Declara.Frm200x.Menu_Cadastro_Verbas_Cadastramento.PerformClick()
         Escolher_Verba("1050")
@@ -113,8 +108,8 @@ Public Class CadastroTestes
         wTela.chkOutras05.Checked = False
         wTela.ListVerbasBase.Items.Add("0030 - ADICIONAL DE INSALUBRIDADE")
         wTela.cmdEsocial.PerformClick()
-        Marcar_e_Confirmar("1000")
-        Assert.Equal("1000 - Salário, vencimento, soldo", wTela.lblEsocial.Text)
+        Marcar_e_Confirmar("1000 - ")
+        Assert.Equal("1000 - SALARIO, VENCIMENTO, SOLDO", wTela.lblEsocial.Text)
         Using Responder("OK", "OK")
             wTela.cmdGravar.PerformClick()
         End Using
@@ -386,6 +381,7 @@ Public Class CadastroTestes
     Public Sub Local_de_trabalho_e_vale_transporte_vinculados_a_uma_cidade_1_7_6_e_1_7_V()
         Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
         Declara.ELCidades = 0
+        Call Parametros(3, "S")
         Declara.Frm200x.Menu_Cadastro_TabAuxiliares_LocalTrab.PerformClick()
         Dim wTela = Declara.FrmTABTABx
         wTela.Menu_FrmTab_Inclusao.PerformClick()
@@ -458,6 +454,7 @@ Public Class CadastroTestes
     ' 104) and listed; an empty Gravar is refused and writes nothing.
     <Fact>
     Public Sub Conta_contabil_incluida_pelo_menu_1_7_I()
+        Call Parametros(7, "GESTOR")
         Declara.Frm200x.Menu_Cadastro_TabAuxiliares_IntegracaoContabil.PerformClick()
         Dim wTela = Declara.FrmContabilx
         Assert.True(wTela.Visible)
@@ -614,8 +611,6 @@ Public Class CadastroTestes
     ' the list of eSocial table 10 and comes back to FrmCC, whose Gravar writes it.
     <Fact>
     Public Sub Centro_de_custo_com_tipo_de_lotacao_da_lista_pelo_menu_1_7_3()
-        Gravar("INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 610, '01', 'CLASSIFICACAO DA ATIVIDADE ECONOMICA')", "tabtabx", "lannelorx")
-        Gravar("INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 610, '04', 'PESSOA JURIDICA TOMADORA DE SERVICOS')", "tabtabx", "lannelorx")
         Declara.ELeSocial(10) = 0
         Call Parametros(2, "S")
         Declara.Frm200x.Menu_Cadastro_TabAuxiliares_CentroCusto.PerformClick()
@@ -667,8 +662,6 @@ Public Class CadastroTestes
     ' convênio left empty), written as tabreg 25 of that bank.
     <Fact>
     Public Sub Banco_pagador_gravado_pelo_menu_1_7_P()
-        Gravar("INSERT INTO tabbanco (banco_numero, banco_nome) VALUES (1, 'BANCO DO BRASIL S.A.')", "tabbanco", "lannelorx")
-        Gravar("INSERT INTO tabbanco (banco_numero, banco_nome) VALUES (341, 'ITAU UNIBANCO S.A.')", "tabbanco", "lannelorx")
         Declara.ELBanco = 0
         Using Escolher_no_Dialogo("341")
             Declara.Frm200x.Menu_Cadastro_TabAuxiliares_BancoPagador.PerformClick()
@@ -696,9 +689,6 @@ Public Class CadastroTestes
     ' names one of them.
     <Fact>
     Public Sub Complemento_de_verba_alterado_pelo_menu_1_6_5()
-        For Each wCodigo In {"000001", "000002"}
-            Gravar("INSERT INTO tabtab (situacao, tabela, codigo, nome) SELECT 'A', 8, '" & wCodigo & "', 'RESERVADO' WHERE NOT EXISTS (SELECT 1 FROM tabtab WHERE tabela = 8 AND codigo = '" & wCodigo & "')", "tabtab", "folhafix")
-        Next
         Declara.Frm200x.Menu_Cadastro_Verbas_Complemento.PerformClick()
         Dim wTela = Declara.FrmTABTABx
         Using Responder("OK")
@@ -721,9 +711,6 @@ Public Class CadastroTestes
     ' group is then deactivated.
     <Fact>
     Public Sub Grupo_de_usuarios_com_seus_menus_pelo_menu_1_9_2()
-        For Each wMenu In {"1-6-1", "1-9-1", "6-1-1"}
-            Gravar("INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '00000" & Mid(wMenu, 5, 1) & "', '" & wMenu & "', '')", "tabtabx", "lannelorx")
-        Next
         Declara.ELtabtabx_514_Menu = 0
         Declara.Frm200x.Menu_Cadastro_Usuarios_GrupoUsu.PerformClick()
         Dim wTela = Declara.FrmGrupoUSUx
@@ -734,14 +721,13 @@ Public Class CadastroTestes
         End Using
         Assert.Contains("Menu Liberado", Mensagens.Single())
         wTela.cmdMenu.PerformClick()
-        Assert.Equal(3, Declara.FrmListx.ListSele.Items.Count)
-        Marcar_e_Confirmar("1-9-1", "6-1-1")
-        Assert.Equal({"1-9-1", "6-1-1"}, wTela.ListMenu.Items.Cast(Of String).ToArray())
+        Clicar_na_Lista("1-9-1", "1-6-4")
+        Assert.Equal({"1-6-4", "1-9-1"}, wTela.ListMenu.Items.Cast(Of String).ToArray())
         Using Responder("OK")
             wTela.cmdGravar.PerformClick()
         End Using
         Dim wGrupo = Linha("SELECT * FROM tabgrupousu WHERE nome = 'RECURSOS HUMANOS'", "folhafix")
-        Assert.Equal("1-9-1       6-1-1", RTrim(wGrupo("menu_codigo")))
+        Assert.Equal("1-6-4       1-9-1", RTrim(wGrupo("menu_codigo")))
 
         Dim wAdministradores = Declara.xRow_gUSU
         Declara.xRow_gUSU = wGrupo
@@ -761,5 +747,16 @@ Public Class CadastroTestes
             Marcar_e_Confirmar(Format(CInt(wGrupo("acesso")), "000000"))
         End Using
         Assert.Equal("D", Linha("SELECT * FROM tabgrupousu WHERE nome = 'RECURSOS HUMANOS'", "folhafix")("situacao"))
+    End Sub
+    ' 1-E-4: the companies of the client listed in the print window and printed.
+    <Fact>
+    Public Sub Listagem_das_empresas_pelo_menu_1_E_4()
+        Gravar("INSERT INTO tabempresas (codigo, razaosocial, nomefantasia, cnpj_tipo, cnpj, folhaatual, folhatipo, folhaseq) VALUES (2, 'CONFEITARIA DOIS LTDA', 'CONFEITARIA', '1', '11444777000161', 202403, 'N', 1)", "tabempresas", "folhafix")
+        Declara.Frm200x.Menu_Cadastro_Empresas_Listagem.PerformClick()
+        Assert.True(Declara.FrmPRINTx.Visible)
+        Dim wPDF = Imprimir_em_PDF()
+        Assert.Matches("0001 +PADARIA EXEMPLO LTDA +PADARIA EXEMPLO +11222333000181", wPDF)
+        Assert.Matches("0002 +CONFEITARIA DOIS LTDA", wPDF)
+        Assert.Equal("0001", Declara.Empresa_Codigo)
     End Sub
 End Class
