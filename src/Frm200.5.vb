@@ -45,7 +45,6 @@ Partial Public Class Frm200
         Timer3x = 1 : wwTimer3x = "1-2-4-5"
         GrupoUsuario_Menu_Liberado() : If ERRO = "E" Then Exit Sub
         Preenche_Help_MENU()
-        SHOW_FrmFUN1()
         FrmFun5x.Text = "Lannelor:  Mudança de INSALUBRIDADE de Funcionários"
         FrmFun5x.lblListREG.Text = "Funcionários para Mudança de Insalubridade"
         FrmFun5x.lblData1.Visible = True
@@ -309,7 +308,22 @@ Partial Public Class Frm200
     End Sub
 
     Private Sub cmdEmpresas_Click1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEmpresas.Click
-
+        ' "Outra Empresa": the client's companies in FrmList; the one chosen opens (Load_Outra_Empresa).
+        mParaForm(1) = "CENTRO"
+        mParaForm(2) = "*"
+        mParaForm(3) = "120"
+        mParaForm(4) = "300"
+        mParaForm(11) = "Lannelor - Outra Empresa"
+        mParaForm(12) = "Escolha a Empresa"
+        mParaForm(20) = "EMPRESAS"
+        mParaForm(41) = "LISTSELE"
+        mParaForm(80) = "1"
+        mParaForm(82) = "0"
+        mParaForm(83) = "0"
+        ELop = ELop + 1 : Opcao1(ELop) = "OUTRA_EMPRESA"
+        Call LOAD_FrmLIST()
+        FrmListx.Show()
+        FrmListx.Focus()
     End Sub
 
     ''' <summary>

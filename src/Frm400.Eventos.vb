@@ -186,6 +186,8 @@ Partial Public Class Frm400
         If Opcao = "RESCISAO_GRRF" And nLinha = 410 Then wPasso = "RESCISAO_GRRF_LOCAL_GRAVA"
         If Mid(Opcao, 1, 26) = "RESCISAO_SEGURO_DESEMPREGO" And nLinha = 412 Then wPasso = "SD_WEB_LOCAL_GRAVA"
         If Opcao = "ROTINA_ANUAL_RAIS" And nLinha = 417 Then wPasso = "FRM400_RAIS_VERBA106"
+        ' 3-I-3: the columns of the quantity field, as FrmTexto's MOV_IMP_LAYOUT step reads them.
+        If Opcao = "MOV_IMP_LAYOUT" And nLinha = 410 Then wPasso = "MOV_IMP_LAYOUT_QTD"
         ' Relatórios (menu 6): the verbas and totals of the n Verbas listing are typed.
         If Opcao = "RELATO_nVERBAS" And (nLinha = 410 Or nLinha = 412) Then wPasso = "LINHA=" & CStr(nLinha - 400)
 
@@ -278,6 +280,9 @@ Partial Public Class Frm400
 
         Select Case True
 
+            '----- Relatórios (menu 6): the terminal's pay slips are a file, ahead of the pay slips below
+            Case Opcao = "RELATO_CONTRACHEQUE_TERMINAL" : Call Gravacao_ContraCheque_Terminal()
+
             '----- Folha, contracheques, listagens e gravações que rodam empresa por empresa
             Case Mid(Opcao, 1, 19) = "RELATO_CONTRACHEQUE", Mid(Opcao, 1, 5) = "CAGED",
                  Opcao = "CALC_ADIANTA_CALCULAR", Opcao = "CALC_ADIANTA_RECIBO", Opcao = "FERIAS_RELATO_LISTA",
@@ -329,11 +334,13 @@ Partial Public Class Frm400
             Case Opcao = "GRAVA_BEM" : Call Gravacao_BEM_Covid19()
             Case Opcao = "FGTS_SEFIP" : Call Gravacao_SEFIP()
             Case Opcao = "NIS_CAIXA" : Call Gravacao_NIS_Caixa()
-            Case Opcao = "DESFAZER" : Call Gravacao_TABREG_DESFAZER()
+            Case Opcao = "DESFAZER" : Call Gravacao_TABREG_DESFAZER_Lista()
             Case Opcao = "EVENTOS_TRANSFERENCIA"
                 Call Teste_Erro_Frm400_EVENTOS_TRANSFERENCIA(999)
                 If ERRO <> "E" Then Call Gravacao_Transferencia_Funcionario_Entre_Empresas()
-            Case Opcao = "MOV_DISSIDIO_DIF" : Call Gravacao_TabMOV_Dissidio_Diferenca()
+            Case Opcao = "MOV_DISSIDIO_DIF"
+                Call Teste_Erro_Frm400_MOV_DISSIDIO_DIF(999)
+                If ERRO <> "E" Then Call Gravacao_TabMOV_Dissidio_Diferenca()
             Case Opcao = "EVENTOS_SALARIOS_GRUPO"
                 Call Teste_Erro_Frm400_EVENTOS_SALARIOS_GRUPO(999)
                 If ERRO <> "E" Then Call Gravacao_Salarios_CBO()
@@ -366,6 +373,21 @@ Partial Public Class Frm400
 
             '----- Eventuais: férias, afastamentos, rescisão (2-1 ... 2-3)
             Case Opcao = "RESCISAO_AVISOPREVIO_REGISTRO" : Call Gravacao_AvisoPrevio_Registro()
+            Case Opcao = "RESCISAO_IMPRIMIR" : Call Imprimir_Rescisoes()
+
+            '----- Conexões (7) e Diversos (9)
+            Case Opcao = "BANCO_CREDITO" : Call Gravacao_BANCO_Credito()
+            Case Opcao = "GRAVACAO_SODEXO"
+                Call Teste_Erro_Frm400_SODEXO(999)
+                If ERRO <> "E" Then Call Gravacao_SODEXO()
+            Case Opcao = "GRAVACAO_GESTORFIN" : Call Gravacao_GestorFin()
+            Case Opcao = "SUPORTE"
+                If RTrim(lbl407b.Text) = "" Then
+                    Call MSGBOX_ROTINA("2000", "Escreva na Linha 7 o Problema ou a Dúvida")
+                Else
+                    Call eMail_Suporte(lbl407b.Text)
+                    If ERRO <> "E" Then Call MSGBOX_ROTINA("0090", "Mensagem enviada para o SUPORTE")
+                End If
 
             '----- eSocial
             Case Opcao = "EVENTOS_ESOCIAL_NAO_PERIODICOS", Opcao = "EVENTOS_ESOCIAL_NAO_PERIODICOS_1005", Opcao = "EVENTOS_ESOCIAL_EMPRESA_ALTERAR"
@@ -376,7 +398,14 @@ Partial Public Class Frm400
             Case Opcao = "EVENTOS_ESOCIAL_PERIODICOS_S1200" : Call Gravacao_eSocial_XML_Periodicos(1200, "")
             Case Opcao = "EVENTOS_ESOCIAL_PERIODICOS_S1200_CI" : Call Gravacao_eSocial_XML_Periodicos(1200, "C")
             Case Opcao = "EVENTOS_ESOCIAL_PERIODICOS_S1210" : Call Gravacao_eSocial_XML_Periodicos(1210, "")
-            Case Opcao = "ESOCIAL_INCLUSAO_MANUAL_REMESSA", Opcao = "ESOCIAL_EXCLUSAO_MANUAL_REMESSA" : Call Gravacao_eSocial_Remessa_Manual()
+            Case Opcao = "ESOCIAL_REMESSA_S3000_EXCLUSAO" : Call Gravacao_eSocial_XML_Exclusao()
+            Case Opcao = "ESOCIAL_RECIBO_MANUAL" : Call Gravacao_eSocial_Recibo_Manual()
+            Case Opcao = "ESOCIAL_RECUPERAR_RECIBO" : Call Gravacao_eSocial_Recuperar_Recibos()
+            Case Opcao = "ESOCIAL_LOCALIZAR_XML" : Call Imprimir_eSocial_Localiza_XML()
+            Case Opcao = "ESOCIAL_REGISTROS_REMESSAS_1LAYOUT" : Call Imprimir_eSocial_Remessas_1Layout()
+            Case Opcao = "ESOCIAL_CONFERENCIA" : Call Imprimir_eSocial_Conferencia()
+            Case Opcao = "ESOCIAL_INCLUSAO_MANUAL_REMESSA" : Call Gravacao_eSocial_Remessa_Manual()
+            Case Opcao = "ESOCIAL_EXCLUSAO_MANUAL_REMESSA" : Call Gravacao_eSocial_Remessa_Manual_Exclusao()
 
             '----- Movimento, Mov Fixo e Cálculo (3, 4 e 5)
             Case Opcao = "MOV_FIXO_INTERROMPER" : Call EvitaDUP_MovFixo_Interromper()
@@ -384,9 +413,29 @@ Partial Public Class Frm400
             Case Opcao = "CALC_ADIANTA_LISTA" : Call Imprimir_Adiantamento_Listagem()
             Case Opcao = "CALCULO_VISUALIZA" : Call EvitaDUP_Calculo_Visualiza()
             Case Opcao = "CAD_OUTRASFONTES_LISTAGEM" : Call Imprimir_OutrasFontes_Listagem()
+            Case Opcao = "NF_TOMADOR_LISTAGEM" : Call Imprimir_NF_Tomador_Listagem()
+            Case Opcao = "MOV_IMP_LAYOUT" : Call Gravacao_TabREG_Layout_Importacao()
 
             '----- Relatórios (menu 6): the report routines of SR_Imprimir.25 to 27
             Case Opcao = "RELATO_DARF_PIS", Opcao = "RELATO_DARF_SALARIO" : Call Imprimir_Relato_DARF()
+            Case Opcao = "RELATO_GERENCIAL_MAPA_CUSTO" : Call Imprimir_Relato_Mapa_Custo()
+            Case Opcao = "RELATO_PROVISAO_FERIAS", Opcao = "RELATO_PROVISAO_13SAL" : Call Imprimir_Relato_Provisao()
+            Case Opcao = "RELATO_RESUMO_ANUAL" : Call Imprimir_Relato_Resumo_Anual()
+            Case Opcao = "RELATO_CONTACORRENTE_EXTRATO" : Call Imprimir_Relato_ContaCorrente_Extrato()
+            Case Opcao = "RELATO_RECIBO_PENSAO" : Call Imprimir_Relato_Recibo_Pensao()
+            Case Opcao = "LISTAGEM_FUNCIONARIOS_ENDERECOS" : Call Imprimir_Relato_Funcionarios_Enderecos()
+            Case Opcao = "LISTAGEM_FUNCIONARIOS_VT" : Call Imprimir_Relato_Funcionarios_VT()
+            Case Opcao = "LISTAGEM_INS_PER_RISCO" : Call Imprimir_Relato_Ins_Per_Risco()
+            Case Opcao = "LISTAGEM_EVENTUAIS_ADMITIDOS", Opcao = "LISTAGEM_EVENTUAIS_DEMITIDOS", Opcao = "LISTAGEM_EVENTUAIS_TRANSFERIDOS",
+                 Opcao = "LISTAGEM_EVENTUAIS_ADMITIDOS_DEMITIDOS_FERIAS" : Call Imprimir_Relato_Eventuais()
+            Case Opcao = "LISTAGEM_EVENTUAIS_MOVIMENTACAO", Opcao = "LISTAGEM_EVENTUAIS_MOVIMENTACAO_FILIAL_CC_LT" : Call Imprimir_Relato_Movimentacao()
+            Case Opcao = "RELATO_CONTRATO_EXPERIENCIA" : Call Imprimir_Relato_Contratos_Experiencia()
+            Case Opcao = "RELATO_LOG" : Call Imprimir_Relato_LOG()
+            Case Opcao = "RELATO_FORMULARIO_NIS", Opcao = "RELATO_FORMULARIO_DEPENDENTES_IRRF", Opcao = "RELATO_FORMULARIO_SALARIOFAMILIA",
+                 Opcao = "RELATO_FORMULARIO_VALETRANSPORTE" : Call Imprimir_Relato_Formularios()
+            Case Opcao = "RELATO_FORMULARIO_FICHAAPONTAMENTO" : Call Imprimir_Relato_Ficha_Apontamento()
+            Case Opcao = "RELATO_FORMULARIO_ETIQUETA_CTPS_SALARIO" : Call Imprimir_Etiqueta_CTPS_Salario()
+            Case Opcao = "RELATO_FICHAREGISTRO" : Call Imprimir_Relato_FichaRegistro()
 
             Case Else
                 ' The jobs of this option have no routine in this version (see the notice).

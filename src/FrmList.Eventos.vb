@@ -132,6 +132,23 @@ Partial Public Class FrmList
                 Call Lista_Fim("Suspensão(ões)/Redução(ões) INTERROMPIDA(S): " & Str(wItens.Count))
                 GoTo SAI_Rotina
 
+            Case "DIVERSOS_LIMPEZA_FOLHA"
+                FrmListx.Hide()
+                Call Gravacao_Limpeza_Folha(RTrim(Mid(wItens(0), 1, 7)))
+                Call Load_Frm200()
+                GoTo SAI_Rotina
+
+            Case "DESFAZER_SALARIO"
+                ' 9-4: the salary change marked is undone, its previous salary (ref1) back in tabcad.
+                nTabREG = 0
+                Call ACCESS_DATASET("SELECT * FROM tabreg WHERE acesso = ?", "tabreg", "FOLHAnnn", Lista_Chave(wItens(0)))
+                wwsNew(100) = CStr(CLng(Val(xTabREG.Rows(0)("ref1") & "")))
+                ListSele.SelectedIndex = ListSele.Items.IndexOf(wItens(0))
+                Call Gravacao_TABREG_DESFAZER()
+                Opcao = "DESFAZER"
+                Call Lista_Fim("Alteração de Salário DESFEITA")
+                GoTo SAI_Rotina
+
             Case "MOV_FIXO_INTERROMPER_CANCELAR"
                 For Each wItem As String In wItens
                     SQLTEXTO = "UPDATE tabfix SET folhaparada = 0 WHERE acesso = ?"
@@ -152,6 +169,11 @@ Partial Public Class FrmList
                 FrmListx.Hide()
                 FrmOutrasFontesx.Show()
                 FrmOutrasFontesx.Focus()
+                GoTo SAI_Rotina
+
+            Case "NF_TOMADOR"
+                FrmListx.Hide()
+                Call Preenche_FrmFun5_NF_Tomador(wItens(0))
                 GoTo SAI_Rotina
 
             Case "MOV_FIXO_INTERROMPER"
@@ -175,6 +197,15 @@ Partial Public Class FrmList
                 Call Lista_Fim("Registro(s) EXCLUÍDO(S) da Lista de Espera: " & Str(wItens.Count))
                 GoTo SAI_Rotina
 
+            '----- eSocial
+            Case "LAYOUT_PRE_SELECIONADO"
+                ' The layout the panel's manual remittances start with (Frm300's label).
+                FrmListx.Hide()
+                Frm300x.lblLayout_Pre_Selecionado.Text = RTrim(Mid(wItens(0), 1, 200))
+                Frm300x.lblLayout_Pre_Selecionado.Visible = True
+                Frm300x.Show()
+                GoTo SAI_Rotina
+
             Case "CAD_FOLHA_NOVOMES"
                 ' The month of the new payroll (MM/AAAA): FrmFolha takes it with its tables, and
                 ' EvitaDUP_Todas_Empresas creates it in the open company, then the main menu.
@@ -182,6 +213,22 @@ Partial Public Class FrmList
                 FrmListx.Hide()
                 ELEmpresas = 0
                 Call EvitaDUP_Todas_Empresas()
+                GoTo SAI_Rotina
+
+            ' ----- Folha em uso (i20): 1-1-3 neste computador, 1-1-4 em todos
+            Case "FOLHA_TEMPO", "FOLHA_ATIVA"
+                ' The payroll chosen (its key at column 201) becomes the one in use, and the main
+                ' menu shows it.
+                Acesso_TabFolha = Lista_Chave(wItens(0))
+                Call Leitura_TabFolhas(0, "", 0, "", "")
+                Acesso_TabFolha = 0
+                FolhaUSU = xTabFolhas.Rows(0)("folha")
+                FolhaUSU_Tipo = xTabFolhas.Rows(0)("folhatipo")
+                FolhaUSU_SEQ = xTabFolhas.Rows(0)("folhaseq")
+                FrmListx.Hide()
+                Call EvitaDUP_Trocar_Folha_AnoMes()
+                Call Load_Frm200()
+                Frm200x.Show()
                 GoTo SAI_Rotina
 
             Case "VERBA_9"
@@ -297,11 +344,67 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        If Opcao = "GERADOR_RELATORIOS" Or Opcao = "GERADOR_ARQUIVOS" Then
+            ' Relatórios: the report generator (FrmGeraR): its columns, a filter's column (its
+            ' value is typed in FrmTexto), its classification, or the generator chosen to open.
+            Select Case wPasso
+                Case "GERAR_CAMPOS"
+                    For Each wItem As String In wItens
+                        FrmGeraRx.ListCampos.Items.Add(RTrim(wItem))
+                        FrmGeraRx.ListEspaco.Items.Add(CStr(Math.Max(20, Len(RTrim(wItem)))))
+                        FrmGeraRx.lblTotalEspaco2.Text = Str(Val(FrmGeraRx.lblTotalEspaco2.Text) + Math.Max(20, Len(RTrim(wItem))))
+                    Next
+                    ELop -= 1
+                Case "GERAR_FILTROS"
+                    wwsNew(163) = RTrim(wItens(0))
+                    FrmListx.Hide()
+                    mParaForm(1) = "*" : mParaForm(2) = "*" : mParaForm(3) = "*" : mParaForm(4) = "*"
+                    mParaForm(11) = "Filtro: " & wwsNew(163) & " ="
+                    mParaForm(101) = mParaForm(11)
+                    mParaForm(103) = 40
+                    mParaForm(20) = "CAMPO1"
+                    Call Configura_FrmTexto(0)
+                    GoTo SAI_Rotina
+                Case "FRM400_CLASSIFICA"
+                    FrmGeraRx.lblCla2.Text = RTrim(wItens(0))
+                    ELop -= 1
+                Case Else
+                    Call Preenche_FrmGeraR(Val(Mid(wItens(0), 1, 6)))
+            End Select
+            FrmListx.Hide()
+            FrmGeraRx.Show()
+            FrmGeraRx.Focus()
+            GoTo SAI_Rotina
+        End If
+
         If wPasso = "LINHA_ENTRE_REGISTROS" Or wPasso = "LISTAGEM_FUNCIONARIOS_SITUACAO" Then
             ' Relatórios: the spacing (line 5) and the situation (line 6) of the listings.
             If wPasso = "LINHA_ENTRE_REGISTROS" Then Frm400x.lbl405b.Text = RTrim(wItens(0)) Else Frm400x.lbl406b.Text = RTrim(wItens(0))
             ELop -= 1
             Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
+        '----- Conexões (7-1-1): o banco pagador (linha 5) e o líquido a creditar (linha 9)
+        If wPasso = "BANCO_CREDITO" Or wPasso = "BANCO_CREDITO_LIQUIDO" Then
+            If wPasso = "BANCO_CREDITO" Then Frm400x.lbl405b.Text = RTrim(Mid(wItens(0), 1, 200)) Else Frm400x.lbl409b.Text = RTrim(Mid(wItens(0), 1, 200))
+            ELop -= 1
+            Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
+        '----- Desfazer (9-4): o que desfazer (linha 5); SODEXO: o tipo do pedido (linha 9)
+        If (Opcao = "DESFAZER" And mParaForm(20) = "DESFAZER") Or (Opcao = "GRAVACAO_SODEXO" And mParaForm(20) = "SODEXO-TIPO-PEDIDO") Then
+            If Opcao = "DESFAZER" Then Frm400x.lbl405b.Text = RTrim(Mid(wItens(0), 1, 200)) Else Frm400x.lbl409b.Text = RTrim(Mid(wItens(0), 1, 200))
+            Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
+        '----- Outra Empresa (botão da tela principal)
+        If wPasso = "OUTRA_EMPRESA" Then
+            ELop -= 1
+            FrmListx.Hide()
+            Call Load_Outra_Empresa(Val(Mid(wItens(0), 1, 6)))
             GoTo SAI_Rotina
         End If
 
@@ -330,7 +433,7 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
-        If Mid(wPasso, 1, 8) = "FRMFUN5_" Then
+        If Mid(wPasso, 1, 8) = "FRMFUN5_" Or wPasso = "FAIXA_SALARIAL_1a1" Then
             ' The new value of the change (code first), which FrmFun5's Gravar reads.
             FrmFun5x.lblNova2.Text = RTrim(Mid(wItens(0), 1, 200))
             FrmFun5x.lblNova2.Visible = True
@@ -369,6 +472,14 @@ Partial Public Class FrmList
             FrmListx.Hide()
             FrmFun2x.Show()
             FrmFun2x.Focus()
+            GoTo SAI_Rotina
+        End If
+
+        If wPasso = "FRMBANCO_BANCO" Or wPasso = "FRMFUNVT_VALE" Then
+            ' The bank of FrmBanco, the voucher type of FrmFunVT (the lines stay ticked for them).
+            ELop -= 1
+            FrmListx.Hide()
+            If wPasso = "FRMBANCO_BANCO" Then Call EvitaDUP_Prepara_FrmBanco() Else Call EvitaDUP_FrmFunVT_Vale_Escolhido()
             GoTo SAI_Rotina
         End If
 
@@ -486,6 +597,24 @@ Partial Public Class FrmList
             Frm400x.lbl406b.Text = Preenche_Folha_Origem(wItens(0))
             ELop -= 1
             Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
+        If wPasso = "MOV_DISSIDIO_DIF = VERBA NAO" Then
+            ' The verbas left out of the dissídio (line 7), as 4-digit codes one space apart.
+            Frm400x.lbl407b.Text = String.Join(" ", wItens.Select(Function(i) Mid(i, 1, 4)))
+            ELop -= 1
+            Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
+        If wPasso = "RESCISAO_INFORMAR" Then
+            ' The dismissal motive (2-3-2) in FrmFun5, whose Gravar records its code.
+            FrmFun5x.lblNova2.Text = RTrim(Mid(wItens(0), 1, 200))
+            ELop -= 1
+            FrmListx.Hide()
+            FrmFun5x.Show()
+            FrmFun5x.Focus()
             GoTo SAI_Rotina
         End If
 

@@ -275,7 +275,13 @@ Partial Module SR_LOAD
                 LFL_TabTab(200, "A")
 
             Case "GERADOR_RELATORIOS"
-                LFL_TabTab(110, "")
+                ' A new generator, then one line per generator saved: its code and title (row 01
+                ' of tabtab 110, or 111 for the file generators).
+                mLoadLista.Add("000000 - NOVO GERADOR")
+                Call ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = ? AND nome = '01' ORDER BY codigo", "tabtab", "folhafix", IIf(Opcao = "GERADOR_ARQUIVOS", 111, 110))
+                For z9 As Integer = 0 To xTabTab.Rows.Count - 1
+                    mLoadLista.Add(RTrim(Preenche_Campo(xTabTab.Rows(z9), "codigo")) & " - " & RTrim(Preenche_Campo(xTabTab.Rows(z9), "textomemo")))
+                Next
 
             Case "MOTIVO_AUMENTO"
                 LFL_TabTab(3, "A")
@@ -415,6 +421,17 @@ Partial Module SR_LOAD
                 Call Preenche_FrmOutrasFontas_ListOutrasFontes(Acesso_TabCAD, "A")
                 LFL_Matriz(mselOutrasFontes, ELselOutrasFontes)
 
+            Case "DESFAZER_SALARIO"
+                ' 9-4: the salary changes (tabreg 5) of Acesso_TabCAD in this payroll, the previous
+                ' and the new salary.
+                Call ACCESS_DATASET("SELECT * FROM tabreg WHERE registro = ? AND op1 = 5 AND folha = ? ORDER BY acesso DESC", "tabreg", "FOLHAnnn", Acesso_TabCAD, FolhaUSU)
+                For z9 As Integer = 0 To xTabREG.Rows.Count - 1
+                    Dim wRow As System.Data.DataRow = xTabREG.Rows(z9)
+                    Call PONTUA(Val(Preenche_Campo(wRow, "ref1")), 2) : w1s = wwsNew(1)
+                    Call PONTUA(Val(Preenche_Campo(wRow, "ref2")), 2)
+                    mLoadLista.Add(LFL_ComChave(LFL_Data(Preenche_Campo(wRow, "data1i")) & "  Salário de " & w1s & " para " & wwsNew(1), Preenche_Campo(wRow, "acesso")))
+                Next
+
             Case "AFASTAMENTOS_1REG"
                 Call Leitura_TabREG(Acesso_TabCAD, 6, 0, "", "", "", "", "", "", "", "", "", "data1i DESC")
                 LFL_Registros_TabREG()
@@ -433,13 +450,13 @@ Partial Module SR_LOAD
                 Next
 
             Case "FAIXASAL"
-                ' Faixas salariais: tabreg op1 4, código em campotxt16, nome em campotxt24 e o
-                ' valor em ref1.
+                ' Faixas salariais: tabreg op1 4, código em campotxt16 (até 6 colunas, que a mudança
+                ' 1-2-4-7 grava), nome em campotxt24 e o valor em ref1.
                 Call Leitura_TabREG("0", "4", "1", "", "", "", "", "", "", "", "", "", "campotxt16")
                 For z9 As Integer = 0 To xTabREG.Rows.Count - 1
                     xRow_REG = xTabREG.Rows(z9)
                     Call PONTUA(Val(Preenche_Campo(xRow_REG, "ref1")), 2)
-                    Dim wLinha As String = RTrim(Preenche_Campo(xRow_REG, "campotxt16")) & " - " & RTrim(Preenche_Campo(xRow_REG, "campotxt24")) & "  R$ " & wwsNew(1)
+                    Dim wLinha As String = Microsoft.VisualBasic.Left(RTrim(Preenche_Campo(xRow_REG, "campotxt16")) & Space(6), 6) & " - " & RTrim(Preenche_Campo(xRow_REG, "campotxt24")) & "  R$ " & wwsNew(1)
                     mLoadLista.Add(LFL_ComChave(wLinha, Preenche_Campo(xRow_REG, "acesso")))
                 Next
 
@@ -503,7 +520,7 @@ Partial Module SR_LOAD
                 LFL_Itens("1 - Em todas as Folhas", "2 - Apenas na Folha Atual", "3 - Apenas nas Férias", "4 - Apenas no 13º Salário")
 
             Case "LIQUIDO"
-                LFL_Itens("1 - Líquido da Folha", "2 - Líquido do Adiantamento", "3 - Líquido das Férias", "4 - Líquido do 13º Salário", "5 - Líquido da Rescisão")
+                LFL_Itens("1 - Líquido da Folha", "2 - Líquido das Férias", "4 - Adiantamento Salarial (Verba 161)", "5 - Adiantamento Salarial 2 (Verba 162)", "6 - Líquido da Rescisão")
 
             Case "TOTAIS"
                 LFL_Itens("01 - Total de Proventos", "02 - Total de Descontos", "03 - Líquido", "04 - Base do INSS", "05 - Base do FGTS", "06 - Valor do FGTS", "07 - Base do IRRF")
@@ -690,7 +707,8 @@ Partial Module SR_LOAD
     ''' <summary>
     ''' Prepara a tela de mudanças do funcionário (FrmFun5x) para a operação em Opcao: centralizada,
     ''' com a área de dados e o botão de gravar à vista e o aviso escondido. Nas faltas a lista de
-    ''' dados recebe as datas informadas.
+    ''' dados recebe as datas informadas (quem abre as faltas a esvazia: esta rotina roda também no
+    ''' Load da tela, depois da primeira data).
     ''' </summary>
     Public Sub LOAD_FrmFun5()
         ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_LOAD = LOAD_FrmFun5"
@@ -709,7 +727,6 @@ Partial Module SR_LOAD
             FrmFun5x.lblListDados.Text = "Datas das Faltas"
             FrmFun5x.lblListDados.Visible = True
             FrmFun5x.ListDados.Visible = True
-            FrmFun5x.ListDados.Items.Clear()
         End If
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0

@@ -124,9 +124,11 @@ Partial Module SR_Preenche
             Case "EPI_RELATORIO_FUNCIONARIO"
                 P400_Padrao(True, True, True)
                 P400_Linha(405, "Incluir EPIs já Devolvidos", "SIM")
-            Case "LISTAGEM_EVENTUAIS_MOVIMENTACAO_FILIAL_CC_LT"
+            Case "LISTAGEM_EVENTUAIS_MOVIMENTACAO"
                 P400_Padrao(True, True, True)
                 P400_Linha(405, "Movimentação de", "1 - Funções")
+            Case "LISTAGEM_EVENTUAIS_MOVIMENTACAO_FILIAL_CC_LT"
+                P400_Padrao(True, True, True)
             Case "LISTAGEM_EVENTUAIS_ADMITIDOS"
                 P400_Padrao(True, True, True)
                 P400_Linha(405, "Incluir os Demitidos", "NÃO")
@@ -153,7 +155,7 @@ Partial Module SR_Preenche
                 P400_Linha(405, "Período dos Descontos", "MENSAL")
             Case "RELATO_CONTRATO_EXPERIENCIA"
                 P400_Padrao(True, True, True)
-                P400_Linha(405, "Apenas os Contratos que Vencem no Período", "NÃO")
+                P400_Linha(405, "Apenas os que Vencem no Período", "NÃO")
             Case "RELATO_FICHAREGISTRO"
                 P400_Padrao(True, True, False)
                 P400_Linha(405, "Imprimir a Foto", "NÃO")
@@ -251,6 +253,51 @@ Partial Module SR_Preenche
             Case "RELATO_FF"
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Ano", Mid(FolhaUSU_DataF, 1, 4))
+            Case "LISTAGEM_INS_PER_RISCO"
+                P400_Padrao(True, True, False)
+                P400_Linha(405, "Insalubridade", "SIM") : Frm400x.chk405.Checked = True
+                P400_Linha(406, "Periculosidade", "SIM") : Frm400x.chk406.Checked = True
+                P400_Linha(407, "Risco de Vida", "SIM") : Frm400x.chk407.Checked = True
+            Case "RELATO_LOG"
+                P400_Padrao(False, False, True)
+                P400_Linha(405, "Espaço entre as Linhas", "0 - SEM ESPAÇO entre as Linhas")
+                P400_Linha(406, "Usuários", "TODOS")
+                P400_Linha(408, "Folhas", "TODAS")
+            Case "RELATO_FORMULARIO_NIS"
+                P400_Padrao(True, True, False)
+                P400_Linha(407, "Certidão Civil - Linha 1", "")
+                P400_Linha(408, "Certidão Civil - Linha 2", "")
+            Case "RELATO_FORMULARIO_DEPENDENTES_IRRF", "RELATO_FORMULARIO_SALARIOFAMILIA", "RELATO_FORMULARIO_VALETRANSPORTE"
+                P400_Padrao(True, True, False)
+            Case "RELATO_FORMULARIO_FICHAAPONTAMENTO"
+                P400_Padrao(True, True, False)
+                P400_Linha(405, "Período", FolhaUSU_DataI_Barras & "  a  " & FolhaUSU_DataF_Barras)
+                P400_Linha(406, "Marcar os Domingos", "NÃO")
+                P400_Linha(407, "Coluna de Hora Extra", "NÃO")
+            Case "RELATO_GERENCIAL_MAPA_CUSTO"
+                P400_Padrao(True, False, False)
+            Case "RELATO_CONTACORRENTE_EXTRATO"
+                P400_Padrao(True, True, False)
+            Case "RELATO_PROVISAO_FERIAS", "RELATO_PROVISAO_13SAL"
+                P400_Padrao(True, True, False)
+                P400_Linha(406, "Apenas os Totais", "Imprimir Linhas dos Funcionários")
+                P400_Linha(407, "Nome dos Funcionários", "Sim - Mostrar o Nome dos Funcionários")
+                If Opcao = "RELATO_PROVISAO_FERIAS" Then P400_Linha(408, "Afastados há mais de 6 Meses", "NAO - Afastado com mais de 6 meses NÃO é incluido")
+            Case "RELATO_RESUMO_ANUAL"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Ano", Mid(FolhaUSU_DataF, 1, 4))
+                P400_Linha(406, "Tipo de Folha", "TODOS")
+                P400_Linha(407, "Por Centro de Custo", "NÃO")
+            Case "RELATO_RECIBO_PENSAO"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Pensionista", "TODOS")
+                P400_Linha(406, "Imprimir o Recibo", "NÃO")
+                P400_Linha(407, "Dados Bancários", "NÃO")
+            Case "RELATO_CONTRACHEQUE_TERMINAL"
+                P400_Padrao(True, True, False)
+                P400_Linha(405, "Banco", "999 - TODOS os Bancos")
+                P400_Linha(406, "Data da Disponibilidade", Hoje_com_Barras)
+                P400_Linha(407, "Número da Remessa", "1")
             Case "RELATO_FORMULARIO_ETIQUETA_CARTAOPONTO", "RELATO_FORMULARIO_ETIQUETA_ESPECIAL", "RELATO_FORMULARIO_ETIQUETA_CTPS_AVISOPREVIO",
                  "RELATO_FORMULARIO_ETIQUETA_CTPS_GORJETA", "RELATO_FORMULARIO_ETIQUETA_CTPS_FERIAS", "RELATO_FORMULARIO_ETIQUETA_CTPS_SALARIO"
                 P400_Padrao(True, True, False)
@@ -300,12 +347,14 @@ Partial Module SR_Preenche
                 P400_Linha(407, "Local do Arquivo de Crédito", "C:\001\")
                 P400_Linha(408, "Número da Remessa", "")
                 P400_Linha(409, "Líquido a Creditar", "1 - Líquido da Folha")
+                P400_Linha(411, "Nome do Arquivo de Crédito", "CREDITO_" & CStr(FolhaUSU) & ".REM")
             Case "GRAVACAO_SODEXO"
                 P400_Padrao(False, True, False)
                 P400_Linha(406, "SODEXO - Data da Entrega", "")
                 P400_Linha(407, "SODEXO - Data do Crédito", "")
                 P400_Linha(408, "Código Cliente", "")
                 P400_Linha(409, "SODEXO - Tipo do Pedido", "1 - Pedido Normal")
+                P400_Linha(410, "SODEXO - Valor do Crédito", "")
             Case "GRAVACAO_SAGRES"
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Incluir os Demitidos", "NÃO")
@@ -321,19 +370,24 @@ Partial Module SR_Preenche
             Case "CONEXAO_INTEGRACAO_CONTABIL"
                 P400_Padrao(False, False, False)
                 P400_Linha(405, "Local do Arquivo de Integração Contábil", "C:\001\")
+            Case "SUPORTE"
+                P400_Padrao(False, False, False)
+                P400_Linha(407, "Texto do Problema ou Dúvida", "")
             Case "QUALITY"
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Tipo do Arquivo", "N - FOLHA")
             Case "MOV_IMP_LAYOUT"
+                ' The columns (first a last) of each field, from the layout row (tabreg 31/1) or
+                ' the standard of 26 columns.
                 P400_Padrao(False, False, False)
-                P400_Linha(406, "Posição do Campo Empresa", "")
-                P400_Linha(407, "Posição do Campo Registro", "10")
-                P400_Linha(408, "Posição do Campo Verba", "")
-                P400_Linha(409, "Posição do Campo Valor", "")
-            Case "MOV_IMPESP_COMISSAO"
-                P400_Padrao(False, False, False)
-                P400_Linha(405, "Arquivo para Importar", "** Localizar Manualmente")
-            Case "MOV_IMPESP_ESCALA_MP", "MOV_IMPESP_MADISREFEITORIO"
+                Dim wLayout As String = Preenche_Layout_Importacao()
+                P400_Linha(405, "Posição do Campo Empresa", Mid(wLayout, 1, 7))
+                P400_Linha(406, "Posição do Campo Mês", Mid(wLayout, 8, 7))
+                P400_Linha(407, "Posição do Campo Ano", Mid(wLayout, 15, 7))
+                P400_Linha(408, "Posição do Campo Matrícula", Mid(wLayout, 22, 7))
+                P400_Linha(409, "Posição do Campo Verba", Mid(wLayout, 29, 7))
+                P400_Linha(410, "Posição do Campo Quantidade", Mid(wLayout, 36, 7))
+            Case "MOV_IMPESP_ESCALA_MP", "MOV_IMPESP_MADISREFEITORIO", "MOV_IMPESP_COMISSAO"
                 P400_Padrao(False, False, False)
                 P400_Linha(405, "Arquivo para Importar", "** Localizar Manualmente")
                 P400_Linha(406, "Gravação", "Listagem para Verificação")
@@ -356,6 +410,19 @@ Partial Module SR_Preenche
                 P400_Padrao(False, True, True)
                 Frm400x.lbl404b.Text = ""
                 P400_Linha(405, "Layout do eSocial", "0000 = TODOS")
+            Case "ESOCIAL_RECIBO_MANUAL"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Layout do eSocial", "")
+                P400_Linha(406, "Número do Recibo no eSocial", "")
+            Case "ESOCIAL_RECUPERAR_RECIBO"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Layout do eSocial", "0000 = TODOS")
+            Case "ESOCIAL_LOCALIZAR_XML"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Layout do eSocial", "1210")
+            Case "ESOCIAL_REMESSA_S3000_EXCLUSAO"
+                P400_Padrao(False, True, False)
+                P400_Linha(407, "Layout do Evento a Excluir", "0000 = TODOS")
             Case "ESOCIAL_INCLUSAO_MANUAL_REMESSA"
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Layout do eSocial", "0000 = TODOS")
@@ -389,6 +456,20 @@ Partial Module SR_Preenche
             Case "CALC_ADIANTA_LISTA", "CALC_ADIANTA_RECIBO"
                 P400_Padrao(True, True, False)
                 P400_Linha(405, "Adiantamento", IIf(Opcao = "CALC_ADIANTA_LISTA", "000 - Todos", "161"))
+            Case "MOV_IMP_IMP"
+                P400_Padrao(False, False, False)
+                P400_Linha(405, "Arquivo para Importar", "** Localizar Manualmente")
+                P400_Linha(406, "Gravação", "Listagem para Verificação")
+                P400_Linha(407, "Número do Lote", "33001")
+            Case "PONTO_PALAS_2021", "PONTOMAIS", "CORAL_CI_IMPORT", "MOV_IMP_NF_PREFEITURA"
+                P400_Padrao(False, False, False)
+                P400_Linha(405, "Arquivo para Importar", "** Localizar Manualmente")
+                P400_Linha(406, "Gravação", "Apenas Listagem - SEM GRAVAR")
+            Case "PE_CESTA"
+                P400_Padrao(False, False, False)
+                P400_Linha(406, "Gravação", "Apenas Listagem para Conferencia")
+            Case "NF_TOMADOR_LISTAGEM"
+                P400_Padrao(False, False, True)
             Case "MOV_FIXO_INTERROMPER", "MOV_FIXO_LISTAGEM"
                 P400_Padrao(Opcao = "MOV_FIXO_LISTAGEM", True, False)
                 P400_Linha(405, "Verba do Movimento Fixo", "0000 - TODAS")
@@ -420,6 +501,9 @@ Partial Module SR_Preenche
                 P400_Linha(408, "Data do Aviso Prévio", "")
                 P400_Linha(409, "Quem Deu o Aviso", "E - Empresa")
                 P400_Linha(411, "Tipo do Aviso Prévio (1, 2: redução de horas ou dias; 3, 4: pedido do empregado; 9: indenizado)", "?")
+            Case "RESCISAO_IMPRIMIR"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Imprimir também o Termo de Quitação/Homologação", "NÃO")
 
             Case Else
                 P400_Padrao(True, True, True)

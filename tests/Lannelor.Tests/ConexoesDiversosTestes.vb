@@ -14,6 +14,8 @@ Public Class ConexoesDiversosTestes
             Call Calcular_Folha()
         End Using
         Declara.ERRO = ""
+        ' The day of the start (ddmmaaaa), which the files' names and dates take.
+        Declara.HOJE = Format(Now, "ddMMyyyy")
         Menu = Abrir_Menu_Principal()
     End Sub
 
@@ -30,6 +32,20 @@ Public Class ConexoesDiversosTestes
     Private Shared Sub Digitar(wTexto As String)
         Declara.FrmTextox.txtTexto.Text = wTexto
         Call Tecla(Declara.FrmTextox, "txtTexto", ChrW(13))
+        ' FrmTexto's timer (a second) takes it; a loaded machine may need more than one wait.
+        For wEspera As Integer = 1 To 5
+            Call Esperar_Tela()
+            If Declara.Resposta <> 10301 Then Exit For
+        Next
+    End Sub
+
+    ''' <summary>FrmList of one choice: the line that starts with wInicio, confirmed (Enter).</summary>
+    Private Shared Sub Escolher_na_Lista_Simples(wInicio As String)
+        ' (Which of FrmList's lists the screen fills follows the last list shown, mParaForm(41).)
+        If Declara.FrmListx.ListSele.Visible Then Escolher_na_Lista(wInicio) : Exit Sub
+        Dim wLista = Declara.FrmListx.ListList
+        wLista.SelectedIndex = wLista.Items.Cast(Of Object).ToList().FindIndex(Function(x) x.ToString().StartsWith(wInicio))
+        Call Tecla(Declara.FrmListx, "ListList", ChrW(13))
         Call Esperar_Tela()
     End Sub
 
@@ -301,5 +317,345 @@ Public Class ConexoesDiversosTestes
                       "2202//000000000000000", "/3202/000000000000000"}, wLancamentos)
         Assert.Equal("31032024" & "202403N".PadRight(20) & "0001".PadRight(10), Campo(wLinhas(0), 1, 38))
         Assert.StartsWith("0001 SALARIO MES 03/2024", Campo(wLinhas(0), 144, 393))
+    End Sub
+
+    ' 7-1-1: the CNAB 240 file of the paying bank chosen in line 5, a credit (segment A) and the
+    ' address (B) of each employee with his account there, of the payroll's net pay.
+    <Fact>
+    Public Sub Credito_na_Conta_pelo_menu_grava_o_arquivo_CNAB240_do_banco()
+        Gravar("INSERT INTO tabbanco (banco_nome, banco_numero) VALUES ('BANCO DO BRASIL', 1)", "tabbanco", "lannelorx")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, campotxt16, campotxt24, comentario) VALUES (0, 25, 1, '001 01234 5', '1 000000123456 7', '000123456')", "tabreg", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET banco_numerow = 1, banco_agenciaw = '4321', banco_agenciadvw = '0', banco_contaw = '98765', banco_contadacw = '1' WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET banco_numerow = 1, banco_agenciaw = '4321', banco_agenciadvw = '0', banco_contaw = '55555', banco_contadacw = '2' WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_BANCOS_Credito.PerformClick()
+        End Using
+        Linha(405)
+        Escolher_na_Lista("001 - ")
+        Linha(406)
+        Digitar("05042024")
+        IO.Directory.CreateDirectory("C:\BANCO\")
+        Linha(407)
+        Digitar("C:\BANCO\")
+        Linha(408)
+        Digitar("17")
+        Using Responder("OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinhas() As String = IO.File.ReadAllLines("C:\BANCO\CREDITO_202403.REM")
+        Assert.Equal({"0", "1", "3A", "3B", "3A", "3B", "5", "9"}, wLinhas.Select(Function(l) Campo(l, 8, 8) & If(Campo(l, 8, 8) = "3", Campo(l, 14, 14), "")).ToArray())
+        Assert.Equal("00100000         2" & "11222333000181" & "000123456".PadRight(20) & "01234" & "5" & "000000123456" & "7", Campo(wLinhas(0), 1, 71))
+        Assert.Equal("000017", Campo(wLinhas(0), 158, 163))
+        ' ANA: bank, agency and account, name, her registration, date and value of the net pay.
+        Assert.Equal("0010001300001A000000001" & "043210" & "000000098765" & "1 " & "ANA SOUZA".PadRight(30) & "000001".PadRight(20) & "05042024" & "BRL" & New String("0"c, 15) & "000000000414604", Campo(wLinhas(2), 1, 134))
+        Assert.Equal("000000000196252", Campo(wLinhas(4), 120, 134))
+        Assert.Equal("52998224725", Campo(wLinhas(3), 22, 32))
+        ' Lot trailer: 6 records (its header, 4 segments and itself) and the sum; file trailer: 8.
+        Assert.Equal("00100015         000006" & "000000000000610856", Campo(wLinhas(6), 1, 41))
+        Assert.Equal("00199999         000001000008", Campo(wLinhas(7), 1, 29))
+    End Sub
+
+    ' An employee of the paying bank with net pay but no account number: told, and no file left.
+    <Fact>
+    Public Sub Credito_na_Conta_sem_numero_da_conta_cancela_o_arquivo()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, campotxt16, campotxt24, comentario) VALUES (0, 25, 1, '001 01234 5', '1 000000123456 7', '000123456')", "tabreg", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET banco_numerow = 1, banco_agenciaw = '4321', banco_contaw = '98765' WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET banco_numerow = 1, banco_agenciaw = '4321', banco_contaw = '' WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_BANCOS_Credito.PerformClick()
+        End Using
+        Declara.Frm400x.lbl405b.Text = "001 - BANCO DO BRASIL"
+        Declara.Frm400x.lbl407b.Text = "C:\BANCO\"
+        IO.Directory.CreateDirectory("C:\BANCO\")
+        Using Responder("OK", "OK", "OK")
+            Call SR_Gravacao.Gravacao_BANCO_Credito()
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("BRUNO LIMA SEM Número da Conta"))
+        Assert.False(IO.File.Exists("C:\BANCO\CREDITO_202403.REM"))
+    End Sub
+
+    ' cmdCopiaNova then cmdCopia10_Verifica: the copy just made is listed (found where it is
+    ' written) and printed.
+    <Fact>
+    Public Sub Copia10_Verifica_lista_a_copia_feita()
+        Using Responder("OK", "OK")
+            Menu.cmdCopiaNova.PerformClick()
+        End Using
+        Dim wCopia As String = Declara.wwsNew(202)
+        Using Responder("OK")
+            Menu.cmdCopia10_Verifica.PerformClick()
+        End Using
+        Dim wTexto As String = Imprimir_em_PDF()
+        Assert.Contains(wCopia, wTexto)
+        Assert.Contains("Total de Cópias: 1", wTexto)
+    End Sub
+
+    ' cmdLimpaCopias: of 12 copies the 10 newest stay.
+    <Fact>
+    Public Sub Limpa_Copias_deixa_as_10_mais_novas()
+        For wDia As Integer = 1 To 12
+            Dim wCopia As String = "C:\Lannelor\ARQUIVOS\COPIA\CONGELADA\999999\Lannelor_999999_202401" & Format(wDia, "00") & "_120000.zip"
+            IO.File.WriteAllText(wCopia, "copia")
+            IO.File.SetLastWriteTime(wCopia, New Date(2024, 1, wDia, 12, 0, 0))
+        Next
+        Using Responder("Sim", "OK")
+            Menu.cmdLimpaCopias.PerformClick()
+        End Using
+        Dim wFicam = IO.Directory.GetFiles(".", "*.zip").Select(Function(f) Right(f, 19)).OrderBy(Function(f) f).ToArray()
+        Assert.Equal(Enumerable.Range(3, 10).Select(Function(d) "202401" & Format(d, "00") & "_120000.zip").ToArray(), wFicam)
+    End Sub
+
+    ' "Outra Empresa" (shown when the client has more than one company): the company chosen opens
+    ' with its own base and payroll.
+    <Fact>
+    Public Sub Outra_Empresa_abre_a_empresa_escolhida()
+        Gravar("INSERT INTO tabempresas (codigo, razaosocial, nomefantasia, cnpj_tipo, cnpj, folhaatual, folhatipo, folhaseq) VALUES (2, 'CONFEITARIA DOIS LTDA', 'CONFEITARIA', '1', '11222333000262', 202402, 'N', 1)", "tabempresas", "folhafix")
+        Declara.NomeBaseFOLHA = "F999999_0002"
+        Gravar("INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao) VALUES (202402, 'N', 1, 'X')", "tabfolhas", "FOLHAnnn")
+        Declara.NomeBaseFOLHA = "F999999_0001"
+        Call Fechar_Telas()
+        Dim wMenu As Frm200 = Abrir_Menu_Principal()
+        Assert.True(wMenu.cmdEmpresas.Visible)
+        wMenu.cmdEmpresas.PerformClick()
+        Using Responder("OK", "OK")
+            Escolher_na_Lista("000002 - ")
+        End Using
+        Assert.Equal("0002 - CONFEITARIA", wMenu.LBLEmpresa.Text)
+        Assert.Equal("F999999_0002", Declara.NomeBaseFOLHA)
+        Assert.Equal(202402, Declara.FolhaUSU)
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcad", "tabcad", "FOLHAnnn")
+        Assert.Equal(0, Declara.xTabCAD.Rows.Count)
+    End Sub
+
+    ' "Preciso de SUPORTE": the problem typed in line 7 goes by e-mail to the support, with the
+    ' client and the company.
+    <Fact>
+    Public Sub Preciso_de_Suporte_manda_o_texto_ao_suporte_por_email()
+        Dim wPasta As String = IO.Path.Combine(Environment.CurrentDirectory, "eMail_Recebidos")
+        Dim wServidor As Process = ProgramasExternosTestes.Servidor_SMTP(wPasta)
+        Try
+            Menu.chkSuporte.Checked = True
+            Menu.cmd_Suporte.PerformClick()
+            Linha(407)
+            Declara.FrmTextoGx.TxtTexto1.Text = "O contracheque da ANA não imprime"
+            Declara.FrmTextoGx.cmdVoltar.PerformClick()
+            Using Responder("OK")
+                Declara.Frm400x.cmdIniciar.PerformClick()
+            End Using
+        Finally
+            ProgramasExternosTestes.Servidor_SMTP_Fim(wServidor)
+        End Try
+        Dim wTexto As String = Net.WebUtility.HtmlDecode(ProgramasExternosTestes.Mensagem_Texto(IO.Directory.GetFiles(wPasta, "*.eml").Single()))
+        Assert.Contains("To: suporte@atualizacao-sistema.example", wTexto)
+        Assert.Contains("Cliente Lannelor: 999999   Empresa: 0001 - PADARIA EXEMPLO", wTexto)
+        Assert.Contains("O contracheque da ANA não imprime", wTexto)
+    End Sub
+
+    ' "Suporte: Enviar Mensagem" opens the same screen, line 7 for the text.
+    <Fact>
+    Public Sub Suporte_Enviar_Mensagem_abre_a_tela_do_suporte()
+        Menu.cmdGarvelor_HelpDesk.Visible = True
+        Menu.cmdGarvelor_HelpDesk.PerformClick()
+        Assert.True(Declara.Frm400x.Visible)
+        Assert.Equal("SUPORTE", Declara.Opcao)
+        Assert.True(Declara.Frm400x.chk407.Visible)
+    End Sub
+
+    ' cmdAvisosI (8-4): the contracts that end and the licence computed now.
+    <Fact>
+    Public Sub Avisos_Importantes_com_os_contratos_e_a_licenca()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f, data2f) VALUES (2, 1, 167, '20240101', '" & Declara.HojeInvertido & "', '0')", "tabreg", "FOLHAnnn")
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabclientes WHERE cliente_codigo = 999999", "tabclientes", "lannelorx")
+        Declara.xRow_CLI = Declara.xTabCLI.Rows(0)
+        Using Responder("OK")
+            Menu.cmdAvisosI.PerformClick()
+        End Using
+        Dim wAvisos As String() = Menu.ListINFO.Items.Cast(Of String).ToArray()
+        Assert.Contains("Contratos Amanhã: 1", wAvisos)
+        Assert.Contains("Lannelor SEM Licença (NÃO Registrado)", wAvisos)
+    End Sub
+
+    ' 9-4: ANA's raise of this payroll, chosen among her changes, is undone: her previous salary
+    ' comes back and the change is marked undone (op1 10005).
+    <Fact>
+    Public Sub Desfazer_aumento_de_salario_pelo_menu()
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, ref1, ref2) VALUES (1, 202403, 5, 1, '20240301', 450000, 500000)", "tabreg", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET salario = 500000 WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Diversos_Desfazer.PerformClick()
+        End Using
+        Linha(402)
+        Escolher_Funcionario(1)
+        Linha(405)
+        Escolher_na_Lista_Simples("1 - ")
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Using Responder("OK")
+            Escolher_na_Lista("01/03/2024  Salário de 4.500,00 para 5.000,00")
+        End Using
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Assert.Equal(450000.0, CDbl(Declara.xTabCAD.Rows(0)("salario")))
+        Assert.Equal(450000.0, CDbl(Declara.xTabCAD.Rows(0)("salariow")))
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE registro = 1 AND ref2 = 500000", "tabreg", "FOLHAnnn")
+        Assert.Equal(10005, CInt(Declara.xTabREG.Rows(0)("op1")))
+    End Sub
+
+    ' 9-9-E-2: a purchase code whose two check-digit groups hold is answered valid with the buyer's
+    ' CNPJ; a wrong digit is refused.
+    <Fact>
+    Public Sub Leitura_do_Codigo_de_Compra_responde_valido_ou_invalido()
+        For Each wCodigo In {"112223330001" & "114447770001" & "81" & "61", "112223330001" & "114447770001" & "81" & "62"}
+            Using Responder("OK")
+                Menu.Menu_Diversos_Especiais_Exclusivo_LeituraCodigoCompra.PerformClick()
+                Digitar(wCodigo)
+            End Using
+        Next
+        Assert.Equal(2, Mensagens.Count)
+        Assert.Contains("CÓDIGO DE COMPRA VÁLIDO - CNPJ 11.222.333/0001-81", Mensagens(0))
+        Assert.Contains("CÓDIGO DE COMPRA INVÁLIDO", Mensagens(1))
+    End Sub
+
+    ' "INSS 2023/2024 - Incluir Verbas de Ajuste": the three verbas and their S-1010 remittances.
+    <Fact>
+    Public Sub INSS_2024_inclui_as_verbas_de_ajuste()
+        Menu.cmdINSS2024.Visible = True
+        Using Responder("OK", "OK")
+            Menu.cmdINSS2024.PerformClick()
+        End Using
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabverba WHERE codigo IN (560, 561, 562) ORDER BY codigo", "tabverba", "folhafix")
+        Assert.Equal({"560+SNNNN", "561-NNNNN", "562-NNNNN"}, Declara.xTabVerba.Rows.Cast(Of DataRow).Select(Function(r) r("codigo") & r("sinal") & r("incidencia")).ToArray())
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabesocial WHERE layout = '1010' ORDER BY codigo1", "tabesocial", "FOLHAnnn")
+        Assert.Equal({560, 561, 562}, Declara.xTabeSocial.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("codigo1"))).ToArray())
+    End Sub
+
+    ' "INSS 2019/2020 - Comparativo": ANA (5.000,00) pays 518,81 by bands and 14% = 700,00 by the
+    ' former rule; BRUNO (2.133,33) 170,81 and 9% = 191,99.
+    <Fact>
+    Public Sub INSS_2020_Comparativo_da_folha()
+        Menu.cmdINSS_2020.Visible = True
+        Menu.cmdINSS_2020.PerformClick()
+        Dim wTexto As String = Imprimir_em_PDF()
+        Assert.Matches("ANA SOUZA +5\.000,00 +518,81 +700,00 +-181,19", wTexto)
+        Assert.Matches("BRUNO LIMA +2\.133,33 +170,81 +191,99 +-21,18", wTexto)
+        Assert.Matches("Total de Funcionários: +2 +7\.133,33 +689,62 +891,99 +-202,37", wTexto)
+    End Sub
+
+    ''' <summary>Registros of the company base's table.</summary>
+    Private Shared Function Registros(wTabela As String) As Integer()
+        Call SR_Leitura.ACCESS_DATASET("SELECT registro FROM " & wTabela & " ORDER BY registro", wTabela, "FOLHAnnn")
+        Dim wTab As DataTable = If(wTabela = "tabcad", Declara.xTabCAD, If(wTabela = "tabmov", Declara.xTabMOV, If(wTabela = "tabtotal", Declara.xTabTOTAL, Declara.xTabREG)))
+        Return wTab.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("registro"))).Distinct().ToArray()
+    End Function
+
+    ' 9-2-1: BRUNO, chosen, goes with his movement, totals and events; ANA stays.
+    <Fact>
+    Public Sub Limpar_Funcionario_apaga_o_funcionario_e_seus_registros()
+        Using Responder("OK")
+            Menu.Menu_Diversos_Limpeza_Funcionario.PerformClick()
+        End Using
+        Dim wLista = Declara.FrmRegSelx.ListRegs
+        wLista.SetItemChecked(Enumerable.Range(0, wLista.Items.Count).First(Function(i) CStr(wLista.Items(i)).Contains("BRUNO LIMA")), True)
+        Using Responder("Sim", "OK")
+            Declara.FrmRegSelx.cmdSelecao.PerformClick()
+        End Using
+        For Each wTabela In {"tabcad", "tabmov", "tabtotal", "tabreg"}
+            Assert.DoesNotContain(2, Registros(wTabela))
+        Next
+        Assert.Equal({1}, Registros("tabcad"))
+        Assert.Equal({1}, Registros("tabtotal"))
+    End Sub
+
+    ' 9-2-2: after two confirmations the employees and their records go; the payroll stays.
+    <Fact>
+    Public Sub Limpar_Empresa_apaga_os_funcionarios_e_mantem_a_folha()
+        Using Responder("Sim", "Sim", "OK")
+            Menu.Menu_Diversos_Limpeza_Empresa.PerformClick()
+        End Using
+        Assert.Empty(Registros("tabcad"))
+        Assert.Empty(Registros("tabmov"))
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabfolhas", "tabfolhas", "FOLHAnnn")
+        Assert.Equal(1, Declara.xTabFolhas.Rows.Count)
+    End Sub
+
+    ' 9-2-3: the payroll of 02/2024 chosen goes with its movement and totals; the open one is
+    ' refused.
+    <Fact>
+    Public Sub Limpar_Folha_apaga_a_folha_escolhida_e_recusa_a_aberta()
+        Gravar("INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao) VALUES (202402, 'N', 1, 'L')", "tabfolhas", "FOLHAnnn")
+        Gravar("INSERT INTO tabmov (situacao, registro, folha, verba, folhatipo, folhaseq, valor) VALUES ('A', 1, 202402, 1, 'N', 1, 500000)", "tabmov", "FOLHAnnn")
+        Gravar("INSERT INTO tabtotal (registro, folha, folhatipo, folhaseq, valor_liquido) VALUES (1, 202402, 'N', 1, 414604)", "tabtotal", "FOLHAnnn")
+        For Each wMes In {"03/2024", "02/2024"}
+            Menu.Menu_Diversos_Limpeza_Folha.PerformClick()
+            Using Responder("Sim", "OK")
+                Escolher_na_Lista(wMes)
+            End Using
+        Next
+        Assert.Contains(Mensagens, Function(m) m.Contains("A Folha ABERTA (03/2024) NÃO pode ser Limpa"))
+        Call SR_Leitura.ACCESS_DATASET("SELECT DISTINCT folha FROM tabtotal", "tabtotal", "FOLHAnnn")
+        Assert.Equal({202403}, Declara.xTabTOTAL.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("folha"))).ToArray())
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabfolhas", "tabfolhas", "FOLHAnnn")
+        Assert.Equal(1, Declara.xTabFolhas.Rows.Count)
+    End Sub
+
+    ' 7-9-4: the SODEXO order: header (client, kind of order, dates), the company as the place of
+    ' delivery, one record an active employee with the value of line 10, trailer.
+    <Fact>
+    Public Sub SODEXO_pelo_menu_grava_o_pedido()
+        Using Responder("OK")
+            Menu.Menu_Conexoes_ESPECIAIS_SODEXO.PerformClick()
+        End Using
+        Linha(406) : Digitar("01042024")
+        Linha(407) : Digitar("05042024")
+        Linha(408) : Digitar("1234567")
+        Linha(409) : Escolher_na_Lista("2 - ")
+        Linha(410) : Digitar("15000")
+        Using Responder("OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinhas() As String = IO.File.ReadAllLines("C:\Lannelor\ARQUIVOS\SODEXO_0001_" & Declara.HojeInvertido & ".TXT")
+        Assert.Equal({"0", "3", "4", "4", "9"}, wLinhas.Select(Function(l) Campo(l, 1, 1)).ToArray())
+        Assert.All(wLinhas, Sub(l) Assert.Equal(1000, l.Length))
+        Assert.Equal("001234567" & "PADARIA EXEMPLO LTDA".PadRight(40), Campo(wLinhas(0), 1, 49))
+        Assert.Equal("032024" & "005" & "002" & " " & Declara.HOJE & "01042024" & "05042024", Campo(wLinhas(0), 56, 92))
+        Assert.Equal("0000000001" & "ANA SOUZA".PadRight(40) & " " & "10051990" & "52998224725", Campo(wLinhas(2), 38, 107))
+        Assert.Equal("000000015000", Campo(wLinhas(2), 122, 133))
+        Assert.Equal("0000000002" & "BRUNO LIMA".PadRight(40), Campo(wLinhas(3), 38, 87))
+        Assert.Equal("GERENTE".PadRight(40), Campo(wLinhas(2), 520, 559))
+    End Sub
+
+    ' 7-9-2: each employee's net pay as a document due on the payroll's last day, its cost centre's
+    ' apportionment, and the trailer with the count and the total.
+    <Fact>
+    Public Sub Gestor_Financeiro_pelo_menu_grava_os_liquidos()
+        Gravar("UPDATE tabtotal SET centrocusto = 'ADM'", "tabtotal", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_ESPECIAIS_ArgosFin.PerformClick()
+        End Using
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinhas() As String = IO.File.ReadAllLines("C:\Lannelor\ARQUIVOS\GESTORFIN_0001_202403.TXT")
+        Assert.Equal({"C ", "R ", "C ", "R ", "T "}, wLinhas.Select(Function(l) Campo(l, 1, 2)).ToArray())
+        Assert.Equal("FOLHA".PadRight(20) & "000001 ANA SOUZA".PadRight(20) & Format(Now, "dd/MM/yyyy") & "31/03/2024" & "4146,04".PadLeft(29) & "01", Campo(wLinhas(0), 3, 93))
+        Assert.Equal("ADM".PadRight(20) & "4146,04".PadLeft(29) & "100,00".PadLeft(21), Campo(wLinhas(1), 3, 72))
+        Assert.Equal("1962,52".PadLeft(29), Campo(wLinhas(2), 63, 91))
+        Assert.Equal("000005" & "00000000000002" & "6108,56".PadLeft(29), Campo(wLinhas(4), 3, 51))
+    End Sub
+
+    ' 7-2-2: the GPS of 03/2024 on the base of 7.133,33: retained 689,62, company 20% 1.426,66,
+    ' risk 2% (FAP 1) 142,66, third parties 5,8% 413,73.
+    <Fact>
+    Public Sub GPS_pelo_menu_com_o_INSS_e_as_outras_entidades()
+        Gravar("UPDATE tabempresas SET gps_cod_pg = 2100, gps_fpasper = 2000, risco = 200, fap_codigo = 10000, gps_saleduc = 250, gps_incra = 20, gps_senac = 100, gps_sesc = 150, gps_sebrae = 60", "tabempresas", "folhafix")
+        Call SR_Leitura.Leitura_TabEmpresas(1, "codigo")
+        Declara.xRow_EMP = Declara.xTabEmpresas.Rows(0)
+        Menu.Menu_Conexoes_FGTSINSS_GPS.PerformClick()
+        Dim wTexto As String = Imprimir_em_PDF()
+        For Each wEsperado In {"CÓDIGO DE PAGAMENTO \.+ 2100", "COMPETÊNCIA \.+ 03/2024", "IDENTIFICADOR \.+ 11\.222\.333/0001-81",
+                               "VALOR DO INSS \.+ +2\.258,94", "Segurados \(Retido\) \.+ +689,62", "Empresa \(FPAS\) \.+ +1\.426,66",
+                               "Empresa \(Risco\) \.+ +142,66", "OUTRAS ENTIDADES \.+ +413,73", "11- TOTAL \.+ +2\.672,67"}
+            Assert.Matches(wEsperado, wTexto)
+        Next
     End Sub
 End Class

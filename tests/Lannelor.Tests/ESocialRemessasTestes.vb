@@ -108,7 +108,7 @@ Public Class ESocialRemessasTestes
 
     ' The payroll of March calculated (5-2), its s1200/s1210 waiting list made by the support's
     ' generator (E-G-S-3), then 2-1 (s1200) of the panel: one event per employee, with the
-    ' payroll's verbas, each receipt recorded; then the payments (s1210).
+    ' payroll's verbas, each receipt recorded; then the payments (s1210) and their XML located.
     <Fact>
     Public Sub S1200_e_S1210_da_folha_calculada_enviados_com_recibos()
         Using Responder("OK", "OK", "OK")
@@ -135,6 +135,16 @@ Public Class ESocialRemessasTestes
         Assert.Equal({"52998224725", "11144477735"}, wEventos.Select(Function(e) Valor(e, "cpfBenef")))
         Assert.Equal({"00004146.04", "00001962.52"}, wEventos.Select(Function(e) Valor(e, "vrLiq")))
         Call Com_Recibo(Remessas("1210"), Servidor)
+
+        ' L (Localiza XML) of the s1210 (line 5): the XML of each employee's event with its receipt.
+        Painel_eSocial().Menu_F300_Gerenciamento_Diversos_Localiza_XML.PerformClick()
+        Call Iniciar("OK")
+        Dim wTexto As String = Imprimir_em_PDF()
+        Assert.Contains("eSocial - Localiza XML do Layout 1210", wTexto)
+        For Each wRemessa In Remessas("1210")
+            Assert.Contains("Recibo: " & wRemessa("resultado"), wTexto)
+        Next
+        Assert.Matches("Quantidade de Eventos Localizados: +2", wTexto)
         Call Fechar_Telas()
     End Sub
     ' A contributor (tabci) paid in March (tabcim), queued for the s1200 as the payment's
@@ -221,14 +231,18 @@ Public Class ESocialRemessasTestes
         Assert.Equal({1L, 2L}, Remessas("1000").Select(Function(r) CLng(r("lote"))))
         Call Fechar_Telas()
     End Sub
-    ' The listing of the remittances (G-1): before the company's S-1000 only the notice; after the
-    ' load of the company (button 0, which also sends ANA's admission waiting) the layouts with
-    ' ANA's receipt, on the print window and the PDF printer.
+    ' The listing of the remittances (G-1): before the company's S-1000 only the notice (also
+    ' after the verbas of 04/2022 were queued, which leave p1 at 261217); after the load of the
+    ' company (button 0, which also sends what is waiting) the layouts with ANA's receipt, on the
+    ' print window and the PDF printer; the records without receipt (3-1) listed apart.
     <Fact>
     Public Sub Listagem_da_posicao_das_remessas_impressa()
         Call SR_Preenche.Preenche_eSocial_ID_Inicial("2200", "000001")
         Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "0", "2200", 1, "0", "I=20240306", "I")
         Dim wPainel As Frm300 = Painel_eSocial()
+        Using Responder("Sim")
+            wPainel.cmdAjuste_VerbasNovoLayout202204.PerformClick()
+        End Using
         wPainel.Menu_F300_Gerenciamento_Listagem.PerformClick()
         Call Iniciar("OK", "OK")
         Assert.Contains("A remessa da Empresa é a primeira", String.Join(vbLf, Declara.mLinhas.Take(Declara.ELmLinhas + 1)))
@@ -242,9 +256,39 @@ Public Class ESocialRemessasTestes
         Assert.True(Declara.FrmPRINTx.Visible)
         Dim wTexto As String = Imprimir_em_PDF()
         Assert.Contains("Layout 2200 = Cadastro de FUNCIONÁRIOS", wTexto)
-        Assert.Matches("2200 na Folha 03/2024 = 000001- -ANA SOUZA +52998224725 Lote:000002 = RECIBO: 1\.2\.\d{19}", wTexto)
+        Assert.Matches("2200 na Folha 03/2024 = 000001- -ANA SOUZA +52998224725 Lote:0000\d\d = RECIBO: 1\.2\.\d{19}", wTexto)
+        Assert.Matches("0120-FOL = IRRF .*RECIBO: 1\.2\.\d{19}", wTexto)
+
+        Painel_eSocial().Menu_F300_Gerenciamento_Verificacoes_1_SemRecibo.PerformClick()
+        Call Iniciar("OK", "OK")
+        Assert.Contains("eSocial - Listagem da Posição dos Registro das Remessas SEM RECIBO", Imprimir_em_PDF())
         Call Fechar_Telas()
     End Sub
+
+    ' The panel's button "Remessa: Verifica Todos Layouts NÃO Periódicos" (shown with the panel):
+    ' every layout waiting goes; the new employees (ANA's S-2200) wait while a table (the cost
+    ' centre's S-1020) goes in the same run, and go with the next.
+    <Fact>
+    Public Sub Remessa_de_todos_os_layouts_nao_periodicos()
+        Gravar("INSERT INTO tabcc (situacao, empresa, codigo, nome, tomador, esocial_tablotacao) VALUES ('A', 1, '1', 'LOJA', '0', '01')", "tabcc", "FOLHAnnn")
+        Call SR_Preenche.Preenche_eSocial_ID_Inicial("1020", "1")
+        Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "0", "1020", 0, "1", "I=20240301", "0")
+        Call SR_Preenche.Preenche_eSocial_ID_Inicial("2200", "000001")
+        Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "0", "2200", 1, "0", "I=20240306", "I")
+        Dim wPainel As Frm300 = Painel_eSocial()
+        Assert.True(wPainel.cmdeSocial_NAO_Periodico_Remessa.Visible)
+        wPainel.cmdeSocial_NAO_Periodico_Remessa.PerformClick()
+        Assert.Equal("0000 = TODOS", Declara.Frm400x.lbl407b.Text)
+        Call Iniciar("OK", "OK", "OK", "OK", "OK", "OK", "OK", "OK", "OK", "OK")
+        Call Com_Recibo(Remessas("1020"), Servidor)
+        Assert.Contains(Mensagens, Function(m) m.Contains("Mensagem 12003"))
+        Assert.StartsWith("I=", Remessas("2200").Single()("resultado"))
+        Painel_eSocial().cmdeSocial_NAO_Periodico_Remessa.PerformClick()
+        Call Iniciar("OK", "OK", "OK", "OK", "OK", "OK", "OK", "OK", "OK", "OK")
+        Call Com_Recibo(Remessas("2200"), Servidor)
+        Call Fechar_Telas()
+    End Sub
+
     ' The tables: the verbas of the 04/2022 layout (the panel's button, S-1010 of 0120-0122 for
     ' each payroll), the cost centre (S-1020) and the process (S-1070) queued by the manual
     ' control, the workplace (S-1060) of its menu; each sent from its menu with the receipts.
@@ -395,6 +439,120 @@ Public Class ESocialRemessasTestes
         Assert.Equal("2024-03", Valor(wTributos, "perApurPgto"))
         Call Com_Recibo(Remessas("2500"), Servidor)
         Call Com_Recibo(Remessas("2501"), Servidor)
+        Call Fechar_Telas()
+    End Sub
+    ' ANA's admission (A, S-2200) and a change of her contract (C, S-2206): the working hours of
+    ' her schedule (tabhorario) in dscJorn, and the number of her address in the admission.
+    <Fact>
+    Public Sub Contrato_S2200_e_S2206_com_a_jornada_do_horario_e_o_numero()
+        Gravar("INSERT INTO tabhorario (acesso, horario, nome, situacao) VALUES (3, 1111100, 'SEG A SEX 08:00 AS 17:00', 'A')", "tabhorario", "folhafix")
+        Gravar("UPDATE tabcad SET horariow = 3 WHERE registro = 1", "tabcad", "FOLHAnnn")
+        For Each wLayout In {"2200", "2206"}
+            Call SR_Preenche.Preenche_eSocial_ID_Inicial(wLayout, "000001")
+            Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "0", wLayout, 1, "0", "I=20240306", "0")
+        Next
+        Dim wPainel As Frm300 = Painel_eSocial()
+        For Each wItem In {wPainel.Menu_F300_Remessa_s2200, wPainel.Menu_F300_Remessa_s2206}
+            wItem.PerformClick()
+            Call Iniciar("OK", "OK", "OK", "OK", "OK", "OK")
+        Next
+        Dim wAdmissao = Eventos_Assinados("2200").Single()
+        Assert.Equal("SEG A SEX 08:00 AS 17:00", Valor(wAdmissao, "dscJorn"))
+        Assert.Equal("100", Valor(wAdmissao, "nrLograd"))
+        Assert.Equal("SEG A SEX 08:00 AS 17:00", Valor(Eventos_Assinados("2206").Single(), "dscJorn"))
+        Call Com_Recibo(Remessas("2200"), Servidor)
+        Call Com_Recibo(Remessas("2206"), Servidor)
+        Call Fechar_Telas()
+    End Sub
+
+    ' ANA dismissed on 15/03/2024 with her termination calculated (2-3-3) and sent by L (S-2299)
+    ' with its verbas; without the calculation the verbas of the termination are reported missing.
+    <Fact>
+    Public Sub Desligamento_S2299_com_as_verbas_da_rescisao()
+        Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20240315', dataavisoprevio = '20240315', motivodemissao = 11 WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, campotxt16) VALUES (1, 202403, 9, 1, '20240315', 'I')", "tabreg", "FOLHAnnn")
+        Call SR_Leitura.Leitura_TABCAD_1REG(1)
+        Using Responder("OK")
+            Call SR_eSocial_2022.Gravacao_eSocial_S2299_Verbas(New System.Xml.XmlTextWriter(New IO.StringWriter()))
+        End Using
+        Assert.Equal(1, Declara.ww1(0))
+        Assert.Contains(Mensagens, Function(m) m.Contains("Rescisão SEM verbas para o eSocial"))
+
+        Call SR_EvitaDUP.EvitaDUP_Menu_Eventuais_Rescisao_Calcular()
+        Dim wForm = Declara.FrmRescisaox
+        wForm.ListREG.SelectedIndex = 0
+        Using Responder("OK", "OK", "OK")
+            Call Tecla(wForm, "ListREG", ChrW(13))
+        End Using
+        Using Responder("OK", "OK", "OK")
+            wForm.cmdGravar.PerformClick()
+        End Using
+        wForm.Hide()
+        Call SR_Preenche.Preenche_eSocial_ID_Inicial("2299", "000001")
+        Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "0", "2299", 1, "202403", "I=" & Declara.HojeInvertido, "R")
+        Dim wPainel As Frm300 = Painel_eSocial()
+        wPainel.Menu_F300_Remessa_s2299.PerformClick()
+        Call Iniciar("OK", "OK", "OK", "OK", "OK", "OK")
+        Dim wDesligamento = Eventos_Assinados("2299").Single()
+        Assert.Equal("2024-03-15", Valor(wDesligamento, "dtDeslig"))
+        Assert.Contains(wDesligamento.Descendants().Where(Function(x) x.Name.LocalName = "codRubr").Select(Function(x) x.Value), Function(c) c = "0061-RES")
+        Call Com_Recibo(Remessas("2299"), Servidor)
+        Call Fechar_Telas()
+    End Sub
+    ' The payroll of March calculated and sent: the S-1010 of its verbas (1-2), the s1200 waiting
+    ' list (S-3) and the s1200 (2-1).
+    Private Function Folha_Enviada_ao_eSocial() As Frm300
+        Using Responder("OK", "OK", "OK")
+            Call Calcular_Folha()
+        End Using
+        For Each wVerba In {1, 2, 32, 101, 120}
+            Call SR_Preenche.Preenche_eSocial_ID_Inicial("1010", Format(wVerba, "0000"))
+            Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "0", "1010", wVerba, Format(wVerba, "0000") & "-FOL", "I=20240301", "0")
+        Next
+        Dim wPainel As Frm300 = Painel_eSocial()
+        wPainel.Menu_F300_Remessa_s1010.PerformClick()
+        Call Iniciar("OK", "OK", "OK", "OK", "OK", "OK", "OK")
+        Using Responder("OK")
+            wPainel.Menu_F300_Gerenciamento_Suporte_PERIODICOS_FOLHA.PerformClick()
+        End Using
+        wPainel.Menu_F300_Remessa_s1200_Funcionario.PerformClick()
+        Call Iniciar("OK", "OK", "OK", "OK", "OK")
+        Call Com_Recibo(Remessas("1200"), Servidor, Declara.eSocial_Ambiente)
+        Return wPainel
+    End Function
+
+    ' C (Conferência F10 x eSocial): the bases of the payroll and those of the eSocial's totals
+    ' (S-5001, S-5003) in the answers of the s1200, employee by employee, printed.
+    <Fact>
+    Public Sub Conferencia_das_bases_da_folha_com_as_do_eSocial()
+        Dim wPainel As Frm300 = Folha_Enviada_ao_eSocial()
+        wPainel.cmdeSocial_Gerencia_Conferencia.PerformClick()
+        Call Iniciar("OK")
+        Dim wTexto As String = Imprimir_em_PDF()
+        Assert.Matches("000001 +ANA SOUZA +5\.000,00 +5\.000,00 +5\.000,00 +5\.000,00 +OK", wTexto)
+        Assert.Matches("000002 +BRUNO LIMA +2\.133,33 +2\.133,33 +2\.133,33 +2\.133,33 +OK", wTexto)
+        Call Fechar_Telas()
+    End Sub
+
+    ' In production (environment 1), after the closing (F, S-1299) the button "Verificar
+    ' fechamento" finds it and compares its totals (S-5011) with the payroll's.
+    <Fact>
+    Public Sub Verificar_fechamento_compara_o_S1299_com_a_folha()
+        Gravar("UPDATE tabreg SET campotxt16 = '" & "99".PadRight(15, "0"c) & "1' WHERE op1 = 101 AND op2 = 1", "tabreg", "FOLHAnnn")
+        Call SR_eSocial_2022.eSocial_Leitura_Tabreg_op1_101()
+        Dim wPainel As Frm300 = Folha_Enviada_ao_eSocial()
+        wPainel.F300_Remessa_s1299.PerformClick()
+        Call Iniciar("OK", "OK", "OK")
+        Call Com_Recibo(Remessas("1299"), Servidor, "1")
+        Using Responder("OK", "OK", "OK")
+            wPainel.cmdVerificaFechamento.PerformClick()
+        End Using
+        Dim wTexto As String = Imprimir_em_PDF()
+        Assert.Matches("Valor Base INSS no eSocial +11222333000181 +1 +101 +7\.133,33", wTexto)
+        Assert.Matches("DIFERENÇA Base TOTAL do INSS da EMPRESA no eSocial - Lannelor\.+ +0,00 +OK", wTexto)
+        Assert.Matches("DIFERENÇA INSS DESCONTADO no eSocial - Lannelor\.+ +0,00 +OK", wTexto)
+        Assert.Matches("BASE FGTS no eSocial\.+ +7\.133,33", wTexto)
+        Assert.Matches("IRRF no eSocial - Total\.+ +335,15", wTexto)
         Call Fechar_Telas()
     End Sub
 End Class
