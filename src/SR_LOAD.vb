@@ -251,6 +251,9 @@ Partial Module SR_LOAD
         mParaForm(333) = ""
 
         ELop = 0
+        ' Back on the main menu no table screen is open: the table kept for FrmTabTab's sub-screens
+        ' (plano de saúde, vale-transporte) is not carried into the next one.
+        TabTabG = 0
 
         ' The active companies, for the all-companies boxes of the jobs (those marked
         ' 550000000000 in fax are skipped by EvitaDUP_Todas_Empresas).

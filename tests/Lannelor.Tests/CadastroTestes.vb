@@ -62,24 +62,6 @@ Public Class CadastroTestes
         Call SR_Leitura.Leitura_TabParaT(0)
     End Sub
 
-    ' FrmList opened as a dialog (ShowDialog): while the returned timer runs, the line that starts
-    ' with wInicio is clicked and OK pressed.
-    Private Shared Function Escolher_no_Dialogo(wInicio As String) As System.Windows.Forms.Timer
-        Dim wTimer As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler wTimer.Tick,
-            Sub()
-                Dim wLista = Declara.FrmListx
-                If Not (wLista.Visible And wLista.Modal) Then Exit Sub
-                wTimer.Stop()
-                Dim i = wLista.ListSele.Items.Cast(Of Object).ToList().FindIndex(Function(x) x.ToString().StartsWith(wInicio))
-                wLista.ListSele.SelectedIndex = i
-                wLista.ListSele.SetItemChecked(i, True)
-                wLista.cmdFinal.PerformClick()
-            End Sub
-        wTimer.Start()
-        Return wTimer
-    End Function
-
     Private Shared Sub Escolher_Verba(wCodigo As String)
         Dim wEscolha = Declara.FrmVerba0x
         wEscolha.TxtVerba.Text = wCodigo
@@ -410,6 +392,11 @@ Public Class CadastroTestes
             wTela.cmdGravar.PerformClick()
         End Using
         Assert.Equal("B1-000901", Linha("SELECT * FROM tabtab WHERE tabela = 21", "folhafix")("codigo"))
+        ' Back on the main menu, the workplaces' list of 1-7-6 is theirs again, not the vouchers'.
+        wTela.cmdVoltar.PerformClick()
+        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_LocalTrab.PerformClick()
+        wTela.Menu_FrmTab_Desativar.PerformClick()
+        Assert.Equal({Format(CInt(wLocal("acesso")), "000000")}, Declara.FrmListx.ListSele.Items.Cast(Of Object).Select(Function(x) Left(x.ToString(), 6)).ToArray())
     End Sub
     ' 1-7-2: a branch included with its address (the Endereço button opens the address screen, its
     ' Voltar brings it back); the CNPJ is the termination after the company's root, a wrong check
@@ -663,10 +650,8 @@ Public Class CadastroTestes
     <Fact>
     Public Sub Banco_pagador_gravado_pelo_menu_1_7_P()
         Declara.ELBanco = 0
-        Using Escolher_no_Dialogo("341")
-            Declara.Frm200x.Menu_Cadastro_TabAuxiliares_BancoPagador.PerformClick()
-        End Using
-        Esperar_Tela()
+        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_BancoPagador.PerformClick()
+        Clicar_na_Lista("341")
         Dim wTela = Declara.FrmBancox
         Assert.True(wTela.Visible)
         Assert.StartsWith("341 - ITAU", wTela.lblBanco2.Text)
