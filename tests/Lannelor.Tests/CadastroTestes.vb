@@ -62,6 +62,16 @@ Public Class CadastroTestes
         Call SR_Leitura.Leitura_TabParaT(0)
     End Sub
 
+    ' A menu item clicked; a message it raises (a parameter or licence refusal) is answered, so the
+    ' test fails on it instead of waiting.
+    Private Shared Sub Abrir_Menu(wItem As System.Windows.Forms.MenuItem)
+        Dim wAntes = Mensagens.Count
+        Using Responder("OK", "OK")
+            wItem.PerformClick()
+        End Using
+        Assert.True(Mensagens.Count = wAntes, String.Join(" | ", Mensagens.Skip(wAntes)))
+    End Sub
+
     Private Shared Sub Escolher_Verba(wCodigo As String)
         Dim wEscolha = Declara.FrmVerba0x
         wEscolha.TxtVerba.Text = wCodigo
@@ -74,7 +84,7 @@ Public Class CadastroTestes
     <Fact>
     Public Sub Verba_cadastrada_e_alterada_pelo_menu_1_6_1()
         Declara.ELeSocial(3) = 0
-        Declara.Frm200x.Menu_Cadastro_Verbas_Cadastramento.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Verbas_Cadastramento)
         Escolher_Verba("1050")
         Dim wTela = Declara.FrmVerbax
         Assert.True(wTela.Visible)
@@ -127,7 +137,7 @@ Public Class CadastroTestes
     <Fact>
     Public Sub Verba_informativa_pelo_menu_1_6_6()
         Declara.mPara1(7) = "GESTOR"
-        Declara.Frm200x.Menu_Cadastro_Verbas_INFO.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Verbas_INFO)
         Using Responder("OK")
             Escolher_Verba("1050")
         End Using
@@ -163,7 +173,7 @@ Public Class CadastroTestes
     <Fact>
     Public Sub Listagem_das_verbas_pelo_menu_1_6_4()
         Gravar("UPDATE tabverba SET situacao = 'D' WHERE codigo = 3", "tabverba", "folhafix")
-        Declara.Frm200x.Menu_Cadastro_Verbas_Listagem.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Verbas_Listagem)
         Assert.Equal("NÃO", Declara.Frm400x.lbl405b.Text)
         Declara.Frm400x.cmdIniciar.PerformClick()
         Assert.True(Declara.FrmPRINTx.Visible)
@@ -184,7 +194,7 @@ Public Class CadastroTestes
     ' text the check refuses it.
     <Fact>
     Public Sub Mensagem_do_contracheque_incluida_pelo_menu_1_7_9_1()
-        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Mensagens_Incluir.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Mensagens_Incluir)
         Dim wTela = Declara.Frm400x
         For Each wLinha In {wTela.chk405, wTela.chk406, wTela.chk407, wTela.chk408, wTela.chk409}
             Assert.True(wLinha.Visible And wLinha.Enabled)
@@ -215,7 +225,7 @@ Public Class CadastroTestes
     Public Sub Listagem_das_mensagens_pelo_menu_1_7_9_3()
         Gravar("INSERT INTO tabreg (registro, op1, op2, ref1, campotxt24, comentario) VALUES (0, 11, 1, 202412, '1 - Em todas as Folhas', 'FELIZ NATAL')", "tabreg", "FOLHAnnn")
         Gravar("INSERT INTO tabreg (registro, op1, op2, ref1, campotxt24, comentario) VALUES (2, 11, 1, 202402, '2 - Apenas na Folha Atual', 'BOAS VINDAS')", "tabreg", "FOLHAnnn")
-        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Mensagens_Listagem.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Mensagens_Listagem)
         Declara.Frm400x.cmdIniciar.PerformClick()
         Dim wPDF = Imprimir_em_PDF()
         Assert.Contains("FELIZ NATAL", wPDF)
@@ -229,7 +239,7 @@ Public Class CadastroTestes
     ' listed in one line per schedule.
     <Fact>
     Public Sub Horario_incluido_alterado_e_listado_pelo_menu_1_7_5()
-        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Horarios.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Horarios)
         Dim wTela = Declara.FrmHorax
         wTela.Menu_FrmHora_Incluir.PerformClick()
         wTela.txtNome.Text = "COMERCIAL"
@@ -276,7 +286,7 @@ Public Class CadastroTestes
         Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
         Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (902, 2, 'A', '000901', 'CENTRO')", "tabtab", "folhafix")
         Declara.ELCidades = 0 : Declara.ELBairros = 0
-        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Sindicatos.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Sindicatos)
         Dim wTela = Declara.FrmSindX
         wTela.Menu_FrmSind_Incluir.PerformClick()
         wTela.txtSind0.Text = "SEAAC"
@@ -330,7 +340,7 @@ Public Class CadastroTestes
     Public Sub Cidades_alteradas_desativadas_e_reativadas_pelo_menu_1_7_C()
         Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
         Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (902, 1, 'A', '3304557', 'RIO DE JANEIRO')", "tabtab", "folhafix")
-        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Cidades.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Cidades)
         Dim wTela = Declara.FrmTABTABx
         wTela.Menu_FrmTab_Alterar.PerformClick()
         Clicar_na_Lista("000902")
@@ -364,7 +374,7 @@ Public Class CadastroTestes
         Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
         Declara.ELCidades = 0
         Call Parametros(3, "S")
-        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_LocalTrab.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_LocalTrab)
         Dim wTela = Declara.FrmTABTABx
         wTela.Menu_FrmTab_Inclusao.PerformClick()
         wTela.txtTAB2.Text = "LOJA CENTRO"
@@ -382,7 +392,7 @@ Public Class CadastroTestes
         Assert.Equal("LOJA CENTRO", wTela.txtTAB2.Text)
         wTela.Hide()
 
-        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_ValeT.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_ValeT)
         wTela.Menu_FrmTab_Inclusao.PerformClick()
         wTela.txtTAB1.Text = "B1"
         wTela.txtTAB2.Text = "ONIBUS MUNICIPAL"
@@ -394,7 +404,7 @@ Public Class CadastroTestes
         Assert.Equal("B1-000901", Linha("SELECT * FROM tabtab WHERE tabela = 21", "folhafix")("codigo"))
         ' Back on the main menu, the workplaces' list of 1-7-6 is theirs again, not the vouchers'.
         wTela.cmdVoltar.PerformClick()
-        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_LocalTrab.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_LocalTrab)
         wTela.Menu_FrmTab_Desativar.PerformClick()
         Assert.Equal({Format(CInt(wLocal("acesso")), "000000")}, Declara.FrmListx.ListSele.Items.Cast(Of Object).Select(Function(x) Left(x.ToString(), 6)).ToArray())
     End Sub
@@ -405,7 +415,7 @@ Public Class CadastroTestes
     Public Sub Filial_incluida_com_endereco_pelo_menu_1_7_2()
         Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
         Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (902, 2, 'A', '000901', 'CENTRO')", "tabtab", "folhafix")
-        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Filial.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Filial)
         Dim wTela = Declara.FrmFilialx
         wTela.Menu_FILIAL_INC.PerformClick()
         wTela.txtCNPJ.Text = "000263"
@@ -442,7 +452,7 @@ Public Class CadastroTestes
     <Fact>
     Public Sub Conta_contabil_incluida_pelo_menu_1_7_I()
         Call Parametros(7, "GESTOR")
-        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_IntegracaoContabil.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_IntegracaoContabil)
         Dim wTela = Declara.FrmContabilx
         Assert.True(wTela.Visible)
         wTela.Menu_ContaContabil_INC.PerformClick()
@@ -467,7 +477,7 @@ Public Class CadastroTestes
     <Fact>
     Public Sub Usuario_incluido_pelo_menu_1_9_1_entra_no_programa()
         Gravar("INSERT INTO tabgrupousu (acesso, situacao, nome, menu_codigo) VALUES (2, 'A', 'CONSULTA', '6-1-1       ')", "tabgrupousu", "folhafix")
-        Declara.Frm200x.Menu_Cadastro_Usuarios_Usuarios.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Usuarios_Usuarios)
         Dim wTela = Declara.FrmUSUx
         Assert.True(wTela.Visible)
         wTela.txtNome.Text = "MARIA DO RH"
@@ -511,7 +521,7 @@ Public Class CadastroTestes
     <Fact>
     Public Sub Empresa_nova_com_cidade_e_bairro_novos_pelo_menu_1_E_2()
         Call Parametros(0, "")
-        Declara.Frm200x.Menu_Cadastro_Empresas_Incluir.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Empresas_Incluir)
         Dim wEmp = Declara.FrmEmpx
         Assert.True(wEmp.Visible)
         wEmp.chkFiliais.Checked = True
@@ -583,7 +593,7 @@ Public Class CadastroTestes
         Assert.Equal("MATRIZ", Linha("SELECT * FROM tabfilial", "FOLHAnnn")("nome"))
         Declara.NomeBaseFOLHA = "F999999_0001"
 
-        Declara.Frm200x.Menu_Cadastro_Empresas_Alterar.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Empresas_Alterar)
         Assert.StartsWith("0001 - PADARIA EXEMPLO", wEmp.lblNumeroEmp.Text)
 
         ' Its "Tem Filiais / Centros de Custo / Tomadores" are its parameters 1, 2 and 4 when it is
@@ -600,7 +610,7 @@ Public Class CadastroTestes
     Public Sub Centro_de_custo_com_tipo_de_lotacao_da_lista_pelo_menu_1_7_3()
         Declara.ELeSocial(10) = 0
         Call Parametros(2, "S")
-        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_CentroCusto.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_CentroCusto)
         Dim wTela = Declara.FrmCCx
         Assert.True(wTela.Visible)
         wTela.Menu_CC_INC.PerformClick()
@@ -624,7 +634,7 @@ Public Class CadastroTestes
         Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
         Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (902, 2, 'A', '000901', 'CENTRO')", "tabtab", "folhafix")
         Call Parametros(4, "S")
-        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Tomador.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Tomador)
         Dim wTela = Declara.FrmTomax
         Assert.True(wTela.Visible)
         wTela.cmdIncluir.PerformClick()
@@ -650,7 +660,7 @@ Public Class CadastroTestes
     <Fact>
     Public Sub Banco_pagador_gravado_pelo_menu_1_7_P()
         Declara.ELBanco = 0
-        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_BancoPagador.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_BancoPagador)
         Clicar_na_Lista("341")
         Dim wTela = Declara.FrmBancox
         Assert.True(wTela.Visible)
@@ -674,7 +684,7 @@ Public Class CadastroTestes
     ' names one of them.
     <Fact>
     Public Sub Complemento_de_verba_alterado_pelo_menu_1_6_5()
-        Declara.Frm200x.Menu_Cadastro_Verbas_Complemento.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Verbas_Complemento)
         Dim wTela = Declara.FrmTABTABx
         Using Responder("OK")
             wTela.Menu_FrmTab_Inclusao.PerformClick()
@@ -697,7 +707,7 @@ Public Class CadastroTestes
     <Fact>
     Public Sub Grupo_de_usuarios_com_seus_menus_pelo_menu_1_9_2()
         Declara.ELtabtabx_514_Menu = 0
-        Declara.Frm200x.Menu_Cadastro_Usuarios_GrupoUsu.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Usuarios_GrupoUsu)
         Dim wTela = Declara.FrmGrupoUSUx
         wTela.Menu_GrupoUSU_INC.PerformClick()
         wTela.txtNome.Text = "RECURSOS HUMANOS"
@@ -722,7 +732,7 @@ Public Class CadastroTestes
         End Using
         Assert.Contains("NÃO LIBERADA", Mensagens.Single())
         Assert.False(Declara.FrmVerba0x.Visible)
-        Declara.Frm200x.Menu_Cadastro_Usuarios_Usuarios.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Usuarios_Usuarios)
         Assert.True(Declara.FrmUSUx.Visible)
         Declara.FrmUSUx.Hide()
         Declara.xRow_gUSU = wAdministradores
@@ -737,7 +747,7 @@ Public Class CadastroTestes
     <Fact>
     Public Sub Listagem_das_empresas_pelo_menu_1_E_4()
         Gravar("INSERT INTO tabempresas (codigo, razaosocial, nomefantasia, cnpj_tipo, cnpj, folhaatual, folhatipo, folhaseq) VALUES (2, 'CONFEITARIA DOIS LTDA', 'CONFEITARIA', '1', '11444777000161', 202403, 'N', 1)", "tabempresas", "folhafix")
-        Declara.Frm200x.Menu_Cadastro_Empresas_Listagem.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Empresas_Listagem)
         Assert.True(Declara.FrmPRINTx.Visible)
         Dim wPDF = Imprimir_em_PDF()
         Assert.Matches("0001 +PADARIA EXEMPLO LTDA +PADARIA EXEMPLO +11222333000181", wPDF)
