@@ -1568,3 +1568,37 @@ INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '24', 'MA
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '29', 'SERVICO MILITAR');
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '30', 'SUSPENSAO DISCIPLINAR');
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '33', 'LICENCA MATERNIDADE - 180 DIAS (LEI 13.301/2016)');
+
+-- =================================================================================================
+-- Cadastro (issue 22): eSocial tabela 03 (tabtabx 603), the nature of the verbas' pay items that
+-- FrmVerba's yellow button lists (check 30 of Teste_Erro_FrmVerba asks for it): the codes the seeded
+-- verbas carry in esocial_tab03.
+-- =================================================================================================
+
+-- BASE: lannelorx
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 603, '1000', 'SALARIO, VENCIMENTO, SOLDO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 603, '1002', 'DESCANSO SEMANAL REMUNERADO - DSR E FERIADO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 603, '1003', 'HORAS EXTRAORDINARIAS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 603, '1016', 'FERIAS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 603, '1020', 'FERIAS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 603, '1022', 'FERIAS - ABONO OU GRATIFICACAO DE FERIAS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 603, '1099', 'OUTRAS VERBAS SALARIAIS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 603, '1202', 'ADICIONAL DE INSALUBRIDADE');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 603, '1203', 'ADICIONAL DE PERICULOSIDADE');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 603, '1205', 'ADICIONAL NOTURNO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 603, '1409', 'SALARIO-FAMILIA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 603, '5001', '13o SALARIO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 603, '5504', '13o SALARIO - ADIANTAMENTO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 603, '6000', 'SALDO DE SALARIOS NA RESCISAO CONTRATUAL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 603, '6001', '13o SALARIO RELATIVO AO AVISO PREVIO INDENIZADO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 603, '6003', 'AVISO PREVIO INDENIZADO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 603, '6006', 'FERIAS PROPORCIONAIS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 603, '6007', 'FERIAS VENCIDAS NA RESCISAO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 603, '6104', 'INDENIZACAO DO ART. 479 DA CLT');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 603, '6106', 'MULTA DO ART. 477 DA CLT');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 603, '9200', 'DESCONTO DE ADIANTAMENTOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 603, '9201', 'CONTRIBUICAO PREVIDENCIARIA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 603, '9203', 'IMPOSTO DE RENDA RETIDO NA FONTE');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 603, '9209', 'FALTAS OU ATRASOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 603, '9213', 'PENSAO ALIMENTICIA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 603, '9216', 'DESCONTO DE VALE-TRANSPORTE');

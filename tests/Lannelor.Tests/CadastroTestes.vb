@@ -56,14 +56,20 @@ Public Class CadastroTestes
         Esperar_Tela()
     End Sub
 
-    ' The company parameters 1 to 4 of every company (tabparat empresa 0, as the seeds have them),
-    ' and the open company's own answer for wCodigo, read as the login reads them.
+    ' The open company's own answer for the company parameter wCodigo, read as the login reads them.
     Private Shared Sub Parametros(wCodigo As Integer, wResposta As String)
-        For wParametro = 1 To 4
-            Gravar("INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) SELECT " & wParametro & ", 'PARAMETRO " & wParametro & " (S/N)', 0, 99, 'N', 1 WHERE NOT EXISTS (SELECT 1 FROM tabparat WHERE codigo = " & wParametro & " AND empresa = 0)", "tabparat", "folhafix")
-        Next
         If wCodigo > 0 Then Gravar("INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (" & wCodigo & ", '', 1, 99, '" & wResposta & "', 1)", "tabparat", "folhafix")
         Call SR_Leitura.Leitura_TabParaT(0)
+    End Sub
+
+    ' A menu item clicked; a message it raises (a parameter or licence refusal) is answered, so the
+    ' test fails on it instead of waiting.
+    Private Shared Sub Abrir_Menu(wItem As System.Windows.Forms.MenuItem)
+        Dim wAntes = Mensagens.Count
+        Using Responder("OK", "OK")
+            wItem.PerformClick()
+        End Using
+        Assert.True(Mensagens.Count = wAntes, String.Join(" | ", Mensagens.Skip(wAntes)))
     End Sub
 
     Private Shared Sub Escolher_Verba(wCodigo As String)
@@ -77,9 +83,8 @@ Public Class CadastroTestes
     ' change is written over it. A verba below 1000 (the program's own) opens filled and locked.
     <Fact>
     Public Sub Verba_cadastrada_e_alterada_pelo_menu_1_6_1()
-        Gravar("INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 603, '1000', 'Salário, vencimento, soldo')", "tabtabx", "lannelorx")
         Declara.ELeSocial(3) = 0
-        Declara.Frm200x.Menu_Cadastro_Verbas_Cadastramento.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Verbas_Cadastramento)
         Escolher_Verba("1050")
         Dim wTela = Declara.FrmVerbax
         Assert.True(wTela.Visible)
@@ -95,8 +100,8 @@ Public Class CadastroTestes
         wTela.chkOutras05.Checked = False
         wTela.ListVerbasBase.Items.Add("0030 - ADICIONAL DE INSALUBRIDADE")
         wTela.cmdEsocial.PerformClick()
-        Marcar_e_Confirmar("1000")
-        Assert.Equal("1000 - Salário, vencimento, soldo", wTela.lblEsocial.Text)
+        Marcar_e_Confirmar("1000 - ")
+        Assert.Equal("1000 - SALARIO, VENCIMENTO, SOLDO", wTela.lblEsocial.Text)
         Using Responder("OK", "OK")
             wTela.cmdGravar.PerformClick()
         End Using
@@ -132,7 +137,7 @@ Public Class CadastroTestes
     <Fact>
     Public Sub Verba_informativa_pelo_menu_1_6_6()
         Declara.mPara1(7) = "GESTOR"
-        Declara.Frm200x.Menu_Cadastro_Verbas_INFO.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Verbas_INFO)
         Using Responder("OK")
             Escolher_Verba("1050")
         End Using
@@ -168,7 +173,7 @@ Public Class CadastroTestes
     <Fact>
     Public Sub Listagem_das_verbas_pelo_menu_1_6_4()
         Gravar("UPDATE tabverba SET situacao = 'D' WHERE codigo = 3", "tabverba", "folhafix")
-        Declara.Frm200x.Menu_Cadastro_Verbas_Listagem.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Verbas_Listagem)
         Assert.Equal("NÃO", Declara.Frm400x.lbl405b.Text)
         Declara.Frm400x.cmdIniciar.PerformClick()
         Assert.True(Declara.FrmPRINTx.Visible)
@@ -189,7 +194,7 @@ Public Class CadastroTestes
     ' text the check refuses it.
     <Fact>
     Public Sub Mensagem_do_contracheque_incluida_pelo_menu_1_7_9_1()
-        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Mensagens_Incluir.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Mensagens_Incluir)
         Dim wTela = Declara.Frm400x
         For Each wLinha In {wTela.chk405, wTela.chk406, wTela.chk407, wTela.chk408, wTela.chk409}
             Assert.True(wLinha.Visible And wLinha.Enabled)
@@ -220,7 +225,7 @@ Public Class CadastroTestes
     Public Sub Listagem_das_mensagens_pelo_menu_1_7_9_3()
         Gravar("INSERT INTO tabreg (registro, op1, op2, ref1, campotxt24, comentario) VALUES (0, 11, 1, 202412, '1 - Em todas as Folhas', 'FELIZ NATAL')", "tabreg", "FOLHAnnn")
         Gravar("INSERT INTO tabreg (registro, op1, op2, ref1, campotxt24, comentario) VALUES (2, 11, 1, 202402, '2 - Apenas na Folha Atual', 'BOAS VINDAS')", "tabreg", "FOLHAnnn")
-        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Mensagens_Listagem.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Mensagens_Listagem)
         Declara.Frm400x.cmdIniciar.PerformClick()
         Dim wPDF = Imprimir_em_PDF()
         Assert.Contains("FELIZ NATAL", wPDF)
@@ -234,7 +239,7 @@ Public Class CadastroTestes
     ' listed in one line per schedule.
     <Fact>
     Public Sub Horario_incluido_alterado_e_listado_pelo_menu_1_7_5()
-        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Horarios.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Horarios)
         Dim wTela = Declara.FrmHorax
         wTela.Menu_FrmHora_Incluir.PerformClick()
         wTela.txtNome.Text = "COMERCIAL"
@@ -281,7 +286,7 @@ Public Class CadastroTestes
         Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
         Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (902, 2, 'A', '000901', 'CENTRO')", "tabtab", "folhafix")
         Declara.ELCidades = 0 : Declara.ELBairros = 0
-        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Sindicatos.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Sindicatos)
         Dim wTela = Declara.FrmSindX
         wTela.Menu_FrmSind_Incluir.PerformClick()
         wTela.txtSind0.Text = "SEAAC"
@@ -335,7 +340,7 @@ Public Class CadastroTestes
     Public Sub Cidades_alteradas_desativadas_e_reativadas_pelo_menu_1_7_C()
         Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
         Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (902, 1, 'A', '3304557', 'RIO DE JANEIRO')", "tabtab", "folhafix")
-        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Cidades.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Cidades)
         Dim wTela = Declara.FrmTABTABx
         wTela.Menu_FrmTab_Alterar.PerformClick()
         Clicar_na_Lista("000902")
@@ -368,7 +373,8 @@ Public Class CadastroTestes
     Public Sub Local_de_trabalho_e_vale_transporte_vinculados_a_uma_cidade_1_7_6_e_1_7_V()
         Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
         Declara.ELCidades = 0
-        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_LocalTrab.PerformClick()
+        Call Parametros(3, "S")
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_LocalTrab)
         Dim wTela = Declara.FrmTABTABx
         wTela.Menu_FrmTab_Inclusao.PerformClick()
         wTela.txtTAB2.Text = "LOJA CENTRO"
@@ -386,7 +392,7 @@ Public Class CadastroTestes
         Assert.Equal("LOJA CENTRO", wTela.txtTAB2.Text)
         wTela.Hide()
 
-        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_ValeT.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_ValeT)
         wTela.Menu_FrmTab_Inclusao.PerformClick()
         wTela.txtTAB1.Text = "B1"
         wTela.txtTAB2.Text = "ONIBUS MUNICIPAL"
@@ -396,6 +402,11 @@ Public Class CadastroTestes
             wTela.cmdGravar.PerformClick()
         End Using
         Assert.Equal("B1-000901", Linha("SELECT * FROM tabtab WHERE tabela = 21", "folhafix")("codigo"))
+        ' Back on the main menu, the workplaces' list of 1-7-6 is theirs again, not the vouchers'.
+        wTela.cmdVoltar.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_LocalTrab)
+        wTela.Menu_FrmTab_Desativar.PerformClick()
+        Assert.Equal({Format(CInt(wLocal("acesso")), "000000")}, Declara.FrmListx.ListSele.Items.Cast(Of Object).Select(Function(x) Left(x.ToString(), 6)).ToArray())
     End Sub
     ' 1-7-2: a branch included with its address (the Endereço button opens the address screen, its
     ' Voltar brings it back); the CNPJ is the termination after the company's root, a wrong check
@@ -404,7 +415,7 @@ Public Class CadastroTestes
     Public Sub Filial_incluida_com_endereco_pelo_menu_1_7_2()
         Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
         Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (902, 2, 'A', '000901', 'CENTRO')", "tabtab", "folhafix")
-        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Filial.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Filial)
         Dim wTela = Declara.FrmFilialx
         wTela.Menu_FILIAL_INC.PerformClick()
         wTela.txtCNPJ.Text = "000263"
@@ -440,7 +451,8 @@ Public Class CadastroTestes
     ' 104) and listed; an empty Gravar is refused and writes nothing.
     <Fact>
     Public Sub Conta_contabil_incluida_pelo_menu_1_7_I()
-        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_IntegracaoContabil.PerformClick()
+        Call Parametros(7, "GESTOR")
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_IntegracaoContabil)
         Dim wTela = Declara.FrmContabilx
         Assert.True(wTela.Visible)
         wTela.Menu_ContaContabil_INC.PerformClick()
@@ -465,7 +477,7 @@ Public Class CadastroTestes
     <Fact>
     Public Sub Usuario_incluido_pelo_menu_1_9_1_entra_no_programa()
         Gravar("INSERT INTO tabgrupousu (acesso, situacao, nome, menu_codigo) VALUES (2, 'A', 'CONSULTA', '6-1-1       ')", "tabgrupousu", "folhafix")
-        Declara.Frm200x.Menu_Cadastro_Usuarios_Usuarios.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Usuarios_Usuarios)
         Dim wTela = Declara.FrmUSUx
         Assert.True(wTela.Visible)
         wTela.txtNome.Text = "MARIA DO RH"
@@ -509,7 +521,7 @@ Public Class CadastroTestes
     <Fact>
     Public Sub Empresa_nova_com_cidade_e_bairro_novos_pelo_menu_1_E_2()
         Call Parametros(0, "")
-        Declara.Frm200x.Menu_Cadastro_Empresas_Incluir.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Empresas_Incluir)
         Dim wEmp = Declara.FrmEmpx
         Assert.True(wEmp.Visible)
         wEmp.chkFiliais.Checked = True
@@ -581,7 +593,7 @@ Public Class CadastroTestes
         Assert.Equal("MATRIZ", Linha("SELECT * FROM tabfilial", "FOLHAnnn")("nome"))
         Declara.NomeBaseFOLHA = "F999999_0001"
 
-        Declara.Frm200x.Menu_Cadastro_Empresas_Alterar.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Empresas_Alterar)
         Assert.StartsWith("0001 - PADARIA EXEMPLO", wEmp.lblNumeroEmp.Text)
 
         ' Its "Tem Filiais / Centros de Custo / Tomadores" are its parameters 1, 2 and 4 when it is
@@ -596,11 +608,9 @@ Public Class CadastroTestes
     ' the list of eSocial table 10 and comes back to FrmCC, whose Gravar writes it.
     <Fact>
     Public Sub Centro_de_custo_com_tipo_de_lotacao_da_lista_pelo_menu_1_7_3()
-        Gravar("INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 610, '01', 'CLASSIFICACAO DA ATIVIDADE ECONOMICA')", "tabtabx", "lannelorx")
-        Gravar("INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 610, '04', 'PESSOA JURIDICA TOMADORA DE SERVICOS')", "tabtabx", "lannelorx")
         Declara.ELeSocial(10) = 0
         Call Parametros(2, "S")
-        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_CentroCusto.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_CentroCusto)
         Dim wTela = Declara.FrmCCx
         Assert.True(wTela.Visible)
         wTela.Menu_CC_INC.PerformClick()
@@ -624,7 +634,7 @@ Public Class CadastroTestes
         Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
         Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (902, 2, 'A', '000901', 'CENTRO')", "tabtab", "folhafix")
         Call Parametros(4, "S")
-        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Tomador.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Tomador)
         Dim wTela = Declara.FrmTomax
         Assert.True(wTela.Visible)
         wTela.cmdIncluir.PerformClick()
@@ -649,11 +659,9 @@ Public Class CadastroTestes
     ' convênio left empty), written as tabreg 25 of that bank.
     <Fact>
     Public Sub Banco_pagador_gravado_pelo_menu_1_7_P()
-        Gravar("INSERT INTO tabbanco (banco_numero, banco_nome) VALUES (1, 'BANCO DO BRASIL S.A.')", "tabbanco", "lannelorx")
-        Gravar("INSERT INTO tabbanco (banco_numero, banco_nome) VALUES (341, 'ITAU UNIBANCO S.A.')", "tabbanco", "lannelorx")
         Declara.ELBanco = 0
-        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_BancoPagador.PerformClick()
-        Escolher_na_Lista("341")
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_BancoPagador)
+        Clicar_na_Lista("341")
         Dim wTela = Declara.FrmBancox
         Assert.True(wTela.Visible)
         Assert.StartsWith("341 - ITAU", wTela.lblBanco2.Text)
@@ -676,10 +684,7 @@ Public Class CadastroTestes
     ' names one of them.
     <Fact>
     Public Sub Complemento_de_verba_alterado_pelo_menu_1_6_5()
-        For Each wCodigo In {"000001", "000002"}
-            Gravar("INSERT INTO tabtab (situacao, tabela, codigo, nome) SELECT 'A', 8, '" & wCodigo & "', 'RESERVADO' WHERE NOT EXISTS (SELECT 1 FROM tabtab WHERE tabela = 8 AND codigo = '" & wCodigo & "')", "tabtab", "folhafix")
-        Next
-        Declara.Frm200x.Menu_Cadastro_Verbas_Complemento.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Verbas_Complemento)
         Dim wTela = Declara.FrmTABTABx
         Using Responder("OK")
             wTela.Menu_FrmTab_Inclusao.PerformClick()
@@ -701,11 +706,8 @@ Public Class CadastroTestes
     ' group is then deactivated.
     <Fact>
     Public Sub Grupo_de_usuarios_com_seus_menus_pelo_menu_1_9_2()
-        For Each wMenu In {"1-6-1", "1-9-1", "6-1-1"}
-            Gravar("INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '00000" & Mid(wMenu, 5, 1) & "', '" & wMenu & "', '')", "tabtabx", "lannelorx")
-        Next
         Declara.ELtabtabx_514_Menu = 0
-        Declara.Frm200x.Menu_Cadastro_Usuarios_GrupoUsu.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Usuarios_GrupoUsu)
         Dim wTela = Declara.FrmGrupoUSUx
         wTela.Menu_GrupoUSU_INC.PerformClick()
         wTela.txtNome.Text = "RECURSOS HUMANOS"
@@ -714,14 +716,13 @@ Public Class CadastroTestes
         End Using
         Assert.Contains("Menu Liberado", Mensagens.Single())
         wTela.cmdMenu.PerformClick()
-        Assert.Equal(3, Declara.FrmListx.ListSele.Items.Count)
-        Marcar_e_Confirmar("1-9-1", "6-1-1")
-        Assert.Equal({"1-9-1", "6-1-1"}, wTela.ListMenu.Items.Cast(Of String).ToArray())
+        Clicar_na_Lista("1-9-1", "1-6-4")
+        Assert.Equal({"1-6-4", "1-9-1"}, wTela.ListMenu.Items.Cast(Of String).ToArray())
         Using Responder("OK")
             wTela.cmdGravar.PerformClick()
         End Using
         Dim wGrupo = Linha("SELECT * FROM tabgrupousu WHERE nome = 'RECURSOS HUMANOS'", "folhafix")
-        Assert.Equal("1-9-1       6-1-1", RTrim(wGrupo("menu_codigo")))
+        Assert.Equal("1-6-4       1-9-1", RTrim(wGrupo("menu_codigo")))
 
         Dim wAdministradores = Declara.xRow_gUSU
         Declara.xRow_gUSU = wGrupo
@@ -731,7 +732,7 @@ Public Class CadastroTestes
         End Using
         Assert.Contains("NÃO LIBERADA", Mensagens.Single())
         Assert.False(Declara.FrmVerba0x.Visible)
-        Declara.Frm200x.Menu_Cadastro_Usuarios_Usuarios.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Usuarios_Usuarios)
         Assert.True(Declara.FrmUSUx.Visible)
         Declara.FrmUSUx.Hide()
         Declara.xRow_gUSU = wAdministradores
@@ -741,5 +742,16 @@ Public Class CadastroTestes
             Marcar_e_Confirmar(Format(CInt(wGrupo("acesso")), "000000"))
         End Using
         Assert.Equal("D", Linha("SELECT * FROM tabgrupousu WHERE nome = 'RECURSOS HUMANOS'", "folhafix")("situacao"))
+    End Sub
+    ' 1-E-4: the companies of the client listed in the print window and printed.
+    <Fact>
+    Public Sub Listagem_das_empresas_pelo_menu_1_E_4()
+        Gravar("INSERT INTO tabempresas (codigo, razaosocial, nomefantasia, cnpj_tipo, cnpj, folhaatual, folhatipo, folhaseq) VALUES (2, 'CONFEITARIA DOIS LTDA', 'CONFEITARIA', '1', '11444777000161', 202403, 'N', 1)", "tabempresas", "folhafix")
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Empresas_Listagem)
+        Assert.True(Declara.FrmPRINTx.Visible)
+        Dim wPDF = Imprimir_em_PDF()
+        Assert.Matches("0001 +PADARIA EXEMPLO LTDA +PADARIA EXEMPLO +11222333000181", wPDF)
+        Assert.Matches("0002 +CONFEITARIA DOIS LTDA", wPDF)
+        Assert.Equal("0001", Declara.Empresa_Codigo)
     End Sub
 End Class
