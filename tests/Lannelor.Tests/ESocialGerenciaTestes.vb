@@ -218,4 +218,21 @@ Public Class ESocialGerenciaTestes
         Assert.Contains(">>> Certificado REGISTRADO no Lannelor para o eSocial", wTexto)
         Call Fechar_Telas()
     End Sub
+    ' The Resuminho (panel's button R): the summary of the calculated payroll, with the bases
+    ' the eSocial receives, on the print window and the PDF printer.
+    <Fact>
+    Public Sub Resuminho_da_folha_calculada_impresso()
+        Using Responder("OK", "OK", "OK")
+            Call Calcular_Folha()
+        End Using
+        Using Responder("OK", "OK", "OK")
+            Painel_eSocial().cmdResuminho.PerformClick()
+        End Using
+        Assert.True(Declara.FrmPRINTx.Visible, String.Join(" | ", Mensagens))
+        Dim wTexto As String = Imprimir_em_PDF()
+        Assert.Contains("RESUMO DO INSS", wTexto)
+        Assert.Contains("2.2 = INSS EMPRESA(RISCO)", wTexto)
+        Assert.Contains("Valor Liquido da Folha", wTexto)
+        Call Fechar_Telas()
+    End Sub
 End Class
