@@ -833,14 +833,16 @@ SAI_Rotina:
     Private Sub Menu_Eventuais_AG_Nocivo_Incluir_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_AG_Nocivo_Incluir.Click
         ' 2-L-1: the environmental conditions (s2240) of a workplace: exposure date, place,
         ' harmful agents (table 24) and the responsible professional.
+        ' The employees exposed are selected first (FrmRegSel), then FrmES2240 opens.
         Call Ordem_Servico()
         If Not Menus_Liberado("EVENTUAIS_LT_AG_NOC_INCLUIR", "2-L-1", "Agentes Nocivos - Local de Trabalho") Then Exit Sub
         FrmES2240x.txtDataI.Text = ""
         FrmES2240x.txt_DescLocal.Text = ""
         FrmES2240x.txtAgNoc.Text = ""
         FrmES2240x.ListAgNoc.Items.Clear()
-        FrmES2240x.Show()
-        FrmES2240x.txtDataI.Focus()
+        ELselREG = 0
+        Call Unload_Menu_Principal()
+        Call Menus_FrmRegSel("para AGENTES NOCIVOS")
     End Sub
 
     Private Sub Menu_Eventuais_AG_Nocivo_Fechar_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_AG_Nocivo_Fechar.Click
@@ -849,10 +851,9 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_Eventuais_AG_Nocivo_Excluir_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_AG_Nocivo_Excluir.Click
-        ' 2-L-3: no exclusion of the workplace agents exists in this version; the program's notice
-        ' for options not available is shown.
-        If Not Menus_Liberado("EVENTUAIS_LT_AG_NOC_EXCLUIR", "2-L-3", "") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        ' 2-L-3: the exposures (TABREG 301/10) are listed; those ticked are deleted.
+        If Not Menus_Liberado("EVENTUAIS_LT_AG_NOC_EXCLUIR", "2-L-3", "Agentes Nocivos - Excluir") Then Exit Sub
+        Call Menus_FrmList_TabREG("SELECT * FROM tabreg WHERE op1 = 301 AND op2 = 10 ORDER BY registro, data1i", "Escolher Agente(s) Nocivo(s) para EXCLUIR", "AGENTES NOCIVOS", False)
     End Sub
 
     Private Sub Menu_Eventuais_AG_Nocivo_Listagem_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_AG_Nocivo_Listagem.Click
@@ -860,10 +861,8 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_Eventuais_ASO_Incluir_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_ASO_Incluir.Click
-        ' 2-A-1: there is no ASO entry screen in this version; the program's notice for options not
-        ' available is shown.
-        If Not Menus_Liberado("EVENTUAIS_ESOCIAL_ASO_INCLUIR", "2-A-1", "") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        ' 2-A-1: the employee in FrmFun1, then the examination in FrmASO.
+        Call Menus_FrmFun1("EVENTUAIS_ESOCIAL_ASO_INCLUIR", "2-A-1", "Escolher FUNCIONÁRIO para INCLUIR um ASO")
     End Sub
 
     Private Sub Menu_Eventuais_ASO_Excluir_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_ASO_Excluir.Click
@@ -930,13 +929,11 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_Eventuais_Condicoes_Incluir_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Condicoes_Incluir.Click
-        ' 2-9-1: the differentiated working condition (date, intensity) in FrmCondTrab.
-        Call Ordem_Servico()
-        If Not Menus_Liberado("EVENTUAIS_ESOCIAL_CONDICAO_DIFERENCIADA", "2-9-1", "Condições Diferenciadas de Trabalho") Then Exit Sub
+        ' 2-9-1: the employee in FrmFun1, then the differentiated working condition (date,
+        ' intensity) in FrmCondTrab.
         FrmCondTrabx.lblData2.Text = "Clique para Informar a Data"
         FrmCondTrabx.txtIntensidade.Text = ""
-        FrmCondTrabx.Show()
-        FrmCondTrabx.Focus()
+        Call Menus_FrmFun1("EVENTUAIS_ESOCIAL_CONDICAO_DIFERENCIADA", "2-9-1", "Escolher FUNCIONÁRIO para as CONDIÇÕES DIFERENCIADAS de Trabalho")
     End Sub
 
     Private Sub Menu_Eventuais_Condicoes_Finalizar_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Condicoes_Finalizar.Click
@@ -1141,16 +1138,16 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_Eventuais_Relatorios_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Relatorios.Click
-        ' 2-R-3: the training records have no report in this version; the program's notice for
-        ' options not available is shown.
-        If Not Menus_Liberado("TREINA_RELATORIOS", "2-R-3", "") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        ' 2-R-3: the trainings registered (TABREG 450) in the period, by employee.
+        Call Menus_Frm400("TREINA_RELATORIOS", "2-R-3", "Treinamentos - Relatório")
     End Sub
 
     Private Sub Menu_Eventuais_Treina_Treina_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Treina_Treina.Click
-        ' 2-R-2: no registration of trainings per employee exists in this version.
-        If Not Menus_Liberado("TREINA_TREINA", "2-R-2", "") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        ' 2-R-2: the employees trained, then the course (TABREG 450 of 2-R-1) and the date.
+        If Not Menus_Liberado("TREINA_TREINA", "2-R-2", "Registro de Treinamento") Then Exit Sub
+        ELselREG = 0
+        Call Unload_Menu_Principal()
+        Call Menus_FrmRegSel("para REGISTRAR TREINAMENTO")
     End Sub
 
     Private Sub Menu_Eventuais_Rescisao_Autenticacao_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Rescisao_Autenticacao.Click
@@ -1573,15 +1570,25 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_Calculo_Adiantamento_Lacrar_Click(sender As Object, e As EventArgs) Handles Menu_Calculo_Adiantamento_Lacrar.Click
-        ' 5-1-4: advances have no seal of their own in this version (only the authentication of
-        ' 5-1-A); the notice for options not available is shown.
-        If Not Menus_Liberado("CALC_ADIANTA_LACRAR", "5-1-4", "") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        ' 5-1-4: the last advance of this payroll not yet sealed is shown; Iniciar seals it.
+        Call Ordem_Servico()
+        If Not Menus_Liberado("CALC_ADIANTA_LACRAR", "5-1-4", "Lacrar um Adiantamento Pago") Then Exit Sub
+        w1 = Calculo_Adiantamento_Lacre_Procura(False)
+        If w1 = 0 Then Call MSGBOX_ROTINA("6101", "NADA PARA LACRAR") : Exit Sub
+        Call Preenche_Frm400()
+        Call Unload_Menu_Principal()
+        Frm400x.Show()
     End Sub
 
     Private Sub Menu_Calculo_Adiantamento_Deslacrar_Click(sender As Object, e As EventArgs) Handles Menu_Calculo_Adiantamento_Deslacrar.Click
-        If Not Menus_Liberado("CALC_ADIANTA_DESLACRAR", "5-1-5", "") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        ' 5-1-5: the last sealed advance is shown; Iniciar takes its seal off.
+        Call Ordem_Servico()
+        If Not Menus_Liberado("CALC_ADIANTA_DESLACRAR", "5-1-5", "Deslacrar um Adiantamento") Then Exit Sub
+        w1 = Calculo_Adiantamento_Lacre_Procura(True)
+        If w1 = 0 Then Call MSGBOX_ROTINA("6101", "NENHUM ADIANTAMENTO LACRADO") : Exit Sub
+        Call Preenche_Frm400()
+        Call Unload_Menu_Principal()
+        Frm400x.Show()
     End Sub
 
     Private Sub Menu_Calculo_Adiantamento_Listagem_Click(sender As Object, e As EventArgs) Handles Menu_Calculo_Adiantamento_Listagem.Click

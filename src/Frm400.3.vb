@@ -405,6 +405,8 @@ Partial Public Class Frm400
                 mParaForm(82) = "0"
                 mParaForm(83) = "0"
                 mParaForm(90) = "0"
+                ' One company, chosen in the simple list.
+                mParaForm(41) = ""
                 ELop = ELop + 1 : Opcao1(ELop) = "FRM400=LINHA05"
                 LOAD_FrmLIST()
             Else
@@ -726,8 +728,11 @@ Partial Public Class Frm400
                 mParaForm(2) = "*"
                 mParaForm(3) = "*"
                 mParaForm(4) = "*"
+                mParaForm(41) = "LISTSELE"
+                ELop = ELop + 1 : Opcao1(ELop) = "FRM400_VINCULOS"
                 LOAD_FrmLIST()
                 LOAD_FrmLIST()
+                FrmListx.Show()
             Else
                 ELselVINC = 0
                 Me.chkTodasEmpresas.Enabled = True
@@ -888,6 +893,8 @@ Partial Public Class Frm400
             mParaForm(82) = "0"
             mParaForm(83) = "0"
             LOAD_FrmLIST()
+            FrmListx.Show()
+            FrmListx.Focus()
         End If
 
         If Opcao = "MOV_IMP_LAYOUT" Then

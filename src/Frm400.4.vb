@@ -334,6 +334,7 @@ Partial Public Class Frm400
            Opcao = "GRAVACAO_SAGRES" Or
            Opcao = "EVENTUAIS_ESOCIAL_GRAVACAO" Or
            Opcao = "GRAVACAO_GESTORFIN" Or
+           Opcao = "GRAVACAO_SIOPE" Or
            Opcao = "SUPORTE" Or
            Opcao = "CAD_DEP_LISTA" Then
             If chk406.Checked = True Then
@@ -769,8 +770,11 @@ Partial Public Class Frm400
                 mParaForm(4) = "*"
                 mParaForm(80) = "0"
                 mParaForm(20) = "TIPO_FOLHA"
+                mParaForm(41) = "LISTSELE"
+                ELop = ELop + 1 : Opcao1(ELop) = "FRM400_TIPO_FOLHA"
                 LOAD_FrmLIST()
                 LOAD_FrmLIST()
+                FrmListx.Show()
             Else
                 chkTodasEmpresas.Enabled = True
                 lbl406b.Text = "TODOS"

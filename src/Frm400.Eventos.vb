@@ -230,8 +230,11 @@ Partial Public Class Frm400
         mParaForm(103) = 60
         mParaForm(20) = "CAMPO1"
         ELop = ELop + 1 : Opcao1(ELop) = wPasso
+        ' The box shows the line's value when it takes the focus (txtTexto_GotFocus).
+        mParaForm(102) = ""
+        If Mid(UCase(wLblB.Text), 1, 3) <> "SIM" And Mid(UCase(wLblB.Text), 1, 3) <> "NÃO" Then mParaForm(102) = RTrim(wLblB.Text)
         Call Configura_FrmTexto(0)
-        If Mid(UCase(wLblB.Text), 1, 3) <> "SIM" And Mid(UCase(wLblB.Text), 1, 3) <> "NÃO" Then FrmTextox.txtTexto.Text = RTrim(wLblB.Text)
+        FrmTextox.txtTexto.Text = mParaForm(102)
     End Sub
 
     ''' <summary>
@@ -332,6 +335,16 @@ Partial Public Class Frm400
             Case Opcao = "EVENTOS_FERIAS_ADIANTA_LISTAGEM" : Call Frm400_Listagem_TabREG(201, "Adiantamentos por Conta de Férias")
             Case Opcao = "EVENTOS_13S_ADIANTA_LISTAGEM" : Call Frm400_Listagem_TabREG(202, "Adiantamentos por Conta do 13o Salário")
             Case Opcao = "EVENTUAIS_ESTABILIDADE_LISTAGEM" : Call Frm400_Listagem_TabREG(103, "Estabilidades")
+            Case Opcao = "EVENTOS_CIPA_LISTAGEM" : Call Frm400_Listagem_TabREG(8, "Mandatos da CIPA")
+
+            '----- Eventuais part 2 (2-Q, 2-5, 2-L ...)
+            Case Opcao = "EPI_CANCELAR_ENTREGA" : Call Frm400_EPI_Cancelar_Entrega()
+            Case Opcao = "TREINA_RELATORIOS" : Call Frm400_Listagem_TabREG(450, "Treinamentos")
+            Case Opcao = "EVENTUAIS_LT_AG_NOC_LISTAGEM" : Call Frm400_Listagem_TabREG(301, "Agentes Nocivos")
+            Case Opcao = "EVENTUAIS_LT_AG_NOC_FECHAR" : Call Frm400_Agentes_Nocivos_Fechar()
+            Case Opcao = "CAD_TEXTOS_IMP" : Call Imprimir_Texto_Contrato()
+            Case Opcao = "ROTINA_ANUAL_RAIS" : Call Gravacao_RAIS()
+            Case Opcao = "RAIS_MULTARESCISORIA" : Call Imprimir_RAIS_Multa_Rescisoria()
 
             '----- Gravações e arquivos
             Case Opcao = "GRAVA_BEM" : Call Gravacao_BEM_Covid19()
@@ -354,8 +367,10 @@ Partial Public Class Frm400
             Case Opcao = "CONEXAO_INTEGRACAO_CONTABIL" : Call Gravacao_Integracao_Contabil()
             Case Opcao = "MANAD" : Call Frm400_MANAD()
             Case Opcao = "ROTINA_ANUAL_DIRF"
-                AnoDirf = Mid(Trim(lbl405b.Text), 1, 4)
-                If Val(AnoDirf) < 2000 Then AnoDirf = Mid(FolhaUSU_DataI, 1, 4)
+                ' Line 5 is the base year, whose months the DIRF reads; the DIRF is of the next year.
+                AnoBase = Mid(Trim(lbl405b.Text), 1, 4)
+                If Val(AnoBase) < 2000 Then AnoBase = Mid(FolhaUSU_DataI, 1, 4)
+                AnoDirf = CStr(Val(AnoBase) + 1)
                 Call Grava_DIRF()
             Case Opcao = "INDEXMED" : Call Gravacao_INDEXMED()
             Case Opcao = "PALAS_CADASTRO" : Call Gravacao_PALAS_Cadastro()
@@ -391,6 +406,16 @@ Partial Public Class Frm400
                 Call Teste_Erro_Frm400_SODEXO(999)
                 If ERRO <> "E" Then Call Gravacao_SODEXO()
             Case Opcao = "GRAVACAO_GESTORFIN" : Call Gravacao_GestorFin()
+            Case Opcao = "VR" : Call Gravacao_VR()
+            Case Opcao = "GRAVACAO_SIOPE" : Call Gravacao_SIOPE()
+            Case Opcao = "VT_PEDIDO_RECIFE" : Call Gravacao_VEM_Recife()
+            Case Opcao = "GRAVACAO_SAGRES"
+                ' Line 9: all the client's companies, each its own file.
+                If Mid(lbl409b.Text, 1, 1) = "S" Then
+                    Call Leitura_TabEmpresas(0, "codigo") : ELEmpresas = 0
+                    For Each wEmpresa As DataRow In xTabEmpresas.Rows : ELEmpresas += 1 : mEmpresas(ELEmpresas) = wEmpresa("codigo") : Next
+                End If
+                Call EvitaDUP_Todas_Empresas()
             Case Opcao = "SUPORTE"
                 If RTrim(lbl407b.Text) = "" Then
                     Call MSGBOX_ROTINA("2000", "Escreva na Linha 7 o Problema ou a Dúvida")
@@ -425,6 +450,8 @@ Partial Public Class Frm400
             Case Opcao = "CAD_OUTRASFONTES_LISTAGEM" : Call Imprimir_OutrasFontes_Listagem()
             Case Opcao = "NF_TOMADOR_LISTAGEM" : Call Imprimir_NF_Tomador_Listagem()
             Case Opcao = "MOV_IMP_LAYOUT" : Call Gravacao_TabREG_Layout_Importacao()
+            Case Opcao = "CALC_ADIANTA_LACRAR", Opcao = "CALC_ADIANTA_DESLACRAR" : Call Calculo_Adiantamento_Lacrar()
+            Case Opcao = "MOV_IMP_NF_PREFEITURA" : Call Gravacao_NF_Prefeitura_ComERRO_VERNOVO()
 
             '----- Relatórios (menu 6): the report routines of SR_Imprimir.25 to 27
             Case Opcao = "RELATO_DARF_PIS", Opcao = "RELATO_DARF_SALARIO" : Call Imprimir_Relato_DARF()
@@ -446,6 +473,16 @@ Partial Public Class Frm400
             Case Opcao = "RELATO_FORMULARIO_FICHAAPONTAMENTO" : Call Imprimir_Relato_Ficha_Apontamento()
             Case Opcao = "RELATO_FORMULARIO_ETIQUETA_CTPS_SALARIO" : Call Imprimir_Etiqueta_CTPS_Salario()
             Case Opcao = "RELATO_FICHAREGISTRO" : Call Imprimir_Relato_FichaRegistro()
+
+            '----- Cadastro dos funcionários, dependentes e pensões (1-2 ... 1-4)
+            Case Opcao = "CAD_DEP_LISTA" : Call Imprimir_Dependentes_Lista()
+            Case Opcao = "LISTAGEM_PENSIONISTAS" : Call Imprimir_Pensionistas_Listagem()
+            Case Opcao = "PLANOSAUDE_LISTA_DESCONTOS" : Call Imprimir_PlanoSaude_Descontos()
+            Case Opcao = "CAD_DEP_PLANOSAUDE_REGISTRO" : Call Gravacao_PlanoSaude_Dependentes()
+            Case Opcao = "CAD_FUN_ALT_MULTIPLAS" : Call Gravacao_Multiplas_Mudancas()
+            Case Opcao = "CAD_FUN_ALT_APOSENTADORIA"
+                Call Teste_Erro_Aposentadoria(999)
+                If ERRO = "E" Then Call MSGBOX_ROTINA("1012", "Data da Aposentadoria: " & lbl405b.Text) Else Call Gravacao_Aposentadoria()
 
             Case Else
                 ' The jobs of this option have no routine in this version (see the notice).
@@ -527,7 +564,9 @@ Partial Public Class Frm400
                 w1s = w1s & Space(12)
             End If
             Call PONTUA(Val(xRow_REG("ref2") & ""), 2)
-            w1s = w1s & Space(13 - Len(Mid(wwsNew(1), 1, 13))) & Mid(wwsNew(1), 1, 13) & "  " & RTrim(xRow_REG("comentario") & "")
+            ' The observation fits the rest of the line (a padded comentario, as of the harmful
+            ' agents, would run over the page).
+            w1s = w1s & Space(13 - Len(Mid(wwsNew(1), 1, 13))) & Mid(wwsNew(1), 1, 13) & "  " & Mid(Trim(xRow_REG("comentario") & ""), 1, 40)
             Call Nova_Linha()
             mLinhas(ELmLinhas) = w1s
         Next

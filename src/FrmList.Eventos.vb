@@ -63,7 +63,8 @@ Partial Public Class FrmList
                 GoTo SAI_Rotina
 
             Case "EVENTUAIS_ESOCIAL_ASO_EXCLUIR", "EVENTUAIS_ESOCIAL_CONDICAO_DIFERENCIADA_EXCLUIR", "EVENTOS_ADVERTENCIAS_CANCELAR",
-                 "EVENTOS_SUSPENSOES_CANCELAR", "BEM_CANCELAR", "EVENTUAIS_ESTABILIDADE_EXCLUIR", "FERIAS_CANCELAR", "AJUSTE_FERIAS_ANTIGAS_EXCLUINDO", "EVENTOS_AFASTA_CANCELAR"
+                 "EVENTOS_SUSPENSOES_CANCELAR", "BEM_CANCELAR", "EVENTUAIS_ESTABILIDADE_EXCLUIR", "FERIAS_CANCELAR", "AJUSTE_FERIAS_ANTIGAS_EXCLUINDO", "EVENTOS_AFASTA_CANCELAR",
+                 "EVENTUAIS_ESOCIAL_PROCESSOS_EXCLUIR", "EPI_CANCELAR_ENTREGA", "EVENTUAIS_LT_AG_NOC_EXCLUIR"
                 Call MSGBOX_ROTINA("1022", Str(wItens.Count) & " Registro(s)")
                 If Resposta <> vbYes Then GoTo SAI_Rotina
                 For Each wItem As String In wItens
@@ -76,6 +77,88 @@ Partial Public Class FrmList
                 Else
                     Call Lista_Fim("Registro(s) EXCLUÍDO(S): " & Str(wItens.Count))
                 End If
+                GoTo SAI_Rotina
+
+            '----- Eventuais part 2 (2-5 CIPA, 2-C, 2-F, 2-L, 2-P, 2-Q EPI, 2-R)
+            Case "PPP_LOCALTRABALHO"
+                ' 2-P-1: the workplaces chosen go to FrmPPPCAD, whose form takes their PPP data.
+                For Each wForm As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms
+                    If TypeOf wForm Is FrmPPPCAD Then
+                        With DirectCast(wForm, FrmPPPCAD)
+                            .ListLT.Items.Clear()
+                            For Each wItem As String In wItens
+                                .ListLT.Items.Add(RTrim(Mid(wItem, 1, 200)))
+                            Next
+                            If .ListTipoRisco.Items.Count = 0 Then .ListTipoRisco.Items.AddRange({"1 - Físico", "2 - Químico", "3 - Biológico", "4 - Ergonômico", "5 - Mecânico/Acidente"})
+                            .gbForm.Visible = True
+                            .cmdGravar.Visible = True
+                            FrmListx.Hide()
+                            .Show()
+                            .txtDataI.Focus()
+                        End With
+                    End If
+                Next
+                GoTo SAI_Rotina
+
+            Case "CAD_TEXTOS_IMP"
+                ' 2-C-9: the text chosen goes to line 5 of the preferences screen.
+                Frm400x.lbl405b.Text = RTrim(Mid(wItens(0), 1, 200))
+                Call Lista_Volta_Frm400()
+                GoTo SAI_Rotina
+
+            Case "EVENTUAIS_LT_AG_NOC_FECHAR"
+                ' 2-L-2: the exposures ticked end on the date of line 10; their S-2240 is queued.
+                Call Texto_NumeroTotal(Frm400x.lbl410b.Text)
+                wwsNew(2) = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
+                For Each wItem As String In wItens
+                    nTabREG = 0
+                    Call ACCESS_DATASET("SELECT * FROM tabreg WHERE acesso = ?", "tabreg", "FOLHAnnn", Lista_Chave(wItem))
+                    Call Gravacao_BANCODADOS("UPDATE tabreg SET data1f = ? WHERE acesso = ?", "tabreg", "FOLHAnnn", wwsNew(2), Lista_Chave(wItem))
+                    Call ZeroAntes(xTabREG.Rows(0)("registro"), 6)
+                    Call Preenche_eSocial_ID_Inicial("2240", CampoZero)
+                    Call Gravacao_TabeSocial(wwsNew(1), "0", "2240", xTabREG.Rows(0)("registro"), Str(xTabREG.Rows(0)("os")), "I=" & HojeInvertido, "0")
+                    Call Gravacao_LOG(wwTimer3x, xTabREG.Rows(0)("registro"), "Agentes Nocivos até " & Frm400x.lbl410b.Text)
+                Next
+                Call Lista_Fim("Agente(s) Nocivo(s) FECHADO(S): " & Str(wItens.Count))
+                GoTo SAI_Rotina
+
+            Case "TREINA_TREINA"
+                ' 2-R-2: the course chosen; the date of the training is typed next.
+                wwsNew(152) = RTrim(Mid(wItens(0), 1, 200))
+                FrmListx.Hide()
+                mParaForm(1) = "*" : mParaForm(2) = "*" : mParaForm(3) = "*" : mParaForm(4) = "*"
+                mParaForm(11) = "Data do Treinamento (DDMMAAAA)"
+                mParaForm(101) = mParaForm(11)
+                mParaForm(103) = 8
+                mParaForm(20) = "DATA1"
+                ELop = ELop + 1 : Opcao1(ELop) = "TREINA_DATA"
+                Call Configura_FrmTexto(0)
+                GoTo SAI_Rotina
+
+            Case "EVENTOS_CIPA_CANCELAR"
+                ' 2-5-2: the mandates ticked end today (data2f; the stability ends the day before).
+                For Each wItem As String In wItens
+                    Call Gravacao_BANCODADOS("UPDATE tabreg SET data2f = ?, os = ? WHERE acesso = ?", "tabreg", "FOLHAnnn", HojeInvertido, nOS, Lista_Chave(wItem))
+                    Call Gravacao_LOG(wwTimer3x, Val(Mid(wItem, 1, 6)), "Mandato CIPA Cancelado em " & Hoje_com_Barras)
+                Next
+                Call Lista_Fim("Mandato(s) da CIPA CANCELADO(S): " & Str(wItens.Count))
+                GoTo SAI_Rotina
+
+            Case "EPI_RECIBO"
+                ' 2-Q-2-5: the deliveries ticked, one receipt an employee.
+                FrmListx.Hide()
+                Call Imprimir_EPI_RECIBO()
+                GoTo SAI_Rotina
+
+            Case "EVENTUAIS_ESOCIAL_PROCESSOS_ALTERAR"
+                ' 2-F-2: the process chosen opens in FrmProcessos, whose Gravar rewrites it.
+                nTabREG = 0
+                Call ACCESS_DATASET("SELECT * FROM tabreg WHERE acesso = ?", "tabreg", "FOLHAnnn", Lista_Chave(wItens(0)))
+                xRow_REG = xTabREG.Rows(0)
+                Acesso_TabREG = xRow_REG("acesso")
+                Call Preenche_FrmProcessos_com_Dados()
+                FrmListx.Hide()
+                FrmProcessosx.Show()
                 GoTo SAI_Rotina
 
             Case "EVENTOS_FERIAS_ADIANTA_CANCELAR", "EVENTOS_13SAL_ADIANTA_CANCELAR"
@@ -320,13 +403,13 @@ Partial Public Class FrmList
             Case "AJUDA_TEXTO"
                 FrmListx.Hide()
                 w1s = "C:\Lannelor\Magic Briefcase\Lannelor\Textos\" & RTrim(Mid(wItens(0), 1, 200))
-                If System.IO.File.Exists(w1s) Then Process.Start(w1s) Else Call MSGBOX_ROTINA("0033", w1s)
+                If System.IO.File.Exists(w1s) Then Call Abrir_Arquivo_Endereco(w1s) Else Call MSGBOX_ROTINA("0033", w1s)
                 GoTo SAI_Rotina
 
             Case "VIDEOS"
                 FrmListx.Hide()
                 w1s = "C:\Lannelor\Magic Briefcase\Lannelor\Videos\" & RTrim(wItens(0)) & ".mp4"
-                If System.IO.File.Exists(w1s) Then Process.Start(w1s) Else Call MSGBOX_ROTINA("0025", "")
+                If System.IO.File.Exists(w1s) Then Call Abrir_Arquivo_Endereco(w1s) Else Call MSGBOX_ROTINA("0025", "")
                 Call Load_Frm200()
                 GoTo SAI_Rotina
         End Select
@@ -336,7 +419,7 @@ Partial Public Class FrmList
             ELEmpresas = 0
             For Each wItem As String In wItens
                 ELEmpresas += 1
-                mEmpresas(ELEmpresas) = Val(Mid(wItem, 1, 4))
+                mEmpresas(ELEmpresas) = Val(Mid(wItem, 1, 6))
             Next
             If wPasso = "CAGED_EMPRESAS" Then Frm400x.lbl405b.Text = "SIM - " & Str(ELEmpresas) & " Empresa(s)"
             ELop -= 1
@@ -377,6 +460,25 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        If wPasso = "FRM400_VINCULOS" Or wPasso = "FRM400_TIPO_FOLHA" Then
+            ' Relatórios: the links chosen for line 5 (codes of 3 digits, one every 4 characters,
+            ' and mselVINC) or the types of payroll for line 6 (their letters: N,F ...).
+            w1s = ""
+            ELselVINC = 0
+            For Each wItem As String In wItens
+                If wPasso = "FRM400_VINCULOS" Then
+                    ELselVINC += 1 : mselVINC(ELselVINC) = CStr(Val(wItem))
+                    w1s = w1s & CStr(Val(wItem)).PadLeft(3, "0"c) & " "
+                Else
+                    w1s = w1s & Mid(wItem, 1, 1) & ","
+                End If
+            Next
+            If wPasso = "FRM400_VINCULOS" Then Frm400x.lbl405b.Text = RTrim(w1s) Else Frm400x.lbl406b.Text = Mid(w1s, 1, Len(w1s) - 1)
+            ELop -= 1
+            Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
         If wPasso = "LINHA_ENTRE_REGISTROS" Or wPasso = "LISTAGEM_FUNCIONARIOS_SITUACAO" Then
             ' Relatórios: the spacing (line 5) and the situation (line 6) of the listings.
             If wPasso = "LINHA_ENTRE_REGISTROS" Then Frm400x.lbl405b.Text = RTrim(wItens(0)) Else Frm400x.lbl406b.Text = RTrim(wItens(0))
@@ -388,6 +490,15 @@ Partial Public Class FrmList
         '----- Conexões (7-1-1): o banco pagador (linha 5) e o líquido a creditar (linha 9)
         If wPasso = "BANCO_CREDITO" Or wPasso = "BANCO_CREDITO_LIQUIDO" Then
             If wPasso = "BANCO_CREDITO" Then Frm400x.lbl405b.Text = RTrim(Mid(wItens(0), 1, 200)) Else Frm400x.lbl409b.Text = RTrim(Mid(wItens(0), 1, 200))
+            ELop -= 1
+            Call Lista_Volta_Frm400()
+            GoTo SAI_Rotina
+        End If
+
+        '----- Conexões (7-V-R): os centros de custo do pedido VEM (linha 5)
+        If wPasso = "CC_VEM" Then
+            Call Lista_Selecoes(wItens) : ELcc = ELselCC
+            Frm400x.lbl405b.Text = IIf(wItens.Count = 1, RTrim(Mid(wItens(0), 1, 200)), Str(wItens.Count) & " Selecionados")
             ELop -= 1
             Call Lista_Volta_Frm400()
             GoTo SAI_Rotina
@@ -442,6 +553,13 @@ Partial Public Class FrmList
             FrmListx.Hide()
             FrmFun5x.Show()
             FrmFun5x.Focus()
+            GoTo SAI_Rotina
+        End If
+
+        '----- Contribuintes individuais (1-5-2, 1-5-3): the contributor chosen takes the movement.
+        If mParaForm(20) = "CI" And (Opcao = "CI_MOV_INC" Or Opcao = "CI_MOV_OUTRA_INC") Then
+            FrmListx.Hide()
+            Call EvitaDUP_CI_Escolhido(RTrim(Mid(wItens(0), 1, 200)))
             GoTo SAI_Rotina
         End If
 
@@ -870,6 +988,10 @@ SAI_Rotina:
             Case "CI"
                 For Each wItem As String In wItens : n += 1 : mselCI(n) = Mid(wItem, 1, 6) : Next
                 ELselCI = n
+            Case "DEPENDENTES"
+                ' Cadastro (i21): the dependants of line 5 of 1-3-5-1 (acesso in columns 1-6).
+                For Each wItem As String In wItens : n += 1 : mselDEP(n) = wItem : Next
+                ELselDEP = n
         End Select
     End Sub
 

@@ -678,7 +678,7 @@ Public Class FrmTexto
 
                     If FrmListx.ListSele.GetItemCheckState(z2) = CheckState.Checked Then
                         FrmListx.ListSele.SelectedIndex = z2
-                        Acesso_TabREG = Val(Mid(FrmListx.ListSele.Text, 301, 8))
+                        Acesso_TabREG = Val(Mid(FrmListx.ListSele.Text, 201, 8))
                         SQLTEXTO = "UPDATE tabreg SET data1f = " & CampoNumero & " WHERE acesso = " & Str(Acesso_TabREG)
                         ACCESS_DATASET(SQLTEXTO, "tabreg", "FOLHAnnn")
                         Gravacao_LOG(wwTimer3x, Val(Mid(FrmListx.ListSele.Text, 1, 6)), "Final da Estabilidade em  " & wd)
@@ -2000,6 +2000,73 @@ Public Class FrmTexto
                 End If
             End If
 
+        End If
+
+        ' 2-V: the new fare of the voucher chosen in FrmVT (Frm400's line 5), from the open payroll,
+        ' in this company or in those chosen (FrmVT's box).
+        If Opcao1(ELop) = "VT_NOVO_VALOR" Then
+            ELop = ELop - 1
+            Texto_NumeroTotal(txtTexto.Text)
+            PONTUA(Val(CampoNumero), 2)
+            Frm400x.lbl406b.Text = wwsNew(1)
+            Opcao = "VALET_VALOR_VALOR"
+            If FrmVTx.chkTodasEmpresas.Checked = False Then ELEmpresas = 0
+            ELmLinhas = 0
+            EvitaDUP_Todas_Empresas()
+            Opcao = "VALET_VALOR"
+            MSGBOX_ROTINA("0090", "Vale " & Frm400x.lbl405b.Text & ": Novo Valor R$ " & Frm400x.lbl406b.Text)
+        End If
+
+        ' 2-R-2: the training of the employees selected: TABREG 450, ref1 = the course (TABTAB 450),
+        ' data1i = the date, comentario = the course, as 2-R-3 lists it.
+        If Opcao1(ELop) = "TREINA_DATA" Then
+            Texto_NumeroTotal(txtTexto.Text)
+            ERRO = "" : Data_Teste(CampoNumero, "DDMMAAAA")
+            If ERRO <> "E" Then
+                ELop = ELop - 1
+                wwsNew(2) = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
+                For z1 = 1 To ELselREG
+                    SQLTEXTO = "INSERT INTO tabreg (datagravacao, usuario, registro, folha, op1, op2, data1i, data1f, data2i, data2f, ref1, os, empresa, comentario) VALUES (?, ?, ?, ?, 450, 1, ?, '0', '0', '0', ?, ?, ?, ?)"
+                    Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", HojeInvertido, AcessoFixo_TabUSU, mselREG(z1), FolhaUSU, wwsNew(2), Val(Mid(wwsNew(152), 1, 6)), nOS, Empresa_Codigo, Mid(wwsNew(152), 10))
+                    Gravacao_LOG(wwTimer3x, mselREG(z1), "Treinamento: " & wwsNew(152))
+                Next z1
+                Linha = 0
+                MSGBOX_ROTINA("0090", Str(ELselREG) & " Treinamento(s) Registrado(s)")
+                LOAD_Frm200()
+            End If
+        End If
+
+        ' 2-5-1: the CIPA mandate of the employees selected (mselREG): its start, then the end of
+        ' the stability it gives (TABREG 8/1, data1i and data1f, as the notice checks read them).
+        If Opcao1(ELop) = "CIPA_MANDATO_FINAL" Then
+            Texto_NumeroTotal(txtTexto.Text)
+            ERRO = "" : Data_Teste(CampoNumero, "DDMMAAAA")
+            If ERRO <> "E" Then
+                ELop = ELop - 1
+                wwsNew(2) = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
+                For z1 = 1 To ELselREG
+                    SQLTEXTO = "INSERT INTO tabreg (datagravacao, usuario, registro, folha, op1, op2, data1i, data1f, data2i, data2f, os, empresa, comentario) VALUES (?, ?, ?, ?, 8, 1, ?, ?, '0', '0', ?, ?, 'MANDATO CIPA')"
+                    Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", HojeInvertido, AcessoFixo_TabUSU, mselREG(z1), FolhaUSU, wwsNew(151), wwsNew(2), nOS, Empresa_Codigo)
+                    BarraData(wwsNew(2), "I")
+                    Gravacao_LOG(wwTimer3x, mselREG(z1), "Mandato CIPA até " & wd)
+                Next z1
+                Linha = 0
+                MSGBOX_ROTINA("0090", Str(ELselREG) & " Mandato(s) da CIPA Gravado(s)")
+                LOAD_Frm200()
+            End If
+        End If
+        If Opcao1(ELop) = "CIPA_MANDATO_INICIO" Then
+            Texto_NumeroTotal(txtTexto.Text)
+            ERRO = "" : Data_Teste(CampoNumero, "DDMMAAAA")
+            If ERRO <> "E" Then
+                wwsNew(151) = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
+                Opcao1(ELop) = "CIPA_MANDATO_FINAL"
+                mParaForm(11) = "Final da Estabilidade (DDMMAAAA)"
+                mParaForm(101) = mParaForm(11)
+                txtTexto.Text = ""
+                Configura_FrmTexto(0)
+                Linha = 9999
+            End If
         End If
 
         If Opcao1(ELop) = "VT_PERCENTUAL" Then 'AC

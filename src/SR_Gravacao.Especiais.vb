@@ -201,4 +201,280 @@ Partial Module SR_Gravacao
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' VR ou Comprocard (7-9-V): the order of the meal vouchers of the employees chosen in lines 2
+    ''' and 3 (or all the active ones), in a spreadsheet (the program's Excel) in
+    ''' C:\Lannelor\ARQUIVOS: the working days of line 5 times the daily value of line 6, or what
+    ''' the client's own routine reckons (clients 801, 768 and 1688), with the kind of line 8 and
+    ''' the date of the credit of line 7; line 9 also lists it for checking.
+    ''' </summary>
+    Public Sub Gravacao_VR()
+        ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_VR"
+
+        Dim XL As Object = CreateObject("Excel.Application")
+        Dim WBK As Object = XL.Workbooks.Add()
+        Dim WSH As Object = WBK.Worksheets(1)
+        Dim wTabCAD As DataTable
+        Dim wDia, wValor, wTotal As Long
+        Dim wLinha As Integer = 1
+
+        Dim wColunas As String() = {"MATRICULA", "NOME", "CPF", "NASCIMENTO", "DIAS", "VALOR", "TIPO", "CREDITO"}
+        For wColuna As Integer = 0 To wColunas.Length - 1
+            WSH.Cells(1, wColuna + 1).Value = wColunas(wColuna)
+        Next
+        Call Texto_NumeroTotal(Frm400x.lbl406b.Text) : wDia = Val(CampoNumero)
+        Cabec0 = 0
+        Cabec1 = "Pedido VR ou Comprocard (" & RTrim(Frm400x.lbl408b.Text) & ") - " & RTrim(Frm200x.LBLEmpresa.Text) & "   Crédito: " & Frm400x.lbl407b.Text
+        Cabec2 = "REGISTRO  NOME                                      DIAS         VALOR"
+        Cabec3 = "*"
+        ELmLinhas = 0
+        Linha_Atual_Pagina = 999
+        Pagina = 0
+
+        Call ACCESS_DATASET("SELECT * FROM tabcad WHERE situacao <> 'D' ORDER BY registro", "tabcad", "FOLHAnnn")
+        wTabCAD = xTabCAD
+        For Each wRow As DataRow In wTabCAD.Rows
+            xRow_CAD = wRow
+            If ELselREG > 0 And Not mselREG.Skip(1).Take(ELselREG).Contains(Val(xRow_CAD("registro"))) Then Continue For
+            QtdDiasUteisTrabMes = Val(Frm400x.lbl405b.Text)
+            Select Case F10CliN
+                Case 801 : Call Cliente_000801_Valor_VR() : wValor = ww1(0)
+                Case 768 : Call Cliente_000768_Valor_VR() : wValor = ww1(0)
+                Case 1688 : Call Cliente_001688_Valor_VR() : wValor = ww1(77)
+                Case Else : wValor = wDia * QtdDiasUteisTrabMes
+            End Select
+            If wValor <= 0 Then Continue For
+            wLinha += 1
+            wTotal += wValor
+            WSH.Cells(wLinha, 1).Value = xRow_CAD("registro")
+            WSH.Cells(wLinha, 2).Value = RTrim(xRow_CAD("nome"))
+            WSH.Cells(wLinha, 3).Value = RTrim(xRow_CAD("cpf"))
+            Call BarraData(xRow_CAD("datanascimento"), "I") : WSH.Cells(wLinha, 4).Value = wd
+            WSH.Cells(wLinha, 5).Value = QtdDiasUteisTrabMes
+            WSH.Cells(wLinha, 6).Value = wValor / 100
+            WSH.Cells(wLinha, 7).Value = RTrim(Frm400x.lbl408b.Text)
+            WSH.Cells(wLinha, 8).Value = Frm400x.lbl407b.Text
+            Call ZeroAntes(xRow_CAD("registro"), 8)
+            Call PONTUA(wValor, 2)
+            Call Nova_Linha()
+            mLinhas(ELmLinhas) = CampoZero & "  " & Mid(RTrim(xRow_CAD("nome")) & Space(40), 1, 40) & Str(QtdDiasUteisTrabMes).PadLeft(6) & Space(14 - Len(wwsNew(1))) & wwsNew(1)
+        Next
+        Arquivo = "C:\Lannelor\ARQUIVOS\VR_" & Empresa_Codigo & "_" & CStr(FolhaUSU) & ".xls"
+        WBK.SaveAs(Arquivo)
+        WBK.Close()
+        XL.Quit()
+
+        Call PONTUA(wTotal, 2)
+        Call Gravacao_LOG(wwTimer3x, 0, "Pedido VR: " & Str(wLinha - 1) & " Funcionário(s) R$ " & wwsNew(1) & " em " & Arquivo)
+        Call Nova_Linha()
+        mLinhas(ELmLinhas) = Space(10) & ">>  Total:" & Str(wLinha - 1) & " Funcionário(s)   R$ " & wwsNew(1)
+        Call MSGBOX_ROTINA("0091", Arquivo)
+        If Mid(Frm400x.lbl409b.Text, 1, 1) = "S" Then Call Preenche_FrmPrint(0, 0, "", "", "", "", "") : FrmPRINTx.Text = "Lannelor - Pedido VR"
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>
+    ''' SIOPE - Prefeituras (7-9-3): the pay of the employees of the open payroll chosen in lines 2 and 3
+    ''' (or all), a record each in the columns of TypeSiope, a comma between them, in
+    ''' C:\Lannelor\ARQUIVOS\SIOPE: situation, registration, vínculo, CPF, name, cost centre (the place
+    ''' of work) and its name, monthly hours, sex, function, month, the company, and the base salary,
+    ''' earnings, deductions, net pay and INSS base (a point before the cents); line 6 also lists it for
+    ''' checking.
+    ''' </summary>
+    Public Sub Gravacao_SIOPE()
+        ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_SIOPE"
+
+        Dim wTabTotal As DataTable
+        Dim wQtd As Integer = 0
+
+        Arquivo = "C:\Lannelor\ARQUIVOS\SIOPE_" & Empresa_Codigo & "_" & CStr(FolhaUSU) & ".TXT"
+        FileClose(30)
+        If System.IO.File.Exists(Arquivo) Then Kill(Arquivo)
+        FileOpen(30, Arquivo, OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Shared, Len(Siope))
+        Cabec0 = 0
+        Cabec1 = "SIOPE - " & RTrim(Frm200x.LBLEmpresa.Text) & "   Folha: " & Mid(CStr(FolhaUSU), 5, 2) & "/" & Mid(CStr(FolhaUSU), 1, 4)
+        Cabec2 = "REGISTRO  NOME                                         PROVENTOS     DESCONTOS       LIQUIDO"
+        Cabec3 = "*"
+        ELmLinhas = 0 : Linha_Atual_Pagina = 999 : Pagina = 0
+
+        Call Leitura_TabTotal(0, FolhaUSU, 0, FolhaUSU_Tipo, "registro")
+        wTabTotal = xTabTOTAL
+        For Each wRow As DataRow In wTabTotal.Rows
+            If ELselREG > 0 And Not mselREG.Skip(1).Take(ELselREG).Contains(Val(wRow("registro"))) Then Continue For
+            Call ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = ?", "tabcad", "FOLHAnnn", wRow("registro"))
+            If xTabCAD.Rows.Count = 0 Then Continue For
+            xRow_CAD = xTabCAD.Rows(0)
+            Call Leitura_TabCC("", xRow_CAD("centrocustow") & "", "")
+            Call Leitura_TabFuncao(Val(xRow_CAD("funcaow") & ""))
+            Siope.VirgA = "," : Siope.VirgB = "," : Siope.VirgC = "," : Siope.VirgD = "," : Siope.VirgE = "," : Siope.VirgF = ","
+            Siope.VirgG = "," : Siope.VirgH = "," : Siope.VirgI = "," : Siope.VirgJ = "," : Siope.VirgK = "," : Siope.VirgL = ","
+            Siope.VirgM = "," : Siope.VirgN = "," : Siope.VirgO = "," : Siope.VirgP = ","
+            Siope.ColunaA = Especial_Texto(xRow_CAD("situacao"), 1)
+            Call ZeroAntes(xRow_CAD("registro"), 5) : Siope.ColunaB = CampoZero
+            Call ZeroAntes(Val(xRow_CAD("vinculo") & ""), 3) : Siope.ColunaC = CampoZero
+            Call ZeroAntes(Val(xRow_CAD("cpf") & ""), 11) : Siope.ColunaD = CampoZero
+            Siope.ColunaE = Especial_Texto(xRow_CAD("nome"), 40)
+            Siope.ColunaF = Especial_Texto(xRow_CAD("centrocustow"), 16)
+            Siope.ColunaG = Especial_Texto(If(xTabCC.Rows.Count > 0, xTabCC.Rows(0)("nome"), ""), 100)
+            Call ZeroAntes(Val(xRow_CAD("horastrabw") & ""), 4) : Siope.ColunaH = CampoZero
+            Siope.ColunaI = Especial_Texto(xRow_CAD("sexo"), 1)
+            Siope.ColunaJ = Especial_Texto(If(Acesso_TabFUN > 0, xRow_Funcao("nome"), ""), 40)
+            Siope.ColunaK = Mid(CStr(FolhaUSU), 5, 2)
+            Siope.ColunaL = Especial_Texto(xRow_EMP("razaosocial"), 150)
+            Siope.ColunaM = Especial_Valor(Val(wRow("valor_salario_base") & ""), 15).Replace(",", ".")
+            Siope.ColunaN = Especial_Valor(Val(wRow("valor_proventos") & ""), 15).Replace(",", ".")
+            Siope.ColunaO = Especial_Valor(Val(wRow("valor_descontos") & ""), 15).Replace(",", ".")
+            Siope.ColunaP = Especial_Valor(Val(wRow("valor_liquido") & ""), 15).Replace(",", ".")
+            Siope.ColunaQ = Especial_Valor(Val(wRow("valor_base_inss1") & ""), 15).Replace(",", ".")
+            Siope.Final = vbCrLf
+            FilePut(30, Siope)
+            wQtd += 1
+            Call Nova_Linha()
+            mLinhas(ELmLinhas) = Siope.ColunaB & "     " & Siope.ColunaE & Siope.ColunaN.Substring(1) & Siope.ColunaO.Substring(1) & Siope.ColunaP.Substring(1)
+        Next
+        FileClose(30)
+
+        Call Gravacao_LOG(wwTimer3x, 0, "SIOPE: " & Str(wQtd) & " Funcionário(s) em " & Arquivo)
+        Call MSGBOX_ROTINA("0091", Arquivo)
+        If Mid(Frm400x.lbl406b.Text, 1, 1) = "S" Then Call Preenche_FrmPrint(0, 0, "", "", "", "", "") : FrmPRINTx.Text = "Lannelor - SIOPE"
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>
+    ''' Vale Transporte - Pedido Recife (VEM) (7-V-R): the order of the fares of the month of the active
+    ''' employees chosen in lines 2 and 3 (or all) of the cost centres of line 5 (or all) who have
+    ''' vouchers (tabreg 1/145), in C:\Lannelor\ARQUIVOS\VEM: the company (H), one record an employee
+    ''' (D: CPF, name, birth, registration, the working days of the month and the value of his fares
+    ''' in them, at the percentage of line 7 if one is given) and the count with the total (T).
+    ''' </summary>
+    Public Sub Gravacao_VEM_Recife()
+        ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_VEM_Recife"
+
+        Dim wTabCAD As DataTable
+        Dim wQtd As Integer = 0
+        Dim wValor, wTotal As Long
+        Dim wPercentual As Double = 100
+        If InStr(Frm400x.lbl407b.Text, "%") > 0 Then Call Texto_NumeroTotal(Frm400x.lbl407b.Text) : wPercentual = Val(CampoNumero) / 10000
+
+        Arquivo = "C:\Lannelor\ARQUIVOS\VEM_" & Empresa_Codigo & "_" & CStr(FolhaUSU) & ".TXT"
+        FileClose(30)
+        FileOpen(30, Arquivo, OpenMode.Output)
+        Call Texto_NumeroTotal(xRow_EMP("cnpj"))
+        PrintLine(30, "H;" & CampoNumero & ";" & Especial_Texto(xRow_EMP("razaosocial"), 40).TrimEnd() & ";" & Mid(FolhaUSU_DataI_Barras, 4, 7))
+        Call SQLTexto_Frm400_TabCAD()
+        wTabCAD = xTabCAD
+        For Each wRow As DataRow In wTabCAD.Rows
+            xRow_CAD = wRow
+            If xRow_CAD("situacao") = "D" Then Continue For
+            If ELselREG > 0 And Not mselREG.Skip(1).Take(ELselREG).Contains(Val(xRow_CAD("registro"))) Then Continue For
+            If ELcc > 0 And Not mselCC.Skip(1).Take(ELcc).Any(Function(c) RTrim(c) = RTrim(wRow("centrocustow") & "")) Then Continue For
+            nTabREG = 0
+            Call Leitura_TabREG(xRow_CAD("registro"), "1", "145", "", "", "", "", "", "", "", "", "", "data1i")
+            Call EvitaDup_ValeTransporte_Localiza_Atual()
+            If wwsNew(54) = "" Then Continue For
+            wwsNew(154) = wwsNew(54)
+            Call Calculo_Qtd_Dias_Uteis_Trabalhados_Mes()
+            Call EvitaDup_ValorVT()
+            wValor = Int(ww1(111) * wPercentual / 100 + 0.5)
+            Call Texto_NumeroTotal(xRow_CAD("datanascimento"))
+            wwsNew(2) = Mid(CampoNumero, 7, 2) & Mid(CampoNumero, 5, 2) & Mid(CampoNumero, 1, 4)
+            Call ZeroAntes(Val(xRow_CAD("cpf") & ""), 11)
+            PrintLine(30, "D;" & CampoZero & ";" & Especial_Texto(xRow_CAD("nome"), 40).TrimEnd() & ";" & wwsNew(2) & ";" & CStr(xRow_CAD("registro")) & ";" & CStr(QtdDiasUteisTrabMes) & ";" & Format(wValor / 100, "0.00").Replace(",", "."))
+            wQtd += 1
+            wTotal += wValor
+        Next
+        PrintLine(30, "T;" & CStr(wQtd) & ";" & Format(wTotal / 100, "0.00").Replace(",", "."))
+        FileClose(30)
+
+        Call PONTUA(wTotal, 2)
+        Call Gravacao_LOG(wwTimer3x, 0, "Pedido VEM: " & Str(wQtd) & " Funcionário(s) R$ " & wwsNew(1) & " em " & Arquivo)
+        Call MSGBOX_ROTINA("0091", Arquivo)
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>
+    ''' Sagres PE (7-9-1): the payroll of the month sent to the TCE-PE, in
+    ''' C:\Lannelor\ARQUIVOS\SAGRES: one line (1) for each calculated employee chosen in lines 2 and 3
+    ''' (or all) with his registration, CPF, name, admission, function, vínculo, situation and the
+    ''' month's earnings, deductions and net pay; the dismissed only when line 5 says SIM, those on
+    ''' leave in the month only when line 6 does; line 7 adds the individual contributors (2) with the
+    ''' month's payments (tabcim); line 8 lists it. Run company by company (EvitaDUP_Todas_Empresas).
+    ''' </summary>
+    Public Sub Gravacao_SAGRES()
+        ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_SAGRES"
+
+        Dim wTabTotal As DataTable
+        Dim wQtd As Integer = 0
+        Dim wCNPJ, wMes As String
+        Dim wValores() As Double
+
+        Arquivo = "C:\Lannelor\ARQUIVOS\SAGRES_" & Empresa_Codigo & "_" & CStr(FolhaUSU) & ".TXT"
+        FileClose(30)
+        FileOpen(30, Arquivo, OpenMode.Output)
+        Call Texto_NumeroTotal(xRow_EMP("cnpj")) : wCNPJ = CampoNumero
+        wMes = Mid(FolhaUSU_DataI_Barras, 4, 7)
+        If Linha_Atual_Pagina = 999 And ELmLinhas = 0 Then
+            Cabec0 = 0
+            Cabec1 = "SAGRES - Folha de " & wMes
+            Cabec2 = "EMPRESA  REGISTRO  NOME                                       PROVENTOS     DESCONTOS       LIQUIDO"
+            Cabec3 = "*"
+        End If
+
+        Call Leitura_TabTotal(0, FolhaUSU, 0, FolhaUSU_Tipo, "registro")
+        wTabTotal = xTabTOTAL
+        For Each wRow As DataRow In wTabTotal.Rows
+            If ELselREG > 0 And Not mselREG.Skip(1).Take(ELselREG).Contains(Val(wRow("registro"))) Then Continue For
+            Call ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = ?", "tabcad", "FOLHAnnn", wRow("registro"))
+            If xTabCAD.Rows.Count = 0 Then Continue For
+            xRow_CAD = xTabCAD.Rows(0)
+            If xRow_CAD("situacao") = "D" And Mid(Frm400x.lbl405b.Text, 1, 1) <> "S" Then Continue For
+            Acesso_TabCAD = xRow_CAD("registro")
+            Call Verifica_AFASTAMENTO(FolhaUSU_DataI, FolhaUSU_DataF, "II")
+            If QtdDiasAfastaTotal > 0 And Mid(Frm400x.lbl406b.Text, 1, 1) <> "S" Then Continue For
+            Call Leitura_TabFuncao(Val(xRow_CAD("funcaow") & ""))
+            Call Texto_NumeroTotal(xRow_CAD("dataadmissao"))
+            wwsNew(2) = Mid(CampoNumero, 7, 2) & Mid(CampoNumero, 5, 2) & Mid(CampoNumero, 1, 4)
+            Call ZeroAntes(Val(xRow_CAD("cpf") & ""), 11)
+            wValores = {Val(wRow("valor_proventos") & ""), Val(wRow("valor_descontos") & ""), Val(wRow("valor_liquido") & "")}
+            Call Gravacao_SAGRES_Linha("1;" & wCNPJ & ";" & wMes & ";" & CStr(xRow_CAD("registro")) & ";" & CampoZero & ";" & Especial_Texto(xRow_CAD("nome"), 60).TrimEnd() & ";" & wwsNew(2) & ";" &
+                                       Especial_Texto(If(Acesso_TabFUN > 0, xRow_Funcao("nome"), ""), 40).TrimEnd() & ";" & RTrim(xRow_CAD("vinculo") & "") & ";" & xRow_CAD("situacao"), xRow_CAD("registro"), xRow_CAD("nome"), wValores)
+            wQtd += 1
+        Next
+
+        If Mid(Frm400x.lbl407b.Text, 1, 1) = "S" Then
+            Call ACCESS_DATASET("SELECT * FROM tabci WHERE situacao <> 'D' ORDER BY acesso", "tabci", "folhafix")
+            For Each wCI As DataRow In xtabci.Copy().Rows
+                Call Leitura_tabcim(0, wCI("acesso"), FolhaUSU, "acesso")
+                If xtabcim.Rows.Count = 0 Then Continue For
+                wValores = {0.0, 0.0, 0.0}
+                For Each wMov As DataRow In xtabcim.Rows
+                    wValores(0) += Val(wMov("valor") & "")
+                    wValores(1) += Val(wMov("valorinss") & "") + Val(wMov("valorir") & "") + Val(wMov("valoriss") & "") + Val(wMov("valorpensao") & "")
+                Next
+                wValores(2) = wValores(0) - wValores(1)
+                Call ZeroAntes(Val(wCI("cpf") & ""), 11)
+                Call Gravacao_SAGRES_Linha("2;" & wCNPJ & ";" & wMes & ";" & CStr(wCI("acesso")) & ";" & CampoZero & ";" & Especial_Texto(wCI("nome"), 60).TrimEnd() & ";;CONTRIBUINTE INDIVIDUAL;" & RTrim(wCI("categoria") & "") & ";" & wCI("situacao"), wCI("acesso"), wCI("nome"), wValores)
+                wQtd += 1
+            Next
+        End If
+        FileClose(30)
+
+        Call Gravacao_LOG(wwTimer3x, 0, "SAGRES: " & Str(wQtd) & " Registro(s) em " & Arquivo)
+        Call MSGBOX_ROTINA("0091", Arquivo)
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>A line of the SAGRES file with its three values (in cents), and of its listing.</summary>
+    Private Sub Gravacao_SAGRES_Linha(ByVal wTexto As String, ByVal wRegistro As Object, ByVal wNome As Object, ByVal wValores() As Double)
+        PrintLine(30, wTexto & ";" & String.Join(";", wValores.Select(Function(v) Format(v / 100, "0.00").Replace(",", "."))))
+        If Mid(Frm400x.lbl408b.Text, 1, 1) <> "S" Then Exit Sub
+        Call ZeroAntes(wRegistro, 6)
+        Call Nova_Linha()
+        mLinhas(ELmLinhas) = Empresa_Codigo & "     " & CampoZero & "    " & Mid(RTrim(wNome & "") & Space(40), 1, 40) & String.Join("", wValores.Select(Function(v) Especial_Valor(v, 14)))
+    End Sub
+
 End Module

@@ -65,6 +65,9 @@ Partial Module SR_Preenche
         If Not wFuncionarios Then
             Frm400x.lbl402b.Text = "NÃO SE APLICA"
             Frm400x.lbl403b.Text = "NÃO SE APLICA"
+        ElseIf ELselREG > 0 Then
+            ' The selection kept for the next operations (2-S-2) is the one this option takes.
+            Frm400x.lbl403b.Text = CStr(ELselREG) & " Funcionário(s) Selecionado(s)"
         End If
         Frm400x.chk404.Enabled = wPeriodo
         If Not wPeriodo Then Frm400x.lbl404b.Text = FolhaUSU_DataI_Barras & " a " & FolhaUSU_DataF_Barras
@@ -243,6 +246,13 @@ Partial Module SR_Preenche
                 P400_Linha(412, "Mostrar a Conta Bancária", "NÃO")
                 P400_Linha(413, "Mostrar o CPF", "NÃO")
                 P400_Linha(414, "Tipo (1, 2, 3, T, A a D)", "1 - Líquido da Folha")
+            Case "RELATO_GERENCIAL_MOV_INTERNA"
+                ' The movements listed: each box one kind (tabreg 1/111, 1/11, 1/21 and 1/1).
+                P400_Padrao(True, True, True)
+                P400_Linha(405, "Filiais", "NÃO")
+                P400_Linha(406, "Centros de Custo", "NÃO")
+                P400_Linha(407, "Locais de Trabalho", "NÃO")
+                P400_Linha(408, "Funções", "NÃO")
             Case "RELATO_nVERBAS"
                 P400_Padrao(True, False, False)
                 P400_Linha(405, "Vínculos", "TODOS")
@@ -374,6 +384,17 @@ Partial Module SR_Preenche
             Case "CONEXAO_INTEGRACAO_CONTABIL"
                 P400_Padrao(False, False, False)
                 P400_Linha(405, "Local do Arquivo de Integração Contábil", "C:\001\")
+            Case "VR"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Dias Úteis no Mês da Compra", "")
+                P400_Linha(406, "Valor do Vale por Dia", "")
+                P400_Linha(407, "Data do Crédito", "")
+                P400_Linha(408, "Tipo do Vale", "ALIMENTAÇÃO")
+                P400_Linha(409, "Listagem para Conferência", "NAO")
+            Case "VT_PEDIDO_RECIFE"
+                P400_Padrao(True, True, False)
+                P400_Linha(405, "Centros de Custo", "TODOS")
+                P400_Linha(407, "% para Aplicar ao Valor", "NENHUM - VALOR NORMAL")
             Case "SUPORTE"
                 P400_Padrao(False, False, False)
                 P400_Linha(407, "Texto do Problema ou Dúvida", "")
@@ -460,6 +481,10 @@ Partial Module SR_Preenche
             Case "CALC_ADIANTA_LISTA", "CALC_ADIANTA_RECIBO"
                 P400_Padrao(True, True, False)
                 P400_Linha(405, "Adiantamento", IIf(Opcao = "CALC_ADIANTA_LISTA", "000 - Todos", "161"))
+            Case "CALC_ADIANTA_LACRAR", "CALC_ADIANTA_DESLACRAR"
+                ' The advance found by Calculo_Adiantamento_Lacre_Procura (w1).
+                P400_Padrao(False, False, False)
+                P400_Linha(405, IIf(Opcao = "CALC_ADIANTA_LACRAR", "Adiantamento a Lacrar", "Adiantamento a Deslacrar"), Str(w1) & " - Adiantamento Número" & Str(w1 - 160))
             Case "MOV_IMP_IMP"
                 P400_Padrao(False, False, False)
                 P400_Linha(405, "Arquivo para Importar", "** Localizar Manualmente")
@@ -477,7 +502,6 @@ Partial Module SR_Preenche
             Case "MOV_FIXO_INTERROMPER", "MOV_FIXO_LISTAGEM"
                 P400_Padrao(Opcao = "MOV_FIXO_LISTAGEM", True, False)
                 P400_Linha(405, "Verba do Movimento Fixo", "0000 - TODAS")
-            '----- Cadastro (menu 1): verbas e mensagens do contracheque
             '----- Cadastro (menu 1): verbas, mensagens do contracheque e horários
             Case "CAD_HORA_LISTA"
                 P400_Padrao(False, False, False)
@@ -495,6 +519,23 @@ Partial Module SR_Preenche
                 P400_Linha(407, "Mês/Ano Final", "")
                 P400_Linha(408, "Quando Imprimir", "")
                 P400_Linha(409, "Texto da Mensagem", "")
+
+            '----- Cadastro dos funcionários, dependentes e pensões (1-2 ... 1-4)
+            Case "LISTAGEM_PENSIONISTAS"
+                P400_Padrao(True, True, False)
+                P400_Linha(405, "Incluir as Pensões Encerradas", "NÃO")
+                P400_Linha(406, "Mostrar a Conta Bancária", "NÃO")
+            Case "CAD_DEP_PLANOSAUDE_REGISTRO"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Dependentes", "** Todos os Dependentes do(s) Funcionário(s) Escolhido(s)")
+                P400_Linha(406, "Plano de Saúde", "")
+            Case "CAD_FUN_ALT_APOSENTADORIA"
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Data da Aposentadoria", "")
+            Case "CAD_FUN_ALT_MULTIPLAS"
+                P400_Padrao(False, True, False)
+                P400_Linha(437, "Função", "")
+                P400_Linha(438, "Horário", "")
 
             '----- Eventuais: férias, afastamentos, rescisão (2-1 ... 2-3)
             Case "RESCISAO_AVISOPREVIO_REGISTRO"
@@ -541,6 +582,44 @@ Partial Module SR_Preenche
             Case "RESCISAO_IMPRIMIR"
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Imprimir também o Termo de Quitação/Homologação", "NÃO")
+
+            '----- Eventuais part 2: agentes nocivos (2-L) and rotinas anuais (2-Z)
+            Case "EVENTUAIS_LT_AG_NOC_FECHAR"
+                P400_Padrao(False, True, False)
+                P400_Linha(410, "Data do Fechamento", Hoje_com_Barras)
+            Case "ROTINA_ANUAL_DIRF"
+                ' Line 5 is the base year (the DIRF is the next year's), line 14 the folder of the file.
+                P400_Padrao(False, False, False)
+                P400_Linha(405, "Ano Base", Mid(FolhaUSU_DataI, 1, 4))
+                P400_Linha(414, "Pasta do Arquivo", "C:\Lannelor\DIRF\")
+            Case "GRAVA_BEM"
+                ' BEM: the type (line 5), the agreement's date, percent and days (lines 6 to 8)
+                ' that Gravacao_BEM_Covid19 writes.
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Tipo do Acordo", "1 = Redução da Carga Horária")
+                P400_Linha(406, "Data do Acordo", "")
+                P400_Linha(407, "Percentual de Redução (25/50/70)", "")
+                P400_Linha(408, "Dias de Duração", "")
+            Case "CAD_TEXTOS_IMP"
+                ' Line 5: the text, chosen in the list its click opens.
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Texto/Contrato", "")
+            Case "RAIS_MULTARESCISORIA"
+                ' Line 5: the year of the dismissals (a list of years when ticked).
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Ano", Mid(FolhaUSU_DataI, 1, 4))
+            Case "ROTINA_ANUAL_RAIS"
+                ' Lines 5 to 7 as the first commit's boxes set them; 14 the base year, 15 the folder.
+                P400_Padrao(False, False, False)
+                P400_Linha(405, "Declaração", "ORIGINAL")
+                P400_Linha(406, "Qtd de Proprietários", "0")
+                P400_Linha(407, "Porte da Empresa", "3 - Empresa de Porte Normal")
+                P400_Linha(414, "Ano Base", Mid(FolhaUSU_DataI, 1, 4))
+                P400_Linha(415, "Pasta do Arquivo", "C:\Lannelor\RAIS\")
+            Case "RELATO_FF_IRRF"
+                ' Line 5: the year whose payrolls the ficha reads (a list of years when ticked).
+                P400_Padrao(False, True, False)
+                P400_Linha(405, "Ano", Mid(FolhaUSU_DataI, 1, 4))
 
             Case Else
                 P400_Padrao(True, True, True)

@@ -236,6 +236,25 @@ Public Class RelatoriosNovosTestes
         Fechar_Telas()
     End Sub
 
+    ' 6-1-G-2 with lines 6 (cost centres) and 8 (functions): BRUNO from GERENTE to PADEIRO and
+    ' ANA from cost centre 001 to 002 in March; ANA's workplace (line 7, not chosen) left out.
+    <Fact>
+    Public Sub Movimentacao_Interna_pelo_menu()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, datagravacao, ref1, ref2) VALUES (2, 1, 1, '20240310', '20240311', 1, 2)", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, datagravacao, campotxt16, campotxt24) VALUES (1, 1, 11, '20240312', '20240312', '001', '002')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, datagravacao, ref1, ref2) VALUES (1, 1, 21, '20240312', '20240312', 0, 5)", "tabreg", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_FolhaMes_Gerenciais_Movimentacao_Interna, Sub()
+                                                                                                 Clicar(Declara.Frm400x.chk406)
+                                                                                                 Clicar(Declara.Frm400x.chk408)
+                                                                                             End Sub)
+        For Each wEsperado In {"000002 - BRUNO LIMA", "FUNÇÃO = 000001-GERENTE", "para 000002-PADEIRO", "000001 - ANA SOUZA", "001 para 002", "Quantidade Movimentações Listadas:   2"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Assert.DoesNotContain("LT =", wTexto)
+        Fechar_Telas()
+    End Sub
+
     ' BRUNO's contract ended in 2023; CARLOS's extension ends on 20/03/2024, in this payroll.
     <Fact>
     Public Sub Contratos_de_Experiencia_pelo_menu()
@@ -277,6 +296,29 @@ Public Class RelatoriosNovosTestes
         Call SR_LOAD.Load_Frm200()
         wTexto = Relatorio(wMenu.Menu_Relatorios_Formularios_SalarioFamilia_TermoResponsabilidade, Sub() Um_Funcionario(2))
         For Each wEsperado In {"TERMO DE RESPONSABILIDADE - SALÁRIO-FAMÍLIA", "JOAO LIMA"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
+
+    ' NIS for CARLOS, who has no PIS (ANA has one), with the civil certificate typed in lines 7
+    ' and 8; the transport voucher request for BRUNO with his vouchers A1 (2 a day) in use.
+    <Fact>
+    Public Sub Cadastramento_NIS_e_Solicitacao_de_Vale_Transporte_pelo_menu()
+        Gravar("UPDATE tabcad SET pis = '12345678919' WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f, campotxt16, ref1) VALUES (2, 1, 145, '20240101', '0', 'A1', 2)", "tabreg", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_Formularios_NIS, Sub()
+                                                                        Digitar_Linha(Declara.Frm400x.chk407, "NASCIMENTO 1234 LIVRO A", Declara.Frm400x.lbl407b)
+                                                                        Digitar_Linha(Declara.Frm400x.chk408, "FOLHA 56 CARTORIO 1", Declara.Frm400x.lbl408b)
+                                                                    End Sub)
+        For Each wEsperado In {"CADASTRAMENTO DO TRABALHADOR NO NIS", "CARLOS NUNES", "Data de Nascimento: 01/01/1980", "Certidão Civil: NASCIMENTO 1234 LIVRO A", "FOLHA 56 CARTORIO 1"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Assert.DoesNotContain("ANA SOUZA", wTexto)
+        Call SR_LOAD.Load_Frm200()
+        wTexto = Relatorio(wMenu.Menu_Relatorios_Formularios_ValeTransporte_Solicitacao, Sub() Um_Funcionario(2))
+        For Each wEsperado In {"SOLICITAÇÃO DE VALE-TRANSPORTE", "BRUNO LIMA", "Vales em uso (código=quantidade por dia): A1=2"}
             Assert.Contains(wEsperado, wTexto)
         Next
         Fechar_Telas()
