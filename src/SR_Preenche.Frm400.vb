@@ -536,6 +536,9 @@ Partial Module SR_Preenche
                 P400_Padrao(False, True, False)
                 P400_Linha(437, "Função", "")
                 P400_Linha(438, "Horário", "")
+                ' Lines F and H share one row in the designer: they take the free rows of lines 5 and 6.
+                Frm400x.chk437.Top = Frm400x.chk405.Top : Frm400x.lbl437a.Top = Frm400x.lbl405a.Top : Frm400x.lbl437b.Top = Frm400x.lbl405b.Top
+                Frm400x.chk438.Top = Frm400x.chk406.Top : Frm400x.lbl438a.Top = Frm400x.lbl406a.Top : Frm400x.lbl438b.Top = Frm400x.lbl406b.Top
 
             '----- Eventuais: férias, afastamentos, rescisão (2-1 ... 2-3)
             Case "RESCISAO_AVISOPREVIO_REGISTRO"

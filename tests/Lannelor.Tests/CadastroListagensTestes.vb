@@ -131,6 +131,7 @@ Public Class CadastroListagensTestes
             .cmdSelecao.PerformClick()
         End With
         Assert.Equal("2 Funcionário(s) Selecionado(s)", Declara.Frm400x.lbl403b.Text)
+        Assert.True(Declara.Frm400x.chk438.Top > Declara.Frm400x.chk437.Top + 10)
         Clicar(Declara.Frm400x.chk437) : Escolher("PADEIRO")
         Clicar(Declara.Frm400x.chk438) : Escolher("09:00")
         Using Responder("OK")
