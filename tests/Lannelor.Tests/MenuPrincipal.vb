@@ -123,6 +123,17 @@ Public Module Menu_Principal
     Public Function Imprimir_em_PDF() As String
         Dim wPasta As String = Environment.GetEnvironmentVariable("LANNELOR_PDF")
         If String.IsNullOrEmpty(wPasta) Then wPasta = "/tmp/pdf"
+        ' A report of an earlier step still in the queue would land as this one's file.
+        For wEspera As Integer = 1 To 60
+            Dim wFila As New Diagnostics.Process()
+            wFila.StartInfo = New Diagnostics.ProcessStartInfo("lpstat", "-o") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+            wFila.Start()
+            Dim wTrabalhos As String = wFila.StandardOutput.ReadToEnd()
+            wFila.WaitForExit()
+            If wTrabalhos.Trim() = "" Then Exit For
+            Threading.Thread.Sleep(500)
+        Next
+        Threading.Thread.Sleep(300)
         Dim wAntes As New HashSet(Of String)(IO.Directory.GetFiles(wPasta, "*.pdf"))
 
         Declara.FrmPRINTx.Show()
