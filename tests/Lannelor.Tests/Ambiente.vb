@@ -26,6 +26,8 @@ Public Module Ambiente
         ' earlier test are not this one's.
         Declara.Frm200_Unload = 0
         Declara.ELselREG = 0
+        ' Nor the verbas' matrix read from an earlier test's base.
+        Declara.ELselVerbas = 0
         Mensagens.Clear()
         GC.Collect()
         GC.WaitForPendingFinalizers()
