@@ -4,10 +4,10 @@ Partial Module SR_EvitaDUP
     ''' True when the employee wRegistro is among those chosen in Frm400's lines 2 and 3 (or none
     ''' was chosen).
     ''' </summary>
-    Public Function EvitaDUP_Registro_Escolhido(ByVal wRegistro As Long) As Boolean
+    Public Function EvitaDUP_Registro_Escolhido(ByVal wRegistro As Object) As Boolean
         If ELselREG = 0 Then Return True
         For z As Integer = 1 To ELselREG
-            If mselREG(z) = wRegistro Then Return True
+            If mselREG(z) = Val(wRegistro & "") Then Return True
         Next
         Return False
     End Function

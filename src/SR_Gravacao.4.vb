@@ -207,7 +207,7 @@ Partial Module SR_Gravacao
         wTabCAD = xTabCAD
         For wLinha As Integer = 0 To wTabCAD.Rows.Count - 1
             xRow_CAD = wTabCAD.Rows(wLinha)
-            If ELselREG > 0 And Not mselREG.Skip(1).Take(ELselREG).Contains(Val(xRow_CAD("registro"))) Then Continue For
+            If Not EvitaDUP_Registro_Escolhido(xRow_CAD("registro")) Then Continue For
 
             ww1(101) = 0
             If wTipo = 1 Or wTipo = 2 Or wTipo = 6 Then

@@ -74,7 +74,7 @@ Partial Module SR_Gravacao
         wTabCAD = xTabCAD
         For Each wRow As DataRow In wTabCAD.Rows
             xRow_CAD = wRow
-            If ELselREG > 0 And Not mselREG.Skip(1).Take(ELselREG).Contains(Val(xRow_CAD("registro"))) Then Continue For
+            If Not EvitaDUP_Registro_Escolhido(xRow_CAD("registro")) Then Continue For
             Call Leitura_TabFuncao(Val(xRow_CAD("funcaow") & ""))
             wwsNew(120) = ""
             If Acesso_TabFUN > 0 Then wwsNew(120) = xRow_Funcao("nome") & ""
@@ -164,7 +164,7 @@ Partial Module SR_Gravacao
         Call Leitura_TabTotal(0, FolhaUSU, 0, FolhaUSU_Tipo, "registro")
         wTabTotal = xTabTOTAL
         For Each wRow As DataRow In wTabTotal.Rows
-            If ELselREG > 0 And Not mselREG.Skip(1).Take(ELselREG).Contains(Val(wRow("registro"))) Then Continue For
+            If Not EvitaDUP_Registro_Escolhido(wRow("registro")) Then Continue For
             If Val(wRow("valor_liquido") & "") <= 0 Then Continue For
             Call ZeroAntes(wRow("registro"), 6)
             ArgosFSegC.TipoSeg = "C "
@@ -235,7 +235,7 @@ Partial Module SR_Gravacao
         wTabCAD = xTabCAD
         For Each wRow As DataRow In wTabCAD.Rows
             xRow_CAD = wRow
-            If ELselREG > 0 And Not mselREG.Skip(1).Take(ELselREG).Contains(Val(xRow_CAD("registro"))) Then Continue For
+            If Not EvitaDUP_Registro_Escolhido(xRow_CAD("registro")) Then Continue For
             QtdDiasUteisTrabMes = Val(Frm400x.lbl405b.Text)
             Select Case F10CliN
                 Case 801 : Call Cliente_000801_Valor_VR() : wValor = ww1(0)
@@ -301,7 +301,7 @@ Partial Module SR_Gravacao
         Call Leitura_TabTotal(0, FolhaUSU, 0, FolhaUSU_Tipo, "registro")
         wTabTotal = xTabTOTAL
         For Each wRow As DataRow In wTabTotal.Rows
-            If ELselREG > 0 And Not mselREG.Skip(1).Take(ELselREG).Contains(Val(wRow("registro"))) Then Continue For
+            If Not EvitaDUP_Registro_Escolhido(wRow("registro")) Then Continue For
             Call ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = ?", "tabcad", "FOLHAnnn", wRow("registro"))
             If xTabCAD.Rows.Count = 0 Then Continue For
             xRow_CAD = xTabCAD.Rows(0)
@@ -368,7 +368,7 @@ Partial Module SR_Gravacao
         For Each wRow As DataRow In wTabCAD.Rows
             xRow_CAD = wRow
             If xRow_CAD("situacao") = "D" Then Continue For
-            If ELselREG > 0 And Not mselREG.Skip(1).Take(ELselREG).Contains(Val(xRow_CAD("registro"))) Then Continue For
+            If Not EvitaDUP_Registro_Escolhido(xRow_CAD("registro")) Then Continue For
             If ELcc > 0 And Not mselCC.Skip(1).Take(ELcc).Any(Function(c) RTrim(c) = RTrim(wRow("centrocustow") & "")) Then Continue For
             nTabREG = 0
             Call Leitura_TabREG(xRow_CAD("registro"), "1", "145", "", "", "", "", "", "", "", "", "", "data1i")
@@ -426,7 +426,7 @@ Partial Module SR_Gravacao
         Call Leitura_TabTotal(0, FolhaUSU, 0, FolhaUSU_Tipo, "registro")
         wTabTotal = xTabTOTAL
         For Each wRow As DataRow In wTabTotal.Rows
-            If ELselREG > 0 And Not mselREG.Skip(1).Take(ELselREG).Contains(Val(wRow("registro"))) Then Continue For
+            If Not EvitaDUP_Registro_Escolhido(wRow("registro")) Then Continue For
             Call ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = ?", "tabcad", "FOLHAnnn", wRow("registro"))
             If xTabCAD.Rows.Count = 0 Then Continue For
             xRow_CAD = xTabCAD.Rows(0)

@@ -32,17 +32,6 @@ Partial Module SR_Imprimir
     End Sub
 
     ''' <summary>
-    ''' True para o funcionário escolhido nas linhas 2 ou 3 do Frm400 (todos quando nenhum foi).
-    ''' </summary>
-    Private Function Relato_Escolhido(ByVal wRegistro As Object) As Boolean
-        If ELselREG = 0 Then Return True
-        For z9 As Integer = 1 To ELselREG
-            If mselREG(z9) = Val(wRegistro & "") Then Return True
-        Next
-        Return False
-    End Function
-
-    ''' <summary>
     ''' O período da linha 4 do Frm400 ("dd/mm/aaaa a dd/mm/aaaa") em AAAAMMDD; sem ele, o da folha.
     ''' </summary>
     Private Sub Relato_Periodo(ByRef wDataI As String, ByRef wDataF As String)
@@ -271,7 +260,7 @@ Partial Module SR_Imprimir
         For Each wRowCAD As DataRow In wTabCAD.Rows
             xRow_CAD = wRowCAD
             If xRow_CAD("situacao") = "D" Or Val(xRow_CAD("dataadmissao") & "") = 0 Or xRow_CAD("dataadmissao") > FolhaUSU_DataF Then Continue For
-            If Not Relato_Escolhido(xRow_CAD("registro")) Then Continue For
+            If Not EvitaDUP_Registro_Escolhido(xRow_CAD("registro")) Then Continue For
             If wFerias And Mid(Frm400x.lbl408b.Text, 1, 1) <> "S" Then
                 ' Away (tabreg 6) for more than six months and not back: no vacation provision.
                 Call Data_Xmeses_Data(FolhaUSU_DataF, -6, "I")
@@ -395,7 +384,7 @@ Partial Module SR_Imprimir
         Call ACCESS_DATASET("SELECT * FROM tabmov WHERE situacao = 'A' AND folha >= ? AND folha <= ? ORDER BY verba", "tabmov", "FOLHAnnn", wAno * 100 + 1, wAno * 100 + 12)
         For Each wRow As DataRow In xTabMOV.Rows
             wVerba = Val(wRow("verba") & "")
-            If wVerba < 1 Or wVerba > 9999 Or Not Relato_Escolhido(wRow("registro")) Then Continue For
+            If wVerba < 1 Or wVerba > 9999 Or Not EvitaDUP_Registro_Escolhido(wRow("registro")) Then Continue For
             If wTipos <> "TODOS" And InStr(wTipos, UCase(RTrim(wRow("folhatipo") & ""))) = 0 Then Continue For
             If ELselCC > 0 Then
                 wOK = False
@@ -448,7 +437,7 @@ Partial Module SR_Imprimir
         For Each wFix As DataRow In wTabFIX.Rows
             wVerba = Val(wFix("verba") & "")
             If wVerba < 1 Or wVerba > 9999 OrElse Mid(mVerbas(wVerba), 218, 1) <> "S" Then Continue For
-            If Not Relato_Escolhido(wFix("registro")) Then Continue For
+            If Not EvitaDUP_Registro_Escolhido(wFix("registro")) Then Continue For
             Call Leitura_TABCAD_1REG(wFix("registro"))
             If ERRO = "E" Then ERRO = "" : Continue For
             wQtd += 1
@@ -504,7 +493,7 @@ Partial Module SR_Imprimir
         For Each wPensao As DataRow In wTabPensao.Rows
             If Not wOrdem.ContainsKey(wPensao("registro")) Then wOrdem(wPensao("registro")) = 0
             wOrdem(wPensao("registro")) += 1
-            If Not Relato_Escolhido(wPensao("registro")) Then Continue For
+            If Not EvitaDUP_Registro_Escolhido(wPensao("registro")) Then Continue For
             Call ACCESS_DATASET("SELECT * FROM tabmov WHERE registro = ? AND verba = ? AND folha = ? AND situacao = 'A'", "tabmov", "FOLHAnnn", wPensao("registro"), 280 + wOrdem(wPensao("registro")), FolhaUSU)
             wValor = 0
             For Each wMov As DataRow In xTabMOV.Rows
@@ -583,7 +572,7 @@ Partial Module SR_Imprimir
         For Each wRowCAD As DataRow In wTabCAD.Rows
             xRow_CAD = wRowCAD
             If wBanco <> 999 And Val(xRow_CAD("banco_numerow") & "") <> wBanco Then Continue For
-            If Not Relato_Escolhido(xRow_CAD("registro")) Then Continue For
+            If Not EvitaDUP_Registro_Escolhido(xRow_CAD("registro")) Then Continue For
             Call ACCESS_DATASET("SELECT * FROM tabtotal WHERE registro = ? AND folha = ? AND folhatipo = ? AND folhaseq = ?", "tabtotal", "FOLHAnnn", xRow_CAD("registro"), FolhaUSU, FolhaUSU_Tipo, FolhaUSU_SEQ)
             If xTabTOTAL.Rows.Count = 0 Then Continue For
             xRow_TOTAL = xTabTOTAL.Rows(0)

@@ -21,7 +21,7 @@ Partial Module SR_Imprimir
     ''' demitidos, T todos) e entre os escolhidos nas linhas 2 e 3.
     ''' </summary>
     Private Function Relato_Situacao() As Boolean
-        If Not Relato_Escolhido(xRow_CAD("registro")) Then Return False
+        If Not EvitaDUP_Registro_Escolhido(xRow_CAD("registro")) Then Return False
         Select Case Mid(Frm400x.lbl406b.Text, 1, 1)
             Case "A" : Return xRow_CAD("situacao") <> "D"
             Case "D" : Return xRow_CAD("situacao") = "D"
@@ -91,7 +91,7 @@ Partial Module SR_Imprimir
         wTabCAD = xTabCAD
         For Each wRow As DataRow In wTabCAD.Rows
             xRow_CAD = wRow
-            If xRow_CAD("situacao") = "D" Or Not Relato_Escolhido(xRow_CAD("registro")) Then Continue For
+            If xRow_CAD("situacao") = "D" Or Not EvitaDUP_Registro_Escolhido(xRow_CAD("registro")) Then Continue For
             nTabREG = 0
             Call Leitura_TabREG(xRow_CAD("registro"), "1", "145", "", "", "", "", "", "", "", "", "", "data1i")
             Call EvitaDup_ValeTransporte_Localiza_Atual()
@@ -142,7 +142,7 @@ Partial Module SR_Imprimir
             wQtd = 0
             For Each wRow As DataRow In wTabCAD.Rows
                 xRow_CAD = wRow
-                If xRow_CAD("situacao") = "D" Or Val(xRow_CAD(wCampos(z8)) & "") <= 0 Or Not Relato_Escolhido(xRow_CAD("registro")) Then Continue For
+                If xRow_CAD("situacao") = "D" Or Val(xRow_CAD(wCampos(z8)) & "") <= 0 Or Not EvitaDUP_Registro_Escolhido(xRow_CAD("registro")) Then Continue For
                 wQtd += 1
                 wValor = 0
                 Call ACCESS_DATASET("SELECT * FROM tabmov WHERE registro = ? AND folha = ? AND situacao = 'A'", "tabmov", "FOLHAnnn", xRow_CAD("registro"), FolhaUSU)
@@ -203,7 +203,7 @@ Partial Module SR_Imprimir
             wQtd = 0
             For Each wRow As DataRow In wTabCAD.Rows
                 xRow_CAD = wRow
-                If Not Relato_Escolhido(xRow_CAD("registro")) Then Continue For
+                If Not EvitaDUP_Registro_Escolhido(xRow_CAD("registro")) Then Continue For
                 Select Case z8
                     Case 1
                         If xRow_CAD("dataadmissao") < wDataI Or xRow_CAD("dataadmissao") > wDataF Then Continue For
@@ -238,7 +238,7 @@ Partial Module SR_Imprimir
             wQtd = 0
             Call ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = ? AND data1i <= ? AND (data1f >= ? OR data1f = '0' OR data1f = '') ORDER BY registro, data1i", "tabreg", "FOLHAnnn", z8, wDataF, wDataI)
             For Each wReg As DataRow In xTabREG.Rows
-                If Not Relato_Escolhido(wReg("registro")) Then Continue For
+                If Not EvitaDUP_Registro_Escolhido(wReg("registro")) Then Continue For
                 Call Leitura_TABCAD_1REG(wReg("registro"))
                 If ERRO = "E" Then ERRO = "" : Continue For
                 wQtd += 1
@@ -290,7 +290,7 @@ Partial Module SR_Imprimir
             Call ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 1 AND op2 = ? AND data1i >= ? AND data1i <= ? ORDER BY registro, data1i", "tabreg", "FOLHAnnn", wTipo, wDataI, wDataF)
             wTabREG = xTabREG
             For Each wReg As DataRow In wTabREG.Rows
-                If Not Relato_Escolhido(wReg("registro")) Then Continue For
+                If Not EvitaDUP_Registro_Escolhido(wReg("registro")) Then Continue For
                 Call Leitura_TABCAD_1REG(wReg("registro"))
                 If ERRO = "E" Then ERRO = "" : Continue For
                 Select Case wTipo
@@ -333,7 +333,7 @@ Partial Module SR_Imprimir
         Call ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 1 AND op2 = 167 ORDER BY registro, data1i", "tabreg", "FOLHAnnn")
         wTabREG = xTabREG
         For Each wReg As DataRow In wTabREG.Rows
-            If Not Relato_Escolhido(wReg("registro")) Then Continue For
+            If Not EvitaDUP_Registro_Escolhido(wReg("registro")) Then Continue For
             If Mid(Frm400x.lbl405b.Text, 1, 3) = "SIM" And Not (wReg("data1f") >= wDataI And wReg("data1f") <= wDataF) And Not (wReg("data2f") >= wDataI And wReg("data2f") <= wDataF) Then Continue For
             Call Leitura_TABCAD_1REG(wReg("registro"))
             If ERRO = "E" Then ERRO = "" : Continue For

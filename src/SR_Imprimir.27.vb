@@ -13,7 +13,7 @@ Partial Module SR_Imprimir
         Dim wLista As New List(Of DataRow)
         Call SQLTexto_Frm400_TabCAD()
         For Each wRow As DataRow In xTabCAD.Rows
-            If Relato_Escolhido(wRow("registro")) And (ELselREG > 0 Or wRow("situacao") <> "D") Then wLista.Add(wRow)
+            If EvitaDUP_Registro_Escolhido(wRow("registro")) And (ELselREG > 0 Or wRow("situacao") <> "D") Then wLista.Add(wRow)
         Next
         Return wLista
     End Function

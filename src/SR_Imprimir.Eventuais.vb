@@ -375,7 +375,7 @@ Final_Rescisoes:
             xRow_CAD = wRowCAD
             wAdm = RTrim(xRow_CAD("dataadmissao") & "")
             If RTrim(xRow_CAD("situacao") & "") = "D" Or Val(wAdm) = 0 Or wAdm > wRef Then Continue For
-            If Not Relato_Escolhido(xRow_CAD("registro")) Then Continue For
+            If Not EvitaDUP_Registro_Escolhido(xRow_CAD("registro")) Then Continue For
 
             ' The periods: whole ones and the current one, with its avos (15 days make one).
             Call Data_Qtd_AnoMes_Entre_2Datas(wAdm, wRef, "II", "S")
@@ -471,7 +471,7 @@ Final_Rescisoes:
         Call ACCESS_DATASET("SELECT * FROM tabcad WHERE situacao = 'D' AND datademissao > '0' AND datademissao < ? ORDER BY nome", "tabcad", "FOLHAnnn", FolhaUSU_DataI)
         wTabCAD = xTabCAD
         For Each wRowCAD As DataRow In wTabCAD.Rows
-            If Not Relato_Escolhido(wRowCAD("registro")) Then Continue For
+            If Not EvitaDUP_Registro_Escolhido(wRowCAD("registro")) Then Continue For
             nTabMOV = 0
             Call Leitura_TABMOV(0, 0, wRowCAD("registro"), FolhaUSU, FolhaUSU, 0, "R", 0, "", -1, "verba")
             If xTabMOV.Rows.Count = 0 Then Continue For

@@ -26,7 +26,7 @@ Partial Module SR_Imprimir
         wTabCAD = xTabCAD
         For Each wRow As DataRow In wTabCAD.Rows
             xRow_CAD = wRow
-            If Not Relato_Escolhido(wRow("registro")) Then Continue For
+            If Not EvitaDUP_Registro_Escolhido(wRow("registro")) Then Continue For
             Call Leitura_TabDEP(0, wRow("registro"), "nome")
             Dim wLinhas As New List(Of String)
             For Each wDep As DataRow In xTabDEP.Rows
@@ -78,7 +78,7 @@ Partial Module SR_Imprimir
         wTabCAD = xTabCAD
         For Each wRow As DataRow In wTabCAD.Rows
             xRow_CAD = wRow
-            If Not Relato_Escolhido(wRow("registro")) Then Continue For
+            If Not EvitaDUP_Registro_Escolhido(wRow("registro")) Then Continue For
             Call ACCESS_DATASET("SELECT * FROM tabpensao WHERE registro = ? ORDER BY datainicial", "tabpensao", "FOLHAnnn", wRow("registro"))
             Dim wLinhas As New List(Of String)
             For Each wPensao As DataRow In xTabPensao.Rows
@@ -138,7 +138,7 @@ Partial Module SR_Imprimir
         wTabCAD = xTabCAD
         For Each wRow As DataRow In wTabCAD.Rows
             xRow_CAD = wRow
-            If Not Relato_Escolhido(wRow("registro")) Then Continue For
+            If Not EvitaDUP_Registro_Escolhido(wRow("registro")) Then Continue For
             Call ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 1032 AND registro = ? AND folha >= ? AND folha <= ? ORDER BY folha, acesso", "tabreg", "FOLHAnnn", wRow("registro"), wFolhaI, wFolhaF)
             If xTabREG.Rows.Count = 0 Then Continue For
             Dim wDescontos As DataTable = xTabREG
