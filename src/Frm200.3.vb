@@ -287,7 +287,7 @@ Partial Public Class Frm200
 	End Sub
 	
 	
-	Private Sub cmdSaida_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSaida.Click
+	Private Sub cmdSaida_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSaida.Click, Menu_Saida.Click
 		
 		Call MSGBOX_ROTINA("0020", "")
 		

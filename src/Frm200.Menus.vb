@@ -2270,15 +2270,6 @@ SAI_Rotina:
         FrmPRINTx.Text = "Lannelor - " & Cabec1
     End Sub
 
-    Private Sub Menu_Saida_Click(sender As Object, e As EventArgs) Handles Menu_Saida.Click
-        ' S: the same exit as the Saída button (question 0020, bases closed).
-        Call MSGBOX_ROTINA("0020", "")
-        If Resposta = vbYes Then
-            Call BANCODADOS_FECHAR_2022("S", "S", "S")
-            End
-        End If
-    End Sub
-
     ''' <summary>
     ''' The important notices in the help list of the menu screen: the state of the payroll, the
     ''' experience contracts that end, the eSocial pending and the licence limit.
