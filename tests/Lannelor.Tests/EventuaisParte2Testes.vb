@@ -261,15 +261,16 @@ Public Class EventuaisParte2Testes
         Call SR_BancoDados_2022.BANCODADOS_FECHAR_2022("S", "S", "S")
         Fechar_Telas()
     End Sub
-    ' 2-5-1, 2-5-3 and 2-5-2: BRUNO's CIPA mandate from 01/03/2024 (stability to 28/02/2026) is
-    ' recorded, listed, then cancelled today.
+    ' 2-5-1, 2-5-3 and 2-5-2: BRUNO's CIPA mandate from 01/03/2024 (stability to 28/02/2026, an
+    ' empty end refused with the box kept for it) is recorded, listed, then cancelled today.
     <Fact>
     Public Sub CIPA_mandato_informado_listado_e_cancelado()
         Dim wMenu = Abrir_Menu_Principal()
-        Using Responder("OK")
+        Using Responder("OK", "OK")
             wMenu.Menu_Eventuais_Cipa_Informar.PerformClick()
             Call Selecionar_na_FrmRegSel("BRUNO")
             Call Digitar_FrmTexto("01032024")
+            Call Digitar_FrmTexto("")
             Call Digitar_FrmTexto("28022026")
         End Using
         Dim wMandato = Linhas("SELECT * FROM tabreg WHERE op1 = 8").Single()
