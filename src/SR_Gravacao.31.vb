@@ -340,7 +340,7 @@ Saida2:
     End Sub
     ''' <summary>
     ''' The agreement of the employee in xRow_CAD as the BEM listing, Interromper, Cancelar and the
-    ''' calculation read it: a reduction is TABREG 19 (op2 = the percent, ref1 = the salary), a
+    ''' calculation read it: a reduction is TABREG 19 (op2 and motivo = the percent, ref1 = the salary), a
     ''' suspension TABREG 6 with campotxt16 X (motivo = the months); data1i is the agreement's date
     ''' and data1f the first day after its days.
     ''' </summary>
@@ -356,8 +356,8 @@ Saida2:
             SQLTEXTO = "INSERT INTO tabreg (datagravacao, usuario, registro, folha, op1, op2, data1i, data1f, data2i, data2f, campotxt16, motivo, os, empresa, comentario) VALUES (?, ?, ?, ?, 6, 1, ?, ?, '0', '0', 'X', ?, ?, ?, 'BEM - SUSPENSAO DO CONTRATO')"
             Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", HojeInvertido, AcessoFixo_TabUSU, xRow_CAD("registro"), FolhaUSU, wwsNew(131), wwsNew(132), Int(Val(Frm400x.lbl408b.Text) / 30), nOS, Empresa_Codigo)
         Else
-            SQLTEXTO = "INSERT INTO tabreg (datagravacao, usuario, registro, folha, op1, op2, data1i, data1f, data2i, data2f, ref1, os, empresa, comentario) VALUES (?, ?, ?, ?, 19, ?, ?, ?, '0', '0', ?, ?, ?, 'BEM - REDUCAO')"
-            Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", HojeInvertido, AcessoFixo_TabUSU, xRow_CAD("registro"), FolhaUSU, Val(Frm400x.lbl407b.Text), wwsNew(131), wwsNew(132), xRow_CAD("salariow"), nOS, Empresa_Codigo)
+            SQLTEXTO = "INSERT INTO tabreg (datagravacao, usuario, registro, folha, op1, op2, data1i, data1f, data2i, data2f, ref1, motivo, os, empresa, comentario) VALUES (?, ?, ?, ?, 19, ?, ?, ?, '0', '0', ?, ?, ?, ?, 'BEM - REDUCAO')"
+            Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", HojeInvertido, AcessoFixo_TabUSU, xRow_CAD("registro"), FolhaUSU, Val(Frm400x.lbl407b.Text), wwsNew(131), wwsNew(132), xRow_CAD("salariow"), Val(Frm400x.lbl407b.Text), nOS, Empresa_Codigo)
         End If
         Call Gravacao_LOG(wwTimer3x, xRow_CAD("registro"), "BEM: " & Frm400x.lbl405b.Text & " em " & Frm400x.lbl406b.Text)
     End Sub

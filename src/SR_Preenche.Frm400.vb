@@ -603,6 +603,12 @@ Partial Module SR_Preenche
                 P400_Linha(406, "Data do Acordo", "")
                 P400_Linha(407, "Percentual de Redução (25/50/70)", "")
                 P400_Linha(408, "Dias de Duração", "")
+            Case "BEM_LISTAGEM"
+                ' BEM listings: line 5 the movements listed (its click cycles TUDO, Suspenção,
+                ' Redução), line 6 only those from 2021 on.
+                P400_Padrao(True, True, True)
+                P400_Linha(405, "Movimentos", "TUDO")
+                P400_Linha(406, "Apenas 2021", "")
             Case "CAD_TEXTOS_IMP"
                 ' Line 5: the text, chosen in the list its click opens.
                 P400_Padrao(False, True, False)

@@ -484,7 +484,8 @@ Public Class EventuaisParte2Testes
     End Sub
     ' BEM "REDUÇÃO": Iniciar with nobody chosen writes no employee (message 0900); with BRUNO
     ' (line 3), agreement of 01/03/2024, 50% for 60 days: his CSV line has the date, percent, days
-    ' and salaries in reais, and the reduction is recorded (TABREG 19), which "CANCELAR" lists.
+    ' and salaries in reais, and the reduction is recorded (TABREG 19), which the listing (line 5:
+    ' TUDO) shows with its percent and "CANCELAR" lists.
     <Fact>
     Public Sub BEM_reducao_gravada_e_cancelavel()
         Dim wMenu = Abrir_Menu_Principal()
@@ -510,6 +511,13 @@ Public Class EventuaisParte2Testes
         Assert.Equal({"'BRUNO LIMA'", "1", "'01/03/2024'", "50", "60", "2000,00", "2000,00", "2000,00"}, wLinha.Split(";"c).Where(Function(c, i) {6, 9, 10, 11, 12, 19, 20, 21}.Contains(i)))
         Dim wReducao = Linhas("SELECT * FROM tabreg WHERE op1 = 19").Single()
         Assert.Equal({"2", "50", "20240301", "20240430", "200000"}, {"registro", "op2", "data1i", "data1f", "ref1"}.Select(Function(c) CStr(wReducao(c))))
+
+        Call Clicar(wMenu.cmdBEM_Listagem)
+        Assert.Equal("TUDO", wTela.lbl405b.Text)
+        Using Responder("OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Assert.Matches("BRUNO LIMA +--->Redução 50% +01/03/2024 +29/04/2024", Imprimir_em_PDF())
 
         Call Clicar(wMenu.cmdBEM_Cancela)
         Assert.Contains(Declara.FrmListx.ListSele.Items.Cast(Of Object), Function(i) i.ToString().Contains("BRUNO LIMA"))
