@@ -1338,15 +1338,16 @@ SAI_Rotina:
     End Sub
 
     Private Sub Menu_Eventuais_Trab_Intermitente_Registro_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Trab_Intermitente_Registro.Click
-        ' 2-I-1: the intermittent work calls have no record in this version; the notice for
-        ' options not available is shown.
-        If Not Menus_Liberado("INTERMITENTE_REGISTRO", "2-I-1", "") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        ' 2-I-1: the employees called, then the start and end of the call (TABREG 2260).
+        If Not Menus_Liberado("INTERMITENTE_REGISTRO", "2-I-1", "Registro da Convocação") Then Exit Sub
+        ELselREG = 0
+        Call Unload_Menu_Principal()
+        Call Menus_FrmRegSel("para REGISTRAR CONVOCAÇÃO")
     End Sub
 
     Private Sub Menu_Eventuais_Trab_Intermitente_Listagem_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Trab_Intermitente_Listagem.Click
-        If Not Menus_Liberado("INTERMITENTE_LISTAGEM", "2-I-5", "") Then Exit Sub
-        Call MSGBOX_ROTINA("0999", "")
+        ' 2-I-5: the calls (TABREG 2260) of the period, by employee.
+        Call Menus_Frm400("INTERMITENTE_LISTAGEM", "2-I-5", "Listagem das Convocações")
     End Sub
 
     Private Sub Menu_Eventuais_TunelTempo_HOJE_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_TunelTempo_HOJE.Click

@@ -345,6 +345,7 @@ Partial Public Class Frm400
             Case Opcao = "CAD_TEXTOS_IMP" : Call Imprimir_Texto_Contrato()
             Case Opcao = "ROTINA_ANUAL_RAIS" : Call Gravacao_RAIS()
             Case Opcao = "RAIS_MULTARESCISORIA" : Call Imprimir_RAIS_Multa_Rescisoria()
+            Case Opcao = "INTERMITENTE_LISTAGEM" : Call Frm400_Listagem_TabREG(2260, "Convocações do Trabalho Intermitente")
 
             '----- Gravações e arquivos
             Case Opcao = "GRAVA_BEM" : Call Gravacao_BEM_Covid19()

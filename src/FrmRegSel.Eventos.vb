@@ -86,6 +86,16 @@ Partial Public Class FrmRegSel
                 ELop = ELop + 1 : Opcao1(ELop) = "CIPA_MANDATO_INICIO"
                 Call Configura_FrmTexto(0)
 
+            Case Opcao = "INTERMITENTE_REGISTRO"
+                ' 2-I-1: the call's dates are typed in FrmTexto (its CONVOCACAO steps write them).
+                mParaForm(1) = "*" : mParaForm(2) = "*" : mParaForm(3) = "*" : mParaForm(4) = "*"
+                mParaForm(11) = "Início da Convocação (DDMMAAAA)"
+                mParaForm(101) = mParaForm(11)
+                mParaForm(103) = 8
+                mParaForm(20) = "DATA1"
+                ELop = ELop + 1 : Opcao1(ELop) = "CONVOCACAO_INICIO"
+                Call Configura_FrmTexto(0)
+
             Case Mid(Opcao, 1, 17) = "CAD_FUN_ALT_PLANO"
                 Call RegSel_FrmFun5_Plano(wItens)
 

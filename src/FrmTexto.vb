@@ -2036,6 +2036,39 @@ Public Class FrmTexto
             End If
         End If
 
+        ' 2-I-1: the call of the intermittent employees selected (mselREG): its start, then its end
+        ' (TABREG 2260/1, data1i and data1f, as 2-I-5 lists it).
+        If Opcao1(ELop) = "CONVOCACAO_FINAL" Then
+            Texto_NumeroTotal(txtTexto.Text)
+            ERRO = "" : Data_Teste(CampoNumero, "DDMMAAAA")
+            If ERRO <> "E" Then
+                ELop = ELop - 1
+                wwsNew(2) = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
+                For z1 = 1 To ELselREG
+                    SQLTEXTO = "INSERT INTO tabreg (datagravacao, usuario, registro, folha, op1, op2, data1i, data1f, data2i, data2f, os, empresa, comentario) VALUES (?, ?, ?, ?, 2260, 1, ?, ?, '0', '0', ?, ?, 'CONVOCAÇÃO')"
+                    Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", HojeInvertido, AcessoFixo_TabUSU, mselREG(z1), FolhaUSU, wwsNew(151), wwsNew(2), nOS, Empresa_Codigo)
+                    BarraData(wwsNew(2), "I")
+                    Gravacao_LOG(wwTimer3x, mselREG(z1), "Convocação até " & wd)
+                Next z1
+                Linha = 0
+                MSGBOX_ROTINA("0090", Str(ELselREG) & " Convocação(ões) Gravada(s)")
+                LOAD_Frm200()
+            End If
+        End If
+        If Opcao1(ELop) = "CONVOCACAO_INICIO" Then
+            Texto_NumeroTotal(txtTexto.Text)
+            ERRO = "" : Data_Teste(CampoNumero, "DDMMAAAA")
+            If ERRO <> "E" Then
+                wwsNew(151) = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
+                Opcao1(ELop) = "CONVOCACAO_FINAL"
+                mParaForm(11) = "Final da Convocação (DDMMAAAA)"
+                mParaForm(101) = mParaForm(11)
+                txtTexto.Text = ""
+                Configura_FrmTexto(0)
+                Linha = 9999
+            End If
+        End If
+
         ' 2-5-1: the CIPA mandate of the employees selected (mselREG): its start, then the end of
         ' the stability it gives (TABREG 8/1, data1i and data1f, as the notice checks read them).
         If Opcao1(ELop) = "CIPA_MANDATO_FINAL" Then
