@@ -382,6 +382,7 @@ Partial Public Class Frm400
             Case Opcao = "PE_CESTA" : Call Gravacao_TabMOV_PE_CestaBasica()
             Case Opcao = "PONTOMAIS" : Call Leitura_PontoMais()
             Case Opcao = "PONTO_PALAS_2021" : Call Leitura_Excel1(2)
+            Case Opcao = "PONTO_HBR" : Call Leitura_Excel1(1)
             Case Opcao = "MOV_IMPESP_COMISSAO" : Call Gravacao_TabMOV_Importado_COMISSAO()
             Case Opcao = "MOV_IMPESP_ESCALA_MP" : Call Gravacao_TabMOV_Importado_Escala_MP()
             Case Opcao = "MOV_IMPESP_MADISREFEITORIO" : Call Gravacao_TabMOV_Importado_Madis_Refeitorio()

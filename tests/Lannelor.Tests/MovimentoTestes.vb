@@ -595,6 +595,32 @@ Public Class MovimentoTestes
         Assert.Equal(If(wImportacao = "Palas", "132:2/0 202:0/5000", "80:1000/0"), wMov)
     End Sub
 
+    ' 3-E-7 Mov HBR: the time records' workbook (layout 1: ANA with 2 absences, 10:30 night hours and
+    ' a balance of R$ 150,00) listed in the print window and, with line 6, written in ANA's movement.
+    <Fact>
+    Public Sub Importacao_especial_3_E_7_HBR()
+        Dim wArquivo = IO.Path.Combine(Environment.CurrentDirectory, "HBR.xml")
+        IO.File.WriteAllText(wArquivo, "<?xml version=""1.0""?><Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet""><Worksheet ss:Name=""WorkSheet""><Table>" &
+            "<Row ss:Index=""2""><Cell ss:Index=""1""><Data ss:Type=""Number"">1</Data></Cell><Cell ss:Index=""2""><Data ss:Type=""String"">ANA SOUZA</Data></Cell>" &
+            "<Cell ss:Index=""3""><Data ss:Type=""String"">2</Data></Cell><Cell ss:Index=""4""><Data ss:Type=""String"">10:30</Data></Cell><Cell ss:Index=""6""><Data ss:Type=""String"">150,00</Data></Cell></Row></Table></Worksheet></Workbook>")
+        Call Abrir_Menu_Principal()
+        Declara.Frm200x.Menu_Mov_ImportarEspecial_HBR.PerformClick()
+        Dim wTela = Declara.Frm400x
+        Call Clicar(wTela.chk405)
+        Declara.FrmFilex.TxtArquivo.Text = wArquivo
+        Declara.FrmFilex.cmdFinal.PerformClick()
+        Call Clicar(wTela.chk406)
+        Using Responder("Sim", "OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Dim wTexto = Imprimir_em_PDF()
+        Call Fechar_Telas()
+        Assert.Matches("ANA SOUZA[\s\S]*2 +10:30 +150,00", wTexto)
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabmov WHERE registro = 1 ORDER BY verba", "tabmov", "FOLHAnnn")
+        Dim wMov = String.Join(" ", Declara.xTabMOV.Rows.Cast(Of DataRow).Select(Function(r) r("verba") & ":" & r("qtd") & "/" & r("valor")))
+        Assert.Equal("21:1030/0 73:0/15000 132:2/0", wMov)
+    End Sub
+
     ' 3-E-8: the food basket (R$ 132,14, no absence last month) of the employees of union 2 (ANA),
     ' written in verba 1036 with line 6.
     <Fact>
