@@ -2022,6 +2022,7 @@ Public Class FrmTexto
         If Opcao1(ELop) = "TREINA_DATA" Then
             Texto_NumeroTotal(txtTexto.Text)
             ERRO = "" : Data_Teste(CampoNumero, "DDMMAAAA")
+            If ERRO = "E" Then Linha = 9999
             If ERRO <> "E" Then
                 ELop = ELop - 1
                 wwsNew(2) = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)

@@ -336,7 +336,8 @@ Public Class EventuaisParte2Testes
         Fechar_Telas()
     End Sub
     ' 2-R-1: a course without a name is refused, the complete one is recorded in TABTAB 450; 2-R-2
-    ' registers it for BRUNO on 14/03/2024 and 2-R-3 lists it.
+    ' registers it for BRUNO on 14/03/2024 (an empty date refused with the box kept for it) and
+    ' 2-R-3 lists it.
     <Fact>
     Public Sub Curso_cadastrado_treinamento_registrado_e_listado()
         Dim wMenu = Abrir_Menu_Principal()
@@ -358,13 +359,14 @@ Public Class EventuaisParte2Testes
         Assert.Equal({"8", "NR-35 TRABALHO EM ALTURA", "RECICLAGEM"}, {"codigo", "nome", "textomemo"}.Select(Function(c) RTrim(CStr(Declara.xTabTab.Rows.Cast(Of DataRow).Single()(c)))))
         wCursos.cmdVoltar.PerformClick()
 
-        Using Responder("OK")
+        Using Responder("OK", "OK")
             wMenu.Menu_Eventuais_Treina_Treina.PerformClick()
             Call Selecionar_na_FrmRegSel("BRUNO")
             Dim wLista = Declara.FrmListx.ListList
             wLista.SelectedIndex = wLista.Items.Cast(Of Object).ToList().FindIndex(Function(x) x.ToString().Contains("NR-35"))
             Call Tecla(Declara.FrmListx, "ListList", ChrW(13))
             Call Esperar_Tela()
+            Call Digitar_FrmTexto("")
             Call Digitar_FrmTexto("14032024")
         End Using
         Dim wTreino = Linhas("SELECT * FROM tabreg WHERE op1 = 450").Single()
