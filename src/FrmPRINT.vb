@@ -22,9 +22,10 @@ Partial Public Class FrmPRINT
     End Sub
 
     ' mParaForm(400) = "200" volta à Tela Principal; os outros valores voltam para a tela que
-    ' chamou a impressão, que continua aberta.
+    ' chamou a impressão, que continua aberta e cuja próxima listagem começa sem estas linhas.
     Private Sub cmdSair_Click(sender As Object, e As EventArgs) Handles cmdSair.Click
         Me.Hide()
+        ELmLinhas = 0
         If mParaForm(400) = "200" Then Call Load_Frm200()
     End Sub
 

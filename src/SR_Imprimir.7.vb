@@ -45,6 +45,7 @@ Partial Module SR_Imprimir
         DataF = "20201231"
 
         Cabec0 = 0
+        Pagina = 0
         Cabec1 = "Relação COVID19: "
         If Frm400x.chk406.Checked = True Then
             Cabec1 = Cabec1 & " Apenas 2021 - "

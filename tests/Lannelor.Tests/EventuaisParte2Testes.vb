@@ -450,7 +450,7 @@ Public Class EventuaisParte2Testes
         Fechar_Telas()
     End Sub
     ' 2-Z-3 on the calculated payroll of 03/2024: the year of line 5 (2024) gives ANA's ficha with
-    ' March's income and IRRF.
+    ' March's income and IRRF, once when OK is pressed again after leaving the print window.
     <Fact>
     Public Sub Ficha_anual_do_IRRF_do_ano()
         Using Responder("OK", "OK", "OK")
@@ -459,11 +459,14 @@ Public Class EventuaisParte2Testes
         Dim wMenu = Abrir_Menu_Principal()
         wMenu.Menu_Eventuais_RotinasAnuais_Ficha_IRRF.PerformClick()
         Assert.Equal("2024", Declara.Frm400x.lbl405b.Text)
-        Using Responder("OK", "OK", "OK")
-            Declara.Frm400x.cmdIniciar.PerformClick()
-        End Using
+        For wVez As Integer = 1 To 2
+            Using Responder("OK", "OK", "OK")
+                Declara.Frm400x.cmdIniciar.PerformClick()
+            End Using
+            If wVez = 1 Then Declara.FrmPRINTx.cmdSair.PerformClick()
+        Next
         Dim wTexto As String = Imprimir_em_PDF()
-        Assert.Contains("ANA SOUZA", wTexto)
+        Assert.Single(System.Text.RegularExpressions.Regex.Matches(wTexto, "ANA SOUZA"))
         Assert.Contains("335,15", wTexto)
         Fechar_Telas()
     End Sub
@@ -514,8 +517,9 @@ Public Class EventuaisParte2Testes
     End Sub
     ' BEM "REDUÇÃO": Iniciar with nobody chosen writes no employee (message 0900); with BRUNO
     ' (line 3), agreement of 01/03/2024, 50% for 60 days: his CSV line has the date, percent, days
-    ' and salaries in reais, and the reduction is recorded (TABREG 19), which the listing (line 5:
-    ' TUDO) shows with its percent and "CANCELAR" lists.
+    ' and salaries in reais, and the reduction is recorded (TABREG 19), which the listing shows
+    ' with its percent (line 5 TUDO, then Redução: a listing of its own from page 1) and
+    ' "CANCELAR" lists.
     <Fact>
     Public Sub BEM_reducao_gravada_e_cancelavel()
         Dim wMenu = Abrir_Menu_Principal()
@@ -547,7 +551,16 @@ Public Class EventuaisParte2Testes
         Using Responder("OK")
             wTela.cmdIniciar.PerformClick()
         End Using
-        Assert.Matches("BRUNO LIMA +--->Redução 50% +01/03/2024 +29/04/2024", Imprimir_em_PDF())
+        Declara.FrmPRINTx.cmdSair.PerformClick()
+        Call Clicar(wTela.chk405)
+        Call Clicar(wTela.chk405)
+        Assert.Equal("Redução", wTela.lbl405b.Text)
+        Using Responder("OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Dim wListagem As String = Imprimir_em_PDF()
+        Assert.Single(System.Text.RegularExpressions.Regex.Matches(wListagem, "BRUNO LIMA +--->Redução 50% +01/03/2024 +29/04/2024"))
+        Assert.Contains("Página:0001", wListagem)
 
         Call Clicar(wMenu.cmdBEM_Cancela)
         Assert.Contains(Declara.FrmListx.ListSele.Items.Cast(Of Object), Function(i) i.ToString().Contains("BRUNO LIMA"))
