@@ -92,6 +92,7 @@ Sai_Imprimir_Texto_Contrato:
 
         Cabec0 = 0
         ELmLinhas = 0
+        Pagina = 0
         Cabec1 = "RAIS " & wAno & " - Multa Rescisória (40% do Saldo do FGTS da GRRF) - " & RTrim(Frm200x.LBLEmpresa.Text)
         Cabec2 = "REGISTRO  NOME                                      DEMISSÃO       SALDO FGTS           MULTA"
         Cabec3 = "*"

@@ -662,7 +662,7 @@ Public Class EventuaisParte2Testes
         Fechar_Telas()
     End Sub
     ' 2-Z-2-2: ANA, dismissed on 15/03/2024 with an FGTS balance of 10.000,00 in her GRRF, has a
-    ' fine of 4.000,00; BRUNO, not dismissed, is not listed.
+    ' fine of 4.000,00; BRUNO, not dismissed, is not listed; listed again, from page 1.
     <Fact>
     Public Sub RAIS_multa_rescisoria_listada()
         Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20240315', motivodemissao = 11 WHERE registro = 1", "tabcad", "FOLHAnnn")
@@ -670,11 +670,15 @@ Public Class EventuaisParte2Testes
         Dim wMenu = Abrir_Menu_Principal()
         wMenu.Menu_Eventuais_RotinasAnuais_RAIS_MultaRescisoria.PerformClick()
         Assert.Equal("2024", Declara.Frm400x.lbl405b.Text)
-        Using Responder("OK")
-            Declara.Frm400x.cmdIniciar.PerformClick()
-        End Using
+        For wVez As Integer = 1 To 2
+            Using Responder("OK")
+                Declara.Frm400x.cmdIniciar.PerformClick()
+            End Using
+            If wVez = 1 Then Declara.FrmPRINTx.cmdSair.PerformClick()
+        Next
         Dim wTexto As String = Imprimir_em_PDF()
         Assert.Matches("00000001 +ANA SOUZA +15/03/2024 +10\.000,00 +4\.000,00", wTexto)
+        Assert.Contains("Página:0001", wTexto)
         Assert.DoesNotContain("BRUNO LIMA", wTexto)
         Fechar_Telas()
     End Sub
