@@ -450,16 +450,16 @@ Public Class EventuaisParte2Testes
         Fechar_Telas()
     End Sub
     ' 2-Z-3 on the calculated payroll of 03/2024: the year of line 5 (2024) gives ANA's ficha with
-    ' March's income and IRRF, once when OK is pressed again after leaving the print window.
+    ' March's income and IRRF, once when it is listed again after leaving the print window.
     <Fact>
     Public Sub Ficha_anual_do_IRRF_do_ano()
         Using Responder("OK", "OK", "OK")
             Call Calcular_Folha()
         End Using
         Dim wMenu = Abrir_Menu_Principal()
-        wMenu.Menu_Eventuais_RotinasAnuais_Ficha_IRRF.PerformClick()
-        Assert.Equal("2024", Declara.Frm400x.lbl405b.Text)
         For wVez As Integer = 1 To 2
+            wMenu.Menu_Eventuais_RotinasAnuais_Ficha_IRRF.PerformClick()
+            Assert.Equal("2024", Declara.Frm400x.lbl405b.Text)
             Using Responder("OK", "OK", "OK")
                 Declara.Frm400x.cmdIniciar.PerformClick()
             End Using
@@ -552,6 +552,7 @@ Public Class EventuaisParte2Testes
             wTela.cmdIniciar.PerformClick()
         End Using
         Declara.FrmPRINTx.cmdSair.PerformClick()
+        Call Clicar(wMenu.cmdBEM_Listagem)
         Call Clicar(wTela.chk405)
         Call Clicar(wTela.chk405)
         Assert.Equal("Redução", wTela.lbl405b.Text)
@@ -668,9 +669,9 @@ Public Class EventuaisParte2Testes
         Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20240315', motivodemissao = 11 WHERE registro = 1", "tabcad", "FOLHAnnn")
         Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f, ref1) VALUES (1, 1, 156, '0', '0', 1000000)", "tabreg", "FOLHAnnn")
         Dim wMenu = Abrir_Menu_Principal()
-        wMenu.Menu_Eventuais_RotinasAnuais_RAIS_MultaRescisoria.PerformClick()
-        Assert.Equal("2024", Declara.Frm400x.lbl405b.Text)
         For wVez As Integer = 1 To 2
+            wMenu.Menu_Eventuais_RotinasAnuais_RAIS_MultaRescisoria.PerformClick()
+            Assert.Equal("2024", Declara.Frm400x.lbl405b.Text)
             Using Responder("OK")
                 Declara.Frm400x.cmdIniciar.PerformClick()
             End Using
