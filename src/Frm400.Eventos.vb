@@ -348,6 +348,7 @@ Partial Public Class Frm400
 
             '----- Gravações e arquivos
             Case Opcao = "GRAVA_BEM" : Call Gravacao_BEM_Covid19()
+            Case Opcao = "COVID_PERDA_FERIAS" : Call Imprimir_Covid19_Perda_Ferias()
             Case Opcao = "FGTS_SEFIP" : Call Gravacao_SEFIP()
             Case Opcao = "NIS_CAIXA" : Call Gravacao_NIS_Caixa()
             Case Opcao = "DESFAZER" : Call Gravacao_TABREG_DESFAZER_Lista()

@@ -375,4 +375,84 @@ Partial Module SR_Imprimir
         If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' BEM "Perda de Férias por Suspensão Covid": for the employees chosen (lines 2 and 3, or all)
+    ''' with BEM suspensions (TABREG 6, campotxt16 X: data1i the start, data1f the return, or
+    ''' motivo days when it has none), the current acquisition period (Verifica_Folhas_Periodo_
+    ''' Aquisitivo's start, twelve months) and the suspension days in it. The CLT's loss rule (art.
+    ''' 133) as applied to the suspension: more than 30 days in the period lose it, and the new
+    ''' period starts on the return. With line 5 SIM the lost period is recorded as FrmFeriasAjuste's
+    ''' "Perda de Férias" (TABREG 3, gozo 99999999, aquisitivo up to the day before the return), so
+    ''' a new run finds the new period and records nothing twice.
+    ''' </summary>
+    Public Sub Imprimir_Covid19_Perda_Ferias()
+        ELLocal += 1 : LocalPro(ELLocal) = "SR_Imprimir = Imprimir_Covid19_Perda_Ferias"
+
+        Dim wTabCAD As DataTable
+        Dim wGravar As Boolean = (Mid(Frm400x.lbl405b.Text, 1, 3) = "SIM")
+        Dim wIni, wFim, wRetorno, wVolta As String
+        Dim wJI, wJF, wJ1, wJ2 As Double
+        Dim wDias As Integer
+        Dim wQtd As Integer = 0
+        Dim wPerdas As Integer = 0
+
+        Call Relato_Inicio("Relação COVID19: Perda de Férias por Suspensão do Contrato (mais de 30 dias no Período Aquisitivo)", "Registro Nome" & Space(33) & "Período Aquisitivo        Dias Suspensos  Situação")
+        Call SQLTexto_Frm400_TabCAD()
+        wTabCAD = xTabCAD
+        For Each wRowCAD As DataRow In wTabCAD.Rows
+            xRow_CAD = wRowCAD
+            If Not EvitaDUP_Registro_Escolhido(xRow_CAD("registro")) Then Continue For
+            SQLTEXTO = "SELECT * FROM tabreg WHERE registro = ? AND op1 = 6 AND campotxt16 = 'X' ORDER BY data1i"
+            Call ACCESS_DATASET(SQLTEXTO, "tabreg", "FOLHAnnn", xRow_CAD("registro"))
+            If xTabREG.Rows.Count = 0 Then Continue For
+
+            Call Verifica_Folhas_Periodo_Aquisitivo()
+            wIni = CStr(FolhaPAqProxI)
+            Call Data_Xmeses_Data(wIni, 12, "I")
+            Call Data_Xdias_Data(wd, -1, "I") : wFim = wd
+            Call Data_Juliana(wIni, "I") : wJI = ww1(0)
+            Call Data_Juliana(wFim, "I") : wJF = ww1(0)
+            wDias = 0 : wVolta = ""
+            For Each wRowREG As DataRow In xTabREG.Rows
+                wRetorno = RTrim(wRowREG("data1f") & "")
+                If Val(wRetorno) = 0 Then Call Data_Xdias_Data(wRowREG("data1i"), Val(wRowREG("motivo") & ""), "I") : wRetorno = wd
+                Call Data_Juliana(wRowREG("data1i"), "I") : wJ1 = Math.Max(ww1(0), wJI)
+                Call Data_Juliana(wRetorno, "I") : wJ2 = Math.Min(ww1(0) - 1, wJF)
+                If wJ2 >= wJ1 Then wDias += CInt(wJ2 - wJ1 + 1) : wVolta = wRetorno
+            Next
+
+            wQtd += 1
+            Call ZeroAntes(xRow_CAD("registro"), 6)
+            Call BarraData(wIni, "I") : wwsNew(11) = wd
+            Call BarraData(wFim, "I") : wwsNew(11) = wwsNew(11) & " a " & wd
+            Call Nova_Linha()
+            mLinhas(ELmLinhas) = CampoZero & "   " & Mid(RTrim(xRow_CAD("nome")) & Space(36), 1, 36) & "  " & wwsNew(11) & Format(wDias).PadLeft(17) & "  " & IIf(wDias > 30, "PERDE", "NÃO PERDE")
+            If wDias > 30 And wGravar Then
+                ' The lost period as FrmFeriasAjuste records a "Perda de Férias (Afastamento)".
+                Call Data_Xdias_Data(wVolta, -1, "I")
+                wTabReg_Registro = CLng(xRow_CAD("registro"))
+                wTabReg_OP1 = 3 : wTabReg_OP2 = 1
+                wTabReg_campotxt16 = "AJ" : wTabReg_campotxt24 = "0" : wTabReg_Comentario = "0"
+                wTabReg_Motivo = 0 : wTabReg_Ref1 = 0 : wTabReg_Ref2 = 0 : wTabReg_Ref3 = 0 : wTabReg_OS = nOS
+                wTabReg_data1i = "99999999" : wTabReg_data1f = "99999999"
+                wTabReg_data2i = wIni : wTabReg_data2f = wd
+                Call Gravacao_TabREG()
+                Call BarraData(wd, "I")
+                Call Gravacao_LOG(wwTimer3x, xRow_CAD("registro"), "Perda de Férias (Suspensão BEM) Periodo Aquisitivo: " & Mid(wwsNew(11), 1, 10) & " a " & wd)
+                mLinhas(ELmLinhas) = mLinhas(ELmLinhas) & " - GRAVADA"
+                wPerdas += 1
+            End If
+        Next
+
+        Call Nova_Linha()
+        mLinhas(ELmLinhas) = ""
+        Call Nova_Linha()
+        mLinhas(ELmLinhas) = "Quantidade de Funcionários com Suspensões:" & Str(wQtd)
+        Call Nova_Linha()
+        mLinhas(ELmLinhas) = "Perdas de Férias Gravadas...............:" & Str(wPerdas)
+        Call Relato_Fim("Perda de Férias por Suspensão Covid")
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

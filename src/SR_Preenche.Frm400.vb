@@ -603,6 +603,10 @@ Partial Module SR_Preenche
                 P400_Linha(406, "Data do Acordo", "")
                 P400_Linha(407, "Percentual de Redução (25/50/70)", "")
                 P400_Linha(408, "Dias de Duração", "")
+            Case "COVID_PERDA_FERIAS"
+                ' BEM Perda de Férias: line 5 records the periods lost (SIM) or only lists them.
+                P400_Padrao(True, True, False)
+                P400_Linha(405, "Gravar as Perdas de Férias", "NAO - Apenas Mostrar o Relatório")
             Case "CAD_TEXTOS_IMP"
                 ' Line 5: the text, chosen in the list its click opens.
                 P400_Padrao(False, True, False)
