@@ -345,6 +345,7 @@ Partial Public Class Frm400
             Case Opcao = "CAD_TEXTOS_IMP" : Call Imprimir_Texto_Contrato()
             Case Opcao = "ROTINA_ANUAL_RAIS" : Call Gravacao_RAIS()
             Case Opcao = "RAIS_MULTARESCISORIA" : Call Imprimir_RAIS_Multa_Rescisoria()
+            Case Opcao = "INTERMITENTE_LISTAGEM" : Call Frm400_Listagem_TabREG(2260, "Convocações do Trabalho Intermitente")
 
             '----- Gravações e arquivos
             Case Opcao = "GRAVA_BEM" : Call Gravacao_BEM_Covid19()
@@ -383,6 +384,7 @@ Partial Public Class Frm400
             Case Opcao = "PE_CESTA" : Call Gravacao_TabMOV_PE_CestaBasica()
             Case Opcao = "PONTOMAIS" : Call Leitura_PontoMais()
             Case Opcao = "PONTO_PALAS_2021" : Call Leitura_Excel1(2)
+            Case Opcao = "PONTO_HBR" : Call Leitura_Excel1(1)
             Case Opcao = "MOV_IMPESP_COMISSAO" : Call Gravacao_TabMOV_Importado_COMISSAO()
             Case Opcao = "MOV_IMPESP_ESCALA_MP" : Call Gravacao_TabMOV_Importado_Escala_MP()
             Case Opcao = "MOV_IMPESP_MADISREFEITORIO" : Call Gravacao_TabMOV_Importado_Madis_Refeitorio()
