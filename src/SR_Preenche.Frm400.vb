@@ -609,6 +609,10 @@ Partial Module SR_Preenche
                 P400_Padrao(True, True, True)
                 P400_Linha(405, "Movimentos", "TUDO")
                 P400_Linha(406, "Apenas 2021", "")
+            Case "COVID_PERDA_FERIAS"
+                ' BEM Perda de Férias: line 5 records the periods lost (SIM) or only lists them.
+                P400_Padrao(True, True, False)
+                P400_Linha(405, "Gravar as Perdas de Férias", "NAO - Apenas Mostrar o Relatório")
             Case "CAD_TEXTOS_IMP"
                 ' Line 5: the text, chosen in the list its click opens.
                 P400_Padrao(False, True, False)
