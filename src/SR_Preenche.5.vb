@@ -44,8 +44,8 @@ Partial Module SR_Preenche
         End If
 
 
-        ' "99/9999" marks an open-ended period.
-        If FrmMFixox.txtDataFinal.Text = "99/9999" Then
+        ' "99/9999", or no end typed, marks an open-ended period.
+        If FrmMFixox.txtDataFinal.Text = "99/9999" Or RTrim(FrmMFixox.txtDataFinal.Text) = "" Then
             wws(3) = "Tempo " : wws(4) = "Indeterminado"
         Else
             ' Takes 7 characters starting at position 4 as the start of the period.

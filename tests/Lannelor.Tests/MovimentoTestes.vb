@@ -54,7 +54,7 @@ Public Class MovimentoTestes
         Assert.Equal(New Dictionary(Of Integer, Long) From {{32, 25000}}, Verbas(1, "N"))
         Call Fechar_Telas()
     End Sub
-    ' 4-1: verba 30 chosen in FrmVerba0, ANA in FrmFun1, period without end, R$ 150,00, integral
+    ' 4-1: verba 30 chosen in FrmVerba0, ANA in FrmFun1, no end typed (open-ended), R$ 150,00, integral
     ' in the vacations and kept when away; the line included and recorded, and the calculation
     ' pays it.
     <Fact>
@@ -69,7 +69,6 @@ Public Class MovimentoTestes
         Call Clicar(wTela.ListREG)
         Call Escolher_Funcionario(1)
         Assert.StartsWith("00000001 -", wTela.ListREG.Items(0))
-        wTela.txtDataFinal.Text = "99/9999"
         wTela.txtValor.Text = "15000"
         wTela.ListMovFixo_FERIAS.SetItemChecked(1, True)
         wTela.ListMovFixo_AFASTA.SetItemChecked(0, True)
