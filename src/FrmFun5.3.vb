@@ -570,8 +570,10 @@ Segue_Teste_Final:
                     ' Service-taker invoices are keyed by the first 14 characters of the ListREG
                     ' line in campotxt16, with registro 0. The typed amount goes to ref1, and a
                     ' row is inserted only when no row of the payroll now open came back.
-                    ' CampoNumero is concatenated as is at 521, so it must be plain numeric text.
+                    ' CampoNumero is concatenated as is at 521, so it must be plain numeric text
+                    ' (an empty value is 0).
                     Texto_Numero(FrmFun5x.txtNovo.Text)
+                    If CampoNumero = "" Then CampoNumero = "0"
                     wTabReg_OP1 = 27
                     wTabReg_OP2 = 1
                     wTabReg_campotxt16 = RTrim(Mid(ListREG.Text, 1, 14))

@@ -387,9 +387,12 @@ Public Class MovimentoTestes
         Call Fechar_Telas()
         Assert.Matches("00000001 +ANA SOUZA +11.222.333/0001-81 +01/2024 a \(em aberto\) +3.000,00 +300,00", wTexto)
     End Sub
-    ' 3-6-1: the taker chosen in FrmList, the value of its invoice typed in FrmFun5 and recorded.
-    <Fact>
-    Public Sub NF_Tomador_3_6_1_valor_gravado()
+    ' 3-6-1: the taker chosen in FrmList, the value of its invoice typed in FrmFun5 and recorded
+    ' (none typed: 0).
+    <Theory>
+    <InlineData("1.500,00", "150000")>
+    <InlineData("", "0")>
+    Public Sub NF_Tomador_3_6_1_valor_gravado(wValor As String, wGravado As String)
         Gravar("INSERT INTO tabtoma (situacao, empresa, cnpj, cnpj_tipo, nome) VALUES ('A', 0, '33444555000166', '1', 'CONSTRUTORA ALFA')", "tabtoma", "folhafix")
         Call Abrir_Menu_Principal()
         Declara.Frm200x.Menu_Mov_NF_Tomador_Inclusao_Valor.PerformClick()
@@ -397,13 +400,13 @@ Public Class MovimentoTestes
         Call Confirmar_Lista()
         Dim wTela = Declara.FrmFun5x
         Assert.True(wTela.Visible)
-        wTela.txtNovo.Text = "1.500,00"
+        wTela.txtNovo.Text = wValor
         Using Responder("OK", "OK")
             wTela.cmdGravar.PerformClick()
         End Using
         Call Fechar_Telas()
         Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 27", "tabreg", "FOLHAnnn")
-        Assert.Equal({"33444555000166", "150000", "202403"}, {CStr(Declara.xTabREG.Rows(0)("campotxt16")), CStr(Declara.xTabREG.Rows(0)("ref1")), CStr(Declara.xTabREG.Rows(0)("folha"))})
+        Assert.Equal({"33444555000166", wGravado, "202403"}, {CStr(Declara.xTabREG.Rows(0)("campotxt16")), CStr(Declara.xTabREG.Rows(0)("ref1")), CStr(Declara.xTabREG.Rows(0)("folha"))})
     End Sub
     ' 3-6-5: the invoice values of the payroll's takers, printed.
     <Fact>
