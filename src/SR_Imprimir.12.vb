@@ -1454,8 +1454,10 @@ Partial Module SR_Imprimir
             End If
         End If
 
-        ' Restores FolhaCALC, which may have been changed to the label's period.
+        ' Restores FolhaCALC, which may have been changed to the label's period, and clears the
+        ' marker 9900 (the receipt leaves it set, and Leitura_TABMOV would then read every verba).
         FolhaCALC = FolhaUSU
+        p1 = 0
         FrmPRINTx.Text = "Lannelor - Recibo de Pagamento"
 
         ELLocal = ELLocal - 1

@@ -190,18 +190,23 @@ Public Class MovimentoTestes
         Assert.Matches("00000001 +ANA SOUZA +06/01/2020 +0161 - ADIANTAMENTO +2.000,00", wTexto)
     End Sub
 
-    ' 5-1-7: the receipt of the advance, printed.
+    ' 5-1-7: the receipt of the advance, printed; 5-1-3 then finds that advance to erase (of
+    ' the two a month the company allows, 162 not calculated).
     <Fact>
     Public Sub Adiantamento_5_1_7_recibo()
         Call Calcular_Adiantamento()
+        Gravar("UPDATE tabparat SET resposta = '2' WHERE codigo = 41", "tabparat", "folhafix")
+        Call SR_Leitura.Leitura_TabParaT(0)
         Declara.Frm200x.Menu_Calculo_Adiantamento_Recibo.PerformClick()
         Using Responder("OK", "OK")
             Declara.Frm400x.cmdIniciar.PerformClick()
         End Using
         Dim wTexto = Imprimir_em_PDF()
-        Call Fechar_Telas()
         Assert.Contains("ANA SOUZA", wTexto)
         Assert.Matches("ADIANTAMENTO.*2.000,00", wTexto)
+        Declara.Frm200x.Menu_Calculo_Adiantamento_Apagar.PerformClick()
+        Assert.StartsWith(" 161", Declara.Frm400x.lbl405b.Text)
+        Call Fechar_Telas()
     End Sub
 
     ' 5-1-3: the last advance found, Iniciar erases it.
