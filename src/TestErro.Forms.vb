@@ -909,17 +909,21 @@ Partial Module TestErro
     End Function
 
     '----------------------------------------------------------------------------------------------
-    ' Transferência de Movimento (FrmMovTx): uma opção marcada e folha aberta
+    ' Transferência de Movimento (FrmMovTx): uma opção marcada, folha aberta, a folha e a verba de
+    ' origem e a verba de destino escolhidas
     '----------------------------------------------------------------------------------------------
     Public Sub Teste_Erro_FrmMovT(ByVal TesteNumero As Integer)
         Dim wAnterior As String = TestErro_Inicio()
         ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "TestErro = Teste_Erro_FrmMovT"
         Dim I As Integer, wI As Integer, wF As Integer
-        TestErro_Passos(TesteNumero, 2, wI, wF)
+        TestErro_Passos(TesteNumero, 5, wI, wF)
 
         For I = wI To wF
             If I = 1 Then If TestErro_Um_Marcado(FrmMovTx.ListMovT, "Procedimento da Transferência de Movimento") Then Exit For
             If I = 2 Then If FrmFolhaFechada_ou_Calculada() Then Exit For
+            If I = 3 Then If TestErro_Vazio(FrmMovTx.lblFolhaOrigem, "Folha de Origem") Then Exit For
+            If I = 4 Then If TestErro_Vazio(FrmMovTx.lblVerbaOrigem, "Verba de Origem") Then Exit For
+            If I = 5 Then If TestErro_Vazio(FrmMovTx.lblVerbaDestino, "Verba de Destino") Then Exit For
         Next
 
         TestErro_Fim(wAnterior)

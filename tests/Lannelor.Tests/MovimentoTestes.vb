@@ -316,7 +316,8 @@ Public Class MovimentoTestes
         Assert.Contains("ANA SOUZA", wTexto)
         Assert.DoesNotContain("BRUNO LIMA", wTexto)
     End Sub
-    ' 3-3: ANA's verba 32 of February (R$ 100,00) goes to verba 31 of March, lote 90001.
+    ' 3-3: ANA's verba 32 of February (R$ 100,00) goes to verba 31 of March, lote 90001; Salvar
+    ' without the destination verba asks for it.
     <Fact>
     Public Sub Movimento_3_3_transferencia()
         Gravar("INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao) VALUES (202402, 'N', 1, 'L')", "tabfolhas", "FOLHAnnn")
@@ -332,9 +333,13 @@ Public Class MovimentoTestes
         Assert.Equal("2024 - Fevereiro", wTela.lblFolhaOrigem.Text)
         wTela.cmdVerbaOrigem.PerformClick()
         Call Teclar(Declara.FrmVerba0x, "TxtVerba", "32")
+        wTela.ListMovT.SetItemChecked(0, True)
+        Using Responder("OK", "Não")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("Verba de Destino"))
         wTela.cmdVerbaDestino.PerformClick()
         Call Teclar(Declara.FrmVerba0x, "TxtVerba", "31")
-        wTela.ListMovT.SetItemChecked(0, True)
         Using Responder("Não", "OK")
             wTela.cmdGravar.PerformClick()
         End Using
