@@ -1015,6 +1015,8 @@ Module SR_Leitura
                         '       Obtém e carrega - 1 registro - da tabela TABCAD
                         wCPF = Mid(Declara.PontoMais.RegImporta, 1, 14)
                         wZero1 = 1
+                        ' As in the check above, a line of another CNPJ (or a blank one) is not imported.
+                        If wCPF <> Declara.xRow_EMP("cnpj") Then Continue While
 
                         '       OBTÉM A MATRÍCULA DO FUNCIONÁRIO
                         Declara.Acesso_TabCAD = Val(Mid(Declara.PontoMais.RegImporta, 15, 6))   '    REGISTRO DO FUNCIONÁRIO

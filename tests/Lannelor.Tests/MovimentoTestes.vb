@@ -577,7 +577,7 @@ Public Class MovimentoTestes
     End Sub
     ' 3-E-4 and 3-E-5: the file chosen in FrmFile, Gravação; Ponto Palas (a workbook: ANA with 2
     ' absences, verba 132, and R$ 50,00 in verba 202) and PontoMais (the company's CNPJ, ANA, 10
-    ' hours of verba 80) write ANA's movement.
+    ' hours of verba 80; a blank last line) write ANA's movement.
     <Theory>
     <InlineData("Palas")>
     <InlineData("PontoMais")>
@@ -588,7 +588,7 @@ Public Class MovimentoTestes
                 "<Row ss:Index=""2""><Cell ss:Index=""1""><Data ss:Type=""String"">ANA SOUZA</Data></Cell><Cell ss:Index=""2""><Data ss:Type=""Number"">1</Data></Cell>" &
                 "<Cell ss:Index=""5""><Data ss:Type=""String"">2</Data></Cell><Cell ss:Index=""8""><Data ss:Type=""String"">50,00</Data></Cell></Row></Table></Worksheet></Workbook>")
         Else
-            IO.File.WriteAllText(wArquivo, "11222333000181" & "000001" & "0080" & "0000001000" & Space(8) & vbCrLf)
+            IO.File.WriteAllText(wArquivo, "11222333000181" & "000001" & "0080" & "0000001000" & Space(8) & vbCrLf & vbCrLf)
         End If
         Call Abrir_Menu_Principal()
         If wImportacao = "Palas" Then Declara.Frm200x.Menu_Mov_ImportarEspecial_PontoPalas2021.PerformClick() Else Declara.Frm200x.Menu_Mov_ImportarEspecial_PontoMais.PerformClick()
