@@ -54,7 +54,7 @@ Public Class MovimentoTestes
         Assert.Equal(New Dictionary(Of Integer, Long) From {{32, 25000}}, Verbas(1, "N"))
         Call Fechar_Telas()
     End Sub
-    ' 4-1: verba 30 chosen in FrmVerba0, ANA in FrmFun1, period without end, R$ 150,00, integral
+    ' 4-1: verba 30 chosen in FrmVerba0, ANA in FrmFun1, no end typed (open-ended), R$ 150,00, integral
     ' in the vacations and kept when away; the line included and recorded, and the calculation
     ' pays it.
     <Fact>
@@ -69,7 +69,6 @@ Public Class MovimentoTestes
         Call Clicar(wTela.ListREG)
         Call Escolher_Funcionario(1)
         Assert.StartsWith("00000001 -", wTela.ListREG.Items(0))
-        wTela.txtDataFinal.Text = "99/9999"
         wTela.txtValor.Text = "15000"
         wTela.ListMovFixo_FERIAS.SetItemChecked(1, True)
         wTela.ListMovFixo_AFASTA.SetItemChecked(0, True)
@@ -191,18 +190,23 @@ Public Class MovimentoTestes
         Assert.Matches("00000001 +ANA SOUZA +06/01/2020 +0161 - ADIANTAMENTO +2.000,00", wTexto)
     End Sub
 
-    ' 5-1-7: the receipt of the advance, printed.
+    ' 5-1-7: the receipt of the advance, printed; 5-1-3 then finds that advance to erase (of
+    ' the two a month the company allows, 162 not calculated).
     <Fact>
     Public Sub Adiantamento_5_1_7_recibo()
         Call Calcular_Adiantamento()
+        Gravar("UPDATE tabparat SET resposta = '2' WHERE codigo = 41", "tabparat", "folhafix")
+        Call SR_Leitura.Leitura_TabParaT(0)
         Declara.Frm200x.Menu_Calculo_Adiantamento_Recibo.PerformClick()
         Using Responder("OK", "OK")
             Declara.Frm400x.cmdIniciar.PerformClick()
         End Using
         Dim wTexto = Imprimir_em_PDF()
-        Call Fechar_Telas()
         Assert.Contains("ANA SOUZA", wTexto)
         Assert.Matches("ADIANTAMENTO.*2.000,00", wTexto)
+        Declara.Frm200x.Menu_Calculo_Adiantamento_Apagar.PerformClick()
+        Assert.StartsWith(" 161", Declara.Frm400x.lbl405b.Text)
+        Call Fechar_Telas()
     End Sub
 
     ' 5-1-3: the last advance found, Iniciar erases it.
@@ -312,7 +316,8 @@ Public Class MovimentoTestes
         Assert.Contains("ANA SOUZA", wTexto)
         Assert.DoesNotContain("BRUNO LIMA", wTexto)
     End Sub
-    ' 3-3: ANA's verba 32 of February (R$ 100,00) goes to verba 31 of March, lote 90001.
+    ' 3-3: ANA's verba 32 of February (R$ 100,00) goes to verba 31 of March, lote 90001; Salvar
+    ' without the destination verba asks for it.
     <Fact>
     Public Sub Movimento_3_3_transferencia()
         Gravar("INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao) VALUES (202402, 'N', 1, 'L')", "tabfolhas", "FOLHAnnn")
@@ -328,9 +333,13 @@ Public Class MovimentoTestes
         Assert.Equal("2024 - Fevereiro", wTela.lblFolhaOrigem.Text)
         wTela.cmdVerbaOrigem.PerformClick()
         Call Teclar(Declara.FrmVerba0x, "TxtVerba", "32")
+        wTela.ListMovT.SetItemChecked(0, True)
+        Using Responder("OK", "Não")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("Verba de Destino"))
         wTela.cmdVerbaDestino.PerformClick()
         Call Teclar(Declara.FrmVerba0x, "TxtVerba", "31")
-        wTela.ListMovT.SetItemChecked(0, True)
         Using Responder("Não", "OK")
             wTela.cmdGravar.PerformClick()
         End Using
@@ -388,9 +397,12 @@ Public Class MovimentoTestes
         Call Fechar_Telas()
         Assert.Matches("00000001 +ANA SOUZA +11.222.333/0001-81 +01/2024 a \(em aberto\) +3.000,00 +300,00", wTexto)
     End Sub
-    ' 3-6-1: the taker chosen in FrmList, the value of its invoice typed in FrmFun5 and recorded.
-    <Fact>
-    Public Sub NF_Tomador_3_6_1_valor_gravado()
+    ' 3-6-1: the taker chosen in FrmList, the value of its invoice typed in FrmFun5 and recorded
+    ' (none typed: 0).
+    <Theory>
+    <InlineData("1.500,00", "150000")>
+    <InlineData("", "0")>
+    Public Sub NF_Tomador_3_6_1_valor_gravado(wValor As String, wGravado As String)
         Gravar("INSERT INTO tabtoma (situacao, empresa, cnpj, cnpj_tipo, nome) VALUES ('A', 0, '33444555000166', '1', 'CONSTRUTORA ALFA')", "tabtoma", "folhafix")
         Call Abrir_Menu_Principal()
         Declara.Frm200x.Menu_Mov_NF_Tomador_Inclusao_Valor.PerformClick()
@@ -398,13 +410,13 @@ Public Class MovimentoTestes
         Call Confirmar_Lista()
         Dim wTela = Declara.FrmFun5x
         Assert.True(wTela.Visible)
-        wTela.txtNovo.Text = "1.500,00"
+        wTela.txtNovo.Text = wValor
         Using Responder("OK", "OK")
             wTela.cmdGravar.PerformClick()
         End Using
         Call Fechar_Telas()
         Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 27", "tabreg", "FOLHAnnn")
-        Assert.Equal({"33444555000166", "150000", "202403"}, {CStr(Declara.xTabREG.Rows(0)("campotxt16")), CStr(Declara.xTabREG.Rows(0)("ref1")), CStr(Declara.xTabREG.Rows(0)("folha"))})
+        Assert.Equal({"33444555000166", wGravado, "202403"}, {CStr(Declara.xTabREG.Rows(0)("campotxt16")), CStr(Declara.xTabREG.Rows(0)("ref1")), CStr(Declara.xTabREG.Rows(0)("folha"))})
     End Sub
     ' 3-6-5: the invoice values of the payroll's takers, printed.
     <Fact>
@@ -565,7 +577,7 @@ Public Class MovimentoTestes
     End Sub
     ' 3-E-4 and 3-E-5: the file chosen in FrmFile, Gravação; Ponto Palas (a workbook: ANA with 2
     ' absences, verba 132, and R$ 50,00 in verba 202) and PontoMais (the company's CNPJ, ANA, 10
-    ' hours of verba 80) write ANA's movement.
+    ' hours of verba 80; a blank last line) write ANA's movement.
     <Theory>
     <InlineData("Palas")>
     <InlineData("PontoMais")>
@@ -576,7 +588,7 @@ Public Class MovimentoTestes
                 "<Row ss:Index=""2""><Cell ss:Index=""1""><Data ss:Type=""String"">ANA SOUZA</Data></Cell><Cell ss:Index=""2""><Data ss:Type=""Number"">1</Data></Cell>" &
                 "<Cell ss:Index=""5""><Data ss:Type=""String"">2</Data></Cell><Cell ss:Index=""8""><Data ss:Type=""String"">50,00</Data></Cell></Row></Table></Worksheet></Workbook>")
         Else
-            IO.File.WriteAllText(wArquivo, "11222333000181" & "000001" & "0080" & "0000001000" & Space(8) & vbCrLf)
+            IO.File.WriteAllText(wArquivo, "11222333000181" & "000001" & "0080" & "0000001000" & Space(8) & vbCrLf & vbCrLf)
         End If
         Call Abrir_Menu_Principal()
         If wImportacao = "Palas" Then Declara.Frm200x.Menu_Mov_ImportarEspecial_PontoPalas2021.PerformClick() Else Declara.Frm200x.Menu_Mov_ImportarEspecial_PontoMais.PerformClick()
