@@ -2042,6 +2042,7 @@ Public Class FrmTexto
         If Opcao1(ELop) = "CONVOCACAO_FINAL" Then
             Texto_NumeroTotal(txtTexto.Text)
             ERRO = "" : Data_Teste(CampoNumero, "DDMMAAAA")
+            If ERRO = "E" Then Linha = 9999
             If ERRO <> "E" Then
                 ELop = ELop - 1
                 wwsNew(2) = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
@@ -2059,6 +2060,7 @@ Public Class FrmTexto
         If Opcao1(ELop) = "CONVOCACAO_INICIO" Then
             Texto_NumeroTotal(txtTexto.Text)
             ERRO = "" : Data_Teste(CampoNumero, "DDMMAAAA")
+            If ERRO = "E" Then Linha = 9999
             If ERRO <> "E" Then
                 wwsNew(151) = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
                 Opcao1(ELop) = "CONVOCACAO_FINAL"

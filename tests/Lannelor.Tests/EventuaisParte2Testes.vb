@@ -292,20 +292,19 @@ Public Class EventuaisParte2Testes
         Fechar_Telas()
     End Sub
 
-    ' 2-I-1 and 2-I-5: a call ending 30/02/2024 is refused and nothing recorded; ANA and BRUNO
+    ' 2-I-1 and 2-I-5: a call ending 30/02/2024 is refused with the box kept for it; ANA and BRUNO
     ' called from 04/03/2024 to 08/03/2024 (TABREG 2260) are listed in the payroll's month.
     <Fact>
     Public Sub Convocacao_intermitente_registrada_e_listada()
         Dim wMenu = Abrir_Menu_Principal()
-        For Each wFinal In {"30022024", "08032024"}
-            Using Responder("OK")
-                wMenu.Menu_Eventuais_Trab_Intermitente_Registro.PerformClick()
-                Call Selecionar_na_FrmRegSel(" ")
-                Call Digitar_FrmTexto("04032024")
-                Call Digitar_FrmTexto(wFinal)
-            End Using
-            If wFinal = "30022024" Then Assert.Contains("DATA INVÁLIDA", Mensagens.Last()) : Assert.Empty(Linhas("SELECT * FROM tabreg WHERE op1 = 2260"))
-        Next
+        Using Responder("OK", "OK")
+            wMenu.Menu_Eventuais_Trab_Intermitente_Registro.PerformClick()
+            Call Selecionar_na_FrmRegSel(" ")
+            Call Digitar_FrmTexto("04032024")
+            Call Digitar_FrmTexto("30022024")
+            Assert.Contains("DATA INVÁLIDA", Mensagens.Last()) : Assert.Empty(Linhas("SELECT * FROM tabreg WHERE op1 = 2260"))
+            Call Digitar_FrmTexto("08032024")
+        End Using
         Assert.Equal({"1 1 20240304 20240308", "2 1 20240304 20240308"}, Linhas("SELECT * FROM tabreg WHERE op1 = 2260 ORDER BY registro").Select(Function(r) String.Join(" ", {"registro", "op2", "data1i", "data1f"}.Select(Function(c) CStr(r(c))))))
 
         wMenu.Menu_Eventuais_Trab_Intermitente_Listagem.PerformClick()
