@@ -1069,6 +1069,15 @@ INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 610, '91', 'AT
 -- eSocial tabela 98 (tabtabx 698): indicativo de desoneracao da folha (FrmEmpESocial, one digit).
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 698, '0', 'NÃO TEM DESONERAÇÃO');
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 698, '1', 'Empresa enquadrada nos Art 7 a 9 da Lei 12.546/2011');
+-- eSocial tabelas 96 and 104 (tabtabx 696, 704): the ASO's exam type and result (S-2220), as FrmASO takes them and the ASO listing names them.
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 696, '0', 'EXAME ADMISSIONAL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 696, '1', 'EXAME PERIODICO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 696, '2', 'EXAME DE RETORNO AO TRABALHO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 696, '3', 'EXAME DE MUDANCA DE FUNCAO OU DE RISCO OCUPACIONAL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 696, '4', 'EXAME DE MONITORACAO PONTUAL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 696, '9', 'EXAME DEMISSIONAL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 704, '1', 'APTO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 704, '2', 'INAPTO');
 -- tabtabx 514: the menus a user group can be given (1-9-2, FrmGrupoUSU): nome is the menu's number, the
 -- wwTimer3x that GrupoUsuario_Menu_Liberado compares with the group's menu_codigo; textomemo its path.
 INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000001', '1-1-1', 'Cadastro / Mês/Ano da Folha / Registrar NOVA FOLHA - Normal ou 13o.Salário');

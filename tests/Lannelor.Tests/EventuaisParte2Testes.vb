@@ -577,7 +577,8 @@ Public Class EventuaisParte2Testes
         Fechar_Telas()
     End Sub
     ' 2-A-1: BRUNO's periodic examination of 05/03/2024 (a type outside the table refused), fit,
-    ' procedure 0295, with the doctor: TABREG 106 as the listings and 2-A-3 read it, S-2220 queued.
+    ' procedure 0295, with the doctor: TABREG 106 as the listings and 2-A-3 read it, S-2220 queued;
+    ' 2-A-4 lists it with its type and result named.
     <Fact>
     Public Sub ASO_incluido()
         Dim wMenu = Abrir_Menu_Principal()
@@ -606,6 +607,12 @@ Public Class EventuaisParte2Testes
         Assert.Equal({"MARIA MEDICA", "12345", "PE"}, {Trim(Mid(CStr(wASO("comentario")), 1, 40)), Trim(Mid(CStr(wASO("comentario")), 51, 8)), Mid(CStr(wASO("comentario")), 71, 2)})
         Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabesocial WHERE layout = '2220' AND codigo1 = 2", "tabesocial", "FOLHAnnn")
         Assert.Equal(CStr(wASO("os")), Trim(CStr(Declara.xTabeSocial.Rows.Cast(Of DataRow).Single()("codigo2"))))
+        wMenu.Menu_Eventuais_ASO_Lista_Exames.PerformClick()
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLista As String = Imprimir_em_PDF()
+        Assert.Contains("1 - EXAME PERIODICO", wLista) : Assert.Contains("1 - APTO", wLista)
         Fechar_Telas()
     End Sub
     ' 2-P-1: the workplace FORNOS chosen in the list, its PPP data typed and saved (TABREG 151).
