@@ -62,6 +62,7 @@ Partial Module SR_Gravacao
             RaisReg2.DataAdm = Mid(wwsNew(2), 7, 2) & Mid(wwsNew(2), 5, 2) & Mid(wwsNew(2), 1, 4)
             Call ZeroAntes(Val(Preenche_Campo(xRow_CAD, "salariow")), 9) : RaisReg2.SALARIO = CampoZero
             RaisReg2.TipoSalario = IIf(Trim(Preenche_Campo(xRow_CAD, "tiposalw")) = "H", "5", "1")
+            Call ZeroAntes(Int(Val(Preenche_Campo(xRow_CAD, "horastrabsemanaw"))), 2) : RaisReg2.HorasSemanais = CampoZero
             Call Leitura_TabFuncao(xRow_CAD("funcaow"))
             RaisReg2.CBO = "000000"
             If xtabFuncao.Rows.Count > 0 Then RaisReg2.CBO = Mid(Trim(xtabFuncao.Rows(0)("cbo") & "") & "000000", 1, 6)

@@ -645,13 +645,14 @@ Public Class EventuaisParte2Testes
         Fechar_Telas()
     End Sub
     ' 2-Z-2-1 on the calculated payroll of 03/2024: the RAIS of 2024 in the folder of line 15,
-    ' records 0, 1, one 2 for each employee (ANA: CPF, admission, CBO, March's remuneration) and 9,
-    ' each of the layout's 584 columns.
+    ' records 0, 1, one 2 for each employee (ANA: CPF, admission, weekly hours, CBO, March's
+    ' remuneration) and 9, each of the layout's 584 columns.
     <Fact>
     Public Sub RAIS_gravada_do_ano_base()
         Using Responder("OK", "OK", "OK")
             Call Calcular_Folha()
         End Using
+        Gravar("UPDATE tabcad SET horastrabsemanaw = 44 WHERE registro = 1", "tabcad", "FOLHAnnn")
         Dim wMenu = Abrir_Menu_Principal()
         wMenu.Menu_Eventuais_RotinasAnuais_RAIS_Gravacao.PerformClick()
         Using Responder("OK")
@@ -663,6 +664,7 @@ Public Class EventuaisParte2Testes
         Dim wAna = wLinhas.Single(Function(l) l.Contains("ANA SOUZA"))
         Assert.Equal("52998224725", wAna.Substring(102, 11))
         Assert.Equal("06012020", wAna.Substring(126, 8))
+        Assert.Equal("44", wAna.Substring(146, 2))
         Assert.Equal("142105", wAna.Substring(148, 6))
         Assert.Equal("000500000", wAna.Substring(180, 9))
         Assert.Equal("000002", wLinhas.Last().Substring(29, 6))
