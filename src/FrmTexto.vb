@@ -2037,75 +2037,11 @@ Public Class FrmTexto
             End If
         End If
 
-        ' 2-I-1: the call of the intermittent employees selected (mselREG): its start, then its end
-        ' (TABREG 2260/1, data1i and data1f, as 2-I-5 lists it).
-        If Opcao1(ELop) = "CONVOCACAO_FINAL" Then
-            Texto_NumeroTotal(txtTexto.Text)
-            ERRO = "" : Data_Teste(CampoNumero, "DDMMAAAA")
-            If ERRO = "E" Then Linha = 9999
-            If ERRO <> "E" Then
-                ELop = ELop - 1
-                wwsNew(2) = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
-                For z1 = 1 To ELselREG
-                    SQLTEXTO = "INSERT INTO tabreg (datagravacao, usuario, registro, folha, op1, op2, data1i, data1f, data2i, data2f, os, empresa, comentario) VALUES (?, ?, ?, ?, 2260, 1, ?, ?, '0', '0', ?, ?, 'CONVOCAÇÃO')"
-                    Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", HojeInvertido, AcessoFixo_TabUSU, mselREG(z1), FolhaUSU, wwsNew(151), wwsNew(2), nOS, Empresa_Codigo)
-                    BarraData(wwsNew(2), "I")
-                    Gravacao_LOG(wwTimer3x, mselREG(z1), "Convocação até " & wd)
-                Next z1
-                Linha = 0
-                MSGBOX_ROTINA("0090", Str(ELselREG) & " Convocação(ões) Gravada(s)")
-                LOAD_Frm200()
-            End If
-        End If
-        If Opcao1(ELop) = "CONVOCACAO_INICIO" Then
-            Texto_NumeroTotal(txtTexto.Text)
-            ERRO = "" : Data_Teste(CampoNumero, "DDMMAAAA")
-            If ERRO = "E" Then Linha = 9999
-            If ERRO <> "E" Then
-                wwsNew(151) = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
-                Opcao1(ELop) = "CONVOCACAO_FINAL"
-                mParaForm(11) = "Final da Convocação (DDMMAAAA)"
-                mParaForm(101) = mParaForm(11)
-                txtTexto.Text = ""
-                Configura_FrmTexto(0)
-                Linha = 9999
-            End If
-        End If
-
-        ' 2-5-1: the CIPA mandate of the employees selected (mselREG): its start, then the end of
-        ' the stability it gives (TABREG 8/1, data1i and data1f, as the notice checks read them).
-        If Opcao1(ELop) = "CIPA_MANDATO_FINAL" Then
-            Texto_NumeroTotal(txtTexto.Text)
-            ERRO = "" : Data_Teste(CampoNumero, "DDMMAAAA")
-            If ERRO = "E" Then Linha = 9999
-            If ERRO <> "E" Then
-                ELop = ELop - 1
-                wwsNew(2) = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
-                For z1 = 1 To ELselREG
-                    SQLTEXTO = "INSERT INTO tabreg (datagravacao, usuario, registro, folha, op1, op2, data1i, data1f, data2i, data2f, os, empresa, comentario) VALUES (?, ?, ?, ?, 8, 1, ?, ?, '0', '0', ?, ?, 'MANDATO CIPA')"
-                    Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", HojeInvertido, AcessoFixo_TabUSU, mselREG(z1), FolhaUSU, wwsNew(151), wwsNew(2), nOS, Empresa_Codigo)
-                    BarraData(wwsNew(2), "I")
-                    Gravacao_LOG(wwTimer3x, mselREG(z1), "Mandato CIPA até " & wd)
-                Next z1
-                Linha = 0
-                MSGBOX_ROTINA("0090", Str(ELselREG) & " Mandato(s) da CIPA Gravado(s)")
-                LOAD_Frm200()
-            End If
-        End If
-        If Opcao1(ELop) = "CIPA_MANDATO_INICIO" Then
-            Texto_NumeroTotal(txtTexto.Text)
-            ERRO = "" : Data_Teste(CampoNumero, "DDMMAAAA")
-            If ERRO = "E" Then Linha = 9999
-            If ERRO <> "E" Then
-                wwsNew(151) = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
-                Opcao1(ELop) = "CIPA_MANDATO_FINAL"
-                mParaForm(11) = "Final da Estabilidade (DDMMAAAA)"
-                mParaForm(101) = mParaForm(11)
-                txtTexto.Text = ""
-                Configura_FrmTexto(0)
-                Linha = 9999
-            End If
-        End If
+        ' 2-I-1: the call of the intermittent employees selected (TABREG 2260, as 2-I-5 lists it);
+        ' 2-5-1: their CIPA mandate, ending with the stability it gives (TABREG 8, as the notice checks
+        ' read it).
+        If Mid(Opcao1(ELop), 1, 11) = "CONVOCACAO_" Then Call Periodo_dos_Selecionados(Linha, "CONVOCACAO_", 2260, "CONVOCAÇÃO", "Final da Convocação (DDMMAAAA)", "Convocação(ões) Gravada(s)")
+        If Mid(Opcao1(ELop), 1, 13) = "CIPA_MANDATO_" Then Call Periodo_dos_Selecionados(Linha, "CIPA_MANDATO_", 8, "MANDATO CIPA", "Final da Estabilidade (DDMMAAAA)", "Mandato(s) da CIPA Gravado(s)")
 
         If Opcao1(ELop) = "VT_PERCENTUAL" Then 'AC
             ELop = ELop - 1
@@ -2122,6 +2058,38 @@ Public Class FrmTexto
 
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' The period of the employees selected (mselREG), typed in two steps: wPasso & "INICIO" keeps the
+    ''' start and asks for the end (wFinal); wPasso & "FINAL" writes a TABREG wOp1/1 row (data1i, data1f)
+    ''' for each of them. A mistyped or empty date keeps the box open for the retry (Linha 9999).
+    ''' </summary>
+    Private Sub Periodo_dos_Selecionados(ByRef Linha As Integer, wPasso As String, wOp1 As Integer, wComentario As String, wFinal As String, wAviso As String)
+        Texto_NumeroTotal(txtTexto.Text)
+        ERRO = "" : Data_Teste(CampoNumero, "DDMMAAAA")
+        If ERRO = "E" Then Linha = 9999 : Exit Sub
+        If Opcao1(ELop) = wPasso & "INICIO" Then
+            wwsNew(151) = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
+            Opcao1(ELop) = wPasso & "FINAL"
+            mParaForm(11) = wFinal
+            mParaForm(101) = mParaForm(11)
+            txtTexto.Text = ""
+            Configura_FrmTexto(0)
+            Linha = 9999
+            Exit Sub
+        End If
+        ELop = ELop - 1
+        wwsNew(2) = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
+        For z1 = 1 To ELselREG
+            SQLTEXTO = "INSERT INTO tabreg (datagravacao, usuario, registro, folha, op1, op2, data1i, data1f, data2i, data2f, os, empresa, comentario) VALUES (?, ?, ?, ?, ?, 1, ?, ?, '0', '0', ?, ?, ?)"
+            Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", HojeInvertido, AcessoFixo_TabUSU, mselREG(z1), FolhaUSU, wOp1, wwsNew(151), wwsNew(2), nOS, Empresa_Codigo, wComentario)
+            BarraData(wwsNew(2), "I")
+            Gravacao_LOG(wwTimer3x, mselREG(z1), wComentario & " até " & wd)
+        Next z1
+        Linha = 0
+        MSGBOX_ROTINA("0090", Str(ELselREG) & " " & wAviso)
+        LOAD_Frm200()
     End Sub
 
     Private Sub cmdVoltar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdVoltar.Click
