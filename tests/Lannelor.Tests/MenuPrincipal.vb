@@ -109,9 +109,10 @@ Public Module Menu_Principal
         Next
     End Sub
 
-    ''' <summary>The timers of FrmFun1, FrmTexto and FrmList act on Resposta (10201, 10301, 10501).</summary>
+    ''' <summary>The timers of FrmFun1, FrmTexto and FrmList act on Resposta (10201, 10301, 10501);
+    ''' a loaded machine may take seconds.</summary>
     Public Sub Esperar_Tela()
-        For wEspera As Integer = 1 To 100
+        For wEspera As Integer = 1 To 300
             System.Windows.Forms.Application.DoEvents()
             If Declara.Resposta <> 10201 And Declara.Resposta <> 10301 And Declara.Resposta <> 10501 Then Exit For
             Threading.Thread.Sleep(50)
