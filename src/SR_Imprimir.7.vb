@@ -407,10 +407,16 @@ Partial Module SR_Imprimir
             Call ACCESS_DATASET(SQLTEXTO, "tabreg", "FOLHAnnn", xRow_CAD("registro"))
             If xTabREG.Rows.Count = 0 Then Continue For
 
+            ' The period in progress when the first suspension starts (the periods before it, still to
+            ' be enjoyed, were complete by then).
             Call Verifica_Folhas_Periodo_Aquisitivo()
             wIni = CStr(FolhaPAqProxI)
-            Call Data_Xmeses_Data(wIni, 12, "I")
-            Call Data_Xdias_Data(wd, -1, "I") : wFim = wd
+            Do
+                Call Data_Xmeses_Data(wIni, 12, "I")
+                Call Data_Xdias_Data(wd, -1, "I") : wFim = wd
+                If Val(wFim) >= Val(xTabREG.Rows(0)("data1i")) Then Exit Do
+                Call Data_Xdias_Data(wFim, 1, "I") : wIni = wd
+            Loop
             Call Data_Juliana(wIni, "I") : wJI = ww1(0)
             Call Data_Juliana(wFim, "I") : wJF = ww1(0)
             wDias = 0 : wVolta = ""
