@@ -76,24 +76,16 @@ Partial Public Class FrmRegSel
                 FrmListx.Show()
                 FrmListx.Focus()
 
-            Case Opcao = "EVENTOS_CIPA_INFORMAR"
-                ' The mandate's dates are typed in FrmTexto (its CIPA_MANDATO steps write them).
+            Case Opcao = "EVENTOS_CIPA_INFORMAR", Opcao = "INTERMITENTE_REGISTRO"
+                ' The CIPA mandate's or the call's (2-I-1) dates are typed in FrmTexto (its CIPA_MANDATO /
+                ' CONVOCACAO steps write them).
+                Dim wCIPA As Boolean = (Opcao = "EVENTOS_CIPA_INFORMAR")
                 mParaForm(1) = "*" : mParaForm(2) = "*" : mParaForm(3) = "*" : mParaForm(4) = "*"
-                mParaForm(11) = "Início do Mandato da CIPA (DDMMAAAA)"
+                mParaForm(11) = IIf(wCIPA, "Início do Mandato da CIPA (DDMMAAAA)", "Início da Convocação (DDMMAAAA)")
                 mParaForm(101) = mParaForm(11)
                 mParaForm(103) = 8
                 mParaForm(20) = "DATA1"
-                ELop = ELop + 1 : Opcao1(ELop) = "CIPA_MANDATO_INICIO"
-                Call Configura_FrmTexto(0)
-
-            Case Opcao = "INTERMITENTE_REGISTRO"
-                ' 2-I-1: the call's dates are typed in FrmTexto (its CONVOCACAO steps write them).
-                mParaForm(1) = "*" : mParaForm(2) = "*" : mParaForm(3) = "*" : mParaForm(4) = "*"
-                mParaForm(11) = "Início da Convocação (DDMMAAAA)"
-                mParaForm(101) = mParaForm(11)
-                mParaForm(103) = 8
-                mParaForm(20) = "DATA1"
-                ELop = ELop + 1 : Opcao1(ELop) = "CONVOCACAO_INICIO"
+                ELop = ELop + 1 : Opcao1(ELop) = IIf(wCIPA, "CIPA_MANDATO_INICIO", "CONVOCACAO_INICIO")
                 Call Configura_FrmTexto(0)
 
             Case Mid(Opcao, 1, 17) = "CAD_FUN_ALT_PLANO"
