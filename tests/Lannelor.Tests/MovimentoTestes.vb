@@ -231,9 +231,7 @@ Public Class MovimentoTestes
         Call Abrir_Menu_Principal()
         Declara.Frm200x.Menu_Mov_ImportarEspecial_Coral_CI_Lojas.PerformClick()
         Dim wTela = Declara.Frm400x
-        Call Clicar(wTela.chk405)
-        Declara.FrmFilex.TxtArquivo.Text = wArquivo
-        Declara.FrmFilex.cmdFinal.PerformClick()
+        Call Escolher_Arquivo(wTela, wArquivo)
         Call Clicar(wTela.chk406)
         Using Responder("Sim", "OK", "OK", "OK")
             wTela.cmdIniciar.PerformClick()
@@ -257,9 +255,7 @@ Public Class MovimentoTestes
         Call Abrir_Menu_Principal()
         Declara.Frm200x.Menu_Mov_NF_Tomador_Importar.PerformClick()
         Dim wTela = Declara.Frm400x
-        Call Clicar(wTela.chk405)
-        Declara.FrmFilex.TxtArquivo.Text = wArquivo
-        Declara.FrmFilex.cmdFinal.PerformClick()
+        Call Escolher_Arquivo(wTela, wArquivo)
         Call Clicar(wTela.chk406)
         Using Responder("OK")
             wTela.cmdIniciar.PerformClick()
@@ -293,6 +289,13 @@ Public Class MovimentoTestes
         Call Fechar_Telas()
         Assert.Equal(0L, Lacre_do_Adiantamento())
         Assert.Equal(200000L, Verbas(1, "N")(161))
+    End Sub
+
+    ' Line 5 of the import screens: the file is chosen in FrmFile.
+    Private Sub Escolher_Arquivo(wTela As Frm400, wArquivo As String)
+        Call Clicar(wTela.chk405)
+        Declara.FrmFilex.TxtArquivo.Text = wArquivo
+        Declara.FrmFilex.cmdFinal.PerformClick()
     End Sub
 
     Private Function Lacre_do_Adiantamento() As Long
@@ -497,9 +500,7 @@ Public Class MovimentoTestes
         Call Abrir_Menu_Principal()
         Declara.Frm200x.Menu_Mov_Importar_Importar.PerformClick()
         Dim wTela = Declara.Frm400x
-        Call Clicar(wTela.chk405)
-        Declara.FrmFilex.TxtArquivo.Text = wArquivo
-        Declara.FrmFilex.cmdFinal.PerformClick()
+        Call Escolher_Arquivo(wTela, wArquivo)
         Assert.Equal(wArquivo, wTela.lbl405b.Text)
         Call Clicar(wTela.chk406)
         Using Responder("Sim", "OK")
@@ -540,9 +541,7 @@ Public Class MovimentoTestes
         Call Abrir_Menu_Principal()
         If wImportacao = "Madis" Then Declara.Frm200x.Menu_Mov_ImportarEspecial_MadisRefeitorio.PerformClick() Else Declara.Frm200x.Menu_Mov_ImportarEspecial_EscalaMP.PerformClick()
         Dim wTela = Declara.Frm400x
-        Call Clicar(wTela.chk405)
-        Declara.FrmFilex.TxtArquivo.Text = wArquivo
-        Declara.FrmFilex.cmdFinal.PerformClick()
+        Call Escolher_Arquivo(wTela, wArquivo)
         Call Clicar(wTela.chk406)
         Using Responder("Sim", "OK")
             wTela.cmdIniciar.PerformClick()
@@ -565,9 +564,7 @@ Public Class MovimentoTestes
         Call Abrir_Menu_Principal()
         Declara.Frm200x.Menu_Mov_ImportarEspecial_Comissao.PerformClick()
         Dim wTela = Declara.Frm400x
-        Call Clicar(wTela.chk405)
-        Declara.FrmFilex.TxtArquivo.Text = wArquivo
-        Declara.FrmFilex.cmdFinal.PerformClick()
+        Call Escolher_Arquivo(wTela, wArquivo)
         Call Clicar(wTela.chk406)
         Using Responder("Sim", "OK")
             wTela.cmdIniciar.PerformClick()
@@ -593,9 +590,7 @@ Public Class MovimentoTestes
         Call Abrir_Menu_Principal()
         If wImportacao = "Palas" Then Declara.Frm200x.Menu_Mov_ImportarEspecial_PontoPalas2021.PerformClick() Else Declara.Frm200x.Menu_Mov_ImportarEspecial_PontoMais.PerformClick()
         Dim wTela = Declara.Frm400x
-        Call Clicar(wTela.chk405)
-        Declara.FrmFilex.TxtArquivo.Text = wArquivo
-        Declara.FrmFilex.cmdFinal.PerformClick()
+        Call Escolher_Arquivo(wTela, wArquivo)
         Call Clicar(wTela.chk406)
         Assert.Equal("GRAVAR no Lannelor", wTela.lbl406b.Text)
         Using Responder("Sim", "OK")
@@ -618,9 +613,7 @@ Public Class MovimentoTestes
         Call Abrir_Menu_Principal()
         Declara.Frm200x.Menu_Mov_ImportarEspecial_HBR.PerformClick()
         Dim wTela = Declara.Frm400x
-        Call Clicar(wTela.chk405)
-        Declara.FrmFilex.TxtArquivo.Text = wArquivo
-        Declara.FrmFilex.cmdFinal.PerformClick()
+        Call Escolher_Arquivo(wTela, wArquivo)
         Call Clicar(wTela.chk406)
         Using Responder("Sim", "OK")
             wTela.cmdIniciar.PerformClick()
