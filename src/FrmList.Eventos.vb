@@ -671,6 +671,48 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        If wPasso = "E-SOCIAL_PROCESSOS" Then
+            ' The city of the judicial section (2-F-1): FrmProcessos's Gravar keeps the label (the
+            ' city's acesso first) in comentario, whose code the S-1070 sends.
+            FrmProcessosx.lblCidade.Text = RTrim(Mid(wItens(0), 1, 200))
+            Opcao1(ELop) = ""
+            ELop -= 1
+            FrmListx.Hide()
+            FrmProcessosx.Show()
+            FrmProcessosx.txtUF.Focus()
+            GoTo SAI_Rotina
+        End If
+
+        If Mid(wPasso, 1, 17) = "ACIDENTE_ESOCIAL_" Or wPasso = "ESOCIAL_TIPO_ORGAO_CLASSE" Or wPasso = "ESOCIAL_LATERALIDADE" Then
+            ' The CAT's eSocial tables (FrmAfastaAcidente): "codigo - nome" in the label of the list,
+            ' whose code Gravacao_Afastamento_Acidente_eSocial records.
+            Dim wRotulo As Label = FrmAfastaAcidentex.lblCodAcidTrab2
+            If wPasso = "ACIDENTE_ESOCIAL_TAB16_SITUACAO_GERADORA" Then wRotulo = FrmAfastaAcidentex.lblSituacaoGeradora
+            If wPasso = "ACIDENTE_ESOCIAL_TAB13_PARTE_DO_CORPO" Then wRotulo = FrmAfastaAcidentex.lblParteCorpo2
+            If wPasso = "ACIDENTE_ESOCIAL_TAB14_AGENTE_CAUSADOR" Then wRotulo = FrmAfastaAcidentex.lblAgenteCausador2
+            If wPasso = "ACIDENTE_ESOCIAL_TAB95_TIPO_LOCAL" Then wRotulo = FrmAfastaAcidentex.lblTipoLocalAcidente
+            If wPasso = "ACIDENTE_ESOCIAL_TAB17_NATUREZA_LESAO" Then wRotulo = FrmAfastaAcidentex.lblAtestado_Natureza_Lesao2
+            If wPasso = "ESOCIAL_TIPO_ORGAO_CLASSE" Then wRotulo = FrmAfastaAcidentex.lblAtestado_Medico_OC_Tipo2
+            If wPasso = "ESOCIAL_LATERALIDADE" Then wRotulo = FrmAfastaAcidentex.lblLateralidade
+            wRotulo.Text = RTrim(Mid(wItens(0), 1, 200))
+            Opcao1(ELop) = ""
+            ELop -= 1
+            FrmListx.Hide()
+            FrmAfastaAcidentex.Show()
+            FrmAfastaAcidentex.Focus()
+            GoTo SAI_Rotina
+        End If
+
+        If mParaForm(20) = "TABELA29_INSS" Or mParaForm(20) = "TABELA29_IRRF" Then
+            ' The receita codes of a payment of the labour lawsuit (FrmES2500v): "codigo - nome", of
+            ' which Incluir takes the first 7 characters.
+            If mParaForm(20) = "TABELA29_INSS" Then FrmES2500vX.lblCodigoRecINSS.Text = RTrim(Mid(wItens(0), 1, 200)) Else FrmES2500vX.lblCodigoRecIRRF.Text = RTrim(Mid(wItens(0), 1, 200))
+            FrmListx.Hide()
+            FrmES2500vX.Show()
+            FrmES2500vX.Focus()
+            GoTo SAI_Rotina
+        End If
+
         '----- Cadastro (menu 1): the lotação type of a cost centre (FrmCC), whose step starts as the
         ' company's eSocial ones
         If wPasso = "EMPRESA_ESOCIAL_TAB10_TIPO_LOTACAO_FRMCC" Then

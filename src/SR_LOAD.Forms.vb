@@ -570,10 +570,11 @@ Partial Module SR_LOAD
                 LFL_Itens("0 - Não é Cooperativa", "1 - Cooperativa de Trabalho", "2 - Cooperativa de Produção", "3 - Outras Cooperativas")
 
             Case "TABELA29_INSS", "TABELA29_IRRF"
-                TabEsocial = 29
-                If ELeSocial(29) = 0 Then Preenche_Matriz_eSocial(29)
-                For z9 As Integer = 1 To ELeSocial(29)
-                    mLoadLista.Add(mEsocial(29, z9))
+                ' The contributions' receita codes in table 29, the income tax's in table 30.
+                TabEsocial = IIf(wTipo = "TABELA29_IRRF", 30, 29)
+                If ELeSocial(TabEsocial) = 0 Then Preenche_Matriz_eSocial(TabEsocial)
+                For z9 As Integer = 1 To ELeSocial(TabEsocial)
+                    mLoadLista.Add(mEsocial(TabEsocial, z9))
                 Next
 
             Case "ES2500_TIPOCONTRATO"

@@ -79,6 +79,9 @@ Partial Module SR_Preenche
             ZeroAntes(Val(xRow_TABTABx("codigo")), 2)
 
             MLogradouro(ELeSocial(20)) = (CampoZero & " - ") + xRow_TABTABx("nome")
+            ' The same types for the address check (TestErro 014): the name in 1-20, the code from 21.
+            mTipoLogradouro(ELeSocial(20)) = Preenche_Ajusta(xRow_TABTABx("nome"), 20) & CampoZero
+            ELTipoLogradouro = ELeSocial(20)
 
         Next
 

@@ -55,10 +55,15 @@ Partial Module SR_eSocial_2022
         w.WriteEndElement()
     End Sub
 
-    ' Operação do evento de tabela pelo resultado da remessa: A = alteração, as outras (I, E =
-    ' reenvio de erro, D) inclusão.
+    ' Operação do evento de tabela pelo resultado da remessa: A = alteração, e também quando outra
+    ' remessa do mesmo leiaute e código já tem recibo deste ambiente (o item já está na tabela do
+    ' eSocial); as outras (I, E = reenvio de erro, D) inclusão.
     Private Function eSocial_Operacao_Tabela() As String
         If Mid(xRow_eSocial("resultado"), 1, 1) = "A" Then Return "alteracao"
+        nTABeSocial = 2
+        Call ACCESS_DATASET("SELECT * FROM tabesocial WHERE layout = ? AND codigo1 = ? AND codigo2 = ? AND resultado LIKE ?", "tabesocial", "FOLHAnnn", xRow_eSocial("layout"), xRow_eSocial("codigo1"), xRow_eSocial("codigo2"), "_." & eSocial_Ambiente & ".%")
+        nTABeSocial = 0
+        If xTabeSocial2.Rows.Count > 0 Then Return "alteracao"
         Return "inclusao"
     End Function
 
@@ -233,10 +238,12 @@ Saida:
                 wXML.WriteElementString("codIncIRRF", IIf(Mid(wIncide, 2, 1) = "S", IIf(wSufixo = "13S", "12", IIf(wSufixo = "FER", "13", "11")), "9"))
                 wXML.WriteElementString("codIncFGTS", IIf(Mid(wIncide, 3, 1) = "S", IIf(wSufixo = "13S", "12", "11"), "00"))
             ElseIf wSinal = "-" Then
+                ' A discount with incidence (FALTAS) takes the codes of the bases it lowers; the
+                ' contributions retained (receita) keep theirs.
                 wXML.WriteElementString("tpRubr", "2")
-                wXML.WriteElementString("codIncCP", IIf(Mid(wReceita, 1, 1) = "S", "31", "00"))
-                wXML.WriteElementString("codIncIRRF", IIf(Mid(wReceita, 6, 1) = "S", "31", IIf(Mid(wReceita, 1, 1) = "S", "41", IIf(Mid(wReceita, 3, 1) = "S", "51", "9"))))
-                wXML.WriteElementString("codIncFGTS", "00")
+                wXML.WriteElementString("codIncCP", IIf(Mid(wReceita, 1, 1) = "S", "31", IIf(Mid(wIncide, 1, 1) = "S", IIf(wSufixo = "13S", "12", "11"), "00")))
+                wXML.WriteElementString("codIncIRRF", IIf(Mid(wReceita, 6, 1) = "S", "31", IIf(Mid(wReceita, 1, 1) = "S", "41", IIf(Mid(wReceita, 3, 1) = "S", "51", IIf(Mid(wIncide, 2, 1) = "S", IIf(wSufixo = "13S", "12", IIf(wSufixo = "FER", "13", "11")), "9")))))
+                wXML.WriteElementString("codIncFGTS", IIf(Mid(wIncide, 3, 1) = "S", IIf(wSufixo = "13S", "12", "11"), "00"))
             Else
                 wXML.WriteElementString("tpRubr", "3")
                 wXML.WriteElementString("codIncCP", "00")

@@ -1078,6 +1078,52 @@ INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 696, '4', 'EXA
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 696, '9', 'EXAME DEMISSIONAL');
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 704, '1', 'APTO');
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 704, '2', 'INAPTO');
+-- eSocial tabelas 13, 14, 16, 17, 95, 131 and 132 (tabtabx 613, 614, 616, 617, 695, 731, 732): the CAT's lists of
+-- FrmAfastaAcidente (S-2210), a short subset of each: the part of the body, the agent, the generating situation
+-- and the nature of the injury (9 digits, the first 9 characters its Gravar keeps), the type of place, the
+-- doctor's class body (ideOC) and the laterality (one digit).
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 613, '706015000', 'OLHO (INCLUSIVE NERVO OTICO E VISAO)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 613, '753015000', 'ANTEBRACO (ENTRE O PUNHO E O COTOVELO)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 613, '753020000', 'PUNHO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 613, '753025000', 'MAO (EXCETO PUNHO OU DEDOS)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 613, '753030000', 'DEDO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 613, '755020000', 'ARTICULACAO DO TORNOZELO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 613, '755025000', 'PE (EXCETO ARTELHOS)');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 614, '303005000', 'FERRAMENTA MANUAL SEM FORCA MOTRIZ');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 614, '303065000', 'FORNO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 614, '354000000', 'PISO, PASSAGEM, SUPERFICIE DE TRABALHO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 616, '200004300', 'IMPACTO DE PESSOA CONTRA OBJETO PARADO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 616, '200004600', 'IMPACTO DE PESSOA CONTRA OBJETO EM MOVIMENTO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 616, '200008300', 'IMPACTO SOFRIDO POR PESSOA DE OBJETO QUE CAI');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 616, '200012200', 'QUEDA DE PESSOA COM DIFERENCA DE NIVEL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 616, '200016300', 'QUEDA DE PESSOA EM MESMO NIVEL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 617, '702005000', 'ESCORIACAO, ABRASAO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 617, '702010000', 'CORTE, LACERACAO, FERIDA CONTUSA, PUNCTURA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 617, '702015000', 'CONTUSAO, ESMAGAMENTO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 617, '702020000', 'DISTENSAO, TORCAO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 617, '702030000', 'LUXACAO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 617, '702035000', 'FRATURA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 617, '702055000', 'QUEIMADURA OU ESCALDADURA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 695, '1', 'ESTABELECIMENTO DO EMPREGADOR NO BRASIL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 695, '2', 'ESTABELECIMENTO DO EMPREGADOR NO EXTERIOR');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 695, '3', 'ESTABELECIMENTO DE TERCEIROS ONDE O EMPREGADOR PRESTA SERVICOS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 695, '4', 'VIA PUBLICA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 695, '5', 'AREA RURAL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 695, '6', 'EMBARCACAO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 695, '9', 'OUTROS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 731, '1', 'CONSELHO REGIONAL DE MEDICINA - CRM');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 731, '2', 'CONSELHO REGIONAL DE ODONTOLOGIA - CRO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 731, '3', 'REGISTRO DO MINISTERIO DA SAUDE - RMS');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 732, '0', 'NAO APLICAVEL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 732, '1', 'ESQUERDA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 732, '2', 'DIREITA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 732, '3', 'AMBAS');
+-- eSocial tabelas 29 and 30 (tabtabx 629, 630): the receita codes of the payments of a labour lawsuit (FrmES2500v,
+-- S-2501; Incluir keeps the first 7 characters): contributions (29) and income tax (30), a short subset.
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 629, '108251', 'CP DESCONTADA DO SEGURADO EMPREGADO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 629, '113851', 'CP PATRONAL A CARGO DA EMPRESA SOBRE A REMUNERACAO DO SEGURADO EMPREGADO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 630, '188951', 'IRRF - RENDIMENTOS RECEBIDOS ACUMULADAMENTE - DECISAO DA JUSTICA DO TRABALHO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 630, '593656', 'IRRF - DECISAO DA JUSTICA DO TRABALHO');
 -- tabtabx 514: the menus a user group can be given (1-9-2, FrmGrupoUSU): nome is the menu's number, the
 -- wwTimer3x that GrupoUsuario_Menu_Liberado compares with the group's menu_codigo; textomemo its path.
 INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000001', '1-1-1', 'Cadastro / Mês/Ano da Folha / Registrar NOVA FOLHA - Normal ou 13o.Salário');

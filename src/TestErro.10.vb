@@ -8,6 +8,9 @@ Partial Module TestErro
         Linha1 = "TESTE 014 - ENDEREÇO DO FUNCIONÁRIO ....................................... = "
         Linha2 = "REGISTRO  NOME-------------------------------------"
 
+        ' The street types of eSocial table 20 that the check compares (mTipoLogradouro).
+        Call Preenche_Matriz_Logadouros()
+
         ' Rows come grouped by registro with the newest data1i first. Together with xCPF_ult, only
         ' the latest row of each employee is checked.
         Call Leitura_TabREG("0", "1", "61", "", "", "", "", "", "", "", "", "", "registro,data1i DESC")
