@@ -337,6 +337,97 @@ Public Class ESocialRemessasTestes
         Next
         Call Fechar_Telas()
     End Sub
+    ' The S-1010 (1-2) of FALTAS (0090, "-" with incidence SSSNS) and of INSS (0101, retained,
+    ' receita 1): the discount goes with the codes of the bases it lowers, INSS keeps 31/41;
+    ' FALTAS queued again after its receipt goes as an alteration.
+    <Fact>
+    Public Sub S1010_do_desconto_com_incidencia_e_a_alteracao_da_rubrica_com_recibo()
+        For Each wVerba In {90, 101}
+            Call SR_Preenche.Preenche_eSocial_ID_Inicial("1010", Format(wVerba, "0000"))
+            Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "0", "1010", wVerba, Format(wVerba, "0000") & "-FOL", "I=20240301", "0")
+        Next
+        Dim wPainel As Frm300 = Painel_eSocial()
+        wPainel.Menu_F300_Remessa_s1010.PerformClick()
+        Call Iniciar("OK", "OK", "OK", "OK", "OK", "OK", "OK")
+        Dim wIncidencias = Function(e As XElement) String.Join(" ", {"tpRubr", "codIncCP", "codIncIRRF", "codIncFGTS"}.Select(Function(n) Valor(e, n)))
+        Dim wRubricas = Eventos_Assinados("1010")
+        Assert.Equal("2 11 11 11", wIncidencias(wRubricas.Single(Function(e) Valor(e, "codRubr") = "0090-FOL")))
+        Assert.Equal("2 31 41 00", wIncidencias(wRubricas.Single(Function(e) Valor(e, "codRubr") = "0101-FOL")))
+        Assert.All(wRubricas, Sub(e) Assert.Single(e.Descendants().Where(Function(x) x.Name.LocalName = "inclusao")))
+        Call Com_Recibo(Remessas("1010"), Servidor)
+
+        Call SR_Preenche.Preenche_eSocial_ID_Inicial("1010", "0090")
+        Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "0", "1010", 90, "0090-FOL", "I=20240301", "0")
+        Painel_eSocial().Menu_F300_Remessa_s1010.PerformClick()
+        Call Iniciar("OK", "OK", "OK", "OK", "OK", "OK", "OK")
+        Dim wFaltas = Eventos_Assinados("1010").Single()
+        Assert.Equal("0090-FOL", Valor(wFaltas, "codRubr"))
+        Assert.Single(wFaltas.Descendants().Where(Function(x) x.Name.LocalName = "alteracao"))
+        Call Com_Recibo(Remessas("1010"), Servidor)
+        Call Fechar_Telas()
+    End Sub
+
+    ' 2-F-1: a process of the judicial section of Rio de Janeiro, its city chosen in the list of
+    ' "Cidade da Seção Judiciária" (São Paulo, the first city, not chosen); the S-1070 (menu 1-7)
+    ' carries its code with ufVara RJ.
+    <Fact>
+    Public Sub S1070_com_a_cidade_escolhida_no_processo()
+        Gravar("INSERT INTO tabtab (acesso, situacao, tabela, codigo, nome) VALUES (3304, 'A', 1, '3304557', 'RIO DE JANEIRO')", "tabtab", "folhafix")
+        Declara.ELCidades = 0
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK")
+            wMenu.Menu_Eventuais_Esocial_Processos_Incluir.PerformClick()
+            Dim wTela = Declara.FrmProcessosx
+            Assert.True(wTela.Visible, "FrmProcessos not shown")
+            wTela.txtNumProcesso.Text = "00098765420234025101"
+            wTela.txtData.Text = "14082023"
+            Call Clicar(wTela.lblCidade)
+            Call Escolher_na_Lista("003304")
+            Assert.StartsWith("003304 - RIO DE JANEIRO", wTela.lblCidade.Text)
+            wTela.txtUF.Text = "RJ"
+            wTela.txtVara.Text = "12"
+            wTela.ListAutor.SetItemChecked(0, True)
+            wTela.ListTipo.SetItemChecked(1, True)
+            wTela.ListDecisao.SetItemChecked(0, True)
+            wTela.ListMateria.SetItemChecked(0, True)
+            wTela.txtCodIndSusp.Text = "01"
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 102 AND op2 = 2", "tabreg", "FOLHAnnn")
+        Assert.StartsWith("003304", CStr(Declara.xTabREG.Rows.Cast(Of DataRow).Single()("comentario")))
+
+        Dim wPainel As Frm300 = Painel_eSocial()
+        Using Responder("OK", "OK", "OK")
+            wPainel.Menu_F300_Remessa_s1070.PerformClick()
+        End Using
+        Dim wProcesso = Eventos_Assinados("1070").Single()
+        Assert.Equal("00098765420234025101", Valor(wProcesso, "nrProc"))
+        Assert.Equal("RJ", Valor(wProcesso, "ufVara"))
+        Assert.Equal("3304557", Valor(wProcesso, "codMunic"))
+        Call Com_Recibo(Remessas("1070"), Servidor)
+        Call Fechar_Telas()
+    End Sub
+
+    ' E-X-C-E (Correções de Endereços): the street type of each employee's address (its first
+    ' word) looked up in eSocial table 20: ANA's RUA is found and its code (81) recorded in the
+    ' address; BRUNO's AV, not a type of the table, is listed.
+    <Fact>
+    Public Sub Correcao_de_enderecos_acha_o_tipo_de_logradouro_da_tabela_20()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, campotxt16, comentario) VALUES (1, 1, 61, '20240301', '0', '" & "RUA DAS FLORES".PadRight(40) & "100".PadRight(32) & "3550".PadRight(6) & "01001000SP')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, campotxt16, comentario) VALUES (2, 1, 61, '20240301', '0', '" & "AV PAULISTA".PadRight(40) & "200".PadRight(32) & "3550".PadRight(6) & "01310100SP')", "tabreg", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK")
+            wMenu.Menu_eSocial_Testes_Anteriores_Teste_Correcoes_Enderecos.PerformClick()
+        End Using
+        Dim wTexto As String = String.Join(vbLf, Declara.mLinhas.Take(Declara.ELmLinhas + 1))
+        Assert.Contains("000002 - -BRUNO LIMA", wTexto)
+        Assert.Contains(">> Verifique Tipo Logradouro", wTexto)
+        Assert.DoesNotContain("ANA SOUZA", wTexto)
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 1 AND op2 = 61 AND data1i = '20240301' ORDER BY registro", "tabreg", "FOLHAnnn")
+        Assert.Equal({"81", "0"}, Declara.xTabREG.Rows.Cast(Of DataRow).Select(Function(r) RTrim(r("campotxt16"))))
+        Call Fechar_Telas()
+    End Sub
+
     ' ANA's accident at work of 10/03/2024 with its CAT (the leave's records 6/1, 6/101 and 6/102),
     ' her periodic exam (106) and her exposure to a harmful agent (301/10), each queued by the
     ' manual control for her (line 2) and sent by its menu (D, E, G): S-2210, S-2220, S-2240.
