@@ -362,7 +362,7 @@ Partial Public Class FrmES2500
 
                 wTabReg_OP2 = 2000 + z1 + 1
 
-                Texto_NumeroTotal(Mid(FrmES2500v.ListValores.Text, 1, 8))
+                Texto_NumeroTotal(Mid(FrmES2500vX.ListValores.Text, 1, 8))
                 wTabReg_data1i = Mid(CampoNumero, 3, 4) + Mid(CampoNumero, 1, 2)
 
                 ' The values rows are also read by fixed positions: amounts at 38, 53, 104 and 119

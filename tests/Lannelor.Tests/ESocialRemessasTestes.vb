@@ -473,6 +473,115 @@ Public Class ESocialRemessasTestes
         Call Fechar_Telas()
     End Sub
 
+    ' 2-2-1: ANA's accident at work (O1, eSocial 01) of 10/03/2024 and its CAT typed in the
+    ' accident screen, the situation, part of the body, agent, type of place, nature of the injury,
+    ' doctor's class body and laterality chosen from their eSocial tables (the address left
+    ' empty); Gravar queues the S-2210, sent by D.
+    <Fact>
+    Public Sub S2210_da_CAT_com_as_listas_das_tabelas_do_eSocial()
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK", "OK", "OK")
+            wMenu.Menu_Eventuais_Afasta_Afasta_Retorno.PerformClick()
+            Call Escolher_Funcionario(1)
+            Call Marcar_e_Confirmar("O1  - ")
+            Dim wAfasta = Declara.FrmAfastax
+            wAfasta.cmdNovosMotivos.PerformClick()
+            Call Marcar_e_Confirmar("01 - ")
+            wAfasta.txtDataAfasta.Text = "10032024"
+            wAfasta.txtDataRetorno.Text = "20032024"
+            wAfasta.cmdEsocial.PerformClick()
+            Dim wCAT = Declara.FrmAfastaAcidentex
+            Assert.True(wCAT.Visible, "FrmAfastaAcidente not shown")
+            wCAT.txtHoraAcidente.Text = "0930"
+            wCAT.txtHorasTrabAntes.Text = "0200"
+            For Each wLista In {wCAT.ListTipoAcidente, wCAT.ListTipoCAT, wCAT.ListAfastado, wCAT.ListTransito}
+                wLista.SetItemChecked(0, True)
+            Next
+            For Each wLista In {wCAT.ListCatParcial, wCAT.ListComunicou, wCAT.ListInternado}
+                wLista.SetItemChecked(1, True)
+            Next
+            wCAT.txtAtestado_Data.Text = "10032024"
+            wCAT.txtAtestado_Hora.Text = "1000"
+            wCAT.txtAtestado_Medico_Nome.Text = "DR JOSE PEREIRA"
+            wCAT.txtAtestado_Medico_CRM_Numero.Text = "123456"
+            wCAT.txtAtestado_Medico_CRM_UF.Text = "SP"
+            wCAT.txtAtestado_DiasTratamento.Text = "10"
+            wCAT.txtAtestado_Codigo_CID.Text = "S635"
+            For Each wEscolha In {({wCAT.lblSituacaoGeradora, "200004300"}), ({wCAT.lblParteCorpo2, "753020000"}), ({wCAT.lblAgenteCausador2, "303005000"}),
+                                  ({wCAT.lblTipoLocalAcidente, "1 - "}), ({wCAT.lblAtestado_Natureza_Lesao2, "702020000"}), ({wCAT.lblAtestado_Medico_OC_Tipo2, "1 - "}), ({wCAT.lblLateralidade, "2 - "})}
+                Call Clicar(wEscolha(0))
+                Call Escolher_na_Lista(wEscolha(1))
+                Assert.StartsWith(wEscolha(1), CType(wEscolha(0), System.Windows.Forms.Label).Text)
+            Next
+            Call Clicar(wCAT.lblAtestado_Diagnostico2)
+            Call Digitar("ENTORSE DO PUNHO")
+            wCAT.cmdVoltarcomTeste.PerformClick()
+            Assert.False(wCAT.Visible, String.Join(" | ", Mensagens))
+            wAfasta.cmdGravar.PerformClick()
+        End Using
+        Assert.Single(Remessas("2210"))
+
+        Painel_eSocial().Menu_F300_Remessa_s2210.PerformClick()
+        Call Iniciar("OK", "OK", "OK", "OK", "OK", "OK", "OK")
+        Dim wEvento = Eventos_Assinados("2210").Single()
+        For Each wPar In {({"dtAcid", "2024-03-10"}), ({"hrAcid", "0930"}), ({"codSitGeradora", "200004300"}), ({"tpLocal", "1"}), ({"codParteAting", "753020000"}),
+                          ({"lateralidade", "2"}), ({"codAgntCausador", "303005000"}), ({"dscLesao", "702020000"}), ({"codCID", "S635"}), ({"ideOC", "1"}), ({"nrOC", "123456"})}
+            Assert.Equal(wPar(1), Valor(wEvento, wPar(0)))
+        Next
+        Call Com_Recibo(Remessas("2210"), Servidor)
+        Call Fechar_Telas()
+    End Sub
+
+    ' 2-E-1: ANA's labour lawsuit with a payment of March 2024 (FrmES2500v): the contribution's
+    ' receita code chosen in table 29 and the income tax's in table 30 (the 13th's values left
+    ' empty); Gravar queues the S-2500 and S-2501, sent by Q and R.
+    <Fact>
+    Public Sub S2501_com_os_codigos_de_receita_escolhidos()
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "Não", "OK", "OK", "OK")
+            wMenu.Menu_Eventuais_Esocial_Processos_Trabalhistas_Incluir.PerformClick()
+            Call Escolher_Funcionario(1)
+            Dim wProcesso = Declara.FrmES2500X
+            Assert.True(wProcesso.Visible, "FrmES2500 not shown " & String.Join(" | ", Mensagens))
+            wProcesso.chkOrigem1.Checked = True
+            wProcesso.txtNumProcesso.Text = "00012345620245020001"
+            wProcesso.txtDtSentenca.Text = "20022024"
+            wProcesso.txtVaraUF.Text = "SP"
+            wProcesso.txtCodMunic.Text = "3550308"
+            wProcesso.txtVaraID.Text = "1"
+            wProcesso.txtMesAnoI.Text = "012023"
+            wProcesso.txtMesAnoF.Text = "122023"
+            wProcesso.cmdValoresPagar.PerformClick()
+            Dim wValores = Declara.FrmES2500vX
+            wValores.txtMesAno.Text = "03/2024"
+            wValores.txtValorBaseINSS.Text = "1.000,00"
+            wValores.txtValorBaseIRRF.Text = "1.000,00"
+            wValores.cmdTabela29.PerformClick()
+            Call Escolher_na_Lista("108251")
+            wValores.cmdTabela29_IRRF.PerformClick()
+            Call Escolher_na_Lista("593656")
+            wValores.cmdIncluir.PerformClick()
+            Assert.Single(wValores.ListValores.Items)
+            wValores.cmdVoltar.PerformClick()
+            wProcesso.cmdGravar.PerformClick()
+        End Using
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 400 AND op2 = 2001", "tabreg", "FOLHAnnn")
+        Dim wPagamento As DataRow = Declara.xTabREG.Rows.Cast(Of DataRow).Single()
+        Assert.Equal({"108251", "593656"}, {RTrim(wPagamento("data2i")), RTrim(wPagamento("data2f"))})
+
+        For Each wMenuItem In {"Menu_F300_Remessa_s2500", "Menu_F300_Remessa_s2510"}
+            Dim wPainel As Frm300 = Painel_eSocial()
+            CType(GetType(Frm300).GetProperty(wMenuItem, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(wPainel), System.Windows.Forms.ToolStripMenuItem).PerformClick()
+            Call Iniciar("OK", "OK", "OK", "OK", "OK", "OK", "OK")
+        Next
+        Dim wTributos = Eventos_Assinados("2501").Single()
+        Assert.Equal("00012345620245020001", Valor(wTributos, "nrProcTrab"))
+        Dim wCalculo = wTributos.Descendants().Single(Function(x) x.Name.LocalName = "calcTrib")
+        Assert.Equal({"2024-03", "00001000.00", "00001000.00", "00000000.00"}, {"perRef", "vrBcCpMensal", "vrRendIRRF", "vrRendIRRF13"}.Select(Function(n) wCalculo.Attribute(n).Value))
+        Call Com_Recibo(Remessas("2501"), Servidor)
+        Call Fechar_Telas()
+    End Sub
+
     ' The workers without a contract: a contributor queued by its registration (S-2300, menu M)
     ' and BRUNO as a director dismissed on 15/03/2024 (S-2399, menu P).
     <Fact>
