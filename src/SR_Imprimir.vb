@@ -271,7 +271,8 @@ Partial Module SR_Imprimir
 			Next lin
 			
 			If ELww > 0 Then
-				ELmLinhas = 0
+				' Each receipt starts on a new page: with Cabec0 = 0 Nova_Linha ends the page of the
+				' receipt before and writes the header again.
 				Cabec0 = 0
 				Memo = 0
 				

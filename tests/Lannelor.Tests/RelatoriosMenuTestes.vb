@@ -250,6 +250,38 @@ Public Class RelatoriosMenuTestes
         Fechar_Telas()
     End Sub
 
+    ' 2-Q-2-5 with two employees: ANA's and BRUNO's EPI receipts, each on a page of its own.
+    <Fact>
+    Public Sub Recibos_de_EPI_de_dois_funcionarios_cada_um_na_sua_pagina()
+        Gravar("INSERT INTO tabtab (situacao, tabela, codigo, nome) VALUES ('A', 1, '2611606', 'RECIFE')", "tabtab", "folhafix")
+        Gravar("UPDATE tabempresas SET cidade = (SELECT acesso FROM tabtab WHERE tabela = 1) WHERE codigo = 1", "tabempresas", "folhafix")
+        Call SR_Leitura.Leitura_TabEmpresas(1, "codigo")
+        Declara.xRow_EMP = Declara.xTabEmpresas.Rows(0)
+        Gravar("INSERT INTO tabtab (acesso, situacao, tabela, codigo, nome, textomemo) VALUES (9444, 'A', 444, '12345', '202601010060', 'LUVA DE RASPA')", "tabtab", "folhafix")
+        For Each wReg In {1, 2}
+            Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, ref1) VALUES (" & wReg & ", 202403, 250, 1, '20240305', '20260101', '20310101', 9444)", "tabreg", "FOLHAnnn")
+        Next
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK")
+            wMenu.Menu_Eventuais_EPI_Registro_Recibo.PerformClick()
+            Dim wSel = Declara.FrmRegSelx
+            For i = 0 To wSel.ListRegs.Items.Count - 1
+                wSel.ListRegs.SetItemChecked(i, Not wSel.ListRegs.Items(i).ToString().Contains("CARLOS"))
+            Next
+            wSel.cmdSelecao.PerformClick()
+            Call Marcar_e_Confirmar("ANA", "BRUNO")
+        End Using
+        Dim wPaginas = Imprimir_em_PDF().Split(ChrW(12)).Where(Function(p) p.Contains("RECIBO DE ENTREGA DE EPI")).ToArray()
+        Assert.Equal(2, wPaginas.Length)
+        Assert.True(wPaginas(0).Contains("ANA SOUZA") And Not wPaginas(0).Contains("BRUNO LIMA"), wPaginas(0))
+        Assert.True(wPaginas(1).Contains("BRUNO LIMA") And Not wPaginas(1).Contains("ANA SOUZA"), wPaginas(1))
+        For Each wPagina In wPaginas
+            Assert.Contains("05/03/2024", wPagina)
+            Assert.Contains("LUVA DE RASPA", wPagina)
+        Next
+        Fechar_Telas()
+    End Sub
+
     <Fact>
     Public Sub Memoria_de_Calculo_pelo_menu()
         Dim wMenu = Abrir_Menu_Principal()
