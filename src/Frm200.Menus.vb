@@ -2332,19 +2332,24 @@ SAI_Rotina:
     End Sub
 
     Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
-        ' "XML-Arquivos": the XML files of the eSocial folder, newest first, on the print screen.
+        ' "XML-Arquivos": the XML files of the eSocial folder of the open payroll and company (the
+        ' remittances' folder as Evita_DUP_eSocial_Nome_XML names it, under eSocial_Path or its
+        ' default), found as the eSocial routines find them, newest first, on the print screen.
         Dim wArquivos As New List(Of System.IO.FileInfo)
-        If RTrim(eSocial_Path) = "" Or Not System.IO.Directory.Exists(eSocial_Path) Then
-            wwsNew(1) = eSocial_Path
+        Call Evita_DUP_eSocial_Nome_XML("", 0, "", 0, "")
+        Dim wPasta As String = Mid(Arquivo, 1, InStrRev(Arquivo, "\"))
+        Dim wNomes() As String = Funcao_XML_Arquivos(wPasta, "*.xml")
+        If wNomes.Length = 0 Then
+            wwsNew(1) = wPasta
             Call MSGBOX_ROTINA("0032", "Pasta dos XML do eSocial")
             Exit Sub
         End If
-        For Each wNome As String In System.IO.Directory.GetFiles(eSocial_Path, "*.xml")
+        For Each wNome As String In wNomes
             wArquivos.Add(New System.IO.FileInfo(wNome))
         Next
         wArquivos.Sort(Function(a, b) b.LastWriteTime.CompareTo(a.LastWriteTime))
         Cabec0 = 0
-        Cabec1 = "Arquivos XML do eSocial em " & eSocial_Path
+        Cabec1 = "Arquivos XML do eSocial em " & wPasta
         Cabec2 = "DATA       HORA      TAMANHO  ARQUIVO"
         Cabec3 = "*"
         ELmLinhas = 0
@@ -2352,7 +2357,7 @@ SAI_Rotina:
         Pagina = 0
         For Each wArq As System.IO.FileInfo In wArquivos
             Call Nova_Linha()
-            mLinhas(ELmLinhas) = Format(wArq.LastWriteTime, "dd/MM/yyyy HH:mm") & Space(10 - Len(CStr(wArq.Length))) & CStr(wArq.Length) & "  " & wArq.Name
+            mLinhas(ELmLinhas) = Format(wArq.LastWriteTime, "dd/MM/yyyy HH:mm") & Space(10 - Len(CStr(wArq.Length))) & CStr(wArq.Length) & "  " & System.IO.Path.GetFileName(Replace(wArq.Name, "\", "/"))
         Next
         Call Nova_Linha()
         mLinhas(ELmLinhas) = Space(10) & ">>  Total de Arquivos: " & Str(wArquivos.Count)

@@ -677,6 +677,24 @@ Public Class ConexoesDiversosTestes
         Assert.Matches("Quantidade de Eventos Localizados: +0", wTexto)
     End Sub
 
+    ' Button8 "XML-Arquivos" in a new session (eSocial_Path not set yet): the XML of two
+    ' remittances of the open payroll, written where and as the eSocial routines write them.
+    <Fact>
+    Public Sub XML_Arquivos_lista_os_XML_das_remessas_da_folha()
+        For Each wLayout In {"1200", "1210"}
+            Call SR_EvitaDUP.Evita_DUP_eSocial_Nome_XML("", 7, wLayout, 1, "1")
+            IO.File.WriteAllText(Declara.Arquivo, "<eSocial/>")
+        Next
+        Declara.eSocial_Path = ""
+        Using Responder("OK")
+            Menu.Button8.PerformClick()
+        End Using
+        Dim wTexto As String = Imprimir_em_PDF()
+        Assert.Contains("eSocial-Empresa=0001-Lote=00000007-Layout=S-1200-Etapa=0001-Tipo=1-Eventos.xml", wTexto)
+        Assert.Contains("eSocial-Empresa=0001-Lote=00000007-Layout=S-1210-Etapa=0001-Tipo=1-Eventos.xml", wTexto)
+        Assert.Matches("Total de Arquivos: +2", wTexto)
+    End Sub
+
     ' 7-9-V: the VR order of the active employees, 22 days of 25,00 (REFEIÇÃO, credit on
     ' 05/04/2024), in the spreadsheet read back as the program reads spreadsheets.
     <Fact>
