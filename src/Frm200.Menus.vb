@@ -2514,7 +2514,7 @@ SAI_Rotina:
     End Sub
 
     Private Sub cmdBEM_ListaFerias202012_Click(sender As Object, e As EventArgs) Handles cmdBEM_ListaFerias202012.Click
-        Call Menus_Frm400("BEM_LISTAGEM", "C-9", "BEM: Listagem 1/3 Férias 12/2020")
+        Call Menus_Frm400("BEM_LISTAGEM_FERIAS_202012", "C-9", "BEM: Listagem 1/3 Férias 12/2020")
     End Sub
 
     Private Sub cmdBEM_Listagem_Click(sender As Object, e As EventArgs) Handles cmdBEM_Listagem.Click

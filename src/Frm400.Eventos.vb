@@ -322,6 +322,7 @@ Partial Public Class Frm400
             Case Opcao = "RESCISAO_SIMULACAO" : Call Imprimir_Relato_Simulacao_Rescisao()
             Case Opcao = "ESOCIAL_LISTAGEM_REMESSAS", Opcao = "ESOCIAL_REGISTROS_SEM_RECIBOS" : Call Imprimir_eSocial_Posicao_Remessas()
             Case Opcao = "BEM_LISTAGEM" : Call Imprimir_Covid19_Suspensoes_Reducoes()
+            Case Opcao = "BEM_LISTAGEM_FERIAS_202012" : Call Imprimir_Covid19_Ferias_Terco_202012()
 
             '----- Cadastro (menu 1): listagens das verbas e das mensagens do contracheque
             Case Opcao = "CAD_VERBA_LISTA" : Call Imprimir_Relato_Verbas()

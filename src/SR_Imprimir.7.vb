@@ -462,4 +462,64 @@ Partial Module SR_Imprimir
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
+    ''' <summary>
+    ''' BEM "Listagem 1/3 Férias 12/2020": for the employees chosen (lines 2 and 3, or all) with BEM
+    ''' agreements (TABREG 19 reduction or 6-X suspension), their vacations (TABREG 3) of the 2020
+    ''' payrolls (202003 to 202012): the gozo, the acquisition period and the 1/3 (verba 42) of the
+    ''' vacation's payroll (folhatipo F) and the one left for the payroll of 12/2020 (folha 202012,
+    ''' lote aaaamm or aaaammdd of the vacation's payroll, as the vacation receipt reads it).
+    ''' </summary>
+    Public Sub Imprimir_Covid19_Ferias_Terco_202012()
+        ELLocal += 1 : LocalPro(ELLocal) = "SR_Imprimir = Imprimir_Covid19_Ferias_Terco_202012"
+
+        Dim wTabCAD As DataTable
+        Dim wFerias As DataTable
+        Dim wNasFerias, wEm202012 As Double
+        Dim wTotal As Double = 0
+        Dim wQtd As Integer = 0
+
+        Call Relato_Inicio("Relação COVID19: 1/3 das Férias para 12/2020 dos Funcionários com Redução/Suspensão (BEM)", "Registro Nome" & Space(34) & "Gozo das Férias".PadRight(25) & "Período Aquisitivo".PadRight(23) & "1/3 nas Férias".PadLeft(16) & "1/3 em 12/2020".PadLeft(16))
+        Call SQLTexto_Frm400_TabCAD()
+        wTabCAD = xTabCAD
+        For Each wRowCAD As DataRow In wTabCAD.Rows
+            xRow_CAD = wRowCAD
+            If Not EvitaDUP_Registro_Escolhido(xRow_CAD("registro")) Then Continue For
+            Call ACCESS_DATASET("SELECT * FROM tabreg WHERE registro = ? AND (op1 = 19 OR (op1 = 6 AND campotxt16 = 'X'))", "tabreg", "FOLHAnnn", xRow_CAD("registro"))
+            If xTabREG.Rows.Count = 0 Then Continue For
+            Call ACCESS_DATASET("SELECT * FROM tabreg WHERE registro = ? AND op1 = 3 AND folha >= 202003 AND folha <= 202012 ORDER BY data1i", "tabreg", "FOLHAnnn", xRow_CAD("registro"))
+            wFerias = xTabREG
+            Call ACCESS_DATASET("SELECT * FROM tabmov WHERE registro = ? AND verba = 42 AND situacao = 'A' AND (folha = 202012 OR folhatipo = 'F')", "tabmov", "FOLHAnnn", xRow_CAD("registro"))
+            For Each wRowREG As DataRow In wFerias.Rows
+                wNasFerias = 0 : wEm202012 = 0
+                For Each wRowMOV As DataRow In xTabMOV.Rows
+                    If wRowMOV("folha") = 202012 And Mid(CStr(wRowMOV("lote")), 1, 6) = CStr(wRowREG("folha")) Then
+                        wEm202012 += wRowMOV("valor")
+                    ElseIf UCase(RTrim(wRowMOV("folhatipo") & "")) = "F" And wRowMOV("folha") = wRowREG("folha") Then
+                        wNasFerias += wRowMOV("valor")
+                    End If
+                Next
+                wQtd += 1
+                wTotal += wEm202012
+                Call ZeroAntes(xRow_CAD("registro"), 6)
+                Call BarraData(wRowREG("data1i"), "I") : wwsNew(11) = wd
+                Call BarraData(wRowREG("data1f"), "I") : wwsNew(11) = wwsNew(11) & " a " & wd
+                Call BarraData(wRowREG("data2i"), "I") : wwsNew(12) = wd
+                Call BarraData(wRowREG("data2f"), "I") : wwsNew(12) = wwsNew(12) & " a " & wd
+                Call PONTUA(wNasFerias, 2) : wwsNew(13) = wwsNew(1)
+                Call PONTUA(wEm202012, 2)
+                Call Nova_Linha()
+                mLinhas(ELmLinhas) = CampoZero & "   " & Mid(RTrim(xRow_CAD("nome")) & Space(36), 1, 36) & "  " & wwsNew(11) & "  " & wwsNew(12) & wwsNew(13).PadLeft(16) & wwsNew(1).PadLeft(16)
+            Next
+        Next
+
+        Call Nova_Linha()
+        mLinhas(ELmLinhas) = ""
+        Call PONTUA(wTotal, 2)
+        Call Nova_Linha()
+        mLinhas(ELmLinhas) = "Quantidade de Férias:" & Str(wQtd) & "     Total do 1/3 em 12/2020: " & wwsNew(1)
+        Call Relato_Fim("1/3 Férias 12/2020")
+
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
 End Module

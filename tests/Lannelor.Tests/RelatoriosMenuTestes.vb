@@ -282,6 +282,31 @@ Public Class RelatoriosMenuTestes
         Fechar_Telas()
     End Sub
 
+    ' BEM "Listagem 1/3 Férias 12/2020": ANA, suspended in 2020, with two vacations of 2020, the 1/3
+    ' of the first left for 12/2020 (lote 202008), the second's paid with it; BRUNO, with a
+    ' vacation of 2020 and its 1/3 in 12/2020 but no BEM agreement, is not listed.
+    <Fact>
+    Public Sub BEM_Listagem_do_um_terco_de_ferias_de_12_2020()
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, campotxt16, motivo) VALUES (1, 202006, 6, 1, '20200601', '20200731', 'X', 60)", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (1, 202008, 3, 1, '20200803', '20200901', '20200106', '20210105')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (1, 202011, 3, 1, '20201102', '20201111', '20210106', '20220105')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (2, 202010, 3, 1, '20201001', '20201030', '20190801', '20200731')", "tabreg", "FOLHAnnn")
+        For Each wMov In {"1, 202008, 'F', 166667, 0", "1, 202012, 'N', 166667, 202008", "1, 202011, 'F', 50000, 0", "2, 202012, 'N', 66667, 202010"}
+            Gravar("INSERT INTO tabmov (empresa, situacao, registro, folha, folhatipo, valor, lote, verba, folhaseq, origem) VALUES (1, 'A', " & wMov & ", 42, 1, 'M')", "tabmov", "FOLHAnnn")
+        Next
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = PDF_da_Janela(Sub()
+                                       Clicar(wMenu.cmdBEM_ListaFerias202012)
+                                       Declara.Frm400x.cmdIniciar.PerformClick()
+                                   End Sub)
+        Assert.Contains("1/3 das Férias para 12/2020", wTexto)
+        Assert.Matches("000001 +ANA SOUZA +03/08/2020 a 01/09/2020 +06/01/2020 a 05/01/2021 +1\.666,67 +1\.666,67", wTexto)
+        Assert.Matches("ANA SOUZA +02/11/2020 a 11/11/2020 +06/01/2021 a 05/01/2022 +500,00 +0,00", wTexto)
+        Assert.DoesNotContain("BRUNO LIMA", wTexto)
+        Assert.Matches("Quantidade de Férias: 2 +Total do 1/3 em 12/2020: 1\.666,67", wTexto)
+        Fechar_Telas()
+    End Sub
+
     <Fact>
     Public Sub Memoria_de_Calculo_pelo_menu()
         Dim wMenu = Abrir_Menu_Principal()
