@@ -17,13 +17,22 @@ Public Class FrmEnderecoCEP
             Exit Sub
         End If
 
-        ' CAD_Consulta's results are read from wRS slots 12 to 18. The city label is built as
-        ' wRS(17) & " - " & wRS(15).
+        ' CEP_Consulta's results are read from wRS slots 12 to 18. The city and the neighbourhood
+        ' labels hold "code - name" as their lists give them: the city registered with the IBGE
+        ' code wRS(17) (tabtab 1) and its neighbourhood named wRS(14) (tabtab 2); one not registered
+        ' shows only its name, to be chosen or included.
         CEP_Consulta(txtCEP.Text)
         txtEndereco.Text = wRS(12)
         txtComplemento.Text = wRS(13)
         lblBairro1.Text = wRS(14)
-        lblCidade1.Text = wRS(17) & " - " & wRS(15)
+        lblCidade1.Text = wRS(15)
+        ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = 1 AND situacao = 'A' AND codigo = ?", "tabtab", "folhafix", wRS(17))
+        If wRS(17) <> "" And xTabTab.Rows.Count > 0 Then
+            ZeroAntes(xTabTab.Rows(0)("acesso"), 6)
+            lblCidade1.Text = CampoZero & " - " & RTrim(xTabTab.Rows(0)("nome"))
+            ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = 2 AND situacao = 'A' AND codigo LIKE ? AND nome = ?", "tabtab", "folhafix", CampoZero & "%", wRS(14))
+            If wRS(14) <> "" And xTabTab.Rows.Count > 0 Then ZeroAntes(xTabTab.Rows(0)("acesso"), 6) : lblBairro1.Text = CampoZero & " - " & RTrim(xTabTab.Rows(0)("nome"))
+        End If
         txtUF.Text = wRS(16)
         txtDDD.Text = wRS(18)
 

@@ -478,13 +478,17 @@ Partial Module SubRot
 
 
     ''' <summary>
-    ''' Fetches the address for a CEP from ViaCEP and leaves the fields in wRS(11) to wRS(18), in
-    ''' this order: cep, logradouro, complemento, bairro, localidade, uf, ibge and ddd.
+    ''' Fetches the address for a CEP from ViaCEP (at the base address of the setting CEP_Servidor,
+    ''' https://viacep.com.br/ without it) and leaves the fields in wRS(11) to wRS(18), in this
+    ''' order: cep, logradouro, complemento, bairro, localidade, uf, ibge and ddd; all empty when the
+    ''' service has no address for it or cannot be reached.
     ''' </summary>
     Public Sub CEP_Consulta(CEP As String)
 
         ' CEP is placed in the path exactly as given, with no trimming or checks.
-        Dim xUrl As String = "https://viacep.com.br/ws/" + CEP + "/json/"
+        Dim xServidor As String = System.Configuration.ConfigurationManager.AppSettings("CEP_Servidor")
+        If xServidor Is Nothing OrElse Trim(xServidor) = "" Then xServidor = "https://viacep.com.br/"
+        Dim xUrl As String = RTrim(xServidor).TrimEnd("/"c) + "/ws/" + CEP + "/json/"
         Dim xCampo1 As String = ""
         Dim xPosi As Integer = 0
         Dim client As System.Net.WebClient = New System.Net.WebClient()
@@ -492,7 +496,8 @@ Partial Module SubRot
         Dim w1 As Short = 0
 
         ' Only WebException is caught. When the request fails, the message goes to the console and
-        ' wRS(11) to wRS(18) keep their earlier values.
+        ' wRS(11) to wRS(18) stay empty.
+        For y = 11 To 18 : wRS(y) = "" : Next
         Try
             ' Envie a solicitação GET e obtenha a resposta
             wRS(1) = client.DownloadString(xUrl)
@@ -528,7 +533,7 @@ Partial Module SubRot
                 xPosi = wRS(1).IndexOf(xCampo1)
 
                 ' The first occurrence of the bare key name anywhere in the response is used. When
-                ' a key is missing, its slot keeps its earlier value.
+                ' a key is missing (the service's {"erro": "true"}), its slot stays empty.
                 If xPosi <> -1 Then
                     ' This skips the key, its closing quote, the colon, one space and the opening
                     ' quote. With "cep" found at zero-based index 4, the value starts at Mid

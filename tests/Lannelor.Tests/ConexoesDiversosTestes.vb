@@ -695,6 +695,49 @@ Public Class ConexoesDiversosTestes
         Assert.Matches("Total de Arquivos: +2", wTexto)
     End Sub
 
+    ' The CEP button (support's buttons) and its look-up, at the stand-in of the ViaCEP service
+    ' (stubs/cep/start.sh on a free port, the setting CEP_Servidor pointed at it): 01001-000 fills
+    ' street, complement, UF and the city and neighbourhood registered (code - name); 01310-100,
+    ' whose neighbourhood is not registered, its name; an unknown CEP (the service's erro) empties
+    ' what the one before filled.
+    <Fact>
+    Public Sub CEP_consultado_preenche_o_endereco()
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (902, 2, 'A', '000901', 'SE')", "tabtab", "folhafix")
+        Dim wPasta As String = IO.Path.Combine(Environment.CurrentDirectory, "CEP")
+        Dim wLivre As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        wLivre.Start()
+        Dim wPorta As Integer = CType(wLivre.LocalEndpoint, Net.IPEndPoint).Port
+        wLivre.Stop()
+        Using wInicio As Process = Process.Start(New ProcessStartInfo("bash", """" & IO.Path.Combine(Raiz(), "stubs", "cep", "start.sh") & """ """ & wPasta & """ " & wPorta) With {.UseShellExecute = False})
+            wInicio.WaitForExit()
+            Assert.Equal(0, wInicio.ExitCode)
+        End Using
+        Configuracao().AppSettings.Settings.Remove("CEP_Servidor")
+        Configuracao().AppSettings.Settings.Add("CEP_Servidor", "http://localhost:" & wPorta & "/")
+        Try
+            Menu.gb_Extra.Visible = True
+            Clicar(Menu.cmdCEP)
+            Dim wTela = Declara.FrmEnderecox
+            Assert.True(wTela.Visible)
+            For Each wCEP In {"01001000", "01310100", "99999999"}
+                wTela.txtCEP.Text = wCEP
+                Call Tecla(wTela, "txtCEP", ChrW(13))
+                Select Case wCEP
+                    Case "01001000"
+                        Assert.Equal({"Praca da Se", "lado impar", "000902 - SE", "000901 - SAO PAULO", "SP", "11"}, {wTela.txtEndereco.Text, wTela.txtComplemento.Text, wTela.lblBairro1.Text, wTela.lblCidade1.Text, wTela.txtUF.Text, wTela.txtDDD.Text})
+                    Case "01310100"
+                        Assert.Equal({"Avenida Paulista", "Bela Vista", "000901 - SAO PAULO", "SP"}, {wTela.txtEndereco.Text, wTela.lblBairro1.Text, wTela.lblCidade1.Text, wTela.txtUF.Text})
+                    Case Else
+                        Assert.Equal({"", "", "", "", ""}, {wTela.txtEndereco.Text, wTela.txtComplemento.Text, wTela.lblBairro1.Text, wTela.lblCidade1.Text, wTela.txtUF.Text})
+                End Select
+            Next
+        Finally
+            Configuracao().AppSettings.Settings.Remove("CEP_Servidor")
+            Process.GetProcessById(CInt(IO.File.ReadAllText(IO.Path.Combine(wPasta, "cep.pid")))).Kill()
+        End Try
+    End Sub
+
     ' 7-9-V: the VR order of the active employees, 22 days of 25,00 (REFEIÇÃO, credit on
     ' 05/04/2024), in the spreadsheet read back as the program reads spreadsheets.
     <Fact>
