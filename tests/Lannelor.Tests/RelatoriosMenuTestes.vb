@@ -250,6 +250,63 @@ Public Class RelatoriosMenuTestes
         Fechar_Telas()
     End Sub
 
+    ' 2-Q-2-5 with two employees: ANA's and BRUNO's EPI receipts, each on a page of its own.
+    <Fact>
+    Public Sub Recibos_de_EPI_de_dois_funcionarios_cada_um_na_sua_pagina()
+        Gravar("INSERT INTO tabtab (situacao, tabela, codigo, nome) VALUES ('A', 1, '2611606', 'RECIFE')", "tabtab", "folhafix")
+        Gravar("UPDATE tabempresas SET cidade = (SELECT acesso FROM tabtab WHERE tabela = 1) WHERE codigo = 1", "tabempresas", "folhafix")
+        Call SR_Leitura.Leitura_TabEmpresas(1, "codigo")
+        Declara.xRow_EMP = Declara.xTabEmpresas.Rows(0)
+        Gravar("INSERT INTO tabtab (acesso, situacao, tabela, codigo, nome, textomemo) VALUES (9444, 'A', 444, '12345', '202601010060', 'LUVA DE RASPA')", "tabtab", "folhafix")
+        For Each wReg In {1, 2}
+            Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, ref1) VALUES (" & wReg & ", 202403, 250, 1, '20240305', '20260101', '20310101', 9444)", "tabreg", "FOLHAnnn")
+        Next
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK")
+            wMenu.Menu_Eventuais_EPI_Registro_Recibo.PerformClick()
+            Dim wSel = Declara.FrmRegSelx
+            For i = 0 To wSel.ListRegs.Items.Count - 1
+                wSel.ListRegs.SetItemChecked(i, Not wSel.ListRegs.Items(i).ToString().Contains("CARLOS"))
+            Next
+            wSel.cmdSelecao.PerformClick()
+            Call Marcar_e_Confirmar("ANA", "BRUNO")
+        End Using
+        Dim wPaginas = Imprimir_em_PDF().Split(ChrW(12)).Where(Function(p) p.Contains("RECIBO DE ENTREGA DE EPI")).ToArray()
+        Assert.Equal(2, wPaginas.Length)
+        Assert.True(wPaginas(0).Contains("ANA SOUZA") And Not wPaginas(0).Contains("BRUNO LIMA"), wPaginas(0))
+        Assert.True(wPaginas(1).Contains("BRUNO LIMA") And Not wPaginas(1).Contains("ANA SOUZA"), wPaginas(1))
+        For Each wPagina In wPaginas
+            Assert.Contains("05/03/2024", wPagina)
+            Assert.Contains("LUVA DE RASPA", wPagina)
+        Next
+        Fechar_Telas()
+    End Sub
+
+    ' BEM "Listagem 1/3 Férias 12/2020": ANA, suspended in 2020, with two vacations of 2020, the 1/3
+    ' of the first left for 12/2020 (lote 202008), the second's paid with it; BRUNO, with a
+    ' vacation of 2020 and its 1/3 in 12/2020 but no BEM agreement, is not listed.
+    <Fact>
+    Public Sub BEM_Listagem_do_um_terco_de_ferias_de_12_2020()
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, campotxt16, motivo) VALUES (1, 202006, 6, 1, '20200601', '20200731', 'X', 60)", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (1, 202008, 3, 1, '20200803', '20200901', '20200106', '20210105')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (1, 202011, 3, 1, '20201102', '20201111', '20210106', '20220105')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (2, 202010, 3, 1, '20201001', '20201030', '20190801', '20200731')", "tabreg", "FOLHAnnn")
+        For Each wMov In {"1, 202008, 'F', 166667, 0", "1, 202012, 'N', 166667, 202008", "1, 202011, 'F', 50000, 0", "2, 202012, 'N', 66667, 202010"}
+            Gravar("INSERT INTO tabmov (empresa, situacao, registro, folha, folhatipo, valor, lote, verba, folhaseq, origem) VALUES (1, 'A', " & wMov & ", 42, 1, 'M')", "tabmov", "FOLHAnnn")
+        Next
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = PDF_da_Janela(Sub()
+                                       Clicar(wMenu.cmdBEM_ListaFerias202012)
+                                       Declara.Frm400x.cmdIniciar.PerformClick()
+                                   End Sub)
+        Assert.Contains("1/3 das Férias para 12/2020", wTexto)
+        Assert.Matches("000001 +ANA SOUZA +03/08/2020 a 01/09/2020 +06/01/2020 a 05/01/2021 +1\.666,67 +1\.666,67", wTexto)
+        Assert.Matches("ANA SOUZA +02/11/2020 a 11/11/2020 +06/01/2021 a 05/01/2022 +500,00 +0,00", wTexto)
+        Assert.DoesNotContain("BRUNO LIMA", wTexto)
+        Assert.Matches("Quantidade de Férias: 2 +Total do 1/3 em 12/2020: 1\.666,67", wTexto)
+        Fechar_Telas()
+    End Sub
+
     <Fact>
     Public Sub Memoria_de_Calculo_pelo_menu()
         Dim wMenu = Abrir_Menu_Principal()
