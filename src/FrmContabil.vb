@@ -42,6 +42,7 @@ Public Class FrmContabil
         mParaForm(80) = "1"                 'número de campos em mParaForm
         mParaForm(82) = "0"                 '0= responde apenas códigos / 1= responde todo o registro
         mParaForm(83) = "0"                 '0 = não pede senha / 1= Senha em andamento nesse processo
+        mParaForm(41) = "LISTSELE"
         LOAD_FrmLIST()
         FrmListx.Show()
         FrmListx.Focus()

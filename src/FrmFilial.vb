@@ -101,6 +101,9 @@ Public Class FrmFilial
         SQLTEXTO = "SELECT * FROM tabfilial where situacao = 'A'"
         SQLTEXTO += " ORDER BY cnpj"
         ACCESS_DATASET(SQLTEXTO, "tabfilial", "FOLHAnnn")
+        ' The city and the neighbourhood are read by their acesso alone (with TabTab 2, left by the
+        ' address screen's neighbourhoods, Leitura_TABTAB would also ask for the last city's code).
+        TabTab = 0
         For z = 0 To xTabFilial.Rows.Count - 1
             xRow_Filial = xTabFilial.Rows(z)
             ' Only the first matching row is used. If none matches, the city name from the
@@ -318,8 +321,10 @@ Public Class FrmFilial
         Dim wCpo As String = ""
         ERRO = ""
         ' Only INC, ALT and FAP are validated. DES and REA update by Acesso_TabFilial alone, which
-        ' the menu resets to 0 and which must be set again before saving.
+        ' the menu resets to 0 and FrmList's return sets to the branch chosen.
         If Opcao = "CAD_FILIAL_INC" Or Opcao = "CAD_FILIAL_ALT" Or Opcao = "CAD_FILIAL_FAP" Then
+            ' The termination is kept as its digits, as the check reads it ("0002-62" is 000262).
+            Texto_NumeroTotal(FrmFilialx.txtCNPJ.Text) : FrmFilialx.txtCNPJ.Text = CampoNumero
             Teste_Erro_FrmFilial(999)
         End If
         If ERRO = "E" Then

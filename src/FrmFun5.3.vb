@@ -1056,9 +1056,10 @@ Segue_Teste_Final:
                             BarraData(wTabReg_data1i, "I")
                             Gravacao_LOG(wwTimer3x, wRegistro, "Registro de Estabilidade a partir de " & wd & "  motivo: " & lblNova2.Text)
                         ElseIf Opcao = "CAD_FUN_ALT_CONTRATOEXPERIENCIA" Then
-                            ' Formats CampoNumero as last set. For an existing contract that is
-                            ' the end date computed at 668 or 677.
-                            BarraData(CampoNumero, "I")
+                            ' The end date computed for the contract (ww1(21), its day number, in
+                            ' each of the three paths above).
+                            Data_Juliana_Inversa(ww1(21))
+                            BarraData(wd, "N")
                             If Val(txtNovo.Text) = 0 Then
                                 Gravacao_LOG(wwTimer3x, wRegistro, "Contrato Experiencia foi Excluido")
                             Else

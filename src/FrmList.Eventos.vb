@@ -806,6 +806,107 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        If (Opcao = "CAD_FUNCAO_ALT" And mParaForm(20) = "FUNCOES") Or (Opcao = "CAD_CC_ALT" And mParaForm(20) = "CC") Or
+           (Opcao = "CAD_FERIADO_ALT" And TabTab = 6) Or (Opcao = "CAD_CONTAS_CONTABIL_ALT" And mParaForm(20) = "CONTACONTABIL") Or
+           ((Opcao = "CAD_FILIAL_ALT" Or Opcao = "CAD_FILIAL_DES" Or Opcao = "CAD_FILIAL_REA") And mParaForm(20) = "FILIAIS") Then
+            ' The função, cost centre, holiday or account chosen comes to its screen for its Gravar
+            ' to change it; the branch also to be deactivated or reactivated (Acesso_TabFilial).
+            FrmListx.Hide()
+            Select Case Opcao
+                Case "CAD_FUNCAO_ALT"
+                    Call Leitura_TabFuncao(Val(Mid(wItens(0), 1, 6)))
+                    FrmFuncaox.txtNome.Text = RTrim(Preenche_Campo(xRow_Funcao, "nome"))
+                    FrmFuncaox.txtCBO.Text = RTrim(Preenche_Campo(xRow_Funcao, "cbo"))
+                    Call PONTUA(Val(Preenche_Campo(xRow_Funcao, "salario")), 2)
+                    FrmFuncaox.txtSalario.Text = wwsNew(1)
+                    FrmFuncaox.txtRequisitos.Text = RTrim(Preenche_Campo(xRow_Funcao, "requisitos"))
+                    FrmFuncaox.txtAtividades.Text = RTrim(Preenche_Campo(xRow_Funcao, "atividades"))
+                    Call Posicao_FrmFuncao(1)
+                    FrmFuncaox.Show()
+                Case "CAD_CC_ALT"
+                    Call ACCESS_DATASET("SELECT * FROM tabcc WHERE codigo = ?", "tabcc", "FOLHAnnn", RTrim(Mid(wItens(0), 1, 16)))
+                    xRow_CC = xTabCC.Rows(0)
+                    FrmCCx.txtCodigo.Text = RTrim(Preenche_Campo(xRow_CC, "codigo"))
+                    FrmCCx.txtNome.Text = RTrim(Preenche_Campo(xRow_CC, "nome"))
+                    FrmCCx.lblEsocial_Tab10_TipoLotacao2.Text = RTrim(Preenche_Campo(xRow_CC, "esocial_tablotacao"))
+                    FrmCCx.txtCNPJ_Contratante.Text = RTrim(Preenche_Campo(xRow_CC, "cnpj_contratante"))
+                    FrmCCx.txtCNPJ_Proprietario.Text = RTrim(Preenche_Campo(xRow_CC, "cnpj_proprietario"))
+                    FrmCCx.lblTomador.Text = RTrim(Preenche_Campo(xRow_CC, "tomador"))
+                    Call Posicao_FrmCC(1)
+                    FrmCCx.Show()
+                Case "CAD_FERIADO_ALT"
+                    ' The holiday's nome is its date (9999MMDD every year, or AAAAMMDD) and its city.
+                    Call ACCESS_DATASET("SELECT * FROM tabtab WHERE acesso = ?", "tabtab", "folhafix", Val(Mid(wItens(0), 1, 6)))
+                    w1s = Preenche_Campo(xTabTab.Rows(0), "nome")
+                    Call Limpa_FrmFeriado()
+                    FrmFeriadox.chkTipoData.Checked = (Mid(w1s, 1, 4) = "9999")
+                    FrmFeriadox.txtData.Text = Mid(w1s, 7, 2) & Mid(w1s, 5, 2) & IIf(Mid(w1s, 1, 4) = "9999", "", Mid(w1s, 1, 4))
+                    Acesso_Cidade1 = Val(Mid(w1s, 10, 6))
+                    Call Leitura_Unica_Encontra_CIDADE()
+                    If Acesso_Cidade1 > 0 And ELselCidade > 0 Then FrmFeriadox.lblCidade2.Text = Mid(w1s, 10, 6) & " - " & RTrim(Mid(mCidades(ELselCidade), 10, 30))
+                    Acesso_TABTAB = Val(Mid(wItens(0), 1, 6))
+                    Call Posicao_FrmFeriado(1)
+                    FrmFeriadox.lblCidade1.Visible = True
+                    FrmFeriadox.lblCidade2.Visible = True
+                    FrmFeriadox.Show()
+                Case "CAD_CONTAS_CONTABIL_ALT"
+                    ' The account's line as its Gravar wrote it (the name in the first 40 columns of
+                    ' comentario, the history after them; op2 the specific account).
+                    Acesso_TabREG = Lista_Chave(wItens(0))
+                    Call ACCESS_DATASET("SELECT * FROM tabreg WHERE acesso = ?", "tabreg", "FOLHAnnn", Acesso_TabREG)
+                    xRow_REG = xTabREG.Rows(0)
+                    With FrmContabilx
+                        .txtCodigoConta.Text = RTrim(Preenche_Campo(xRow_REG, "campotxt24"))
+                        .txtNomeConta.Text = RTrim(Mid(Preenche_Campo(xRow_REG, "comentario"), 1, 40))
+                        .txtHistorico.Text = RTrim(Mid(Preenche_Campo(xRow_REG, "comentario"), 41))
+                        .txtHistPadrao.Text = RTrim(Preenche_Campo(xRow_REG, "campotxt16"))
+                        w1 = Val(Preenche_Campo(xRow_REG, "op2"))
+                        .chkLiquido.Checked = (w1 = 10) : .chkLiquido_Ferias.Checked = (w1 = 70) : .chkLiquido_Rescisao.Checked = (w1 = 80)
+                        .chkINSS_DEB.Checked = (w1 = 11) : .chkINSS_CRE.Checked = (w1 = 12) : .chkFGTS_DEB.Checked = (w1 = 21) : .chkFGTS_CRE.Checked = (w1 = 22)
+                        If Val(Preenche_Campo(xRow_REG, "data2i")) > 0 Then .lblFilial.Text = Preenche_Campo(xRow_REG, "data2i")
+                        If RTrim(Preenche_Campo(xRow_REG, "data2f")) <> "0" Then .lblCC.Text = Preenche_Campo(xRow_REG, "data2f")
+                        .gbContas.Visible = True
+                        .cmdGravar.Visible = True
+                        .Show()
+                    End With
+                Case Else
+                    ' The branch's key is in columns 191-198 of its line (Preenche_Matriz_Filial).
+                    Acesso_TabFilial = Val(Mid(wItens(0), 191, 8))
+                    Call Leitura_TabFilial("")
+                    xRow_Filial = xTabFilial.Rows(0)
+                    Call Preenche_FrmFilial(0, 0)
+                    Call Posicao_FrmFilial(1)
+                    Call Posicao_FrmFilial(IIf(Opcao = "CAD_FILIAL_ALT", 11, 10))
+                    FrmFilialx.cmdGravar.Enabled = True
+                    FrmFilialx.Show()
+            End Select
+            GoTo SAI_Rotina
+        End If
+
+        If ((Opcao = "CAD_FUNCAO_DES" Or Opcao = "CAD_FUNCAO_REA") And mParaForm(20) = "FUNCOES") Or
+           ((Opcao = "CAD_CC_DES" Or Opcao = "CAD_CC_REA") And mParaForm(20) = "CC") Or
+           ((Opcao = "CAD_FAIXASAL_DES" Or Opcao = "FAIXASAL_CAD_REATIVA") And mParaForm(20) = "FAIXASAL") Then
+            ' The funções, cost centres or salary bands ticked are deactivated or reactivated.
+            FrmListx.Hide()
+            For Each wItem As String In wItens
+                If Mid(Opcao, 1, 10) = "CAD_FUNCAO" Then
+                    Acesso_TabFUN = Val(Mid(wItem, 1, 6))
+                    Call Gravacao_TabFuncao_DESATIVAR_REATIVAR()
+                ElseIf Mid(Opcao, 1, 6) = "CAD_CC" Then
+                    wwsNew(90) = RTrim(Mid(wItem, 1, 16))
+                    Call Gravacao_TabCC_DESATIVAR_REATIVAR()
+                Else
+                    wTabReg_campotxt16 = RTrim(Mid(wItem, 1, 6))
+                    Call Gravacao_TabREG_FaixaSal_Ativa_Desativa(IIf(Opcao = "CAD_FAIXASAL_DES", "DESATIVAR", "REATIVAR"))
+                    Call Gravacao_LOG(wwTimer3x, 0, IIf(Opcao = "CAD_FAIXASAL_DES", "Desativando", "Reativando") & " FAIXA SALARIAL  " & RTrim(Mid(wItem, 1, 60)))
+                End If
+            Next
+            If Mid(Opcao, 1, 10) = "CAD_FUNCAO" Then Call Gravacao_TabFuncao_DESATIVAR_REATIVAR_LOG(Str(wItens.Count))
+            If Mid(Opcao, 1, 6) = "CAD_CC" Then Call Gravacao_TabCC_DESATIVAR_REATIVAR_LOG(Str(wItens.Count))
+            Call MSGBOX_ROTINA("0090", IIf(Opcao = "CAD_FUNCAO_DES" Or Opcao = "CAD_CC_DES" Or Opcao = "CAD_FAIXASAL_DES", "Desativados: ", "Reativados: ") & Str(wItens.Count))
+            GoTo SAI_Rotina
+        End If
+
         If wPasso = "CAD_VALET" Or wPasso = "CAD_LT" Then
             ' The city of a transit voucher or workplace ("Vincular a uma Cidade"): FrmTabTab's
             ' Gravar writes its code from lblExtra.
@@ -844,7 +945,7 @@ Partial Public Class FrmList
             If TabTab = 1 Then ELCidades = 0
             If TabTab = 2 Then ELBairros = 0
             Call MSGBOX_ROTINA("0090", IIf(Opcao = "TABTAB_DES", "Desativados: ", "Reativados: ") & Str(wItens.Count))
-            FrmTABTABx.Show()
+            If TabTab = 6 Then FrmFeriadox.Show() Else FrmTABTABx.Show()
             GoTo SAI_Rotina
         End If
 

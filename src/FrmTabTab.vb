@@ -390,6 +390,7 @@ Public Class FrmTabTab
             If TabTab = 9 Then
                 Acesso_TABTAB = Val(Mid(ListTAB.Text, 1, 6))
                 Leitura_TABTAB("", "")
+                xRow_TABTAB = xTabTab.Rows(0)
             End If
             Nova_Linha()
             mLinhas(ELmLinhas) = ListTAB.Text

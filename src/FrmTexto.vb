@@ -168,7 +168,8 @@ Public Class FrmTexto
                     wd = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
                     SQLTEXTO = "UPDATE tabcad SET dataats = " & wd & " WHERE registro =" & Str(Acesso_TabCAD)
                     Gravacao_BANCODADOS(SQLTEXTO, "tabcad", "FOLHAnnn")
-                    Gravacao_LOG(wwTimer3x, Val(Mid(FrmListx.ListSele.Text, 4, 6)), w)
+                    Call BarraData(wd, "I")
+                    Gravacao_LOG(wwTimer3x, Acesso_TabCAD, "Data Admissão Especial: " & wd)
                 Else
                     Linha = 9999
                     FrmTextox.txtTexto.Focus()

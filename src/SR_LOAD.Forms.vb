@@ -221,7 +221,7 @@ Partial Module SR_LOAD
                 LFL_Matriz(mLT, ELLT)
 
             Case "FILIAL", "FILIAIS"
-                Preenche_Matriz_Filial("")
+                Preenche_Matriz_Filial(IIf(Opcao = "CAD_FILIAL_REA", "DESATIVADOS", ""))
                 LFL_Matriz(mFilial, ELFilial)
 
             Case "CI"
@@ -249,7 +249,7 @@ Partial Module SR_LOAD
                 LFL_Matriz(mSindicatos, ElSind)
 
             Case "FUNCOES", "LINHA=37"
-                Preenche_Matriz_Funcoes("ATIVOS")
+                Preenche_Matriz_Funcoes(IIf(Opcao = "CAD_FUNCAO_REA", "DESATIVADOS", "ATIVOS"))
                 LFL_Matriz(mFUNCAO, ELFuncao)
 
             Case "HORARIO"
@@ -467,10 +467,12 @@ Partial Module SR_LOAD
 
             Case "FAIXASAL"
                 ' Faixas salariais: tabreg op1 4, código em campotxt16 (até 6 colunas, que a mudança
-                ' 1-2-4-7 grava), nome em campotxt24 e o valor em ref1.
+                ' 1-2-4-7 grava), nome em campotxt24 e o valor em ref1; motivo 1 a desativada
+                ' (Gravacao_TabREG_FaixaSal_Ativa_Desativa), listada só para a reativar.
                 Call Leitura_TabREG("0", "4", "1", "", "", "", "", "", "", "", "", "", "campotxt16")
                 For z9 As Integer = 0 To xTabREG.Rows.Count - 1
                     xRow_REG = xTabREG.Rows(z9)
+                    If (Opcao = "FAIXASAL_CAD_REATIVA") <> (Val(Preenche_Campo(xRow_REG, "motivo")) = 1) Then Continue For
                     Call PONTUA(Val(Preenche_Campo(xRow_REG, "ref1")), 2)
                     Dim wLinha As String = Microsoft.VisualBasic.Left(RTrim(Preenche_Campo(xRow_REG, "campotxt16")) & Space(6), 6) & " - " & RTrim(Preenche_Campo(xRow_REG, "campotxt24")) & "  R$ " & wwsNew(1)
                     mLoadLista.Add(LFL_ComChave(wLinha, Preenche_Campo(xRow_REG, "acesso")))

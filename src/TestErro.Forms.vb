@@ -804,7 +804,9 @@ Partial Module TestErro
             End If
             If I = 3 And Opcao <> "CAD_FILIAL_FAP" Then If TestErro_Vazio(FrmFilialx.txtNome, "Nome da Filial") Then Exit For
             If I = 4 And Opcao <> "CAD_FILIAL_FAP" Then
-                If RTrim(FrmFilialx.lblEndereco2.Text) = "" Then ERRO = "E" : MSGBOX_ROTINA("2200", "Endereço da Filial") : FrmFilialx.cmdEndereco.Focus() : Exit For
+                ' The neighbourhood and city chosen in the address screen (their labels hold "Clique
+                ' AQUI ..." until then).
+                If Val(Mid(FrmEnderecox.lblBairro1.Text, 1, 6)) = 0 Or Val(Mid(FrmEnderecox.lblCidade1.Text, 1, 6)) = 0 Then ERRO = "E" : MSGBOX_ROTINA("2200", "Endereço da Filial") : FrmFilialx.cmdEndereco.Focus() : Exit For
             End If
             If I = 5 And Opcao = "CAD_FILIAL_FAP" Then
                 If Val(FrmFilialx.txtFAP_Ano.Text) < 2000 Or Val(FrmFilialx.txtFAP_Ano.Text) > Val(Mid(HojeInvertido, 1, 4)) + 1 Then ERRO = "E" : MSGBOX_ROTINA("2200", "Ano do FAP") : FrmFilialx.txtFAP_Ano.Focus() : Exit For
