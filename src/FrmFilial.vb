@@ -247,6 +247,7 @@ Public Class FrmFilial
         mParaForm(4) = "*"
         mParaForm(20) = "FILIAIS"
         mParaForm(12) = "Escolha a FILIAL para ALTERAÇÃO"
+        mParaForm(41) = "LISTSELE"
         LOAD_FrmLIST()
         If xTabFilial.Rows.Count > 0 Then
             FrmListx.Visible = True
@@ -273,6 +274,7 @@ Public Class FrmFilial
         mParaForm(4) = "*"
         mParaForm(20) = "FILIAIS"
         mParaForm(12) = "Escolha a FILIAL para DESATIVAR"
+        mParaForm(41) = "LISTSELE"
         LOAD_FrmLIST()
         If xTabFilial.Rows.Count > 0 Then
             FrmListx.Visible = True
@@ -299,6 +301,7 @@ Public Class FrmFilial
         mParaForm(4) = "*"
         mParaForm(20) = "FILIAIS"
         mParaForm(12) = "Escolha a FILIAL para REATIVAR"
+        mParaForm(41) = "LISTSELE"
         LOAD_FrmLIST()
         If xTabFilial.Rows.Count > 0 Then
             FrmListx.Visible = True

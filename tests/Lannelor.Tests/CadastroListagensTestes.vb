@@ -145,4 +145,41 @@ Public Class CadastroListagensTestes
         Assert.Equal(1, CInt(Declara.xTabREG.Rows(0)("ref1")))
         Assert.Equal(2, CInt(Declara.xTabREG.Rows(0)("ref2")))
     End Sub
+
+    ' The history lines the jobs logged for the employee (tablog).
+    Private Function Log_do_Funcionario(wRegistro As Integer) As String()
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tablog WHERE registro = ?", "tablog", "FOLHAnnn", wRegistro)
+        Return Declara.xTabLOG.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("historico"))).ToArray()
+    End Function
+
+    ' 1-2-4-C: BRUNO (admitted 01/08/2023) on a 45-day contract: its end is written and logged.
+    <Fact>
+    Public Sub Contrato_de_experiencia_registrado_no_log()
+        Declara.Frm200x.Menu_Cadastro_Funcionarios_Mudancas_ContratoExperiencia.PerformClick()
+        With Declara.FrmRegSelx
+            .ListRegs.SetItemChecked(1, True)
+            .cmdSelecao.PerformClick()
+        End With
+        With Declara.FrmFun5x
+            .txtNovo.Text = "45"
+            Using Responder("OK", "OK", "OK")
+                .cmdGravar.PerformClick()
+            End Using
+        End With
+        Call SR_Leitura.Leitura_TabREG(2, 1, 167, "", "", "", "", "", "", "", "", "", "acesso")
+        Assert.Equal("20230914", Declara.xTabREG.Rows(0)("data1f"))
+        Assert.Contains("Contrato Experiencia:45 dias até 14/09/2023", Log_do_Funcionario(2))
+    End Sub
+
+    ' 1-2-4-D: the special admission date written for ANA is logged under her registration.
+    <Fact>
+    Public Sub Data_admissao_especial_registrada_no_log()
+        Declara.Frm200x.Menu_Cadastro_Funcionarios_Mudancas_DataAdmissaoEspecial.PerformClick()
+        Escolher_Funcionario(1)
+        Using Responder("OK")
+            Digitar_Valor("01012019")
+        End Using
+        Assert.Equal("20190101", CStr(Cadastro(1)("dataats")))
+        Assert.Contains(Log_do_Funcionario(1), Function(l) l.Contains("01/01/2019"))
+    End Sub
 End Class

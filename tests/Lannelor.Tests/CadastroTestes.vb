@@ -754,4 +754,242 @@ Public Class CadastroTestes
         Assert.Matches("0002 +CONFEITARIA DOIS LTDA", wPDF)
         Assert.Equal("0001", Declara.Empresa_Codigo)
     End Sub
+    ' 1-7-4: the função chosen in Alterar's list comes to the screen and its change is written;
+    ' one ticked is deactivated, and Reativar's list (the deactivated ones) reactivates it.
+    <Fact>
+    Public Sub Funcao_alterada_desativada_e_reativada_pelo_menu_1_7_4()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Funcao)
+        Dim wTela = Declara.FrmFuncaox
+        wTela.Menu_Funcao_ALT.PerformClick()
+        Clicar_na_Lista("000002")
+        Assert.Equal("PADEIRO|848305", wTela.txtNome.Text & "|" & wTela.txtCBO.Text)
+        wTela.txtNome.Text = "PADEIRO CONFEITEIRO"
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Equal("PADEIRO CONFEITEIRO", Linha("SELECT * FROM tabfuncao WHERE acesso = 2", "folhafix")("nome"))
+
+        wTela.Menu_Funcao_DES.PerformClick()
+        Using Responder("OK")
+            Clicar_na_Lista("000001")
+        End Using
+        Assert.Equal("D|A", String.Join("|", Ler("SELECT * FROM tabfuncao ORDER BY acesso", "folhafix").Select(Function(r) CStr(r("situacao")))))
+        wTela.Menu_Funcao_REA.PerformClick()
+        Assert.Equal(1, Declara.FrmListx.ListSele.Items.Count)
+        Using Responder("OK")
+            Clicar_na_Lista("000001")
+        End Using
+        Assert.Equal("A", Linha("SELECT * FROM tabfuncao WHERE acesso = 1", "folhafix")("situacao"))
+    End Sub
+
+    ' 1-7-3: likewise for the cost centres, by their code.
+    <Fact>
+    Public Sub Centro_de_custo_alterado_desativado_e_reativado_pelo_menu_1_7_3()
+        Gravar("INSERT INTO tabcc (situacao, codigo, nome, esocial_tablotacao) VALUES ('A', 'ADM', 'ADMINISTRACAO', '01')", "tabcc", "FOLHAnnn")
+        Gravar("INSERT INTO tabcc (situacao, codigo, nome, esocial_tablotacao) VALUES ('A', 'PROD', 'PRODUCAO', '01')", "tabcc", "FOLHAnnn")
+        Call Parametros(2, "S")
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_CentroCusto)
+        Dim wTela = Declara.FrmCCx
+        wTela.Menu_CC_ALT.PerformClick()
+        Clicar_na_Lista("PROD")
+        Assert.Equal("PROD|PRODUCAO", wTela.txtCodigo.Text & "|" & wTela.txtNome.Text)
+        wTela.txtNome.Text = "PRODUCAO FABRIL"
+        Using Responder("OK", "OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Equal("PRODUCAO FABRIL|01", String.Join("|", Linha("SELECT * FROM tabcc WHERE codigo = 'PROD'", "FOLHAnnn").ItemArray.Where(Function(c) {"PRODUCAO FABRIL", "01"}.Contains(CStr(c)))))
+
+        wTela.Menu_CC_DES.PerformClick()
+        Using Responder("OK")
+            Clicar_na_Lista("ADM")
+        End Using
+        Assert.Equal("D", Linha("SELECT * FROM tabcc WHERE codigo = 'ADM'", "FOLHAnnn")("situacao"))
+        wTela.Menu_CC_REA.PerformClick()
+        Assert.Equal(1, Declara.FrmListx.ListSele.Items.Count)
+        Using Responder("OK")
+            Clicar_na_Lista("ADM")
+        End Using
+        Assert.Equal("A", Linha("SELECT * FROM tabcc WHERE codigo = 'ADM'", "FOLHAnnn")("situacao"))
+    End Sub
+
+    ' 1-7-2 from the start (no list left chosen): the branch chosen comes to the screen with its
+    ' address, its change is written; Desativar and Reativar show the branch chosen for Gravar.
+    <Fact>
+    Public Sub Filial_alterada_desativada_e_reativada_pelo_menu_1_7_2()
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (902, 2, 'A', '000901', 'CENTRO')", "tabtab", "folhafix")
+        Gravar("INSERT INTO tabfilial (situacao, empresa, cnpj, nome, endereco, numero, complemento, bairro, cidade, estado, cep) VALUES ('A', 0, '000262', 'FILIAL CENTRO', 'RUA DIREITA', '200', ' ', '902', '901', 'SP', '01002000')", "tabfilial", "FOLHAnnn")
+        Declara.mParaForm(41) = ""
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Filial)
+        Dim wTela = Declara.FrmFilialx
+        wTela.Menu_FILIAL_ALT.PerformClick()
+        Clicar_na_Lista("000262")
+        Assert.Equal("FILIAL CENTRO", wTela.txtNome.Text)
+        Assert.StartsWith("000902 - CENTRO", Declara.FrmEnderecox.lblBairro1.Text)
+        wTela.txtNome.Text = "FILIAL DO CENTRO"
+        Using Responder("OK", "OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Dim wFilial = Linha("SELECT * FROM tabfilial", "FOLHAnnn")
+        Assert.Equal("FILIAL DO CENTRO|902|901", wFilial("nome") & "|" & wFilial("bairro") & "|" & wFilial("cidade"))
+
+        wTela.Menu_FILIAL_DES.PerformClick()
+        Clicar_na_Lista("000262")
+        Using Responder("OK", "OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Equal("D", Linha("SELECT * FROM tabfilial", "FOLHAnnn")("situacao"))
+        wTela.Menu_FILIAL_REA.PerformClick()
+        Clicar_na_Lista("000262")
+        Using Responder("OK", "OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Equal("A", Linha("SELECT * FROM tabfilial", "FOLHAnnn")("situacao"))
+    End Sub
+
+    ' 1-7-2 (two cities, none chosen for it): a branch without its address is refused (the
+    ' neighbourhood and city still to be chosen); its CNPJ ending typed with punctuation is written as its 6 digits, FAP record too.
+    <Fact>
+    Public Sub Filial_com_cnpj_pontuado_e_sem_endereco_pelo_menu_1_7_2()
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (902, 2, 'A', '000901', 'CENTRO')", "tabtab", "folhafix")
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (903, 1, 'A', '3509502', 'CAMPINAS')", "tabtab", "folhafix")
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Filial)
+        Dim wTela = Declara.FrmFilialx
+        wTela.Menu_FILIAL_INC.PerformClick()
+        wTela.txtCNPJ.Text = "0002-62"
+        wTela.txtNome.Text = "PADARIA FILIAL CENTRO"
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Contains("Endereço da Filial", Mensagens.Single())
+        Assert.Empty(Ler("SELECT * FROM tabfilial", "FOLHAnnn"))
+        wTela.cmdEndereco.PerformClick()
+        Dim wEndereco = Declara.FrmEnderecox
+        wEndereco.txtEndereco.Text = "RUA DIREITA"
+        wEndereco.txtNumero.Text = "200"
+        wEndereco.lblBairro1.Text = "000902 - CENTRO"
+        wEndereco.lblCidade1.Text = "000901 - SAO PAULO"
+        wEndereco.txtUF.Text = "SP"
+        wEndereco.txtCEP.Text = "01002000"
+        wEndereco.cmdVoltar.PerformClick()
+        Mensagens.Clear()
+        Using Responder("OK", "OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Dim wFilial = Linha("SELECT * FROM tabfilial", "FOLHAnnn")
+        Assert.Equal("000262|902|901", wFilial("cnpj") & "|" & wFilial("bairro") & "|" & wFilial("cidade"))
+        Assert.Single(Ler("SELECT * FROM tabreg WHERE op1 = 34 AND op2 = 262", "FOLHAnnn"))
+    End Sub
+
+    ' 1-7-2-5: each branch's listing line names its own city and neighbourhood, after the address
+    ' screen's list of neighbourhoods (TabTab 2 and its city) was used.
+    <Fact>
+    Public Sub Listagem_das_filiais_com_suas_cidades_pelo_menu_1_7_2()
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (902, 2, 'A', '000901', 'CENTRO')", "tabtab", "folhafix")
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (903, 1, 'A', '3509502', 'CAMPINAS')", "tabtab", "folhafix")
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (904, 2, 'A', '000903', 'CAMBUI')", "tabtab", "folhafix")
+        Gravar("INSERT INTO tabfilial (situacao, empresa, cnpj, nome, endereco, numero, complemento, bairro, cidade, estado, cep) VALUES ('A', 0, '000262', 'FILIAL CENTRO', 'RUA DIREITA', '200', ' ', '902', '901', 'SP', '01002000')", "tabfilial", "FOLHAnnn")
+        Gravar("INSERT INTO tabfilial (situacao, empresa, cnpj, nome, endereco, numero, complemento, bairro, cidade, estado, cep) VALUES ('A', 0, '000343', 'FILIAL CAMPINAS', 'AV NORTE SUL', '50', ' ', '904', '903', 'SP', '13025000')", "tabfilial", "FOLHAnnn")
+        Declara.TabTab = 2 : Declara.Acesso_TABTAB_Cidade = 901
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Filial)
+        Declara.FrmFilialx.Menu_FILIAL_Lista.PerformClick()
+        Dim wLinhas = Declara.FrmPRINTx.ListPrint.Items.Cast(Of String).ToList()
+        Assert.Contains(wLinhas, Function(l) l.Contains("RUA DIREITA") And l.Contains("CENTRO") And l.Contains("SAO PAULO"))
+        Assert.Contains(wLinhas, Function(l) l.Contains("AV NORTE SUL") And l.Contains("CAMBUI") And l.Contains("CAMPINAS"))
+    End Sub
+
+    ' 1-7-8: the holiday chosen comes to the screen (date and the rest of its row) and its new
+    ' date is written; one ticked is deactivated and reactivated from the feriados' lists.
+    <Fact>
+    Public Sub Feriado_alterado_desativado_e_reativado_pelo_menu_1_7_8()
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (911, 6, 'A', '0', '99991225-000000')", "tabtab", "folhafix")
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (912, 6, 'A', '0', '20240329-000000')", "tabtab", "folhafix")
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Feriados)
+        Dim wTela = Declara.FrmFeriadox
+        wTela.Menu_FrmFeriado_Alterar.PerformClick()
+        Clicar_na_Lista("000912")
+        Assert.Equal("29032024", wTela.txtData.Text)
+        Assert.False(wTela.chkTipoData.Checked)
+        wTela.txtData.Text = "28032024"
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Equal("20240328-000000", Linha("SELECT * FROM tabtab WHERE acesso = 912", "folhafix")("nome"))
+        Declara.FrmListx.Hide()
+
+        wTela.Menu_FrmFeriado_Desativar.PerformClick()
+        Using Responder("OK")
+            Clicar_na_Lista("000911")
+        End Using
+        Assert.Equal("D", Linha("SELECT * FROM tabtab WHERE acesso = 911", "folhafix")("situacao"))
+        Assert.True(wTela.Visible)
+        wTela.Menu_FrmFeriado_Reativar.PerformClick()
+        Assert.Equal(1, Declara.FrmListx.ListSele.Items.Count)
+        Using Responder("OK")
+            Clicar_na_Lista("000911")
+        End Using
+        Assert.Equal("A", Linha("SELECT * FROM tabtab WHERE acesso = 911", "folhafix")("situacao"))
+    End Sub
+
+    ' 1-7-F: the bands ticked are deactivated (tabreg motivo 1) and leave the list of the active
+    ' ones; Reativar lists only them and reactivates the one ticked.
+    <Fact>
+    Public Sub Faixas_salariais_desativadas_e_reativadas_pelo_menu_1_7_F()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, campotxt16, campotxt24, ref1, motivo) VALUES (0, 4, 1, 'F01', 'FAIXA UM', 250000, 0)", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, campotxt16, campotxt24, ref1, motivo) VALUES (0, 4, 1, 'F02', 'FAIXA DOIS', 300000, 0)", "tabreg", "FOLHAnnn")
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_FaixasSalariais)
+        Dim wTela = Declara.FrmFaixaSalx
+        wTela.Menu_FrmFaixaSal_Desativar.PerformClick()
+        Using Responder("OK")
+            Clicar_na_Lista("F01", "F02")
+        End Using
+        Assert.Equal("1|1", String.Join("|", Ler("SELECT * FROM tabreg WHERE op1 = 4 ORDER BY campotxt16", "FOLHAnnn").Select(Function(r) CStr(r("motivo")))))
+        wTela.Menu_FrmFaixaSal_Reativar.PerformClick()
+        Assert.Equal(2, Declara.FrmListx.ListSele.Items.Count)
+        Using Responder("OK")
+            Clicar_na_Lista("F02")
+        End Using
+        Assert.Equal("1|0", String.Join("|", Ler("SELECT * FROM tabreg WHERE op1 = 4 ORDER BY campotxt16", "FOLHAnnn").Select(Function(r) CStr(r("motivo")))))
+        wTela.Menu_FrmFaixaSal_Desativar.PerformClick()
+        Assert.Equal({"F02"}, Declara.FrmListx.ListSele.Items.Cast(Of Object).Select(Function(x) RTrim(Left(x.ToString(), 6))).ToArray())
+    End Sub
+
+    ' 1-7-I from the start (no list left chosen): the account chosen in Alterar's list comes to the
+    ' screen (its specific kind ticked) and is written back changed, still the net pay's account.
+    <Fact>
+    Public Sub Conta_contabil_alterada_pelo_menu_1_7_I()
+        Call Parametros(7, "GESTOR")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, campotxt16, campotxt24, comentario, data1i, data2i, data2f) VALUES (0, 104, 10, 'HP1', '3.1.01', 'SALARIOS" & Space(32) & "FOLHA DO MES', '20240301', '0', '0')", "tabreg", "FOLHAnnn")
+        Declara.mParaForm(41) = ""
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_IntegracaoContabil)
+        Dim wTela = Declara.FrmContabilx
+        wTela.Menu_ContaContabil_ALT.PerformClick()
+        Clicar_na_Lista("3.1.01")
+        Assert.Empty(Mensagens)
+        Assert.Equal("SALARIOS|FOLHA DO MES|HP1", wTela.txtNomeConta.Text & "|" & wTela.txtHistorico.Text & "|" & wTela.txtHistPadrao.Text)
+        Assert.True(wTela.chkLiquido.Checked)
+        wTela.txtNomeConta.Text = "SALARIOS E ORDENADOS"
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Dim wConta = Linha("SELECT * FROM tabreg WHERE op1 = 104", "FOLHAnnn")
+        Assert.Equal("3.1.01|10|SALARIOS E ORDENADOS", wConta("campotxt24") & "|" & wConta("op2") & "|" & RTrim(Mid(CStr(wConta("comentario")), 1, 40)))
+    End Sub
+
+    ' 1-7-6-5: each workplace's description printed under its own line.
+    <Fact>
+    Public Sub Listagem_dos_locais_de_trabalho_com_suas_descricoes_pelo_menu_1_7_6()
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome, textomemo) VALUES (921, 9, 'A', '0', 'LOJA CENTRO', '" & Space(20) & "ATENDIMENTO AO PUBLICO')", "tabtab", "folhafix")
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome, textomemo) VALUES (922, 9, 'A', '0', 'FABRICA', '" & Space(20) & "PRODUCAO DE PAES')", "tabtab", "folhafix")
+        Call Parametros(3, "S")
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_LocalTrab)
+        Declara.FrmTABTABx.Menu_FrmTab_Listagem.PerformClick()
+        Dim wLinhas = Declara.FrmPRINTx.ListPrint.Items.Cast(Of String).ToList()
+        For Each wLocal In {"000921|ATENDIMENTO AO PUBLICO", "000922|PRODUCAO DE PAES"}
+            Dim i = wLinhas.FindIndex(Function(l) l.StartsWith(wLocal.Split("|"c)(0)))
+            Assert.Contains("Descrição: " & wLocal.Split("|"c)(1), wLinhas(i + 1))
+        Next
+    End Sub
 End Class
