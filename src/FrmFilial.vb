@@ -101,9 +101,6 @@ Public Class FrmFilial
         SQLTEXTO = "SELECT * FROM tabfilial where situacao = 'A'"
         SQLTEXTO += " ORDER BY cnpj"
         ACCESS_DATASET(SQLTEXTO, "tabfilial", "FOLHAnnn")
-        ' The city and the neighbourhood are read by their acesso alone (with TabTab 2, left by the
-        ' address screen's neighbourhoods, Leitura_TABTAB would also ask for the last city's code).
-        TabTab = 0
         For z = 0 To xTabFilial.Rows.Count - 1
             xRow_Filial = xTabFilial.Rows(z)
             ' Only the first matching row is used. If none matches, the city name from the

@@ -645,7 +645,9 @@ Module SR_Leitura
             Declara.SQLTEXTO = Declara.SQLTEXTO & " AND situacao = '" & wACESSO & "'"
         End If
 
-        If Declara.TabTab = 2 And Declara.Acesso_TABTAB_Cidade > 0 Then
+        ' The neighbourhoods of the city chosen, when the table is listed (a row read by its acesso is
+        ' that row, whatever TabTab and city the address screen left).
+        If Declara.TabTab = 2 And Declara.Acesso_TABTAB_Cidade > 0 And Declara.Acesso_TABTAB = 0 Then
             SubRot.ZeroAntes(Declara.Acesso_TABTAB_Cidade, 6)
             Declara.SQLTEXTO = Declara.SQLTEXTO & " AND codigo = '" & Declara.CampoZero & Space(6) & "'"
         End If

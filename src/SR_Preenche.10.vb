@@ -277,8 +277,7 @@ Partial Module SR_Preenche
         Dim I As Integer
 
         ' A zero argument means the code comes from xRow_Filial, so xRow_Filial must already be
-        ' set. The city and the neighbourhood are read by their acesso alone (TabTab 0).
-        TabTab = 0
+        ' set.
         If wAcesso_Cidade = 0 Then
             Acesso_TABTAB = Val(xRow_Filial("cidade"))
         Else
