@@ -544,6 +544,19 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        If wPasso = "FAIXA_SALARIAL_1a1" And Opcao = "FAIXASAL_CAD_ALT_1a1" Then
+            ' 1-7-F-2-1: the band chosen comes to FrmFaixaSal, whose Gravar writes its new value.
+            Call ACCESS_DATASET("SELECT * FROM tabreg WHERE acesso = ?", "tabreg", "FOLHAnnn", Lista_Chave(wItens(0)))
+            FrmFaixaSalx.txtFaixaSal_Codigo.Text = RTrim(Preenche_Campo(xTabREG.Rows(0), "campotxt16"))
+            FrmFaixaSalx.txtFaixaSal_Nome.Text = RTrim(Preenche_Campo(xTabREG.Rows(0), "campotxt24"))
+            Call PONTUA(Val(Preenche_Campo(xTabREG.Rows(0), "ref1")), 2)
+            FrmFaixaSalx.txtFaixaSal_Valor.Text = wwsNew(1)
+            ELop -= 1
+            FrmListx.Hide()
+            FrmFaixaSalx.Show()
+            GoTo SAI_Rotina
+        End If
+
         If Mid(wPasso, 1, 8) = "FRMFUN5_" Or wPasso = "FAIXA_SALARIAL_1a1" Then
             ' The new value of the change (code first), which FrmFun5's Gravar reads.
             FrmFun5x.lblNova2.Text = RTrim(Mid(wItens(0), 1, 200))

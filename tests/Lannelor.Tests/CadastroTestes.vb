@@ -933,14 +933,23 @@ Public Class CadastroTestes
         Assert.Equal("A", Linha("SELECT * FROM tabtab WHERE acesso = 911", "folhafix")("situacao"))
     End Sub
 
-    ' 1-7-F: the bands ticked are deactivated (tabreg motivo 1) and leave the list of the active
-    ' ones; Reativar lists only them and reactivates the one ticked.
+    ' 1-7-F: the band chosen in Alterar 1 a 1 comes to the screen and its new value is written;
+    ' the bands ticked are deactivated (tabreg motivo 1) and leave the list of the active ones;
+    ' Reativar lists only them and reactivates the one ticked.
     <Fact>
-    Public Sub Faixas_salariais_desativadas_e_reativadas_pelo_menu_1_7_F()
+    Public Sub Faixas_salariais_alteradas_desativadas_e_reativadas_pelo_menu_1_7_F()
         Gravar("INSERT INTO tabreg (registro, op1, op2, campotxt16, campotxt24, ref1, motivo) VALUES (0, 4, 1, 'F01', 'FAIXA UM', 250000, 0)", "tabreg", "FOLHAnnn")
         Gravar("INSERT INTO tabreg (registro, op1, op2, campotxt16, campotxt24, ref1, motivo) VALUES (0, 4, 1, 'F02', 'FAIXA DOIS', 300000, 0)", "tabreg", "FOLHAnnn")
         Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_FaixasSalariais)
         Dim wTela = Declara.FrmFaixaSalx
+        wTela.Menu_FrmFaixaSal_Alterar_1a1.PerformClick()
+        Clicar_na_Lista("F02")
+        Assert.Equal("F02|FAIXA DOIS|3.000,00", wTela.txtFaixaSal_Codigo.Text & "|" & wTela.txtFaixaSal_Nome.Text & "|" & wTela.txtFaixaSal_Valor.Text)
+        wTela.txtFaixaSal_Valor.Text = "3.200,00"
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Equal(320000, CInt(Linha("SELECT * FROM tabreg WHERE op1 = 4 AND campotxt16 = 'F02'", "FOLHAnnn")("ref1")))
         wTela.Menu_FrmFaixaSal_Desativar.PerformClick()
         Using Responder("OK")
             Clicar_na_Lista("F01", "F02")
