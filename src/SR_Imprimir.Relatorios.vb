@@ -604,7 +604,7 @@ Final_Horario:
 
     ''' <summary>
     ''' List of the salary bands (tabreg 4/1: code in campotxt16, name in campotxt24, value in
-    ''' ref1, deactivated when data1f is filled) with the number of employees in each.
+    ''' ref1, deactivated when data1f is filled or motivo is 1) with the number of employees in each.
     ''' </summary>
     Public Sub Imprimir_FaixaSalarial()
 
@@ -639,6 +639,9 @@ Final_Horario:
             If Val(xRow_REG("data1f") & "") > 0 Then
                 Call BarraData(xRow_REG("data1f"), "I")
                 wLinha = wLinha & "  Desativada em " & wd
+            ElseIf Val(xRow_REG("motivo") & "") = 1 Then
+                ' Deactivated by 1-7-F-3 (Gravacao_TabREG_FaixaSal_Ativa_Desativa).
+                wLinha = wLinha & "  Desativada"
             Else
                 wLinha = wLinha & "  Ativa"
             End If

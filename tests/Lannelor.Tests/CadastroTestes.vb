@@ -935,7 +935,7 @@ Public Class CadastroTestes
 
     ' 1-7-F: the band chosen in Alterar 1 a 1 comes to the screen and its new value is written;
     ' the bands ticked are deactivated (tabreg motivo 1) and leave the list of the active ones;
-    ' Reativar lists only them and reactivates the one ticked.
+    ' Reativar lists only them and reactivates the one ticked; the listing names the deactivated.
     <Fact>
     Public Sub Faixas_salariais_alteradas_desativadas_e_reativadas_pelo_menu_1_7_F()
         Gravar("INSERT INTO tabreg (registro, op1, op2, campotxt16, campotxt24, ref1, motivo) VALUES (0, 4, 1, 'F01', 'FAIXA UM', 250000, 0)", "tabreg", "FOLHAnnn")
@@ -963,6 +963,9 @@ Public Class CadastroTestes
         Assert.Equal("1|0", String.Join("|", Ler("SELECT * FROM tabreg WHERE op1 = 4 ORDER BY campotxt16", "FOLHAnnn").Select(Function(r) CStr(r("motivo")))))
         wTela.Menu_FrmFaixaSal_Desativar.PerformClick()
         Assert.Equal({"F02"}, Declara.FrmListx.ListSele.Items.Cast(Of Object).Select(Function(x) RTrim(Left(x.ToString(), 6))).ToArray())
+        Declara.FrmListx.Hide()
+        wTela.Menu_FrmFaixaSal_Listagem.PerformClick()
+        Assert.Contains(Declara.FrmPRINTx.ListPrint.Items.Cast(Of String), Function(l) l.StartsWith("F01") And l.EndsWith("Desativada"))
     End Sub
 
     ' 1-7-I from the start (no list left chosen): the account chosen in Alterar's list comes to the
