@@ -244,6 +244,7 @@ Public Class FrmFilial
         mParaForm(4) = "*"
         mParaForm(20) = "FILIAIS"
         mParaForm(12) = "Escolha a FILIAL para ALTERAÇÃO"
+        mParaForm(41) = "LISTSELE"
         LOAD_FrmLIST()
         If xTabFilial.Rows.Count > 0 Then
             FrmListx.Visible = True
@@ -270,6 +271,7 @@ Public Class FrmFilial
         mParaForm(4) = "*"
         mParaForm(20) = "FILIAIS"
         mParaForm(12) = "Escolha a FILIAL para DESATIVAR"
+        mParaForm(41) = "LISTSELE"
         LOAD_FrmLIST()
         If xTabFilial.Rows.Count > 0 Then
             FrmListx.Visible = True
@@ -296,6 +298,7 @@ Public Class FrmFilial
         mParaForm(4) = "*"
         mParaForm(20) = "FILIAIS"
         mParaForm(12) = "Escolha a FILIAL para REATIVAR"
+        mParaForm(41) = "LISTSELE"
         LOAD_FrmLIST()
         If xTabFilial.Rows.Count > 0 Then
             FrmListx.Visible = True
@@ -318,8 +321,10 @@ Public Class FrmFilial
         Dim wCpo As String = ""
         ERRO = ""
         ' Only INC, ALT and FAP are validated. DES and REA update by Acesso_TabFilial alone, which
-        ' the menu resets to 0 and which must be set again before saving.
+        ' the menu resets to 0 and FrmList's return sets to the branch chosen.
         If Opcao = "CAD_FILIAL_INC" Or Opcao = "CAD_FILIAL_ALT" Or Opcao = "CAD_FILIAL_FAP" Then
+            ' The termination is kept as its digits, as the check reads it ("0002-62" is 000262).
+            Texto_NumeroTotal(FrmFilialx.txtCNPJ.Text) : FrmFilialx.txtCNPJ.Text = CampoNumero
             Teste_Erro_FrmFilial(999)
         End If
         If ERRO = "E" Then
