@@ -1219,10 +1219,15 @@ SAI_Rotina:
         Call Gravacao_Salarios_Voltar()
     End Sub
 
+    ' The employees 2-S-2 chose (from index 1, as mselREG): Limpa_Frm400 puts them back at each
+    ' job's start and end, until 2-S-1 empties them.
+    Friend Selecao_REG() As Long = {0}
+
     Private Sub Menu_Eventuais_Selecao_Limpar_Click(sender As Object, e As EventArgs) Handles Menu_Eventuais_Selecao_Limpar.Click
         ' 2-S-1: every selection kept for the next operations is emptied.
         If Not Menus_Liberado("SELECAO_LIMPAR", "2-S-1", "Limpar Seleções") Then Exit Sub
         ELselREG = 0
+        Selecao_REG = {0}
         ELselCC = 0
         ELselLT = 0
         ELselFilial = 0

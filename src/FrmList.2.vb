@@ -47,7 +47,7 @@ Partial Public Class FrmList
         Frm001x.Visible = False
 
         If Opcao = "MOV_FIXO_EXCLUSAO" Or Opcao = "MOV_FIXO_INTERROMPER" Or Opcao = "AJUDA_TEXTO" Or Opcao = "VIDEOS" Or
-           Opcao = "EVENTUAIS_ESOCIAL_PROCESSOS_FINALIZAR" Or
+           Opcao = "EVENTUAIS_ESOCIAL_PROCESSOS_FINALIZAR" Or Opcao = "GERADOR_RELATORIOS" Or Opcao = "GERADOR_ARQUIVOS" Or
            Opcao = "EVENTUAIS_ESTABILIDADE_FINALIZAR" Or
            Opcao = "EVENTUAIS_ESTABILIDADE_EXCLUIR" Or
            Mid(Opcao, 1, 19) = "CAD_CONTAS_CONTABIL" Or

@@ -404,6 +404,7 @@ Partial Public Class FrmList
                 FrmListx.Hide()
                 w1s = "C:\Lannelor\Magic Briefcase\Lannelor\Textos\" & RTrim(Mid(wItens(0), 1, 200))
                 If System.IO.File.Exists(w1s) Then Call Abrir_Arquivo_Endereco(w1s) Else Call MSGBOX_ROTINA("0033", w1s)
+                Call Load_Frm200()
                 GoTo SAI_Rotina
 
             Case "VIDEOS"

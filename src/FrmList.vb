@@ -265,7 +265,8 @@ Partial Class FrmList
                         End If
                     Next
                 End If
-            ElseIf mParaForm(41) = "LISTLIST" Then
+            ElseIf ListList.SelectedIndex <> -1 Then
+                ' The simple list (any other mParaForm(41)): the line chosen goes on as with Enter.
                 Resposta = 10501
             End If
             ' Hide keeps the instance and its ticks available, unlike Close.

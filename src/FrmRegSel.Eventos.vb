@@ -52,10 +52,10 @@ Partial Public Class FrmRegSel
 
             Case Opcao = "CAD_FUN_ALT_MULTIPLAS"
                 ' As escolhas (horário, função ...) seguem na tela de preferências, com
-                ' os funcionários escolhidos (que a limpeza da tela zera).
-                Dim wEscolhidos As Short = ELselREG
+                ' os funcionários escolhidos (que a limpeza da tela troca pelos da 2-S-2).
+                Dim wEscolhidos As Short = ELselREG, wRegistros() As Long = mselREG.Clone()
                 Call Preenche_Frm400()
-                ELselREG = wEscolhidos
+                ELselREG = wEscolhidos : mselREG = wRegistros
                 Call RegSel_Volta_Frm400(True)
 
             Case Opcao = "EPI_RECIBO"
@@ -133,6 +133,7 @@ Partial Public Class FrmRegSel
 
             Case Else
                 ' Seleção para as próximas operações (2-S-2) e as operações que leem mselREG.
+                If Opcao = "SELECAO_FUNCIONARIOS" Then Frm200x.Selecao_REG = mselREG.Take(ELselREG + 1).ToArray()
                 Call MSGBOX_ROTINA("0090", CStr(ELselREG) & " Funcionário(s) Selecionado(s)")
                 Call Load_Frm200()
         End Select

@@ -1029,6 +1029,7 @@ Public Class FrmTexto
         If Opcao = "VALOR_COMPENSAR" Then 'AC-1777
 
             Texto_NumeroTotal(FrmTextox.txtTexto.Text)
+            If CampoNumero = "" Then CampoNumero = "0"
             If Acesso_TabREG > 0 Then
                 SQLTEXTO = "UPDATE tabreg set ref1 = " & CampoNumero & " where acesso = " & Str(Acesso_TabREG)
                 ACCESS_DATASET(SQLTEXTO, "tabreg", "FOLHAnnn")

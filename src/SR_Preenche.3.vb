@@ -152,6 +152,9 @@ Partial Module SR_Preenche
                 Frm200x.LBLFolhaAtual.Text = "Folha Atual:  " & wwsNew(1)
                 Frm200x.LBLFolhaAtual_Situacao.Text = wDATAxx
                 Frm200x.LBLFolhaAtual.Refresh()
+                ' The period (FolhaUSU_DataI/DataF, the days of the month ...) is set as for a
+                ' payroll found: the last one, now the current, is.
+                Call Preenche_LBLFOLHA()
             End If
         Else
             FrmFolhax.chkFolhaComplementar.Visible = True

@@ -79,8 +79,9 @@ Partial Module sr_Diversos
         Frm400x.lblAguarde.Visible = False
 
         mParaForm(333) = ""
-        ' The employees chosen (mselREG, ELselREG) stay for the next operations (menu 2-S-2); the
-        ' lines 402/403 and 2-S-1 empty them.
+        ' The employees chosen (mselREG, ELselREG) end with their job: only those of 2-S-2 stay for
+        ' the next operations (kept in Frm200x.Selecao_REG until 2-S-1 empties them).
+        ELselREG = UBound(Frm200x.Selecao_REG) : Array.Copy(Frm200x.Selecao_REG, mselREG, ELselREG + 1)
         ' The lists chosen in the lines (cost centres, branches, workplaces, links) start empty too.
         ELselCC = 0 : ELselFilial = 0 : ELselLT = 0 : ELselVINC = 0
 
