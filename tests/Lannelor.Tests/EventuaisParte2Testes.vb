@@ -69,6 +69,10 @@ Public Class EventuaisParte2Testes
         Assert.Contains("BRUNO LIMA", wTexto)
         Assert.DoesNotContain("ANA SOUZA", wTexto)
         Fechar_Telas()
+        ' 2-S-1 ends the choice, which the main menu keeps for later jobs.
+        Using Responder("OK")
+            wMenu.Menu_Eventuais_Selecao_Limpar.PerformClick()
+        End Using
     End Sub
 
     ' 2-Q-2-1, 2-Q-2-3 and 2-Q-2-5: an EPI given to BRUNO on the date offered (today), returned
