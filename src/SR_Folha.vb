@@ -467,6 +467,8 @@ SaidaIF:
         Pbar2_Prepara(ELVinc)
         '
         ' deixo o valor original da Folha em Fpag
+        ' Without a vinculo selection the loop below runs over the company's vinculos.
+        If ELselVINC = 0 Then Call Calculo_QtdRegs_Vinculos()
         If ELselVINC > 0 Then
             ' A vinculo selection replaces mVinculos and ELVinc for the loop below. Both are
             ' reloaded from table 509 after the loop.
@@ -706,21 +708,7 @@ SaidaIF:
         Next
         '
         ' vínculos selecionados para escolher a coluna da matriz p/tabtab do vetor
-        If ELselVINC > 0 Then
-            ' texto_memo do Vínculos da empresa - tabtab 509
-            TabTab = 509
-            Leitura_TabTABx("", "", "codigo")
-            ELVinc = 0
-            If xTabTabx.Rows.Count > 0 Then
-                For z = 0 To xTabTabx.Rows.Count - 1
-                    xRow_TABTABx = xTabTabx.Rows(z)
-                    If Mid(xRow_TABTABx("textomemo"), 1, 3) <> "015" Then
-                        ELVinc = ELVinc + 1
-                        mVinculos(ELVinc) = xRow_TABTABx("textomemo")
-                    End If
-                Next
-            End If
-        End If
+        If ELselVINC > 0 Then Call Calculo_QtdRegs_Vinculos()
         '
         SQLTEXTO = "SELECT registro, filialw, localtrabalhow, centrocustow, tomadorw_cnpj FROM tabcad WHERE dataadmissao <= '" + FolhaUSU_DataF + "'"
         If ELselTOMA > 0 Then
@@ -1009,6 +997,20 @@ SaidaIF:
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then : ELLocal = 0
         End If
         '
+    End Sub
+
+    ''' <summary>Os vínculos da empresa (texto_memo da tabtab 509, menos o 015) em mVinculos e ELVinc.</summary>
+    Private Sub Calculo_QtdRegs_Vinculos()
+        ' texto_memo do Vínculos da empresa - tabtab 509
+        TabTab = 509
+        Leitura_TabTABx("", "", "codigo")
+        ELVinc = 0
+        For Each wRow As DataRow In xTabTabx.Rows
+            If Mid(wRow("textomemo"), 1, 3) <> "015" Then
+                ELVinc = ELVinc + 1
+                mVinculos(ELVinc) = wRow("textomemo")
+            End If
+        Next
     End Sub
     ' rotina para calcular terceiros
 

@@ -272,29 +272,31 @@ Sair_Imprimir_Relato_Esocial_Condicao_Diferenciada_Listagem:
             GoTo Sair_Imprimir_Relato_Esocial_Processos
         End If
 
-        ' Every row of xTabREG is listed. xTabCAD is only checked for being empty.
+        ' The rows of xTabREG dated in the period of line 4 are listed. xTabCAD is only checked
+        ' for being empty.
         For CONTADOR = 0 To xTabREG.Rows.Count - 1
             xRow_REG = xTabREG.Rows(CONTADOR)
             '
-            zOK = 1
+            zOK = IIf(xRow_REG("data1i") >= ww1mm And xRow_REG("data1i") <= ww1aa, 1, 0)
             If zOK = 1 Then
 
                 wwsNew(11) = " "
+                wwsNew(21) = "" : wwsNew(22) = "" : wwsNew(23) = ""
 
                 Call BarraData(xRow_REG("data1i"), "I")
 
                 'classe - outro - incluido em 13/04/2021
-                If Mid(xRow_REG("campotxt16"), 3, 1) = "1" Then wwsNew(21) = "Contribuinte    "
-                If Mid(xRow_REG("campotxt16"), 3, 1) = "2" Then wwsNew(21) = "Outra Entidade  "
-                If Mid(xRow_REG("campotxt16"), 4, 1) = "1" Then wwsNew(22) = "Administrativo  "
-                If Mid(xRow_REG("campotxt16"), 4, 1) = "2" Then wwsNew(22) = "Judiciário      "
-                If Mid(xRow_REG("campotxt16"), 4, 1) = "3" Then wwsNew(22) = "Num.Benefício   "
-                If Mid(xRow_REG("campotxt16"), 5, 1) = "1" Then wwsNew(23) = "1- Definitiva (Trans.em Julgado)"
-                If Mid(xRow_REG("campotxt16"), 5, 1) = "2" Then wwsNew(23) = "2- Decisão NÃO Trans.em Julgado"
-                If Mid(xRow_REG("campotxt16"), 5, 1) = "3" Then wwsNew(23) = "3- Liminar em Mandado de Seg."
-                If Mid(xRow_REG("campotxt16"), 5, 1) = "4" Then wwsNew(23) = "4- Liminar ou Tutela Antec.Jur."
-                If Mid(xRow_REG("campotxt16"), 5, 1) = "5" Then wwsNew(23) = "5- Contestação Administrativa"
-                If Mid(xRow_REG("campotxt16"), 5, 1) = "9" Then wwsNew(23) = "9- Outros"
+                ' As 2-F-1 writes campotxt16: autoria at 7, tipo at 8, the suspension code at 9-10
+                ' (printed as FrmProcessos lists it).
+                If Mid(xRow_REG("campotxt16"), 7, 1) = "1" Then wwsNew(21) = "Contribuinte    "
+                If Mid(xRow_REG("campotxt16"), 7, 1) = "2" Then wwsNew(21) = "Outra Entidade  "
+                If Mid(xRow_REG("campotxt16"), 8, 1) = "1" Then wwsNew(22) = "Administrativo  "
+                If Mid(xRow_REG("campotxt16"), 8, 1) = "2" Then wwsNew(22) = "Judiciário      "
+                If Mid(xRow_REG("campotxt16"), 8, 1) = "3" Then wwsNew(22) = "Num.Benefício   "
+                If FrmProcessosx.ListDecisao.Items.Count = 0 Then Call Preenche_FrmProcessos()
+                For Each wDecisao As String In FrmProcessosx.ListDecisao.Items
+                    If Mid(wDecisao, 1, 2) = Mid(xRow_REG("campotxt16"), 9, 2) Then wwsNew(23) = wDecisao
+                Next
 
                 Call Nova_Linha()
                 ' The process number is padded to 28 columns, and wd comes from the BarraData call

@@ -114,9 +114,9 @@ Partial Module SR_Imprimir
             End If
         Next wInd
 
-        ' When CampoNumero is zero, the report stops here. It closes both databases, pops ELLocal
-        ' and returns to Frm200.
-        If Val(CampoNumero) = 0 Then
+        ' When no verba is marked as a loan (indicator 18), the report stops here. It closes both
+        ' databases, pops ELLocal and returns to Frm200.
+        If xTabVerba.Rows.Count = 0 Then
             MsgBox("Nenhuma Verba Marcada como Emprestimos", vbInformation, "AVISO 10544: Verifique o Cadastro de Verbas")
             ACCESS_DATABASE_ABRIR_FECHAR("FECHAR")
             BANCODADOS_FECHAR_2022("S", "S", "N")
@@ -377,18 +377,18 @@ Partial Module SR_Imprimir
                     Continue For
                 End If
 
-                ' A fixed entry with folhaf zero, or ending in or after FolhaUSU, adds to the
-                ' opening balance. Its key is stored in w12 as verba (4 digits) plus acesso (8
-                ' digits), one per row, in slots 1 to 999.
-                If xRow_FIX("folhaf") = 0 Or xRow_FIX("folhaf") >= FolhaUSU Then
+                ' A loan started before FolhaUSU adds to the opening balance (one started in
+                ' FolhaUSU is the month's new loan, below). Its key is stored in w12 as verba (4
+                ' digits) plus the first payroll, folhai (8 digits), one per row, in slots 1 to 999.
+                If xRow_FIX("folhai") <= FolhaUSU Then
 
-                    wToTal1 = wToTal1 + xRow_FIX("valor") * xRow_FIX("qtd")
-                    wMyTot(1) = wMyTot(1) + xRow_FIX("valor") * xRow_FIX("qtd")
+                    If xRow_FIX("folhai") < FolhaUSU Then wToTal1 = wToTal1 + xRow_FIX("valor") * xRow_FIX("qtd")
+                    If xRow_FIX("folhai") < FolhaUSU Then wMyTot(1) = wMyTot(1) + xRow_FIX("valor") * xRow_FIX("qtd")
 
                     ZeroAntes(xRow_FIX("verba"), 4)
                     StLinha12 = StLinha12 + 1
                     w12(StLinha12) = CampoZero
-                    ZeroAntes(xRow_FIX("acesso"), 8)
+                    ZeroAntes(xRow_FIX("folhai"), 8)
                     w12(StLinha12) = w12(StLinha12) + CampoZero
                 End If
                 ' A fixed entry starting in FolhaUSU counts as a new loan for the month.
@@ -414,13 +414,13 @@ Partial Module SR_Imprimir
                     Continue For
                 End If
                 OK = 0
-                ' A movement is used only when its verba and lote match one of the w12 keys stored
-                ' for this employee.
+                ' A movement is used only when its verba is one of the w12 keys stored for this
+                ' employee and its payroll is not before that loan's first one.
                 For z = 1 To StLinha12
 
                     If xRow_MOV("verba") = Val(Mid(w12(z), 1, 4)) Then
 
-                        If xRow_MOV("lote") = Val(Mid(w12(z), 5, 8)) Then
+                        If xRow_MOV("folha") >= Val(Mid(w12(z), 5, 8)) Then
                             OK = 1
                         End If
                     End If

@@ -27,6 +27,8 @@ Partial Module SR_Imprimir
         End If
 
         Cabec3 = "*"
+        ' The first line starts a page with its header.
+        Linha_Atual_Pagina = 999
 
         ' The first character of lbl405b gives the number of blank lines between records; a
         ' non-digit gives 0.

@@ -687,9 +687,9 @@ Final_Horario:
 
         If Opcao1(ELop) = "GERADOR_ARQUIVO_TEXTO" Then
             wArquivo = RTrim(FrmTextox.txtTexto.Text)
-            If FrmGeraRx.chkTXT2.Checked Then wSeparador = ";"
-            If FrmGeraRx.chkTXT3.Checked Then wSeparador = vbTab
-            If FrmGeraRx.chkTXT4.Checked Then wSeparador = ","
+            If FrmGeraRx.chkTXT2.Checked Then wSeparador = " "
+            If FrmGeraRx.chkTXT3.Checked Then wSeparador = ","
+            If FrmGeraRx.chkTXT4.Checked Then wSeparador = ";"
             ELmLinhas = 0
             Cabec0 = 999
         Else
