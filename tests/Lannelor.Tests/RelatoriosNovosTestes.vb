@@ -426,8 +426,65 @@ Public Class RelatoriosNovosTestes
         End Using
         Digitar("SALARIOS.TXT", "OK")
         Dim wLinhas = IO.File.ReadAllLines("SALARIOS.TXT")
-        Assert.Contains("ANA SOUZA,5.000,00", wLinhas)
-        Assert.Contains("CARLOS NUNES,1.500,00", wLinhas)
+        Assert.Contains("ANA SOUZA;5.000,00", wLinhas)
+        Assert.Contains("CARLOS NUNES;1.500,00", wLinhas)
+        Fechar_Telas()
+    End Sub
+
+    ' 6-1-9-1-1 with a loan verba (450, indicator 18): ANA's 5 x 1.000,00 from 02/2024, discounted
+    ' in 02 and 03/2024 (opening 4.000,00, closing 3.000,00); BRUNO's 5 x 200,00 from 03/2024,
+    ' 200,00 discounted in 03/2024 (a new loan of 1.000,00, closing 800,00).
+    <Fact>
+    Public Sub Conta_Corrente_Mapa_pelo_menu()
+        Gravar("INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, receita, indicadort, situacao, formula, verbasbase) VALUES (450, 'EMPRESTIMO INTERNO', 'EMPRESTIMO', '-', 'V', 'NNNNN', 'NNNNNNNNNN', 'NNNNNNNNNNNNNNNNNSN', 'A', '*', '*')", "tabverba", "folhafix")
+        Gravar("INSERT INTO tabfix (situacao, registro, verba, valor, qtd, folhai, folhaf) VALUES ('A', 1, 450, 100000, 5, 202402, 202406)", "tabfix", "FOLHAnnn")
+        Gravar("INSERT INTO tabfix (situacao, registro, verba, valor, qtd, folhai, folhaf) VALUES ('A', 2, 450, 20000, 5, 202403, 202407)", "tabfix", "FOLHAnnn")
+        For Each wMov In {"1, 202402, 100000", "1, 202403, 100000", "2, 202403, 20000"}
+            Gravar("INSERT INTO tabmov (situacao, registro, folha, folhatipo, folhaseq, verba, qtd, valor, lote) VALUES ('A', " & Split(wMov, ",")(0) & ", " & Split(wMov, ",")(1) & ", 'N', 1, 450, 0, " & Split(wMov, ",")(2) & ", 1)", "tabmov", "FOLHAnnn")
+        Next
+        Call SR_Preenche.Preenche_Matriz_TabVERBA()
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_FolhaMes_Outros_ContaCorrente_Mapa)
+        Dim wLinhas = wTexto.Split(ChrW(10))
+        Assert.Contains(wLinhas, Function(l) l.Contains("ANA SOUZA") And l.Contains("4.000,00") And l.Contains("1.000,00") And l.Contains("0,00") And l.TrimEnd().EndsWith("3.000,00"))
+        Assert.Contains(wLinhas, Function(l) l.Contains("BRUNO LIMA") And l.Contains("200,00") And l.Contains("1.000,00") And l.TrimEnd().EndsWith("800,00"))
+        Assert.Contains(wLinhas, Function(l) l.Contains("Quantidade Total") And l.Contains("1.200,00") And l.TrimEnd().EndsWith("3.800,00"))
+        Fechar_Telas()
+    End Sub
+
+    ' 6-1-1 Folha de Pagamento with no vínculo chosen: ANA and CARLOS women, BRUNO a man.
+    <Fact>
+    Public Sub Folha_de_Pagamento_conta_por_sexo()
+        Gravar("UPDATE tabcad SET sexo = 'F'", "tabcad", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET sexo = 'M' WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_FolhaMes_Folha)
+        Assert.Matches("Qtd por Sexo em .*Masculino/Feminino\.* = +1 / 2", wTexto)
+        Fechar_Telas()
+    End Sub
+
+    ' 6-4: the page starts with the company, the title, the date and the column heads.
+    <Fact>
+    Public Sub Listagem_Simples_com_cabecalho()
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_ListaFuncionario)
+        For Each wEsperado In {"PADARIA EXEMPLO LTDA", "Página:0001", "Relação dos Funcionários", "Emissão: " & Format(Now, "dd/MM/yyyy"), "DATA ADMISSAO", "ANA SOUZA", "BRUNO LIMA"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Assert.True(wTexto.IndexOf("DATA ADMISSAO") < wTexto.IndexOf("ANA SOUZA"))
+        Fechar_Telas()
+    End Sub
+
+    ' 2-F-4 in the payroll's period (line 4): the process of 15/03/2024 as 2-F-1 writes it (UF and
+    ' vara, author 1, type 2, suspension 01); the one of January left out.
+    <Fact>
+    Public Sub Listagem_dos_Processos_no_periodo()
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, campotxt16, campotxt24, comentario) VALUES (0, 202403, 102, 2, '20240315', '0', 'PE01  1201N1', '00012345620245170001', 'RECIFE')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, campotxt16, campotxt24, comentario) VALUES (0, 202401, 102, 2, '20240110', '0', 'PE02  2192N1', '00099999920235170002', 'RECIFE')", "tabreg", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Eventuais_Esocial_Processos_Listagem)
+        Assert.Contains(wTexto.Split(ChrW(10)), Function(l) l.Contains("00012345620245170001") And l.Contains("15/03/2024") And l.Contains("Contribuinte") And l.Contains("Judiciário") And l.Contains("01 - Liminar em Mandado de Segurança"))
+        Assert.DoesNotContain("00099999920235170002", wTexto)
         Fechar_Telas()
     End Sub
 End Class
