@@ -28,6 +28,7 @@ Partial Module SR_Imprimir
 
         Cabec3 = "*"
         ' The first line starts a page with its header.
+        Cabec0 = 0
         Linha_Atual_Pagina = 999
 
         ' The first character of lbl405b gives the number of blank lines between records; a

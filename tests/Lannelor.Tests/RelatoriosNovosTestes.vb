@@ -463,10 +463,13 @@ Public Class RelatoriosNovosTestes
         Fechar_Telas()
     End Sub
 
-    ' 6-4: the page starts with the company, the title, the date and the column heads.
+    ' 6-4 after the screen of another report (6-R) was opened and left: the page starts with the
+    ' company, the title, the date and the column heads.
     <Fact>
     Public Sub Listagem_Simples_com_cabecalho()
         Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Relatorios_FichaRegistro.PerformClick()
+        Call SR_LOAD.Load_Frm200()
         Dim wTexto = Relatorio(wMenu.Menu_Relatorios_ListaFuncionario)
         For Each wEsperado In {"PADARIA EXEMPLO LTDA", "Página:0001", "Relação dos Funcionários", "Emissão: " & Format(Now, "dd/MM/yyyy"), "DATA ADMISSAO", "ANA SOUZA", "BRUNO LIMA"}
             Assert.Contains(wEsperado, wTexto)
