@@ -1446,9 +1446,11 @@ Partial Module SR_Imprimir
         ' Only the holiday receipt fills the print form here.
         If Opcao = "RELATO_CONTRACHEQUE" Or Opcao = "CALC_ADIANTA_RECIBO" Then
         Else
-            If Frm400x.chkPDF.Visible = True And Frm400x.chkPDF.Checked = True Then
+            ' Frm400 is hidden by now (and its box with it): the box offered and checked is read.
+            If Frm400x.chkPDF.Checked = True Then
                 'SD3967 - "Salvar Impressão" PDF por Nome de Arquivo
                 Preenche_FrmPrint(0, 0, "", "", "", "", "")
+                Call Impressora_PDF_Salvar(wTitulo)
             Else
                 Preenche_FrmPrint(1, 0, "S", "S", "S", wTitulo, "SSSSSSS")
             End If

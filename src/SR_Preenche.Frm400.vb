@@ -93,9 +93,9 @@ Partial Module SR_Preenche
         Frm400x.lblAviso.Text = ""
         Frm400x.lblAviso2.Text = ""
         Frm400x.chkTodasEmpresas.Visible = (QtdEmpresas_Ativas > 1)
-        ' The PDF box and the help button are offered with every option (the menus that have
-        ' no PDF hide the box again after this).
-        Frm400x.chkPDF.Visible = True
+        ' The help button is offered with every option; the PDF box only where the report is saved
+        ' as PDF with it (the vacation receipt, Imprimir_ContraCheque).
+        Frm400x.chkPDF.Visible = (Opcao = "RELATO_CONTRACHEQUE_FERIAS")
         Frm400x.cmdHelp1.Visible = True
 
         Dim wMes As String = Mid(FolhaUSU_DataI_Barras, 4, 7)

@@ -121,6 +121,39 @@ Partial Module SR_Print
 
     End Sub
 
+    ''' <summary>
+    ''' "Salvar Impressão PDF por Nome de Arquivo" (chkPDF do Frm400): as linhas da janela de
+    ''' impressão vão para a impressora PDF (a impressora padrão), e o PDF que ela grava na sua pasta
+    ''' (Impressora_PDF_Pasta do Lannelor.exe.config) vai para a pasta da empresa e do mês em
+    ''' C:\Lannelor-Relatorios-emPDF, com o título do relatório, como Frm400_PDF_Direto o nomeia.
+    ''' </summary>
+    Sub Impressora_PDF_Salvar(ByVal wTitulo As String)
+        Dim wPasta As String = If(System.Configuration.ConfigurationManager.AppSettings("Impressora_PDF_Pasta"), "PDF")
+        If Not Directory.Exists(wPasta) Then Directory.CreateDirectory(wPasta)
+        Dim wAntes As New HashSet(Of String)(Directory.GetFiles(wPasta, "*.pdf"))
+        FrmPRINTx.PrintDoc1.Print()
+
+        ' The PDF printer writes the file a moment after the job is sent: taken once its size holds.
+        Dim wNovo As String = Nothing
+        Dim wTamanho As Long = 0
+        For wEspera As Integer = 1 To 120
+            Pausa(0.5)
+            Dim wArquivo As String = Directory.GetFiles(wPasta, "*.pdf").FirstOrDefault(Function(f) Not wAntes.Contains(f))
+            If wArquivo IsNot Nothing AndAlso New FileInfo(wArquivo).Length > 0 AndAlso New FileInfo(wArquivo).Length = wTamanho Then wNovo = wArquivo : Exit For
+            If wArquivo IsNot Nothing Then wTamanho = New FileInfo(wArquivo).Length
+        Next
+        If wNovo Is Nothing Then
+            MSGBOX_ROTINA("0102", "ERRO - Arquivo PDF NÃO Encontrado" & vbCrLf & wPasta)
+            Exit Sub
+        End If
+
+        Dim NomeX As String = Empresa_Codigo & "-" & RTrim(xRow_EMP("nomefantasia"))
+        wwsNew(1) = "C:\Lannelor-Relatorios-emPDF\" & NomeX & "\" & Mid(FolhaUSU_DataF, 1, 4) & "-" & Mid(FolhaUSU_DataF, 5, 2)
+        If Not Directory.Exists(wwsNew(1)) Then Directory.CreateDirectory(wwsNew(1))
+        wwsNew(1) = wwsNew(1) & "\" & RTrim(wTitulo) & " - " & NomeX & "  em " & Format(Now, "dd-MM-yyyy") & " as " & Format(Now, "HH") & "h" & Format(Now, "mm") & "m" & Format(Now, "ss") & "s" & ".PDF"
+        System.IO.File.Move(wNovo, wwsNew(1))
+    End Sub
+
     Sub Frm400_PDF_Direto()
         Const NomeRotina = "srPRINT"
         '---------------------------------------------------------

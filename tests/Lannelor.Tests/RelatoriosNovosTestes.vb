@@ -490,4 +490,41 @@ Public Class RelatoriosNovosTestes
         Assert.DoesNotContain("00099999920235170002", wTexto)
         Fechar_Telas()
     End Sub
+
+    ' 2-1-5 with the PDF box (offered on this screen, not on 6-1-2): ANA's vacation receipt printed
+    ' on the PDF printer (its folder: Impressora_PDF_Pasta) and saved under the report's title in
+    ' C:\Lannelor-Relatorios-emPDF, in the company's folder of the month.
+    <Fact>
+    Public Sub Recibo_de_ferias_salvo_em_PDF()
+        Dim wPastaPDF As String = Environment.GetEnvironmentVariable("LANNELOR_PDF")
+        If String.IsNullOrEmpty(wPastaPDF) Then wPastaPDF = "/tmp/pdf"
+        Configuracao().AppSettings.Settings.Add("Impressora_PDF_Pasta", wPastaPDF)
+        Try
+            Dim wMenu = Abrir_Menu_Principal()
+            Call FeriasTestes.Calcular_Ferias_da_Ana(wMenu)
+            Declara.FrmPRINTx.Hide()
+            Call SR_LOAD.Load_Frm200()
+            Using Responder("OK", "OK", "OK")
+                wMenu.Menu_Eventuais_FERIAS_RECIBO.PerformClick()
+                Assert.True(Declara.Frm400x.chkPDF.Visible)
+                Clicar(Declara.Frm400x.chkPDF)
+                Declara.Frm400x.cmdIniciar.PerformClick()
+            End Using
+            Dim wArquivo = IO.Directory.GetFiles(".", "*.PDF", IO.SearchOption.AllDirectories).Single(Function(f) f.Contains("Lannelor-Relatorios-emPDF") And f.Contains("0001-PADARIA EXEMPLO") And f.Contains("2024-03") And f.Contains("RECIBO DE FERIAS - 0001-PADARIA EXEMPLO  em "))
+            Dim wProcesso = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("pdftotext", "-layout """ & wArquivo & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim wTexto As String = wProcesso.StandardOutput.ReadToEnd()
+            wProcesso.WaitForExit()
+            For Each wEsperado In {"RECIBO DE FERIAS", "ANA SOUZA", "11/03/2024 a 30/03/2024", "3.333,33", "1.111,11", "3.793,27"}
+                Assert.Contains(wEsperado, wTexto)
+            Next
+        Finally
+            Configuracao().AppSettings.Settings.Remove("Impressora_PDF_Pasta")
+        End Try
+        Call SR_LOAD.Load_Frm200()
+        Using Responder("OK", "OK", "OK")
+            Declara.Frm200x.Menu_Relatorios_FolhaMes_Resumo.PerformClick()
+        End Using
+        Assert.False(Declara.Frm400x.chkPDF.Visible)
+        Fechar_Telas()
+    End Sub
 End Class
