@@ -144,7 +144,7 @@ Public Class RelatoriosMenuTestes
     End Sub
 
     ' Frm400 of the Resumo with a second active company (a copy of this one's base): the
-    ' all-companies box, the PDF box and the help button with the menu's text; both companies
+    ' all-companies box, no PDF box (it acts on 2-1-5 only) and the help button with the menu's text; both companies
     ' chosen in the list, a resumo for each.
     <Fact>
     Public Sub Frm400_todas_as_empresas_PDF_e_ajuda()
@@ -153,7 +153,7 @@ Public Class RelatoriosMenuTestes
         Dim wMenu = Abrir_Menu_Principal()
         Dim wTexto = Relatorio(wMenu.Menu_Relatorios_FolhaMes_Resumo, Sub()
                                                                         Assert.True(Declara.Frm400x.chkTodasEmpresas.Visible)
-                                                                        Assert.True(Declara.Frm400x.chkPDF.Visible)
+                                                                        Assert.False(Declara.Frm400x.chkPDF.Visible)
                                                                         Declara.Frm400x.cmdHelp1.PerformClick()
                                                                         Assert.True(Declara.FrmHelpx.Visible)
                                                                         Assert.Contains(Declara.FrmHelpx.ListHelp.Items.Cast(Of Object), Function(i) i.ToString().Contains("FPAS, RAT e terceiros"))
