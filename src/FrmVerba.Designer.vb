@@ -79,6 +79,11 @@ Partial Class FrmVerba
         Me.chkOutras16 = New System.Windows.Forms.CheckBox()
         Me.chkOutras17 = New System.Windows.Forms.CheckBox()
         Me.chkOutras18 = New System.Windows.Forms.CheckBox()
+        Me.gbIncidencia = New System.Windows.Forms.GroupBox()
+        Me.chkIncidencia01 = New System.Windows.Forms.CheckBox()
+        Me.chkIncidencia02 = New System.Windows.Forms.CheckBox()
+        Me.chkIncidencia03 = New System.Windows.Forms.CheckBox()
+        Me.chkIncidencia05 = New System.Windows.Forms.CheckBox()
         Me.gbContas = New System.Windows.Forms.GroupBox()
         Me.chkDebito = New System.Windows.Forms.CheckBox()
         Me.chkCredito = New System.Windows.Forms.CheckBox()
@@ -100,6 +105,7 @@ Partial Class FrmVerba
         Me.gb13.SuspendLayout()
         Me.gb13a.SuspendLayout()
         Me.gbOutros.SuspendLayout()
+        Me.gbIncidencia.SuspendLayout()
         Me.gbContas.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -698,6 +704,60 @@ Partial Class FrmVerba
         Me.chkOutras18.TabIndex = 16
         Me.chkOutras18.Text = "Outras 18"
         '
+        'gbIncidencia
+        '
+        Me.gbIncidencia.Controls.Add(Me.chkIncidencia01)
+        Me.gbIncidencia.Controls.Add(Me.chkIncidencia02)
+        Me.gbIncidencia.Controls.Add(Me.chkIncidencia03)
+        Me.gbIncidencia.Controls.Add(Me.chkIncidencia05)
+        Me.gbIncidencia.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.gbIncidencia.Location = New System.Drawing.Point(20, 556)
+        Me.gbIncidencia.Name = "gbIncidencia"
+        Me.gbIncidencia.Size = New System.Drawing.Size(490, 50)
+        Me.gbIncidencia.TabIndex = 21
+        Me.gbIncidencia.TabStop = False
+        Me.gbIncidencia.Text = "Incide em"
+        '
+        'chkIncidencia01
+        '
+        Me.chkIncidencia01.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkIncidencia01.AutoSize = True
+        Me.chkIncidencia01.Location = New System.Drawing.Point(10, 22)
+        Me.chkIncidencia01.Name = "chkIncidencia01"
+        Me.chkIncidencia01.Size = New System.Drawing.Size(100, 17)
+        Me.chkIncidencia01.TabIndex = 0
+        Me.chkIncidencia01.Text = "INSS"
+        '
+        'chkIncidencia02
+        '
+        Me.chkIncidencia02.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkIncidencia02.AutoSize = True
+        Me.chkIncidencia02.Location = New System.Drawing.Point(130, 22)
+        Me.chkIncidencia02.Name = "chkIncidencia02"
+        Me.chkIncidencia02.Size = New System.Drawing.Size(100, 17)
+        Me.chkIncidencia02.TabIndex = 1
+        Me.chkIncidencia02.Text = "IRRF"
+        '
+        'chkIncidencia03
+        '
+        Me.chkIncidencia03.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkIncidencia03.AutoSize = True
+        Me.chkIncidencia03.Location = New System.Drawing.Point(250, 22)
+        Me.chkIncidencia03.Name = "chkIncidencia03"
+        Me.chkIncidencia03.Size = New System.Drawing.Size(100, 17)
+        Me.chkIncidencia03.TabIndex = 2
+        Me.chkIncidencia03.Text = "FGTS"
+        '
+        'chkIncidencia05
+        '
+        Me.chkIncidencia05.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkIncidencia05.AutoSize = True
+        Me.chkIncidencia05.Location = New System.Drawing.Point(370, 22)
+        Me.chkIncidencia05.Name = "chkIncidencia05"
+        Me.chkIncidencia05.Size = New System.Drawing.Size(100, 17)
+        Me.chkIncidencia05.TabIndex = 3
+        Me.chkIncidencia05.Text = "PIS"
+        '
         'gbContas
         '
         Me.gbContas.Controls.Add(Me.chkDebito)
@@ -835,6 +895,7 @@ Partial Class FrmVerba
         Me.Controls.Add(Me.gb13)
         Me.Controls.Add(Me.gb13a)
         Me.Controls.Add(Me.gbOutros)
+        Me.Controls.Add(Me.gbIncidencia)
         Me.Controls.Add(Me.gbContas)
         Me.Controls.Add(Me.ListVerbasBase)
         Me.Controls.Add(Me.cmdVerbasBase)
@@ -867,6 +928,8 @@ Partial Class FrmVerba
         Me.gb13a.PerformLayout()
         Me.gbOutros.ResumeLayout(False)
         Me.gbOutros.PerformLayout()
+        Me.gbIncidencia.ResumeLayout(False)
+        Me.gbIncidencia.PerformLayout()
         Me.gbContas.ResumeLayout(False)
         Me.gbContas.PerformLayout()
         Me.ResumeLayout(False)
@@ -929,6 +992,11 @@ Partial Class FrmVerba
     Friend WithEvents chkOutras16 As System.Windows.Forms.CheckBox
     Friend WithEvents chkOutras17 As System.Windows.Forms.CheckBox
     Friend WithEvents chkOutras18 As System.Windows.Forms.CheckBox
+    Friend WithEvents gbIncidencia As System.Windows.Forms.GroupBox
+    Friend WithEvents chkIncidencia01 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkIncidencia02 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkIncidencia03 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkIncidencia05 As System.Windows.Forms.CheckBox
     Friend WithEvents gbContas As System.Windows.Forms.GroupBox
     Friend WithEvents chkDebito As System.Windows.Forms.CheckBox
     Friend WithEvents chkCredito As System.Windows.Forms.CheckBox

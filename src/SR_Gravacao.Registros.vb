@@ -810,8 +810,9 @@ Partial Module SR_Gravacao
 
     '----------------------------------------------------------------------------------------------
     ' Verba da tela FrmVerbax (Opcao CAD_VERBA ou CAD_VERBA_INFO), depois de Teste_Erro_FrmVerba:
-    ' inclui a verba nova ou altera a gravada.  As posições da receita, do indicadort e a
-    ' incidência que a tela não mostra ficam como estavam gravadas.
+    ' inclui a verba nova ou altera a gravada.  As posições da receita, do indicadort e da
+    ' incidência (a tela tem a 1 INSS, 2 IRRF, 3 FGTS e 5 PIS) que a tela não mostra ficam como
+    ' estavam gravadas.
     '----------------------------------------------------------------------------------------------
     Public Sub Gravacao_TabVERBA()
         ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_TabVERBA"
@@ -828,12 +829,15 @@ Partial Module SR_Gravacao
         If Not wNova Then
             wReceita = Mid(RTrim(Preenche_Campo(xRow_Verba, "receita")) & wReceita, 1, 10)
             wIndicador = Mid(RTrim(Preenche_Campo(xRow_Verba, "indicadort")) & wIndicador, 1, 19)
-            wIncidencia = RTrim(Preenche_Campo(xRow_Verba, "incidencia"))
+            wIncidencia = RTrim(Preenche_Campo(xRow_Verba, "incidencia")) & Mid(wIncidencia, Len(RTrim(Preenche_Campo(xRow_Verba, "incidencia"))) + 1)
         End If
         With FrmVerbax
             Mid(wReceita, 1, 1) = IIf(.chkReceita01.Checked, "S", "N")
             Mid(wReceita, 7, 1) = IIf(.chkReceita07.Checked, "S", "N")
             Mid(wReceita, 8, 1) = IIf(.chkReceita08.Checked, "S", "N")
+            For Each z9 As Integer In {1, 2, 3, 5}
+                Mid(wIncidencia, z9, 1) = IIf(CType(.gbIncidencia.Controls("chkIncidencia" & Format(z9, "00")), CheckBox).Checked, "S", "N")
+            Next
             For z9 As Integer = 2 To 18
                 Mid(wIndicador, z9, 1) = IIf(CType(.gbOutros.Controls("chkOutras" & Format(z9, "00")), CheckBox).Checked, "S", "N")
             Next

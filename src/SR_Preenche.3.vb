@@ -161,7 +161,8 @@ Partial Module SR_Preenche
             FolhaUSU_Tipo = xRow_Folha("folhatipo")
             FolhaUSU_Situacao = xRow_Folha("situacao")
             SQLTEXTO = "UPDATE tabempresas SET folhaatual = " & Str(FolhaUSU) & " ,folhatipo = '" & Replace(FolhaUSU_Tipo, "'", "''") & "' ,folhaseq = " & Str(FolhaUSU_SEQ) & " WHERE codigo = " & Str(Empresa_Codigo)
-            Gravacao_BANCODADOS(SQLTEXTO, "tabempresas", "folhafix")
+            ' 1-1-3 (FOLHA_TEMPO) changes the payroll on this computer only: tabempresas stays.
+            If Opcao <> "FOLHA_TEMPO" Then Gravacao_BANCODADOS(SQLTEXTO, "tabempresas", "folhafix")
             If FolhaUSU_Tipo = "1" Or FolhaUSU_Tipo = "A" Then
                 ' A 13th-salary payroll (type 1 or A) starts on 1 January of its year, e.g.
                 ' 2024 gives 20240101; a monthly one starts on day 01 of its month.

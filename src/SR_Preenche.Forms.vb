@@ -1300,7 +1300,7 @@ Partial Module SR_Preenche
 
     ''' <summary>
     ''' Tela da verba (FrmVerbax) com a verba lida em xRow_Verba: nomes, sinal, unidade, percentual,
-    ''' incidências (NAO, 12U, PAQ, ULT ou cálculo normal), receita (posições 1, 7 e 8), outras
+    ''' incidência no INSS, IRRF, FGTS e PIS (posições 1, 2, 3 e 5), incidências (NAO, 12U, PAQ, ULT ou cálculo normal), receita (posições 1, 7 e 8), outras
     ''' informações (indicadort, posições 2 a 18), as verbas da base (códigos de 4 dígitos) e o
     ''' código eSocial.
     ''' </summary>
@@ -1321,6 +1321,10 @@ Partial Module SR_Preenche
             .chkReceita01.Checked = (Mid(wMarca, 1, 1) = "S")
             .chkReceita07.Checked = (Mid(wMarca, 7, 1) = "S")
             .chkReceita08.Checked = (Mid(wMarca, 8, 1) = "S")
+            wMarca = Preenche_Campo(xRow_Verba, "incidencia")
+            For Each z9 As Integer In {1, 2, 3, 5}
+                CType(.gbIncidencia.Controls("chkIncidencia" & Format(z9, "00")), CheckBox).Checked = (Mid(wMarca, z9, 1) = "S")
+            Next
             Preenche_FrmVerba_Incidencia(Preenche_Campo(xRow_Verba, "ferias"), .chkIncFerias_NAO, .chkIncFerias_12u, .chkIncFerias_PA, .chkIncFerias_ULTIMO, .chkIncFerias_CALCULO_NORMAL)
             Preenche_FrmVerba_Incidencia(Preenche_Campo(xRow_Verba, "rescisao"), .chkIncRescisao_NAO, .chkIncRescisao_12u, Nothing, .chkIncRescisao_ULTIMO, .chkIncRescisao_CALCULO_NORMAL)
             Preenche_FrmVerba_Incidencia(Preenche_Campo(xRow_Verba, "13sal"), .chkInc13_NAO, .chkInc13_12u, Nothing, .chkInc13_ULTIMO, .chkInc13_CALCULO_NORMAL)
