@@ -48,6 +48,7 @@ Partial Class FrmEmp
         Me.Menu_Empresas_ESocial = New System.Windows.Forms.MenuItem()
         Me.Menu_Empresas_Responsavel = New System.Windows.Forms.MenuItem()
         Me.Menu_Empresas_INSS = New System.Windows.Forms.MenuItem()
+        Me.Menu_Empresas_INFO = New System.Windows.Forms.MenuItem()
         Me.gbInclusao.SuspendLayout()
         Me.GB_DadosIniciais.SuspendLayout()
         Me.GB_Endereco.SuspendLayout()
@@ -251,7 +252,7 @@ Partial Class FrmEmp
         '
         'MainMenu1
         '
-        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.Menu_Empresas_DadosIniciais, Me.Menu_Empresas_Endereco, Me.Menu_Empresas_ESocial, Me.Menu_Empresas_Responsavel, Me.Menu_Empresas_INSS})
+        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.Menu_Empresas_DadosIniciais, Me.Menu_Empresas_Endereco, Me.Menu_Empresas_ESocial, Me.Menu_Empresas_Responsavel, Me.Menu_Empresas_INSS, Me.Menu_Empresas_INFO})
         '
         'Menu_Empresas_DadosIniciais
         '
@@ -277,6 +278,11 @@ Partial Class FrmEmp
         '
         Me.Menu_Empresas_INSS.Index = 4
         Me.Menu_Empresas_INSS.Text = "5- INSS"
+        '
+        'Menu_Empresas_INFO
+        '
+        Me.Menu_Empresas_INFO.Index = 5
+        Me.Menu_Empresas_INFO.Text = "6- Informações para Cálculo"
         '
         'FrmEmp
         '
@@ -340,4 +346,5 @@ Partial Class FrmEmp
     Friend WithEvents Menu_Empresas_ESocial As System.Windows.Forms.MenuItem
     Friend WithEvents Menu_Empresas_Responsavel As System.Windows.Forms.MenuItem
     Friend WithEvents Menu_Empresas_INSS As System.Windows.Forms.MenuItem
+    Friend WithEvents Menu_Empresas_INFO As System.Windows.Forms.MenuItem
 End Class

@@ -43,6 +43,12 @@ Public Class FrmEmp
         FrmEmpINSS2x.Focus()
     End Sub
 
+    Private Sub Menu_Empresas_INFO_Click(sender As Object, e As EventArgs) Handles Menu_Empresas_INFO.Click
+        FrmEmpx.Enabled = False
+        FrmEmpINFOx.Show()
+        FrmEmpINFOx.Focus()
+    End Sub
+
     Private Sub cmdGravar_Click(sender As Object, e As EventArgs) Handles cmdGravar.Click
         ' Both part checks must pass before the company is written.
         Teste_Erro_FrmEmpDadosIniciais(999)

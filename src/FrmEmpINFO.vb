@@ -1,6 +1,7 @@
 ''' <summary>
 ''' Informações da empresa para o cálculo (arredondamentos e percentuais), lidas pela gravação
-''' da empresa (SR_Gravacao.22). Enter passa ao campo seguinte.
+''' da empresa (SR_Gravacao.22); aberta do menu 6 da tela da empresa (FrmEmp), Voltar volta a
+''' ela. Enter passa ao campo seguinte.
 ''' </summary>
 Public Class FrmEmpINFO
 
@@ -25,6 +26,10 @@ Public Class FrmEmpINFO
         wwTimer1x = ""
         Timer1x = 0
         Me.Hide()
+        FrmEmpx.Enabled = True
+        FrmEmpx.cmdGravar.Visible = True
+        FrmEmpx.Show()
+        FrmEmpx.Focus()
     End Sub
 
 End Class

@@ -765,6 +765,21 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        If wPasso = "PLANO-VALOR-UNICO" Then
+            ' 1-7-S > 7-1: the health plan chosen (xRow_TABTAB), whose single discount value
+            ' FrmTexto's step of the same name records (tabreg 32).
+            Call ACCESS_DATASET("SELECT * FROM tabtab WHERE acesso = ?", "tabtab", "folhafix", Val(Mid(wItens(0), 1, 6)))
+            xRow_TABTAB = xTabTab.Rows(0)
+            FrmListx.Hide()
+            mParaForm(1) = "*" : mParaForm(2) = "*" : mParaForm(3) = "*" : mParaForm(4) = "*"
+            mParaForm(11) = "Valor Único do Desconto: " & RTrim(Mid(wItens(0), 1, 60))
+            mParaForm(101) = "Valor do Desconto"
+            mParaForm(103) = 12
+            mParaForm(20) = "VALOR"
+            Call Configura_FrmTexto(0)
+            GoTo SAI_Rotina
+        End If
+
         If (wPasso = "CC_MENSAGENS" Or wPasso = "LT_MENSAGENS" Or wPasso = "FRM400_SALARIOS_GRUPO_ADMITIDOS_ANO") And Opcao = "CAD_MENSAGENS_INCLUIR" Then
             ' The lines of a payslip message (1-7-9-1): the cost centres (ELcc, mselCC) and
             ' workplaces (ELselLT, mselLT) Gravacao_Mensagem_Contracheque writes it for, and when it

@@ -36,6 +36,9 @@ Partial Class FrmSind
         Me.gb3 = New System.Windows.Forms.GroupBox()
         Me.lblSind2 = New System.Windows.Forms.Label()
         Me.txtSind2 = New System.Windows.Forms.TextBox()
+        Me.gb4 = New System.Windows.Forms.GroupBox()
+        Me.lblSind3 = New System.Windows.Forms.Label()
+        Me.txtSind3 = New System.Windows.Forms.TextBox()
         Me.cmdEndereco = New System.Windows.Forms.Button()
         Me.gbBarra = New System.Windows.Forms.GroupBox()
         Me.cmdGravar = New System.Windows.Forms.Button()
@@ -50,6 +53,7 @@ Partial Class FrmSind
         Me.gb1.SuspendLayout()
         Me.gb2.SuspendLayout()
         Me.gb3.SuspendLayout()
+        Me.gb4.SuspendLayout()
         Me.gbBarra.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -78,6 +82,7 @@ Partial Class FrmSind
         Me.gbForm.Controls.Add(Me.gb1)
         Me.gbForm.Controls.Add(Me.gb2)
         Me.gbForm.Controls.Add(Me.gb3)
+        Me.gbForm.Controls.Add(Me.gb4)
         Me.gbForm.Controls.Add(Me.cmdEndereco)
         Me.gbForm.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.gbForm.Location = New System.Drawing.Point(340, 12)
@@ -181,6 +186,34 @@ Partial Class FrmSind
         Me.txtSind2.Size = New System.Drawing.Size(200, 21)
         Me.txtSind2.TabIndex = 1
         '
+        'gb4
+        '
+        Me.gb4.Controls.Add(Me.lblSind3)
+        Me.gb4.Controls.Add(Me.txtSind3)
+        Me.gb4.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.gb4.Location = New System.Drawing.Point(10, 300)
+        Me.gb4.Name = "gb4"
+        Me.gb4.Size = New System.Drawing.Size(620, 60)
+        Me.gb4.TabIndex = 5
+        Me.gb4.TabStop = False
+        '
+        'lblSind3
+        '
+        Me.lblSind3.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblSind3.Location = New System.Drawing.Point(10, 26)
+        Me.lblSind3.Name = "lblSind3"
+        Me.lblSind3.Size = New System.Drawing.Size(150, 18)
+        Me.lblSind3.TabIndex = 0
+        Me.lblSind3.Text = "% Adiantamento"
+        '
+        'txtSind3
+        '
+        Me.txtSind3.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtSind3.Location = New System.Drawing.Point(170, 24)
+        Me.txtSind3.Name = "txtSind3"
+        Me.txtSind3.Size = New System.Drawing.Size(80, 21)
+        Me.txtSind3.TabIndex = 1
+        '
         'cmdEndereco
         '
         Me.cmdEndereco.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -275,6 +308,8 @@ Partial Class FrmSind
         Me.gb2.PerformLayout()
         Me.gb3.ResumeLayout(False)
         Me.gb3.PerformLayout()
+        Me.gb4.ResumeLayout(False)
+        Me.gb4.PerformLayout()
         Me.gbBarra.ResumeLayout(False)
         Me.gbBarra.PerformLayout()
         Me.ResumeLayout(False)
@@ -294,6 +329,9 @@ Partial Class FrmSind
     Friend WithEvents gb3 As System.Windows.Forms.GroupBox
     Friend WithEvents lblSind2 As System.Windows.Forms.Label
     Friend WithEvents txtSind2 As System.Windows.Forms.TextBox
+    Friend WithEvents gb4 As System.Windows.Forms.GroupBox
+    Friend WithEvents lblSind3 As System.Windows.Forms.Label
+    Friend WithEvents txtSind3 As System.Windows.Forms.TextBox
     Friend WithEvents cmdEndereco As System.Windows.Forms.Button
     Friend WithEvents gbBarra As System.Windows.Forms.GroupBox
     Friend WithEvents cmdGravar As System.Windows.Forms.Button

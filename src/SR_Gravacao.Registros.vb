@@ -914,7 +914,8 @@ Partial Module SR_Gravacao
 
     '----------------------------------------------------------------------------------------------
     ' Sindicato (FrmSindX; Opcao CAD_SIND_INC, ou CAD_SIND_ALT de Acesso_TabSIND): código, nome,
-    ' CNPJ (dígitos), empresa (0 = de todas) e o endereço da tela de endereço.
+    ' CNPJ (dígitos), empresa (0 = de todas), o endereço da tela de endereço e o percentual do
+    ' adiantamento (peradianta, os dígitos: acima de 99 com 2 decimais).
     '----------------------------------------------------------------------------------------------
     Public Sub Gravacao_TabSIND()
         ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_TabSIND"
@@ -923,11 +924,13 @@ Partial Module SR_Gravacao
         Dim wValores As New List(Of Object) From {RTrim(FrmSindX.txtSind0.Text), RTrim(FrmSindX.TxtSind1.Text), CampoNumero,
             IIf(FrmSindX.ChkEmpresa.Checked, Val(Empresa_Codigo), 0), RTrim(FrmEnderecox.txtEndereco.Text), RTrim(FrmEnderecox.txtNumero.Text),
             RTrim(FrmEnderecox.txtComplemento.Text), Val(Mid(FrmEnderecox.lblBairro1.Text, 1, 6)), Val(Mid(FrmEnderecox.lblCidade1.Text, 1, 6))}
+        Texto_NumeroTotal(FrmSindX.txtSind3.Text)
+        wValores.Add(Val(CampoNumero))
         If Opcao = "CAD_SIND_INC" Then
-            SQLTEXTO = "INSERT INTO tabsind (codigo, nome, cnpj, empresa, endereco, numero, complemento, bairro, cidade, situacao) VALUES (?,?,?,?,?,?,?,?,?,'A')"
+            SQLTEXTO = "INSERT INTO tabsind (codigo, nome, cnpj, empresa, endereco, numero, complemento, bairro, cidade, peradianta, situacao) VALUES (?,?,?,?,?,?,?,?,?,?,'A')"
             w1s = "Inclusão do Sindicato: "
         Else
-            SQLTEXTO = "UPDATE tabsind SET codigo = ?, nome = ?, cnpj = ?, empresa = ?, endereco = ?, numero = ?, complemento = ?, bairro = ?, cidade = ? WHERE acesso = ?"
+            SQLTEXTO = "UPDATE tabsind SET codigo = ?, nome = ?, cnpj = ?, empresa = ?, endereco = ?, numero = ?, complemento = ?, bairro = ?, cidade = ?, peradianta = ? WHERE acesso = ?"
             wValores.Add(Acesso_TabSIND)
             w1s = "Alteração do Sindicato: "
         End If

@@ -1390,6 +1390,7 @@ Partial Module SR_Preenche
             FrmSindX.txtSind0.Text = RTrim(Preenche_Campo(xRow_SIND, "codigo"))
             FrmSindX.TxtSind1.Text = RTrim(Preenche_Campo(xRow_SIND, "nome"))
             FrmSindX.txtSind2.Text = RTrim(Preenche_Campo(xRow_SIND, "cnpj"))
+            FrmSindX.txtSind3.Text = IIf(Val(Preenche_Campo(xRow_SIND, "peradianta")) = 0, "", Preenche_Campo(xRow_SIND, "peradianta"))
             FrmSindX.ChkEmpresa.Checked = (Val(Preenche_Campo(xRow_SIND, "empresa")) > 0)
             Call Limpa_FrmEndereco()
             FrmEnderecox.txtEndereco.Text = RTrim(Preenche_Campo(xRow_SIND, "endereco"))

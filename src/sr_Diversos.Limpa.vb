@@ -509,6 +509,7 @@ Partial Module sr_Diversos
         FrmSindX.txtSind0.Text = ""
         FrmSindX.TxtSind1.Text = ""
         FrmSindX.txtSind2.Text = ""
+        FrmSindX.txtSind3.Text = ""
         FrmSindX.ChkEmpresa.Checked = False
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
