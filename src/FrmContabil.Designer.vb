@@ -29,6 +29,7 @@ Partial Class FrmContabil
         Me.Menu_ContaContabil_DES = New System.Windows.Forms.ToolStripMenuItem
         Me.Menu_ContaContabil_REA = New System.Windows.Forms.ToolStripMenuItem
         Me.Menu_ContaContabil_LISTA = New System.Windows.Forms.ToolStripMenuItem
+        Me.Menu_ContaContabil_VERBAS = New System.Windows.Forms.ToolStripMenuItem
         Me.cmdMostrar = New System.Windows.Forms.Button
         Me.lblListaContas = New System.Windows.Forms.Label
         Me.ListContas = New System.Windows.Forms.ListBox
@@ -65,7 +66,7 @@ Partial Class FrmContabil
         '
         'MainMenu1
         '
-        Me.MainMenu1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_ContaContabil_INC, Me.Menu_ContaContabil_ALT, Me.Menu_ContaContabil_DES, Me.Menu_ContaContabil_REA, Me.Menu_ContaContabil_LISTA})
+        Me.MainMenu1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_ContaContabil_INC, Me.Menu_ContaContabil_ALT, Me.Menu_ContaContabil_DES, Me.Menu_ContaContabil_REA, Me.Menu_ContaContabil_LISTA, Me.Menu_ContaContabil_VERBAS})
         Me.MainMenu1.Location = New System.Drawing.Point(0, 0)
         Me.MainMenu1.Name = "MainMenu1"
         Me.MainMenu1.Padding = New System.Windows.Forms.Padding(7, 2, 0, 2)
@@ -102,6 +103,12 @@ Partial Class FrmContabil
         Me.Menu_ContaContabil_LISTA.Name = "Menu_ContaContabil_LISTA"
         Me.Menu_ContaContabil_LISTA.Size = New System.Drawing.Size(81, 20)
         Me.Menu_ContaContabil_LISTA.Text = "5- Listagem"
+        '
+        'Menu_ContaContabil_VERBAS
+        '
+        Me.Menu_ContaContabil_VERBAS.Name = "Menu_ContaContabil_VERBAS"
+        Me.Menu_ContaContabil_VERBAS.Size = New System.Drawing.Size(120, 20)
+        Me.Menu_ContaContabil_VERBAS.Text = "6- Contas das Verbas"
         '
         'cmdMostrar
         '
@@ -465,6 +472,7 @@ Partial Class FrmContabil
     Friend WithEvents Menu_ContaContabil_DES As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Menu_ContaContabil_REA As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Menu_ContaContabil_LISTA As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu_ContaContabil_VERBAS As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents cmdMostrar As System.Windows.Forms.Button
     Friend WithEvents lblListaContas As System.Windows.Forms.Label
     Friend WithEvents ListContas As System.Windows.Forms.ListBox

@@ -328,6 +328,17 @@ Public Class FrmContabil
         FrmPRINTx.Focus()
 
     End Sub
+    ''' <summary>
+    ''' 1-7-I-6: the accounts of the verbas (tabtab 300) that the accounting export reads, in
+    ''' FrmContabil2 (its verbas chosen in FrmVerba0).
+    ''' </summary>
+    Private Sub Menu_ContaContabil_VERBAS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_ContaContabil_VERBAS.Click
+        Timer3x = 1
+        wwTimer3x = "1-7-I-6"
+        Dim wContabil2 As New FrmContabil2
+        wContabil2.Show()
+        wContabil2.Focus()
+    End Sub
     Private Sub chkFilial_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkFilial.CheckedChanged
         If chkFilial.Checked = False Then
             ' Resetting the text restores the "0000-00" marker that the save step reads as all

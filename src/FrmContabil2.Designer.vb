@@ -48,6 +48,8 @@ Partial Class FrmContabil2
         Me.lblVerba1 = New System.Windows.Forms.Label()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
         Me.Menu_Conta2_Inclusao = New System.Windows.Forms.ToolStripMenuItem()
+        Me.cmdGravar = New System.Windows.Forms.Button()
+        Me.cmdVoltar = New System.Windows.Forms.Button()
         Me.gbEmpresas.SuspendLayout()
         Me.gbContas.SuspendLayout()
         Me.gbTipoFolha.SuspendLayout()
@@ -338,6 +340,26 @@ Partial Class FrmContabil2
         Me.Menu_Conta2_Inclusao.Size = New System.Drawing.Size(77, 20)
         Me.Menu_Conta2_Inclusao.Text = "1- Inclusão"
         '
+        'cmdGravar
+        '
+        Me.cmdGravar.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdGravar.Location = New System.Drawing.Point(760, 450)
+        Me.cmdGravar.Name = "cmdGravar"
+        Me.cmdGravar.Size = New System.Drawing.Size(150, 60)
+        Me.cmdGravar.TabIndex = 46
+        Me.cmdGravar.Text = "&Gravar"
+        Me.cmdGravar.UseVisualStyleBackColor = True
+        '
+        'cmdVoltar
+        '
+        Me.cmdVoltar.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdVoltar.Location = New System.Drawing.Point(916, 450)
+        Me.cmdVoltar.Name = "cmdVoltar"
+        Me.cmdVoltar.Size = New System.Drawing.Size(150, 60)
+        Me.cmdVoltar.TabIndex = 47
+        Me.cmdVoltar.Text = "&Voltar"
+        Me.cmdVoltar.UseVisualStyleBackColor = True
+        '
         'FrmContabil2
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
@@ -357,6 +379,8 @@ Partial Class FrmContabil2
         Me.Controls.Add(Me.cmdVerbas)
         Me.Controls.Add(Me.lblVerba1)
         Me.Controls.Add(Me.MenuStrip1)
+        Me.Controls.Add(Me.cmdGravar)
+        Me.Controls.Add(Me.cmdVoltar)
         Me.Location = New System.Drawing.Point(100, 0)
         Me.MainMenuStrip = Me.MenuStrip1
         Me.Name = "FrmContabil2"
@@ -400,4 +424,6 @@ Partial Class FrmContabil2
     Friend WithEvents lblVerba1 As System.Windows.Forms.Label
     Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
     Friend WithEvents Menu_Conta2_Inclusao As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmdGravar As System.Windows.Forms.Button
+    Friend WithEvents cmdVoltar As System.Windows.Forms.Button
 End Class

@@ -5,8 +5,36 @@ Public Class FrmContabil2
     End Sub
 
     Private Sub Menu_Conta2_Inclusao_Click(sender As Object, e As EventArgs) Handles Menu_Conta2_Inclusao.Click
-        ' cmdVerbas starts hidden; the Inclusão menu reveals it.
+        ' cmdVerbas starts hidden; the Inclusão menu reveals it, with the list of the verbas chosen.
         cmdVerbas.Visible = True
+        lblVerba1.Visible = True
+        ListVerbas.Visible = True
+    End Sub
+
+    ''' <summary>
+    ''' Each verba of the list gets the account typed, in tabtab 300 as the accounting export (7-I)
+    ''' reads it: codigo the verba and D (a provento) or C (a desconto), nome the account.
+    ''' </summary>
+    Private Sub cmdGravar_Click(sender As Object, e As EventArgs) Handles cmdGravar.Click
+        If Trim(txtConta.Text) = "" Or ListVerbas.Items.Count = 0 Then
+            MSGBOX_ROTINA("2200", "Conta Contabil e Verba(s)")
+            Exit Sub
+        End If
+        For Each wItem As ListViewItem In ListVerbas.Items
+            Leitura_TABVERBA_1VERBA(Val(Mid(wItem.Text, 1, 4)))
+            w1s = Mid(wItem.Text, 1, 4) & IIf(xRow_Verba("sinal") = "-", "C", "D")
+            Gravacao_BANCODADOS("DELETE FROM tabtab WHERE tabela = 300 AND codigo = ?", "tabtab", "folhafix", w1s)
+            Gravacao_BANCODADOS("INSERT INTO tabtab (situacao, tabela, codigo, nome) VALUES ('A', 300, ?, ?)", "tabtab", "folhafix", w1s, Trim(txtConta.Text))
+            Gravacao_LOG(wwTimer3x, 0, "Conta Contábil da Verba " & w1s & ": " & Trim(txtConta.Text))
+        Next
+        ListVerbas.Items.Clear()
+        txtConta.Text = ""
+    End Sub
+
+    Private Sub cmdVoltar_Click(sender As Object, e As EventArgs) Handles cmdVoltar.Click
+        Me.Close()
+        FrmContabilx.Show()
+        FrmContabilx.Focus()
     End Sub
 
     Private Sub cmdVerbas_Click(sender As Object, e As EventArgs) Handles cmdVerbas.Click
