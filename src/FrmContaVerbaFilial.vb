@@ -16,6 +16,7 @@ Public Class FrmContaVerbaFilial
         mParaForm(3) = "*"
         mParaForm(4) = "*"
         mParaForm(20) = "CONTACONTABIL"
+        mParaForm(41) = "LISTSELE"
         mParaForm(80) = "*"
         mParaForm(82) = "2"
         mParaForm(83) = "2"

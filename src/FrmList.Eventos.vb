@@ -765,6 +765,21 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        If wPasso = "CONTACONTABIL_VERBA_FILIAL" Then
+            ' The account chosen (tabreg 104) for the verba of FrmContaVerbaFilial joins FrmVerba's
+            ' accounts: D or C as ticked there and the account (columns 1-24), its share (25-30).
+            nTabREG = 0
+            Call ACCESS_DATASET("SELECT * FROM tabreg WHERE acesso = ?", "tabreg", "FOLHAnnn", Lista_Chave(wItens(0)))
+            FrmVerbax.ListContas.Items.Add(Mid(IIf(FrmVerbax.chkCredito.Checked, "C", "D") & " " & RTrim(xTabREG.Rows(0)("campotxt24")) & Space(24), 1, 24) & "100,00")
+            ELop -= 1
+            FrmListx.Hide()
+            FrmContaVerbaFilialx.Visible = False
+            FrmVerbax.Enabled = True
+            FrmVerbax.Show()
+            FrmVerbax.Focus()
+            GoTo SAI_Rotina
+        End If
+
         If wPasso = "PLANO-VALOR-UNICO" Then
             ' 1-7-S > 7-1: the health plan chosen (xRow_TABTAB), whose single discount value
             ' FrmTexto's step of the same name records (tabreg 32).

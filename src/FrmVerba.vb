@@ -81,6 +81,18 @@ Public Class FrmVerba
         FrmListx.Focus()
     End Sub
 
+    ''' <summary>
+    ''' The verba's accounts for the accounting export (7-I): a double click on the list opens
+    ''' FrmContaVerbaFilial, whose account chosen comes back to the list as Débito or Crédito
+    ''' (as ticked); Gravar writes them in tabtab 300.
+    ''' </summary>
+    Private Sub ListContas_DoubleClick(sender As Object, e As EventArgs) Handles ListContas.DoubleClick
+        FrmContaVerbaFilialx.lblVerba2.Text = lblVerba_Numero2.Text & " - " & RTrim(txtVerba_NomeC.Text)
+        FrmVerbax.Enabled = False
+        FrmContaVerbaFilialx.Show()
+        FrmContaVerbaFilialx.Focus()
+    End Sub
+
     Private Sub cmdDesativa_Click(sender As Object, e As EventArgs) Handles cmdDesativa.Click
         ' Deactivation and reactivation only change situacao ('D' or 'A') of the chosen verba.
         If Val(lblVerba_Numero2.Text) = 0 Then Exit Sub

@@ -866,6 +866,14 @@ Partial Module SR_Gravacao
             End If
             Gravacao_BANCODADOS(SQLTEXTO, "tabverba", "folhafix", wValores)
             If ERRO <> "E" Then Gravacao_LOG(wwTimer3x, 0, w1s & .lblVerba_Numero2.Text & " - " & RTrim(.txtVerba_NomeC.Text))
+            ' Its accounts for the accounting export (7-I) in tabtab 300, as the export reads them:
+            ' codigo the verba and D or C, nome the account.
+            If ERRO <> "E" Then
+                Gravacao_BANCODADOS("DELETE FROM tabtab WHERE tabela = 300 AND codigo LIKE ?", "tabtab", "folhafix", Mid(.lblVerba_Numero2.Text, 1, 4) & "_")
+                For Each wConta As String In .ListContas.Items
+                    Gravacao_BANCODADOS("INSERT INTO tabtab (situacao, tabela, codigo, nome) VALUES ('A', 300, ?, ?)", "tabtab", "folhafix", Mid(.lblVerba_Numero2.Text, 1, 4) & Mid(wConta, 1, 1), Trim(Mid(wConta, 3, 22)))
+                Next
+            End If
         End With
 
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0

@@ -1339,6 +1339,14 @@ Partial Module SR_Preenche
                 If Val(Mid(wMarca, z9, 4)) > 0 Then .ListVerbasBase.Items.Add(Mid(wMarca, z9, 4) & " - " & RTrim(Mid(mVerbas(Val(Mid(wMarca, z9, 4))), 5, 40)))
             Next
             .lblEsocial.Text = RTrim(Preenche_Campo(xRow_Verba, "esocial_tab03"))
+            ' Its accounts for the accounting export (tabtab 300: codigo the verba and D or C).
+            .ListContas.Items.Clear()
+            Call ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = 300 AND codigo LIKE ? ORDER BY codigo", "tabtab", "folhafix", Mid(.lblVerba_Numero2.Text, 1, 4) & "_")
+            For Each wConta As DataRow In xTabTab.Rows
+                .ListContas.Items.Add(Mid(Mid(wConta("codigo"), 5, 1) & " " & RTrim(wConta("nome")) & Space(24), 1, 24) & "100,00")
+                .chkDebito.Checked = (Mid(wConta("codigo"), 5, 1) = "D")
+                .chkCredito.Checked = (Mid(wConta("codigo"), 5, 1) = "C")
+            Next
         End With
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0

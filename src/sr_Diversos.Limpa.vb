@@ -554,6 +554,7 @@ Partial Module sr_Diversos
         FrmVerbax.txtPercentual.Text = ""
         FrmVerbax.lblEsocial.Text = ""
         FrmVerbax.ListVerbasBase.Items.Clear()
+        FrmVerbax.ListContas.Items.Clear()
         ' Todas as marcações da verba (sinal, unidade, incidências, receitas, contas) desmarcadas.
         For Each wGrupo As System.Windows.Forms.Control In FrmVerbax.Controls
             Limpa_Verba_Marcas(wGrupo)

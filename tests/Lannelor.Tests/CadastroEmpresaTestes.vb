@@ -211,4 +211,37 @@ Public Class CadastroEmpresaTestes
         Assert.Contains("000000000500000", wLinhas(0))
         Assert.Contains("2.1.05", wLinhas(1))
     End Sub
+
+    ' 1-6-1 > Contas Contábeis: a double click on the verba's accounts opens FrmContaVerbaFilial,
+    ' whose account chosen (1-7-I's, tabreg 104) comes back as Crédito; Gravar writes it in
+    ' tabtab 300 as 7-I reads it, and the verba opened again shows it.
+    <Fact>
+    Public Sub Conta_da_verba_pela_tela_da_verba_1_6_1()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, campotxt24, comentario) VALUES (0, 104, 1, '2.1.07', 'DESCONTOS DIVERSOS')", "tabreg", "FOLHAnnn")
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Verbas_Cadastramento)
+        Escolher_Verba("1070")
+        Dim wTela = Declara.FrmVerbax
+        wTela.txtVerba_NomeC.Text = "DESCONTO UNIFORME"
+        wTela.txtVerba_NomeR.Text = "UNIFORME"
+        wTela.chkSinal_Desconto.Checked = True
+        wTela.chkUnidade_Valor.Checked = True
+        For Each wMarca In {wTela.chkIncFerias_NAO, wTela.chkIncRescisao_NAO, wTela.chkInc13_NAO, wTela.chkInc13a_NAO}
+            wMarca.Checked = True
+        Next
+        wTela.lblEsocial.Text = "9299 - OUTROS DESCONTOS"
+        wTela.chkCredito.Checked = True
+        GetType(FrmVerba).GetMethod("ListContas_DoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wTela, {wTela.ListContas, EventArgs.Empty})
+        Assert.True(Declara.FrmContaVerbaFilialx.Visible And Not wTela.Enabled)
+        Declara.FrmContaVerbaFilialx.cmdSelecao.PerformClick()
+        Marcar_e_Confirmar("2.1.07")
+        Assert.True(wTela.Enabled And Not Declara.FrmContaVerbaFilialx.Visible)
+        Assert.Equal({"C 2.1.07"}, wTela.ListContas.Items.Cast(Of String).Select(Function(c) RTrim(Mid(c, 1, 24))).ToArray())
+        Using Responder("OK", "OK", "OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Equal("1070C=2.1.07", String.Join("|", Ler("SELECT * FROM tabtab WHERE tabela = 300", "folhafix").Select(Function(r) r("codigo") & "=" & r("nome"))))
+        Escolher_Verba("1070")
+        Assert.Equal(1, wTela.ListContas.Items.Count)
+        Assert.True(wTela.chkCredito.Checked)
+    End Sub
 End Class
