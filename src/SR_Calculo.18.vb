@@ -154,6 +154,18 @@ Partial Module SR_Calculo
             End If
         End If
 
+        ' The plans' values in force in this payroll (tabreg 32 of registro 0, from 1-7-S-7: the
+        ' value in ref1, the age limit in ref2, 999 for all ages), in mPlanos for the loop below.
+        nTabREG = 0
+        Call ACCESS_DATASET("SELECT * FROM tabreg WHERE registro = 0 AND op1 = 32 AND data1i <= ? AND (data1f = '0' OR data1f > ?) ORDER BY op2, ref2", "tabreg", "FOLHAnnn", FolhaUSU_DataI, FolhaUSU_DataF)
+        ELPlanos = 0
+        For Each wValor As DataRow In xTabREG.Rows
+            ELPlanos += 1
+            Call ZeroAntes(wValor("op2"), 6) : mPlanos(ELPlanos) = CampoZero
+            Call ZeroAntes(wValor("ref1"), 14) : mPlanos(ELPlanos) = mPlanos(ELPlanos) & CampoZero
+            Call ZeroAntes(wValor("ref2"), 3) : mPlanos(ELPlanos) = mPlanos(ELPlanos) & CampoZero
+        Next
+
         nTabREG = 0
         Leitura_TabREG(Acesso_TabCAD, w, 0, "0", "0", "0", "0", "0", "0", "0", "0", "", "registro, data1i DESC, acesso DESC, ref2")
         If xTabREG.Rows.Count = 0 Then

@@ -158,7 +158,8 @@ Public Class CadastroEmpresaTestes
     End Sub
 
     ' 1-7-S > 7- Valores Desconto > 1- Valor Único: the plan chosen in the list opens the value
-    ' box; R$ 150,00 is written as its value for every age (tabreg 32, registro 0, ref2 999).
+    ' box; R$ 150,00 is written as its value for every age (tabreg 32, registro 0, ref2 999),
+    ' which the calculation discounts from an employee in the plan and 1-3-5-5 then lists.
     <Fact>
     Public Sub Valor_unico_do_plano_de_saude_pelo_menu_1_7_S_7_1()
         Gravar("INSERT INTO tabtab (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 22, '1', 'UNIMED TOTAL', '')", "tabtab", "folhafix")
@@ -172,6 +173,23 @@ Public Class CadastroEmpresaTestes
         End Using
         Dim wValor = Linha("SELECT * FROM tabreg WHERE op1 = 32", "FOLHAnnn")
         Assert.Equal("0|" & wPlano & "|15000|999", String.Join("|", {"registro", "op2", "ref1", "ref2"}.Select(Function(c) CStr(CLng(wValor(c))))))
+
+        ' BRUNO in the plan (its discount verba 0150 at column 21 of the plan): the calculation
+        ' discounts the value, and 1-3-5-5 lists it.
+        Gravar("INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, ferias, rescisao, [13sal], [13sala], receita, indicadort, situacao, formula, verbasbase) VALUES (150, 'PLANO DE SAUDE', 'PLANO SAUDE', '-', 'V', 'NNNNN', 'NAO', 'NAO', 'NAO', 'NAO', 'NNNNNNNNNN', 'NNNNNNNNNNNNNNNNNNN', 'A', '*', '*')", "tabverba", "folhafix")
+        Gravar("UPDATE tabtab SET textomemo = '" & Space(20) & "0150' WHERE acesso = " & wPlano, "tabtab", "folhafix")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f) VALUES (2, 32, " & wPlano & ", '20240101', '0')", "tabreg", "FOLHAnnn")
+        Declara.ELselVerbas = 0
+        Using Responder("OK", "OK", "OK")
+            Call Calcular_Folha()
+        End Using
+        Assert.Equal(15000, Verbas(2, "N")(150))
+        Declara.ELselREG = 0
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Dependentes_PlanoSaude_Listagem)
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Assert.Matches("03/2024 +UNIMED TOTAL +150,00", Imprimir_em_PDF())
     End Sub
 
     ' 1-7-I > 6- Contas das Verbas: the account typed for the verbas chosen in FrmVerba0 is written
