@@ -810,8 +810,9 @@ Partial Module SR_Gravacao
 
     '----------------------------------------------------------------------------------------------
     ' Verba da tela FrmVerbax (Opcao CAD_VERBA ou CAD_VERBA_INFO), depois de Teste_Erro_FrmVerba:
-    ' inclui a verba nova ou altera a gravada.  As posições da receita, do indicadort e a
-    ' incidência que a tela não mostra ficam como estavam gravadas.
+    ' inclui a verba nova ou altera a gravada.  As posições da receita, do indicadort e da
+    ' incidência (a tela tem a 1 INSS, 2 IRRF, 3 FGTS e 5 PIS) que a tela não mostra ficam como
+    ' estavam gravadas.
     '----------------------------------------------------------------------------------------------
     Public Sub Gravacao_TabVERBA()
         ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_TabVERBA"
@@ -828,12 +829,15 @@ Partial Module SR_Gravacao
         If Not wNova Then
             wReceita = Mid(RTrim(Preenche_Campo(xRow_Verba, "receita")) & wReceita, 1, 10)
             wIndicador = Mid(RTrim(Preenche_Campo(xRow_Verba, "indicadort")) & wIndicador, 1, 19)
-            wIncidencia = RTrim(Preenche_Campo(xRow_Verba, "incidencia"))
+            wIncidencia = RTrim(Preenche_Campo(xRow_Verba, "incidencia")) & Mid(wIncidencia, Len(RTrim(Preenche_Campo(xRow_Verba, "incidencia"))) + 1)
         End If
         With FrmVerbax
             Mid(wReceita, 1, 1) = IIf(.chkReceita01.Checked, "S", "N")
             Mid(wReceita, 7, 1) = IIf(.chkReceita07.Checked, "S", "N")
             Mid(wReceita, 8, 1) = IIf(.chkReceita08.Checked, "S", "N")
+            For Each z9 As Integer In {1, 2, 3, 5}
+                Mid(wIncidencia, z9, 1) = IIf(CType(.gbIncidencia.Controls("chkIncidencia" & Format(z9, "00")), CheckBox).Checked, "S", "N")
+            Next
             For z9 As Integer = 2 To 18
                 Mid(wIndicador, z9, 1) = IIf(CType(.gbOutros.Controls("chkOutras" & Format(z9, "00")), CheckBox).Checked, "S", "N")
             Next
@@ -862,6 +866,14 @@ Partial Module SR_Gravacao
             End If
             Gravacao_BANCODADOS(SQLTEXTO, "tabverba", "folhafix", wValores)
             If ERRO <> "E" Then Gravacao_LOG(wwTimer3x, 0, w1s & .lblVerba_Numero2.Text & " - " & RTrim(.txtVerba_NomeC.Text))
+            ' Its accounts for the accounting export (7-I) in tabtab 300, as the export reads them:
+            ' codigo the verba and D or C, nome the account.
+            If ERRO <> "E" Then
+                Gravacao_BANCODADOS("DELETE FROM tabtab WHERE tabela = 300 AND codigo LIKE ?", "tabtab", "folhafix", Mid(.lblVerba_Numero2.Text, 1, 4) & "_")
+                For Each wConta As String In .ListContas.Items
+                    Gravacao_BANCODADOS("INSERT INTO tabtab (situacao, tabela, codigo, nome) VALUES ('A', 300, ?, ?)", "tabtab", "folhafix", Mid(.lblVerba_Numero2.Text, 1, 4) & Mid(wConta, 1, 1), Trim(Mid(wConta, 3, 22)))
+                Next
+            End If
         End With
 
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
@@ -910,7 +922,8 @@ Partial Module SR_Gravacao
 
     '----------------------------------------------------------------------------------------------
     ' Sindicato (FrmSindX; Opcao CAD_SIND_INC, ou CAD_SIND_ALT de Acesso_TabSIND): código, nome,
-    ' CNPJ (dígitos), empresa (0 = de todas) e o endereço da tela de endereço.
+    ' CNPJ (dígitos), empresa (0 = de todas), o endereço da tela de endereço e o percentual do
+    ' adiantamento (peradianta, os dígitos: acima de 99 com 2 decimais).
     '----------------------------------------------------------------------------------------------
     Public Sub Gravacao_TabSIND()
         ELLocal += 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_TabSIND"
@@ -919,11 +932,13 @@ Partial Module SR_Gravacao
         Dim wValores As New List(Of Object) From {RTrim(FrmSindX.txtSind0.Text), RTrim(FrmSindX.TxtSind1.Text), CampoNumero,
             IIf(FrmSindX.ChkEmpresa.Checked, Val(Empresa_Codigo), 0), RTrim(FrmEnderecox.txtEndereco.Text), RTrim(FrmEnderecox.txtNumero.Text),
             RTrim(FrmEnderecox.txtComplemento.Text), Val(Mid(FrmEnderecox.lblBairro1.Text, 1, 6)), Val(Mid(FrmEnderecox.lblCidade1.Text, 1, 6))}
+        Texto_NumeroTotal(FrmSindX.txtSind3.Text)
+        wValores.Add(Val(CampoNumero))
         If Opcao = "CAD_SIND_INC" Then
-            SQLTEXTO = "INSERT INTO tabsind (codigo, nome, cnpj, empresa, endereco, numero, complemento, bairro, cidade, situacao) VALUES (?,?,?,?,?,?,?,?,?,'A')"
+            SQLTEXTO = "INSERT INTO tabsind (codigo, nome, cnpj, empresa, endereco, numero, complemento, bairro, cidade, peradianta, situacao) VALUES (?,?,?,?,?,?,?,?,?,?,'A')"
             w1s = "Inclusão do Sindicato: "
         Else
-            SQLTEXTO = "UPDATE tabsind SET codigo = ?, nome = ?, cnpj = ?, empresa = ?, endereco = ?, numero = ?, complemento = ?, bairro = ?, cidade = ? WHERE acesso = ?"
+            SQLTEXTO = "UPDATE tabsind SET codigo = ?, nome = ?, cnpj = ?, empresa = ?, endereco = ?, numero = ?, complemento = ?, bairro = ?, cidade = ?, peradianta = ? WHERE acesso = ?"
             wValores.Add(Acesso_TabSIND)
             w1s = "Alteração do Sindicato: "
         End If

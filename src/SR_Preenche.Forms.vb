@@ -1300,7 +1300,7 @@ Partial Module SR_Preenche
 
     ''' <summary>
     ''' Tela da verba (FrmVerbax) com a verba lida em xRow_Verba: nomes, sinal, unidade, percentual,
-    ''' incidências (NAO, 12U, PAQ, ULT ou cálculo normal), receita (posições 1, 7 e 8), outras
+    ''' incidência no INSS, IRRF, FGTS e PIS (posições 1, 2, 3 e 5), incidências (NAO, 12U, PAQ, ULT ou cálculo normal), receita (posições 1, 7 e 8), outras
     ''' informações (indicadort, posições 2 a 18), as verbas da base (códigos de 4 dígitos) e o
     ''' código eSocial.
     ''' </summary>
@@ -1321,6 +1321,10 @@ Partial Module SR_Preenche
             .chkReceita01.Checked = (Mid(wMarca, 1, 1) = "S")
             .chkReceita07.Checked = (Mid(wMarca, 7, 1) = "S")
             .chkReceita08.Checked = (Mid(wMarca, 8, 1) = "S")
+            wMarca = Preenche_Campo(xRow_Verba, "incidencia")
+            For Each z9 As Integer In {1, 2, 3, 5}
+                CType(.gbIncidencia.Controls("chkIncidencia" & Format(z9, "00")), CheckBox).Checked = (Mid(wMarca, z9, 1) = "S")
+            Next
             Preenche_FrmVerba_Incidencia(Preenche_Campo(xRow_Verba, "ferias"), .chkIncFerias_NAO, .chkIncFerias_12u, .chkIncFerias_PA, .chkIncFerias_ULTIMO, .chkIncFerias_CALCULO_NORMAL)
             Preenche_FrmVerba_Incidencia(Preenche_Campo(xRow_Verba, "rescisao"), .chkIncRescisao_NAO, .chkIncRescisao_12u, Nothing, .chkIncRescisao_ULTIMO, .chkIncRescisao_CALCULO_NORMAL)
             Preenche_FrmVerba_Incidencia(Preenche_Campo(xRow_Verba, "13sal"), .chkInc13_NAO, .chkInc13_12u, Nothing, .chkInc13_ULTIMO, .chkInc13_CALCULO_NORMAL)
@@ -1335,6 +1339,14 @@ Partial Module SR_Preenche
                 If Val(Mid(wMarca, z9, 4)) > 0 Then .ListVerbasBase.Items.Add(Mid(wMarca, z9, 4) & " - " & RTrim(Mid(mVerbas(Val(Mid(wMarca, z9, 4))), 5, 40)))
             Next
             .lblEsocial.Text = RTrim(Preenche_Campo(xRow_Verba, "esocial_tab03"))
+            ' Its accounts for the accounting export (tabtab 300: codigo the verba and D or C).
+            .ListContas.Items.Clear()
+            Call ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = 300 AND codigo LIKE ? ORDER BY codigo", "tabtab", "folhafix", Mid(.lblVerba_Numero2.Text, 1, 4) & "_")
+            For Each wConta As DataRow In xTabTab.Rows
+                .ListContas.Items.Add(Mid(Mid(wConta("codigo"), 5, 1) & " " & RTrim(wConta("nome")) & Space(24), 1, 24) & "100,00")
+                .chkDebito.Checked = (Mid(wConta("codigo"), 5, 1) = "D")
+                .chkCredito.Checked = (Mid(wConta("codigo"), 5, 1) = "C")
+            Next
         End With
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
@@ -1386,6 +1398,7 @@ Partial Module SR_Preenche
             FrmSindX.txtSind0.Text = RTrim(Preenche_Campo(xRow_SIND, "codigo"))
             FrmSindX.TxtSind1.Text = RTrim(Preenche_Campo(xRow_SIND, "nome"))
             FrmSindX.txtSind2.Text = RTrim(Preenche_Campo(xRow_SIND, "cnpj"))
+            FrmSindX.txtSind3.Text = IIf(Val(Preenche_Campo(xRow_SIND, "peradianta")) = 0, "", Preenche_Campo(xRow_SIND, "peradianta"))
             FrmSindX.ChkEmpresa.Checked = (Val(Preenche_Campo(xRow_SIND, "empresa")) > 0)
             Call Limpa_FrmEndereco()
             FrmEnderecox.txtEndereco.Text = RTrim(Preenche_Campo(xRow_SIND, "endereco"))

@@ -510,6 +510,7 @@ Partial Module sr_Diversos
         FrmSindX.txtSind0.Text = ""
         FrmSindX.TxtSind1.Text = ""
         FrmSindX.txtSind2.Text = ""
+        FrmSindX.txtSind3.Text = ""
         FrmSindX.ChkEmpresa.Checked = False
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
@@ -554,6 +555,7 @@ Partial Module sr_Diversos
         FrmVerbax.txtPercentual.Text = ""
         FrmVerbax.lblEsocial.Text = ""
         FrmVerbax.ListVerbasBase.Items.Clear()
+        FrmVerbax.ListContas.Items.Clear()
         ' Todas as marcações da verba (sinal, unidade, incidências, receitas, contas) desmarcadas.
         For Each wGrupo As System.Windows.Forms.Control In FrmVerbax.Controls
             Limpa_Verba_Marcas(wGrupo)
