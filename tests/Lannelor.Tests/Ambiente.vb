@@ -26,8 +26,9 @@ Public Module Ambiente
         ' earlier test are not this one's.
         Declara.Frm200_Unload = 0
         Declara.ELselREG = 0
-        ' Nor the verbas' matrix read from an earlier test's base.
+        ' Nor the verbas' and the schedules' matrices read from an earlier test's base.
         Declara.ELselVerbas = 0
+        Declara.ELHora = 0
         Mensagens.Clear()
         GC.Collect()
         GC.WaitForPendingFinalizers()
