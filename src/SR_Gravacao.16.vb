@@ -170,7 +170,7 @@ Partial Module SR_Gravacao
 							wws(1) = Str(Empresa_Codigo) : wws(2) = Str(xRow_MOV.Item("registro")) : wws(3) = Str(FolhaUSU)
 							wws(4) = Mid(FrmMovTx.lblVerbaDestino.Text, 1, 4)
 							wws(5) = FolhaUSU_Tipo : wws(51) = Str(FolhaUSU_SEQ) : wws(6) = Str(xRow_MOV.Item("complemento"))
-							If xRow_Verba.Item("unidade") = "H" Then
+							If xRow_Verba.Item("unidade") = "H" Or xRow_Verba.Item("unidade") = "D" Then
 								wws(7) = Str(xRow_MOV.Item("qtd")) : wws(8) = "0"
 							ElseIf xRow_Verba.Item("unidade") = "V" Then
 								wws(7) = "0" : wws(8) = Str(Int((xRow_MOV.Item("valor") * q) + 0.5))

@@ -349,6 +349,33 @@ Public Class MovimentoTestes
         Call Fechar_Telas()
         Assert.Equal(10000L, Verbas(1, "N")(31))
     End Sub
+    ' 3-3 of a day verba after a value verba: ANA's 2 days of 0090 FALTAS of February go to March as
+    ' 2 days (no value), not as the 100,00 of the verba 32 transferred just before.
+    <Fact>
+    Public Sub Movimento_3_3_transferencia_de_verba_em_dias()
+        Gravar("INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao) VALUES (202402, 'N', 1, 'L')", "tabfolhas", "FOLHAnnn")
+        Gravar("INSERT INTO tabmov (empresa, situacao, registro, folha, verba, folhatipo, folhaseq, complemento, qtd, valor, lote, origem) VALUES (1, 'A', 1, 202402, 32, 'N', 1, 0, 0, 10000, 0, 'M'), (1, 'A', 1, 202402, 90, 'N', 1, 0, 2, 0, 0, 'M')", "tabmov", "FOLHAnnn")
+        Call Abrir_Menu_Principal()
+        For Each wVerbas In {({"32", "31"}), ({"90", "90"})}
+            Declara.Frm200x.Menu_Mov_Transferencia.PerformClick()
+            Dim wTela = Declara.FrmMovTx
+            wTela.cmdFolha.PerformClick()
+            Dim wLista = Declara.FrmListx.ListSele
+            wLista.SetItemChecked(wLista.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.ToString().StartsWith("02/2024")), True)
+            Call Confirmar_Lista()
+            wTela.cmdVerbaOrigem.PerformClick()
+            Call Teclar(Declara.FrmVerba0x, "TxtVerba", wVerbas(0))
+            wTela.ListMovT.SetItemChecked(0, True)
+            wTela.cmdVerbaDestino.PerformClick()
+            Call Teclar(Declara.FrmVerba0x, "TxtVerba", wVerbas(1))
+            Using Responder("Não", "OK")
+                wTela.cmdGravar.PerformClick()
+            End Using
+            Call Fechar_Telas()
+        Next
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabmov WHERE registro = 1 AND folha = 202403 AND verba = 90", "tabmov", "FOLHAnnn")
+        Assert.Equal({"2", "0"}, {"qtd", "valor"}.Select(Function(c) CStr(Declara.xTabMOV.Rows(0)(c))))
+    End Sub
     ' 5-3 with no employee in line 2: the calculation of the first calculated employee, Próximo
     ' goes to the next.
     <Fact>
