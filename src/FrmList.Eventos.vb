@@ -71,6 +71,13 @@ Partial Public Class FrmList
                     SQLTEXTO = "DELETE FROM tabreg WHERE acesso = ?"
                     Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", Lista_Chave(wItem))
                     Call Gravacao_LOG(wwTimer3x, Val(Mid(wItem, 1, 6)), "Excluído: " & RTrim(Mid(wItem, 1, 120)))
+                    If Opcao = "FERIAS_CANCELAR" Then
+                        ' The vacation calculated in this payroll goes with it, as 2-1-4 deletes it before it recalculates.
+                        SQLTEXTO = "DELETE FROM tabmov WHERE registro = ? AND folha = ? AND folhatipo = 'F' AND origem <> 'M'"
+                        Call Gravacao_BANCODADOS(SQLTEXTO, "tabmov", "FOLHAnnn", Val(Mid(wItem, 1, 6)), FolhaUSU)
+                        SQLTEXTO = "DELETE FROM tabtotal WHERE registro = ? AND folha = ? AND folhatipo = 'F'"
+                        Call Gravacao_BANCODADOS(SQLTEXTO, "tabtotal", "FOLHAnnn", Val(Mid(wItem, 1, 6)), FolhaUSU)
+                    End If
                 Next
                 If Opcao = "FERIAS_CANCELAR" Then
                     Call Lista_Fim("Férias CANCELADAS.  Recalcule a Folha dos Funcionários")

@@ -135,6 +135,27 @@ Public Class FeriasTestes
         Fechar_Telas()
     End Sub
 
+    ' 2-1-9: ANA's calculated vacation cancelled takes its calculation with it (tabmov and tabtotal
+    ' F), so 5-2 pays her the whole month (5.000,00) and no vacation.
+    <Fact>
+    Public Sub Ferias_calculadas_canceladas()
+        Dim wMenu = Abrir_Menu_Principal()
+        Call Calcular_Ferias_da_Ana(wMenu)
+        Assert.NotEmpty(Verbas(1, "F"))
+        wMenu.Menu_Eventuais_FERIAS_CANCELANDO.PerformClick()
+        Using Responder("Sim", "OK", "OK", "OK")
+            Call Marcar_e_Confirmar("ANA SOUZA")
+            Call Calcular_Folha()
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("Férias CANCELADAS"))
+        Assert.Empty(Ferias_de(1))
+        Assert.Empty(Verbas(1, "F"))
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabtotal WHERE registro = 1 AND folhatipo = 'F'", "tabtotal", "FOLHAnnn")
+        Assert.Equal(0, Declara.xTabTOTAL.Rows.Count)
+        Assert.Equal(500000L, Verbas(1, "N")(1))
+        Fechar_Telas()
+    End Sub
+
     ' 2-1-3-2: the extra movement typed for ANA's vacation is listed and deleted.
     <Fact>
     Public Sub Movimento_extra_das_ferias_alterado()
