@@ -940,7 +940,8 @@ SAI_Rotina:
 
     ''' <summary>
     ''' 2-1-7-3: the acquisition periods of the vacations marked follow from the admission, one
-    ''' year for each vacation of the employee, in the order of the gozo.
+    ''' year for each 30 days of vacation the employee took before, in the order of the gozo (the
+    ''' parts of a split vacation stay in one period).
     ''' </summary>
     Private Sub Lista_Ferias_PAQ(ByVal wItens As List(Of String))
         Dim wChaves As List(Of Long) = wItens.Select(Function(w) Lista_Chave(w)).ToList()
@@ -949,10 +950,14 @@ SAI_Rotina:
         Call Leitura_TABCAD_1REG(xTabREG.Rows(0)("registro"))
         Call ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 3 AND registro = ? ORDER BY data1i", "tabreg", "FOLHAnnn", xRow_CAD("registro"))
         Dim wTabREG As DataTable = xTabREG
+        Dim wDiasAntes As Long = 0
         For z1 = 0 To wTabREG.Rows.Count - 1
+            Dim wPeriodo As Long = wDiasAntes \ 30
+            Call Data_Juliana(wTabREG.Rows(z1)("data1f"), "I") : wDiasAntes += ww1(0)
+            Call Data_Juliana(wTabREG.Rows(z1)("data1i"), "I") : wDiasAntes += 1 - ww1(0)
             If wChaves.Contains(wTabREG.Rows(z1)("acesso")) Then
-                Call Data_Xmeses_Data(xRow_CAD("dataadmissao"), z1 * 12, "I") : w1s = wd
-                Call Data_Xmeses_Data(xRow_CAD("dataadmissao"), (z1 + 1) * 12, "I")
+                Call Data_Xmeses_Data(xRow_CAD("dataadmissao"), wPeriodo * 12, "I") : w1s = wd
+                Call Data_Xmeses_Data(xRow_CAD("dataadmissao"), (wPeriodo + 1) * 12, "I")
                 Call Data_Xdias_Data(wd, -1, "I") : w2s = wd
                 SQLTEXTO = "UPDATE tabreg SET data2i = ?, data2f = ? WHERE acesso = ?"
                 Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", w1s, w2s, wTabREG.Rows(z1)("acesso"))

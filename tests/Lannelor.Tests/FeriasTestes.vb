@@ -197,20 +197,22 @@ Public Class FeriasTestes
         Fechar_Telas()
     End Sub
 
-    ' 2-1-7-3: the vacation of 2022 recorded with the first acquisition period gets the second, the
-    ' year after the first vacation's.
+    ' 2-1-7-3: ANA's first vacation split in two parts of 15 days (July and December 2021): the
+    ' second part, recorded with the second acquisition period, gets the first as its other part
+    ' (the vacation of 2022 is the second period's).
     <Fact>
     Public Sub Periodo_aquisitivo_ajustado()
-        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (1, 202107, 3, 1, '20210701', '20210730', '20200106', '20210105')", "tabreg", "FOLHAnnn")
-        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (1, 202207, 3, 1, '20220701', '20220730', '20200106', '20210105')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (1, 202107, 3, 1, '20210701', '20210715', '20200106', '20210105')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (1, 202112, 3, 1, '20211201', '20211215', '20210106', '20220105')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (1, 202207, 3, 1, '20220701', '20220730', '20210106', '20220105')", "tabreg", "FOLHAnnn")
         Dim wMenu = Abrir_Menu_Principal()
         wMenu.Menu_Eventuais_FERIAS_AJUSTES_PERIODO_AQUISITIVO.PerformClick()
         Call Escolher_Funcionario(1)
         Using Responder("OK")
-            Call Marcar_e_Confirmar("Gozo: 01/07/2022")
+            Call Marcar_e_Confirmar("Gozo: 01/12/2021")
         End Using
         Assert.Contains(Mensagens, Function(m) m.Contains("AJUSTADO"))
-        Assert.Equal({"20210701-20210730 20200106-20210105 202107", "20220701-20220730 20210106-20220105 202207"}, Ferias_de(1))
+        Assert.Equal({"20210701-20210715 20200106-20210105 202107", "20211201-20211215 20200106-20210105 202112", "20220701-20220730 20210106-20220105 202207"}, Ferias_de(1))
         Fechar_Telas()
     End Sub
 
