@@ -114,8 +114,9 @@ Final_Horario:
     ''' <summary>
     ''' Lines with the bases of the employee (xRow_CAD, or wRegistro) in the payroll (FolhaUSU, or
     ''' wFolha) from tabtotal: salary, INSS base (up to the ceiling), FGTS base, FGTS of the month,
-    ''' IRRF base and IRRF dependents. The monthly payroll ("N") also sums its vacation and
-    ''' termination rows. wTracos "S" opens with a dashed line, wTitulos "S" writes the titles,
+    ''' IRRF base and IRRF dependents. The monthly payroll ("N") also sums its vacation (but for
+    ''' the INSS base, which holds it) and termination rows; the vacation receipt (2-1-5) shows the
+    ''' vacation's row alone. wTracos "S" opens with a dashed line, wTitulos "S" writes the titles,
     ''' wMargem is the left margin, wModelo "A" (pay slip) or "G" (payroll sheet), wBorda "S"
     ''' closes each line with "|" at wLargura + 2.
     ''' </summary>
@@ -147,9 +148,15 @@ Final_Horario:
         For iT = 0 To xTabTOTAL2.Rows.Count - 1
             xRow_TOTAL2 = xTabTOTAL2.Rows(iT)
             wTipo = RTrim(xRow_TOTAL2("folhatipo") & "")
+            ' The vacation receipt shows the vacation's bases alone; the pay slip's INSS base
+            ' already holds the vacation's.
+            If Opcao = "RELATO_CONTRACHEQUE_FERIAS" Then
+                If wTipo <> "F" Then Continue For
+                wTipo = FolhaUSU_Tipo
+            End If
             If wTipo = FolhaUSU_Tipo Or (FolhaUSU_Tipo = "N" And (wTipo = "F" Or wTipo = "R")) Then
                 If wTipo = FolhaUSU_Tipo Then wSalario = Val(xRow_TOTAL2("valor_salario") & "")
-                wBaseINSS += Val(xRow_TOTAL2("valor_base_inss1") & "")
+                If wTipo <> "F" Then wBaseINSS += Val(xRow_TOTAL2("valor_base_inss1") & "")
                 wBaseFGTS += Val(xRow_TOTAL2("valor_base_fgts") & "")
                 wFGTS += Val(xRow_TOTAL2("valor_fgts") & "")
                 wBaseIRRF += Val(xRow_TOTAL2("valor_base_irrf") & "")

@@ -125,6 +125,8 @@ Partial Module SR_Rescisao
         Dim wMotivo As Integer = Val(Rescisao_Campo("motivodemissao"))
         Dim wDias As Integer
         Dim wAvosAviso As Integer = 0
+        Dim wAvosAvisoFerias As Integer = 0
+        Dim wDataDemissao As String
         Dim wAvos13 As Integer
         Dim wBase As Long
         Dim wTabMOV As DataTable
@@ -241,10 +243,19 @@ Partial Module SR_Rescisao
                 If Memo > 0 Then Call Rescisao_Memo_Verba(69, "Aviso Prévio Adicional:" & Str(QtdDiasAvisoPrevioAdicional) & " dias")
             End If
             wDiasAviso += QtdDiasAvisoPrevioAdicional
-            ' Each 30 days of the projected notice (15 or more count) give 1/12 of 13th salary
-            ' and of vacation.
-            wAvosAviso = wDiasAviso \ 30
-            If wDiasAviso Mod 30 >= 15 Then wAvosAviso += 1
+            ' The projected notice gives the avos of 13th salary and of vacation counted up to its
+            ' end (in the next year, those of December and of that year), less those counted at
+            ' the dismissal date.
+            wDataDemissao = RescData
+            wAvosAviso = -Rescisao_Avos_13()
+            wAvosAvisoFerias = -(RescFeriasInteiras * 12 + RescFeriasAvos)
+            Call Data_Xdias_Data(wDataDemissao, wDiasAviso, "I") : RescData = wd
+            Call Rescisao_Ferias_Periodos()
+            wAvosAvisoFerias += RescFeriasInteiras * 12 + RescFeriasAvos
+            wAvosAviso += Rescisao_Avos_13()
+            If Mid(RescData, 1, 4) > Mid(wDataDemissao, 1, 4) Then RescData = Mid(wDataDemissao, 1, 4) & "1231" : wAvosAviso += Rescisao_Avos_13()
+            RescData = wDataDemissao
+            Call Rescisao_Ferias_Periodos()
         End If
 
         '--- 13th salary (not on dismissal for just cause, nor after the 13th payroll was closed)
@@ -296,11 +307,11 @@ Partial Module SR_Rescisao
                 MMOVo(49, 0) = "C"
                 If Memo > 0 Then Call Rescisao_Memo_Verba(49, "Férias Proporcionais:" & Str(RescFeriasAvos) & "/12")
             End If
-            If wAvosAviso > 0 And MMOVo(44, 0) <> "M" Then
-                MMOVV(44, 0) = Int(wBase * wAvosAviso / 12 + 0.5)
-                MMOVq(44, 0) = wAvosAviso
+            If wAvosAvisoFerias > 0 And MMOVo(44, 0) <> "M" Then
+                MMOVV(44, 0) = Int(wBase * wAvosAvisoFerias / 12 + 0.5)
+                MMOVq(44, 0) = wAvosAvisoFerias
                 MMOVo(44, 0) = "C"
-                If Memo > 0 Then Call Rescisao_Memo_Verba(44, "Férias s/ Aviso Prévio Indenizado:" & Str(wAvosAviso) & "/12")
+                If Memo > 0 Then Call Rescisao_Memo_Verba(44, "Férias s/ Aviso Prévio Indenizado:" & Str(wAvosAvisoFerias) & "/12")
             End If
         End If
         If MMOVo(42, 0) <> "M" And MMOVV(43, 0) + MMOVV(49, 0) + MMOVV(44, 0) > 0 Then
