@@ -706,6 +706,24 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        If wPasso = "RESCISAO_GRRF_BASEFGTS" Then
+            ' 2-3-9 with several employees: the FGTS balance of the one chosen is typed in FrmTexto
+            ' (RESCISAO_GRRF_VALORBASE_nREG), which records it and lists it here again.
+            FrmTextox.txtTexto.Text = Trim(Mid(wItens(0), 57, 10))
+            mParaForm(1) = "*"
+            mParaForm(2) = "*"
+            mParaForm(3) = "*"
+            mParaForm(4) = "*"
+            mParaForm(101) = "Valor da Base de Cálculo"
+            mParaForm(103) = 10
+            mParaForm(11) = "Valor da Base de Cálculo"
+            mParaForm(20) = "CAMPO1"
+            ELop += 1
+            Opcao1(ELop) = "RESCISAO_GRRF_VALORBASE_nREG"
+            Call Configura_FrmTexto(0)
+            GoTo SAI_Rotina
+        End If
+
         '----- Movimento, Mov Fixo e Cálculo (3, 4 e 5)
         If wPasso = "MOV_TRA_FOLHA_ORIGEM" Then
             ' The origin payroll of the transfer (3-3).

@@ -245,6 +245,7 @@ Partial Module SR_Imprimir
         Dim Total(4) As Double
 
         'TITULOS
+        Cabec0 = 0
         Cabec1 = "Simulação de Rescisões na Data " & Frm400x.lbl405b.Text & " c/AVISO="
         If Frm400x.chk407.Checked = True Then
             Cabec1 &= "SIM"
@@ -340,9 +341,9 @@ Partial Module SR_Imprimir
                 Calculo_INSS_Empresa(Valor_Base_INSS_semLimite)
                 ww1(0) = ww1(1)
                 ' The second call overwrites ww1(1), so the first result has to be copied into
-                ' ww1(0) before it; the employer total is the uncapped base plus the capped
-                ' 13th-salary base.
-                Calculo_INSS_Empresa(Valor_Base_INSS_Limite_13R)
+                ' ww1(0) before it; the employer total is the uncapped base plus the uncapped
+                ' 13th-salary base (the employer's INSS has no ceiling).
+                Calculo_INSS_Empresa(Valor_Base_INSS_semLimite_13R)
                 ww1(0) += ww1(1)
 
                 Total(3) += ww1(0)
@@ -397,11 +398,11 @@ Partial Module SR_Imprimir
 
         If Frm400x.chkTodasEmpresas.Checked = False Then
             Preenche_FrmPrint(0, 0, "", "", "", "", "")
-            FrmPRINTx.Text = "Lannelor - Listagem dos Salários"
+            FrmPRINTx.Text = "Lannelor - Simulação de Rescisões"
         Else
             If wwsNew(100) = "FIM" Then
                 Preenche_FrmPrint(0, 0, "", "", "", "", "")
-                FrmPRINTx.Text = "Lannelor - Listagem dos Salários"
+                FrmPRINTx.Text = "Lannelor - Simulação de Rescisões"
             End If
         End If
 

@@ -156,6 +156,32 @@ Public Class FeriasTestes
         Fechar_Telas()
     End Sub
 
+    ' 2-1-5 in 12/2026: BRUNO's 30 days from 01/12/2026 at 4.800,00 and a third (6.400,00), the
+    ' month calculated after them: the receipt's line of bases shows the vacation's INSS base
+    ' (6.400,00), not the month's, which holds it, added to it (12.800,00).
+    <Fact>
+    Public Sub Recibo_de_ferias_com_as_bases_das_ferias()
+        Call RescisaoEventuaisTestes.Folha_de_Dezembro_de_2026()
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (2, 202612, 3, 1, '20261201', '20261230', '20250801', '20260731')", "tabreg", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK", "OK", "OK", "OK")
+            wMenu.Menu_Eventuais_FERIAS_CALCULO.PerformClick()
+            Declara.FrmRegSelx.ListRegs.SetItemChecked(0, True)
+            Declara.FrmRegSelx.cmdSelecao.PerformClick()
+            Call Calcular_Folha()
+            wMenu.Menu_Eventuais_FERIAS_RECIBO.PerformClick()
+            Call SR_Imprimir.Imprimir_ContraCheque()
+            Call SR_Preenche.Preenche_FrmPrint(0, 0, "", "", "", "", "")
+        End Using
+        Assert.Equal(640000.0, CDbl(Total(2, "F")("valor_base_inss1")))
+        Dim wTexto As String = Imprimir_em_PDF()
+        Assert.Contains("BRUNO LIMA", wTexto)
+        Assert.Contains("Base INSS", wTexto)
+        Assert.Matches("4\.800,00 +6\.400,00", wTexto)
+        Assert.DoesNotContain("12.800,00", wTexto)
+        Fechar_Telas()
+    End Sub
+
     ' 2-1-3-2: the extra movement typed for ANA's vacation is listed and deleted.
     <Fact>
     Public Sub Movimento_extra_das_ferias_alterado()

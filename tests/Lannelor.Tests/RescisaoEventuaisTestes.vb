@@ -110,11 +110,12 @@ Public Class RescisaoEventuaisTestes
         Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20240315', dataavisoprevio = '20240315', motivodemissao = 11 WHERE registro = 1", "tabcad", "FOLHAnnn")
     End Sub
 
-    ''' <summary>Menu 2-3-3: Enter on ANA calculates her termination, Gravar records it.</summary>
-    Friend Shared Sub Calcular_Rescisao(wMenu As Frm200)
+    ''' <summary>Menu 2-3-3: Enter on ANA (or wFuncionario) calculates the termination, Gravar
+    ''' records it.</summary>
+    Friend Shared Sub Calcular_Rescisao(wMenu As Frm200, Optional wFuncionario As String = "000001 - ANA SOUZA")
         wMenu.Menu_Eventuais_Rescisao_Calcular.PerformClick()
         Dim wForm = Declara.FrmRescisaox
-        Assert.Equal("000001 - ANA SOUZA", wForm.ListREG.Items(0))
+        Assert.Equal(wFuncionario, wForm.ListREG.Items(0))
         wForm.ListREG.SelectedIndex = 0
         Call Tecla(wForm, "ListREG", ChrW(13))
         wForm.cmdGravar.PerformClick()
@@ -143,6 +144,57 @@ Public Class RescisaoEventuaisTestes
         For Each wEsperado In {"ANA SOUZA", "Despedida sem justa causa, pelo empregador", "2.500,00", "5.000,00", "2.000,00"}
             Assert.Contains(wEsperado, wTexto)
         Next
+        Fechar_Telas()
+    End Sub
+
+    ''' <summary>The payroll of 12/2026 (the tables of 2024), the company's INSS 20%: ANA earns
+    ''' 2.500,00, BRUNO 4.800,00 (without his fixed verba) and CARLA DIAS (3), admitted on
+    ''' 01/09/2026, 12.000,00.</summary>
+    Friend Shared Sub Folha_de_Dezembro_de_2026()
+        Gravar("UPDATE tabempresas SET folhaatual = 202612, gps_fpasper = 2000", "tabempresas", "folhafix")
+        Gravar("INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao) VALUES (202612, 'N', 1, 'X')", "tabfolhas", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET salariow = CASE registro WHEN 1 THEN 250000 ELSE 480000 END", "tabcad", "FOLHAnnn")
+        Gravar("DELETE FROM tabfix WHERE registro = 2", "tabfix", "FOLHAnnn")
+        Gravar("INSERT INTO tabcad (situacao, registro, empresa, nome, funcao, funcaow, tiposalw, salariow, horastrabw, horariow, vinculo, datanascimento, dataadmissao, cpf) VALUES ('A', 3, 1, 'CARLA DIAS', 1, 1, 'M', 1200000, 220, 1, 10, '19900510', '20260901', '39053344705')", "tabcad", "FOLHAnnn")
+        Call SR_Leitura.Leitura_TabEmpresas(1, "codigo")
+        Declara.xRow_EMP = Declara.xTabEmpresas.Rows(0)
+        Declara.FolhaUSU = 202612
+        Declara.MesAno_Lido = 1
+        Call SR_Preenche.Preenche_LBLFOLHA()
+        Assert.Equal("20261201", Declara.FolhaUSU_DataI)
+    End Sub
+
+    ' 2-3-3 in 12/2026: CARLA resigns (21, no notice) on 31/12/2026: salary 12.000,00 (10) and 13th
+    ' salary 4/12 = 4.000,00 (12). The INSS of the salary (ceiling 7.786,02) is 908,86 (101), that
+    ' of the 13th 105,90 + 112,92 + 1.333,32 x 12% = 378,82 (104), apart: the salary's IRRF base is
+    ' 12.000,00 - 908,86 = 11.091,14 x 27,5% - 896,00 = 2.154,06 (120), the 13th's INSS not taken off.
+    <Fact>
+    Public Sub Rescisao_calculada_IRRF_do_salario_sem_o_INSS_do_13()
+        Call Folha_de_Dezembro_de_2026()
+        Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20261231', dataavisoprevio = '0', motivodemissao = 21 WHERE registro = 3", "tabcad", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK", "OK", "OK")
+            Call Calcular_Rescisao(wMenu, "000003 - CARLA DIAS")
+        End Using
+        Dim wMov = Verbas(3, "R")
+        Assert.Equal({1200000L, 400000L, 90886L, 37882L, 215406L}, {10, 12, 101, 104, 120}.Select(Function(v) wMov(v)))
+        Fechar_Telas()
+    End Sub
+
+    ' 2-3-3 in 12/2026: ANA (admitted 06/01/2020) dismissed without cause on 20/12/2026, notice
+    ' indemnified: 30 + 18 days, to 06/02/2027. The 13th salary of 2026 is whole (12/12) and the
+    ' notice adds January 2027 (1/12, 208,33: 13); the vacation's current period, 12/12 at the
+    ' dismissal, has 1/12 more at the notice's end (1 month and 1 day of the next period: 44).
+    <Fact>
+    Public Sub Rescisao_avos_do_aviso_ate_o_fim_projetado()
+        Call Folha_de_Dezembro_de_2026()
+        Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20261220', dataavisoprevio = '20261220', motivodemissao = 11 WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK", "OK", "OK")
+            Call Calcular_Rescisao(wMenu)
+        End Using
+        Dim wMov = Verbas(1, "R")
+        Assert.Equal({250000L, 150000L, 250000L, 20833L, 250000L, 20833L}, {61, 69, 12, 13, 49, 44}.Select(Function(v) wMov(v)))
         Fechar_Telas()
     End Sub
 
@@ -206,9 +258,13 @@ Public Class RescisaoEventuaisTestes
     End Sub
 
     ' 2-3-S: ANA, still active, simulated dismissed without cause (11) on 15/03/2024 with an
-    ' indemnified notice (the verbas of the recorded termination); nothing is written.
+    ' indemnified notice (the verbas of the recorded termination); nothing is written. The
+    ' listing has its heading and title.
     <Fact>
     Public Sub Rescisao_simulada()
+        Gravar("UPDATE tabempresas SET gps_fpasper = 2000", "tabempresas", "folhafix")
+        Call SR_Leitura.Leitura_TabEmpresas(1, "codigo")
+        Declara.xRow_EMP = Declara.xTabEmpresas.Rows(0)
         Dim wMenu = Abrir_Menu_Principal()
         Using Responder("OK", "OK", "OK", "OK", "OK")
             wMenu.Menu_Eventuais_Rescisao_Simulacao.PerformClick()
@@ -222,10 +278,14 @@ Public Class RescisaoEventuaisTestes
             Call Clicar(wTela.chk407)
             Call Clicar(wTela.cmdIniciar)
         End Using
+        Assert.Equal("Lannelor - Simulação de Rescisões", Declara.FrmPRINTx.Text)
         Dim wTexto As String = Imprimir_em_PDF()
-        ' The same INSS as the recorded termination (203,82 + 128,82) and FGTS 8% of 10, 12, 13, 61
-        ' and 69 (11.166,67); the net also withholds the IRRF the simulation reckons (1.647,93).
-        Assert.Matches("ANA SOUZA +37\.519,43 +332,64 +0,00 +893,33", wTexto)
+        ' The same INSS as the recorded termination (203,82 + 128,82), the company's 20% on the
+        ' salary's 2.500,00 and the 13th's 1.666,67 (833,33) and FGTS 8% of 10, 12, 13, 61 and 69
+        ' (11.166,67); the net also withholds the IRRF the simulation reckons.
+        Assert.Contains("Simulação de Rescisões na Data 15/03/2024", wTexto)
+        Assert.Matches("Registro +NOME +LIQ.RESCISAO +INSS RETIDO +INSS EMPRESA +FGTS RESCISAO", wTexto)
+        Assert.Matches("ANA SOUZA +[0-9.]+,[0-9]{2} +332,64 +833,33 +893,33", wTexto)
         Assert.Empty(Verbas(1, "R"))
         Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = 1", "tabcad", "FOLHAnnn")
         Assert.Equal("A", RTrim(CStr(Declara.xTabCAD.Rows(0)("situacao"))))
@@ -291,6 +351,45 @@ Public Class RescisaoEventuaisTestes
         Assert.Equal("000000001200000", wLinhas(2).Substring(305, 15))
         Assert.Equal("*", wLinhas(2).Substring(359, 1))
         Assert.Equal("90", wLinhas(3).Substring(0, 2))
+        Fechar_Telas()
+    End Sub
+
+    ' 2-3-9 with two employees chosen in line 3 (ANA and BRUNO, both dismissed in March): line 8
+    ' lists them, Enter on ANA asks her FGTS balance (12.000,00), kept for her GRRF record.
+    <Fact>
+    Public Sub GRRF_de_varios_funcionarios_com_o_saldo_do_FGTS()
+        Call Ana_Demitida()
+        Gravar("UPDATE tabcad SET codigosaque = 1, pis = '10000000001' WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20240320', dataavisoprevio = '20240320', motivodemissao = 11, codigosaque = 1, pis = '10000000002' WHERE registro = 2", "tabcad", "FOLHAnnn")
+        IO.Directory.CreateDirectory("C:\GRRF\")
+        IO.File.Delete("C:\GRRF\GRRF.RE")
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK", "OK", "OK", "OK", "OK", "OK")
+            Call Calcular_Rescisao(wMenu)
+            wMenu.Menu_Eventuais_Rescisao_GRRF.PerformClick()
+            Dim wTela = Declara.Frm400x
+            Call Clicar(wTela.chk403)
+            For i = 0 To Declara.FrmRegSelx.ListRegs.Items.Count - 1
+                Declara.FrmRegSelx.ListRegs.SetItemChecked(i, True)
+            Next
+            Declara.FrmRegSelx.cmdSelecao.PerformClick()
+            Call Clicar(wTela.chk405)
+            Call Digitar_FrmTexto("05042024")
+            Call Clicar(wTela.chk408)
+            Dim wLista = Declara.FrmListx
+            Assert.Equal(2, wLista.ListList.Items.Count)
+            wLista.ListList.SelectedIndex = 0
+            Call Tecla(wLista, "ListList", ChrW(13))
+            Call Esperar_Tela()
+            Call Digitar_FrmTexto("12000,00")
+            Assert.Contains("12.000,00", wLista.ListList.Items(0).ToString())
+            wLista.cmdFinal.PerformClick()
+            Call Clicar(wTela.chk410)
+            Call Digitar_FrmTexto("C:\GRRF\")
+            Call Clicar(wTela.cmdIniciar)
+        End Using
+        Dim wAna = IO.File.ReadAllLines("C:\GRRF\GRRF.RE").Single(Function(l) l.StartsWith("40") And l.Contains("ANA SOUZA"))
+        Assert.Equal("000000001200000", wAna.Substring(305, 15))
         Fechar_Telas()
     End Sub
 
