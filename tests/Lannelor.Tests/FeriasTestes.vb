@@ -163,7 +163,7 @@ Public Class FeriasTestes
     Public Sub Recibo_de_ferias_com_as_bases_das_ferias()
         Call RescisaoEventuaisTestes.Folha_de_Dezembro_de_2026()
         Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (2, 202612, 3, 1, '20261201', '20261230', '20250801', '20260731')", "tabreg", "FOLHAnnn")
-        Dim wMenu = Abrir_Menu_Principal()
+        Dim wMenu = RescisaoEventuaisTestes.Menu_de_Dezembro()
         Using Responder("OK", "OK", "OK", "OK", "OK", "OK")
             wMenu.Menu_Eventuais_FERIAS_CALCULO.PerformClick()
             Declara.FrmRegSelx.ListRegs.SetItemChecked(0, True)

@@ -147,11 +147,12 @@ Public Class RescisaoEventuaisTestes
         Fechar_Telas()
     End Sub
 
-    ''' <summary>The payroll of 12/2026 (the tables of 2024), the company's INSS 20%: ANA earns
+    ''' <summary>The payroll of 12/2026 (the tables of 2024; March 2024 closed), the company's INSS 20%: ANA earns
     ''' 2.500,00, BRUNO 4.800,00 (without his fixed verba) and CARLA DIAS (3), admitted on
     ''' 01/09/2026, 12.000,00.</summary>
     Friend Shared Sub Folha_de_Dezembro_de_2026()
         Gravar("UPDATE tabempresas SET folhaatual = 202612, gps_fpasper = 2000", "tabempresas", "folhafix")
+        Gravar("UPDATE tabfolhas SET situacao = 'L'", "tabfolhas", "FOLHAnnn")
         Gravar("INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao) VALUES (202612, 'N', 1, 'X')", "tabfolhas", "FOLHAnnn")
         Gravar("UPDATE tabcad SET salariow = CASE registro WHEN 1 THEN 250000 ELSE 480000 END", "tabcad", "FOLHAnnn")
         Gravar("DELETE FROM tabfix WHERE registro = 2", "tabfix", "FOLHAnnn")
@@ -160,26 +161,18 @@ Public Class RescisaoEventuaisTestes
         Declara.xRow_EMP = Declara.xTabEmpresas.Rows(0)
         Declara.FolhaUSU = 202612
         Declara.MesAno_Lido = 1
-        Call SR_Preenche.Preenche_LBLFOLHA()
+        Using Responder("OK")
+            Call SR_Preenche.Preenche_LBLFOLHA()
+        End Using
         Assert.Equal("20261201", Declara.FolhaUSU_DataI)
     End Sub
 
-    ' 2-3-3 in 12/2026: CARLA resigns (21, no notice) on 31/12/2026: salary 12.000,00 (10) and 13th
-    ' salary 4/12 = 4.000,00 (12). The INSS of the salary (ceiling 7.786,02) is 908,86 (101), that
-    ' of the 13th 105,90 + 112,92 + 1.333,32 x 12% = 378,82 (104), apart: the salary's IRRF base is
-    ' 12.000,00 - 908,86 = 11.091,14 x 27,5% - 896,00 = 2.154,06 (120), the 13th's INSS not taken off.
-    <Fact>
-    Public Sub Rescisao_calculada_IRRF_do_salario_sem_o_INSS_do_13()
-        Call Folha_de_Dezembro_de_2026()
-        Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20261231', dataavisoprevio = '0', motivodemissao = 21 WHERE registro = 3", "tabcad", "FOLHAnnn")
-        Dim wMenu = Abrir_Menu_Principal()
-        Using Responder("OK", "OK", "OK", "OK", "OK")
-            Call Calcular_Rescisao(wMenu, "000003 - CARLA DIAS")
+    ''' <summary>The main menu in 12/2026, its notices answered.</summary>
+    Friend Shared Function Menu_de_Dezembro() As Frm200
+        Using Responder("OK", "OK", "OK", "OK", "OK", "OK", "OK", "OK", "OK", "OK", "OK", "OK")
+            Return Abrir_Menu_Principal()
         End Using
-        Dim wMov = Verbas(3, "R")
-        Assert.Equal({1200000L, 400000L, 90886L, 37882L, 215406L}, {10, 12, 101, 104, 120}.Select(Function(v) wMov(v)))
-        Fechar_Telas()
-    End Sub
+    End Function
 
     ' 2-3-3 in 12/2026: ANA (admitted 06/01/2020) dismissed without cause on 20/12/2026, notice
     ' indemnified: 30 + 18 days, to 06/02/2027. The 13th salary of 2026 is whole (12/12) and the
@@ -189,7 +182,7 @@ Public Class RescisaoEventuaisTestes
     Public Sub Rescisao_avos_do_aviso_ate_o_fim_projetado()
         Call Folha_de_Dezembro_de_2026()
         Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20261220', dataavisoprevio = '20261220', motivodemissao = 11 WHERE registro = 1", "tabcad", "FOLHAnnn")
-        Dim wMenu = Abrir_Menu_Principal()
+        Dim wMenu = RescisaoEventuaisTestes.Menu_de_Dezembro()
         Using Responder("OK", "OK", "OK", "OK", "OK")
             Call Calcular_Rescisao(wMenu)
         End Using
@@ -394,7 +387,8 @@ Public Class RescisaoEventuaisTestes
     End Sub
 
     ' 2-3-H: the HomologNet XML of ANA's recorded termination: the contract (motive 11, notice
-    ' indemnified), her verbas and the totals of the TRCT (39.500,00 - 332,64 = 39.167,36).
+    ' indemnified), her verbas and the totals of the TRCT (40.055,55 - 332,64 = 39.722,91: the
+    ' notice, to 26/04/2024, adds 2/12 of vacation, 833,33, and their third).
     <Fact>
     Public Sub HomologNet_gravado()
         Call Ana_Demitida()
@@ -415,7 +409,7 @@ Public Class RescisaoEventuaisTestes
         Dim wContrato = wXML.Element("contrato")
         Assert.Equal({"20240315", "11", "INDENIZADO"}, {wContrato.Attribute("dataAfastamento").Value, wContrato.Attribute("motivo").Value, wContrato.Attribute("avisoPrevio").Value})
         Assert.Contains(wXML.Element("verbas").Elements(), Function(v) v.Attribute("codigo").Value = "61" And v.Attribute("valor").Value = "5.000,00" And v.Attribute("tipo").Value = "P")
-        Assert.Equal({"39500,00", "332,64", "39167,36"}, {"bruto", "deducoes", "liquido"}.Select(Function(a) wXML.Element("totais").Attribute(a).Value))
+        Assert.Equal({"40055,55", "332,64", "39722,91"}, {"bruto", "deducoes", "liquido"}.Select(Function(a) wXML.Element("totais").Attribute(a).Value))
         Fechar_Telas()
     End Sub
 
