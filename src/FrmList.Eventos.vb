@@ -71,6 +71,13 @@ Partial Public Class FrmList
                     SQLTEXTO = "DELETE FROM tabreg WHERE acesso = ?"
                     Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", Lista_Chave(wItem))
                     Call Gravacao_LOG(wwTimer3x, Val(Mid(wItem, 1, 6)), "Excluído: " & RTrim(Mid(wItem, 1, 120)))
+                    If Opcao = "FERIAS_CANCELAR" Then
+                        ' The vacation calculated in this payroll goes with it, as 2-1-4 deletes it before it recalculates.
+                        SQLTEXTO = "DELETE FROM tabmov WHERE registro = ? AND folha = ? AND folhatipo = 'F' AND origem <> 'M'"
+                        Call Gravacao_BANCODADOS(SQLTEXTO, "tabmov", "FOLHAnnn", Val(Mid(wItem, 1, 6)), FolhaUSU)
+                        SQLTEXTO = "DELETE FROM tabtotal WHERE registro = ? AND folha = ? AND folhatipo = 'F'"
+                        Call Gravacao_BANCODADOS(SQLTEXTO, "tabtotal", "FOLHAnnn", Val(Mid(wItem, 1, 6)), FolhaUSU)
+                    End If
                 Next
                 If Opcao = "FERIAS_CANCELAR" Then
                     Call Lista_Fim("Férias CANCELADAS.  Recalcule a Folha dos Funcionários")
@@ -755,6 +762,24 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        If wPasso = "RESCISAO_GRRF_BASEFGTS" Then
+            ' 2-3-9 with several employees: the FGTS balance of the one chosen is typed in FrmTexto
+            ' (RESCISAO_GRRF_VALORBASE_nREG), which records it and lists it here again.
+            FrmTextox.txtTexto.Text = Trim(Mid(wItens(0), 57, 10))
+            mParaForm(1) = "*"
+            mParaForm(2) = "*"
+            mParaForm(3) = "*"
+            mParaForm(4) = "*"
+            mParaForm(101) = "Valor da Base de Cálculo"
+            mParaForm(103) = 10
+            mParaForm(11) = "Valor da Base de Cálculo"
+            mParaForm(20) = "CAMPO1"
+            ELop += 1
+            Opcao1(ELop) = "RESCISAO_GRRF_VALORBASE_nREG"
+            Call Configura_FrmTexto(0)
+            GoTo SAI_Rotina
+        End If
+
         '----- Movimento, Mov Fixo e Cálculo (3, 4 e 5)
         If wPasso = "MOV_TRA_FOLHA_ORIGEM" Then
             ' The origin payroll of the transfer (3-3).
@@ -1120,7 +1145,8 @@ SAI_Rotina:
 
     ''' <summary>
     ''' 2-1-7-3: the acquisition periods of the vacations marked follow from the admission, one
-    ''' year for each vacation of the employee, in the order of the gozo.
+    ''' year for each 30 days of vacation the employee took before, in the order of the gozo (the
+    ''' parts of a split vacation stay in one period).
     ''' </summary>
     Private Sub Lista_Ferias_PAQ(ByVal wItens As List(Of String))
         Dim wChaves As List(Of Long) = wItens.Select(Function(w) Lista_Chave(w)).ToList()
@@ -1129,10 +1155,14 @@ SAI_Rotina:
         Call Leitura_TABCAD_1REG(xTabREG.Rows(0)("registro"))
         Call ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 3 AND registro = ? ORDER BY data1i", "tabreg", "FOLHAnnn", xRow_CAD("registro"))
         Dim wTabREG As DataTable = xTabREG
+        Dim wDiasAntes As Long = 0
         For z1 = 0 To wTabREG.Rows.Count - 1
+            Dim wPeriodo As Long = wDiasAntes \ 30
+            Call Data_Juliana(wTabREG.Rows(z1)("data1f"), "I") : wDiasAntes += ww1(0)
+            Call Data_Juliana(wTabREG.Rows(z1)("data1i"), "I") : wDiasAntes += 1 - ww1(0)
             If wChaves.Contains(wTabREG.Rows(z1)("acesso")) Then
-                Call Data_Xmeses_Data(xRow_CAD("dataadmissao"), z1 * 12, "I") : w1s = wd
-                Call Data_Xmeses_Data(xRow_CAD("dataadmissao"), (z1 + 1) * 12, "I")
+                Call Data_Xmeses_Data(xRow_CAD("dataadmissao"), wPeriodo * 12, "I") : w1s = wd
+                Call Data_Xmeses_Data(xRow_CAD("dataadmissao"), (wPeriodo + 1) * 12, "I")
                 Call Data_Xdias_Data(wd, -1, "I") : w2s = wd
                 SQLTEXTO = "UPDATE tabreg SET data2i = ?, data2f = ? WHERE acesso = ?"
                 Call Gravacao_BANCODADOS(SQLTEXTO, "tabreg", "FOLHAnnn", w1s, w2s, wTabREG.Rows(z1)("acesso"))

@@ -135,6 +135,53 @@ Public Class FeriasTestes
         Fechar_Telas()
     End Sub
 
+    ' 2-1-9: ANA's calculated vacation cancelled takes its calculation with it (tabmov and tabtotal
+    ' F), so 5-2 pays her the whole month (5.000,00) and no vacation.
+    <Fact>
+    Public Sub Ferias_calculadas_canceladas()
+        Dim wMenu = Abrir_Menu_Principal()
+        Call Calcular_Ferias_da_Ana(wMenu)
+        Assert.NotEmpty(Verbas(1, "F"))
+        wMenu.Menu_Eventuais_FERIAS_CANCELANDO.PerformClick()
+        Using Responder("Sim", "OK", "OK", "OK")
+            Call Marcar_e_Confirmar("ANA SOUZA")
+            Call Calcular_Folha()
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("Férias CANCELADAS"))
+        Assert.Empty(Ferias_de(1))
+        Assert.Empty(Verbas(1, "F"))
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabtotal WHERE registro = 1 AND folhatipo = 'F'", "tabtotal", "FOLHAnnn")
+        Assert.Equal(0, Declara.xTabTOTAL.Rows.Count)
+        Assert.Equal(500000L, Verbas(1, "N")(1))
+        Fechar_Telas()
+    End Sub
+
+    ' 2-1-5 in 12/2026: BRUNO's 30 days from 01/12/2026 at 4.800,00 and a third (6.400,00), the
+    ' month calculated after them: the receipt's line of bases shows the vacation's INSS base
+    ' (6.400,00), not the month's, which holds it, added to it (12.800,00).
+    <Fact>
+    Public Sub Recibo_de_ferias_com_as_bases_das_ferias()
+        Call RescisaoEventuaisTestes.Folha_de_Dezembro_de_2026()
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (2, 202612, 3, 1, '20261201', '20261230', '20250801', '20260731')", "tabreg", "FOLHAnnn")
+        Dim wMenu = RescisaoEventuaisTestes.Menu_de_Dezembro()
+        Using Responder("OK", "OK", "OK", "OK", "OK", "OK")
+            wMenu.Menu_Eventuais_FERIAS_CALCULO.PerformClick()
+            Declara.FrmRegSelx.ListRegs.SetItemChecked(0, True)
+            Declara.FrmRegSelx.cmdSelecao.PerformClick()
+            Call Calcular_Folha()
+            wMenu.Menu_Eventuais_FERIAS_RECIBO.PerformClick()
+            Call SR_Imprimir.Imprimir_ContraCheque()
+            Call SR_Preenche.Preenche_FrmPrint(0, 0, "", "", "", "", "")
+        End Using
+        Assert.Equal(640000.0, CDbl(Total(2, "F")("valor_base_inss1")))
+        Dim wTexto As String = Imprimir_em_PDF()
+        Assert.Contains("BRUNO LIMA", wTexto)
+        Assert.Contains("Base INSS", wTexto)
+        Assert.Matches("4\.800,00 +6\.400,00", wTexto)
+        Assert.DoesNotContain("12.800,00", wTexto)
+        Fechar_Telas()
+    End Sub
+
     ' 2-1-3-2: the extra movement typed for ANA's vacation is listed and deleted.
     <Fact>
     Public Sub Movimento_extra_das_ferias_alterado()
@@ -176,20 +223,22 @@ Public Class FeriasTestes
         Fechar_Telas()
     End Sub
 
-    ' 2-1-7-3: the vacation of 2022 recorded with the first acquisition period gets the second, the
-    ' year after the first vacation's.
+    ' 2-1-7-3: ANA's first vacation split in two parts of 15 days (July and December 2021): the
+    ' second part, recorded with the second acquisition period, gets the first as its other part
+    ' (the vacation of 2022 is the second period's).
     <Fact>
     Public Sub Periodo_aquisitivo_ajustado()
-        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (1, 202107, 3, 1, '20210701', '20210730', '20200106', '20210105')", "tabreg", "FOLHAnnn")
-        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (1, 202207, 3, 1, '20220701', '20220730', '20200106', '20210105')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (1, 202107, 3, 1, '20210701', '20210715', '20200106', '20210105')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (1, 202112, 3, 1, '20211201', '20211215', '20210106', '20220105')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (1, 202207, 3, 1, '20220701', '20220730', '20210106', '20220105')", "tabreg", "FOLHAnnn")
         Dim wMenu = Abrir_Menu_Principal()
         wMenu.Menu_Eventuais_FERIAS_AJUSTES_PERIODO_AQUISITIVO.PerformClick()
         Call Escolher_Funcionario(1)
         Using Responder("OK")
-            Call Marcar_e_Confirmar("Gozo: 01/07/2022")
+            Call Marcar_e_Confirmar("Gozo: 01/12/2021")
         End Using
         Assert.Contains(Mensagens, Function(m) m.Contains("AJUSTADO"))
-        Assert.Equal({"20210701-20210730 20200106-20210105 202107", "20220701-20220730 20210106-20220105 202207"}, Ferias_de(1))
+        Assert.Equal({"20210701-20210715 20200106-20210105 202107", "20211201-20211215 20200106-20210105 202112", "20220701-20220730 20210106-20220105 202207"}, Ferias_de(1))
         Fechar_Telas()
     End Sub
 
