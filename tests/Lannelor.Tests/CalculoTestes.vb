@@ -139,7 +139,7 @@ Public Class CalculoTestes
     ' ANA (admitted 06/01/2020, vacations of the first three periods taken) dismissed without
     ' cause on 15/03/2024, the notice indemnified: salary balance 15/30 (10), notice 30 days (61)
     ' + 12 for 4 full years (69), 13th salary 3/12 (12) + 1/12 on the notice (13), the fourth
-    ' period of vacations due (43), 2/12 proportional (49) + 1/12 on the notice (44) and a third of
+    ' period of vacations due (43), 2/12 proportional (49) + 2/12 on the notice to 26/04 (44) and a third of
     ' them (42); INSS on the balance 105,90 + 1.088,00 x 9% = 203,82 (101) and, apart, on the 13th
     ' 1.666,67: 105,90 + 254,67 x 9% = 128,82 (104); the IRRF base 2.296,18 is exempt.
     <Fact>
@@ -168,12 +168,12 @@ Public Class CalculoTestes
 
         Dim wEsperado As New Dictionary(Of Integer, Long) From {
             {10, 250000}, {61, 500000}, {69, 200000}, {12, 125000}, {13, 41667}, {43, 500000},
-            {49, 83333}, {44, 41667}, {42, 208333}, {101, 20382}, {104, 12882}}
+            {49, 83333}, {44, 83333}, {42, 222222}, {101, 20382}, {104, 12882}}
         Assert.Equal(wEsperado.OrderBy(Function(v) v.Key), Verbas(1, "R").OrderBy(Function(v) v.Key))
         Dim wTot = Total(1, "R")
-        Assert.Equal(1950000.0, CDbl(wTot("valor_proventos")))
+        Assert.Equal(2005555.0, CDbl(wTot("valor_proventos")))
         Assert.Equal(33264.0, CDbl(wTot("valor_descontos")))
-        Assert.Equal(1916736.0, CDbl(wTot("valor_liquido")))
+        Assert.Equal(1972291.0, CDbl(wTot("valor_liquido")))
         Assert.Equal(33264.0, CDbl(wTot("valor_inss_retido")))
     End Sub
 End Class
