@@ -191,6 +191,25 @@ Public Class RescisaoEventuaisTestes
         Fechar_Telas()
     End Sub
 
+    ' 2-3-3 in 12/2026: CARLA (12.000,00, admitted 01/09/2025) dismissed without cause on 20/12/2026,
+    ' notice indemnified (30 + 3 days, 61 and 69, no IRRF). Salary balance 20 days: 8.000,00; its INSS
+    ' (2024 table) the ceiling's 908,85 (105,90 + 112,92 + 160,00 + 530,03), as the 13th's (13.000,00).
+    ' The salary's IRRF base leaves the 13th's INSS (verba 104) out: 8.000,00 - 908,85 = 7.091,15 (no
+    ' dependents; below 8.000,00 - 564,80), 27,5% = 1.950,06 - 896,00 = 1.054,06 (with 104 taken off too:
+    ' 6.182,30, 804,13).
+    <Fact>
+    Public Sub Rescisao_IRRF_do_salario_sem_o_INSS_do_13o()
+        Call Folha_de_Dezembro_de_2026()
+        Gravar("UPDATE tabcad SET situacao = 'D', dataadmissao = '20250901', datademissao = '20261220', dataavisoprevio = '20261220', motivodemissao = 11 WHERE registro = 3", "tabcad", "FOLHAnnn")
+        Dim wMenu = RescisaoEventuaisTestes.Menu_de_Dezembro()
+        Using Responder("OK", "OK", "OK", "OK", "OK")
+            Call Calcular_Rescisao(wMenu, "000003 - CARLA DIAS")
+        End Using
+        Dim wMov = Verbas(3, "R")
+        Assert.Equal({800000L, 90885L, 90885L, 105406L}, {10, 101, 104, 120}.Select(Function(v) wMov(v)))
+        Fechar_Telas()
+    End Sub
+
     ''' <summary>The selection of the menu item with ANA ticked, Final da Seleção.</summary>
     Private Sub Selecionar_Ana(wItem As System.Windows.Forms.MenuItem)
         wItem.PerformClick()
