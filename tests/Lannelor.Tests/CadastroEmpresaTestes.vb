@@ -3,58 +3,7 @@
 ''' only, a verba's incidence, the company's calculation data, the union's advance percentage, a
 ''' health plan's single value and the verbas' accounts of the accounting export.
 ''' </summary>
-Public Class CadastroEmpresaTestes
-    Implements IDisposable
-
-    Public Sub New()
-        Array.Clear(Declara.mPara1, 0, Declara.mPara1.Length)
-        Declara.Implantando = 0
-        Declara.TabTabG = 0
-        Declara.ELop = 0
-        Call Empresa_com_Dois_Funcionarios()
-        Call Abrir_Menu_Principal()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each wForm As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form).ToArray()
-            wForm.Close()
-        Next
-    End Sub
-
-    ' The rows of a SELECT on a base, read through the program's own connection to it.
-    Private Shared Function Ler(wSQL As String, wBase As String, ParamArray wValores() As Object) As DataRow()
-        Dim wConexao = GetType(SR_BancoDados_2022).GetMethod("BANCODADOS_Conexao", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, {wBase})
-        Dim wDados As New DataTable
-        Using wComando As New Mono.Data.Sqlite.SqliteCommand(wSQL, wConexao)
-            For Each wValor In wValores
-                wComando.Parameters.Add(New Mono.Data.Sqlite.SqliteParameter With {.Value = wValor})
-            Next
-            Using wLeitor = wComando.ExecuteReader()
-                wDados.Load(wLeitor)
-            End Using
-        End Using
-        Return wDados.Rows.Cast(Of DataRow).ToArray()
-    End Function
-
-    Private Shared Function Linha(wSQL As String, wBase As String, ParamArray wValores() As Object) As DataRow
-        Dim wLinhas = Ler(wSQL, wBase, wValores)
-        Assert.Single(wLinhas)
-        Return wLinhas(0)
-    End Function
-
-    ' A menu item clicked; a refusal it raises fails the test instead of waiting.
-    Private Shared Sub Abrir_Menu(wItem As System.Windows.Forms.MenuItem)
-        Dim wAntes = Mensagens.Count
-        Using Responder("OK", "OK")
-            wItem.PerformClick()
-        End Using
-        Assert.True(Mensagens.Count = wAntes, String.Join(" | ", Mensagens.Skip(wAntes)))
-    End Sub
-
-    Private Shared Sub Escolher_Verba(wCodigo As String)
-        Declara.FrmVerba0x.TxtVerba.Text = wCodigo
-        Tecla(Declara.FrmVerba0x, "TxtVerba", ChrW(13))
-    End Sub
+Partial Public Class CadastroTestes
 
     ' 1-1-3 "Apenas Neste Computador": February becomes this computer's payroll (the main menu
     ' shows it in red) while the company's payroll of every computer stays March.

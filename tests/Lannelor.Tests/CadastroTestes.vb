@@ -2,7 +2,7 @@
 ''' Menu 1 (Cadastro) from the main menu behind the start's checks: verbas, auxiliary tables,
 ''' companies and users, each job through its screens to the record read back or the listing printed.
 ''' </summary>
-Public Class CadastroTestes
+Partial Public Class CadastroTestes
     Implements IDisposable
 
     Public Sub New()
@@ -10,6 +10,7 @@ Public Class CadastroTestes
         Array.Clear(Declara.mPara1, 0, Declara.mPara1.Length)
         Declara.Implantando = 0
         Declara.TabTabG = 0
+        Declara.ELop = 0
         Call Empresa_com_Dois_Funcionarios()
         Call Abrir_Menu_Principal()
     End Sub
