@@ -191,36 +191,6 @@ Public Class EscolhasMenuTestes
         Fechar_Telas()
     End Sub
 
-    ' 2-X: BRUNO transferred on 20/03/2024 to company 0002, chosen in the simple list of line 5
-    ' with OK, under registration 7 there.
-    <Fact>
-    Public Sub Transferencia_com_a_empresa_confirmada_no_OK()
-        Gravar("INSERT INTO tabempresas (codigo, razaosocial, nomefantasia, cnpj_tipo, cnpj, folhaatual, folhatipo, folhaseq) VALUES (2, 'CONFEITARIA DOIS LTDA', 'CONFEITARIA', '1', '11222333000262', 202403, 'N', 1)", "tabempresas", "folhafix")
-        Dim wMenu = Abrir_Menu_Principal()
-        wMenu.Menu_Eventuais_Transferencia.PerformClick()
-        Dim wTela = Declara.Frm400x
-        Call Clicar(wTela.chk402)
-        Call Escolher_Funcionario(2)
-        Call Clicar(wTela.chk405)
-        Call Escolher_e_OK("0002 - ")
-        Assert.StartsWith("0002 - CONFEITARIA", wTela.lbl405b.Text)
-        Call Clicar(wTela.chk406)
-        Call Digitar_FrmTexto("20032024")
-        Call Clicar(wTela.chk407)
-        Call Digitar_FrmTexto("7")
-        Using Responder("OK", "OK", "OK", "OK", "OK", "OK")
-            wTela.cmdIniciar.PerformClick()
-        End Using
-        Assert.DoesNotContain(Mensagens, Function(m) m.Contains("CANCELADA"))
-        Declara.NomeBaseFOLHA = "F999999_0002"
-        Call SR_BancoDados_2022.BANCODADOS_FECHAR_2022("S", "S", "S")
-        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcad", "tabcad", "FOLHAnnn")
-        Assert.Equal({"7 BRUNO LIMA"}, Declara.xTabCAD.Rows.Cast(Of DataRow).Select(Function(r) r("registro") & " " & RTrim(r("nome"))))
-        Declara.NomeBaseFOLHA = "F999999_0001"
-        Call SR_BancoDados_2022.BANCODADOS_FECHAR_2022("S", "S", "S")
-        Fechar_Telas()
-    End Sub
-
     ' 2-R-2: the course chosen with OK, BRUNO's training on 14/03/2024 recorded (TABREG 450).
     <Fact>
     Public Sub Treinamento_com_o_curso_confirmado_no_OK()

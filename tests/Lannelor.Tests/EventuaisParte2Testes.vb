@@ -232,8 +232,8 @@ Public Class EventuaisParte2Testes
         Assert.Equal(1, Declara.xTabeSocial.Rows.Count)
         Fechar_Telas()
     End Sub
-    ' 2-X: BRUNO transferred on 20/03/2024 to company 0002, chosen in the list of line 5, under
-    ' registration 7 there.
+    ' 2-X: BRUNO transferred on 20/03/2024 to company 0002, chosen in the simple list of line 5
+    ' with OK (as Enter hands it on), under registration 7 there.
     <Fact>
     Public Sub Transferencia_para_a_empresa_escolhida()
         Gravar("INSERT INTO tabempresas (codigo, razaosocial, nomefantasia, cnpj_tipo, cnpj, folhaatual, folhatipo, folhaseq) VALUES (2, 'CONFEITARIA DOIS LTDA', 'CONFEITARIA', '1', '11222333000262', 202403, 'N', 1)", "tabempresas", "folhafix")
@@ -246,7 +246,7 @@ Public Class EventuaisParte2Testes
         Dim wLista = Declara.FrmListx.ListList
         Assert.True(wLista.Visible, "simple list not shown")
         wLista.SelectedIndex = wLista.Items.Cast(Of Object).ToList().FindIndex(Function(x) x.ToString().StartsWith("0002 - "))
-        Call Tecla(Declara.FrmListx, "ListList", ChrW(13))
+        Declara.FrmListx.cmdFinal.PerformClick()
         Call Esperar_Tela()
         Assert.StartsWith("0002 - CONFEITARIA", wTela.lbl405b.Text)
         Call Clicar(wTela.chk406)
