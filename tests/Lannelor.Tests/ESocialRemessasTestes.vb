@@ -42,6 +42,16 @@ Public Module eSocial_de_Teste
         End Using
     End Sub
 
+    ''' <summary>Each remessa item of the eSocial panel (Frm300's menu, by name) started
+    ''' with Iniciar, its messages answered.</summary>
+    Public Sub Remeter(ParamArray wMenus() As String)
+        For Each wMenu In wMenus
+            Dim wPainel As Frm300 = Painel_eSocial()
+            CType(GetType(Frm300).GetProperty(wMenu, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(wPainel), System.Windows.Forms.ToolStripMenuItem).PerformClick()
+            Call Iniciar("OK", "OK", "OK", "OK", "OK", "OK", "OK")
+        Next
+    End Sub
+
     ''' <summary>Ticks the line of FrmList that starts with wInicio and confirms it; FrmList's
     ''' timer hands the choice back.</summary>
     Public Sub Escolher_na_Lista(wInicio As String)
@@ -569,11 +579,7 @@ Public Class ESocialRemessasTestes
         Dim wPagamento As DataRow = Declara.xTabREG.Rows.Cast(Of DataRow).Single()
         Assert.Equal({"108251", "593656"}, {RTrim(wPagamento("data2i")), RTrim(wPagamento("data2f"))})
 
-        For Each wMenuItem In {"Menu_F300_Remessa_s2500", "Menu_F300_Remessa_s2510"}
-            Dim wPainel As Frm300 = Painel_eSocial()
-            CType(GetType(Frm300).GetProperty(wMenuItem, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(wPainel), System.Windows.Forms.ToolStripMenuItem).PerformClick()
-            Call Iniciar("OK", "OK", "OK", "OK", "OK", "OK", "OK")
-        Next
+        Call Remeter("Menu_F300_Remessa_s2500", "Menu_F300_Remessa_s2510")
         Dim wTributos = Eventos_Assinados("2501").Single()
         Assert.Equal("00012345620245020001", Valor(wTributos, "nrProcTrab"))
         Dim wCalculo = wTributos.Descendants().Single(Function(x) x.Name.LocalName = "calcTrib")
@@ -593,11 +599,7 @@ Public Class ESocialRemessasTestes
         Call SR_Preenche.Preenche_eSocial_ID_Inicial("2399", "000002")
         Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "0", "2399", 2, "0", "I=" & Declara.HojeInvertido, "R")
 
-        For Each wMenu In {"Menu_F300_Remessa_s2300", "Menu_F300_Remessa_s2399"}
-            Dim wPainel As Frm300 = Painel_eSocial()
-            CType(GetType(Frm300).GetProperty(wMenu, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(wPainel), System.Windows.Forms.ToolStripMenuItem).PerformClick()
-            Call Iniciar("OK", "OK", "OK", "OK", "OK", "OK", "OK")
-        Next
+        Call Remeter("Menu_F300_Remessa_s2300", "Menu_F300_Remessa_s2399")
 
         Dim wInicio = Eventos_Assinados("2300").Single()
         Assert.Equal("39053344705", Valor(wInicio, "cpfTrab"))
@@ -625,11 +627,7 @@ Public Class ESocialRemessasTestes
             Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "", wLayout, 1, "0", "I=" & Declara.HojeInvertido, "N")
         Next
 
-        For Each wMenu In {"Menu_F300_Remessa_s2500", "Menu_F300_Remessa_s2510"}
-            Dim wPainel As Frm300 = Painel_eSocial()
-            CType(GetType(Frm300).GetProperty(wMenu, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(wPainel), System.Windows.Forms.ToolStripMenuItem).PerformClick()
-            Call Iniciar("OK", "OK", "OK", "OK", "OK", "OK", "OK")
-        Next
+        Call Remeter("Menu_F300_Remessa_s2500", "Menu_F300_Remessa_s2510")
 
         Dim wProcesso = Eventos_Assinados("2500").Single()
         Assert.Equal("00012345620245020001", Valor(wProcesso, "nrProcTrab"))
