@@ -45,7 +45,8 @@ Partial Module SR_eSocial_2022
     ''' UF 49-50), hora do acidente 51-54, horas trabalhadas 55-58, natureza da lesão 101-110 e
     ''' diagnóstico; 6/102: cidade e bairro (ref1, ref2), local (ref3 1 = empresa), campotxt16 dias de
     ''' tratamento 1-3, CID 4-11, tipo do local 12, campotxt24 a CAT de origem, comentario a situação
-    ''' geradora 1-9, parte atingida 10-18, agente causador 19-27 e o endereço 71-230).
+    ''' geradora 1-9, parte atingida 10-18, agente causador 19-27, o endereço 71-230 e a
+    ''' especificação do local 231-310).
     ''' </summary>
     Public Sub Gravacao_eSocial_2022_S2210_CAT()
         If eSocial_Layout1 <> 0 And eSocial_Layout1 <> 2210 Then Exit Sub
@@ -93,21 +94,25 @@ Partial Module SR_eSocial_2022
             wXML.WriteElementString("hrAcid", Mid(wMedico, 51, 4))
             wXML.WriteElementString("hrsTrabAntesAcid", Mid(wMedico, 55, 4))
             wXML.WriteElementString("tpCat", Mid(wAcid, 2, 1))
-            wXML.WriteElementString("indCatObito", "N")
+            wXML.WriteElementString("indCatObito", IIf(Mid(wAcid, 2, 1) = "3", "S", "N"))
             wXML.WriteElementString("indComunPolicia", Mid(wAcid, 4, 1))
             wXML.WriteElementString("codSitGeradora", Trim(Mid(wOnde, 1, 9)))
             wXML.WriteElementString("iniciatCAT", "1")
             wXML.WriteElementString("houveAfast", Mid(wAcid, 6, 1))
             wXML.WriteStartElement("localAcidente")
             wXML.WriteElementString("tpLocal", IIf(Val(Mid(wLocal("campotxt16") & "", 12, 1)) > 0, Mid(wLocal("campotxt16") & "", 12, 1), CStr(wLocal("ref3"))))
-            Call Troca_Cedilha_Acento(Trim(Mid(wOnde, 71, 160)))
+            If Trim(Mid(wOnde, 231, 80)) <> "" Then Call Troca_Cedilha_Acento(Trim(Mid(wOnde, 231, 80))) : wXML.WriteElementString("dscLocal", wwsNew(1))
+            ' O endereço como a tela de endereço o monta: "logradouro, número - bairro - cidade/UF  CEP: ...".
+            Dim wEndereco As String = Trim(Mid(wOnde, 71, 160))
+            Dim wLograd() As String = Split(Split(wEndereco, " - ")(0) & ",", ",")
+            Call Troca_Cedilha_Acento(Trim(wLograd(0)))
             wXML.WriteElementString("dscLograd", Mid(wwsNew(1), 1, 100))
-            wXML.WriteElementString("nrLograd", "SN")
+            wXML.WriteElementString("nrLograd", IIf(Trim(wLograd(1)) = "", "SN", Trim(wLograd(1))))
             TabTab = 1 : Acesso_TABTAB = wLocal("ref1")
             Call Leitura_TABTAB("", "")
             TabTab = 0 : Acesso_TABTAB = 0
             If xTabTab.Rows.Count > 0 Then wXML.WriteElementString("codMunic", Trim(xTabTab.Rows(0)("codigo") & ""))
-            wXML.WriteElementString("uf", Trim(xRow_EMP("estado") & ""))
+            wXML.WriteElementString("uf", IIf(InStrRev(wEndereco, "/") > 0, Mid(wEndereco, InStrRev(wEndereco, "/") + 1, 2), Trim(xRow_EMP("estado") & "")))
             wXML.WriteEndElement()
             wXML.WriteStartElement("parteAtingida")
             wXML.WriteElementString("codParteAting", Trim(Mid(wOnde, 10, 9)))
@@ -123,6 +128,7 @@ Partial Module SR_eSocial_2022
             wXML.WriteElementString("durTrat", CStr(Val(Mid(wLocal("campotxt16") & "", 1, 3))))
             wXML.WriteElementString("indAfast", Mid(wAcid, 6, 1))
             wXML.WriteElementString("dscLesao", Trim(Mid(wMedico, 101, 9)))
+            If Trim(Mid(wMedico, 111)) <> "" Then Call Troca_Cedilha_Acento(Trim(Mid(wMedico, 111, 100))) : wXML.WriteElementString("diagProvavel", wwsNew(1))
             wXML.WriteElementString("codCID", Trim(Mid(wLocal("campotxt16") & "", 4, 8)))
             wXML.WriteStartElement("emitente")
             Call Troca_Cedilha_Acento(Trim(Mid(wMedico, 1, 39)))
