@@ -456,6 +456,8 @@ Partial Public Class Frm200
         Timer3x = 1
         wwTimer3x = "2-2-1"
         GrupoUsuario_Menu_Liberado()
+        ' As in 2-2-2: the accident screen is prepared (empty) again for this employee.
+        ww1(100) = 0
         If ERRO = "E" Then
             Exit Sub
         End If
