@@ -675,6 +675,19 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        If wPasso = "CIDADE_PARA_FERIADO" Then
+            ' The holiday's city (1-7-8): FrmFeriado's Gravar writes its acesso (the label's first
+            ' 6 characters) after the date.
+            FrmFeriadox.lblCidade2.Text = RTrim(Mid(wItens(0), 1, 200))
+            Opcao1(ELop) = ""
+            ELop -= 1
+            FrmListx.Hide()
+            TabTab = 6
+            FrmFeriadox.Show()
+            FrmFeriadox.Focus()
+            GoTo SAI_Rotina
+        End If
+
         If wPasso = "ENDERECO_CIDADE" Or wPasso = "ENDERECO_BAIRRO" Then
             ' The city or neighbourhood of the address screen (the labels keep "code - name"; a
             ' new city asks for its neighbourhood again).

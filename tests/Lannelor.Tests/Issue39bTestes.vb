@@ -1,0 +1,44 @@
+''' <summary>
+''' Issue 39 (second part), from the main menu behind the start's checks: a holiday linked to a
+''' city (1-7-8) and a health plan's discount verba (1-7-S > 6) that the payroll then discounts.
+''' </summary>
+Public Class Issue39bTestes
+    Implements IDisposable
+
+    Public Sub New()
+        Array.Clear(Declara.mPara1, 0, Declara.mPara1.Length)
+        Declara.TabTabG = 0
+        Declara.ELop = 0
+        Call Empresa_com_Dois_Funcionarios()
+        Call Abrir_Menu_Principal()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each wForm As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form).ToArray()
+            wForm.Close()
+        Next
+    End Sub
+
+    ' 1-7-8 > Incluir with parameter 3 = S: the city chosen on "VINCULAR uma CIDADE ao FERIADO"
+    ' comes back to the holiday's screen and is written after its date.
+    <Fact>
+    Public Sub Feriado_vinculado_a_uma_cidade_pelo_menu_1_7_8()
+        Gravar("INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (3, '', 1, 99, 'S', 1)", "tabparat", "folhafix")
+        Call SR_Leitura.Leitura_TabParaT(0)
+        Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
+        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Feriados.PerformClick()
+        Dim wTela = Declara.FrmFeriadox
+        wTela.Menu_FrmFeriado_Incluir.PerformClick()
+        wTela.txtData.Text = "20112024"
+        wTela.cmdCidade.PerformClick()
+        Marcar_e_Confirmar("000901")
+        Assert.Equal("000901 - SAO PAULO", wTela.lblCidade2.Text)
+        Assert.Equal(0, Declara.ELop)
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = 6", "tabtab", "folhafix")
+        Assert.Equal("20241120-000901", Declara.xTabTab.Rows.Cast(Of DataRow).Single()("nome"))
+        Assert.Contains(wTela.ListFeriados.Items.Cast(Of String), Function(l) l.Contains("20/11/2024   SAO PAULO"))
+    End Sub
+End Class
