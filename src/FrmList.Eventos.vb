@@ -874,16 +874,16 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
-        If wPasso = "PLANO-VALOR-UNICO" Then
+        If wPasso = "PLANO-VALOR-UNICO" Or wPasso = "PLANO_VERBA" Then
             ' 1-7-S > 7-1: the health plan chosen (xRow_TABTAB), whose single discount value
-            ' FrmTexto's step of the same name records (tabreg 32).
+            ' FrmTexto's step of the same name records (tabreg 32); 1-7-S > 6: its discount verba.
             Call ACCESS_DATASET("SELECT * FROM tabtab WHERE acesso = ?", "tabtab", "folhafix", Val(Mid(wItens(0), 1, 6)))
             xRow_TABTAB = xTabTab.Rows(0)
             FrmListx.Hide()
             mParaForm(1) = "*" : mParaForm(2) = "*" : mParaForm(3) = "*" : mParaForm(4) = "*"
-            mParaForm(11) = "Valor Único do Desconto: " & RTrim(Mid(wItens(0), 1, 60))
-            mParaForm(101) = "Valor do Desconto"
-            mParaForm(103) = 12
+            mParaForm(11) = IIf(wPasso = "PLANO_VERBA", "Verba do Desconto: ", "Valor Único do Desconto: ") & RTrim(Mid(wItens(0), 1, 60))
+            mParaForm(101) = IIf(wPasso = "PLANO_VERBA", "Verba do Desconto", "Valor do Desconto")
+            mParaForm(103) = IIf(wPasso = "PLANO_VERBA", 4, 12)
             mParaForm(20) = "VALOR"
             Call Configura_FrmTexto(0)
             GoTo SAI_Rotina

@@ -47,7 +47,7 @@ Public Class FrmTexto
                 ELop = ELop - 1
                 FrmTextox.Hide()
                 LOAD_Frm200()
-            ElseIf Opcao1(ELop) = "PLANO-VALOR-UNICO" Then '-HS
+            ElseIf Opcao1(ELop) = "PLANO-VALOR-UNICO" Or Opcao1(ELop) = "PLANO_VERBA" Then '-HS
                 ELop = ELop - 1
                 FrmTextox.Hide()
                 FrmTABTABx.gbForm.Visible = False
@@ -478,6 +478,25 @@ Public Class FrmTexto
                 LOAD_Frm200()
             End If
 
+        End If
+
+        If Opcao1(ELop) = "PLANO_VERBA" Then
+            ' 1-7-S > 6: the plan's discount verba, in columns 21-24 of its textomemo (the CNPJ in
+            ' the 20 before), where Calculo_Plano_Saude adds the plan's value.
+            Texto_NumeroTotal(FrmTextox.txtTexto.Text)
+            If Val(CampoNumero) = 0 Then
+                MSGBOX_ROTINA("1011", "Verba do Desconto do Plano de Saude")
+                Linha = 9999
+            Else
+                ZeroAntes(Val(CampoNumero), 4)
+                w = Mid(Preenche_Campo(xRow_TABTAB, "textomemo"), 1, 20)
+                Gravacao_BANCODADOS("UPDATE tabtab SET textomemo = ? WHERE acesso = ?", "tabtab", "folhafix", w & Space(20 - Len(w)) & CampoZero, xRow_TABTAB("acesso"))
+                Gravacao_LOG(wwTimer3x, 0, "Plano Saude:  " & RTrim(xRow_TABTAB("nome")) & " Verba do Desconto = " & CampoZero)
+                MSGBOX_ROTINA("0090", "Verba do Plano de Saude GRAVADA")
+                FrmTABTABx.gbForm.Visible = False
+                FrmTABTABx.Hide()
+                LOAD_Frm200()
+            End If
         End If
 
         If Opcao = "CAD_TEXTOS_COPIAR" Then 'AC
