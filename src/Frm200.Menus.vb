@@ -370,7 +370,8 @@ SAI_Rotina:
             .chkTipoCNPJ.Checked = (RTrim(xRow_EMP("cnpj_tipo")) = "1" Or RTrim(xRow_EMP("cnpj_tipo")) = "")
             .chkTipoCEI.Checked = (RTrim(xRow_EMP("cnpj_tipo")) = "2")
             .chkTipoCPF.Checked = (RTrim(xRow_EMP("cnpj_tipo")) = "3")
-            .chkSimples.Checked = (RTrim(xRow_EMP("simples")) = "S")
+            .chkSimples.Checked = (RTrim(xRow_EMP("simples")) = "2")
+            .chkMEI.Checked = (RTrim(xRow_EMP("simples")) = "3")
             .chkPAT.Checked = (RTrim(xRow_EMP("pat")) = "S")
             If .ListMes.Items.Count = 0 Then
                 For z = 1 To 12
