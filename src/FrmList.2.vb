@@ -51,7 +51,7 @@ Partial Public Class FrmList
            Opcao = "EVENTUAIS_ESTABILIDADE_FINALIZAR" Or
            Opcao = "EVENTUAIS_ESTABILIDADE_EXCLUIR" Or
            Mid(Opcao, 1, 19) = "CAD_CONTAS_CONTABIL" Or
-           Opcao = "DESFAZER_SALARIO" Then
+           Opcao = "DESFAZER_SALARIO" Or Opcao = "TREINA_TREINA" Then
 
             Load_Frm200()
             Frm200x.Focus()

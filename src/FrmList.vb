@@ -274,6 +274,8 @@ Partial Class FrmList
             If Opcao = "CAD_FUNCIONARIO_INC" Then
                 FrmFun2x.Show()
             End If
+            ' 2-R-2 with no course chosen: nothing follows, so back to the main menu as Cancelar.
+            If Opcao = "TREINA_TREINA" And ListList.SelectedIndex = -1 Then Load_Frm200()
         End If
     End Sub
 
