@@ -51,18 +51,7 @@ Partial Public Class CadastroTestes
         Gravar("INSERT INTO tabtab (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 21, 'B1', 'ONIBUS', '440')", "tabtab", "folhafix")
         ' A company the program wrote (1-E-2) has its Simples answer and its class (eSocial table 08).
         Gravar("UPDATE tabempresas SET simples = '1', esocial_tab08_classetrib = '99'", "tabempresas", "folhafix")
-        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Empresas_Alterar)
-        Dim wEmp = Declara.FrmEmpx
-        ' What the test company's row leaves empty, filled on its screens.
-        Declara.FrmEmpDadosIniciaisx.txtCNAE.Text = "1091102"
-        Declara.FrmEmpDadosIniciaisx.ListMes.SelectedIndex = 4
-        Declara.FrmEmpESocialx.lblEsocial_Tab08_ClassTrib2.Text = "99 - PESSOAS JURIDICAS EM GERAL"
-        Declara.FrmEmpESocialx.lblEsocial_Tabela_Natureza_Juridica2.Text = "206-2 - SOCIEDADE EMPRESARIA LIMITADA"
-        Declara.FrmEmpESocialx.lblIndDesoneracao2.Text = "0 - NAO APLICAVEL"
-        With Declara.FrmEnderecox
-            .txtEndereco.Text = "RUA DIREITA" : .txtNumero.Text = "10" : .txtUF.Text = "SP" : .txtCEP.Text = "01002000"
-            .lblBairro1.Text = "000902 - CENTRO" : .lblCidade1.Text = "000901 - SAO PAULO"
-        End With
+        Dim wEmp = Alterar_Empresa_de_Teste()
         wEmp.Menu_Empresas_INFO.PerformClick()
         Dim wInfo = Declara.FrmEmpINFOx
         Assert.True(wInfo.Visible)
@@ -81,6 +70,21 @@ Partial Public Class CadastroTestes
         Assert.DoesNotContain(Mensagens, Function(m) m.Contains("VALE TRANSPORTE"))
         Assert.True(Declara.FrmRegSelx.Visible)
     End Sub
+
+    ' 1-E-1 opened; what the test company's row leaves empty filled on its screens.
+    Private Shared Function Alterar_Empresa_de_Teste() As FrmEmp
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Empresas_Alterar)
+        Declara.FrmEmpDadosIniciaisx.txtCNAE.Text = "1091102"
+        Declara.FrmEmpDadosIniciaisx.ListMes.SelectedIndex = 4
+        Declara.FrmEmpESocialx.lblEsocial_Tab08_ClassTrib2.Text = "99 - PESSOAS JURIDICAS EM GERAL"
+        Declara.FrmEmpESocialx.lblEsocial_Tabela_Natureza_Juridica2.Text = "206-2 - SOCIEDADE EMPRESARIA LIMITADA"
+        Declara.FrmEmpESocialx.lblIndDesoneracao2.Text = "0 - NAO APLICAVEL"
+        With Declara.FrmEnderecox
+            .txtEndereco.Text = "RUA DIREITA" : .txtNumero.Text = "10" : .txtUF.Text = "SP" : .txtCEP.Text = "01002000"
+            .lblBairro1.Text = "000902 - CENTRO" : .lblCidade1.Text = "000901 - SAO PAULO"
+        End With
+        Return Declara.FrmEmpx
+    End Function
 
     ' 1-7-7: a union's advance percentage (40, the empty one of another union reads 0) is written
     ' and comes back when the union is changed.
