@@ -515,6 +515,8 @@ Partial Module SR_EvitaDUP
         ' Preenche_LBLFolha leaves Opcao FOLHA_ATIVA (for the month buttons): the choice of 1-1-3 or
         ' 1-1-4 is kept for the steps below.
         Dim wOpcao As String = Opcao
+        ' 1-1-3 starts the temporary use (this computer only), 1-1-4 ends it.
+        Folha_Temporaria = (Opcao = "FOLHA_TEMPO")
         Preenche_LBLFolha()
         Opcao = wOpcao
 
@@ -541,11 +543,11 @@ Partial Module SR_EvitaDUP
 
         ' fica em vermelho
         If Opcao = "FOLHA_TEMPO" Then
-            ' A temporary payroll is marked in red so it is not mistaken for the active one.
-            ' Switching back to FOLHA_ATIVA restores the normal colours.
+            ' A temporary payroll is marked in red so it is not mistaken for the active one
+            ' (Preenche_LBLFOLHA adds "Uso TEMPORÁRIO"). Switching back to FOLHA_ATIVA restores
+            ' the normal colours.
             Frm200x.LBLFolhaAtual.BackColor = Color.Red
             Frm200x.LBLFolhaAtual.ForeColor = Color.White
-            Frm200x.LBLFolhaAtual.Text = Frm200x.LBLFolhaAtual.Text & "  Uso TEMPORÁRIO"
 
         ElseIf Opcao = "FOLHA_ATIVA" Then
             ' fica normal

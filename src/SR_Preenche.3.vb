@@ -2,6 +2,10 @@ Option Strict Off
 Option Explicit On
 
 Partial Module SR_Preenche
+    ' 1-1-3 Apenas Neste Computador: from its choice until 1-1-4 or 1-1-1 the payroll changes on
+    ' this computer only (AnoMes.TXT); tabempresas stays and the label says "Uso TEMPORÁRIO".
+    Public Folha_Temporaria As Boolean
+
     Public Sub Preenche_LBLFOLHA()
         Dim wDATAxx As String
         ' ELLocal works as a depth index into LocalPro and is decremented on exit; the floor
@@ -9,6 +13,7 @@ Partial Module SR_Preenche
         ELLocal = ELLocal + 1
         LocalPro(ELLocal) = "SR_Prepara: Preenche_LBLFOLHA"
         wDATAxx = ""
+        If Opcao = "CAD_FOLHA_NOVOMES" Then Folha_Temporaria = False
 
         If MesAno_Lido = 0 Then
             If My.Computer.FileSystem.FileExists("C:\LANNELOR\AnoMes.TXT") Then
@@ -23,6 +28,9 @@ Partial Module SR_Preenche
                 If Mid(RTrim(YM_Folha.AnoMes_Folha), 1, 4) < "1980" Then ERRO = "E"
                 If Mid(RTrim(YM_Folha.AnoMes_Folha), 5, 2) = "00" Or Mid(RTrim(YM_Folha.AnoMes_Folha), 5, 2) > "12" Then ERRO = "E"
                 If ERRO <> "E" Then
+                    ' This computer on a payroll other than the company's (1-1-3) goes on in
+                    ' temporary use.
+                    If FolhaUSU <> CLng(Mid(RTrim(YM_Folha.AnoMes_Folha), 1, 6)) Or FolhaUSU_Tipo <> Mid(RTrim(YM_Folha.AnoMes_Folha), 7, 1) Then Folha_Temporaria = True
                     FolhaUSU = CLng(Mid(RTrim(YM_Folha.AnoMes_Folha), 1, 6))
                     FolhaUSU_Tipo = Mid(RTrim(YM_Folha.AnoMes_Folha), 7, 1)
                     Folhausu_Local = FolhaUSU
@@ -33,10 +41,10 @@ Partial Module SR_Preenche
                     ERRO = ""
                 End If
                 FileClose(99)
-                ' Set even when the record was invalid, so the file is read at most once while
-                ' the flag stays at 1.
-                MesAno_Lido = 1
             End If
+            ' Set even when the record was invalid or there was no file (the login's call), so
+            ' the file is read at most once while the flag stays at 1.
+            MesAno_Lido = 1
         End If
 
         ' Rewrites the file only when the period or type differs from what was last read or
@@ -164,8 +172,8 @@ Partial Module SR_Preenche
             FolhaUSU_Tipo = xRow_Folha("folhatipo")
             FolhaUSU_Situacao = xRow_Folha("situacao")
             SQLTEXTO = "UPDATE tabempresas SET folhaatual = " & Str(FolhaUSU) & " ,folhatipo = '" & Replace(FolhaUSU_Tipo, "'", "''") & "' ,folhaseq = " & Str(FolhaUSU_SEQ) & " WHERE codigo = " & Str(Empresa_Codigo)
-            ' 1-1-3 (FOLHA_TEMPO) changes the payroll on this computer only: tabempresas stays.
-            If Opcao <> "FOLHA_TEMPO" Then Gravacao_BANCODADOS(SQLTEXTO, "tabempresas", "folhafix")
+            ' In temporary use (1-1-3) the payroll changes on this computer only: tabempresas stays.
+            If Not Folha_Temporaria Then Gravacao_BANCODADOS(SQLTEXTO, "tabempresas", "folhafix")
             If FolhaUSU_Tipo = "1" Or FolhaUSU_Tipo = "A" Then
                 ' A 13th-salary payroll (type 1 or A) starts on 1 January of its year, e.g.
                 ' 2024 gives 20240101; a monthly one starts on day 01 of its month.
@@ -226,6 +234,11 @@ Partial Module SR_Preenche
             End If
             If FolhaUSU_SEQ > 1 Then wwsNew(1) = wwsNew(1) & " Complementar " & Str(FolhaUSU_SEQ - 1)
             Frm200x.LBLFolhaAtual.Text = "Folha Atual:  " & wwsNew(1)
+            If Folha_Temporaria Then
+                Frm200x.LBLFolhaAtual.Text = Frm200x.LBLFolhaAtual.Text & "  Uso TEMPORÁRIO"
+                Frm200x.LBLFolhaAtual.BackColor = Color.Red
+                Frm200x.LBLFolhaAtual.ForeColor = Color.White
+            End If
             Frm200x.LBLFolhaAtual_Situacao.Text = wDATAxx
             Frm200x.LBLFolhaAtual.Refresh()
         End If

@@ -29,6 +29,8 @@ Public Module Ambiente
         ' Nor the verbas' and the schedules' matrices read from an earlier test's base.
         Declara.ELselVerbas = 0
         Declara.ELHora = 0
+        ' Nor its temporary payroll (1-1-3).
+        SR_Preenche.Folha_Temporaria = False
         Mensagens.Clear()
         GC.Collect()
         GC.WaitForPendingFinalizers()

@@ -153,7 +153,8 @@ Public Class EstadoTestes
     End Sub
 
     ' 1-1-4 (every computer) makes the payroll chosen the company's current one; 1-1-3 makes it
-    ' this computer's (AnoMes.TXT), which the next start here reads back whatever the company's is.
+    ' this computer's (AnoMes.TXT), which the next start here reads back, still temporary, whatever
+    ' the company's is.
     <Fact>
     Public Sub Folha_em_uso_trocada_pelos_menus_1_1_4_e_1_1_3()
         Gravar("INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao) VALUES (202402, 'N', 1, 'C')", "tabfolhas", "FOLHAnnn")
@@ -173,7 +174,7 @@ Public Class EstadoTestes
         Declara.FolhaUSU = 202402
         Declara.MesAno_Lido = 0
         wMenu = Abrir_Menu_Principal()
-        Assert.Equal("Folha Atual:  2024 Mes Março", wMenu.LBLFolhaAtual.Text)
+        Assert.Equal("Folha Atual:  2024 Mes Março  Uso TEMPORÁRIO", wMenu.LBLFolhaAtual.Text)
         Call Fechar_Telas()
     End Sub
 
