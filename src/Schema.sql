@@ -1031,6 +1031,9 @@ INSERT INTO tabtab (situacao, tabela, codigo, nome) VALUES ('A', 8, '000007', 'R
 INSERT INTO tabtab (situacao, tabela, codigo, nome) VALUES ('A', 8, '000008', 'RESERVADO');
 INSERT INTO tabtab (situacao, tabela, codigo, nome) VALUES ('A', 8, '000009', 'RESERVADO');
 INSERT INTO tabtab (situacao, tabela, codigo, nome) VALUES ('A', 8, '000010', 'RESERVADO');
+-- tabtab tabela 3 (folhafix): a motive of salary change, the first of the table, that 2-4-1 and 2-4-3 take
+-- as their default (1-7-M adds others, coded by their acesso: this row's is 12).
+INSERT INTO tabtab (situacao, tabela, codigo, nome) VALUES ('A', 3, '000012', 'REAJUSTE SALARIAL');
 
 -- BASE: lannelorx
 -- tabbanco: the banks (Preenche_Matriz_Bancos: Banco Pagador 1-7-P, the bank of 7-1-1 and the employee).

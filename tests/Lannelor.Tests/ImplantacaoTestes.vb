@@ -64,10 +64,10 @@ Public Class ImplantacaoTestes
         Assert.Equal(1, CInt(wEmp("codigo")))
         Assert.Equal("EMPRESA TESTE LTDA", wEmp("razaosocial"))
         Assert.Equal("11222333000181", wEmp("cnpj"))
-        ' City and neighbourhood: the tabtab keys the address screen offered (acesso 12 and 13; 1 is the base
-        ' version, 2 to 11 the verba complements).
-        Assert.Equal(12, CInt(wEmp("cidade")))
-        Assert.Equal(13, CInt(wEmp("bairro")))
+        ' City and neighbourhood: the tabtab keys the address screen offered (acesso 13 and 14; 1 is the base
+        ' version, 2 to 11 the verba complements, 12 the salary-change motive).
+        Assert.Equal(13, CInt(wEmp("cidade")))
+        Assert.Equal(14, CInt(wEmp("bairro")))
         Assert.Equal(5, CInt(wEmp("dissidio_mes")))
         Assert.True(IO.File.Exists("C:\Lannelor\Banco_de_Dados\F999999_0001.ACCDB"))
         ' The company base holds its eSocial record (classe 99, natureza 206-2) and the opening date.
