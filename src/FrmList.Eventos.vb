@@ -1144,9 +1144,10 @@ SAI_Rotina:
     End Sub
 
     ''' <summary>
-    ''' 2-1-7-3: the acquisition periods of the vacations marked follow from the admission, one
-    ''' year for each 30 days of vacation the employee took before, in the order of the gozo (the
-    ''' parts of a split vacation stay in one period).
+    ''' 2-1-7-3: the acquisition periods of the vacations marked follow from the admission, in the
+    ''' order of the gozo: a vacation stays in the period of the one before while their days together
+    ''' fit in 30 (the parts of a split vacation); one that does not opens the next period (the one
+    ''' before was the whole period, its other days sold or lost to absences).
     ''' </summary>
     Private Sub Lista_Ferias_PAQ(ByVal wItens As List(Of String))
         Dim wChaves As List(Of Long) = wItens.Select(Function(w) Lista_Chave(w)).ToList()
@@ -1155,11 +1156,12 @@ SAI_Rotina:
         Call Leitura_TABCAD_1REG(xTabREG.Rows(0)("registro"))
         Call ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 3 AND registro = ? ORDER BY data1i", "tabreg", "FOLHAnnn", xRow_CAD("registro"))
         Dim wTabREG As DataTable = xTabREG
-        Dim wDiasAntes As Long = 0
+        Dim wDiasAntes As Long = 30, wPeriodo As Long = -1
         For z1 = 0 To wTabREG.Rows.Count - 1
-            Dim wPeriodo As Long = wDiasAntes \ 30
-            Call Data_Juliana(wTabREG.Rows(z1)("data1f"), "I") : wDiasAntes += ww1(0)
-            Call Data_Juliana(wTabREG.Rows(z1)("data1i"), "I") : wDiasAntes += 1 - ww1(0)
+            Call Data_Juliana(wTabREG.Rows(z1)("data1f"), "I") : Dim wDias As Long = ww1(0)
+            Call Data_Juliana(wTabREG.Rows(z1)("data1i"), "I") : wDias += 1 - ww1(0)
+            If wDiasAntes + wDias > 30 Then wPeriodo += 1 : wDiasAntes = 0
+            wDiasAntes += wDias
             If wChaves.Contains(wTabREG.Rows(z1)("acesso")) Then
                 Call Data_Xmeses_Data(xRow_CAD("dataadmissao"), wPeriodo * 12, "I") : w1s = wd
                 Call Data_Xmeses_Data(xRow_CAD("dataadmissao"), (wPeriodo + 1) * 12, "I")
