@@ -604,7 +604,8 @@ Partial Module SR_Verifica
     '----------------------------------------------------------------------------------------------
     ' Período aquisitivo em aberto: começa no dia seguinte ao fim do último aquisitivo com férias
     ' (tabreg op1 = 3, data2f) ou na admissão; vai até 12 meses depois ou a demissão/fim da folha.
-    ' FolhaPAqI/FolhaPAqF = AAAAMM; FolhaPAqProxI/F = as datas AAAAMMDD.
+    ' FolhaPAqI/FolhaPAqF = AAAAMM, sem a folha do mês da demissão/da folha (aberta, não entra nas
+    ' médias); FolhaPAqProxI/F = as datas AAAAMMDD.
     '----------------------------------------------------------------------------------------------
     Public Sub Verifica_Folhas_Periodo_Aquisitivo()
         ELLocal += 1 : LocalPro(ELLocal) = "SR_Verifica: Verifica_Folhas_Periodo_Aquisitivo"
@@ -631,6 +632,7 @@ Partial Module SR_Verifica
         FolhaPAqProxF = Val(Verifica_Date_Para_Texto(dFim))
         FolhaPAqI = Val(Mid(wIni, 1, 6))
         FolhaPAqF = Val(Mid(Verifica_Date_Para_Texto(dFim), 1, 6))
+        If FolhaPAqF = Val(Mid(wLimite, 1, 6)) Then FolhaPAqF = Val(Verifica_Data_Para_Date(wLimite).AddMonths(-1).ToString("yyyyMM"))
 
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
