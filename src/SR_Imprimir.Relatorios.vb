@@ -694,6 +694,7 @@ Final_Horario:
         Dim wQtd As Integer = 0
         Dim wArquivo As String = ""
         Dim wSeparador As String = ""
+        Dim wNomes As New List(Of String), wColunas As New List(Of String)
 
         If Opcao1(ELop) = "GERADOR_ARQUIVO_TEXTO" Then
             wArquivo = RTrim(FrmTextox.txtTexto.Text)
@@ -712,6 +713,7 @@ Final_Horario:
             If Mid(wCampo, 1, 12) = "Verba Valor:" Or Mid(wCampo, 1, 12) = "Verba Qtd  :" Then wCampo = Trim(Mid(wCampo, 13))
             If Mid(wCampo, 1, 12) = "Valor Fixo :" Or Mid(wCampo, 1, 12) = "Coluna Fixa:" Then wCampo = Trim(Mid(wCampo, 13, InStr(wCampo, "=") - 13))
             wTitulos = wTitulos & Mid(wCampo & Space(wLargura), 1, wLargura) & Space(wEntre)
+            wNomes.Add(wCampo)
         Next
         Cabec1 = RTrim(FrmGeraRx.txtCabecalho.Text)
         If FrmGeraRx.chkCabecMesAno.Checked Then Cabec1 = Cabec1 & "   " & Mid(FolhaUSU_DataI, 5, 2) & "/" & Mid(FolhaUSU_DataI, 1, 4)
@@ -731,7 +733,7 @@ Final_Horario:
         Call Leitura_TABCAD()
         wTabCAD = xTabCAD
         If Opcao1(ELop) = "GERADOR_ARQUIVO_TEXTO" And FrmGeraRx.chkCabec.Checked Then
-            ELmLinhas += 1 : mLinhas(ELmLinhas) = Gerador_Linha_Arquivo(wTitulos, wSeparador)
+            ELmLinhas += 1 : mLinhas(ELmLinhas) = Gerador_Linha_Arquivo(wTitulos, wNomes, wSeparador)
         End If
 
         For iC = 0 To wTabCAD.Rows.Count - 1
@@ -748,9 +750,10 @@ Final_Horario:
                 End If
             Next
             If wOK Then
-                wLinha = ""
+                wLinha = "" : wColunas.Clear()
                 For iK = 0 To FrmGeraRx.ListCampos.Items.Count - 1
                     wValor = Gerador_Valor(CStr(FrmGeraRx.ListCampos.Items(iK)), wTabCAD)
+                    wColunas.Add(wValor)
                     wLargura = Gerador_Largura(iK)
                     If IsNumeric(Replace(Replace(wValor, ".", ""), ",", "")) And InStr(wValor, ",") > 0 Then
                         wLinha = wLinha & Space(Math.Max(0, wLargura - Len(wValor))) & Mid(wValor, 1, wLargura) & Space(wEntre)
@@ -760,7 +763,7 @@ Final_Horario:
                 Next
                 wQtd += 1
                 If Opcao1(ELop) = "GERADOR_ARQUIVO_TEXTO" Then
-                    ELmLinhas += 1 : mLinhas(ELmLinhas) = Gerador_Linha_Arquivo(wLinha, wSeparador)
+                    ELmLinhas += 1 : mLinhas(ELmLinhas) = Gerador_Linha_Arquivo(wLinha, wColunas, wSeparador)
                 Else
                     Call Nova_Linha()
                     mLinhas(ELmLinhas) = RTrim(wLinha)
@@ -808,11 +811,10 @@ Final_Horario:
         Return 10
     End Function
 
-    ' A line of the generated file: fixed width, or the columns joined by the separator.
-    Private Function Gerador_Linha_Arquivo(ByVal wLinha As String, ByVal wSeparador As String) As String
+    ' A line of the generated file: fixed width, or the columns' values joined by the separator.
+    Private Function Gerador_Linha_Arquivo(ByVal wLinha As String, ByVal wColunas As List(Of String), ByVal wSeparador As String) As String
         If wSeparador = "" Then Return RTrim(wLinha)
-        Dim wPartes() As String = System.Text.RegularExpressions.Regex.Split(Trim(wLinha), "\s{2,}")
-        Return String.Join(wSeparador, wPartes)
+        Return String.Join(wSeparador, wColunas)
     End Function
 
     ' Value of one column of the report generator for the employee in xRow_CAD.

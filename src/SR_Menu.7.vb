@@ -421,6 +421,7 @@ TemDesbloqueio:
             FrmGeraRx.cmdImprimir.Visible = True
             FrmGeraRx.cmdGravar.Visible = False
             FrmGeraRx.chkCabec.Visible = False
+            FrmGeraRx.Text = "Lannelor:  Gerador de Relatórios"
 
             mParaForm(20) = "GERADOR_RELATORIOS"
 
