@@ -36,6 +36,8 @@ Partial Class FrmContabil2
         Me.txtHistorico = New System.Windows.Forms.TextBox()
         Me.lblConta = New System.Windows.Forms.Label()
         Me.txtConta = New System.Windows.Forms.TextBox()
+        Me.lblContaC = New System.Windows.Forms.Label()
+        Me.txtContaC = New System.Windows.Forms.TextBox()
         Me.lblHistorico = New System.Windows.Forms.Label()
         Me.lblHP = New System.Windows.Forms.Label()
         Me.txtHP = New System.Windows.Forms.TextBox()
@@ -179,6 +181,8 @@ Partial Class FrmContabil2
         Me.gbContas.Controls.Add(Me.txtHistorico)
         Me.gbContas.Controls.Add(Me.lblConta)
         Me.gbContas.Controls.Add(Me.txtConta)
+        Me.gbContas.Controls.Add(Me.lblContaC)
+        Me.gbContas.Controls.Add(Me.txtContaC)
         Me.gbContas.Controls.Add(Me.lblHistorico)
         Me.gbContas.Controls.Add(Me.lblHP)
         Me.gbContas.Controls.Add(Me.txtHP)
@@ -206,7 +210,7 @@ Partial Class FrmContabil2
         Me.lblConta.Name = "lblConta"
         Me.lblConta.Size = New System.Drawing.Size(76, 13)
         Me.lblConta.TabIndex = 17
-        Me.lblConta.Text = "Conta Contabil"
+        Me.lblConta.Text = "Conta Débito"
         '
         'txtConta
         '
@@ -215,6 +219,23 @@ Partial Class FrmContabil2
         Me.txtConta.Name = "txtConta"
         Me.txtConta.Size = New System.Drawing.Size(126, 20)
         Me.txtConta.TabIndex = 18
+        '
+        'lblContaC
+        '
+        Me.lblContaC.AutoSize = True
+        Me.lblContaC.Location = New System.Drawing.Point(140, 32)
+        Me.lblContaC.Name = "lblContaC"
+        Me.lblContaC.Size = New System.Drawing.Size(73, 13)
+        Me.lblContaC.TabIndex = 23
+        Me.lblContaC.Text = "Conta Crédito"
+        '
+        'txtContaC
+        '
+        Me.txtContaC.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.txtContaC.Location = New System.Drawing.Point(138, 48)
+        Me.txtContaC.Name = "txtContaC"
+        Me.txtContaC.Size = New System.Drawing.Size(126, 20)
+        Me.txtContaC.TabIndex = 19
         '
         'lblHistorico
         '
@@ -412,6 +433,8 @@ Partial Class FrmContabil2
     Friend WithEvents txtHistorico As System.Windows.Forms.TextBox
     Friend WithEvents lblConta As System.Windows.Forms.Label
     Friend WithEvents txtConta As System.Windows.Forms.TextBox
+    Friend WithEvents lblContaC As System.Windows.Forms.Label
+    Friend WithEvents txtContaC As System.Windows.Forms.TextBox
     Friend WithEvents lblHistorico As System.Windows.Forms.Label
     Friend WithEvents lblHP As System.Windows.Forms.Label
     Friend WithEvents txtHP As System.Windows.Forms.TextBox

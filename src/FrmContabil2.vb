@@ -9,26 +9,29 @@ Public Class FrmContabil2
         cmdVerbas.Visible = True
         lblVerba1.Visible = True
         ListVerbas.Visible = True
+        gbContas.Visible = True
     End Sub
 
     ''' <summary>
-    ''' Each verba of the list gets the account typed, in tabtab 300 as the accounting export (7-I)
-    ''' reads it: codigo the verba and D (a provento) or C (a desconto), nome the account.
+    ''' Each verba of the list gets the accounts typed, in tabtab 300 as the accounting export (7-I)
+    ''' reads them: codigo the verba and D (the debit account) or C (the credit account), nome the account.
     ''' </summary>
     Private Sub cmdGravar_Click(sender As Object, e As EventArgs) Handles cmdGravar.Click
-        If Trim(txtConta.Text) = "" Or ListVerbas.Items.Count = 0 Then
-            MSGBOX_ROTINA("2200", "Conta Contabil e Verba(s)")
+        If Trim(txtConta.Text) = "" Or Trim(txtContaC.Text) = "" Or ListVerbas.Items.Count = 0 Then
+            MSGBOX_ROTINA("2200", "Contas Débito e Crédito e Verba(s)")
             Exit Sub
         End If
         For Each wItem As ListViewItem In ListVerbas.Items
-            Leitura_TABVERBA_1VERBA(Val(Mid(wItem.Text, 1, 4)))
-            w1s = Mid(wItem.Text, 1, 4) & IIf(xRow_Verba("sinal") = "-", "C", "D")
-            Gravacao_BANCODADOS("DELETE FROM tabtab WHERE tabela = 300 AND codigo = ?", "tabtab", "folhafix", w1s)
-            Gravacao_BANCODADOS("INSERT INTO tabtab (situacao, tabela, codigo, nome) VALUES ('A', 300, ?, ?)", "tabtab", "folhafix", w1s, Trim(txtConta.Text))
-            Gravacao_LOG(wwTimer3x, 0, "Conta Contábil da Verba " & w1s & ": " & Trim(txtConta.Text))
+            For Each wConta In {"D" & Trim(txtConta.Text), "C" & Trim(txtContaC.Text)}
+                w1s = Mid(wItem.Text, 1, 4) & Mid(wConta, 1, 1)
+                Gravacao_BANCODADOS("DELETE FROM tabtab WHERE tabela = 300 AND codigo = ?", "tabtab", "folhafix", w1s)
+                Gravacao_BANCODADOS("INSERT INTO tabtab (situacao, tabela, codigo, nome) VALUES ('A', 300, ?, ?)", "tabtab", "folhafix", w1s, Mid(wConta, 2))
+                Gravacao_LOG(wwTimer3x, 0, "Conta Contábil da Verba " & w1s & ": " & Mid(wConta, 2))
+            Next
         Next
         ListVerbas.Items.Clear()
         txtConta.Text = ""
+        txtContaC.Text = ""
     End Sub
 
     Private Sub cmdVoltar_Click(sender As Object, e As EventArgs) Handles cmdVoltar.Click

@@ -141,9 +141,9 @@ Partial Public Class CadastroTestes
         Assert.Matches("03/2024 +UNIMED TOTAL +150,00", Imprimir_em_PDF())
     End Sub
 
-    ' 1-7-I > 6- Contas das Verbas: the account typed for the verbas chosen in FrmVerba0 is written
-    ' in tabtab 300 (0001 a provento, D; 0120 a desconto, C); 7-I then writes its file with a
-    ' line for each verba of the payroll on its account.
+    ' 1-7-I > 6- Contas das Verbas: the debit and the credit account typed for the verbas chosen in
+    ' FrmVerba0 are written in tabtab 300 (verba D, verba C); 7-I then writes its file with a
+    ' line for each side of each verba of the payroll on its account.
     <Fact>
     Public Sub Contas_das_verbas_pelo_menu_1_7_I_6_e_arquivo_da_integracao_7_I()
         Gravar("INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (7, '', 1, 99, 'GESTOR', 1)", "tabparat", "folhafix")
@@ -154,16 +154,17 @@ Partial Public Class CadastroTestes
         Declara.FrmContabilx.Menu_ContaContabil_VERBAS.PerformClick()
         Dim wTela = System.Windows.Forms.Application.OpenForms.OfType(Of FrmContabil2).Single()
         wTela.Menu_Conta2_Inclusao.PerformClick()
-        For Each wConta In {"0001|3.1.01", "0120|2.1.05"}
+        For Each wConta In {"0001|3.1.01|2.1.01", "0120|2.1.01|2.1.05"}
             wTela.cmdVerbas.PerformClick()
             Escolher_Verba(Split(wConta, "|")(0))
             Assert.True(wTela.ListVerbas.Items.Count = 1 And Not Declara.FrmVerba0x.Visible)
             wTela.txtConta.Text = Split(wConta, "|")(1)
+            wTela.txtContaC.Text = Split(wConta, "|")(2)
             Using Responder("OK")
                 wTela.cmdGravar.PerformClick()
             End Using
         Next
-        Assert.Equal("0001D=3.1.01|0120C=2.1.05", String.Join("|", Ler("SELECT * FROM tabtab WHERE tabela = 300 ORDER BY codigo", "folhafix").Select(Function(r) r("codigo") & "=" & r("nome"))))
+        Assert.Equal("0001C=2.1.01|0001D=3.1.01|0120C=2.1.05|0120D=2.1.01", String.Join("|", Ler("SELECT * FROM tabtab WHERE tabela = 300 ORDER BY codigo", "folhafix").Select(Function(r) r("codigo") & "=" & r("nome"))))
         wTela.cmdVoltar.PerformClick()
         Declara.FrmContabilx.cmdVoltar.PerformClick()
 
@@ -173,10 +174,10 @@ Partial Public Class CadastroTestes
         End Using
         Dim wArquivo = IO.Directory.GetFiles(".").Single(Function(f) IO.Path.GetFileName(f).StartsWith("C:\001\INFORM"))
         Dim wLinhas = IO.File.ReadAllLines(wArquivo)
-        Assert.Equal(2, wLinhas.Length)
-        Assert.Contains("3.1.01", wLinhas(0))
-        Assert.Contains("000000000500000", wLinhas(0))
-        Assert.Contains("2.1.05", wLinhas(1))
+        Assert.Equal(4, wLinhas.Length)
+        Assert.Contains("3.1.01", wLinhas(1))
+        Assert.Contains("000000000500000", wLinhas(1))
+        Assert.Contains("2.1.05", wLinhas(2))
     End Sub
 
     ' 1-6-1 > Contas Contábeis: a double click on the verba's accounts opens FrmContaVerbaFilial,
