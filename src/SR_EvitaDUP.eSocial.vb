@@ -272,9 +272,9 @@ Partial Module SR_EvitaDUP
         Call ACCESS_DATASET("SELECT * FROM tabcad WHERE situacao <> 'D' ORDER BY registro", "tabcad", "FOLHAnnn")
         For Each xRow_CAD In xTabCAD.Rows.Cast(Of DataRow).ToList()
             Dim wLayout As String = IIf(Val(xRow_CAD("esocial_tab01_categoriaw") & "") > 700, "2300", "2200")
-            SQLTEXTO = "SELECT * FROM tabesocial WHERE (layout = '2200' OR layout = '2300') AND codigo1 = ? AND (resultado LIKE ? OR lote = 0)"
+            SQLTEXTO = "SELECT * FROM tabesocial WHERE (layout = '2200' OR layout = '2300') AND codigo1 = ? AND flag1 <> ? AND (resultado LIKE ? OR lote = 0)"
             nTABeSocial = 2
-            Call ACCESS_DATASET(SQLTEXTO, "tabesocial", "FOLHAnnn", xRow_CAD("registro"), "_." & eSocial_Ambiente & ".%")
+            Call ACCESS_DATASET(SQLTEXTO, "tabesocial", "FOLHAnnn", xRow_CAD("registro"), "C", "_." & eSocial_Ambiente & ".%")
             nTABeSocial = 0
             If xTabeSocial2.Rows.Count > 0 Then Continue For
             Call ZeroAntes(xRow_CAD("registro"), 6)
