@@ -11,9 +11,9 @@ Partial Module TestErro
         ' The street types of eSocial table 20 that the check compares (mTipoLogradouro).
         Call Preenche_Matriz_Logadouros()
 
-        ' Rows come grouped by registro with the newest data1i first. Together with xCPF_ult, only
-        ' the latest row of each employee is checked.
-        Call Leitura_TabREG("0", "1", "61", "", "", "", "", "", "", "", "", "", "registro,data1i DESC")
+        ' Rows come grouped by registro with the newest data1i first (the last one written within
+        ' that date). Together with xCPF_ult, only the latest row of each employee is checked.
+        Call Leitura_TabREG("0", "1", "61", "", "", "", "", "", "", "", "", "", "registro,data1i DESC, acesso DESC")
 
         xCPF_ult = 0
         Call Pbar2_Prepara(xTabREG.Rows.Count)
@@ -292,7 +292,7 @@ Partial Module TestErro
 
         Call Frm200_Mensagem1("Aguarde: Vericando a Base de Dados - Bairro")
 
-        Call Leitura_TabREG("0", "1", "61", "", "", "", "", "", "", "", "", "", "registro,data1i DESC")
+        Call Leitura_TabREG("0", "1", "61", "", "", "", "", "", "", "", "", "", "registro,data1i DESC, acesso DESC")
 
         xCPF_ult = 0
         Call Pbar2_Prepara(xTabREG.Rows.Count)
