@@ -2,22 +2,7 @@
 ''' Issue 39 (second part), from the main menu behind the start's checks: a holiday linked to a
 ''' city (1-7-8) and a health plan's discount verba (1-7-S > 6) that the payroll then discounts.
 ''' </summary>
-Public Class Issue39bTestes
-    Implements IDisposable
-
-    Public Sub New()
-        Array.Clear(Declara.mPara1, 0, Declara.mPara1.Length)
-        Declara.TabTabG = 0
-        Declara.ELop = 0
-        Call Empresa_com_Dois_Funcionarios()
-        Call Abrir_Menu_Principal()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each wForm As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form).ToArray()
-            wForm.Close()
-        Next
-    End Sub
+Partial Public Class CadastroTestes
 
     ' 1-7-8 > Incluir with parameter 3 = S: the city chosen on "VINCULAR uma CIDADE ao FERIADO"
     ' comes back to the holiday's screen and is written after its date.
