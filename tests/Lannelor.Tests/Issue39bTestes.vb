@@ -11,6 +11,7 @@ Partial Public Class CadastroTestes
         Gravar("INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (3, '', 1, 99, 'S', 1)", "tabparat", "folhafix")
         Call SR_Leitura.Leitura_TabParaT(0)
         Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
+        Declara.ELCidades = 0
         Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Feriados.PerformClick()
         Dim wTela = Declara.FrmFeriadox
         wTela.Menu_FrmFeriado_Incluir.PerformClick()
