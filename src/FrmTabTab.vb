@@ -696,6 +696,8 @@ Public Class FrmTabTab
                     ZeroAntes(TabTab, 3)
                     If TabTab = 22 Then
                         Texto_NumeroTotal(FrmTABTABx.txtTAB3.Text)
+                        ' The plan's discount verba (1-7-S > 6, columns 21-24) stays after the CNPJ.
+                        If Len(RTrim(Preenche_Campo(xRow_TABTAB, "textomemo"))) > 20 Then CampoNumero = CampoNumero & Space(20 - Len(CampoNumero)) & Mid(xRow_TABTAB("textomemo"), 21)
                         SQLTEXTO = ("UPDATE tabtab set nome = '" + Replace(wwsNew(2), "'", "''")) + ("' , codigo = '" + Replace(wwsNew(1), "'", "''")) + ("' , textomemo = '" + Replace(CampoNumero, "'", "''")) + ("' WHERE acesso = " + Str(Acesso_TABTAB))
                     Else
                         SQLTEXTO = ("UPDATE tabtab set nome = '" + Replace(wwsNew(2), "'", "''")) + ("' , codigo = '" + Replace(wwsNew(1), "'", "''")) + "' WHERE acesso = " + Str(Acesso_TABTAB)

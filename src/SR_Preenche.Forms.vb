@@ -1429,7 +1429,7 @@ Partial Module SR_Preenche
         With FrmTABTABx
             .txtTAB1.Text = IIf(TabTab = 21, RTrim(Mid(wCodigo, 1, 2)), wCodigo)
             .txtTAB2.Text = RTrim(Preenche_Campo(xRow_TABTAB, "nome"))
-            .txtTAB3.Text = IIf(TabTab = 22, RTrim(wMemo), "")
+            .txtTAB3.Text = IIf(TabTab = 22, RTrim(Mid(wMemo, 1, 20)), "")
             If TabTab = 9 Or TabTab = 21 Then
                 Acesso_Cidade1 = Val(IIf(TabTab = 9, wCodigo, Mid(wCodigo, 4, 6)))
                 Call Leitura_Unica_Encontra_CIDADE()

@@ -45,6 +45,17 @@ Partial Public Class CadastroTestes
         End Using
         Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabtab WHERE acesso = 931", "tabtab", "folhafix")
         Assert.Equal("11222333000181" & Space(6) & "0150", Declara.xTabTab.Rows(0)("textomemo"))
+        ' 1-7-S Alterar of the plan keeps its verba after the CNPJ shown.
+        Declara.Frm200x.Menu_Cadastro_TabAuxiliares_PlanoSaude.PerformClick()
+        Declara.FrmTABTABx.Menu_FrmTab_Alterar.PerformClick()
+        Clicar_na_Lista("000931")
+        Assert.Equal("11222333000181", Declara.FrmTABTABx.txtTAB3.Text)
+        Declara.FrmTABTABx.txtTAB2.Text = "UNIMED MAIS"
+        Declara.FrmTABTABx.chkPlanoFun.Checked = True
+        Using Responder("OK")
+            Declara.FrmTABTABx.cmdGravar.PerformClick()
+        End Using
+        Assert.Equal("UNIMED MAIS|11222333000181" & Space(6) & "0150", String.Join("|", {"nome", "textomemo"}.Select(Function(c) RTrim(Linha("SELECT * FROM tabtab WHERE acesso = 931", "folhafix")(c)))))
 
         Declara.ELselVerbas = 0
         Using Responder("OK", "OK", "OK")
