@@ -165,9 +165,10 @@ Partial Module SR_Gravacao
 		
 		wTabReg_campotxt16 = wTabReg_campotxt16 & Mid(FrmAfastaAcidentex.lblCodAcidTrab2.Text, 1, 6) 'Cod Acid Trab
 		
-		' Seven zeros padded to 10 columns, followed by the certificate date digits, the
-		' certificate hour digits and one laterality character.
+		' Seven zeros (on a death CAT the date of death, DDMMAAAA) padded to 10 columns, followed by
+		' the certificate date digits, the certificate hour digits and one laterality character.
 		wTabReg_campotxt24 = "0000000"
+		If FrmAfastaAcidentex.ListTipoCAT.GetItemChecked(2) Then Texto_Numero(FrmAfastaAcidentex.txtDataObito.Text) : wTabReg_campotxt24 = CampoNumero
 		wTabReg_campotxt24 = RTrim(wTabReg_campotxt24) & Space(10 - Len(RTrim(wTabReg_campotxt24)))
 		Texto_Numero(FrmAfastaAcidentex.txtAtestado_Data.Text)
 		wTabReg_campotxt24 = wTabReg_campotxt24 & CampoNumero

@@ -95,6 +95,7 @@ Partial Module SR_eSocial_2022
             wXML.WriteElementString("hrsTrabAntesAcid", Mid(wMedico, 55, 4))
             wXML.WriteElementString("tpCat", Mid(wAcid, 2, 1))
             wXML.WriteElementString("indCatObito", IIf(Mid(wAcid, 2, 1) = "3", "S", "N"))
+            If Mid(wAcid, 2, 1) = "3" And Val(Mid(wAtestado, 1, 8)) > 0 Then wXML.WriteElementString("dtObito", Mid(wAtestado, 5, 4) & "-" & Mid(wAtestado, 3, 2) & "-" & Mid(wAtestado, 1, 2))
             wXML.WriteElementString("indComunPolicia", Mid(wAcid, 4, 1))
             wXML.WriteElementString("codSitGeradora", Trim(Mid(wOnde, 1, 9)))
             wXML.WriteElementString("iniciatCAT", "1")

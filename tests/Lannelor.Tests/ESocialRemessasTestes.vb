@@ -483,10 +483,10 @@ Public Class ESocialRemessasTestes
         Call Fechar_Telas()
     End Sub
 
-    ' 2-2-1: ANA's accident at work (O1, eSocial 01) of 10/03/2024 and its CAT typed in the
+    ' 2-2-1: ANA's accident at work (O1, eSocial 01) of 10/03/2024 and its death CAT typed in the
     ' accident screen, the situation, part of the body, agent, type of place, nature of the injury,
     ' doctor's class body and laterality chosen from their eSocial tables (the address left
-    ' empty); Gravar queues the S-2210, sent by D.
+    ' empty), the date of death typed; Gravar queues the S-2210, sent by D.
     <Fact>
     Public Sub S2210_da_CAT_com_as_listas_das_tabelas_do_eSocial()
         Dim wMenu = Abrir_Menu_Principal()
@@ -504,12 +504,14 @@ Public Class ESocialRemessasTestes
             Assert.True(wCAT.Visible, "FrmAfastaAcidente not shown")
             wCAT.txtHoraAcidente.Text = "0930"
             wCAT.txtHorasTrabAntes.Text = "0200"
-            For Each wLista In {wCAT.ListTipoAcidente, wCAT.ListTipoCAT, wCAT.ListAfastado, wCAT.ListTransito}
+            For Each wLista In {wCAT.ListTipoAcidente, wCAT.ListAfastado, wCAT.ListTransito}
                 wLista.SetItemChecked(0, True)
             Next
             For Each wLista In {wCAT.ListCatParcial, wCAT.ListComunicou, wCAT.ListInternado}
                 wLista.SetItemChecked(1, True)
             Next
+            wCAT.ListTipoCAT.SetItemChecked(2, True)
+            wCAT.txtDataObito.Text = "12032024"
             wCAT.txtAtestado_Data.Text = "10032024"
             wCAT.txtAtestado_Hora.Text = "1000"
             wCAT.txtAtestado_Medico_Nome.Text = "DR JOSE PEREIRA"
@@ -534,7 +536,7 @@ Public Class ESocialRemessasTestes
         Painel_eSocial().Menu_F300_Remessa_s2210.PerformClick()
         Call Iniciar("OK", "OK", "OK", "OK", "OK", "OK", "OK")
         Dim wEvento = Eventos_Assinados("2210").Single()
-        For Each wPar In {({"dtAcid", "2024-03-10"}), ({"hrAcid", "0930"}), ({"codSitGeradora", "200004300"}), ({"tpLocal", "1"}), ({"codParteAting", "753020000"}),
+        For Each wPar In {({"dtAcid", "2024-03-10"}), ({"hrAcid", "0930"}), ({"indCatObito", "S"}), ({"dtObito", "2024-03-12"}), ({"codSitGeradora", "200004300"}), ({"tpLocal", "1"}), ({"codParteAting", "753020000"}),
                           ({"lateralidade", "2"}), ({"codAgntCausador", "303005000"}), ({"dscLesao", "702020000"}), ({"codCID", "S635"}), ({"ideOC", "1"}), ({"nrOC", "123456"})}
             Assert.Equal(wPar(1), Valor(wEvento, wPar(0)))
         Next
