@@ -1517,6 +1517,7 @@ Public Class FrmFUN1
                     If Opcao <> "EVENTOS_AFASTA_RET" Then           ' Vou para entrada de Nova Data de Afastamento'
                         FrmAfastax.txtDataAfasta.Enabled = True         ' dATA dE oUTRO AFASTAMENTO
                         FrmAfastax.cmdOutra.Visible = True
+                        ww1(100) = 0                                    ' the accident screen is prepared (empty) again for this employee, also one chosen by chkSele
                         FrmAfastax.ListHistorico.Items.Clear()       ' Apenas os Afastamentos que estão INICIANDO data nesta Folha
                         If ELww > 0 Then
                             For z = 1 To ELww

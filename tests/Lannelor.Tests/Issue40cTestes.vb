@@ -39,28 +39,27 @@ Public Class Issue40cTestes
     End Sub
 
     ' 2-2-1 for ANA: accident (O1), the CAT screen opened and the doctor's class body chosen, then
-    ' back to the menu; 2-2-1 for BRUNO: his CAT screen opens empty, without ANA's choice.
+    ' back to the menu; 2-2-1 for BRUNO, and BRUNO again by the leave screen's employee box
+    ' (chkSele): his CAT screen opens empty, without the choice before.
     <Fact>
     Public Sub Tela_da_CAT_vazia_para_o_segundo_funcionario()
         Dim wCAT = Declara.FrmAfastaAcidentex
-        For Each wRegistro In {1, 2}
-            Dim wMenu = Abrir_Menu_Principal()
+        For Each wVez In {1, 2, 3}
             Using Responder("OK", "OK", "OK")
-                wMenu.Menu_Eventuais_Afasta_Afasta_Retorno.PerformClick()
-                Call Escolher_Funcionario(wRegistro)
+                If wVez < 3 Then Abrir_Menu_Principal().Menu_Eventuais_Afasta_Afasta_Retorno.PerformClick() Else Clicar(Declara.FrmAfastax.chkSele)
+                Call Escolher_Funcionario(Math.Min(wVez, 2))
                 Call Marcar_e_Confirmar("O1  - ")
                 Declara.FrmAfastax.txtDataAfasta.Text = "10032024"
                 Declara.FrmAfastax.cmdEsocial.PerformClick()
             End Using
             Assert.True(wCAT.Visible, "FrmAfastaAcidente not shown " & String.Join(" | ", Mensagens))
-            If wRegistro = 2 Then Exit For
+            Assert.Equal("", wCAT.lblAtestado_Medico_OC_Tipo2.Text)
             Call Clicar(wCAT.lblAtestado_Medico_OC_Tipo2)
             Call Escolher_na_Lista("1 - ")
             Assert.StartsWith("1 - ", wCAT.lblAtestado_Medico_OC_Tipo2.Text)
             wCAT.cmdVoltar.PerformClick()
-            Declara.FrmAfastax.cmdVoltar.PerformClick()
+            If wVez = 1 Then Declara.FrmAfastax.cmdVoltar.PerformClick()
         Next
-        Assert.Equal("", wCAT.lblAtestado_Medico_OC_Tipo2.Text)
         Assert.Equal(3, wCAT.ListTipoCAT.Items.Count)
         Call Fechar_Telas()
     End Sub
