@@ -1,17 +1,9 @@
 ''' <summary>
 ''' Issue 40, the S-2210 of the CAT screen: what the screen saves (the place's description, the
 ''' diagnosis, the street and number of the address, its UF, a death CAT) is sent, and the screen
-''' starts empty for each employee. The company is that of Empresa_no_eSocial (ESocialRemessasTestes.vb).
+''' starts empty for each employee. Part of ESocialRemessasTestes (its company of Empresa_no_eSocial).
 ''' </summary>
-Public Class Issue40cTestes
-    Implements IClassFixture(Of Servidor_eSocial)
-
-    Private ReadOnly Servidor As Servidor_eSocial
-
-    Public Sub New(wServidor As Servidor_eSocial)
-        Servidor = wServidor
-        Call Empresa_no_eSocial(wServidor)
-    End Sub
+Partial Public Class ESocialRemessasTestes
 
     ' ANA's accident of 10/03/2024 with a death CAT (type 3) on a street of Rio de Janeiro, the
     ' place described and the diagnosis typed (records 6/1, 6/101 and 6/102 as the accident
