@@ -35,7 +35,8 @@ Partial Module SR_LOAD
         FrmListx.chkCascata.Visible = (wTipo = "CC" And InStr(mPara1(12), ".") > 0 And mParaForm(80) <> "1")
 
         If Val(mParaForm(2)) > 0 Then FrmListx.Width = Val(mParaForm(2))
-        If Val(mParaForm(4)) > 0 Then FrmListx.Height = Val(mParaForm(4))
+        ' A altura pedida deixa espaço para algumas linhas entre o título e a barra de botões.
+        If Val(mParaForm(4)) > 0 Then FrmListx.Height = Math.Max(Val(mParaForm(4)), 300)
         If Val(mParaForm(1)) > 0 Then
             FrmListx.Left = Val(mParaForm(1))
         Else

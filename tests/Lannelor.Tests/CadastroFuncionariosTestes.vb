@@ -746,9 +746,11 @@ Public Class ContribuintesIndividuaisTestes
         Return Declara.xtabcim
     End Function
 
-    ' 1-5-2: CARLOS chosen in the list; his service of the 15th written to this payroll.
+    ' 1-5-2: CARLOS chosen in the list; his service of the 15th written to this payroll. The list
+    ' opens after one sized 280 x 180 (Frm400's cost-centre filter) and still shows its rows.
     <Fact>
     Public Sub Movimento_do_contribuinte_incluido()
+        Declara.mParaForm(1) = "CENTRO" : Declara.mParaForm(2) = "280" : Declara.mParaForm(3) = "120" : Declara.mParaForm(4) = "180"
         Declara.Frm200x.Menu_Cadastro_CI_Movimento.PerformClick()
         With Declara.FrmCImx
             Assert.True(.Visible)
