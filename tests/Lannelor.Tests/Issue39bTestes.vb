@@ -8,8 +8,7 @@ Partial Public Class CadastroTestes
     ' comes back to the holiday's screen and is written after its date.
     <Fact>
     Public Sub Feriado_vinculado_a_uma_cidade_pelo_menu_1_7_8()
-        Gravar("INSERT INTO tabparat (codigo, descricao, empresa, nivel, resposta, tamanhomaxresposta) VALUES (3, '', 1, 99, 'S', 1)", "tabparat", "folhafix")
-        Call SR_Leitura.Leitura_TabParaT(0)
+        Call Parametros(3, "S")
         Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
         Declara.ELCidades = 0
         Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Feriados.PerformClick()
