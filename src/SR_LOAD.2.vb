@@ -64,9 +64,13 @@ Partial Module SR_LOAD
             Call Preenche_LBLFOLHA()
             Call Gravacao_LOG("Outra Empresa", 0, "Empresa aberta: " & Empresa_Atual)
         End If
-        Call Load_Frm200()
-        Frm200x.Show()
-        Frm200x.Focus()
+        ' A empresa ainda sem folha (Aviso 10086) fica na lista do Mes/Ano da 1a. Folha, como na
+        ' implantação: a escolha cria a folha e volta ao menu principal.
+        If Opcao <> "CAD_FOLHA_NOVOMES" Then
+            Call Load_Frm200()
+            Frm200x.Show()
+            Frm200x.Focus()
+        End If
 
         ELLocal = ELLocal - 1
         If ELLocal < 0 Then ELLocal = 0

@@ -150,7 +150,7 @@ Partial Module SR_Preenche
                 ' Doubling single quotes keeps the type inside its SQL string literal; the
                 ' numeric fields go in through Str.
                 SQLTEXTO = "UPDATE tabempresas SET folhaatual = " & Str(FolhaUSU) & " ,folhatipo = '" & Replace(FolhaUSU_Tipo, "'", "''") & "' ,folhaseq = " & Str(FolhaUSU_SEQ) & " WHERE codigo = " & Str(Empresa_Codigo)
-                Gravacao_BANCODADOS(SQLTEXTO, "tabempresas", "folhafix")
+                If Not Folha_Temporaria Then Gravacao_BANCODADOS(SQLTEXTO, "tabempresas", "folhafix")
                 If FolhaUSU_Situacao = "X" Then wDATAxx = "Aberta Total  "
                 If FolhaUSU_Situacao = "A" Then wDATAxx = "Aberta Parcial"
                 If FolhaUSU_Situacao = "C" Then wDATAxx = "Calculada     "
@@ -171,6 +171,11 @@ Partial Module SR_Preenche
             FolhaUSU_SEQ = xRow_Folha("folhaseq")
             FolhaUSU_Tipo = xRow_Folha("folhatipo")
             FolhaUSU_Situacao = xRow_Folha("situacao")
+            ' A folha da empresa (a de todos os computadores) não é uso temporário.
+            If Folha_Temporaria Then
+                Call Leitura_TabEmpresas(Val(Empresa_Codigo), "codigo")
+                If xTabEmpresas.Rows(0)("folhaatual") = FolhaUSU And xTabEmpresas.Rows(0)("folhatipo") = FolhaUSU_Tipo And xTabEmpresas.Rows(0)("folhaseq") = FolhaUSU_SEQ Then Folha_Temporaria = False
+            End If
             SQLTEXTO = "UPDATE tabempresas SET folhaatual = " & Str(FolhaUSU) & " ,folhatipo = '" & Replace(FolhaUSU_Tipo, "'", "''") & "' ,folhaseq = " & Str(FolhaUSU_SEQ) & " WHERE codigo = " & Str(Empresa_Codigo)
             ' In temporary use (1-1-3) the payroll changes on this computer only: tabempresas stays.
             If Not Folha_Temporaria Then Gravacao_BANCODADOS(SQLTEXTO, "tabempresas", "folhafix")
