@@ -133,10 +133,24 @@ Partial Module Declara
     '##########################################
     '##### FORMULARIOS ########################
     ' Each instance is created on first use and again after its form was closed (disposed).
+    ' Shown, it comes to the front: on X with no window manager Mono maps a form shown again at
+    ' its old place, under the forms created after it, and raises only a TopMost one (the form
+    ' is TopMost until the next message).
     Private Function Form_Instancia(Of T As {System.Windows.Forms.Form, New})(ByRef wForm As T) As T
-        If wForm Is Nothing OrElse wForm.IsDisposed Then wForm = New T
+        If wForm Is Nothing OrElse wForm.IsDisposed Then
+            wForm = New T
+            AddHandler wForm.VisibleChanged, AddressOf Form_na_Frente
+        End If
         Return wForm
     End Function
+
+    Private Sub Form_na_Frente(sender As Object, e As EventArgs)
+        Dim wForm As System.Windows.Forms.Form = sender
+        If wForm.Visible And Not wForm.TopMost Then
+            wForm.TopMost = True
+            wForm.BeginInvoke(New MethodInvoker(Sub() wForm.TopMost = False))
+        End If
+    End Sub
 
     Private _Frm000x As Frm000
     Public Property Frm000x As Frm000
