@@ -213,7 +213,6 @@ Partial Module SR_Menu
 
             Call LOAD_FrmLIST()
             FrmListx.Show()
-            FrmListx.BringToFront()
             FrmListx.Focus()
         End If
 

@@ -119,8 +119,6 @@ Partial Module SR_Preenche
                 FrmListx.Visible = True
                 FrmListx.Activate()
                 FrmListx.Show()
-                ' Shown again, the list keeps its place under FrmFolha (Mono raises no window).
-                FrmListx.BringToFront()
                 FrmListx.Focus()
                 mParaForm(11) = "Lannelor - Escolha MES/ANO para Nova Folha"
                 mParaForm(12) = "Mes/Ano da 1a. Folha"
