@@ -134,8 +134,9 @@ Partial Module Declara
     '##### FORMULARIOS ########################
     ' Each instance is created on first use and again after its form was closed (disposed).
     ' Shown, it comes to the front: on X with no window manager Mono maps a form shown again at
-    ' its old place, under the forms created after it, and raises only a TopMost one (the form
-    ' is TopMost until the next message).
+    ' its old place, under the forms created after it. VisibleChanged comes before the map, when
+    ' BringToFront does nothing, and Mono maps a TopMost form raised: the form is TopMost until
+    ' the next message.
     Private Function Form_Instancia(Of T As {System.Windows.Forms.Form, New})(ByRef wForm As T) As T
         If wForm Is Nothing OrElse wForm.IsDisposed Then
             wForm = New T
