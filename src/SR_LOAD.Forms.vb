@@ -34,7 +34,9 @@ Partial Module SR_LOAD
         FrmListx.chkCLA.Visible = (Mid(wTipo, 1, 6) = "VERBAS" Or wTipo = "ESOCIAL=03" Or wTipo = "ESOCIAL=3")
         FrmListx.chkCascata.Visible = (wTipo = "CC" And InStr(mPara1(12), ".") > 0 And mParaForm(80) <> "1")
 
-        If Val(mParaForm(2)) > 0 Then FrmListx.Width = Val(mParaForm(2))
+        ' A largura pedida cabe a barra de botões inteira, com a margem da lista dos dois lados: os
+        ' botões ficam na tela e as linhas têm onde ser lidas (a lista com "*" mantém essa largura).
+        If Val(mParaForm(2)) > 0 Then FrmListx.Width = Math.Max(Val(mParaForm(2)), FrmListx.gbBarra.Right + FrmListx.gbBarra.Left + FrmListx.Width - FrmListx.ClientSize.Width)
         ' A altura pedida deixa espaço para algumas linhas entre o título e a barra de botões.
         If Val(mParaForm(4)) > 0 Then FrmListx.Height = Math.Max(Val(mParaForm(4)), 300)
         If Val(mParaForm(1)) > 0 Then
