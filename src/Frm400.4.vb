@@ -792,8 +792,11 @@ Partial Public Class Frm400
             If chk406.Checked = True Then
                 mParaForm(80) = "0"
                 mParaForm(20) = "USUARIOS"
+                mParaForm(41) = "LISTSELE"
+                ELop = ELop + 1 : Opcao1(ELop) = "FRM400=LINHA06"
                 LOAD_FrmLIST()
                 LOAD_FrmLIST()
+                FrmListx.Show()
             Else
                 ' Unchecking clears the user selection count, so the log covers all users.
                 ELselUSU = 0

@@ -435,9 +435,12 @@ Partial Public Class Frm400
                 mParaForm(2) = "*"
                 mParaForm(3) = "*"
                 mParaForm(4) = "*"
+                mParaForm(41) = "LISTSELE"
+                ELop += 1 : Opcao1(ELop) = "FRM400_VINCULOS"
 
                 Call LOAD_FrmLIST()
                 Call LOAD_FrmLIST()
+                FrmListx.Show()
 
             Else
 

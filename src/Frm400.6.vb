@@ -651,6 +651,8 @@ Partial Public Class Frm400
             If chk408.Checked Then
                 mParaForm(80) = "0"
                 mParaForm(20) = "FOLHAS"
+                mParaForm(41) = "LISTSELE"
+                ELop += 1 : Opcao1(ELop) = "FRM400=LINHA08"
                 Call LOAD_FrmLIST()
                 Call LOAD_FrmLIST()
                 FrmListx.Show()

@@ -469,8 +469,9 @@ Partial Public Class FrmList
         End If
 
         If wPasso = "FRM400_VINCULOS" Or wPasso = "FRM400_TIPO_FOLHA" Then
-            ' Relatórios: the links chosen for line 5 (codes of 3 digits, one every 4 characters,
-            ' and mselVINC) or the types of payroll for line 6 (their letters: N,F ...).
+            ' Relatórios: the links chosen for line 5 (line 7 of 6-4's listing; codes of 3 digits,
+            ' one every 4 characters, and mselVINC) or the types of payroll for line 6 (their
+            ' letters: N,F ...).
             w1s = ""
             ELselVINC = 0
             For Each wItem As String In wItens
@@ -481,7 +482,8 @@ Partial Public Class FrmList
                     w1s = w1s & Mid(wItem, 1, 1) & ","
                 End If
             Next
-            If wPasso = "FRM400_VINCULOS" Then Frm400x.lbl405b.Text = RTrim(w1s) Else Frm400x.lbl406b.Text = Mid(w1s, 1, Len(w1s) - 1)
+            Dim wLbl As Label = IIf(Opcao = "LISTAGEM_FUNCIONARIOS", Frm400x.lbl407b, Frm400x.lbl405b)
+            If wPasso = "FRM400_VINCULOS" Then wLbl.Text = RTrim(w1s) Else Frm400x.lbl406b.Text = Mid(w1s, 1, Len(w1s) - 1)
             ELop -= 1
             Call Lista_Volta_Frm400()
             GoTo SAI_Rotina
@@ -1197,7 +1199,7 @@ SAI_Rotina:
 
     ''' <summary>
     ''' The selections the routines read by code, for the lists of cost centres, workplaces,
-    ''' roles, branches, verbas and contributors.
+    ''' roles, branches, verbas, contributors, users and payrolls.
     ''' </summary>
     Private Sub Lista_Selecoes(ByVal wItens As List(Of String))
         Dim n As Short = 0
@@ -1224,6 +1226,14 @@ SAI_Rotina:
                 ' Cadastro (i21): the dependants of line 5 of 1-3-5-1 (acesso in columns 1-6).
                 For Each wItem As String In wItens : n += 1 : mselDEP(n) = wItem : Next
                 ELselDEP = n
+            Case "USUARIOS"
+                ' 6-L: the users of line 6 (acesso in columns 1-6).
+                For Each wItem As String In wItens : n += 1 : mselUSU(n) = Mid(wItem, 1, 6) : Next
+                ELselUSU = n
+            Case "FOLHAS"
+                ' 6-L: the payrolls of line 8, as the log keeps them (AAAAMM of the line's MM/AAAA).
+                For Each wItem As String In wItens : n += 1 : mselFOLHAS(n) = Mid(wItem, 4, 4) & Mid(wItem, 1, 2) : Next
+                ELselFOLHAS = n
         End Select
     End Sub
 
