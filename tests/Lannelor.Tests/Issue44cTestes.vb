@@ -15,6 +15,7 @@ Partial Public Class RelatoriosNovosTestes
         Next
         Dim wTexto = Relatorio(Abrir_Menu_Principal().Menu_Relatorios_LOG, Sub()
                                                                                Clicar(Declara.Frm400x.chk406)
+                                                                               Assert.Contains("000002 - MARIA DO RH", Declara.FrmListx.ListSele.Items.Cast(Of Object).Select(Function(x) x.ToString()))
                                                                                Marcar_e_Confirmar("000001 - ")
                                                                                Clicar(Declara.Frm400x.chk408)
                                                                                Marcar_e_Confirmar("03/2024")
