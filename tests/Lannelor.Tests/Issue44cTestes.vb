@@ -26,6 +26,8 @@ Partial Public Class RelatoriosNovosTestes
         Assert.DoesNotContain("MARIA NA FOLHA", wTexto)
         Assert.DoesNotContain("FEVEREIRO", wTexto)
         Fechar_Telas()
+        ' The users and payrolls chosen stay chosen for the program, not for the next test.
+        Declara.ELselUSU = 0 : Declara.ELselFOLHAS = 0
     End Sub
 
     ' 6-4 with CARLOS an apprentice (vínculo 12) and only 012 ticked on line 7: ANA and BRUNO
@@ -42,6 +44,7 @@ Partial Public Class RelatoriosNovosTestes
         Assert.DoesNotContain("ANA SOUZA", wTexto)
         Assert.DoesNotContain("BRUNO LIMA", wTexto)
         Fechar_Telas()
+        Declara.ELselVINC = 0
     End Sub
 
 End Class
