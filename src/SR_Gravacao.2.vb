@@ -112,6 +112,11 @@ Partial Module SR_Gravacao
 		
 		ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_Afastamento_Acidente_eSocial"
 		
+		' Escolha ainda com o aviso ("Clique ...") = não informada, como nos testes 14409-14415.
+		For Each wRotulo As Label In {FrmAfastaAcidentex.lblEnderecoAcidente2, FrmAfastaAcidentex.lblEspecificaLocalAcidente, FrmAfastaAcidentex.lblParteCorpo2, FrmAfastaAcidentex.lblAgenteCausador2, FrmAfastaAcidentex.lblAtestado_Natureza_Lesao2, FrmAfastaAcidentex.lblAtestado_Diagnostico2, FrmAfastaAcidentex.lblSituacaoGeradora, FrmAfastaAcidentex.lblTipoLocalAcidente, FrmAfastaAcidentex.lblLateralidade, FrmAfastaAcidentex.lblCodAcidTrab2}
+			If Mid(wRotulo.Text, 1, 6) = "Clique" Then wRotulo.Text = ""
+		Next
+		
 		'wTabReg_data1i       data card A/FORMAR AFASTAMENTO
 		'wTabReg_data1f       data card A/FORMAR RETORNO
 		

@@ -240,6 +240,9 @@ Partial Module SR_eSocial_2022
         Call Gravacao_BANCODADOS(SQLTEXTO, "tabesocial", "FOLHAnnn", "I=" & HojeInvertido)
         SQLTEXTO = "UPDATE tabempresas SET esocial_recibo = '' WHERE codigo = ? AND esocial_recibo LIKE '_.2.%'"
         Call Gravacao_BANCODADOS(SQLTEXTO, "tabempresas", "folhafix", Val(Mid(Empresa_Atual, 1, 4)))
+        ' A empresa em uso (xRow_EMP, lida no login) acompanha a base: o S-1000 lê o recibo dela.
+        Call Leitura_TabEmpresas(Val(Mid(Empresa_Atual, 1, 4)), "codigo")
+        xRow_EMP = xTabEmpresas.Rows(0)
 
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub

@@ -4,7 +4,7 @@
 ''' the listings of one layout and of the XML files, the generators of the waiting list and the
 ''' cleaning of the test environment, against the stand-in of the eSocial server.
 ''' </summary>
-Public Class ESocialGerenciaTestes
+Partial Public Class ESocialGerenciaTestes
     Implements IClassFixture(Of Servidor_eSocial)
 
     Private ReadOnly Servidor As Servidor_eSocial
