@@ -1121,6 +1121,12 @@ INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 732, '0', 'NAO
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 732, '1', 'ESQUERDA');
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 732, '2', 'DIREITA');
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 732, '3', 'AMBAS');
+-- eSocial tabela 24 (tabtabx 624): the accident's code of FrmAfastaAcidente (Gravar keeps its 6 characters;
+-- Teste_Erro_FrmAfastaAcidente refuses the CAT while the label still says "Clique"), a short subset.
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 624, '1.0.01', 'LESAO CORPORAL QUE CAUSE A MORTE OU A PERDA OU REDUCAO DA CAPACIDADE PARA O TRABALHO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 624, '1.0.02', 'PERTURBACAO FUNCIONAL QUE CAUSE A MORTE OU A PERDA OU REDUCAO DA CAPACIDADE PARA O TRABALHO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 624, '2.0.01', 'DOENCA PROFISSIONAL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 624, '2.0.02', 'DOENCA DO TRABALHO');
 -- eSocial tabelas 29 and 30 (tabtabx 629, 630): the receita codes of the payments of a labour lawsuit (FrmES2500v,
 -- S-2501; Incluir keeps the first 7 characters): contributions (29) and income tax (30), a short subset.
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 629, '108251', 'CP DESCONTADA DO SEGURADO EMPREGADO');

@@ -485,8 +485,8 @@ Public Class ESocialRemessasTestes
 
     ' 2-2-1: ANA's accident at work (O1, eSocial 01) of 10/03/2024 and its death CAT typed in the
     ' accident screen, the situation, part of the body, agent, type of place, nature of the injury,
-    ' doctor's class body and laterality chosen from their eSocial tables (the address left
-    ' empty), the date of death typed; Gravar queues the S-2210, sent by D.
+    ' doctor's class body, laterality and accident code chosen from their eSocial tables, the
+    ' place and the address typed, the date of death typed; Gravar queues the S-2210, sent by D.
     <Fact>
     Public Sub S2210_da_CAT_com_as_listas_das_tabelas_do_eSocial()
         Dim wMenu = Abrir_Menu_Principal()
@@ -520,13 +520,22 @@ Public Class ESocialRemessasTestes
             wCAT.txtAtestado_DiasTratamento.Text = "10"
             wCAT.txtAtestado_Codigo_CID.Text = "S635"
             For Each wEscolha In {({wCAT.lblSituacaoGeradora, "200004300"}), ({wCAT.lblParteCorpo2, "753020000"}), ({wCAT.lblAgenteCausador2, "303005000"}),
-                                  ({wCAT.lblTipoLocalAcidente, "1 - "}), ({wCAT.lblAtestado_Natureza_Lesao2, "702020000"}), ({wCAT.lblAtestado_Medico_OC_Tipo2, "1 - "}), ({wCAT.lblLateralidade, "2 - "})}
+                                  ({wCAT.lblTipoLocalAcidente, "1 - "}), ({wCAT.lblAtestado_Natureza_Lesao2, "702020000"}), ({wCAT.lblAtestado_Medico_OC_Tipo2, "1 - "}), ({wCAT.lblLateralidade, "2 - "}),
+                                  ({wCAT.lblCodAcidTrab2, "1.0.01"})}
                 Call Clicar(wEscolha(0))
                 Call Escolher_na_Lista(wEscolha(1))
                 Assert.StartsWith(wEscolha(1), CType(wEscolha(0), System.Windows.Forms.Label).Text)
             Next
             Call Clicar(wCAT.lblAtestado_Diagnostico2)
             Call Digitar("ENTORSE DO PUNHO")
+            Call Clicar(wCAT.lblEspecificaLocalAcidente)
+            Call Digitar("PATIO DA LOJA")
+            Call Clicar(wCAT.lblEnderecoAcidente2)
+            With Declara.FrmEnderecox
+                .txtEndereco.Text = "RUA DAS FLORES" : .txtNumero.Text = "100" : .txtCEP.Text = "01001000" : .txtUF.Text = "SP"
+                .lblBairro1.Text = "000902 - CENTRO" : .lblCidade1.Text = "003550 - SAO PAULO"
+                .cmdVoltarcomTeste.PerformClick()
+            End With
             wCAT.cmdVoltarcomTeste.PerformClick()
             Assert.False(wCAT.Visible, String.Join(" | ", Mensagens))
             wAfasta.cmdGravar.PerformClick()
@@ -537,7 +546,8 @@ Public Class ESocialRemessasTestes
         Call Iniciar("OK", "OK", "OK", "OK", "OK", "OK", "OK")
         Dim wEvento = Eventos_Assinados("2210").Single()
         For Each wPar In {({"dtAcid", "2024-03-10"}), ({"hrAcid", "0930"}), ({"indCatObito", "S"}), ({"dtObito", "2024-03-12"}), ({"codSitGeradora", "200004300"}), ({"tpLocal", "1"}), ({"codParteAting", "753020000"}),
-                          ({"lateralidade", "2"}), ({"codAgntCausador", "303005000"}), ({"dscLesao", "702020000"}), ({"codCID", "S635"}), ({"ideOC", "1"}), ({"nrOC", "123456"})}
+                          ({"lateralidade", "2"}), ({"codAgntCausador", "303005000"}), ({"dscLesao", "702020000"}), ({"codCID", "S635"}), ({"ideOC", "1"}), ({"nrOC", "123456"}),
+                          ({"dscLograd", "RUA DAS FLORES"}), ({"codMunic", "3550308"})}
             Assert.Equal(wPar(1), Valor(wEvento, wPar(0)))
         Next
         Call Com_Recibo(Remessas("2210"), Servidor)
