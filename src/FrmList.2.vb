@@ -42,6 +42,13 @@ Partial Public Class FrmList
             ELop -= 1
         End If
 
+        ' The holiday's city list (1-7-8) steps back as its Enter does, so the next list of the
+        ' holiday screen is not taken as a city.
+        If Opcao1(ELop) = "CIDADE_PARA_FERIADO" Then
+            Opcao1(ELop) = ""
+            ELop -= 1
+        End If
+
         If Opcao = "TABTAB_ALT" Then FrmTABTABx.gb2.Visible = False
 
         Frm001x.Visible = False
