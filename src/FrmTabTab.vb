@@ -695,6 +695,10 @@ Public Class FrmTabTab
                     End If
                     ZeroAntes(TabTab, 3)
                     If TabTab = 22 Then
+                        ' The code keeps the letter of the box ticked (A / D), as Incluir writes it.
+                        wwsNew(1) = RTrim(FrmTABTABx.txtTAB1.Text)
+                        If chkPlanoFun.Checked = True Then wwsNew(1) = wwsNew(1) + "A"
+                        If chkPlanoDep.Checked = True Then wwsNew(1) = wwsNew(1) + "D"
                         Texto_NumeroTotal(FrmTABTABx.txtTAB3.Text)
                         ' The plan's discount verba (1-7-S > 6, columns 21-24) stays after the CNPJ.
                         If Len(RTrim(Preenche_Campo(xRow_TABTAB, "textomemo"))) > 20 Then CampoNumero = CampoNumero & Space(20 - Len(CampoNumero)) & Mid(xRow_TABTAB("textomemo"), 21)
@@ -890,7 +894,7 @@ Public Class FrmTabTab
                 Limpa_FrmTABTAB()
                 gbForm.Visible = False
                 cmdGravar.Visible = False
-                If Mid(FrmTABTABx.cmdVoltar.Text, 1, 5) = "&Tela" Or Mid(FrmTABTABx.cmdVoltar.Text, 1, 6) = "Voltar" Then
+                If Mid(Replace(FrmTABTABx.cmdVoltar.Text, "&", ""), 1, 4) = "Tela" Or Mid(FrmTABTABx.cmdVoltar.Text, 1, 6) = "Voltar" Then
                     FrmTABTABx.Hide()
                     Load_Frm200()
                     Frm200x.Show()

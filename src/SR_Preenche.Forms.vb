@@ -1426,10 +1426,15 @@ Partial Module SR_Preenche
 
         Dim wCodigo As String = RTrim(Preenche_Campo(xRow_TABTAB, "codigo"))
         Dim wMemo As String = Preenche_Campo(xRow_TABTAB, "textomemo")
+        ' O código do plano de saúde (22) termina na letra das caixas (A funcionário, D dependente):
+        ' a letra marca a caixa e o código vai sem ela.
+        Dim wLetra As String = IIf(TabTab = 22, Right(wCodigo, 1), "")
+        If wLetra = "A" Or wLetra = "D" Then wCodigo = Mid(wCodigo, 1, Len(wCodigo) - 1)
         With FrmTABTABx
             .txtTAB1.Text = IIf(TabTab = 21, RTrim(Mid(wCodigo, 1, 2)), wCodigo)
             .txtTAB2.Text = RTrim(Preenche_Campo(xRow_TABTAB, "nome"))
             .txtTAB3.Text = IIf(TabTab = 22, RTrim(Mid(wMemo, 1, 20)), "")
+            If TabTab = 22 Then .chkPlanoFun.Checked = (wLetra = "A") : .chkPlanoDep.Checked = (wLetra = "D")
             If TabTab = 9 Or TabTab = 21 Then
                 Acesso_Cidade1 = Val(IIf(TabTab = 9, wCodigo, Mid(wCodigo, 4, 6)))
                 Call Leitura_Unica_Encontra_CIDADE()
