@@ -1088,9 +1088,11 @@ Segue_Teste_Final2:
         ' record-only marker.
         p1 = 0
         ' txtNovo and lblData2 are kept before the form is cleared, because the warning printout
-        ' at 942 uses them.
+        ' at 942 uses them; so is the motive of a salary change, which FrmFUN1 puts back for the
+        ' next employee.
         wwsNew(31) = FrmFun5x.txtNovo.Text
         wwsNew(41) = FrmFun5x.lblData2.Text
+        If Opcao = "EVENTOS_SALARIO_IND" Or Opcao = "EVENTOS_SALARIO_FICHAREG" Or Opcao = "EVENTOS_SALARIO_VALOR_VALOR" Then wwsNew(10) = FrmFun5x.lblNova2.Text
         FrmFun5x.ListREG.Items.Clear()
         FrmFun5x.ListDados.Items.Clear()
         FrmFun5x.txtNovo.Text = ""
@@ -1115,13 +1117,11 @@ Segue_Teste_Final2:
         End If
 
         If Opcao = "EVENTOS_SALARIO_IND" Or Opcao = "EVENTOS_SALARIO_FICHAREG" Then
-            wwsNew(10) = lblNova2.Text
             FrmFun1x.TxtRegistro.Text = ""
             FrmFun1x.Visible = True
             FrmFun1x.TxtRegistro.Focus()
 
         ElseIf Opcao = "EVENTOS_SALARIO_VALOR_VALOR" Then
-            wwsNew(10) = lblNova2.Text
         ElseIf Opcao = "NF_TOMADOR" Then
             FrmListx.Visible = True
             FrmListx.Focus()
