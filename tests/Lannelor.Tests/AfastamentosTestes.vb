@@ -19,13 +19,20 @@ Public Class AfastamentosTestes
     End Sub
 
     ''' <summary>The motive marked in FrmList, its eSocial motive (table 18) chosen by the screen's
-    ''' button, then the dates typed in FrmAfasta and Gravar.</summary>
+    ''' button from a list that shows its rows whole (it asks 100 px), then the dates typed in
+    ''' FrmAfasta and Gravar.</summary>
     Private Sub Motivo_e_Datas(wMotivo As String, wMotivoESocial As String, wInicio As String, wRetorno As String)
         Call Marcar_e_Confirmar(Left(wMotivo & "   ", 3) & " - ")
         Dim wTela = Declara.FrmAfastax
         Assert.True(wTela.Visible, "FrmAfasta not shown")
         Assert.StartsWith(wMotivo, wTela.lblMotivo2.Text)
         wTela.cmdNovosMotivos.PerformClick()
+        Dim wLista = Declara.FrmListx.ListSele
+        Assert.True(wLista.Items.Count > 0)
+        For Each wLinha As Object In wLista.Items
+            Dim wLargura = System.Windows.Forms.TextRenderer.MeasureText(wLinha.ToString(), wLista.Font).Width
+            Assert.True(wLargura + wLista.ItemHeight <= wLista.ClientSize.Width, wLinha.ToString() & ": " & wLargura & " > " & wLista.ClientSize.Width)
+        Next
         Call Marcar_e_Confirmar(wMotivoESocial & " - ")
         Assert.StartsWith(wMotivoESocial, wTela.lblMotivo3.Text)
         wTela.txtDataAfasta.Text = wInicio
