@@ -542,10 +542,10 @@ Partial Module SR_EvitaDUP
         End If
 
         ' fica em vermelho
-        If Opcao = "FOLHA_TEMPO" Then
+        If Folha_Temporaria Then
             ' A temporary payroll is marked in red so it is not mistaken for the active one
-            ' (Preenche_LBLFOLHA adds "Uso TEMPORÁRIO"). Switching back to FOLHA_ATIVA restores
-            ' the normal colours.
+            ' (Preenche_LBLFOLHA adds "Uso TEMPORÁRIO"); 1-1-3 on the company's own payroll is not
+            ' temporary. Switching back to FOLHA_ATIVA restores the normal colours.
             Frm200x.LBLFolhaAtual.BackColor = Color.Red
             Frm200x.LBLFolhaAtual.ForeColor = Color.White
 

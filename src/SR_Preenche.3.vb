@@ -241,6 +241,9 @@ Partial Module SR_Preenche
                 Frm200x.LBLFolhaAtual.Text = Frm200x.LBLFolhaAtual.Text & "  Uso TEMPORÁRIO"
                 Frm200x.LBLFolhaAtual.BackColor = Color.Red
                 Frm200x.LBLFolhaAtual.ForeColor = Color.White
+            Else
+                Frm200x.LBLFolhaAtual.BackColor = Color.White
+                Frm200x.LBLFolhaAtual.ForeColor = Color.Red
             End If
             Frm200x.LBLFolhaAtual_Situacao.Text = wDATAxx
             Frm200x.LBLFolhaAtual.Refresh()

@@ -30,7 +30,7 @@ Partial Public Class EstadoTestes
     ' A login after a session that ended in another company (its May in AnoMes.TXT, no payroll
     ' here) lands on the company's own March: not temporary. Then 1-1-3's February, and January
     ' (no payroll) from the month buttons: the last payroll, still temporary, and the company's
-    ' payroll of every computer stays March.
+    ' payroll of every computer stays March; its button then ends the temporary use.
     <Fact>
     Public Sub Folha_temporaria_e_login_em_mes_sem_folha()
         IO.File.WriteAllText("C:\LANNELOR\AnoMes.TXT", "202405N")
@@ -53,6 +53,10 @@ Partial Public Class EstadoTestes
         Assert.Equal("Folha Atual:  2024 Mes Fevereiro  Uso TEMPORÁRIO", wMenu.LBLFolhaAtual.Text)
         Call SR_Leitura.Leitura_TabEmpresas(1, "codigo")
         Assert.Equal(202403, CInt(Declara.xTabEmpresas.Rows(0)("folhaatual")))
+        Assert.Equal(System.Drawing.Color.Red, wMenu.LBLFolhaAtual.BackColor)
+        ' March, the company's payroll, from its button: the temporary use ends, red no more.
+        wMenu.cmdMARCO.PerformClick()
+        Assert.Equal({"Folha Atual:  2024 Mes Março", "White"}, {wMenu.LBLFolhaAtual.Text, wMenu.LBLFolhaAtual.BackColor.Name})
         Call Fechar_Telas()
     End Sub
 End Class
