@@ -43,6 +43,8 @@ Partial Class FrmDEP
         Me.cmdVoltar = New System.Windows.Forms.Button()
         Me.MainMenu1 = New System.Windows.Forms.MainMenu(Me.components)
         Me.Menu_FrmDEP_Inclusao = New System.Windows.Forms.MenuItem()
+        Me.Menu_FrmDEP_Alteracao = New System.Windows.Forms.MenuItem()
+        Me.Menu_FrmDEP_Exclusao = New System.Windows.Forms.MenuItem()
         Me.gbForm.SuspendLayout()
         Me.GB1.SuspendLayout()
         Me.SuspendLayout()
@@ -229,12 +231,22 @@ Partial Class FrmDEP
         '
         'MainMenu1
         '
-        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.Menu_FrmDEP_Inclusao})
+        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.Menu_FrmDEP_Inclusao, Me.Menu_FrmDEP_Alteracao, Me.Menu_FrmDEP_Exclusao})
         '
         'Menu_FrmDEP_Inclusao
         '
         Me.Menu_FrmDEP_Inclusao.Index = 0
         Me.Menu_FrmDEP_Inclusao.Text = "1- Incluir Dependente"
+        '
+        'Menu_FrmDEP_Alteracao
+        '
+        Me.Menu_FrmDEP_Alteracao.Index = 1
+        Me.Menu_FrmDEP_Alteracao.Text = "2- Alterar Dependente"
+        '
+        'Menu_FrmDEP_Exclusao
+        '
+        Me.Menu_FrmDEP_Exclusao.Index = 2
+        Me.Menu_FrmDEP_Exclusao.Text = "3- Excluir Dependente"
         '
         'FrmDEP
         '
@@ -280,4 +292,6 @@ Partial Class FrmDEP
     Friend WithEvents cmdVoltar As System.Windows.Forms.Button
     Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
     Friend WithEvents Menu_FrmDEP_Inclusao As System.Windows.Forms.MenuItem
+    Friend WithEvents Menu_FrmDEP_Alteracao As System.Windows.Forms.MenuItem
+    Friend WithEvents Menu_FrmDEP_Exclusao As System.Windows.Forms.MenuItem
 End Class

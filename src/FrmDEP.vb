@@ -1,6 +1,7 @@
 ''' <summary>
 ''' Dependents of the employee chosen in FrmFun1 (its registration is in lblREG). The menu starts
-''' an inclusion; Gravar checks the fields and writes the dependent as Opcao says.
+''' an inclusion, or an alteration or exclusion of the dependent then clicked in ListDep; Gravar
+''' checks the fields and writes the dependent as Opcao says.
 ''' </summary>
 Public Class FrmDEP
 
@@ -16,6 +17,39 @@ Public Class FrmDEP
 
     Private Sub Menu_FrmDEP_Inclusao_Click(sender As Object, e As EventArgs) Handles Menu_FrmDEP_Inclusao.Click
         EvitaDUP_FrmDEP_Menu_Inclusao()
+    End Sub
+
+    Private Sub Menu_FrmDEP_Alteracao_Click(sender As Object, e As EventArgs) Handles Menu_FrmDEP_Alteracao.Click, Menu_FrmDEP_Exclusao.Click
+        ' The dependents listed; the one clicked comes to the screen (ListDep_Click).
+        Opcao = IIf(sender Is Menu_FrmDEP_Alteracao, "CAD_DEP_ALT", "CAD_DEP_EXC")
+        Timer2x = 1 : wwTimer2x = IIf(Opcao = "CAD_DEP_ALT", "ALTERANDO", "EXCLUINDO")
+        Timer3x = 1 : wwTimer3x = IIf(Opcao = "CAD_DEP_ALT", "1-3-1-2", "1-3-1-3")
+        Preenche_Help_MENU()
+        Posicao_FrmDEP(0)
+        Preenche_FrmDEP_ListDEP("ATIVOS")
+        gbForm.Visible = True : lblListDep.Visible = True : ListDep.Visible = True : ListDep.Enabled = True
+        lblListDep.Text = "Clique no Dependente para " & IIf(Opcao = "CAD_DEP_ALT", "ALTERAR", "EXCLUIR")
+        cmdVoltar.Text = "&Cancelar"
+    End Sub
+
+    Private Sub ListDep_Click(sender As Object, e As EventArgs) Handles ListDep.Click
+        ' Alterar/Excluir: the dependent clicked (acesso in columns 1-6) fills the screen, locked to
+        ' be excluded; Gravar writes it by Acesso_TabDEP.
+        If (Opcao <> "CAD_DEP_ALT" And Opcao <> "CAD_DEP_EXC") Or ListDep.SelectedIndex = -1 Then Exit Sub
+        Leitura_TabDEP(Val(Mid(ListDep.Text, 1, 6)), 0, "")
+        Limpa_Marcas(ListGrau)
+        txtDep_Nome.Text = RTrim(xRow_DEP("nome") & "")
+        w1s = xRow_DEP("datanasc") & "" : txtDep_DataNasc.Text = Mid(w1s, 7, 2) & Mid(w1s, 5, 2) & Mid(w1s, 1, 4)
+        w1s = xRow_DEP("dataentrega") & "" : txtDep_DataEntrega.Text = Mid(w1s, 7, 2) & Mid(w1s, 5, 2) & Mid(w1s, 1, 4)
+        txtCPF.Text = RTrim(xRow_DEP("cpf") & "")
+        chkSexoM.Checked = (xRow_DEP("sexo") & "" = "M") : chkSexoF.Checked = (xRow_DEP("sexo") & "" = "F")
+        chkIRRF.Checked = (xRow_DEP("descir") & "" = "S") : chkSFam.Checked = (xRow_DEP("descsf") & "" = "S")
+        For z2 As Integer = 0 To ListGrau.Items.Count - 1
+            If Val(Mid(ListGrau.Items(z2), 1, 2)) = Val(xRow_DEP("relacao") & "") Then ListGrau.SetItemChecked(z2, True)
+        Next z2
+        Posicao_FrmDEP(1)
+        Posicao_FrmDEP(IIf(Opcao = "CAD_DEP_ALT", 11, 10))
+        cmdGravar.Enabled = True
     End Sub
 
     Private Sub txtDep_Nome_GotFocus(sender As Object, e As EventArgs) Handles txtDep_Nome.GotFocus
@@ -106,7 +140,9 @@ Public Class FrmDEP
     End Sub
 
     Private Sub cmdGravar_Click(sender As Object, e As EventArgs) Handles cmdGravar.Click
-        Teste_Erro_FrmDEP(999)
+        ' An exclusion writes only situacao D, so the fields shown are not checked again.
+        ERRO = ""
+        If Opcao <> "CAD_DEP_EXC" Then Teste_Erro_FrmDEP(999)
         If ERRO = "E" Then Exit Sub
         Gravacao_TabDEP()
         If ERRO = "E" Then Exit Sub

@@ -132,6 +132,7 @@ Partial Module SR_Gravacao
             wwsNew(0) = "D"
             wwsNew(2) = FrmDEPx.txtDep_Nome.Text
             SQLTEXTO = "UPDATE tabdep SET situacao = '" & wwsNew(0) & "' WHERE acesso = " & Str(Acesso_TabDEP)
+            Call Gravacao_BANCODADOS(SQLTEXTO, "tabdep", "FOLHAnnn")
 
         Else
             wwsNew(0) = "A"
