@@ -308,7 +308,9 @@ Partial Public Class Frm200
     End Sub
 
     Private Sub cmdEmpresas_Click1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEmpresas.Click
-        ' "Outra Empresa": the client's companies in FrmList; the one chosen opens (Load_Outra_Empresa).
+        ' "Outra Empresa": the client's companies in FrmList; the one chosen opens (Load_Outra_Empresa),
+        ' whatever Opcao the step before left (a month button's FOLHA_ATIVA, 1-1-3's FOLHA_TEMPO).
+        Opcao = "OUTRA_EMPRESA"
         mParaForm(1) = "CENTRO"
         mParaForm(2) = "*"
         mParaForm(3) = "120"

@@ -391,8 +391,8 @@ Partial Module SR_Imprimir
         Next
         Call ACCESS_DATASET("SELECT * FROM tablog WHERE datausu >= ? AND datausu <= ? ORDER BY datausu, horausu, acesso", "tablog", "FOLHAnnn", wDataI, wDataF)
         For Each wLog As DataRow In xTabLOG.Rows
-            If ELselUSU > 0 AndAlso Not mselUSU.Take(ELselUSU + 1).Any(Function(u) Val(Mid(u & "", 1, 6)) = Val(wLog("usuario") & "")) Then Continue For
-            If ELselFOLHAS > 0 AndAlso Not mselFOLHAS.Take(ELselFOLHAS + 1).Any(Function(f) Val(Mid(f & "", 1, 6)) = Val(wLog("folha") & "")) Then Continue For
+            If ELselUSU > 0 AndAlso Not mselUSU.Skip(1).Take(ELselUSU).Any(Function(u) Val(Mid(u & "", 1, 6)) = Val(wLog("usuario") & "")) Then Continue For
+            If ELselFOLHAS > 0 AndAlso Not mselFOLHAS.Skip(1).Take(ELselFOLHAS).Any(Function(f) Val(Mid(f & "", 1, 6)) = Val(wLog("folha") & "")) Then Continue For
             wQtd += 1
             Call BarraData(wLog("datausu"), "I")
             w1s = RTrim(wLog("horausu") & "")

@@ -273,6 +273,7 @@ Partial Module SR_Preenche
                 P400_Linha(407, "Risco de Vida", "SIM") : Frm400x.chk407.Checked = True
             Case "RELATO_LOG"
                 P400_Padrao(False, False, True)
+                ELselUSU = 0 : ELselFOLHAS = 0
                 P400_Linha(405, "Espaço entre as Linhas", "0 - SEM ESPAÇO entre as Linhas")
                 P400_Linha(406, "Usuários", "TODOS")
                 P400_Linha(408, "Folhas", "TODAS")
