@@ -220,7 +220,7 @@ Public Class FrmCIO
         ' The test includes the "&" mnemonic marker in the caption, so changing the button text
         ' breaks this branch. Any other caption only resets the text and stays on this form.
         If Mid(cmdVoltar.Text, 1, 5) = "&Tela" Then
-            FrmCImx.Hide()
+            FrmCiOx.Hide()
             Call Load_Frm200()
             Frm200x.Show()
             Frm200x.Focus()
