@@ -25,6 +25,7 @@ Public Class FrmCIO
         wwTimer3x = "1-5-3-2"
         Call Posicao_FrmCiO(0)
         mParaForm(20) = "CI"
+        mParaForm(41) = "LISTSELE" : mParaForm(80) = "1"
         mParaForm(82) = "0"
         mParaForm(83) = "0"
         If ELCI = 0 Then

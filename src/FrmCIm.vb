@@ -162,7 +162,7 @@ Public Class FrmCIm
         ElseIf Opcao = "CI_MOV_ALT" Then
             Gravacao_tabcim_ALTERACAO()
             If ERRO <> "E" Then Escolhe_CI()
-        ElseIf Opcao = "CI_MOV_EXC" Then
+        ElseIf Opcao = "CI_MOV_EXC" Or Opcao = "CI_MOV_OUTRA_EXC" Then
             Gravacao_tabcim_EXCLUSAO()
             If ERRO <> "E" Then
                 Gravacao_tabcim_Exclusao_LOG(lblAcesso.Text)

@@ -616,6 +616,56 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        '----- 1-5-2, 1-5-3 Alterar: the contributor chosen lists his movements of this payroll.
+        If mParaForm(20) = "CI" And (Opcao = "CI_MOV_ALT" Or Opcao = "CI_MOV_OUTRA_ALT") Then
+            Call Preenche_Matriz_CIM("ATIVO", IIf(Opcao = "CI_MOV_ALT", "NORMAL", "OUTRAS"), Val(Mid(wItens(0), 1, 6)), "datamov", "N")
+            mParaForm(20) = "" : mParaForm(41) = "LISTSELE" : mParaForm(80) = "1" : mParaForm(12) = "Escolha o Movimento"
+            Call LOAD_FrmLIST()
+            For z9 As Integer = 1 To ELselCIM : ListSele.Items.Add(mselCIm(z9)) : Next
+            mParaForm(20) = "CIM"
+            FrmListx.Show()
+            GoTo SAI_Rotina
+        End If
+
+        '----- 1-5-2, 1-5-3 Alterar and Excluir: the movement chosen (acesso in columns 31-38) comes on
+        ' the screen whose Gravar changes it (FrmCIO an other source's) or deletes it (FrmCIm).
+        If mParaForm(20) = "CIM" And Mid(Opcao, 1, 6) = "CI_MOV" Then
+            FrmListx.Hide()
+            Acesso_tabCIM = Val(Mid(wItens(0), 31, 8))
+            Call Leitura_tabcim(Acesso_tabCIM, 0, 0, "")
+            xRow_CIm = xtabcim.Rows(0)
+            Call Leitura_tabci(Val(xRow_CIm("registro")))
+            w1s = Mid(wItens(0), 1, 6) & " - " & RTrim(Mid(wItens(0), 40, 40))
+            If Opcao = "CI_MOV_OUTRA_ALT" Then
+                FrmCiOx.lblCI.Text = w1s
+                FrmCiOx.txtCNPJ.Text = RTrim(Preenche_Campo(xRow_CIm, "cnpj"))
+                Call PONTUA(Val(Preenche_Campo(xRow_CIm, "valor")), 2) : FrmCiOx.txtValor.Text = wwsNew(1)
+                Call PONTUA(Val(Preenche_Campo(xRow_CIm, "valorinss")), 2) : FrmCiOx.txtINSS.Text = wwsNew(1)
+                Call PONTUA(Val(Preenche_Campo(xRow_CIm, "valorir")), 2) : FrmCiOx.txtIRRF.Text = wwsNew(1)
+                Call Posicao_FrmCiO(1)
+                FrmCiOx.Show()
+                GoTo SAI_Rotina
+            End If
+            With FrmCImx
+                .lblCI.Text = w1s
+                .lblAcesso.Text = Mid(wItens(0), 31, 8)
+                .txtData.Text = Mid(Preenche_Campo(xRow_CIm, "datamov"), 7, 2)
+                Call PONTUA(Val(Preenche_Campo(xRow_CIm, "valor")), 2) : .txtValor.Text = wwsNew(1)
+                Call PONTUA(Val(Preenche_Campo(xRow_CIm, "valoriss")), 2) : .txtISS.Text = wwsNew(1)
+                Call PONTUA(Val(Preenche_Campo(xRow_CIm, "valorpensao")), 2) : .txtPensao.Text = wwsNew(1)
+                Call PONTUA(Val(Preenche_Campo(xRow_CIm, "valorinss")), 2) : .txtINSS.Text = wwsNew(1)
+                Call PONTUA(Val(Preenche_Campo(xRow_CIm, "valorir")), 2) : .txtIRRF.Text = wwsNew(1)
+                .txtHistorico.Text = RTrim(Preenche_Campo(xRow_CIm, "historico"))
+                .txtFilial2.Text = RTrim(Preenche_Campo(xRow_CIm, "filial"))
+                Call EvitaDUP_Calcula_Liquido_FrmCIM()
+                .ListOutrosLancamentos.Items.Clear()
+                Call Posicao_FrmCIm(1)
+                If Opcao = "CI_MOV_OUTRA_EXC" Then FrmCiOx.Hide()
+                .Show()
+            End With
+            GoTo SAI_Rotina
+        End If
+
         If wPasso = "FRMBANCO_BANCO" Or wPasso = "FRMFUNVT_VALE" Then
             ' The bank of FrmBanco, the voucher type of FrmFunVT (the lines stay ticked for them).
             ELop -= 1

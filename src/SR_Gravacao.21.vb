@@ -220,6 +220,9 @@ Partial Module SR_Gravacao
 
         ELLocal = ELLocal + 1
         LocalPro(ELLocal) = "Gravacao: Gravacao_tabcim_EXCLUSAO"
+        ' The movement on FrmCIm (its acesso in lblAcesso, as the alteration identifies it).
+        SQLTEXTO = "DELETE FROM tabcim WHERE acesso = ?"
+        ACCESS_DATASET(SQLTEXTO, "tabcim", "FOLHAnnn", Val(FrmCImx.lblAcesso.Text))
         ELLocal = ELLocal - 1
         If ELLocal < 0 Then
             ELLocal = 0
