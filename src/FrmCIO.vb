@@ -25,6 +25,7 @@ Public Class FrmCIO
         wwTimer3x = "1-5-3-2"
         Call Posicao_FrmCiO(0)
         mParaForm(20) = "CI"
+        mParaForm(41) = "LISTSELE" : mParaForm(80) = "1"
         mParaForm(82) = "0"
         mParaForm(83) = "0"
         If ELCI = 0 Then
@@ -220,7 +221,7 @@ Public Class FrmCIO
         ' The test includes the "&" mnemonic marker in the caption, so changing the button text
         ' breaks this branch. Any other caption only resets the text and stays on this form.
         If Mid(cmdVoltar.Text, 1, 5) = "&Tela" Then
-            FrmCImx.Hide()
+            FrmCiOx.Hide()
             Call Load_Frm200()
             Frm200x.Show()
             Frm200x.Focus()
