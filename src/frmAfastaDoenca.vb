@@ -231,7 +231,7 @@ Public Class FrmAfastaDoenca
     Private Sub cmdVoltar_Click(sender As Object, e As EventArgs) Handles cmdVoltar.Click
 
         FrmAfastax.Visible = True
-        FrmAfastaAcidentex.Hide()
+        FrmAfastaDoencax.Hide()
         FrmAfastax.txtDataAfasta.Focus()
 
     End Sub
@@ -249,7 +249,7 @@ Public Class FrmAfastaDoenca
             ' The main form is made visible before its date field is given focus, because a hidden
             ' control cannot take focus.
             FrmAfastax.Visible = True
-            FrmAfastaAcidentex.Hide()
+            FrmAfastaDoencax.Hide()
             FrmAfastax.txtDataAfasta.Focus()
 
         End If
