@@ -850,6 +850,16 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        If wPasso = "DOENÇA_ESOCIAL_TAB18_MOTIVO_AFASTAMENTO" Then
+            ' The eSocial motive (table 18) of the illness screen's label (FrmAfastaDoenca).
+            FrmAfastaDoencax.lblMotivo.Text = RTrim(Mid(wItens(0), 1, 200))
+            ELop -= 1
+            FrmListx.Hide()
+            FrmAfastaDoencax.Show()
+            FrmAfastaDoencax.Focus()
+            GoTo SAI_Rotina
+        End If
+
         '----- Cadastro (menu 1): companies, auxiliary tables, verbas and users
         If wPasso = "VERBA_ESOCIAL_TAB03" Then
             ' The eSocial nature of the verba (FrmVerba's yellow button): "codigo - nome".

@@ -217,8 +217,8 @@ Public Class FrmAfastaDoenca
 
         mParaForm(12) = "e-Social:  Motivo do Afastamento (Tabela 18 do eSocial)"
         mParaForm(41) = "LISTSELE"
-        ' ELop is raised by one and the option name is stored at that slot of Opcao1, so each
-        ' click uses one more slot.
+        ' ELop is raised by one and the option name is stored at that slot of Opcao1; FrmList's
+        ' step for it puts the row chosen on this label and lowers ELop again.
         ELop = ELop + 1
         Opcao1(ELop) = "DOENÇA_ESOCIAL_TAB18_MOTIVO_AFASTAMENTO"
         w1s = "999999"

@@ -31,4 +31,22 @@ Partial Public Class AfastamentosTestes
         Assert.Equal({"020J110 20240304-0", "P1 20240304-0"}, Afastamentos(1).OrderBy(Function(a) a))
         Fechar_Telas()
     End Sub
+
+    ' 2-2-1, ANA ill (P1): the illness screen's motive label takes the row of table 18 chosen.
+    <Fact>
+    Public Sub Motivo_da_tela_da_doenca_escolhido()
+        Using Responder("OK", "OK")
+            Abrir_Menu_Principal().Menu_Eventuais_Afasta_Afasta_Retorno.PerformClick()
+            Call Escolher_Funcionario(1)
+            Call Marcar_e_Confirmar("P1  - ")
+            Declara.FrmAfastax.txtDataAfasta.Text = "04032024"
+            Declara.FrmAfastax.cmdEsocial.PerformClick()
+        End Using
+        Dim wNivel = Declara.ELop
+        Call Clicar(Declara.FrmAfastaDoencax.lblMotivo)
+        Call Marcar_e_Confirmar("03 - ")
+        Assert.StartsWith("03", Declara.FrmAfastaDoencax.lblMotivo.Text)
+        Assert.Equal(wNivel, Declara.ELop)
+        Fechar_Telas()
+    End Sub
 End Class
