@@ -259,12 +259,12 @@ Public Class FrmCI
 
         Posicao_FrmCI(0)
 
-        ' The list is refilled only when ELCI is 0. Otherwise the list already held is reused.
-        If ELCI = 0 Then
-            Preenche_Matriz_CI("DESATIVADO")
-        End If
+        ' The deactivated are read every time; ELCI goes back to 0 after the list is loaded, so the
+        ' active list the other screens reuse is read again.
+        Preenche_Matriz_CI("DESATIVADO")
 
         LOAD_FrmLIST()
+        ELCI = 0
         FrmListx.Show()
         FrmListx.Focus()
 
@@ -317,7 +317,8 @@ Public Class FrmCI
             End If
         ElseIf Opcao = "CAD_CI_DES" Or Opcao = "CAD_CI_REA" Then
             Call Gravacao_tabci_DESATIVAR_REATIVAR()
-
+            ' The active list changed: it is read again when next shown.
+            ELCI = 0
             FrmListx.Hide()
             Call Limpa_FrmCI()
             Call Posicao_FrmCI("0")

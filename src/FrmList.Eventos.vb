@@ -579,6 +579,43 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        '----- Contribuintes individuais (1-5-1): the contributor chosen comes to FrmCI with his row
+        ' and address, to be changed, or shown for its Gravar to deactivate or reactivate him.
+        If mParaForm(20) = "CI" And (Opcao = "CAD_CI_ALT" Or Opcao = "CAD_CI_DES" Or Opcao = "CAD_CI_REA") Then
+            FrmListx.Hide()
+            Acesso_tabCI = Val(Mid(wItens(0), 1, 6))
+            Call Leitura_tabci(Acesso_tabCI)
+            With FrmCIx
+                .txtNome.Text = RTrim(Preenche_Campo(xRow_CI, "nome")) : .txtCPF.Text = RTrim(Preenche_Campo(xRow_CI, "cpf"))
+                .txtPIS.Text = RTrim(Preenche_Campo(xRow_CI, "nit_pis")) : .chkPIS.Checked = (Preenche_Campo(xRow_CI, "tipoinscpis_nit") = "P")
+                .txtCIM.Text = RTrim(Preenche_Campo(xRow_CI, "cim")) : .txtCBO.Text = RTrim(Preenche_Campo(xRow_CI, "cbo")) : .txtDepIR.Text = RTrim(Preenche_Campo(xRow_CI, "depir"))
+                w1 = Val(Preenche_Campo(xRow_CI, "categoria"))
+                .chkCat11.Checked = (w1 = 11) : .chkCat13.Checked = (w1 = 13) : .chkCat15.Checked = (w1 = 15) : .chkCat741.Checked = (w1 = 741)
+                .ChkEmpresa.Checked = (Val(Preenche_Campo(xRow_CI, "empresa")) > 0)
+                .chkMasculino.Checked = (Preenche_Campo(xRow_CI, "sexo") = "M") : .chkFeminino.Checked = (Preenche_Campo(xRow_CI, "sexo") = "F")
+                Call BarraData(Preenche_Campo(xRow_CI, "datacadastro")) : .txtDataCad.Text = wd
+                Call BarraData(Preenche_Campo(xRow_CI, "datanascimento")) : .txtDataNasc.Text = wd
+                .lblCC2.Text = RTrim(Preenche_Campo(xRow_CI, "centrocusto")) : .lblFilial2.Text = RTrim(Preenche_Campo(xRow_CI, "filial"))
+                .ListGrauI.Items.Clear()
+                Call Preenche_Matriz_GrauInstrucao()
+                For z1 = 1 To ELww
+                    .ListGrauI.Items.Add(mWW(z1))
+                    If Val(Mid(mWW(z1), 1, 2)) = Val(Preenche_Campo(xRow_CI, "grauinstrucao")) Then .ListGrauI.SelectedIndex = z1 - 1
+                Next
+            End With
+            ' The address (tabreg 1/62), which Gravacao_tabci_ALTERACAO writes again from FrmEndereco.
+            Call Limpa_FrmEndereco()
+            Call Leitura_TabREG(Acesso_tabCI, "1", "62")
+            If xTabREG.Rows.Count > 0 Then w1s = Preenche_Campo(xTabREG.Rows(0), "comentario") Else w1s = ""
+            FrmEnderecox.txtEndereco.Text = RTrim(Mid(w1s, 1, 40)) : FrmEnderecox.txtNumero.Text = RTrim(Mid(w1s, 41, 6)) : FrmEnderecox.txtComplemento.Text = RTrim(Mid(w1s, 47, 20))
+            If Val(Mid(w1s, 67, 12)) > 0 Then FrmEnderecox.lblBairro1.Text = Mid(w1s, 67, 6) : FrmEnderecox.lblCidade1.Text = Mid(w1s, 73, 6)
+            FrmEnderecox.txtCEP.Text = RTrim(Mid(w1s, 79, 8)) : FrmEnderecox.txtUF.Text = RTrim(Mid(w1s, 87, 2))
+            Call Posicao_FrmCI(1)
+            Call Posicao_FrmCI(IIf(Opcao = "CAD_CI_ALT", 11, 10))
+            FrmCIx.Show()
+            GoTo SAI_Rotina
+        End If
+
         '----- Contribuintes individuais (1-5-2, 1-5-3): the contributor chosen takes the movement.
         If mParaForm(20) = "CI" And (Opcao = "CI_MOV_INC" Or Opcao = "CI_MOV_OUTRA_INC") Then
             FrmListx.Hide()

@@ -207,6 +207,7 @@ Partial Module SR_Gravacao
 
         SQLTEXTO = SQLTEXTO & " WHERE acesso = " & Str(Acesso_tabCI)
         Call ACCESS_DATASET(SQLTEXTO, "tabci", "folhafix")
+        If ERRO <> "E" Then Call ZeroAntes(Acesso_tabCI, 6) : Call Gravacao_TabCI_DESATIVAR_REATIVAR_LOG(CampoZero & " - " & FrmCIx.txtNome.Text)
 
         ELLocal = ELLocal - 1
         If ELLocal < 0 Then ELLocal = 0
