@@ -890,7 +890,7 @@ Public Class FrmTabTab
                 FrmEnderecox.Visible = True
                 FrmEnderecox.txtUF.Focus()
             Else
-                ELop -= 1
+                If ELop > 0 Then ELop -= 1
                 Limpa_FrmTABTAB()
                 gbForm.Visible = False
                 cmdGravar.Visible = False
