@@ -43,10 +43,11 @@ Partial Public Class FrmList
         End If
 
         ' The holiday's city list (1-7-8) steps back as its Enter does, so the next list of the
-        ' holiday screen is not taken as a city.
+        ' holiday screen is not taken as a city and lists the holidays.
         If Opcao1(ELop) = "CIDADE_PARA_FERIADO" Then
             Opcao1(ELop) = ""
             ELop -= 1
+            TabTab = 6
         End If
 
         If Opcao = "TABTAB_ALT" Then FrmTABTABx.gb2.Visible = False
