@@ -379,9 +379,12 @@ Rotina_Menu_Frm200_Cadastro_Funcionarios_Mudancas_ContratoExperiencia_124C_FIM:
         ELop = ELop + 1
         Opcao1(ELop) = "BANCO_PAGADOR"
 
+        ' The bank screen is shown before its bank list, which comes in front of it.
+        FrmBancox.Show()
+        FrmBancox.Focus()
         EvitaDUP_FrmBanco_1Banco()
 
-        ' The main menu is unloaded before the bank screen is shown.
+        ' The main menu is unloaded behind the bank screen.
         Unload_Menu_Principal()
 
         ' The screen is reused in a reduced form: no save button, no payment box button, no name
@@ -391,8 +394,6 @@ Rotina_Menu_Frm200_Cadastro_Funcionarios_Mudancas_ContratoExperiencia_124C_FIM:
         FrmBancox.lblNome.Text = ""
         FrmBancox.lblMensag.Text = ""
         FrmBancox.lblNome.Visible = False
-        FrmBancox.Show()
-        FrmBancox.Focus()
 
 Rotina_Menu_Frm200_Cadastro_TabAuxiliares_Banco_Pagador_17P_FIM:
 
