@@ -237,7 +237,7 @@ Partial Module TestErro
                         '    Para corrigir o erro, o e-Social disponibilizou as seguintes informações:
                         '        Unknown : 1: DtAcid no Afastamento 2230, não pode ser informada, pois a data apenas para os Afastamentos de Férias.
                         '                  2: Data Inicial do Evento de Acidentes/Doenças na tag DtAcid não pode ser menor do que a data inicial do evento de Afastamento.
-                        w1s = FrmAfastax.txtDataAfasta.Text : Texto_NumeroTotal(w1s)
+                        w1s = FrmAfastax.txtDataAfasta.Text : Texto_NumeroTotal(w1s) : w1s = CampoNumero
                         wd = Mid(w1s, 5, 4) & Mid(w1s, 3, 2) & Mid(w1s, 1, 2)
                         If wd > "20220109" Then
                             '
