@@ -35,3 +35,22 @@ Partial Public Class ESocialRemessasTestes
         Call Fechar_Telas()
     End Sub
 End Class
+
+Partial Public Class SalariosTestes
+
+    ' 2-4-1: ANA's salary of 12.000,00 raised to 13.000,00; the history row (tabreg 5/1) keeps the
+    ' old salary whole.
+    <Fact>
+    Public Sub Alteracao_individual_de_salario_de_12_mil()
+        Gravar("UPDATE tabcad SET salario = 1200000, salariow = 1200000 WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Abrir_Menu_Principal().Menu_Eventuais_Salarios_Individual.PerformClick()
+        Call Escolher_Funcionario(1)
+        Declara.FrmFun5x.txtNovo.Text = "13.000,00"
+        Using Responder("OK", "OK", "OK")
+            Declara.FrmFun5x.cmdGravar.PerformClick()
+        End Using
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 5 AND op2 = 1", "tabreg", "FOLHAnnn")
+        Assert.Equal({"1200000", "1300000"}, {"ref1", "ref2"}.Select(Function(c) RTrim(CStr(Declara.xTabREG.Rows(0)(c)))))
+        Fechar_Telas()
+    End Sub
+End Class
