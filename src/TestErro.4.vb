@@ -441,7 +441,7 @@ Partial Module TestErro
         If i = 19 Then FrmAfastaAcidentex.lblAgenteCausador2.Focus()
         If i = 23 Then FrmAfastaAcidentex.txtAtestado_Codigo_CID.Focus()
 
-
+        ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
 End Module
