@@ -201,6 +201,7 @@ Public Class FrmAfasta
 
     Private Sub cmdNovosMotivos_Click(sender As Object, e As EventArgs) Handles cmdNovosMotivos.Click
 
+        Call EvitaDUP_FrmAfastaDoenca_Prepara()
         FrmAfastaDoencax.Visible = True
         mParaForm(1) = "CENTRO" : mParaForm(2) = "100" : mParaForm(3) = "*" : mParaForm(4) = "*"
         mParaForm(20) = "ESOCIAL=18" : mParaForm(80) = "1" : mParaForm(82) = "0" : mParaForm(83) = "0"
