@@ -50,6 +50,10 @@ Partial Public Class FrmList
             TabTab = 6
         End If
 
+        ' The bank list of FrmBanco steps back as its OK does, so the next bank list is taken for
+        ' the account the screen was opened for.
+        If Opcao1(ELop) = "FRMBANCO_BANCO" Then ELop -= 1
+
         If Opcao = "TABTAB_ALT" Then FrmTABTABx.gb2.Visible = False
 
         Frm001x.Visible = False
@@ -69,7 +73,8 @@ Partial Public Class FrmList
             Load_Frm200()
             Frm200x.Focus()
 
-        ElseIf Opcao = "EVENTUAIS_ESOCIAL_ASO_EXCLUIR" Then
+        ElseIf Opcao = "EVENTUAIS_ESOCIAL_ASO_EXCLUIR" Or
+               ((Opcao = "FOLHA_TEMPO" Or Opcao = "FOLHA_ATIVA") And mParaForm(20) = "FOLHAS") Then
 
             Load_Frm200()
             Frm200x.Focus()
