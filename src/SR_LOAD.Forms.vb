@@ -228,7 +228,7 @@ Partial Module SR_LOAD
                 LFL_Matriz(mFilial, ELFilial)
 
             Case "CI"
-                If ELCI = 0 Then Preenche_Matriz_CI("ATIVO")
+                If Opcao = "CAD_CI_REA" Then Preenche_Matriz_CI("DESATIVADO") Else If ELCI = 0 Then Preenche_Matriz_CI("ATIVO")
                 LFL_Matriz(mCI, ELCI)
 
             Case "CIM"

@@ -1,0 +1,45 @@
+''' <summary>
+''' Issue 52 (1-5-1): Reativar lists the deactivated contributors only.
+''' </summary>
+Partial Public Class ContribuintesIndividuaisTestes
+
+    ' 1-5-1-4 with no one deactivated: the list is empty (message 0500), CARLOS (active) not in it.
+    <Fact>
+    Public Sub Reativar_sem_desativados_nao_lista_os_ativos()
+        Declara.mParaForm(41) = ""
+        Declara.Frm200x.Menu_Cadastro_CI_Cadastro.PerformClick()
+        Using Responder("OK")
+            Declara.FrmCIx.Menu_FrmCI_Reativar.PerformClick()
+        End Using
+        Assert.Empty(Declara.FrmListx.ListList.Items)
+    End Sub
+
+End Class
+
+''' <summary>
+''' Issue 52 (1-3-1): the exclusion's S-2205 carries its own date, not one another change left.
+''' </summary>
+Partial Public Class CadastroDependentesTestes
+
+    ' 1-3-1-3 after ANA's son (delivered 03/11/2026) was included: JULIA's S-2205 goes with "I=".
+    <Fact>
+    Public Sub Exclusao_do_dependente_sem_a_data_de_outra_inclusao()
+        Declara.Frm200x.Menu_Cadastro_Dependentes_INCLUIR.PerformClick()
+        Escolher_Funcionario(1)
+        With Declara.FrmDEPx
+            .Menu_FrmDEP_Inclusao.PerformClick()
+            .txtDep_Nome.Text = "PEDRO SOUZA" : .txtDep_DataNasc.Text = "10012020" : .txtDep_DataEntrega.Text = "03112026" : .txtCPF.Text = "11144477735"
+            .chkSexoM.Checked = True : .chkSFam.Checked = True
+            .ListGrau.SetItemChecked(.ListGrau.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.ToString().Contains("FILHO(A) OU ENTEADO(A)")), True)
+            Using Responder("OK", "OK", "OK")
+                .cmdGravar.PerformClick()
+            End Using
+        End With
+        Dependente_Clicado(True)
+        Using Responder("OK", "OK", "OK")
+            Declara.FrmDEPx.cmdGravar.PerformClick()
+        End Using
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabesocial WHERE layout = '2205' ORDER BY codigo1", "tabesocial", "FOLHAnnn")
+        Assert.Equal({"I=20261103", "I="}, Declara.xTabeSocial.Rows.Cast(Of DataRow).Select(Function(r) r("resultado").ToString()))
+    End Sub
+End Class
