@@ -131,6 +131,7 @@ Partial Module SR_Gravacao
         If Opcao = "CAD_DEP_EXC" Then
             wwsNew(0) = "D"
             wwsNew(2) = FrmDEPx.txtDep_Nome.Text
+            DataEs = ""
             SQLTEXTO = "UPDATE tabdep SET situacao = '" & wwsNew(0) & "' WHERE acesso = " & Str(Acesso_TabDEP)
             Call Gravacao_BANCODADOS(SQLTEXTO, "tabdep", "FOLHAnnn")
 
