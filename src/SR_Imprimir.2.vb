@@ -200,6 +200,7 @@ Partial Module SR_Imprimir
                     ' ISS is counted by default. RgFilial drops to 0 only when both lookups below
                     ' produced a code and the two codes differ.
                     RgFilial = 1
+                    wwsNew(31) = "" : wwsNew(32) = ""
                     If xRow_CIm.IsNull("filial") Then
                         w1s = "0"
                     Else
@@ -207,7 +208,6 @@ Partial Module SR_Imprimir
                             w1s = "0"
                         Else
                             w1s = xRow_CIm.Item("filial")
-                            wwsNew(31) = ""
                             Call Leitura_TabREG(xRow_CIm.Item("registro"), "1", "62", "", "", "", "", "", "", "", "", "", "")
                             If xTabREG.Rows.Count > 0 Then
                                 xRow_REG = xTabREG.Rows(0)
@@ -220,7 +220,6 @@ Partial Module SR_Imprimir
                                     wwsNew(31) = xRow_TABTAB.Item("codigo")
                                 End If
                             End If
-                            wwsNew(32) = ""
                             Call Leitura_TabFilial(xRow_CIm.Item("filial"))
                             If xTabFilial.Rows.Count > 0 Then
                                 xRow_Filial = xTabFilial.Rows(0)
