@@ -208,6 +208,7 @@ Partial Module SR_Imprimir
                             w1s = "0"
                         Else
                             w1s = xRow_CIm.Item("filial")
+                            wwsNew(31) = ""
                             Call Leitura_TabREG(xRow_CIm.Item("registro"), "1", "62", "", "", "", "", "", "", "", "", "", "")
                             If xTabREG.Rows.Count > 0 Then
                                 xRow_REG = xTabREG.Rows(0)
@@ -220,6 +221,7 @@ Partial Module SR_Imprimir
                                     wwsNew(31) = xRow_TABTAB.Item("codigo")
                                 End If
                             End If
+                            wwsNew(32) = ""
                             Call Leitura_TabFilial(xRow_CIm.Item("filial"))
                             If xTabFilial.Rows.Count > 0 Then
                                 xRow_Filial = xTabFilial.Rows(0)
