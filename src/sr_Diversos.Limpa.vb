@@ -201,7 +201,7 @@ Partial Module sr_Diversos
 
         Call Limpa_Campos_FrmDEP()
         Limpa_Marcas(FrmDEPx.ListGrau)
-        FrmDEPx.lblPlanoSaude_Operadora.Text = ""
+        FrmDEPx.lblPlanoSaude_Operadora.Text = "Clique AQUI para escolher a Operadora do Plano de Saúde"
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub

@@ -42,4 +42,26 @@ Partial Public Class CadastroDependentesTestes
         Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabesocial WHERE layout = '2205' ORDER BY codigo1", "tabesocial", "FOLHAnnn")
         Assert.Equal({"I=20261103", "I="}, Declara.xTabeSocial.Rows.Cast(Of DataRow).Select(Function(r) r("resultado").ToString()))
     End Sub
+
+    ' 1-3-1's Tela Principal, then a new inclusion: the health-plan label is back to "Clique",
+    ' so no plan is taken from it and the dependant is saved.
+    <Fact>
+    Public Sub Dependente_incluido_depois_da_Tela_Principal()
+        Declara.Frm200x.Menu_Cadastro_Dependentes_INCLUIR.PerformClick()
+        Escolher_Funcionario(1)
+        Declara.FrmDEPx.cmdVoltar.PerformClick()
+        Declara.Frm200x.Menu_Cadastro_Dependentes_INCLUIR.PerformClick()
+        Escolher_Funcionario(1)
+        With Declara.FrmDEPx
+            .Menu_FrmDEP_Inclusao.PerformClick()
+            .txtDep_Nome.Text = "PEDRO SOUZA" : .txtDep_DataNasc.Text = "10012020" : .txtDep_DataEntrega.Text = "03112026" : .txtCPF.Text = "11144477735"
+            .chkSexoM.Checked = True : .chkSFam.Checked = True
+            .ListGrau.SetItemChecked(.ListGrau.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.ToString().Contains("FILHO(A) OU ENTEADO(A)")), True)
+            Using Responder("OK", "OK", "OK")
+                .cmdGravar.PerformClick()
+            End Using
+        End With
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabdep WHERE nome = 'PEDRO SOUZA'", "tabdep", "FOLHAnnn")
+        Assert.Equal(1, Declara.xTabDEP.Rows.Count)
+    End Sub
 End Class
