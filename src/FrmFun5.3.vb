@@ -546,7 +546,7 @@ Segue_Teste_Final:
                 If Opcao = "CAD_FUN_ALT_CATEGORIA" Then wGuardaDadoAnterior = Mid(ListREG.Text, 201, 3)
 
                 If Opcao = "EVENTOS_SALARIO_IND" Or Opcao = "EVENTOS_SALARIO_FICHAREG" Then
-                    wGuardaDadoAnterior = Mid(ListREG.Text, 62, 20)
+                    wGuardaDadoAnterior = Mid(ListREG.Text, InStr(ListREG.Text, " - ") + 53, 20)      ' The salary follows " - " and the name's 50 columns, whatever the registration's width.
                     Texto_Numero(wGuardaDadoAnterior)
                     wGuardaDadoAnterior = CampoNumero
                 End If
