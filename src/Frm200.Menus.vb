@@ -2628,9 +2628,8 @@ SAI_Rotina:
     End Sub
 
     Private Sub cmdemail_Click(sender As Object, e As EventArgs) Handles cmdemail.Click
-        ' "Teste de email": the test message through the local relay.
+        ' "Teste de email": the test message through the local relay; Page_Load2 tells whether it went.
         Call Page_Load2(sender, e)
-        Call MSGBOX_ROTINA("0090", "e-mail de Teste enviado")
     End Sub
 
     Private Sub cmdeSocial200_Click(sender As Object, e As EventArgs) Handles cmdeSocial200.Click

@@ -222,6 +222,7 @@ Module SR_eMail
 
             'send the message
             smtp.Send(mail)
+            Call MSGBOX_ROTINA("0090", "e-mail de Teste enviado")
 
         Catch ex As Exception
 
