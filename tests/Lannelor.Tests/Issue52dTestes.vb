@@ -24,17 +24,7 @@ Partial Public Class CadastroDependentesTestes
     ' 1-3-1-3 after ANA's son (delivered 03/11/2026) was included: JULIA's S-2205 goes with "I=".
     <Fact>
     Public Sub Exclusao_do_dependente_sem_a_data_de_outra_inclusao()
-        Declara.Frm200x.Menu_Cadastro_Dependentes_INCLUIR.PerformClick()
-        Escolher_Funcionario(1)
-        With Declara.FrmDEPx
-            .Menu_FrmDEP_Inclusao.PerformClick()
-            .txtDep_Nome.Text = "PEDRO SOUZA" : .txtDep_DataNasc.Text = "10012020" : .txtDep_DataEntrega.Text = "03112026" : .txtCPF.Text = "11144477735"
-            .chkSexoM.Checked = True : .chkSFam.Checked = True
-            .ListGrau.SetItemChecked(.ListGrau.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.ToString().Contains("FILHO(A) OU ENTEADO(A)")), True)
-            Using Responder("OK", "OK", "OK")
-                .cmdGravar.PerformClick()
-            End Using
-        End With
+        Incluir_Filho_de_ANA()
         Dependente_Clicado(True)
         Using Responder("OK", "OK", "OK")
             Declara.FrmDEPx.cmdGravar.PerformClick()
@@ -50,6 +40,13 @@ Partial Public Class CadastroDependentesTestes
         Declara.Frm200x.Menu_Cadastro_Dependentes_INCLUIR.PerformClick()
         Escolher_Funcionario(1)
         Declara.FrmDEPx.cmdVoltar.PerformClick()
+        Incluir_Filho_de_ANA()
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabdep WHERE nome = 'PEDRO SOUZA'", "tabdep", "FOLHAnnn")
+        Assert.Equal(1, Declara.xTabDEP.Rows.Count)
+    End Sub
+
+    ' 1-3-1 > 1- Incluir: ANA's son PEDRO, delivered 03/11/2026.
+    Private Sub Incluir_Filho_de_ANA()
         Declara.Frm200x.Menu_Cadastro_Dependentes_INCLUIR.PerformClick()
         Escolher_Funcionario(1)
         With Declara.FrmDEPx
@@ -61,7 +58,5 @@ Partial Public Class CadastroDependentesTestes
                 .cmdGravar.PerformClick()
             End Using
         End With
-        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabdep WHERE nome = 'PEDRO SOUZA'", "tabdep", "FOLHAnnn")
-        Assert.Equal(1, Declara.xTabDEP.Rows.Count)
     End Sub
 End Class
