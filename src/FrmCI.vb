@@ -259,10 +259,8 @@ Public Class FrmCI
 
         Posicao_FrmCI(0)
 
-        ' The deactivated are read every time; ELCI goes back to 0 after the list is loaded, so the
-        ' active list the other screens reuse is read again.
-        Preenche_Matriz_CI("DESATIVADO")
-
+        ' LOAD_FrmLIST reads the deactivated for CAD_CI_REA; ELCI goes back to 0 after the list is
+        ' loaded, so the active list the other screens reuse is read again.
         LOAD_FrmLIST()
         ELCI = 0
         FrmListx.Show()
