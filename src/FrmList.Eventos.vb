@@ -1224,8 +1224,9 @@ Partial Public Class FrmList
         End If
 
         If wPasso = "CALCULO_VISUALIZA" Then
-            ' The payroll chosen for the payslip or for viewing the calculation.
-            Frm400x.lbl405b.Text = RTrim(Mid(wItens(0), 1, 200))
+            ' The payroll chosen for the payslip or for viewing the calculation ("MM/AAAA  Tipo T ..."),
+            ' in the form of line 5's default, the main menu's caption, which they read: "AAAA Mes Março".
+            Frm400x.lbl405b.Text = Mid(wItens(0), 4, 4) & " Mes " & MesesNomes(CInt(Val(Mid(wItens(0), 1, 2))))
             ELop -= 1
             Call Lista_Volta_Frm400()
             GoTo SAI_Rotina

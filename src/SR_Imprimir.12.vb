@@ -92,23 +92,24 @@ Partial Module SR_Imprimir
 
         If Opcao <> "CALC_ADIANTA_RECIBO" And Opcao <> "RELATO_CONTRACHEQUE_FERIAS" Then
 
-            Mes_Numero(RTrim(Mid(Frm400x.lbl405b.Text, 8, 12)))
+            ' lbl405b reads as the main menu's payroll caption: "AAAA Mes Março", the month name from 10.
+            Mes_Numero(RTrim(Mid(Frm400x.lbl405b.Text, 10, 12)))
 
             FolhaCALC_Tipo = "N"
-            ' The type is read from fixed positions in lbl405b: "13.Salá" at 8-14 gives "I",
-            ' "ADIANTA" at 19-25 gives "A", and anything else stays "N".
-            If Mid(Frm400x.lbl405b.Text, 8, 7) = "13.Salá" Then
+            ' The type is read from fixed positions in lbl405b: "13.Salá" at 6-12 gives "I",
+            ' "ADIANTA" at 17-23 gives "A", and anything else stays "N".
+            If Mid(Frm400x.lbl405b.Text, 6, 7) = "13.Salá" Then
                 FolhaCALC_Tipo = "I"
                 wwsNew(1) = Mid(FolhaUSU_DataF, 5, 2)
             End If
-            If Mid(Frm400x.lbl405b.Text, 19, 7) = "ADIANTA" Then
+            If Mid(Frm400x.lbl405b.Text, 17, 7) = "ADIANTA" Then
                 FolhaCALC_Tipo = "A"
                 wwsNew(1) = Mid(FolhaUSU_DataF, 5, 2)
             End If
 
-            ' The year comes from the first 4 characters of lbl405b and the month from
-            ' FolhaUSU_DataF (YYYYMMDD), giving YYYYMM.
-            w1s = Mid(Frm400x.lbl405b.Text, 1, 4) & Mid(FolhaUSU_DataF, 5, 2)
+            ' The year comes from the first 4 characters of lbl405b and the month from wwsNew(1)
+            ' (its name's, or FolhaUSU_DataF's for the 13th), giving YYYYMM.
+            w1s = Mid(Frm400x.lbl405b.Text, 1, 4) & wwsNew(1)
 
             If FolhaUSU <> w1s Then FolhaCALC = w1s
 

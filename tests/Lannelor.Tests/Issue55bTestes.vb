@@ -1,0 +1,27 @@
+''' <summary>
+''' Issue 55 (second part): 6-1-3's pay slips of another payroll, picked on line 5.
+''' </summary>
+Partial Public Class RelatoriosTestes
+
+    ' 6-1-3 with April open (no slips in it) and March picked on line 5: March's slips are printed.
+    <Fact>
+    Public Sub Contracheques_da_folha_escolhida_na_linha_5()
+        Gravar("INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao) VALUES (202404, 'N', 1, 'C')", "tabfolhas", "FOLHAnnn")
+        Declara.FolhaUSU = 202404
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Relatorios_FolhaMes_ContraCheque.PerformClick()
+        Clicar(Declara.Frm400x.chk405)
+        Dim wLista = Declara.FrmListx.ListList
+        wLista.SelectedIndex = wLista.Items.Cast(Of Object).ToList().FindIndex(Function(x) x.ToString().StartsWith("03/2024"))
+        Declara.FrmListx.cmdFinal.PerformClick()
+        Call Esperar_Tela()
+        Using Responder("OK", "OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wTexto As String = Imprimir_em_PDF()
+        For Each wEsperado In {"CONTRACHEQUE - Março / 2024", "ANA SOUZA", "BRUNO LIMA", "4.146,04", "1.962,52"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Call Fechar_Telas()
+    End Sub
+End Class
