@@ -476,7 +476,7 @@ Partial Public Class Frm400
         End If
 
 
-        If Opcao = "CI_MOV_LISTA" Then
+        If Opcao = "CI_MOV_LISTA" Or Opcao = "CI_MOV_OUTRA_LISTA" Then
 
             If chk407.Checked = True Then
 

@@ -115,9 +115,15 @@ Partial Module SR_Preenche
             Case "CAD_OUTRASFONTES_LISTAGEM"
                 P400_Padrao(True, True, False)
                 P400_Linha(405, "Apenas as Ativas", "INCLUIR TODOS - Mesmo os já desativados")
+            Case "CI_MOV_LISTA"
+                P400_Padrao(True, False, True)
+                P400_Linha(405, "Contribuinte Individual", "TODOS")
+                P400_Linha(407, "Ordem", "CPF-CI / Filial")
+                P400_Linha(408, "Totais por Mês", "NÃO")
             Case "CI_MOV_OUTRA_LISTA"
                 P400_Padrao(True, False, False)
                 P400_Linha(406, "Pular Página", "NÃO")
+                P400_Linha(407, "Ordem", "CPF-CI / Filial")
             Case "CI_RPA"
                 P400_Padrao(False, False, False)
                 P400_Linha(405, "Contribuinte Individual", "000000 - TODOS")
