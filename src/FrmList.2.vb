@@ -50,9 +50,10 @@ Partial Public Class FrmList
             TabTab = 6
         End If
 
-        ' The bank list of FrmBanco steps back as its OK does, so the next bank list is taken for
-        ' the account the screen was opened for.
-        If Opcao1(ELop) = "FRMBANCO_BANCO" Then ELop -= 1
+        ' The bank list of FrmBanco and the voucher list of FrmFunVT step back as their OK does, so
+        ' the next bank list is taken for the account the screen was opened for, and FrmFunVT's
+        ' Voltar finds what opened it.
+        If Opcao1(ELop) = "FRMBANCO_BANCO" Or Opcao1(ELop) = "FRMFUNVT_VALE" Then ELop -= 1
 
         If Opcao = "TABTAB_ALT" Then FrmTABTABx.gb2.Visible = False
 

@@ -418,7 +418,11 @@ Partial Module SR_Menu
         ELLocal = ELLocal + 1
         LocalPro(ELLocal) = "SR_MENU: Rotina_Menu_FrmFun2_Menu_Cadastro_Variaveis_ValeT"
 
-        ' This form opens with no registration-number or permission check.
+        ' This form opens with no registration-number or permission check. CADFUN_VT on top tells
+        ' FrmFunVT it serves FrmFun2: its option loads no list of its own, and Voltar brings the
+        ' voucher line back.
+        ELop = ELop + 1
+        Opcao1(ELop) = "CADFUN_VT"
         FrmFunVTx.Show()
         FrmFunVTx.cmdGravar.Visible = False
         ' The operation is fixed to the first option, and the group is disabled so the user cannot
