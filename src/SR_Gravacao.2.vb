@@ -258,7 +258,7 @@ Partial Module SR_Gravacao
 	End Sub
 	
 	''' <summary>
-	''' The leave date comes from FrmAfastaDoencax, but the return date is read from FrmAfastax.
+	''' The leave and return dates are read from FrmAfastax, the leave being typed.
 	''' </summary>
 	Sub Gravacao_Afastamento_Doenca_eSocial()
 		
@@ -272,7 +272,7 @@ Partial Module SR_Gravacao
 		wTabReg_Hora = RTrim(Mid(Date.Now, 12, 2) & Mid(Date.Now, 15, 2))
 		wTabReg_Registro = xRow_CAD.Item("registro")
 		
-		Texto_Numero(FrmAfastaDoencax.lblDataAfasta.Text)
+		Texto_Numero(FrmAfastax.txtDataAfasta.Text)
 		wTabReg_data1i = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
 		Texto_Numero(FrmAfastax.txtDataRetorno.Text)
 		
