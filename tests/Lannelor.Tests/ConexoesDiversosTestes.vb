@@ -40,7 +40,7 @@ Public Class ConexoesDiversosTestes
     End Sub
 
     ''' <summary>FrmList of one choice: the line that starts with wInicio, confirmed (Enter).</summary>
-    Private Shared Sub Escolher_na_Lista_Simples(wInicio As String)
+    Friend Shared Sub Escolher_na_Lista_Simples(wInicio As String)
         ' (Which of FrmList's lists the screen fills follows the last list shown, mParaForm(41).)
         If Declara.FrmListx.ListSele.Visible Then Escolher_na_Lista(wInicio) : Exit Sub
         Dim wLista = Declara.FrmListx.ListList

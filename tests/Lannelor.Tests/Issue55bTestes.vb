@@ -11,10 +11,7 @@ Partial Public Class RelatoriosTestes
         Dim wMenu = Abrir_Menu_Principal()
         wMenu.Menu_Relatorios_FolhaMes_ContraCheque.PerformClick()
         Clicar(Declara.Frm400x.chk405)
-        Dim wLista = Declara.FrmListx.ListList
-        wLista.SelectedIndex = wLista.Items.Cast(Of Object).ToList().FindIndex(Function(x) x.ToString().StartsWith("03/2024"))
-        Declara.FrmListx.cmdFinal.PerformClick()
-        Call Esperar_Tela()
+        Call ConexoesDiversosTestes.Escolher_na_Lista_Simples("03/2024")
         Using Responder("OK", "OK", "OK")
             Declara.Frm400x.cmdIniciar.PerformClick()
         End Using
