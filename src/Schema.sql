@@ -1489,7 +1489,7 @@ INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514
 -- knows, textomemo as SR_Folha reads it); 601 eSocial tabela 01, categoria do trabalhador (3 digits, tabcad
 -- esocial_tab01_categoria); 607 agente nocivo (1 digit, tabcad agentenocivo: the SEFIP ocorrencia, 2-4 and 6-8
 -- the special retirement at 15, 20, 25 years); 502 parentesco of the dependants (Preenche_Matriz_TabTabX:
--- codigo, tabdep relacao, and textomemo, the eSocial tpDep); 501 the same codes with their tpDep, that the
+-- codigo, tabdep relacao, and textomemo, the eSocial tpDep); 501 the same rows, taken from 502, that the
 -- S-2200 and S-2205 look the dependant's relacao up in.
 -- =================================================================================================
 
@@ -1576,15 +1576,7 @@ INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 502
 INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 502, '51', 'MENOR POBRE SOB GUARDA JUDICIAL', '10');
 INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 502, '61', 'PESSOA ABSOLUTAMENTE INCAPAZ SOB TUTELA OU CURATELA', '11');
 INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 502, '71', 'EX-CONJUGE', '12');
-INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 501, '11', 'CONJUGE', '01');
-INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 501, '12', 'COMPANHEIRO(A) COM FILHO OU COM VIDA EM COMUM HA MAIS DE 5 ANOS', '02');
-INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 501, '21', 'FILHO(A) OU ENTEADO(A)', '03');
-INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 501, '22', 'FILHO(A) OU ENTEADO(A) UNIVERSITARIO(A) ATE 24 ANOS', '04');
-INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 501, '31', 'IRMAO(A), NETO(A) OU BISNETO(A) SOB GUARDA JUDICIAL', '06');
-INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 501, '41', 'PAIS, AVOS E BISAVOS', '09');
-INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 501, '51', 'MENOR POBRE SOB GUARDA JUDICIAL', '10');
-INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 501, '61', 'PESSOA ABSOLUTAMENTE INCAPAZ SOB TUTELA OU CURATELA', '11');
-INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 501, '71', 'EX-CONJUGE', '12');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) SELECT situacao, 501, codigo, nome, textomemo FROM tabtabx WHERE tabela = 502;
 
 -- The leave motives (tabtabx 503, chosen in 2-2-1 / 2-2-2: "codigo - textomemo", the SEFIP code in
 -- codigo, as the leave records it in campotxt16), their eSocial motive (table 18: tabtabx 618, that
