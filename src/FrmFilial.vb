@@ -93,7 +93,7 @@ Public Class FrmFilial
         Dim xxbairro As Int64
         Dim xxnomecidade As String = ""
         Dim xxnomebairro As String = ""
-        Cabec0 = 0
+        Cabec0 = 0 : Pagina = 0
         Cabec1 = "Relação das  FILIAIS"
         Cabec2 = "CNPJ    NOME DA FILIAL"
         Cabec3 = "        ENDERECO                                 NUMERO  COMPLEMENTO          BAIRRO               CIDADE                UF  C E P"

@@ -1,0 +1,19 @@
+''' <summary>
+''' Issue 58 (1-7-2's branch listing printed again): the listing starts on its own first page.
+''' </summary>
+Partial Public Class CadastroTestes
+
+    ' 1-7-2-5 printed, its print window left, then printed again: page 1 is "Página:0001" with the
+    ' listing's title.
+    <Fact>
+    Public Sub Listagem_das_filiais_de_novo_na_pagina_1_pelo_menu_1_7_2()
+        Gravar("INSERT INTO tabfilial (situacao, empresa, cnpj, nome, endereco, numero, complemento, bairro, cidade, estado, cep) VALUES ('A', 0, '000262', 'FILIAL CENTRO', 'RUA DIREITA', '200', ' ', '902', '901', 'SP', '01002000')", "tabfilial", "FOLHAnnn")
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Filial)
+        Declara.FrmFilialx.Menu_FILIAL_Lista.PerformClick()
+        Declara.FrmPRINTx.cmdSair.PerformClick()
+        Declara.FrmFilialx.Menu_FILIAL_Lista.PerformClick()
+        Dim wLinhas = Declara.FrmPRINTx.ListPrint.Items.Cast(Of String).ToList()
+        Assert.Matches("^PADARIA EXEMPLO.*Página:0001$", wLinhas(0))
+        Assert.StartsWith("Relação das  FILIAIS", wLinhas(1))
+    End Sub
+End Class
