@@ -214,6 +214,9 @@ Partial Module SR_Preenche
                 P400_Padrao(False, True, False)
                 P400_Linha(405, "Adiantamento a Apagar", Str(w1) & " - Adiantamento Número" & Str(w1 - 160))
                 P400_Linha(406, "Apagar também os Digitados Manualmente", "NÃO - NÃO Apagar os adiantamentos digitados manualmente")
+            Case "CALCULO_VISUALIZA"
+                P400_Padrao(True, True, True)
+                P400_Linha(405, "Folha", Mid(Frm200x.LBLFolhaAtual.Text, 15, 50))
 
             '----- Relatórios da folha
             Case "RELATO_CONTRACHEQUE"

@@ -1,0 +1,24 @@
+''' <summary>
+''' Issue 58 (third part): 5-3's calculation of another payroll, picked on line 5.
+''' </summary>
+Partial Public Class RelatoriosTestes
+
+    ' 5-3 with April open (not calculated), March picked on line 5, then ANA on line 2: FrmCalcV
+    ' shows March's calculation.
+    <Fact>
+    Public Sub Calculo_5_3_da_folha_escolhida_na_linha_5()
+        Gravar("INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao) VALUES (202404, 'N', 1, 'C')", "tabfolhas", "FOLHAnnn")
+        Declara.FolhaUSU = 202404
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Calculo_Visualiza.PerformClick()
+        Assert.True(Declara.Frm400x.chk405.Visible)
+        Clicar(Declara.Frm400x.chk405)
+        Call ConexoesDiversosTestes.Escolher_na_Lista_Simples("03/2024")
+        Clicar(Declara.Frm400x.chk402)
+        Call Escolher_Funcionario(1)
+        Dim wTela = Declara.FrmCalcVx
+        Assert.Contains("ANA SOUZA", wTela.lblNome2.Text)
+        Assert.Contains(wTela.ListCalc.Items.Cast(Of Object), Function(l) l.ToString().Contains("Valor Liquido = 4.146,04"))
+        Call Fechar_Telas()
+    End Sub
+End Class
