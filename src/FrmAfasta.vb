@@ -196,6 +196,8 @@ Public Class FrmAfasta
         FrmAfastax.Hide()
         FrmAfastaAcidentex.Hide()
         FrmAfastaDoencax.Hide()
+        sr_Diversos.Limpa_FrmAfastaAcidente_Doenca()
+        FrmAfastax.txtDataAfasta.Text = "" : FrmAfastax.txtDataRetorno.Text = ""
         Load_Frm200() : Frm200x.Visible = True : Frm200x.Show() : Frm200x.Focus()
     End Sub
 
