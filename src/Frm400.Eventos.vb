@@ -280,8 +280,10 @@ Partial Public Class Frm400
 
         ERRO = ""
         Timer1x = 0
-        ' Every report starts on its own first page with its heading, whatever was printed before.
-        Cabec0 = 0 : Linha_Atual_Pagina = 0 : Pagina = 0
+        ' Every report starts on its own first page with its own heading (none if it sets none) and
+        ' the print window's own title, whatever was printed before.
+        Cabec0 = 0 : Linha_Atual_Pagina = 0 : Pagina = 0 : Cabec1 = "" : Cabec2 = "*" : Cabec3 = "*"
+        FrmPRINTx.Text = "Lannelor - Impressão"
         If chkTodasEmpresas.Visible = False Or chkTodasEmpresas.Checked = False Then ELEmpresas = 0
         lblAguarde.Visible = True
         lblAguarde.Refresh()

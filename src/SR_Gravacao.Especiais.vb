@@ -416,7 +416,7 @@ Partial Module SR_Gravacao
         FileOpen(30, Arquivo, OpenMode.Output)
         Call Texto_NumeroTotal(xRow_EMP("cnpj")) : wCNPJ = CampoNumero
         wMes = Mid(FolhaUSU_DataI_Barras, 4, 7)
-        If Linha_Atual_Pagina = 999 And ELmLinhas = 0 Then
+        If ELmLinhas = 0 Then
             Cabec0 = 0
             Cabec1 = "SAGRES - Folha de " & wMes
             Cabec2 = "EMPRESA  REGISTRO  NOME                                       PROVENTOS     DESCONTOS       LIQUIDO"
