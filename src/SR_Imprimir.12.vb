@@ -893,7 +893,7 @@ Partial Module SR_Imprimir
                             Qtd_Linhas_Esta_Pagina += 1
 
                             ww1(99) = ELmLinhas
-                            Imprimir_Linha_com_Bases_Totais(0, 0, "N", "S", 12, "A", "S", 126)
+                            Imprimir_Linha_com_Bases_Totais(0, FolhaCALC, "N", "S", 12, "A", "S", 126)
                             Qtd_Linhas_Esta_Pagina += (ELmLinhas - ww1(99))
                         End If
                         '
