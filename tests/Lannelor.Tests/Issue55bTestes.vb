@@ -3,7 +3,8 @@
 ''' </summary>
 Partial Public Class RelatoriosTestes
 
-    ' 6-1-3 with April open (no slips in it) and March picked on line 5: March's slips are printed.
+    ' 6-1-3 with April open (no slips or totals in it) and March picked on line 5: March's slips are
+    ' printed, with March's bases line (FGTS do Mês 400,00 and 170,66), not April's zeros.
     <Fact>
     Public Sub Contracheques_da_folha_escolhida_na_linha_5()
         Gravar("INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao) VALUES (202404, 'N', 1, 'C')", "tabfolhas", "FOLHAnnn")
@@ -16,7 +17,7 @@ Partial Public Class RelatoriosTestes
             Declara.Frm400x.cmdIniciar.PerformClick()
         End Using
         Dim wTexto As String = Imprimir_em_PDF()
-        For Each wEsperado In {"CONTRACHEQUE - Março / 2024", "ANA SOUZA", "BRUNO LIMA", "4.146,04", "1.962,52"}
+        For Each wEsperado In {"CONTRACHEQUE - Março / 2024", "ANA SOUZA", "BRUNO LIMA", "4.146,04", "1.962,52", "Base FGTS", "400,00", "170,66"}
             Assert.Contains(wEsperado, wTexto)
         Next
         Call Fechar_Telas()
