@@ -10,17 +10,11 @@ Partial Public Class AfastamentosTestes
     <Fact>
     Public Sub Afastamento_desistido_nao_passa_ao_proximo()
         Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, campotxt16, campotxt24, comentario, os) VALUES (1, 202403, 6, 1, '20240304', '0', 'P1', '03', 'P1  - DOENCA', 41)", "tabreg", "FOLHAnnn")
-        Dim wTela = Declara.FrmAfastax, wDoenca = Declara.FrmAfastaDoencax
+        Dim wTela = Declara.FrmAfastax
         Dim wMenu = Abrir_Menu_Principal()
         Using Responder("OK", "OK", "OK")
             wMenu.Menu_Eventuais_Afasta_Afasta_Retorno.PerformClick()
-            Call Escolher_Funcionario(2)
-            Call Marcar_e_Confirmar("P1  - ")
-            wTela.cmdNovosMotivos.PerformClick()
-            Call Marcar_e_Confirmar("03 - ")
-            wTela.txtDataAfasta.Text = "01032024" : wTela.txtDataRetorno.Text = "20032024"
-            wDoenca.txtDiasAfastado.Text = "20" : wDoenca.txtCodigo_CID.Text = "J06"
-            wDoenca.txtMedico_Nome.Text = "DR JOSE PEREIRA" : wDoenca.txtMedico_CRM_Numero.Text = "123456" : wDoenca.txtMedico_CRM_UF.Text = "SP"
+            Call Doenca_do_Bruno("J06")
             wTela.cmdVoltar.PerformClick()
             wMenu.Menu_Eventuais_Afasta_Retorno.PerformClick()
             Call Escolher_Funcionario(1)
