@@ -22,9 +22,22 @@ cd "$DIR"
 # Run again with the same folder, it reuses the certificates made there (while valid for a day
 # more) and only puts them back in the stores, so the stores don't gather new ones.
 # 1. Employer certificate, into CurrentUser\My (with its key).
-if ! openssl x509 -in empregador.crt -noout -checkend 86400 >/dev/null 2>&1 || [ ! -f empregador.pfx ]; then
-openssl req -x509 -newkey rsa:2048 -sha256 -days 730 -nodes -keyout empregador.key -out empregador.crt \
-    -subj "/C=BR/O=ICP-Brasil/OU=Teste/CN=EMPRESA TESTE LTDA:$CNPJ" 2>/dev/null
+# Mono's X509Store (through BTLS) fails to give the certificate its private key (HasPrivateKey False,
+# about one key in thirty) when d, dp, dq or qinv, padded to full length (256 bytes for d, 128 for the
+# others), starts with 0x00 and a byte below 0x80; so such a key is drawn again (one found here is
+# remade). openssl -text puts 00 before a first byte of 0x80 or more, so such a value is printed in
+# fewer bytes than its full length.
+key_ok() {
+    openssl rsa -in empregador.key -noout -text 2>/dev/null | awk '/^[a-zA-Z]/ { f = $1 }
+        /^ / { n[f] += gsub(/[0-9a-f][0-9a-f]/, "") }
+        END { exit n["privateExponent:"] < 256 || n["exponent1:"] < 128 || n["exponent2:"] < 128 || n["coefficient:"] < 128 }'
+}
+if ! openssl x509 -in empregador.crt -noout -checkend 86400 >/dev/null 2>&1 || [ ! -f empregador.pfx ] || ! key_ok; then
+while :; do
+    openssl req -x509 -newkey rsa:2048 -sha256 -days 730 -nodes -keyout empregador.key -out empregador.crt \
+        -subj "/C=BR/O=ICP-Brasil/OU=Teste/CN=EMPRESA TESTE LTDA:$CNPJ" 2>/dev/null
+    key_ok && break
+done
 openssl pkcs12 -export -in empregador.crt -inkey empregador.key -out empregador.pfx -passout pass:$PASS \
     -keypbe PBE-SHA1-3DES -certpbe PBE-SHA1-3DES -macalg sha1   # the algorithms mono reads
 fi
