@@ -26,11 +26,13 @@ cd "$DIR"
 # about one key in thirty) when d, dp, dq or qinv, padded to full length (256 bytes for d, 128 for the
 # others), starts with 0x00 and a byte below 0x80; so such a key is drawn again (one found here is
 # remade). openssl -text puts 00 before a first byte of 0x80 or more, so such a value is printed in
-# fewer bytes than its full length.
+# fewer bytes than its full length. A serial whose first byte is 0x80 or more is drawn again too: Mono
+# gives it with a 00 before it, so the serial recorded below (openssl's) would not find it.
 key_ok() {
     openssl rsa -in empregador.key -noout -text 2>/dev/null | awk '/^[a-zA-Z]/ { f = $1 }
         /^ / { n[f] += gsub(/[0-9a-f][0-9a-f]/, "") }
-        END { exit n["privateExponent:"] < 256 || n["exponent1:"] < 128 || n["exponent2:"] < 128 || n["coefficient:"] < 128 }'
+        END { exit n["privateExponent:"] < 256 || n["exponent1:"] < 128 || n["exponent2:"] < 128 || n["coefficient:"] < 128 }' &&
+    [[ $(openssl x509 -in empregador.crt -noout -serial 2>/dev/null) != serial=[89A-F]* ]]
 }
 if ! openssl x509 -in empregador.crt -noout -checkend 86400 >/dev/null 2>&1 || [ ! -f empregador.pfx ] || ! key_ok; then
 while :; do
