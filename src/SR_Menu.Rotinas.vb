@@ -71,6 +71,11 @@ Partial Module SR_Menu
             Call Ordem_Servico()
             Call Verifica_Qtd_Filial_CC_LT_Sindicato_Horario()
             Call Limpa_FrmFun2()
+            ' The documents and address screens, which Gravar reads, start empty too (an alteration
+            ' before this one left its employee there), with the only city and district chosen.
+            Call LimparTextBoxes(FrmFunDOCx)
+            Call Limpa_FrmEndereco()
+            Call Preenche_1Cidade_1Bairro()
             FrmFun2x.cmdGravar.Visible = True
             FrmFun2x.cmdProxima.Visible = True
             FrmFun2x.cmdOutraMat.Visible = False
