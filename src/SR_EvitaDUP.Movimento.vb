@@ -61,14 +61,15 @@ Partial Module SR_EvitaDUP
 
     ''' <summary>
     ''' 5-3 without an employee in line 2: the calculation of the employees of line 3 (or of all
-    ''' calculated in this payroll) in FrmCalcV, the first shown, Próximo and Anterior going through
-    ''' the others (mselREG, ended by a zero).
+    ''' calculated in the payroll of line 5) in FrmCalcV, the first shown, Próximo and Anterior
+    ''' going through the others (mselREG, ended by a zero).
     ''' </summary>
     Public Sub EvitaDUP_Calculo_Visualiza()
         ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_EvitaDUP: EvitaDUP_Calculo_Visualiza"
 
         If ELselREG = 0 Then
-            Call ACCESS_DATASET("SELECT DISTINCT registro FROM tabtotal WHERE folha = ? AND folhatipo = ? AND folhaseq = ? ORDER BY registro", "tabtotal", "FOLHAnnn", FolhaUSU, FolhaUSU_Tipo, FolhaUSU_SEQ)
+            Call Localiza_FolhaCALC(RTrim(Frm400x.lbl405b.Text))
+            Call ACCESS_DATASET("SELECT DISTINCT registro FROM tabtotal WHERE folha = ? AND folhatipo = ? AND folhaseq = ? ORDER BY registro", "tabtotal", "FOLHAnnn", FolhaCALC, FolhaCALC_Tipo, FolhaCALC_SEQ)
             For z1 = 0 To xTabTOTAL.Rows.Count - 1
                 ELselREG += 1
                 mselREG(ELselREG) = xTabTOTAL.Rows(z1)("registro")

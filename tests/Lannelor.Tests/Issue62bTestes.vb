@@ -1,0 +1,26 @@
+''' <summary>
+''' Issue 62 (second part): 5-3 with no employee on line 2 goes through the payroll picked on line 5.
+''' </summary>
+Partial Public Class RelatoriosTestes
+
+    ' 5-3 with April open (not calculated), March picked on line 5 and no employee on line 2: OK
+    ' shows March's first employee, ANA, and Próximo goes to BRUNO (not April's empty list, 0500).
+    <Fact>
+    Public Sub Calculo_5_3_sem_funcionario_percorre_a_folha_da_linha_5()
+        Gravar("INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao) VALUES (202404, 'N', 1, 'C')", "tabfolhas", "FOLHAnnn")
+        Declara.FolhaUSU = 202404
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Calculo_Visualiza.PerformClick()
+        Clicar(Declara.Frm400x.chk405)
+        Call ConexoesDiversosTestes.Escolher_na_Lista_Simples("03/2024")
+        Using Responder("OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wTela = Declara.FrmCalcVx
+        Assert.True(wTela.Visible, String.Join(" | ", Mensagens))
+        Assert.Contains("ANA SOUZA", wTela.lblNome2.Text)
+        wTela.cmdProximo.PerformClick()
+        Assert.Contains("BRUNO LIMA", wTela.lblNome2.Text)
+        Call Fechar_Telas()
+    End Sub
+End Class
