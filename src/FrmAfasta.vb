@@ -1,5 +1,9 @@
 Public Class FrmAfasta
     Private Sub chkSele_Click(sender As Object, e As EventArgs) Handles chkSele.Click
+        ' The leave given up leaves nothing to the next employee, as Tela Principal and the menu openers.
+        sr_Diversos.Limpa_FrmAfastaAcidente_Doenca()
+        FrmAfastax.txtDataAfasta.Text = "" : FrmAfastax.txtDataRetorno.Text = ""
+        FrmAfastax.lblMotivo2.Text = "" : FrmAfastax.lblMotivo3.Text = ""
         Declara.FrmFun1x.Show()
         Declara.FrmFun1x.TxtRegistro.Focus()
     End Sub
