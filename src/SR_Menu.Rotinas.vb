@@ -71,8 +71,9 @@ Partial Module SR_Menu
             Call Ordem_Servico()
             Call Verifica_Qtd_Filial_CC_LT_Sindicato_Horario()
             Call Limpa_FrmFun2()
-            ' The documents and address screens, which Gravar reads, start empty too (an alteration
-            ' before this one left its employee there), with the only city and district chosen.
+            ' The dados iniciais, documents and address screens, which Gravar reads, start empty too
+            ' (an alteration before this one left its employee there), with the only city and district chosen.
+            Call LimparTextBoxes(FrmFunDadosFixosx)
             Call LimparTextBoxes(FrmFunDOCx)
             Call Limpa_FrmEndereco()
             Call Preenche_1Cidade_1Bairro()

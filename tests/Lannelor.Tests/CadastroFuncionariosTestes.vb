@@ -111,7 +111,7 @@ Public Class CadastroFuncionariosTestes
     ' 1-2-1 through the screens: the menu stops at the licence notice of the unregistered client;
     ' behind it, the registration, dados iniciais, address and the lists of FrmFun2, and Gravar.
     ' A 1-2-2 of BRUNO before it (his CTPS; his address has a phone and e-mail) leaves the new
-    ' employee, whose documents are not opened, neither BRUNO's documents nor his phone and e-mail.
+    ' employee, whose documents are not opened, neither BRUNO's father's name, documents, phone nor e-mail.
     <Fact>
     Public Sub Inclusao_pelas_telas_grava_o_funcionario_e_o_endereco()
         Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela < 3 ORDER BY tabela DESC", "tabtab", "folhafix")
@@ -152,7 +152,7 @@ Public Class CadastroFuncionariosTestes
         For Each wCampo In {"nome=CARLA DIAS", "sexo=F", "raca=8", "estadocivil=1", "grauinstrucao=07", "nacionalidade=10", "cpf=39053344705", "datanascimento=19900510",
                             "dataadmissao=20240304", "centrocusto=PROD", "horario=2", "sindicato=1", "funcao=2", "salario=250000", "horastrab=220", "horastrabsemana=44",
                             "tiposal=M", "periculosidade=3000", "vinculo=10", "esocial_tab01_categoria=101", "agentenocivo=4",
-                            "ctps_numero=0", "ctps_serie=0", "ctps_uf=0", "ctps_data=0"}
+                            "nomepai=", "ctps_numero=0", "ctps_serie=0", "ctps_uf=0", "ctps_data=0"}
             Assert.Equal(wCampo, Split(wCampo, "=")(0) & "=" & RTrim(CStr(wCad(Split(wCampo, "=")(0)))))
         Next
         Call SR_Leitura.Leitura_TabREG(10, 1, 61, "", "", "", "", "", "", "", "", "", "acesso")
@@ -246,6 +246,7 @@ Public Class CadastroFuncionariosTestes
             Assert.Equal("BRUNO LIMA", .txtNome.Text)
             .txtNome.Text = "BRUNO LIMA SILVA"
             .txtNomeMae.Text = "JOANA LIMA"
+            .txtNomePai.Text = "JOSE LIMA"
             .ListSexo.SelectedIndex = 0
             .ListRaca.SelectedIndex = 0
             .ListEstCivil.SelectedIndex = 1
