@@ -7,13 +7,7 @@ Partial Public Class RelatoriosTestes
     ' shows March's calculation.
     <Fact>
     Public Sub Calculo_5_3_da_folha_escolhida_na_linha_5()
-        Gravar("INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao) VALUES (202404, 'N', 1, 'C')", "tabfolhas", "FOLHAnnn")
-        Declara.FolhaUSU = 202404
-        Dim wMenu = Abrir_Menu_Principal()
-        wMenu.Menu_Calculo_Visualiza.PerformClick()
-        Assert.True(Declara.Frm400x.chk405.Visible)
-        Clicar(Declara.Frm400x.chk405)
-        Call ConexoesDiversosTestes.Escolher_na_Lista_Simples("03/2024")
+        Call Abril_aberta_Marco_na_linha_5(Function(m) m.Menu_Calculo_Visualiza)
         Clicar(Declara.Frm400x.chk402)
         Call Escolher_Funcionario(1)
         Dim wTela = Declara.FrmCalcVx

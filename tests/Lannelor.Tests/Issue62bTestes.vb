@@ -7,12 +7,7 @@ Partial Public Class RelatoriosTestes
     ' shows March's first employee, ANA, and Próximo goes to BRUNO (not April's empty list, 0500).
     <Fact>
     Public Sub Calculo_5_3_sem_funcionario_percorre_a_folha_da_linha_5()
-        Gravar("INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao) VALUES (202404, 'N', 1, 'C')", "tabfolhas", "FOLHAnnn")
-        Declara.FolhaUSU = 202404
-        Dim wMenu = Abrir_Menu_Principal()
-        wMenu.Menu_Calculo_Visualiza.PerformClick()
-        Clicar(Declara.Frm400x.chk405)
-        Call ConexoesDiversosTestes.Escolher_na_Lista_Simples("03/2024")
+        Call Abril_aberta_Marco_na_linha_5(Function(m) m.Menu_Calculo_Visualiza)
         Using Responder("OK")
             Declara.Frm400x.cmdIniciar.PerformClick()
         End Using
