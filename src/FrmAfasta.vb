@@ -1,6 +1,7 @@
 Public Class FrmAfasta
     Private Sub chkSele_Click(sender As Object, e As EventArgs) Handles chkSele.Click
         ' The leave given up leaves nothing to the next employee, as Tela Principal and the menu openers.
+        FrmAfastaAcidentex.Hide() : FrmAfastaDoencax.Hide()
         sr_Diversos.Limpa_FrmAfastaAcidente_Doenca()
         FrmAfastax.txtDataAfasta.Text = "" : FrmAfastax.txtDataRetorno.Text = ""
         FrmAfastax.lblMotivo2.Text = "" : FrmAfastax.lblMotivo3.Text = ""

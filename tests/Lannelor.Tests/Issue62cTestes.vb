@@ -5,8 +5,9 @@
 Partial Public Class AfastamentosTestes
 
     ' 2-2-1: BRUNO ill (P1), Novos Motivos 03, dates and the illness screen (CID J06), given up by
-    ' that box (chkSele); then ANA, P1 and only her dates: Gravar asks for her own eSocial motive
-    ' (10228) and saves neither a leave with BRUNO's 03 nor an illness row.
+    ' that box (chkSele), which hides the illness screen as Tela Principal does; then ANA, P1 and
+    ' only her dates: Gravar asks for her own eSocial motive (10228) and saves neither a leave with
+    ' BRUNO's 03 nor an illness row.
     <Fact>
     Public Sub Afastamento_desistido_pela_nova_selecao_nao_passa_ao_proximo()
         Dim wTela = Declara.FrmAfastax
@@ -16,6 +17,7 @@ Partial Public Class AfastamentosTestes
             Call Doenca_do_Bruno("J06")
             Declara.FrmAfastaDoencax.ListTransito.SetItemChecked(0, True)
             Call Clicar(wTela.chkSele)
+            Assert.False(Declara.FrmAfastaDoencax.Visible, "illness screen left open by the box")
             Call Escolher_Funcionario(1)
             Call Marcar_e_Confirmar("P1  - ")
             wTela.txtDataAfasta.Text = "04032024" : wTela.txtDataRetorno.Text = "20032024"
