@@ -72,8 +72,12 @@ Partial Module SR_Menu
             Call Verifica_Qtd_Filial_CC_LT_Sindicato_Horario()
             Call Limpa_FrmFun2()
             ' The dados iniciais, documents and address screens, which Gravar reads, start empty too
-            ' (an alteration before this one left its employee there), with the only city and district chosen.
+            ' (an alteration before this one left its employee there), with the only city and district chosen
+            ' and nothing picked in the dados iniciais' lists.
             Call LimparTextBoxes(FrmFunDadosFixosx)
+            For Each wLista As ListBox In FrmFunDadosFixosx.Controls.OfType(Of ListBox)()
+                wLista.SelectedIndex = -1
+            Next
             Call LimparTextBoxes(FrmFunDOCx)
             Call Limpa_FrmEndereco()
             Call Preenche_1Cidade_1Bairro()

@@ -110,13 +110,14 @@ Public Class CadastroFuncionariosTestes
 
     ' 1-2-1 through the screens: the menu stops at the licence notice of the unregistered client;
     ' behind it, the registration, dados iniciais, address and the lists of FrmFun2, and Gravar.
-    ' A 1-2-2 of BRUNO before it (his CTPS; his address has a phone and e-mail) leaves the new
-    ' employee, whose documents are not opened, neither BRUNO's father's name, documents, phone nor e-mail.
+    ' A 1-2-2 of BRUNO before it (his CTPS, blood type O+; his address has a phone and e-mail) leaves the new employee,
+    ' whose documents and blood type are not given, neither BRUNO's father's name, blood type, documents, phone nor e-mail.
     <Fact>
     Public Sub Inclusao_pelas_telas_grava_o_funcionario_e_o_endereco()
         Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela < 3 ORDER BY tabela DESC", "tabtab", "folhafix")
         Dim wBairro_Cidade As String = String.Join("", Declara.xTabTab.Rows.Cast(Of DataRow).Select(Function(r) Format(CInt(r("acesso")), "000000")))
         Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, comentario) VALUES (2, 202403, 1, 61, '20240301', '" & "RUA DO BRUNO".PadRight(66) & wBairro_Cidade & "01001000SP1133334444912345673bruno@exemplo.com.br')", "tabreg", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET sangue = 'O+' WHERE registro = 2", "tabcad", "FOLHAnnn")
         Declara.Frm200x.Menu_Cadastro_Funcionarios_Alteracao.PerformClick()
         Call Alterar_BRUNO()
 
@@ -152,7 +153,7 @@ Public Class CadastroFuncionariosTestes
         For Each wCampo In {"nome=CARLA DIAS", "sexo=F", "raca=8", "estadocivil=1", "grauinstrucao=07", "nacionalidade=10", "cpf=39053344705", "datanascimento=19900510",
                             "dataadmissao=20240304", "centrocusto=PROD", "horario=2", "sindicato=1", "funcao=2", "salario=250000", "horastrab=220", "horastrabsemana=44",
                             "tiposal=M", "periculosidade=3000", "vinculo=10", "esocial_tab01_categoria=101", "agentenocivo=4",
-                            "nomepai=", "ctps_numero=0", "ctps_serie=0", "ctps_uf=0", "ctps_data=0"}
+                            "nomepai=", "sangue=", "ctps_numero=0", "ctps_serie=0", "ctps_uf=0", "ctps_data=0"}
             Assert.Equal(wCampo, Split(wCampo, "=")(0) & "=" & RTrim(CStr(wCad(Split(wCampo, "=")(0)))))
         Next
         Call SR_Leitura.Leitura_TabREG(10, 1, 61, "", "", "", "", "", "", "", "", "", "acesso")
