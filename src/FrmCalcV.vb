@@ -2,17 +2,20 @@ Imports VB = Microsoft.VisualBasic
 
 Public Class FrmCalcV
 
+    ' The position in mselREG of the employee shown, which EvitaDUP_Calculo_Visualiza starts at 1.
+    Friend ELposREG As Short
+
     Private Sub cmdProximo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdProximo.Click
 
         ' A zero in mselREG marks the end of the selection. When the next slot holds zero, the
         ' index is put back so the last employee stays on screen.
-        ELselREG += 1S
-        If mselREG(ELselREG) = 0 Then
-            ELselREG -= 1S
+        ELposREG += 1S
+        If mselREG(ELposREG) = 0 Then
+            ELposREG -= 1S
         Else
 
             'posiciona o cadastro 
-            Acesso_TabCAD = mselREG(ELselREG)
+            Acesso_TabCAD = mselREG(ELposREG)
 
             'PEGA O PRIMEIRO REGISTRO DO BANCO DE DADOS.
             Leitura_TABCAD_1REG(Acesso_TabCAD)
@@ -24,13 +27,13 @@ Public Class FrmCalcV
     Private Sub cmdAnterior_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAnterior.Click
 
         ' Positions start at 1. Reaching 0 puts the index back, so the first employee stays shown.
-        ELselREG -= 1S
-        If ELselREG = 0 Then
-            ELselREG += 1S
+        ELposREG -= 1S
+        If ELposREG = 0 Then
+            ELposREG += 1S
         Else
 
             'posiciona o cadastro 
-            Acesso_TabCAD = mselREG(ELselREG)
+            Acesso_TabCAD = mselREG(ELposREG)
 
             'PEGA O PRIMEIRO REGISTRO DO BANCO DE DADOS.
             Leitura_TABCAD_1REG(Acesso_TabCAD)

@@ -62,25 +62,27 @@ Partial Module SR_EvitaDUP
     ''' <summary>
     ''' 5-3 without an employee in line 2: the calculation of the employees of line 3 (or of all
     ''' calculated in the payroll of line 5) in FrmCalcV, the first shown, Próximo and Anterior
-    ''' going through the others (mselREG, ended by a zero).
+    ''' going through the others (mselREG, ended by a zero, at FrmCalcV's ELposREG). ELselREG stays
+    ''' the count of line 3, so each OK (also after "Nova Seleção") walks what the lines name then.
     ''' </summary>
     Public Sub EvitaDUP_Calculo_Visualiza()
         ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_EvitaDUP: EvitaDUP_Calculo_Visualiza"
 
-        If ELselREG = 0 Then
+        Dim wTotal As Short = ELselREG
+        If wTotal = 0 Then
             Call Localiza_FolhaCALC(RTrim(Frm400x.lbl405b.Text))
             Call ACCESS_DATASET("SELECT DISTINCT registro FROM tabtotal WHERE folha = ? AND folhatipo = ? AND folhaseq = ? ORDER BY registro", "tabtotal", "FOLHAnnn", FolhaCALC, FolhaCALC_Tipo, FolhaCALC_SEQ)
             For z1 = 0 To xTabTOTAL.Rows.Count - 1
-                ELselREG += 1
-                mselREG(ELselREG) = xTabTOTAL.Rows(z1)("registro")
+                wTotal += 1
+                mselREG(wTotal) = xTabTOTAL.Rows(z1)("registro")
             Next
         End If
-        If ELselREG = 0 Then
+        If wTotal = 0 Then
             Call MSGBOX_ROTINA("0500", "FUNCIONÁRIO CALCULADO NESTA FOLHA")
         Else
-            mselREG(ELselREG + 1) = 0
-            ELselREG = 1
-            Acesso_TabCAD = mselREG(ELselREG)
+            mselREG(wTotal + 1) = 0
+            FrmCalcVx.ELposREG = 1
+            Acesso_TabCAD = mselREG(1)
             Call Leitura_TABCAD_1REG(Acesso_TabCAD)
             FrmCalcVx.cmdAnterior.Visible = True
             FrmCalcVx.cmdProximo.Visible = True
