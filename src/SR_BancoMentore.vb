@@ -266,7 +266,7 @@ Module SR_BancoMentore
         Leitura_TabREG(CStr(xRow_CAD("registro")), 1, 61, "", "", "", "", "", "", "", "", "", "acesso DESC")
         If xTabREG.Rows.Count > 0 Then
             xRow_REG = xTabREG.Rows(0)
-            wRS(10) = Trim(Mid(xRow_REG("comentario"), 107, 50)) + Space(50 - Len(Trim(Mid(xRow_REG("comentario"), 107, 50))))
+            wRS(10) = Trim(Mid(xRow_REG("comentario"), 108, 50)) + Space(50 - Len(Trim(Mid(xRow_REG("comentario"), 108, 50))))
         Else
             wRS(10) = Space(50)
             ' Without an address record the address fields of Detalhe2 and Detalhe3 go blank.
@@ -339,7 +339,7 @@ Module SR_BancoMentore
         ' employee.
         wRS(6) = Trim(Mid(xRow_REG("comentario"), 79, 8)) + Space(8 - Len(Trim(Mid(xRow_REG("comentario"), 79, 8))))
         wRS(7) = Trim(Mid(xRow_REG("comentario"), 1, 40)) + Space(50 - Len(Trim(Mid(xRow_REG("comentario"), 1, 40))))
-        wRS(8) = Trim(Mid(xRow_REG("comentario"), 46, 5)) + Space(5 - Len(Trim(Mid(xRow_REG("comentario"), 46, 5))))
+        wRS(8) = Trim(Mid(xRow_REG("comentario"), 41, 5)) + Space(5 - Len(Trim(Mid(xRow_REG("comentario"), 41, 5))))
         wRS(9) = Trim(Mid(xRow_REG("comentario"), 47, 20)) + Space(30 - Len(Trim(Mid(xRow_REG("comentario"), 47, 20))))
         ' The neighbourhood and the city by their tabtab key; none (no address) goes blank.
         Acesso_TABTAB = Val(Mid(xRow_REG("comentario"), 67, 6))

@@ -131,9 +131,9 @@ Partial Module SR_Gravacao
                 Call Leitura_TabREG(xRow_CAD("registro"), 1, 61, "", "", "", "", "", "", "", "", "", "acesso DESC")
                 If xTabREG.Rows.Count > 0 Then
                     xRow_REG = xTabREG.Rows.Item(0)
-                    ' Takes up to 100 characters starting at position 107 of comentario. A shorter
+                    ' The e-mail: up to 100 characters from position 108 of comentario. A shorter
                     ' comentario yields empty text, which is then padded to 100 spaces.
-                    wwsNew(111) = VB.Mid(xRow_REG("comentario"), 107, 100)
+                    wwsNew(111) = VB.Mid(xRow_REG("comentario"), 108, 100)
                     wwsNew(111) = Trim(wwsNew(111)) & Space(100 - Len(Trim(wwsNew(111))))
                 Else
                     wwsNew(111) = Space(100)

@@ -117,10 +117,16 @@ Public Class ConexoesDiversosTestes
             "BRUNO LIMA".PadRight(40) & ";01/08/2023;000002;000002;" & "12345  SSP".PadRight(25) & ";" & "10000000002".PadRight(12) & ";" & "PADEIRO".PadRight(40) & ";" & "ADMINISTRACAO".PadRight(40) & ";000002;;001"}, wLinhas)
     End Sub
 
-    ' 7-9-I: an employee whose cost centre is not registered goes with the name blank.
+    ' ANA's address row as the address screen writes it (number, complement, ..., mobile, e-mail).
+    Private Shared ReadOnly Endereco_ANA As String = "RUA DO SOL".PadRight(40) & "101".PadRight(6) & "APTO 2".PadRight(20) & "000901" & "000902" & "51020000" & "PE" & "81" & "33334444" & "987654321" & "ana@exemplo.com.br"
+
+    ' 7-9-I: an employee whose cost centre is not registered goes with the name blank; the line
+    ' ends with the e-mail as typed.
     <Fact>
     Public Sub IndexMed_pelo_menu_grava_o_funcionario_sem_centro_de_custo()
         Gravar("UPDATE tabcad SET centrocustow = 'XYZ', sexo = 'F' WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2) VALUES (1, 1, 61)", "tabreg", "FOLHAnnn")
+        Call SR_BancoDados_2022.Gravacao_BANCODADOS("UPDATE tabreg SET comentario = ? WHERE op1 = 1 AND op2 = 61", "tabreg", "FOLHAnnn", Endereco_ANA)
         Using Responder("OK")
             Menu.Menu_Conexoes_ESPECIAIS_INDEXMED.PerformClick()
         End Using
@@ -129,7 +135,7 @@ Public Class ConexoesDiversosTestes
         End Using
         Dim wLinhas() As String = IO.File.ReadAllLines(Arquivo_Gravado("c:\INDEXMED_LANNELOR\INDEXMED_F10_")).Where(Function(l) l <> "").ToArray()
         Assert.Equal(2, wLinhas.Length)
-        Assert.Equal(Space(40) & ";142105    ;" & "GERENTE".PadRight(40) & ";10/05/1990;06/01/2020;" & Space(10) & ";F;000001;52998224725;A;", wLinhas(0))
+        Assert.Equal(Space(40) & ";142105    ;" & "GERENTE".PadRight(40) & ";10/05/1990;06/01/2020;" & Space(10) & ";F;000001;52998224725;A;ana@exemplo.com.br", wLinhas(0))
     End Sub
 
     ''' <summary>Frm400's line 3: the employees ticked in FrmRegSel (by name) and its Final da Seleção.</summary>
@@ -198,14 +204,15 @@ Public Class ConexoesDiversosTestes
     End Sub
 
     ' 7-9-B-1: the register of each employee in three details (ANA's address, BRUNO without one,
-    ' blank), between the file's and the lot's headers and trailers.
+    ' blank), between the file's and the lot's headers and trailers; ANA's e-mail and house number
+    ' as typed.
     <Fact>
     Public Sub Mentore_Cadastro_pelo_menu_grava_todos_os_funcionarios()
         Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 2, 'A', '000901', 'BOA VIAGEM')", "tabtab", "folhafix")
         Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (902, 1, 'A', '2611606', 'RECIFE')", "tabtab", "folhafix")
+        Gravar("UPDATE tabcad SET sexo = 'F' WHERE registro = 1", "tabcad", "FOLHAnnn")
         Gravar("INSERT INTO tabreg (registro, op1, op2) VALUES (1, 1, 61)", "tabreg", "FOLHAnnn")
-        Call SR_BancoDados_2022.Gravacao_BANCODADOS("UPDATE tabreg SET comentario = ? WHERE op1 = 1 AND op2 = 61", "tabreg", "FOLHAnnn",
-            "RUA DO SOL".PadRight(40) & "000123" & "APTO 2".PadRight(20) & "000901" & "000902" & "51020000" & "PE" & "81" & "33334444" & Space(9) & "ana@exemplo.com.br")
+        Call SR_BancoDados_2022.Gravacao_BANCODADOS("UPDATE tabreg SET comentario = ? WHERE op1 = 1 AND op2 = 61", "tabreg", "FOLHAnnn", Endereco_ANA)
         Using Responder("OK")
             Menu.Menu_Conexoes_ESPECIAIS_Mentore_Cadastro.PerformClick()
         End Using
@@ -215,6 +222,9 @@ Public Class ConexoesDiversosTestes
         Dim wLinhas() As String = IO.File.ReadAllLines(Arquivo_Gravado("C:\Lannelor\ARQUIVOS\BANCOS\MENTORE_CADASTRO_0001_"))
         Assert.Equal({"11", "21", "31", "32", "33", "31", "32", "33", "29", "19"}, wLinhas.Select(Function(l) Campo(l, 1, 2)).ToArray())
         Assert.Equal("31F00052998224725000001        " & "ANA SOUZA".PadRight(50), Campo(wLinhas(2), 1, 81))
+        ' Record 31's e-mail (columns 156-205) as typed; record 32's number (92-96) and complement.
+        Assert.Equal("ana@exemplo.com.br".PadRight(50), Campo(wLinhas(2), 156, 205))
+        Assert.Equal("101".PadRight(5) & "APTO 2".PadRight(30), Campo(wLinhas(3), 92, 126))
         Assert.Equal("BOA VIAGEM".PadRight(40) & "RECIFE".PadRight(40) & "PE", Campo(wLinhas(3), 1 + 2 + 1 + 14 + 14 + 2 + 8 + 50 + 5 + 30, 2 + 1 + 14 + 14 + 2 + 8 + 50 + 5 + 30 + 82))
         Assert.Equal("31F00011144477735000002        " & "BRUNO LIMA".PadRight(50), Campo(wLinhas(5), 1, 81))
         Assert.Equal(Space(82), Campo(wLinhas(6), 1 + 2 + 1 + 14 + 14 + 2 + 8 + 50 + 5 + 30, 2 + 1 + 14 + 14 + 2 + 8 + 50 + 5 + 30 + 82))
