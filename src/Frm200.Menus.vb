@@ -390,6 +390,11 @@ SAI_Rotina:
             .txtUF.Text = RTrim(xRow_EMP("estado"))
             .txtDDD.Text = RTrim(xRow_EMP("ddd"))
             .txtFoneFixo.Text = RTrim(xRow_EMP("telefone"))
+            .txtFoneCEL.Text = ""
+            ' The company's e-mail is its tabreg 0/29/1 row, the one Gravar rewrites.
+            Call Leitura_TabREG("0", "029", "001", "", "", "", "", "", "", "", "", "", "acesso")
+            .txteMail.Text = ""
+            If xTabREG.Rows.Count > 0 Then .txteMail.Text = RTrim(Preenche_Campo(xTabREG.Rows(0), "comentario"))
             Call ZeroAntes(xRow_EMP("cidade"), 6)
             .lblCidade1.Text = CampoZero
             Call ZeroAntes(xRow_EMP("bairro"), 6)

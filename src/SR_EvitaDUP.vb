@@ -269,6 +269,9 @@ Partial Module SR_EvitaDUP
 
         FrmEmpESocialx.txtDataInfo.Text = Hoje_com_Barras
 
+        ' A new company's address screen starts empty, not with what an employee's screen left there.
+        Limpa_FrmEndereco()
+
         FrmEmpx.Show()
 
         FrmEmpx.Focus()
