@@ -48,11 +48,10 @@ Public Module Cadastro_de_Teste
         End Using
     End Sub
 
-    ''' <summary>Types wTexto in FrmTexto and Enter; its timer hands the value back.</summary>
+    ''' <summary>Types wTexto in FrmTexto and Enter (Menu_Principal.Digitar, once the box has the
+    ''' focus); its timer hands the value back.</summary>
     Public Sub Digitar_Valor(wTexto As String)
-        Declara.FrmTextox.txtTexto.Text = wTexto
-        Call Tecla(Declara.FrmTextox, "txtTexto", ChrW(13))
-        Call Esperar_Tela()
+        Call Digitar(wTexto)
     End Sub
 
     ''' <summary>1-2-1 behind the licence notice: FrmFun2 with the registration, the dados iniciais and the address.</summary>

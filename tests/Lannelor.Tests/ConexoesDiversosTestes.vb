@@ -28,17 +28,6 @@ Public Class ConexoesDiversosTestes
         Call Clicar(Declara.Frm400x.Controls.Find("chk" & nLinha, True)(0))
     End Sub
 
-    ''' <summary>Types a value in FrmTexto and presses Enter.</summary>
-    Private Shared Sub Digitar(wTexto As String)
-        Declara.FrmTextox.txtTexto.Text = wTexto
-        Call Tecla(Declara.FrmTextox, "txtTexto", ChrW(13))
-        ' FrmTexto's timer (a second) takes it; a loaded machine may need more than one wait.
-        For wEspera As Integer = 1 To 5
-            Call Esperar_Tela()
-            If Declara.Resposta <> 10301 Then Exit For
-        Next
-    End Sub
-
     ''' <summary>FrmList of one choice: the line that starts with wInicio, confirmed (Enter).</summary>
     Friend Shared Sub Escolher_na_Lista_Simples(wInicio As String)
         ' (Which of FrmList's lists the screen fills follows the last list shown, mParaForm(41).)

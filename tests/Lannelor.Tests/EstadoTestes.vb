@@ -32,14 +32,10 @@ Public Class EstadoTestes
         System.Windows.Forms.Application.DoEvents()
     End Sub
 
-    ' Enter in the program's text box (FrmTexto) and its timer's turn.
+    ' Enter in the program's text box (FrmTexto) and its timer's turn (Menu_Principal.Digitar, once
+    ' the box has the focus).
     Private Sub Digitar_no_FrmTexto(wTexto As String)
-        Declara.FrmTextox.txtTexto.Text = wTexto
-        GetType(FrmTexto).GetMethod("txtTexto_KeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Declara.FrmTextox, {Declara.FrmTextox.txtTexto, New System.Windows.Forms.KeyPressEventArgs(ChrW(13))})
-        Do While Declara.Resposta = 10301
-            System.Windows.Forms.Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
+        Call Digitar(wTexto)
     End Sub
 
     ' HOJE as the start sets it (day first): 9-9-S-1 seals the open payroll with the support's

@@ -13,6 +13,9 @@ Public Module Menu_Principal
         ' their X pixmaps in the finalizer, and doing it beside the drawing thread crashed the run.
         GC.Collect()
         GC.WaitForPendingFinalizers()
+        ' The schedules read from an earlier test's base are not this one's (a schedule 1 with no
+        ' working Wednesday refused a suspension starting on one): the program reads this base's.
+        Declara.xTabHora = Nothing
         Dim wMenu As New Frm200
         Dim wChave = GetType(System.Windows.Forms.Form).GetField("EVENT_LOAD", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
         If wChave Is Nothing Then wChave = GetType(System.Windows.Forms.Form).GetField("LoadEvent", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)

@@ -4,13 +4,10 @@
 ''' </summary>
 Public Module Telas_Eventuais
 
-    ''' <summary>FrmTexto: wTexto typed and Enter; its timer hands it on.</summary>
+    ''' <summary>FrmTexto: wTexto typed and Enter (Menu_Principal.Digitar, once the box has the focus);
+    ''' its timer hands it on.</summary>
     Public Sub Digitar_FrmTexto(wTexto As String)
-        Dim wTela = Declara.FrmTextox
-        Assert.True(wTela.Visible, "FrmTexto not shown")
-        wTela.txtTexto.Text = wTexto
-        Call Tecla(wTela, "txtTexto", ChrW(13))
-        Call Esperar_Tela()
+        Call Digitar(wTexto)
     End Sub
 
     ''' <summary>FrmList: the lines whose text contains one of wTextos ticked (the last one also
