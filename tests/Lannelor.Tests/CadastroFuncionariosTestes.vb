@@ -48,12 +48,6 @@ Public Module Cadastro_de_Teste
         End Using
     End Sub
 
-    ''' <summary>Types wTexto in FrmTexto and Enter (Menu_Principal.Digitar, once the box has the
-    ''' focus); its timer hands the value back.</summary>
-    Public Sub Digitar_Valor(wTexto As String)
-        Call Digitar(wTexto)
-    End Sub
-
     ''' <summary>1-2-1 behind the licence notice: FrmFun2 with the registration, the dados iniciais and the address.</summary>
     Public Sub Incluir_Dados_e_Endereco(wRegistro As String, wNome As String, wCPF As String)
         Call SR_Menu.Rotina_MENU_Frm200_Cadastro_Funcionarios_Inclusao_121()
@@ -138,8 +132,8 @@ Public Class CadastroFuncionariosTestes
         wFun2.Menu_Cadastro_Vinculo.PerformClick() : Escolher("010 ")
         wFun2.Menu_Cadastro_Variaveis_eSocial_Categoria.PerformClick() : Escolher("101 ")
         wFun2.Menu_Cadastro_Variaveis_AgenteNocivo.PerformClick() : Escolher("4 - ")
-        wFun2.Menu_Cadastro_Variaveis_Salario.PerformClick() : Digitar_Valor("2500,00")
-        wFun2.Menu_Cadastro_Variaveis_Periculosidade.PerformClick() : Digitar_Valor("3000")
+        wFun2.Menu_Cadastro_Variaveis_Salario.PerformClick() : Digitar("2500,00")
+        wFun2.Menu_Cadastro_Variaveis_Periculosidade.PerformClick() : Digitar("3000")
         ' The only union is already in; the hours chosen among the company's (parameters 21 and 22).
         Assert.Equal("000001 - SIND PADEIROS", wFun2.ListVariavel2.Items(0))
         Assert.Equal("Horas Trab Mes/Semana: 220/44", wFun2.ListVariavel2.Items(3))
@@ -188,7 +182,7 @@ Public Class CadastroFuncionariosTestes
         wFun2.Menu_Cadastro_Variaveis_HorasTrab_Semanal.PerformClick() : Escolher("44")
         wFun2.Menu_Cadastro_Vinculo.PerformClick() : Escolher("010 ")
         wFun2.Menu_Cadastro_Variaveis_eSocial_Categoria.PerformClick() : Escolher("103 ")
-        wFun2.Menu_Cadastro_Variaveis_Salario.PerformClick() : Digitar_Valor("1800,00")
+        wFun2.Menu_Cadastro_Variaveis_Salario.PerformClick() : Digitar("1800,00")
         Mensagens.Clear()
         Using Responder("OK", "OK")
             wFun2.cmdGravar.PerformClick()
@@ -516,12 +510,12 @@ Public Class CadastroMudancasTestes
         Declara.Frm200x.Menu_Cadastro_Funcionarios_Mudancas_DataAdmissaoEspecial.PerformClick()
         Escolher_Funcionario(1)
         Using Responder("OK")
-            Digitar_Valor("32132019")
+            Digitar("32132019")
         End Using
         Assert.NotEmpty(Mensagens)
         Assert.True(Declara.FrmTextox.Visible)
         Using Responder("OK")
-            Digitar_Valor("01012019")
+            Digitar("01012019")
         End Using
         Assert.Equal("20190101", CStr(Cadastro(1)("dataats")))
     End Sub

@@ -177,7 +177,7 @@ Public Class CadastroListagensTestes
         Declara.Frm200x.Menu_Cadastro_Funcionarios_Mudancas_DataAdmissaoEspecial.PerformClick()
         Escolher_Funcionario(1)
         Using Responder("OK")
-            Digitar_Valor("01012019")
+            Digitar("01012019")
         End Using
         Assert.Equal("20190101", CStr(Cadastro(1)("dataats")))
         Assert.Contains(Log_do_Funcionario(1), Function(l) l.Contains("01/01/2019"))

@@ -32,12 +32,6 @@ Public Class EstadoTestes
         System.Windows.Forms.Application.DoEvents()
     End Sub
 
-    ' Enter in the program's text box (FrmTexto) and its timer's turn (Menu_Principal.Digitar, once
-    ' the box has the focus).
-    Private Sub Digitar_no_FrmTexto(wTexto As String)
-        Call Digitar(wTexto)
-    End Sub
-
     ' HOJE as the start sets it (day first): 9-9-S-1 seals the open payroll with the support's
     ' code, the day and the hour; the hour alone is refused.
     <Fact>
@@ -55,13 +49,13 @@ Public Class EstadoTestes
         wMenu.Menu_Diversos__Especiais_Suporte_Lacrar.PerformClick()
         Assert.True(Declara.FrmTextox.Visible)
         Using Responder("OK")
-            Digitar_no_FrmTexto(Mid(TimeOfDay.ToString("HH:mm:ss"), 1, 2))
+            Digitar(Mid(TimeOfDay.ToString("HH:mm:ss"), 1, 2))
         End Using
         Assert.Contains(Mensagens, Function(m) m.Contains("ERRADA"))
 
         wMenu.Menu_Diversos__Especiais_Suporte_Lacrar.PerformClick()
         Using Responder("OK")
-            Digitar_no_FrmTexto(Format(Now, "dd") & TimeOfDay.ToString("HH"))
+            Digitar(Format(Now, "dd") & TimeOfDay.ToString("HH"))
         End Using
         Assert.Contains(Mensagens, Function(m) m.Contains("Folha Fechada Diretamente"))
         Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabfolhas WHERE folha = 202403", "tabfolhas", "FOLHAnnn")
@@ -142,7 +136,7 @@ Public Class EstadoTestes
         wLista.SelectedIndex = wLinha
         GetType(FrmPara).GetMethod("ListPara_KeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Declara.FrmParax, {wLista, New System.Windows.Forms.KeyPressEventArgs(ChrW(13))})
         Assert.Equal(1, Declara.FrmTextox.txtTexto.MaxLength)
-        Digitar_no_FrmTexto("S")
+        Digitar("S")
         Assert.Equal("S", Declara.mPara1(2))
         Assert.StartsWith("0002  =  S ", CStr(wLista.Items(wLinha)))
         Call Fechar_Telas()
