@@ -521,7 +521,7 @@ Partial Module TestErro
                 If Len(CampoNumero) <> 8 Or Val(CampoNumero) = 0 Then ERRO = "E" : MSGBOX_ROTINA("2200", "CEP (8 dígitos)") : FrmEnderecox.txtCEP.Focus() : Exit For
             End If
             If I = 7 And RTrim(FrmEnderecox.txteMail.Text) <> "" Then
-                If InStr(FrmEnderecox.txteMail.Text, "@") < 2 Or InStr(Mid(FrmEnderecox.txteMail.Text, InStr(FrmEnderecox.txteMail.Text, "@")), ".") = 0 Or InStr(Trim(FrmEnderecox.txteMail.Text), " ") > 0 Then
+                If InStr(FrmEnderecox.txteMail.Text, "@") < 2 OrElse InStr(Mid(FrmEnderecox.txteMail.Text, InStr(FrmEnderecox.txteMail.Text, "@")), ".") = 0 Or InStr(Trim(FrmEnderecox.txteMail.Text), " ") > 0 Then
                     ERRO = "E" : MSGBOX_ROTINA("2200", "e-mail") : FrmEnderecox.txteMail.Focus() : Exit For
                 End If
             End If

@@ -6,7 +6,8 @@ Partial Public Class CadastroTestes
 
     ' 1-2-5 Consulta of ANA (mobile and e-mail in her address), then 1-E-1 changing only the Nome
     ' Fantasia: its address screen shows the company's e-mail (tabreg 0/29/1) and no mobile, and
-    ' Gravar keeps that e-mail.
+    ' Gravar keeps that e-mail. On "2- Endereço" an e-mail without "@" is refused first (ALERTA
+    ' 2200, screen kept; issue 69).
     <Fact>
     Public Sub Email_da_empresa_mantido_pelo_menu_1_E_1_apos_consulta_1_2_5()
         Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, comentario) VALUES (0, 29, 1, '0', 'rh@testes.com.br')", "tabreg", "FOLHAnnn")
@@ -19,6 +20,16 @@ Partial Public Class CadastroTestes
 
         Dim wEmp = Alterar_Empresa_de_Teste()
         Assert.Equal("rh@testes.com.br|", Declara.FrmEnderecox.txteMail.Text & "|" & Declara.FrmEnderecox.txtFoneCEL.Text)
+        wEmp.Menu_Empresas_Endereco.PerformClick()
+        Declara.FrmEnderecox.txteMail.Text = "rh.testes.com.br"
+        Mensagens.Clear()
+        Using Responder("OK")
+            Declara.FrmEnderecox.cmdVoltarcomTeste.PerformClick()
+        End Using
+        Assert.Single(Mensagens, Function(m) m.Contains("2200") And m.Contains("e-mail"))
+        Assert.True(Declara.FrmEnderecox.Visible)
+        Declara.FrmEnderecox.txteMail.Text = "rh@testes.com.br"
+        Declara.FrmEnderecox.cmdVoltarcomTeste.PerformClick()
         Declara.FrmEmpDadosIniciaisx.txtNomeFantasia.Text = "PADARIA NOVA"
         Using Responder("OK", "OK", "OK", "OK")
             wEmp.cmdGravar.PerformClick()
