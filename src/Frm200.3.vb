@@ -689,6 +689,7 @@ Partial Public Class Frm200
 			FrmTomax.ListToma.Items.Clear()
 			
 			If mPara1(1) = "S" Then Call Preenche_Matriz_Filial("ATIVO")
+			Call Preenche_Matriz_Tomador("ATIVOS")
 			
 			' mTOMA is 1-based with ELToma entries; index 0 is selected only when the list has
 			' items, since selecting on an empty list throws.

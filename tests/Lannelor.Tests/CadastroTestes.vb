@@ -629,7 +629,7 @@ Partial Public Class CadastroTestes
     End Sub
 
     ' 1-7-T: with the company's parameter 4 "S" the service takers open; one included with its
-    ' address keeps the neighbourhood chosen.
+    ' address keeps the neighbourhood chosen, and a new session's 1-7-T lists it.
     <Fact>
     Public Sub Tomador_incluido_com_bairro_pelo_menu_1_7_T()
         Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
@@ -655,6 +655,11 @@ Partial Public Class CadastroTestes
         End Using
         Dim wToma = Linha("SELECT * FROM tabtoma", "folhafix")
         Assert.Equal("11444777000161|CONSTRUTORA ALFA|AV BRASIL|902|901", String.Join("|", {"cnpj", "nome", "endereco", "bairro", "cidade"}.Select(Function(c) CStr(wToma(c)))))
+        ' A new session: no tomadores read yet, as the program starts.
+        Declara.ELToma = 0
+        Call Abrir_Menu_Principal()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Tomador)
+        Assert.StartsWith("11444777000161 - CONSTRUTORA ALFA", String.Join("|", wTela.ListToma.Items.Cast(Of Object)))
     End Sub
     ' 1-7-P: the company's paying bank chosen among the banks, its agency and account typed (the
     ' convênio left empty), written as tabreg 25 of that bank.
