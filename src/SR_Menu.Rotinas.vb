@@ -73,10 +73,16 @@ Partial Module SR_Menu
             Call Limpa_FrmFun2()
             ' The dados iniciais, documents and address screens, which Gravar reads, start empty too
             ' (an alteration before this one left its employee there), with the only city and district chosen
-            ' and nothing picked in the dados iniciais' lists.
+            ' and nothing picked in the dados iniciais' lists; the intern box unticked (an alteration or
+            ' consultation of an intern ticks it) and the internship screen empty.
             Call LimparTextBoxes(FrmFunDadosFixosx)
             For Each wLista As ListBox In FrmFunDadosFixosx.Controls.OfType(Of ListBox)()
                 wLista.SelectedIndex = -1
+            Next
+            FrmFunDadosFixosx.chk_Estagiario.Checked = False
+            Call LimparTextBoxes(FrmEstagiox)
+            For Each wMarca As CheckBox In FrmEstagiox.gb_Natureza.Controls.OfType(Of CheckBox)().Concat(FrmEstagiox.gb_Nivel.Controls.OfType(Of CheckBox)())
+                wMarca.Checked = False
             Next
             Call LimparTextBoxes(FrmFunDOCx)
             Call Limpa_FrmEndereco()

@@ -105,6 +105,8 @@ Public Class CadastroFuncionariosTestes
     ' behind it, the registration, dados iniciais, address and the lists of FrmFun2, and Gravar.
     ' A 1-2-2 of BRUNO before it (his CTPS, blood type O+; his address has a phone and e-mail) leaves the new employee,
     ' whose documents and blood type are not given, neither BRUNO's father's name, blood type, documents, phone nor e-mail.
+    ' BRUNO then made an intern (901) and shown by 1-2-5 leaves the new employee neither the intern box ticked nor its
+    ' check of the internship screen (1001 "Natureza do Estágio").
     <Fact>
     Public Sub Inclusao_pelas_telas_grava_o_funcionario_e_o_endereco()
         Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela < 3 ORDER BY tabela DESC", "tabtab", "folhafix")
@@ -113,6 +115,11 @@ Public Class CadastroFuncionariosTestes
         Gravar("UPDATE tabcad SET sangue = 'O+' WHERE registro = 2", "tabcad", "FOLHAnnn")
         Declara.Frm200x.Menu_Cadastro_Funcionarios_Alteracao.PerformClick()
         Call Alterar_BRUNO()
+        Gravar("UPDATE tabcad SET esocial_tab01_categoria = 901 WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Declara.Frm200x.Menu_Cadastro_Funcionarios_Consulta.PerformClick()
+        Escolher_Funcionario(2)
+        Assert.True(Declara.FrmFunDadosFixosx.chk_Estagiario.Checked)
+        Declara.FrmFun2x.Hide()
 
         Using Responder("OK", "OK")
             Declara.Frm200x.Menu_Cadastro_Funcionarios_Inclusao.PerformClick()
@@ -120,7 +127,11 @@ Public Class CadastroFuncionariosTestes
         Assert.Contains(Mensagens, Function(m) m.Contains("12001") Or m.Contains("12002"))
         Assert.False(Declara.FrmFun2x.Visible)
 
-        Call Incluir_Dados_e_Endereco("10", "CARLA DIAS", "39053344705")
+        Using Responder("OK")
+            Call Incluir_Dados_e_Endereco("10", "CARLA DIAS", "39053344705")
+        End Using
+        Assert.False(Declara.FrmFunDadosFixosx.chk_Estagiario.Checked)
+        Assert.DoesNotContain(Mensagens, Function(m) m.Contains("Natureza do Estágio"))
         Dim wFun2 = Declara.FrmFun2x
         Assert.Equal("Nome: CARLA DIAS   ()", wFun2.ListDadosI.Items(0))
 
