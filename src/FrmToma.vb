@@ -41,6 +41,19 @@ Public Class FrmToma
             lblEndereco1.Text = RTrim(xRow_TOMA("endereco")) & "  " & RTrim(xRow_TOMA("numero") & "") & "  " & RTrim(xRow_TOMA("complemento") & "")
             lblEndereco2.Text = "CEP:" & RTrim(xRow_TOMA("cep") & "") & "  " & RTrim(xRow_TOMA("estado") & "")
         End If
+        ' O FrmEndereco, que o Gravar regrava, com o endereço do próprio tomador
+        Call Limpa_FrmEndereco()
+        FrmEnderecox.txtEndereco.Text = RTrim(Preenche_Campo(xRow_TOMA, "endereco"))
+        FrmEnderecox.txtNumero.Text = RTrim(Preenche_Campo(xRow_TOMA, "numero"))
+        FrmEnderecox.txtComplemento.Text = RTrim(Preenche_Campo(xRow_TOMA, "complemento"))
+        FrmEnderecox.txtCEP.Text = RTrim(Preenche_Campo(xRow_TOMA, "cep"))
+        FrmEnderecox.txtUF.Text = RTrim(Preenche_Campo(xRow_TOMA, "estado"))
+        Acesso_Bairro1 = Val(Preenche_Campo(xRow_TOMA, "bairro"))
+        Call Leitura_Unica_Encontra_BAIRRO()
+        If ELselBairro > 0 Then FrmEnderecox.lblBairro1.Text = RTrim(Mid(mBairros(ELselBairro), 1, 39))
+        Acesso_Cidade1 = Val(Preenche_Campo(xRow_TOMA, "cidade"))
+        Call Leitura_Unica_Encontra_CIDADE()
+        If ELselCidade > 0 Then FrmEnderecox.lblCidade1.Text = RTrim(Mid(mCidades(ELselCidade), 1, 39))
         txtNome.Focus()
 
 Final_Tomador_Escolhido:
@@ -50,6 +63,7 @@ Final_Tomador_Escolhido:
 
     Private Sub cmdIncluir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdIncluir.Click
         Call Limpa_FrmToma()
+        Call Limpa_FrmEndereco()
         Posicao_FrmToma(1)
         wTomaAlterando = False
         txtCNPJ.Text = "" : txtNome.Text = ""
@@ -134,7 +148,8 @@ Final_Tomador_Escolhido:
             txtNome.Focus()
             GoTo Final_cmdGravar
         End If
-        ' O endereço só é regravado quando passou pelo FrmEndereco nesta tela
+        ' O endereço do FrmEndereco (o do tomador escolhido ou o digitado nesta tela) só é regravado
+        ' quando há um, com a cidade escolhida
         wEndereco = (RTrim(lblEndereco1.Text) <> "" And Mid(FrmEnderecox.lblCidade1.Text, 1, 6) <> "Clique")
         ' 1 = CNPJ, 2 = CEI
         wwsNew(1) = IIf(Len(wCNPJ) = 14, "1", "2")

@@ -429,9 +429,11 @@ Rotina_Menu_Frm200_Cadastro_TabAuxiliares_Banco_Pagador_17P_FIM:
 
             Preenche_Help_MENU()
 
-            ' Leitura_TabRESP sets QtdReg1_RESP. With at least one record, the form is filled and
-            ' Excluir is offered. With none, an empty form opens without Excluir.
+            ' Leitura_TabRESP sets QtdReg1_RESP. With at least one record, the form and the address
+            ' screen (shared with the employee screens, rewritten by Gravar) are filled and Excluir is
+            ' offered. With none, an empty form and address screen open without Excluir.
             Leitura_TabRESP()
+            Limpa_FrmEndereco()
 
             If QtdReg1_RESP > 0 Then
                 FrmRespx.cmdExcluir.Visible = True

@@ -1206,6 +1206,23 @@ Partial Module SR_Preenche
             .lblEndereco2.Text = w1s & RTrim(Preenche_Campo(xRow_RESP, "estado")) & "  CEP " & RTrim(Preenche_Campo(xRow_RESP, "cep"))
         End With
 
+        ' A tela de endereço, que Gravacao_TabRESP regrava, com o endereço do próprio responsável
+        ' (tabresp guarda o bairro e a cidade pelo nome).
+        With FrmEnderecox
+            .txtEndereco.Text = RTrim(Preenche_Campo(xRow_RESP, "endereco"))
+            .txtNumero.Text = RTrim(Preenche_Campo(xRow_RESP, "numero"))
+            .txtComplemento.Text = RTrim(Preenche_Campo(xRow_RESP, "complemento"))
+            .txtCEP.Text = RTrim(Preenche_Campo(xRow_RESP, "cep"))
+            .txtUF.Text = RTrim(Preenche_Campo(xRow_RESP, "estado"))
+            .txtDDD.Text = RTrim(Preenche_Campo(xRow_RESP, "ddd"))
+            .txtFoneFixo.Text = RTrim(Preenche_Campo(xRow_RESP, "fone"))
+            .txteMail.Text = RTrim(Preenche_Campo(xRow_RESP, "email"))
+            ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = 2 AND nome = ?", "tabtab", "folhafix", RTrim(Preenche_Campo(xRow_RESP, "bairro")))
+            If xTabTab.Rows.Count > 0 Then Call ZeroAntes(xTabTab.Rows(0)("acesso"), 6) : .lblBairro1.Text = CampoZero & " - " & RTrim(xTabTab.Rows(0)("nome"))
+            ACCESS_DATASET("SELECT * FROM tabtab WHERE tabela = 1 AND nome = ?", "tabtab", "folhafix", RTrim(Preenche_Campo(xRow_RESP, "cidade")))
+            If xTabTab.Rows.Count > 0 Then Call ZeroAntes(xTabTab.Rows(0)("acesso"), 6) : .lblCidade1.Text = CampoZero & " - " & RTrim(xTabTab.Rows(0)("nome"))
+        End With
+
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
