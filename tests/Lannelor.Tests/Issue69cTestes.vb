@@ -51,8 +51,6 @@ Partial Public Class CadastroTestes
     Public Sub Endereco_do_tomador_mantido_pelo_menu_1_7_T_apos_consulta_1_2_5()
         Gravar("INSERT INTO tabtoma (situacao, empresa, cnpj, cnpj_tipo, nome, endereco, numero, bairro, cidade, cep, estado) VALUES ('A', 1, '33444555000166', '1', 'CLIENTE TOMADOR III', 'RUA DIREITA', '5', 902, 901, '01002000', 'SP')", "tabtoma", "folhafix")
         Call Consulta_de_ANA_com_endereco()
-        ' The list as the tomador's inclusion leaves it in the session.
-        Call SR_Preenche.Preenche_Matriz_Tomador("ATIVOS")
         Call Parametros(4, "S")
         Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Tomador)
         Dim wTela = Declara.FrmTomax
