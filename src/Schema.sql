@@ -1072,6 +1072,9 @@ INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 610, '91', 'AT
 -- eSocial tabela 98 (tabtabx 698): indicativo de desoneracao da folha (FrmEmpESocial, one digit).
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 698, '0', 'NÃO TEM DESONERAÇÃO');
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 698, '1', 'Empresa enquadrada nos Art 7 a 9 da Lei 12.546/2011');
+-- eSocial tabela 101 (tabtabx 701): tpAmb, ambiente de processamento (FrmEmpESocial, one digit, campotxt16 pos 16).
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 701, '1', 'PRODUÇÃO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 701, '2', 'PRODUÇÃO RESTRITA');
 -- eSocial tabelas 96 and 104 (tabtabx 696, 704): the ASO's exam type and result (S-2220), as FrmASO takes them and the ASO listing names them.
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 696, '0', 'EXAME ADMISSIONAL');
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 696, '1', 'EXAME PERIODICO');
