@@ -27,6 +27,7 @@ Public Class FrmEmp
 
     Private Sub Menu_Empresas_ESocial_Click(sender As Object, e As EventArgs) Handles Menu_Empresas_ESocial.Click
         FrmEmpx.Enabled = False
+        ww0(54) = 54   ' the e-Social screen opened: Gravar writes its row (tabreg 101/1)
         FrmEmpESocialx.Show()
         FrmEmpESocialx.Focus()
     End Sub

@@ -522,6 +522,12 @@ Partial Public Class CadastroTestes
     <Fact>
     Public Sub Empresa_nova_com_cidade_e_bairro_novos_pelo_menu_1_E_2()
         Call Parametros(0, "")
+        ' A 1-E-1 with its e-Social screen opened before, in the same session.
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Empresas_Alterar)
+        Using Responder("OK", "OK")
+            Declara.FrmEmpx.Menu_Empresas_ESocial.PerformClick()
+            Declara.FrmEmpESocialx.cmdVoltarcomTeste.PerformClick()
+        End Using
         Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Empresas_Incluir)
         Dim wEmp = Declara.FrmEmpx
         Assert.True(wEmp.Visible)
@@ -592,6 +598,8 @@ Partial Public Class CadastroTestes
         Assert.Empty(Ler("SELECT * FROM tabfilial", "FOLHAnnn"))
         Declara.NomeBaseFOLHA = "F999999_0002"
         Assert.Equal("MATRIZ", Linha("SELECT * FROM tabfilial", "FOLHAnnn")("nome"))
+        ' Its eSocial row (tabreg 101/1) with the environment the screen showed, 1 (production).
+        Assert.Equal("99-206-2-0-00001", Linha("SELECT * FROM tabreg WHERE op1 = 101 AND op2 = 1", "FOLHAnnn")("campotxt16"))
         Declara.NomeBaseFOLHA = "F999999_0001"
 
         Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Empresas_Alterar)
