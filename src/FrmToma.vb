@@ -42,18 +42,9 @@ Public Class FrmToma
             lblEndereco2.Text = "CEP:" & RTrim(xRow_TOMA("cep") & "") & "  " & RTrim(xRow_TOMA("estado") & "")
         End If
         ' O FrmEndereco, que o Gravar regrava, com o endereço do próprio tomador
-        Call Limpa_FrmEndereco()
-        FrmEnderecox.txtEndereco.Text = RTrim(Preenche_Campo(xRow_TOMA, "endereco"))
-        FrmEnderecox.txtNumero.Text = RTrim(Preenche_Campo(xRow_TOMA, "numero"))
-        FrmEnderecox.txtComplemento.Text = RTrim(Preenche_Campo(xRow_TOMA, "complemento"))
+        Call Preenche_FrmEndereco_Registro(xRow_TOMA)
         FrmEnderecox.txtCEP.Text = RTrim(Preenche_Campo(xRow_TOMA, "cep"))
         FrmEnderecox.txtUF.Text = RTrim(Preenche_Campo(xRow_TOMA, "estado"))
-        Acesso_Bairro1 = Val(Preenche_Campo(xRow_TOMA, "bairro"))
-        Call Leitura_Unica_Encontra_BAIRRO()
-        If ELselBairro > 0 Then FrmEnderecox.lblBairro1.Text = RTrim(Mid(mBairros(ELselBairro), 1, 39))
-        Acesso_Cidade1 = Val(Preenche_Campo(xRow_TOMA, "cidade"))
-        Call Leitura_Unica_Encontra_CIDADE()
-        If ELselCidade > 0 Then FrmEnderecox.lblCidade1.Text = RTrim(Mid(mCidades(ELselCidade), 1, 39))
         txtNome.Focus()
 
 Final_Tomador_Escolhido:

@@ -1417,17 +1417,29 @@ Partial Module SR_Preenche
             FrmSindX.txtSind2.Text = RTrim(Preenche_Campo(xRow_SIND, "cnpj"))
             FrmSindX.txtSind3.Text = IIf(Val(Preenche_Campo(xRow_SIND, "peradianta")) = 0, "", Preenche_Campo(xRow_SIND, "peradianta"))
             FrmSindX.ChkEmpresa.Checked = (Val(Preenche_Campo(xRow_SIND, "empresa")) > 0)
-            Call Limpa_FrmEndereco()
-            FrmEnderecox.txtEndereco.Text = RTrim(Preenche_Campo(xRow_SIND, "endereco"))
-            FrmEnderecox.txtNumero.Text = RTrim(Preenche_Campo(xRow_SIND, "numero"))
-            FrmEnderecox.txtComplemento.Text = RTrim(Preenche_Campo(xRow_SIND, "complemento"))
-            Acesso_Bairro1 = Val(Preenche_Campo(xRow_SIND, "bairro"))
-            Call Leitura_Unica_Encontra_BAIRRO()
-            If ELselBairro > 0 Then FrmEnderecox.lblBairro1.Text = RTrim(Mid(mBairros(ELselBairro), 1, 39))
-            Acesso_Cidade1 = Val(Preenche_Campo(xRow_SIND, "cidade"))
-            Call Leitura_Unica_Encontra_CIDADE()
-            If ELselCidade > 0 Then FrmEnderecox.lblCidade1.Text = RTrim(Mid(mCidades(ELselCidade), 1, 39))
+            Call Preenche_FrmEndereco_Registro(xRow_SIND)
         End If
+
+        ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>
+    ''' A tela de endereço, vazia, com o endereço de um registro (sindicato, tomador) que guarda o
+    ''' bairro e a cidade pelo acesso da tabtab.
+    ''' </summary>
+    Public Sub Preenche_FrmEndereco_Registro(ByVal wRow As DataRow)
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_Preenche = Preenche_FrmEndereco_Registro"
+
+        Call Limpa_FrmEndereco()
+        FrmEnderecox.txtEndereco.Text = RTrim(Preenche_Campo(wRow, "endereco"))
+        FrmEnderecox.txtNumero.Text = RTrim(Preenche_Campo(wRow, "numero"))
+        FrmEnderecox.txtComplemento.Text = RTrim(Preenche_Campo(wRow, "complemento"))
+        Acesso_Bairro1 = Val(Preenche_Campo(wRow, "bairro"))
+        Call Leitura_Unica_Encontra_BAIRRO()
+        If ELselBairro > 0 Then FrmEnderecox.lblBairro1.Text = RTrim(Mid(mBairros(ELselBairro), 1, 39))
+        Acesso_Cidade1 = Val(Preenche_Campo(wRow, "cidade"))
+        Call Leitura_Unica_Encontra_CIDADE()
+        If ELselCidade > 0 Then FrmEnderecox.lblCidade1.Text = RTrim(Mid(mCidades(ELselCidade), 1, 39))
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
