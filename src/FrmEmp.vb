@@ -21,6 +21,7 @@ Public Class FrmEmp
 
     Private Sub Menu_Empresas_Endereco_Click(sender As Object, e As EventArgs) Handles Menu_Empresas_Endereco.Click
         ' The address screen sends the address back here while Opcao starts with "CAD_EMPRESA".
+        Posicao_FrmEndereco(1)
         FrmEnderecox.Show()
         FrmEnderecox.txtCEP.Focus()
     End Sub

@@ -1067,6 +1067,7 @@ Public Class FrmFUN1
             '-------------------------------------------------------------------------------------------------------------------------
             If Opcao = "CAD_FUN_ALT_ENDERECO" Then
                 Call Preenche_FrmEndereco_Funcionario("TABCAD")
+                Call Posicao_FrmEndereco(1)
                 FrmEnderecox.Show()
                 FrmEnderecox.txtEndereco.Focus()
             End If

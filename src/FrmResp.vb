@@ -15,6 +15,7 @@ Public Class FrmResp
 
     Private Sub cmdEndereco_Click(sender As System.Object, e As System.EventArgs) Handles cmdEndereco.Click
         FrmEnderecox.Text = "Lannelor:  ENDEREÇO DO RESPONSÁVEL NO SEFIP/FGTS"
+        Posicao_FrmEndereco(1)
         FrmEnderecox.Show()
         ' Placeholder text is set only when the label is empty, so a neighbourhood or city already
         ' chosen stays.

@@ -105,6 +105,7 @@ Public Class FrmSind
 
     Private Sub cmdEndereco_Click(sender As Object, e As EventArgs) Handles cmdEndereco.Click
         ' The address screen hides itself and comes back here while Opcao starts with "CAD_SIND".
+        Posicao_FrmEndereco(1)
         FrmEnderecox.Show()
         FrmEnderecox.txtCEP.Focus()
     End Sub

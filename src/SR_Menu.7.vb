@@ -50,6 +50,7 @@ Partial Module SR_Menu
 
                 FrmSindX.gb2.Visible = True
                 FrmSindX.gb3.Visible = True
+                Posicao_FrmEndereco(1)
                 FrmEnderecox.lblFoneCEL.Visible = True
                 FrmEnderecox.txtFoneCEL.Visible = True
 
