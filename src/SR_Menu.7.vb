@@ -48,9 +48,8 @@ Partial Module SR_Menu
                     FrmEnderecox.lblCidade1.Text = "Clique AQUI para Escolher a Cidade"
                 End If
 
-                FrmSindX.gb2.Visible = True
-                FrmSindX.gb3.Visible = True
-                Posicao_FrmEndereco(1)
+                FrmEnderecox.gb2.Visible = True
+                FrmEnderecox.gb3.Visible = True
                 FrmEnderecox.lblFoneCEL.Visible = True
                 FrmEnderecox.txtFoneCEL.Visible = True
 
