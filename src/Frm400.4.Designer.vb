@@ -1382,7 +1382,7 @@ Partial Class Frm400
         '
         'cmdeMail
         '
-        Me.cmdeMail.Location = New System.Drawing.Point(1337, 556)
+        Me.cmdeMail.Location = New System.Drawing.Point(295, 543)
         Me.cmdeMail.Name = "cmdeMail"
         Me.cmdeMail.Size = New System.Drawing.Size(74, 34)
         Me.cmdeMail.TabIndex = 38

@@ -24,14 +24,14 @@ Public Class ProgramasExternosTestes
         Dim wPasta As String = IO.Path.Combine(Environment.CurrentDirectory, "eMail_Recebidos")
         Dim wServidor As Process = Servidor_SMTP(wPasta)
         Try
-            ' 6-1-E: the pay slips of 6-1-3 with Frm400's eMail button, which turns line 11 on and
-            ' runs the slips (what the company loop runs, as in RelatoriosTestes).
-            Call SR_EvitaDUP.EvitaDUP_Menu_Relatorios_FolhaMes_ContraCheque_613()
-            Declara.Frm400x.chk411.Checked = True
-            Declara.Frm400x.lbl411b.Text = "SIM - Enviar por eMail"
-            Declara.ELmLinhas = 0 : Declara.Linha_Atual_Pagina = 999 : Declara.Pagina = 0
+            ' 6-1-E from the main menu: the pay slips of 6-1-3 with Frm400's eMail button, inside the
+            ' window (issue 72), which turns line 11 on and runs the slips.
+            Dim wMenu = Abrir_Menu_Principal()
+            wMenu.Menu_Relatorios_FolhaMes_ContraCheque_Email.PerformClick()
+            Dim wBotao = Declara.Frm400x.cmdeMail
+            Assert.True(wBotao.Visible And Declara.Frm400x.ClientRectangle.Contains(wBotao.Bounds), wBotao.Bounds.ToString() & " " & Declara.Frm400x.ClientRectangle.ToString())
             Using Responder("OK", "OK", "OK")
-                Call SR_Imprimir.Imprimir_ContraCheque()
+                wBotao.PerformClick()
             End Using
         Finally
             Call Servidor_SMTP_Fim(wServidor)
@@ -48,6 +48,7 @@ Public Class ProgramasExternosTestes
             Assert.Contains(wEsperado, wTexto)
         Next
         Assert.DoesNotContain("BRUNO", wTexto)
+        Fechar_Telas()
     End Sub
 
     <Fact>
