@@ -72,6 +72,7 @@ Partial Module sr_Diversos
         Frm400x.chkTodasEmpresas.Checked = False
         Frm400x.chkTodasEmpresas.Visible = False
         Frm400x.chkPDF.Checked = False
+        Frm400x.cmdeMail.Visible = False
         Frm400x.txt400.Text = ""
         Frm400x.txt400.Visible = False
         Frm400x.List400w.Items.Clear()

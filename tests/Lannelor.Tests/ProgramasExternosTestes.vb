@@ -48,6 +48,9 @@ Public Class ProgramasExternosTestes
             Assert.Contains(wEsperado, wTexto)
         Next
         Assert.DoesNotContain("BRUNO", wTexto)
+        ' The button is 6-1-E's own: 6-1-3 after it has none.
+        Abrir_Menu_Principal().Menu_Relatorios_FolhaMes_ContraCheque.PerformClick()
+        Assert.False(Declara.Frm400x.cmdeMail.Visible)
         Fechar_Telas()
     End Sub
 
