@@ -267,6 +267,8 @@ Partial Module SR_EvitaDUP
             Next
         End If
 
+        ' A new company's e-Social screen is made anew, as after a login, not the one another company filled.
+        FrmEmpESocialx.Close()
         FrmEmpESocialx.txtDataInfo.Text = Hoje_com_Barras
 
         ' A new company's address screen starts empty, not with what an employee's screen left there.

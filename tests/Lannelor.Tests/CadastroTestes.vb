@@ -517,12 +517,14 @@ Partial Public Class CadastroTestes
     End Sub
     ' 1-E-2: a new company whose address gets a new city and neighbourhood from the address screen
     ' (Nova Cidade / Novo Bairro include them in the tables and bring them back); Gravar is refused
-    ' while the neighbourhood is not chosen; the company is written as 0002, its matriz in its own
+    ' while its e-Social screen is not opened (10274, as after a login, not the 1-E-1's screen taken)
+    ' and while the neighbourhood is not chosen; the company is written as 0002, its matriz in its own
     ' base, and the company open in the menu stays 0001 (1-E-1 then alters that one).
     <Fact>
     Public Sub Empresa_nova_com_cidade_e_bairro_novos_pelo_menu_1_E_2()
         Call Parametros(0, "")
-        ' A 1-E-1 with its e-Social screen opened before, in the same session.
+        ' A 1-E-1 with its e-Social screen opened before, in the same session, filled from the company's row.
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, campotxt16, campotxt24, comentario) VALUES (0, 101, 1, '20200101', '99-206-2-0-00001', 'NÃO', 'NÃO')", "tabreg", "FOLHAnnn")
         Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Empresas_Alterar)
         Using Responder("OK", "OK")
             Declara.FrmEmpx.Menu_Empresas_ESocial.PerformClick()
@@ -543,13 +545,6 @@ Partial Public Class CadastroTestes
                 .txtCNAE.Text = "1091102"
                 .ListMes.SelectedIndex = 4
                 .txtDataAbertura.Text = "01012020"
-                .cmdVoltarcomTeste.PerformClick()
-            End With
-            wEmp.Menu_Empresas_ESocial.PerformClick()
-            With Declara.FrmEmpESocialx
-                .txtDataInfo.Text = "01012020"
-                .lblEsocial_Tab08_ClassTrib2.Text = "99 - PESSOAS JURIDICAS EM GERAL"
-                .lblEsocial_Tabela_Natureza_Juridica2.Text = "206-2 - SOCIEDADE EMPRESARIA LIMITADA"
                 .cmdVoltarcomTeste.PerformClick()
             End With
         End Using
@@ -575,6 +570,17 @@ Partial Public Class CadastroTestes
         Assert.True(wEndereco.Visible)
         Assert.Matches("^\d{6} - CAMPINAS", wEndereco.lblCidade1.Text)
         Using Responder("OK")
+            wEmp.cmdGravar.PerformClick()
+        End Using
+        Assert.Contains("10274", Mensagens.Last())
+        Using Responder("OK", "OK")
+            wEmp.Menu_Empresas_ESocial.PerformClick()
+            With Declara.FrmEmpESocialx
+                .txtDataInfo.Text = "01012020"
+                .lblEsocial_Tab08_ClassTrib2.Text = "99 - PESSOAS JURIDICAS EM GERAL"
+                .lblEsocial_Tabela_Natureza_Juridica2.Text = "206-2 - SOCIEDADE EMPRESARIA LIMITADA"
+                .cmdVoltarcomTeste.PerformClick()
+            End With
             wEmp.cmdGravar.PerformClick()
         End Using
         Assert.Contains("Bairro", Mensagens.Last())
