@@ -133,6 +133,8 @@ Public Class FrmFun2
             ' Acesso_TabCAD).
             Gravacao_Funcionario_Endereco()
         End If
+        ' An intern's internship screen (tabreg 1/212 of Acesso_TabCAD, read by his S-2306).
+        If FrmFunDadosFixosx.chk_Estagiario.Checked Then EvitaDUP_TabREG_Grava_Estagiario()
         Limpa_FrmFun2()
         FrmFun2x.Hide()
         Load_Frm200()

@@ -821,6 +821,7 @@ Partial Module SR_Preenche
             .txtDataNasc.Text = Preenche_Data_Barras(Preenche_Campo(xRow_CAD, "datanascimento"))
             .txtDataAdmissao.Text = Preenche_Data_Barras(Preenche_Campo(xRow_CAD, "dataadmissao"))
             .chk_Estagiario.Checked = (Val(Preenche_Campo(xRow_CAD, "esocial_tab01_categoria")) = 901)
+            Call Preenche_FrmEstagio_Gravado()
             Preenche_Lista_Codigo(.ListSexo, Preenche_Campo(xRow_CAD, "sexo"), 1, 1)
             Preenche_Lista_Codigo(.ListRaca, Preenche_Campo(xRow_CAD, "raca"), 1, 1)
             Preenche_Lista_Codigo(.ListEstCivil, Preenche_Campo(xRow_CAD, "estadocivil"), 1, 1)
@@ -832,6 +833,26 @@ Partial Module SR_Preenche
         End With
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
+    End Sub
+
+    ''' <summary>
+    ''' Estágio gravado do funcionário de xRow_CAD (tabreg 1/212, o mais recente) na tela do estágio:
+    ''' término, as marcas S/N de natureza e nível na ordem do gravador, CNPJ e razão social da
+    ''' instituição de ensino; sem o registro, a tela fica vazia.
+    ''' </summary>
+    Private Sub Preenche_FrmEstagio_Gravado()
+        Dim wReg As DataRow = Nothing
+        Call Leitura_TabREG(xRow_CAD("registro"), "1", "212", "", "", "", "", "", "", "", "", "", "acesso DESC")
+        If xTabREG.Rows.Count > 0 Then wReg = xTabREG.Rows(0)
+        With FrmEstagiox
+            .txtDataTermino.Text = RTrim(Preenche_Data_Barras(Preenche_Campo(wReg, "data1f")))
+            .txtEnsino_CNPJ.Text = RTrim(Preenche_Campo(wReg, "campotxt16"))
+            .txtEnsino_RazaoSocial.Text = RTrim(Preenche_Campo(wReg, "comentario"))
+            Dim wMarcas As CheckBox() = {.chkNat_Obriga, .chkNat_NAO, .chkNivel_Funda, .chkNivel_Medio, .chkNivel_Forma, .chkNivel_Superior, .chkNivel_Especial, .chkNivel_MaeSocial}
+            For z9 As Integer = 0 To 7
+                wMarcas(z9).Checked = (Mid(Preenche_Campo(wReg, "campotxt24"), z9 + 1, 1) = "S")
+            Next
+        End With
     End Sub
 
     ''' <summary>
