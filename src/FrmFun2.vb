@@ -133,6 +133,8 @@ Public Class FrmFun2
             ' Acesso_TabCAD).
             Gravacao_Funcionario_Endereco()
         End If
+        ' A foreigner's FrmEstrang (nationality other than 10): his tabreg 1/223.
+        If (Opcao = "CAD_FUNCIONARIO_INC" Or Opcao = "CAD_FUNCIONARIO_ALT") And Val(Mid(FrmFunDadosFixosx.ListNacionalidade.Text, 1, 2)) > 10 Then EvitaDUP_TabREG_Grava_Estrangeiro()
         Limpa_FrmFun2()
         FrmFun2x.Hide()
         Load_Frm200()

@@ -85,6 +85,15 @@ Public Class FrmFunDadosFixos
         End If
     End Sub
 
+    Private Sub ListNacionalidade_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListNacionalidade.SelectedIndexChanged
+        ' A foreigner's data (country, condition of entry) is asked in FrmEstrang, which comes back to
+        ' this form, as the intern's: only a nationality other than 10 picked by the user opens it.
+        If Val(Mid(ListNacionalidade.Text, 1, 2)) > 10 And ListNacionalidade.Focused Then
+            FrmEstrangx.Show()
+            FrmEstrangx.Focus()
+        End If
+    End Sub
+
     Private Sub cmdVoltarcomTeste_Click(sender As Object, e As EventArgs) Handles cmdVoltarcomTeste.Click
         ' The form stays open for correction while the check reports ERRO = "E".
         Teste_Erro_FrmFunDadosFixos(999)

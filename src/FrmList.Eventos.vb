@@ -836,6 +836,16 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
+        If mParaForm(20) = "ESOCIAL=126" Or mParaForm(20) = "ESOCIAL=127" Then
+            ' The foreigner's country (table 126, paisNac) or condition of entry (127) in FrmEstrang:
+            ' "codigo - nome", whose code EvitaDUP_TabREG_Grava_Estrangeiro records.
+            If mParaForm(20) = "ESOCIAL=126" Then FrmEstrangx.lblNacion2.Text = RTrim(Mid(wItens(0), 1, 200)) Else FrmEstrangx.lblCondEntrada2.Text = RTrim(Mid(wItens(0), 1, 200))
+            FrmListx.Hide()
+            FrmEstrangx.Show()
+            FrmEstrangx.Focus()
+            GoTo SAI_Rotina
+        End If
+
         '----- Cadastro (menu 1): the lotação type of a cost centre (FrmCC), whose step starts as the
         ' company's eSocial ones
         If wPasso = "EMPRESA_ESOCIAL_TAB10_TIPO_LOTACAO_FRMCC" Then

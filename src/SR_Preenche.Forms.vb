@@ -830,6 +830,22 @@ Partial Module SR_Preenche
             Preenche_Lista_Codigo(.ListDeficiente, Preenche_Campo(xRow_CAD, "deficiente"), 1, 1)
             Preenche_Lista_Codigo(.ListEmprego, Preenche_Campo(xRow_CAD, "emprego1"), 1, 1)
         End With
+        ' A foreigner's own tabreg 1/223 on FrmEstrang: country (eSocial table 126) and condition of
+        ' entry (127) by their codes, arrival date, children and married flags (positions 22-23).
+        Call Leitura_TabREG(xRow_CAD("registro"), "1", "223", "", "", "", "", "", "", "", "", "", "acesso DESC")
+        If xTabREG.Rows.Count > 0 Then
+            xRow_REG = xTabREG.Rows(0)
+            For Each wTab As Short In {126, 127}
+                If ELeSocial(wTab) = 0 Then Call Preenche_Matriz_eSocial(wTab)
+                For z9 As Integer = 1 To ELeSocial(wTab)
+                    If wTab = 126 And Val(Mid(mEsocial(wTab, z9), 1, 3)) = Val(xRow_REG("ref1")) Then FrmEstrangx.lblNacion2.Text = mEsocial(wTab, z9)
+                    If wTab = 127 And Val(Mid(mEsocial(wTab, z9), 1, 2)) = Val(xRow_REG("ref2")) Then FrmEstrangx.lblCondEntrada2.Text = mEsocial(wTab, z9)
+                Next
+            Next
+            FrmEstrangx.txtDataChegada.Text = Preenche_Data_Barras(Preenche_Campo(xRow_REG, "data1f"))
+            FrmEstrangx.chkFilhos.Checked = (Mid(Preenche_Campo(xRow_REG, "campotxt24"), 22, 1) = "S")
+            FrmEstrangx.chkCasado.Checked = (Mid(Preenche_Campo(xRow_REG, "campotxt24"), 23, 1) = "S")
+        End If
 
         ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub

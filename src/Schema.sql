@@ -1124,6 +1124,24 @@ INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 732, '0', 'NAO
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 732, '1', 'ESQUERDA');
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 732, '2', 'DIREITA');
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 732, '3', 'AMBAS');
+-- eSocial tabelas 126 and 127 (tabtabx 726, 727): the foreigner's screen FrmEstrang (S-2200 / S-2205), a short
+-- subset: the country (paisNac, 3 digits, ref1 of tabreg 1/223) and the condition of entry (one digit, ref2).
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 726, '063', 'ARGENTINA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 726, '097', 'BOLIVIA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 726, '105', 'BRASIL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 726, '158', 'CHILE');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 726, '341', 'HAITI');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 726, '586', 'PARAGUAI');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 726, '607', 'PORTUGAL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 726, '845', 'URUGUAI');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 726, '850', 'VENEZUELA');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 727, '1', 'REFUGIADO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 727, '2', 'SOLICITANTE DE REFUGIO');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 727, '3', 'PERMANENCIA NO BRASIL EM RAZAO DE REUNIAO FAMILIAR');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 727, '4', 'BENEFICIADO PELO ACORDO ENTRE PAISES DO MERCOSUL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 727, '5', 'DEPENDENTE DE AGENTE DIPLOMATICO E/OU CONSULAR DE PAISES COM CONVENIO DE RECIPROCIDADE');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 727, '6', 'BENEFICIADO PELO TRATADO DE AMIZADE, COOPERACAO E CONSULTA ENTRE BRASIL E PORTUGAL');
+INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 727, '7', 'OUTRA CONDICAO');
 -- eSocial tabela 24 (tabtabx 624): the accident's code of FrmAfastaAcidente (Gravar keeps its 6 characters;
 -- Teste_Erro_FrmAfastaAcidente refuses the CAT while the label still says "Clique"), a short subset.
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 624, '1.0.01', 'LESAO CORPORAL QUE CAUSE A MORTE OU A PERDA OU REDUCAO DA CAPACIDADE PARA O TRABALHO');
