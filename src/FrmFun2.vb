@@ -135,6 +135,8 @@ Public Class FrmFun2
         End If
         ' An intern's internship screen (tabreg 1/212 of Acesso_TabCAD, read by his S-2306).
         If FrmFunDadosFixosx.chk_Estagiario.Checked Then EvitaDUP_TabREG_Grava_Estagiario()
+        ' A foreigner's FrmEstrang (nationality other than 10): his tabreg 1/223.
+        If Val(Mid(FrmFunDadosFixosx.ListNacionalidade.Text, 1, 2)) > 10 Then EvitaDUP_TabREG_Grava_Estrangeiro()
         Limpa_FrmFun2()
         FrmFun2x.Hide()
         Load_Frm200()

@@ -74,7 +74,7 @@ Partial Module SR_Menu
             ' The dados iniciais, documents and address screens, which Gravar reads, start empty too
             ' (an alteration before this one left its employee there), with the only city and district chosen
             ' and nothing picked in the dados iniciais' lists; the intern box unticked (an alteration or
-            ' consultation of an intern ticks it) and the internship screen empty.
+            ' consultation of an intern ticks it) and the internship screen empty; the foreigner's screen made anew.
             Call LimparTextBoxes(FrmFunDadosFixosx)
             For Each wLista As ListBox In FrmFunDadosFixosx.Controls.OfType(Of ListBox)()
                 wLista.SelectedIndex = -1
@@ -84,6 +84,7 @@ Partial Module SR_Menu
             For Each wMarca As CheckBox In FrmEstagiox.gb_Natureza.Controls.OfType(Of CheckBox)().Concat(FrmEstagiox.gb_Nivel.Controls.OfType(Of CheckBox)())
                 wMarca.Checked = False
             Next
+            FrmEstrangx.Close()
             Call LimparTextBoxes(FrmFunDOCx)
             Call Limpa_FrmEndereco()
             Call Preenche_1Cidade_1Bairro()

@@ -54,6 +54,8 @@ Partial Public Class CadastroFuncionariosTestes
         End Using
 
         Gravar("INSERT INTO tabreg (registro, op1, op2, campotxt16) VALUES (0, 101, 1, '" & "99".PadRight(15, "0"c) & "2')", "tabreg", "FOLHAnnn")
+        ' No certificate (1-C) in this company, nor kept from another class's: the lot is only written.
+        Declara.Certificado_Digital = ""
         Painel_eSocial().Menu_F300_Remessa_s2306.PerformClick()
         Call Iniciar("Não", "OK", "OK", "OK", "OK", "OK")
         Dim wArquivos = IO.Directory.GetFiles(Environment.CurrentDirectory, "*Layout=S-2306*Tipo=1-Eventos.xml")
