@@ -838,12 +838,19 @@ Partial Module SR_Preenche
         Call Leitura_TabREG(xRow_CAD("registro"), "1", "223", "", "", "", "", "", "", "", "", "", "acesso DESC")
         If xTabREG.Rows.Count > 0 Then
             xRow_REG = xTabREG.Rows(0)
-            For Each wTab As Short In {126, 127}
-                If ELeSocial(wTab) = 0 Then Call Preenche_Matriz_eSocial(wTab)
-                For z9 As Integer = 1 To ELeSocial(wTab)
-                    If wTab = 126 And Val(Mid(mEsocial(wTab, z9), 1, 3)) = Val(xRow_REG("ref1")) Then FrmEstrangx.lblNacion2.Text = mEsocial(wTab, z9)
-                    If wTab = 127 And Val(Mid(mEsocial(wTab, z9), 1, 2)) = Val(xRow_REG("ref2")) Then FrmEstrangx.lblCondEntrada2.Text = mEsocial(wTab, z9)
-                Next
+            If ELeSocial(126) = 0 Then Call Preenche_Matriz_eSocial(126)
+            For z9 As Integer = 1 To ELeSocial(126)
+                If Val(Mid(mEsocial(126, z9), 1, 3)) = Val(xRow_REG("ref1")) Then
+                    FrmEstrangx.lblNacion2.Text = mEsocial(126, z9)
+                    Exit For
+                End If
+            Next
+            If ELeSocial(127) = 0 Then Call Preenche_Matriz_eSocial(127)
+            For z9 As Integer = 1 To ELeSocial(127)
+                If Val(Mid(mEsocial(127, z9), 1, 2)) = Val(xRow_REG("ref2")) Then
+                    FrmEstrangx.lblCondEntrada2.Text = mEsocial(127, z9)
+                    Exit For
+                End If
             Next
             FrmEstrangx.txtDataChegada.Text = Preenche_Data_Barras(Preenche_Campo(xRow_REG, "data1f"))
             FrmEstrangx.chkFilhos.Checked = (Mid(Preenche_Campo(xRow_REG, "campotxt24"), 22, 1) = "S")
