@@ -55,6 +55,11 @@ Partial Module SR_Gravacao
             wwsNew(2) = Preenche_Campo(xRow_CAD, "datanascimento")
             RaisReg2.DataNasc = Mid(wwsNew(2), 7, 2) & Mid(wwsNew(2), 5, 2) & Mid(wwsNew(2), 1, 4)
             Call ZeroAntes(Val(Preenche_Campo(xRow_CAD, "nacionalidade")), 2) : RaisReg2.Nacionalidade = CampoZero
+            ' A foreigner's arrival year: that of the arrival date (yyyymmdd) of his newest 1/223.
+            If Val(RaisReg2.Nacionalidade) <> 10 Then
+                Call Leitura_TabREG(xRow_CAD("registro"), "1", "223", "", "", "", "", "", "", "", "", "", "acesso DESC")
+                If xTabREG.Rows.Count > 0 Then RaisReg2.AnoChegada = Mid(Preenche_Campo(xTabREG.Rows(0), "data1f"), 1, 4)
+            End If
             Call ZeroAntes(Val(Preenche_Campo(xRow_CAD, "grauinstrucao")), 2) : RaisReg2.Instrucao = CampoZero
             Call ZeroAntes(Val(Preenche_Campo(xRow_CAD, "cpf")), 11) : RaisReg2.CPF = CampoZero
             RaisReg2.CartTrabalho = Trim(Preenche_Campo(xRow_CAD, "ctps_numero")) & Trim(Preenche_Campo(xRow_CAD, "ctps_serie"))
