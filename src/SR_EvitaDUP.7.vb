@@ -78,6 +78,7 @@ Partial Module SR_EvitaDUP
                 FrmFilialx.ListFilial.EndUpdate()
                 FrmFilialx.ListFilial.SelectedIndex = 0
             End If
+            FrmFilialx.gbForm.Visible = True
             FrmFilialx.cmdGravar.Visible = False
             FrmFilialx.cmdVoltar.Visible = True
             sr_Diversos.Limpa_FrmEndereco()
