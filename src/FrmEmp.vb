@@ -98,6 +98,8 @@ Public Class FrmEmp
     End Sub
 
     Private Sub cmdVoltar_Click(sender As Object, e As EventArgs) Handles cmdVoltar.Click
+        ' The session stays on the open company (1-E-2 set Empresa_Codigo to the new one), as Gravar leaves it.
+        If Implantando = 0 Then Empresa_Codigo = Mid(Empresa_Atual, 1, 4)
         cmdGravar.Visible = False
         FrmEmpx.Hide()
         Frm200x.Enabled = True

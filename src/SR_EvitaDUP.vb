@@ -210,6 +210,15 @@ Partial Module SR_EvitaDUP
 
         Preenche_Help_MENU()
 
+        ' A new company's screens, and FrmEmp with their summaries, are made anew, as after a login,
+        ' not the ones another company (1-E-1) filled.
+        FrmEmpx.Close()
+        FrmEmpDadosIniciaisx.Close()
+        FrmEmpESocialx.Close()
+        FrmEmpRespx.Close()
+        FrmEmpINSS2x.Close()
+        FrmEmpINFOx.Close()
+
         FrmEmpx.Text = "Lannelor:  INCLUSÃO DE NOVA EMPRESA"
 
         ' proximo codigo de Empresa
@@ -267,8 +276,6 @@ Partial Module SR_EvitaDUP
             Next
         End If
 
-        ' A new company's e-Social screen is made anew, as after a login, not the one another company filled.
-        FrmEmpESocialx.Close()
         FrmEmpESocialx.txtDataInfo.Text = Hoje_com_Barras
 
         ' A new company's address screen starts empty, not with what an employee's screen left there.

@@ -519,7 +519,9 @@ Partial Public Class CadastroTestes
     ' (Nova Cidade / Novo Bairro include them in the tables and bring them back); Gravar is refused
     ' while its e-Social screen is not opened (10274, as after a login, not the 1-E-1's screen taken)
     ' and while the neighbourhood is not chosen; the company is written as 0002, its matriz in its own
-    ' base, and the company open in the menu stays 0001 (1-E-1 then alters that one).
+    ' base, and the company open in the menu stays 0001 (1-E-1 then alters that one). Its Dados
+    ' Iniciais not yet opened, Gravar asks for them (2200), not taking 0001's that 1-E-1 filled; a
+    ' 1-E-2 cancelled leaves the session on 0001 (issue 75).
     <Fact>
     Public Sub Empresa_nova_com_cidade_e_bairro_novos_pelo_menu_1_E_2()
         Call Parametros(0, "")
@@ -533,6 +535,12 @@ Partial Public Class CadastroTestes
         Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Empresas_Incluir)
         Dim wEmp = Declara.FrmEmpx
         Assert.True(wEmp.Visible)
+        Using Responder("OK")
+            wEmp.cmdGravar.PerformClick()
+        End Using
+        Assert.Contains("Razão Social", Mensagens.Last())
+        Assert.Empty(Ler("SELECT * FROM tabempresas WHERE codigo = 2", "folhafix"))
+        Assert.Empty(wEmp.ListDadosI.Items)
         wEmp.chkFiliais.Checked = True
         wEmp.chkCC.Checked = True
         wEmp.chkTomador.Checked = True
@@ -618,6 +626,11 @@ Partial Public Class CadastroTestes
         Call SR_Leitura.Leitura_TabParaT(0)
         Assert.Equal("SSNS", String.Concat(Enumerable.Range(1, 4).Select(Function(c) Declara.mPara1(c))))
         Declara.Empresa_Codigo = "0001"
+
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Empresas_Incluir)
+        Assert.Equal("000003", Declara.Empresa_Codigo)
+        Declara.FrmEmpx.cmdVoltar.PerformClick()
+        Assert.Equal("0001", Declara.Empresa_Codigo)
     End Sub
     ' 1-7-3: with the company's parameter 2 "S" the cost centres open; the lotação type is chosen in
     ' the list of eSocial table 10 and comes back to FrmCC, whose Gravar writes it.
