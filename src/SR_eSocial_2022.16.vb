@@ -210,47 +210,7 @@ DesligadoSemData2:
                             RespostaMsg = MsgBox("Falta as Informações do Estágio -  Faça Correção Menu 1-2-2" + vbLf + vbLf + "Arquivo NÃO será enviado para o eSocial?" + vbLf + vbLf + "Anote: " & CampoZero & "-" + xRow_CAD.Item("nome"), MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Mensagem 12010 - Lannelor - eSocial")
                         Else
                             xRow_REG2 = xTabREG2.Rows.Item(0)
-                            xmlRemessa.WriteStartElement("infoEstagiario")
-                            ' campotxt24 is read by position; when several flags are "S", the
-                            ' later position wins.
-                            If Mid(xRow_REG2.Item("campotxt24"), 1, 1) = "S" Then w1s = "O"
-                            If Mid(xRow_REG2.Item("campotxt24"), 2, 1) = "S" Then w1s = "N"
-                            xmlRemessa.WriteElementString("natEstagio", w1s)
-                            w1s = ""
-                            ' natEstagio is written before this reset, so nivEstagio starts empty
-                            ' and stays empty if none of positions 3 to 8 is "S".
-                            If Mid(xRow_REG2.Item("campotxt24"), 3, 1) = "S" Then w1s = "1"
-                            If Mid(xRow_REG2.Item("campotxt24"), 4, 1) = "S" Then w1s = "2"
-                            If Mid(xRow_REG2.Item("campotxt24"), 5, 1) = "S" Then w1s = "3"
-                            If Mid(xRow_REG2.Item("campotxt24"), 6, 1) = "S" Then w1s = "4"
-                            If Mid(xRow_REG2.Item("campotxt24"), 7, 1) = "S" Then w1s = "8"
-                            If Mid(xRow_REG2.Item("campotxt24"), 8, 1) = "S" Then w1s = "9"
-                            If w1s = "" Then
-                                j = j + 1
-                                ZeroAntes(xRow_CAD.Item("registro"), 6)
-                                MsgBox("Falta as Informações NIVEL do Estágio" + vbLf + "Faça Correção Menu 1-2-2" + vbLf + vbLf + "Arquivo NÃO será enviado para o eSocial?" + vbLf + vbLf + "Anote: " & CampoZero & "-" + xRow_CAD.Item("nome"), MsgBoxStyle.Information, "Mensagem 12010 - Lannelor - eSocial")
-                            End If
-                            xmlRemessa.WriteElementString("nivEstagio", w1s)
-                            ' ERRO is cleared first so a result left from an earlier call cannot
-                            ' mark this date as invalid.
-                            ERRO = ""
-                            Resposta = -1
-                            ' Data_Teste is given the date rearranged from yyyymmdd to ddmmyyyy,
-                            ' e.g. "20231231" becomes "31122023".
-                            Data_Teste(Mid(xRow_REG2.Item("data1f"), 7, 2) & Mid(xRow_REG2.Item("data1f"), 5, 2) & Mid(xRow_REG2.Item("data1f"), 1, 4), "I")
-                            If ERRO = "E" Then
-                                j = j + 1
-                                ZeroAntes(xRow_CAD.Item("registro"), 6)
-                                MsgBox("Falta as Informações Data Final do Estágio" + vbLf + "Faça Correção Menu 1-2-2" + vbLf + vbLf + "Arquivo NÃO será enviado para o eSocial?" + vbLf + vbLf + "Anote: " & CampoZero & "-" + xRow_CAD.Item("nome"), MsgBoxStyle.Information, "Mensagem 12010 - Lannelor - eSocial")
-                            End If
-                            ' The date is written even when it failed the test; the file is then
-                            ' dropped through j.
-                            xmlRemessa.WriteElementString("dtPrevTerm", Mid(xRow_REG2.Item("data1f"), 1, 4) + "-" + Mid(xRow_REG2.Item("data1f"), 5, 2) + "-" + Mid(xRow_REG2.Item("data1f"), 7, 2))
-                            '
-                            xmlRemessa.WriteStartElement("instEnsino")
-                            xmlRemessa.WriteElementString("cnpjInstEnsino", RTrim(xRow_REG2.Item("campotxt16")))
-                            xmlRemessa.WriteEndElement()
-                            xmlRemessa.WriteEndElement()
+                            eSocial_infoEstagiario(xmlRemessa, j)
                             If F10CliN = 1566 Then
                                 xmlRemessa.WriteStartElement("localTrabGeral")
                                 xmlRemessa.WriteElementString("tpInsc", "1")
@@ -316,6 +276,54 @@ DesligadoSemData2:
         ELLocal = ELLocal - 1
         If ELLocal < 0 Then ELLocal = 0
         '
+    End Sub
+
+    ''' <summary>
+    ''' infoEstagiario (S-2300, S-2306) do estagiário do seu 1/212 (xRow_REG2); cada falta (nível, data
+    ''' final) soma 1 a j, e com j > 0 o arquivo não é enviado.
+    ''' </summary>
+    Private Sub eSocial_infoEstagiario(ByVal xmlRemessa As System.Xml.XmlWriter, ByRef j As Short)
+        xmlRemessa.WriteStartElement("infoEstagiario")
+        ' campotxt24 is read by position; when several flags are "S", the
+        ' later position wins.
+        If Mid(xRow_REG2.Item("campotxt24"), 1, 1) = "S" Then w1s = "O"
+        If Mid(xRow_REG2.Item("campotxt24"), 2, 1) = "S" Then w1s = "N"
+        xmlRemessa.WriteElementString("natEstagio", w1s)
+        w1s = ""
+        ' natEstagio is written before this reset, so nivEstagio starts empty
+        ' and stays empty if none of positions 3 to 8 is "S".
+        If Mid(xRow_REG2.Item("campotxt24"), 3, 1) = "S" Then w1s = "1"
+        If Mid(xRow_REG2.Item("campotxt24"), 4, 1) = "S" Then w1s = "2"
+        If Mid(xRow_REG2.Item("campotxt24"), 5, 1) = "S" Then w1s = "3"
+        If Mid(xRow_REG2.Item("campotxt24"), 6, 1) = "S" Then w1s = "4"
+        If Mid(xRow_REG2.Item("campotxt24"), 7, 1) = "S" Then w1s = "8"
+        If Mid(xRow_REG2.Item("campotxt24"), 8, 1) = "S" Then w1s = "9"
+        If w1s = "" Then
+            j = j + 1
+            ZeroAntes(xRow_CAD.Item("registro"), 6)
+            MsgBox("Falta as Informações NIVEL do Estágio" + vbLf + "Faça Correção Menu 1-2-2" + vbLf + vbLf + "Arquivo NÃO será enviado para o eSocial?" + vbLf + vbLf + "Anote: " & CampoZero & "-" + xRow_CAD.Item("nome"), MsgBoxStyle.Information, "Mensagem 12010 - Lannelor - eSocial")
+        End If
+        xmlRemessa.WriteElementString("nivEstagio", w1s)
+        ' ERRO is cleared first so a result left from an earlier call cannot
+        ' mark this date as invalid.
+        ERRO = ""
+        Resposta = -1
+        ' Data_Teste is given the date rearranged from yyyymmdd to ddmmyyyy,
+        ' e.g. "20231231" becomes "31122023".
+        Data_Teste(Mid(xRow_REG2.Item("data1f"), 7, 2) & Mid(xRow_REG2.Item("data1f"), 5, 2) & Mid(xRow_REG2.Item("data1f"), 1, 4), "I")
+        If ERRO = "E" Then
+            j = j + 1
+            ZeroAntes(xRow_CAD.Item("registro"), 6)
+            MsgBox("Falta as Informações Data Final do Estágio" + vbLf + "Faça Correção Menu 1-2-2" + vbLf + vbLf + "Arquivo NÃO será enviado para o eSocial?" + vbLf + vbLf + "Anote: " & CampoZero & "-" + xRow_CAD.Item("nome"), MsgBoxStyle.Information, "Mensagem 12010 - Lannelor - eSocial")
+        End If
+        ' The date is written even when it failed the test; the file is then
+        ' dropped through j.
+        xmlRemessa.WriteElementString("dtPrevTerm", Mid(xRow_REG2.Item("data1f"), 1, 4) + "-" + Mid(xRow_REG2.Item("data1f"), 5, 2) + "-" + Mid(xRow_REG2.Item("data1f"), 7, 2))
+        '
+        xmlRemessa.WriteStartElement("instEnsino")
+        xmlRemessa.WriteElementString("cnpjInstEnsino", RTrim(xRow_REG2.Item("campotxt16")))
+        xmlRemessa.WriteEndElement()
+        xmlRemessa.WriteEndElement()
     End Sub
 
     Public Sub Gravacao_eSocial_2022_S4010_REINF()

@@ -299,13 +299,15 @@ Partial Module SR_eSocial_2022
     ''' <summary>
     ''' S-2300 (Trabalhador Sem Vínculo - Início) das remessas pendentes do leiaute 2300: o
     ''' contribuinte individual (flag1 C, tabci: categoria 11 = 722, 13 = 701, 15 = 712) ou o
-    ''' funcionário de categoria acima de 700 (tabcad), com a função e a remuneração.
+    ''' funcionário de categoria acima de 700 (tabcad), com a função, a remuneração e, do estagiário
+    ''' (901), o estágio do seu 1/212 mais novo.
     ''' </summary>
     Public Sub Gravacao_eSocial_2022_S2300_TSV_Inicio()
         If eSocial_Layout1 <> 0 And eSocial_Layout1 <> 2300 Then Exit Sub
         ELLocal += 1 : LocalPro(ELLocal) = "SR_eSocial_2022: Gravacao_eSocial_2022_S2300_TSV_Inicio"
 
         Contador_2300 = 0
+        Dim wFaltas As Short = 0
         Call Leitura_TabeSocial("0", "2300", 0, "0", "", 0, "codigo1, acesso")
         Dim wRemessas As DataTable = xTabeSocial
         Call Evita_DUP_eSocial_Nome_XML("", eSocial_Lote, "2300", 1, "1")
@@ -384,12 +386,21 @@ Partial Module SR_eSocial_2022
                 wXML.WriteElementString("undSalFixo", "5")
             End If
             wXML.WriteEndElement()
+            If Not wCI And wCategoria = "901" Then
+                nTabREG = 2
+                Call Leitura_TabREG(Str(xRow_CAD("registro")), "1", "212", "", "", "", "", "", "", "", "", "", "acesso DESC")
+                nTabREG = 0
+                If xTabREG2.Rows.Count > 0 Then
+                    xRow_REG2 = xTabREG2.Rows(0)
+                    Call eSocial_infoEstagiario(wXML, wFaltas)
+                End If
+            End If
             wXML.WriteEndElement()
             wXML.WriteEndElement()
             Call ZeroAntes(xRow_eSocial("codigo1"), 6)
             Call eSocial_Evento_Fechar(wXML, "2300=" & CampoZero, xRow_eSocial("acesso"))
         Next
-        Call eSocial_Lote_Fechar(wXML, Contador_2300)
+        Call eSocial_Lote_Fechar(wXML, IIf(wFaltas > 0, -1, Contador_2300))
 
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
