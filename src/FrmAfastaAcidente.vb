@@ -445,7 +445,7 @@ Public Class FrmAfastaAcidente
         ' keeps its text.
         If FrmEnderecox.lblBairro1.Text = "" Then FrmEnderecox.lblBairro1.Text = "Clique AQUI para Escolher o Bairro"
         If FrmEnderecox.lblCidade1.Text = "" Then FrmEnderecox.lblCidade1.Text = "Clique AQUI para Escolher a Cidade"
-        FrmEnderecox.cmdVoltarcomTeste.Visible = True
+        Posicao_FrmEndereco(1)
         FrmEnderecox.cmdVoltar.Visible = True
         ' gb2 and gb3 are hidden here because only the address of the accident place is asked for.
         FrmEnderecox.gb2.Visible = False

@@ -489,6 +489,7 @@ Public Class FrmCI
             FrmEnderecox.lblCidade1.Text = "Clique AQUI para Escolher a Cidade"
         End If
 
+        Posicao_FrmEndereco(1)
         ' Only the address group stays visible for a contributor. gb2 and gb3 are hidden.
         FrmEnderecox.gb2.Visible = False
         FrmEnderecox.gb3.Visible = False

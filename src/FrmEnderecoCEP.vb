@@ -126,7 +126,7 @@ Public Class FrmEnderecoCEP
             Load_Frm200()
         End If
 
-        If Opcao = "CAD_CI_INC" Or Opcao = "CAD_CI_ALT" Then
+        If Opcao = "CAD_CI_CAD_INC" Or Opcao = "CAD_CI_ALT" Then
             FrmEnderecox.Hide()
         End If
     End Sub

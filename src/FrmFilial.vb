@@ -166,6 +166,7 @@ Public Class FrmFilial
         FrmEnderecox.Text = "Lannelor:  ENDEREÇO DA FILIAL"
         FrmEnderecox.Text = "Lannelor - Cadastro de Filais"
         FrmEnderecox.lblNome1.Text = "ENDEREÇO DA FILIAL: " + FrmFilialx.txtNome.Text
+        Posicao_FrmEndereco(1)
         FrmEnderecox.gb2.Visible = False
         FrmEnderecox.gb3.Visible = False
         FrmEnderecox.Show()

@@ -115,6 +115,7 @@ Final_Tomador_Escolhido:
         If FrmEnderecox.lblCidade1.Text = "" Then
             FrmEnderecox.lblCidade1.Text = "Clique AQUI para Escolher a Cidade"
         End If
+        Posicao_FrmEndereco(1)
         FrmEnderecox.gb2.Visible = False
         FrmEnderecox.gb3.Visible = False
         FrmEnderecox.Show()

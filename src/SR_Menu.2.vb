@@ -527,11 +527,6 @@ Rotina_Menu_Frm200_Conexoes_FGTSINSS_SEFIP_721_FIM:
 
         Opcao = "CAD_FUN_ALT_ENDERECO"
 
-        ' The address screen is prepared with saving enabled and cmdVoltarcomTeste hidden before
-        ' the employee is chosen on FrmFun1x.
-        FrmEnderecox.cmdGravar.Visible = True
-        FrmEnderecox.cmdVoltarcomTeste.Visible = False
-
         FrmFun1x.lblMotivo.Text = "Escolher FUNCIONÁRIO para ALTERAÇÃO DE ENDEREÇO"
         FrmFun1x.Activate()
         FrmFun1x.Show()

@@ -104,6 +104,10 @@ Module SR_Posicao
                 FrmEnderecox.gb1.Visible = True
                 FrmEnderecox.gb2.Visible = True
                 FrmEnderecox.gb3.Visible = True
+                ' Salvar (the employee's address) only on 1-2-4-E's own screen; every other
+                ' screen sends its address back with OK.
+                FrmEnderecox.cmdGravar.Visible = (Opcao = "CAD_FUN_ALT_ENDERECO")
+                FrmEnderecox.cmdVoltarcomTeste.Visible = (Opcao <> "CAD_FUN_ALT_ENDERECO")
             End If
         End If
 
