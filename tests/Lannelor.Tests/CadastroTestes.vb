@@ -411,13 +411,17 @@ Partial Public Class CadastroTestes
     End Sub
     ' 1-7-2: a branch included with its address (the Endereço button opens the address screen, its
     ' Voltar brings it back); the CNPJ is the termination after the company's root, a wrong check
-    ' digit refused; its FAP record (tabreg 34) and the eSocial S-1005 are recorded.
+    ' digit refused; its FAP record (tabreg 34) and the eSocial S-1005 are recorded. It is done
+    ' on a second opening of 1-7-2, after its "Voltar para Menu Principal" (issue 75).
     <Fact>
     Public Sub Filial_incluida_com_endereco_pelo_menu_1_7_2()
         Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
         Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (902, 2, 'A', '000901', 'CENTRO')", "tabtab", "folhafix")
         Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Filial)
         Dim wTela = Declara.FrmFilialx
+        wTela.cmdVoltar.PerformClick()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Filial)
+        Assert.True(wTela.gbForm.Visible)
         wTela.Menu_FILIAL_INC.PerformClick()
         wTela.txtCNPJ.Text = "000263"
         wTela.txtNome.Text = "PADARIA FILIAL CENTRO"

@@ -650,13 +650,20 @@ Public Class EventuaisParte2Testes
     End Sub
     ' 2-Z-2-1 on the calculated payroll of 03/2024: the RAIS of 2024 in the folder of line 15,
     ' records 0, 1, one 2 for each employee (ANA: CPF, admission, weekly hours, CBO, March's
-    ' remuneration) and 9, each of the layout's 584 columns.
+    ' remuneration) and 9, each of the layout's 584 columns; BRUNO, of nationality 21 arrived
+    ' 01/02/2020 (his 1/223 by the foreigner's writer), with his arrival year, ANA's (10) blank.
     <Fact>
     Public Sub RAIS_gravada_do_ano_base()
         Using Responder("OK", "OK", "OK")
             Call Calcular_Folha()
         End Using
         Gravar("UPDATE tabcad SET horastrabsemanaw = 44 WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET nacionalidade = CASE registro WHEN 2 THEN 21 ELSE 10 END", "tabcad", "FOLHAnnn")
+        Declara.Acesso_TabCAD = 2
+        Declara.FrmEstrangx.lblNacion2.Text = "063 - ARGENTINA"
+        Declara.FrmEstrangx.lblCondEntrada2.Text = "4 - BENEFICIADO PELO ACORDO ENTRE PAISES DO MERCOSUL"
+        Declara.FrmEstrangx.txtDataChegada.Text = "01/02/2020"
+        Call SR_EvitaDUP.EvitaDUP_TabREG_Grava_Estrangeiro()
         Dim wMenu = Abrir_Menu_Principal()
         wMenu.Menu_Eventuais_RotinasAnuais_RAIS_Gravacao.PerformClick()
         Using Responder("OK")
@@ -671,6 +678,8 @@ Public Class EventuaisParte2Testes
         Assert.Equal("44", wAna.Substring(146, 2))
         Assert.Equal("142105", wAna.Substring(148, 6))
         Assert.Equal("000500000", wAna.Substring(180, 9))
+        Assert.Equal("10    ", wAna.Substring(94, 6))
+        Assert.Equal("212020", wLinhas.Single(Function(l) l.Contains("BRUNO LIMA")).Substring(94, 6))
         Assert.Equal("000002", wLinhas.Last().Substring(29, 6))
         Fechar_Telas()
     End Sub
