@@ -279,7 +279,7 @@ Partial Module Declara
         <VBFixedString(11)> Dim Registro As String
         <VBFixedString(7)> Dim CTPS_Numero As String
         <VBFixedString(5)> Dim CTPS_Serie As String
-        <VBFixedString(40)> Dim Nome As String
+        <VBFixedString(70)> Dim Nome As String
         <VBFixedString(14)> Dim Codigo_Empresa_Caixa As String
         <VBFixedString(11)> Dim Codigo_Empregado_Caixa As String
         <VBFixedString(3)> Dim Codigo_Alteracao_Cadastro As String
