@@ -246,9 +246,9 @@ Partial Module Declara
         <VBFixedString(1)> Public ContaDV As String ' 040 040
         <VBFixedString(14)> Public CNPJ As String ' 041 054
         <VBFixedString(48)> Public Mensagem As String ' X'48' 055 102
-        <VBFixedString(30)> Public Brancos30 As String ' X'30' 103 132
-        <VBFixedString(9)> Public SeqReg As String '  000000002	 133 141
-        <VBFixedString(2)> Public Final As String ' vbcrlf 142 143
+        <VBFixedString(39)> Public Brancos30 As String ' X'39' 103 141
+        <VBFixedString(9)> Public SeqReg As String '  000000002	 142 150
+        <VBFixedString(2)> Public Final As String ' vbcrlf 151 152
     End Structure
 
     ''' <summary>
