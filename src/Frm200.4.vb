@@ -77,8 +77,8 @@ Partial Public Class Frm200
 
 
     Private Sub Menu_Cadastro_Funcionarios_Mudancas_CentroCusto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_Cadastro_Funcionarios_Mudancas_CentroCusto.Click
-        Call Ordem_Servico()
         Opcao = "CAD_FUN_ALT_CC"
+        Call Ordem_Servico()
         Timer3x = 1
         wwTimer3x = "1-2-4-2"
         Call GrupoUsuario_Menu_Liberado()
@@ -89,6 +89,7 @@ Partial Public Class Frm200
         ' because a property left out keeps the value from the last change screen that opened the
         ' form.
         FrmFun5x.Text = "Lannelor:  Mudança de Centro de Custo de Funcionários"
+        FrmFun5x.lblListREG.Text = "Funcionários para Mudança de Centro de Custo"
         FrmFun5x.lblNova1.Text = "Novo CENTRO DE CUSTO a ser gravado"
         FrmFun5x.lblData1.Visible = True
         FrmFun5x.lblData2.Visible = True
