@@ -181,6 +181,7 @@ Partial Public Class Frm200
         GrupoUsuario_Menu_Liberado() : If ERRO = "E" Then Exit Sub
         Preenche_Help_MENU()
         Preenche_FrmPensao_ListFormula(-1, -1)
+        If ERRO = "E" Then Exit Sub
         FrmPensaox.Text = "Lannelor: Cancelando uma Pensão Alimentícia"
         SHOW_FrmFUN1()
         FrmFun1x.lblMotivo.Text = "Escolher FUNCIONÁRIO(S) para CANCELAR UMA PENSÃO"
@@ -363,7 +364,7 @@ Partial Public Class Frm200
             End If
             If j > 0 Then
                 Leitura_TABMOV(0, 0, xRow_CAD("registro"), 202403, 202403, 132, "N", 0, "", -1, "")
-                If xTabMOV.Rows.Count > 0 Then
+                If xTabMOV.Rows.Count > 0 AndAlso xTabMOV.Rows(0)("qtd") <> 0 Then
                     ' Only the first returned row supplies the unit value. With no rows, the
                     ' employee gets no entry even if j > 0.
                     xRow_MOV = xTabMOV.Rows(0)
