@@ -242,6 +242,11 @@ Partial Public Class Frm200
         Acesso_TABTAB = 0
         TabTab = 3
         Leitura_TABTAB("", "acesso")
+        If xTabTab.Rows.Count = 0 Then
+            MSGBOX_ROTINA("0500",
+                          "Motivos Aumentos de Salários - Menu 1-7-M")
+            Exit Sub
+        End If
         xRow_TABTAB = xTabTab.Rows(0)
         w1 = xRow_TABTAB.Item("acesso")
         ZeroAntes(w1, 6)
@@ -266,6 +271,9 @@ Partial Public Class Frm200
         Timer3x = 1
         wwTimer3x = "2-4-3"
         GrupoUsuario_Menu_Liberado()
+        If ERRO = "E" Then
+            Exit Sub
+        End If
 
         ' Flag records that any employee in mselREG already had a salary change this month. ERRO
         ' after the loop holds only what the last call left, so both are checked before
@@ -294,6 +302,10 @@ Partial Public Class Frm200
         Acesso_TABTAB = 0
         TabTab = 3
         Leitura_TABTAB("", "acesso")
+        If xTabTab.Rows.Count = 0 Then
+            MSGBOX_ROTINA("0500", "Motivos Aumentos de Salários - Menu 1-7-M")
+            Exit Sub
+        End If
         xRow_TABTAB = xTabTab.Rows(0)
         w1 = xRow_TABTAB.Item("acesso")
         ZeroAntes(w1, 6)
@@ -345,6 +357,10 @@ Partial Public Class Frm200
         Acesso_TABTAB = 0                                       'Inicializadores globais de tabelas
         TabTab = 3
         Leitura_TABTAB("", "acesso")                           'Le TabTab - Motivo Aumento de Sálario
+        If xTabTab.Rows.Count = 0 Then
+            MSGBOX_ROTINA("0500", "Motivos Aumentos de Salários - Menu 1-7-M")
+            Exit Sub
+        End If
         xRow_TABTAB = xTabTab.Rows(0)
         w1 = xRow_TABTAB.Item("acesso")                               'Coloca tabela no Modo de acesso
         ZeroAntes(w1, 6)                                        'Coloca Registro da tabela antes no formato com 6 ZEROS a esquerda
@@ -369,6 +385,9 @@ Partial Public Class Frm200
         Timer3x = 1
         wwTimer3x = "2-4-4"
         GrupoUsuario_Menu_Liberado()
+        If ERRO = "E" Then
+            Exit Sub
+        End If
 
         ' An empty selection is filled first, so the monthly salary-change check below runs over
         ' the list built here instead of being skipped.
@@ -515,6 +534,9 @@ Partial Public Class Frm200
         Acesso_TABTAB = 0
         TabTab = 503
         Leitura_TabTABx("", "", "codigo")
+        If xTabTabx.Rows.Count = 0 Then
+            Exit Sub
+        End If
         xRow_TABTABx = xTabTabx.Rows(0)
         w1 = xRow_TABTABx.Item("acesso")
         ZeroAntes(w1, 6)
@@ -555,6 +577,9 @@ Partial Public Class Frm200
         Acesso_TABTAB = 0
         TabTab = 503
         Leitura_TabTABx("", "", "acesso")
+        If xTabTabx.Rows.Count = 0 Then
+            Exit Sub
+        End If
         xRow_TABTABx = xTabTabx.Rows(0)
         w1 = xRow_TABTABx.Item("acesso")
         ZeroAntes(w1, 6)
@@ -595,6 +620,9 @@ Partial Public Class Frm200
         Acesso_TABTAB = 0
         TabTab = 503
         Leitura_TabTABx("", "", "acesso")
+        If xTabTabx.Rows.Count = 0 Then
+            Exit Sub
+        End If
         xRow_TABTABx = xTabTabx.Rows(0)
         w1 = xRow_TABTABx.Item("acesso")
         ZeroAntes(w1, 6)
