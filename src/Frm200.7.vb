@@ -143,9 +143,10 @@ Partial Public Class Frm200
 					Gravacao_BANCODADOS(SQLTEXTO, "taempresas", "FolhaFIX")
 				End If
 			Next 
-			' Reloads the current company so that xRow_EMP points at a surviving record. Rows(0)
-			' assumes this read returns at least one row.
+			' Reloads the current company, or the kept one when the current was deleted, so that
+			' xRow_EMP points at a surviving record.
 			Leitura_TabEmpresas(CShort(Val(Empresa_Atual)), "")
+			If xTabEmpresas.Rows.Count = 0 Then Leitura_TabEmpresas(k, "")
 			xRow_EMP = xTabEmpresas.Rows(0)
 			
 		End If
