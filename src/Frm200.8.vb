@@ -305,6 +305,7 @@ Partial Public Class Frm200
         ' Resposta is reset so that, when neither folder exists, the prompt is skipped and the
         ' site route is taken.
         Resposta = 0
+        ERRO = ""
         wwsNew(1) = "C:\Arquivos de Programas\Simples\"
         ' Checks the first install folder, then the alternative one. Either match sets ERRO to "E"
         ' and triggers the question.
