@@ -128,7 +128,15 @@ Partial Public Class Frm300
     Private Sub Menu_F300_Remessa_s1005_Click(sender As Object, e As EventArgs) Handles Menu_F300_Remessa_s1005.Click
 
         Opcao = "EVENTOS_ESOCIAL_NAO_PERIODICOS_1005"
+
+        Timer2x = 1
+        wwTimer2x = "eSocial - Remessa NÃO Periodícos"
+        Timer3x = 1
+        wwTimer3x = "E-1-T"
+        Call SR_Folha.GrupoUsuario_Menu_Liberado()
+
         eSocial_Layout1 = 1005
+        Opcao = "EVENTOS_ESOCIAL_NAO_PERIODICOS_1005"
         If ERRO = "E" Then Exit Sub
 
         Call SR_Preenche.Preenche_Help_MENU()
@@ -537,7 +545,7 @@ Partial Public Class Frm300
     End Sub
     Private Sub Menu_F300_Remessa_s2250_Click(sender As Object, e As EventArgs) Handles Menu_F300_Remessa_s2250.Click
 
-        MsgBox("Este Layout (s2250) - Aviso Prévio" & vbCrLf & vbCrLf & "NÃO É MAIS NECESSÁRIO", vbCritical + vbQuestion + vbYesNo + vbDefaultButton1 + vbAbortRetryIgnore, "Mensagem 13201: ROTINA DESTIVADA")
+        MsgBox("Este Layout (s2250) - Aviso Prévio" & vbCrLf & vbCrLf & "NÃO É MAIS NECESSÁRIO", vbCritical, "Mensagem 13201: ROTINA DESTIVADA")
 
     End Sub
 
