@@ -821,7 +821,8 @@ Partial Public Class Frm400
                 Else
                     Leitura_TABCAD_1REG(mselREG(1))
                     Leitura_TABSIND(xRow_CAD("sindicatow"), "")
-                    ' The addresses come from the union of the first selected employee. Bairro and
+                    ' The address comes from the company when the union code is 1, otherwise from
+                    ' the union of the first selected employee. Bairro and
                     ' cidade are codes, looked up by setting Acesso_TABTAB before each
                     ' Leitura_TABTAB call, so that pair of lines must stay in this order.
                     If xTabSIND.Rows.Count > 0 Then
@@ -829,14 +830,22 @@ Partial Public Class Frm400
                         If xRow_CAD("sindicatow") = 1 Then
                             Acesso_TABTAB = xRow_EMP("bairro")
                             Leitura_TABTAB("", "")
-                            xRow_TABTAB = xTabTab.Rows(0)
-                            w1s = xRow_TABTAB("nome")
+                            If xTabTab.Rows.Count > 0 Then
+                                xRow_TABTAB = xTabTab.Rows(0)
+                                w1s = xRow_TABTAB("nome")
+                            Else
+                                w1s = "???"
+                            End If
                             Acesso_TABTAB = xRow_EMP("cidade")
                             Leitura_TABTAB("", "")
-                            xRow_TABTAB = xTabTab.Rows(0)
-                            w2s = xRow_TABTAB("nome")
+                            If xTabTab.Rows.Count > 0 Then
+                                xRow_TABTAB = xTabTab.Rows(0)
+                                w2s = xRow_TABTAB("nome")
+                            Else
+                                w2s = "???"
+                            End If
                             mParaForm(102) = "EMPRESA: " & RTrim(xRow_EMP("endereco")) & "  " & RTrim(xRow_EMP("numero")) & "  " & RTrim(xRow_EMP("complemento")) & "  " & w1s & "  " & w2s
-                        End If
+                        Else
                         'pegar dados do Sindicato
                         xRow_SIND = xTabSIND.Rows(0)
                         Acesso_TABTAB = xRow_SIND("bairro")
@@ -860,6 +869,7 @@ Partial Public Class Frm400
                         ' RTrim drops trailing blanks from each address field so the parts join
                         ' with only the two-space separators.
                         mParaForm(102) = "SINDICATO: " & RTrim(xRow_SIND("endereco")) & "  " & RTrim(xRow_SIND("numero")) & "  " & RTrim(xRow_SIND("complemento")) & "  " & w1s & "  " & w2s
+                        End If
                     Else
                         mParaForm(102) = ""
                         FrmTextox.txtTexto.Text = ""
