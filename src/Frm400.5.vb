@@ -968,6 +968,7 @@ Partial Public Class Frm400
                         If xRow_REG.Item("ref2") > 0 Then
 
                             wwsNew(100) = xRow_REG.Item("data2f")
+                            Call BarraData(wwsNew(100), "I")
 
                         Else
 
@@ -1066,7 +1067,7 @@ Partial Public Class Frm400
 
             Else
 
-                FrmTextox.txtTexto.TextAlign = HorizontalAlignment.Center
+                FrmTextox.txtTexto.TextAlign = HorizontalAlignment.Center : FrmTextox.lblTexto.TextAlign = ContentAlignment.MiddleCenter
                 Frm400x.lbl407b.Text = ""
 
             End If

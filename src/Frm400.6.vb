@@ -309,7 +309,7 @@ Partial Public Class Frm400
                 Opcao1(ELop) = "FRM400_RELATO_FORMULARIO_NIS - LINHA 2"
                 Call Configura_FrmTexto(0)
             Else
-                FrmTextox.txtTexto.TextAlign = HorizontalAlignment.Center
+                FrmTextox.txtTexto.TextAlign = HorizontalAlignment.Center : FrmTextox.lblTexto.TextAlign = ContentAlignment.MiddleCenter
                 Frm400x.lbl408b.Text = ""
             End If
         End If
