@@ -577,8 +577,6 @@ Partial Public Class Frm400
                 Call Configura_FrmTexto(0)
             Else
                 BotaoVOLTAR = ""
-                ELop += 1
-                Opcao1(ELop) = "RESCISAO_GRRF_BASEFGTS"
                 FrmListx.ListList.Items.Clear()
                 Dim cg As Long = ELselREG
                 For z = 1 To cg
