@@ -47,7 +47,11 @@ Public Class FrmAfasta
                     txtDataRetorno.Text = wd
                 End If
 
-                FrmAfastaAcidentex.lblDataAcidente1.Text = wd
+                If RTrim(txtDataAfasta.Text) <> "" Then
+                    Texto_NumeroTotal(txtDataAfasta.Text)
+                    BarraData(CampoNumero, "N")
+                    FrmAfastaAcidentex.lblDataAcidente1.Text = wd
+                End If
 
                 txtDataRetorno.Focus()
             End If
@@ -113,7 +117,7 @@ Public Class FrmAfasta
 
             If ERRO <> "E" Then
                 'Certifica:  Datas invertidas
-                Texto_NumeroTotal(FrmAfastax.txtDataAfasta.Text) : wwsNew(100) = Mid(CampoNumero, 1, 4) & Mid(CampoNumero, 5, 2) & Mid(CampoNumero, 7, 2)
+                Texto_NumeroTotal(FrmAfastax.txtDataAfasta.Text) : wwsNew(100) = Mid(CampoNumero, 5, 4) & Mid(CampoNumero, 3, 2) & Mid(CampoNumero, 1, 2)
                 ' This branch writes both 2230 rows, "1" for the start and "2" for the return. The
                 ' other branch writes only the return. Each row is written only when its date
                 ' parses above zero.
@@ -145,7 +149,7 @@ Public Class FrmAfasta
                 ' A reason starting with "O" means an accident and "P" means an illness.
                 ' wwsNew(74) = "E" skips both.
                 If Mid(FrmAfastax.lblMotivo2.Text, 1, 1) = "O" And wwsNew(74) <> "E" Then 'Acidente eSocial
-                    If RTrim(FrmAfastaAcidentex.txtHoraAcidente.Text) <> "" And RTrim(FrmAfastaAcidentex.txtHorasTrabAntes.Text <> "") Then
+                    If RTrim(FrmAfastaAcidentex.txtHoraAcidente.Text) <> "" And RTrim(FrmAfastaAcidentex.txtHorasTrabAntes.Text) <> "" Then
                         SubRot.ZeroAntes(nOS, 6)
                         sr_Gravacao.Gravacao_TabeSocial(wwsNew(1), "0", "2210", xRow_CAD("registro"), CampoZero, "I=" & wwsNew(100), "1") 'AFASTAMENTO
                         Call sr_Gravacao.Gravacao_Afastamento_Acidente_eSocial()
@@ -153,7 +157,7 @@ Public Class FrmAfasta
                 End If
 
                 If Mid(FrmAfastax.lblMotivo2.Text, 1, 1) = "P" And wwsNew(74) <> "E" Then 'Doença eSocial
-                    If RTrim(FrmAfastaDoencax.txtDiasAfastado.Text) <> "" And RTrim(FrmAfastaDoencax.txtMedico_Nome.Text <> "") Then
+                    If RTrim(FrmAfastaDoencax.txtDiasAfastado.Text) <> "" And RTrim(FrmAfastaDoencax.txtMedico_Nome.Text) <> "" Then
                         Call sr_Gravacao.Gravacao_Afastamento_Doenca_eSocial()
                     End If
                 End If

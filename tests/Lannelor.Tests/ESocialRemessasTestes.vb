@@ -540,7 +540,7 @@ Public Class ESocialRemessasTestes
             Assert.False(wCAT.Visible, String.Join(" | ", Mensagens))
             wAfasta.cmdGravar.PerformClick()
         End Using
-        Assert.Single(Remessas("2210"))
+        Assert.Equal("I=20240310", Trim(Remessas("2210").Single()("resultado")))
 
         Painel_eSocial().Menu_F300_Remessa_s2210.PerformClick()
         Call Iniciar("OK", "OK", "OK", "OK", "OK", "OK", "OK")
