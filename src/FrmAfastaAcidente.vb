@@ -284,7 +284,7 @@ Public Class FrmAfastaAcidente
 
     Private Sub ListTipoCAT_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ListTipoCAT.KeyPress
         If e.KeyChar = ChrW(Keys.Escape) Then
-            ListTipoAcidente.Focus()
+            ListTransito.Focus()
         End If
     End Sub
 
