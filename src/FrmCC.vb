@@ -215,13 +215,17 @@ CAD_CC_ALT:
         '------------------------------------------------------------------------------------
         SQLTEXTO = "UPDATE tabcc SET nome = '" & txtNome.Text.Replace("'", "''") & "'"
         If mPara1(4) = "S" Then
-            ' ww1s holds the raw first 14 label characters for the comparison below.
+            ' ww1s holds the service-taker ID, taken from the label as in the INSERT, for the
+            ' comparison below.
             ww1s = Microsoft.VisualBasic.RTrim(Mid(lblTomador.Text, 1, 14))
+            If Mid(lblTomador.Text, 13, 1) = " " Then
+                ww1s = Microsoft.VisualBasic.RTrim(Mid(lblTomador.Text, 1, 12))
+            End If
             If xRow_CC.IsNull("tomador") Then
-                SQLTEXTO = SQLTEXTO & " ,tomador = '" & Microsoft.VisualBasic.RTrim(Mid(lblTomador.Text, 1, 14)) & "'"
+                SQLTEXTO = SQLTEXTO & " ,tomador = '" & ww1s & "'"
             Else
                 If Microsoft.VisualBasic.RTrim(ww1s) <> Microsoft.VisualBasic.RTrim(xRow_CC("tomador")) Then
-                    SQLTEXTO = SQLTEXTO & " ,tomador = '" & Microsoft.VisualBasic.RTrim(Mid(lblTomador.Text, 1, 14)) & "'"
+                    SQLTEXTO = SQLTEXTO & " ,tomador = '" & ww1s & "'"
                 End If
             End If
         End If
