@@ -74,14 +74,16 @@ Public Class FrmCI
     End Sub
 
     ''' <summary>
-    ''' This replaces the text with FolhaUSU_DataI_Barras every time the field gets focus, so
-    ''' anything typed earlier is overwritten on re-entry.
+    ''' Outside an alteration this replaces the text with FolhaUSU_DataI_Barras every time the
+    ''' field gets focus, so anything typed earlier is overwritten on re-entry.
     ''' </summary>
     Private Sub txtDataCad_GotFocus(sender As Object, e As EventArgs) Handles txtDataCad.GotFocus
         Me.txtDataCad.BackColor = Color.White
         Timer1x = 1
         wwTimer1x = "Data do Cadastramento deste Contribuinte"
-        Me.txtDataCad.Text = FolhaUSU_DataI_Barras
+        If Opcao <> "CAD_CI_ALT" Then
+            Me.txtDataCad.Text = FolhaUSU_DataI_Barras
+        End If
     End Sub
 
     Private Sub txtDataCad_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtDataCad.KeyPress
@@ -323,8 +325,10 @@ Public Class FrmCI
             FrmCIx.Focus()
         End If
 
-        ' Runs after whichever branch ran, once validation has passed.
-        Call Limpa_FrmEndereco()
+        ' Runs after whichever branch ran, once validation and the save have passed.
+        If ERRO <> "E" Then
+            Call Limpa_FrmEndereco()
+        End If
     End Sub
 
     Private Sub chkCat11_CheckedChanged(sender As Object, e As EventArgs) Handles chkCat11.CheckedChanged
