@@ -100,7 +100,7 @@ Public Class FrmCalcV
     End Sub
 
     Private Sub cmdVolta_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdVolta.LostFocus
-        cmdVolta.BackColor = Color.White
+        cmdVolta.BackColor = Color.Gainsboro
     End Sub
 
     Private Sub cmdAnterior_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAnterior.GotFocus
