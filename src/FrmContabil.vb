@@ -177,7 +177,7 @@ Public Class FrmContabil
         '-----------------------
         If Opcao = "CAD_CONTAS_CONTABIL_ALT" Then
             'SALVA C.CONTÁBIL atual para deletar
-            wwsNew(11) = xRow_REG("campotxt16")
+            wwsNew(11) = xRow_REG("campotxt24")
 
             '1. DELETA REGISTRO EM tabREG para depois inserir com alterações
             SQLTEXTO = "DELETE FROM tabreg WHERE acesso = " & Str(Acesso_TabREG)
@@ -275,6 +275,7 @@ Public Class FrmContabil
             Gravacao_LOG(wwTimer3x, 0, "Alteração de Conta: " & wwsNew(11) & " para " & txtCodigoConta.Text)
             Limpa_FrmContabil()
             Preenche_FrmContabil_ListContas()
+            mParaForm(20) = "CONTACONTABIL"     'nome da tabela
             LOAD_FrmLIST()
             FrmListx.Show()
             FrmListx.Focus()
