@@ -77,7 +77,7 @@ Partial Public Class FrmES2500
     End Sub
 
     Private Sub chkIND_Remuneracao_Click(sender As System.Object, e As System.EventArgs) Handles chkIND_Remuneracao.Click
-        If chkIND_Categoria.Checked = True Then
+        If chkIND_Remuneracao.Checked = True Then
             gbA_Remuneracao.Visible = True
             gbA_Remuneracao.Enabled = True
             gbA_Remuneracao.BackColor = Color.Azure
@@ -161,14 +161,14 @@ Partial Public Class FrmES2500
                 If wRS(22) < W_CORRENTE_ADMISSAO Then
                     ERRO = "E"
                     MsgBox("Mes/Ano Final ANTERIOR a Data Admissão", 64 + 0, "Mensagem 14526: Informe Mes/Ano Inicial")
-                    txtMesAnoI.Focus()
+                    txtMesAnoF.Focus()
                 End If
 
                 If ERRO = "" Then
                     If wRS(22) > W_CORRENTE_DATADEMISSAO Then
                         ERRO = "E"
                         MsgBox("Mes/Ano Final APÓS a Data da Demissão", 64 + 0, "Mensagem 14527: Informe Mes/Ano Inicial")
-                        txtMesAnoI.Focus()
+                        txtMesAnoF.Focus()
                     End If
                 End If
             End If
@@ -356,7 +356,7 @@ Partial Public Class FrmES2500
         wRS(31) = Mid(CampoNumero, 3, 4) + Mid(CampoNumero, 1, 2)
 
         ' Only equality stops the walk, so it halts when the label reaches the initial month
-        ' exactly. The next button stops at the final month the same way.
+        ' exactly. The next button stops once the label reaches or passes the final month.
         If wRS(30) = wRS(31) Then
             MsgBox("Mês/Ano Atual já igual ao Mês/Ano Inicial", 64 + 0, "Mensagem 12922:  Mes/Ano Atual = Mes/Ano Inicial")
             Exit Sub
@@ -389,7 +389,7 @@ Partial Public Class FrmES2500
         Call Texto_NumeroTotal(lblMesAno.Text)
         wRS(32) = Mid(CampoNumero, 3, 4) + Mid(CampoNumero, 1, 2)
 
-        If wRS(30) = wRS(32) Then
+        If wRS(30) <= wRS(32) Then
             MsgBox("Mês/Ano Atual já igual ao Mês/Ano Final", 64 + 0, "Mensagem 12922:  Mes/Ano Atual = Mes/Ano Final")
             Exit Sub
         End If
