@@ -214,7 +214,7 @@ Public Class FrmES2500v
         mParaForm(2) = "*"
         mParaForm(3) = "*"
         mParaForm(4) = "*"
-        mParaForm(11) = "Lannelor - Tabela 29 - Codigo Receita para esse IRRF"
+        mParaForm(11) = "Lannelor - Tabela 29 - Codigo Receita para esse INSS"
         mParaForm(12) = mParaForm(11)
         mParaForm(41) = "LISTSELE"
 
@@ -237,7 +237,7 @@ Public Class FrmES2500v
         mParaForm(2) = "*"
         mParaForm(3) = "*"
         mParaForm(4) = "*"
-        mParaForm(11) = "Lannelor - Tabela 30 - Codigo Receita para esse INSS"
+        mParaForm(11) = "Lannelor - Tabela 30 - Codigo Receita para esse IRRF"
         mParaForm(12) = mParaForm(11)
         mParaForm(41) = "LISTSELE"
 
