@@ -336,8 +336,7 @@ Public Class FrmEmpINSS2
     End Sub
 
     ''' <summary>
-    ''' Unlike the other percentage boxes, this one does not set Timer1x or wwTimer1x, so the
-    ''' previous field's prompt stays in them.
+    ''' Like the other percentage boxes, this one sets Timer1x and wwTimer1x with its own prompt.
     ''' </summary>
     Private Sub txtPerSENAR_GotFocus(sender As Object, e As EventArgs) Handles txtPerSENAR.GotFocus
         LocalHelp = "9-9-9-999"
@@ -346,6 +345,8 @@ Public Class FrmEmpINSS2
             txtPerSENAR.Text = CampoNumero
         End If
         txtPerSENAR.BackColor = Color.White
+        Timer1x = 1
+        wwTimer1x = "% do SENAR - Digite com 2 decimais sem usar vírgulas nem pontos"
     End Sub
     Private Sub txtPerSENAR_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtPerSENAR.KeyPress
         If e.KeyChar = Chr(27) Then
@@ -610,9 +611,10 @@ Public Class FrmEmpINSS2
         If e.KeyChar = Chr(27) Then
             txtPerSENAT.Focus()
         ElseIf e.KeyChar = Chr(13) Then
-            ' SESCO is formatted here on Enter, not in LostFocus, and with no blank check. An
-            ' empty box becomes PONTUA's zero, and leaving by mouse or Tab keeps the raw digits.
-            PONTUA(CLng(Val(RTrim(txtPerSESCO.Text))), 2)
+            ' SESCO is formatted here on Enter as well as in LostFocus, and here with no blank
+            ' check. An empty box becomes PONTUA's zero.
+            Texto_Numero(RTrim(txtPerSESCO.Text))
+            PONTUA(CLng(Val(CampoNumero)), 2)
             txtPerSESCO.Text = wwsNew(1)
             ' After the last percentage, Enter returns to the right-hand column at the payment
             ' code.
@@ -621,6 +623,11 @@ Public Class FrmEmpINSS2
     End Sub
 
     Private Sub txtPerSESCO_LostFocus(sender As Object, e As EventArgs) Handles txtPerSESCO.LostFocus
+        If RTrim(txtPerSESCO.Text) <> "" Then
+            Texto_Numero(RTrim(txtPerSESCO.Text))
+            PONTUA(CLng(Val(CampoNumero)), 2)
+            txtPerSESCO.Text = wwsNew(1)
+        End If
         lblINSS2_Mensagem.Visible = False
         txtPerSESCO.BackColor = Color.Gainsboro
     End Sub
