@@ -362,7 +362,7 @@ Public Class FrmEnderecoCEP
     Private Sub txtFoneCEL_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtFoneCEL.KeyPress
         '----------------------------------------------------------------------------- ESC
         If e.KeyChar = Chr(27) Then
-            txtDDD.Focus()
+            txtFoneFixo.Focus()
             Exit Sub
         End If
         '----------------------------------------------------------------------------- enter
