@@ -139,6 +139,8 @@ Public Class FrmFUN1
                     Resposta = 10201
                     Acesso_TabCAD = Val(Mid(TxtRegistro.Text, 1, 8))
                     xRow_CAD = xTabCAD.Rows(0)
+                    ELselREG = 1
+                    mselREG(ELselREG) = xRow_CAD("registro")
                     ZeroAntes(xRow_CAD("registro"), 8)
                     ww1s = " "
                     ' The "D" mark needs both situacao "D" and a dismissal month (the first six
@@ -396,6 +398,7 @@ Public Class FrmFUN1
                                 Call MSGBOX_ROTINA("6052", "Voce vai ter que selecionar qual a Pensionista que vai ser CANCELADA")      ' EXISTE PENSIONISTAS, VAMOS MOSTRAR OU DAR OPCAO DE QUAL SELECIONAR
                                 mParaForm(11) = "Escolha uma das PENSIONISTAS para CANCELAR"
                             End If
+                            FrmPensaox.ListOutras.Items.Clear()
                             For z = 0 To xTabPensao.Rows.Count - 1
                                 xRow = xTabPensao.Rows(z)
                                 ' Pensioner codes are shown zero-padded to 8 digits, the same
@@ -635,7 +638,7 @@ Public Class FrmFUN1
 
                     ' Se NAO for Adto 13 vamos permitir que seja feito mais de um Adiantamento por Folha
 
-                    For q = 1 To xTabREG.Rows.Count - 1
+                    For q = 0 To xTabREG.Rows.Count - 1
                         xRow_REG = xTabREG.Rows(q)
                         ' Only rows with ref1 = 0 are shown, so each advance is shown once and not
                         ' once per instalment.
@@ -654,19 +657,21 @@ Public Class FrmFUN1
                         End If
                     Next
                 End If
-                mParaForm(1) = "*"                  ' CENTRAL NA TELA
-                mParaForm(2) = "*"                  ' Width
-                mParaForm(3) = "*"                  ' Posição de entrada na TEla
-                mParaForm(4) = "*"                 ' Largura de Entrada na tela
-                mParaForm(20) = "CAMPO1"
-                mParaForm(11) = "Valor do Adiantamento por Conta Férias"
-                mParaForm(101) = "Por Conta das Próximas Férias"
-                ELop = ELop + 1
-                ' FERIAS_ADIANTA is pushed on Opcao1 so the text form knows which value it is
-                ' collecting. The amount accepts at most 9 characters.
-                Opcao1(ELop) = "FERIAS_ADIANTA"
-                mParaForm(103) = 9      ' Maxlength 
-                Call Configura_FrmTexto(104)            ' Configurar o FrmTexto  calcular Altura e Largura
+                If ERRO <> "E" Then
+                    mParaForm(1) = "*"                  ' CENTRAL NA TELA
+                    mParaForm(2) = "*"                  ' Width
+                    mParaForm(3) = "*"                  ' Posição de entrada na TEla
+                    mParaForm(4) = "*"                 ' Largura de Entrada na tela
+                    mParaForm(20) = "CAMPO1"
+                    mParaForm(11) = "Valor do Adiantamento por Conta Férias"
+                    mParaForm(101) = "Por Conta das Próximas Férias"
+                    ELop = ELop + 1
+                    ' FERIAS_ADIANTA is pushed on Opcao1 so the text form knows which value it is
+                    ' collecting. The amount accepts at most 9 characters.
+                    Opcao1(ELop) = "FERIAS_ADIANTA"
+                    mParaForm(103) = 9      ' Maxlength 
+                    Call Configura_FrmTexto(104)            ' Configurar o FrmTexto  calcular Altura e Largura
+                End If
             End If
 
             '   Eventuais part 2: 2-A-1 the ASO of the employee chosen goes to FrmASO.
@@ -1003,7 +1008,7 @@ Public Class FrmFUN1
             If Opcao = "CAD_FUN_ALT_CC" And Opcao1(ELop) <> "FRMREGSEL-LIMPA" And Opcao1(ELop) <> "FRMREGSEL-CONSERVA" Then
                 BuscaRegistro = Str(Acesso_TabCAD)
 
-                x1 = xRow.Item("centrocusto")       ' Lendo o Registro que está na Tela
+                x1 = xRow_CAD.Item("centrocusto")       ' Lendo o Registro que está na Tela
                 SQLTEXTO = "SELECT * FROM tabcc"
                 ' The cost-centre code goes into the SQL without quotes, so it must be numeric.
                 SQLTEXTO += " WHERE codigo =  " & x1 & " "
@@ -1013,7 +1018,7 @@ Public Class FrmFUN1
                     xRow_CC = xTabCC.Rows(0)
                     x2s = RTrim(xRow_CC.Item("codigo")) + "-" + xRow_CC.Item("nome")
                 Else
-                    x2s = xRow.Item("centrocusto") + "-" + "***** NAO ENCONTRADO"
+                    x2s = xRow_CAD.Item("centrocusto") + "-" + "***** NAO ENCONTRADO"
                 End If
                 ' Line layout: the box text padded to 60 columns, then "code-name" of the current
                 ' cost centre.
@@ -2343,7 +2348,7 @@ Public Class FrmFUN1
                     SQLTEXTO += " AND folhatipo = 'R'"
                     Call Gravacao_BANCODADOS(SQLTEXTO, "tabtotal", "FOLHAnnn")
 
-                    Call Gravacao_LOG(wwTimer3x, mselREG(q), "Rescisao Complementar Cancelada")         ' "SALARIO"
+                    Call Gravacao_LOG(wwTimer3x, xRow_CAD("registro"), "Rescisao Complementar Cancelada")         ' "SALARIO"
                     Call MSGBOX_ROTINA("0090", "RESCISÃO COMPLEMENTAR CANCELADA")
                 End If
             End If
