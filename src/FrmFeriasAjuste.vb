@@ -114,11 +114,13 @@ Public Class FrmFeriasAjuste
         Next
         ListFerias.Items.Add("Gozo: " & wwsNew(1) & " a " & wwsNew(2) &
                              "     Aquisição: " & wwsNew(3) & " a " & wwsNew(4))
-        txtGozo1.Text = ""
-        txtGozo2.Text = ""
+        If Not chkPerda.Checked Then
+            txtGozo1.Text = ""
+            txtGozo2.Text = ""
+        End If
         txtPerAQ1.Text = ""
         txtPerAQ2.Text = ""
-        txtGozo1.Focus()
+        If chkPerda.Checked Then txtPerAQ1.Focus() Else txtGozo1.Focus()
     End Sub
 
     Private Sub cmdGravar_Click(sender As Object, e As EventArgs) Handles cmdGravar.Click
@@ -130,7 +132,8 @@ Public Class FrmFeriasAjuste
             wTabReg_Empresa = CInt(Val(Empresa_Codigo))
             ' Characters 12-13 and 15-16 of Now's text are the hour and minute only when the date
             ' part is 10 characters followed by a space.
-            wTabReg_Hora = RTrim(Mid(Now, 12, 2) & Mid(Now, 15, 2))
+            Dim wAgora As String = CStr(Now)
+            wTabReg_Hora = RTrim(Mid(wAgora, 12, 2) & Mid(wAgora, 15, 2))
             wTabReg_OP1 = 3
             wTabReg_OP2 = 1
             wTabReg_Registro = CLng(xRow_CAD.Item("registro"))
