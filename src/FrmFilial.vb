@@ -221,9 +221,9 @@ Public Class FrmFilial
             txtNome.Focus()
         End If
         cmdEndereco.Visible = True
-        txtCNPJ.Enabled = True
+        txtCNPJ.Enabled = (xRow_EMP.Item("cnpj_tipo") = "1")
         txtNome.Enabled = True
-        txtCNPJ.Focus()
+        If txtCNPJ.Enabled Then txtCNPJ.Focus() Else txtNome.Focus()
         cmdGravar.Visible = True
     End Sub
 #End Region
@@ -452,7 +452,7 @@ Public Class FrmFilial
             Gravacao_BANCODADOS(SQLTEXTO, "tabfilial", "FOLHAnnn")
             Gravacao_LOG(wwTimer3x, 0, "Alterando a Filial: " + wwsNew(3) + " - " + wwsNew(4))
             Preenche_eSocial_ID_Inicial("1005", RTrim(FrmFilialx.txtCNPJ.Text))
-            Gravacao_TabeSocial(wwsNew(1), "0", "1005", 0, RTrim(FrmFilialx.txtCNPJ.Text), "I=" + HojeInvertido + "=" + RTrim(Mid(System.DateTime.Now, 12, 2) + Mid(System.DateTime.Now, 15, 2)), "0")
+            Gravacao_TabeSocial(wwsNew(1), "0", "1005", 0, RTrim(FrmFilialx.txtCNPJ.Text), "A=" + HojeInvertido + "=" + RTrim(Mid(System.DateTime.Now, 12, 2) + Mid(System.DateTime.Now, 15, 2)), "0")
             Limpa_Campos_FrmFilial()
             Posicao_FrmFilial(0)
         ElseIf Opcao = "CAD_FILIAL_DES" Then

@@ -869,6 +869,7 @@ Partial Public Class CadastroTestes
         End Using
         Dim wFilial = Linha("SELECT * FROM tabfilial", "FOLHAnnn")
         Assert.Equal("FILIAL DO CENTRO|902|901", wFilial("nome") & "|" & wFilial("bairro") & "|" & wFilial("cidade"))
+        Assert.StartsWith("A=", CStr(Linha("SELECT * FROM tabesocial WHERE layout = '1005'", "FOLHAnnn")("resultado")))
 
         wTela.Menu_FILIAL_DES.PerformClick()
         Clicar_na_Lista("000262")
