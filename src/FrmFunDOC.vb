@@ -165,7 +165,7 @@ Public Class FrmFunDOC
 
     Private Sub txtdoc_Reservista_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtdoc_Reservista.KeyPress
         If e.KeyChar = ChrW(Keys.Escape) Then
-            txtdoc_Eleitor.Focus()
+            txtdoc_HabProf.Focus()
         ElseIf e.KeyChar = ChrW(Keys.Return) Then
             txtdoc_CNH.Focus()
         End If
@@ -301,6 +301,8 @@ Public Class FrmFunDOC
             Prog.StartInfo.FileName = "C:\Lannelor\Magic Briefcase\Lannelor\Videos\F10N_VIDEO_MENU_1-2-1 = Funcionário - Inclusão.mp4"
         ElseIf Opcao = "CAD_FUNCIONARIO_ALT" Then
             Prog.StartInfo.FileName = "C:\Lannelor\Magic Briefcase\Lannelor\Videos\F10N_VIDEO_MENU_1-2-2 = Funcionário - Alteração.mp4"
+        Else
+            Exit Sub
         End If
         ' Arguments starts as an empty string, so Insert at 0 makes "-Fullscreen" the whole
         ' argument line. On .NET Framework UseShellExecute defaults to True, so the .mp4 opens in
