@@ -146,7 +146,7 @@ Partial Public Class FrmFunVT
                             wTabReg_OS = Str(nOS)
                             wTabReg_Comentario = lblValeT2.Text
                             Gravacao_TabREG()
-                            Gravacao_LOG(wwTimer3x, Acesso_TabCAD%, "Vale Transporte: " & wwsNew$(10) & "  -  Quantidade dia = " & FrmFunVTx.txtQtdDia.Text)
+                            Gravacao_LOG(wwTimer3x, Acesso_TabCAD%, "Vale Transporte: " & wwsNew$(10) & "  -  Quantidade dia = " & wwsNew$(11))
 
                         End If
                     Next
