@@ -250,9 +250,8 @@ Public Class FrmFuncao
                 End If
             End If
         Next
-        ' From here on FrmFuncaox refers to a new, unshown form instance and no longer to this
-        ' one.
-        FrmFuncaox = New FrmFuncao
+        ' From here on FrmFuncaox refers to this form instance.
+        FrmFuncaox = Me
 
         Timer3x = 1
         wwTimer3x = "1-7-4-5"
@@ -361,8 +360,8 @@ Public Class FrmFuncao
                     SQLTEXTO = SQLTEXTO & "0" & "','"
                 End If
 
-                Texto_Numero(txtSalario.Text)
                 CampoNumero = "0"
+                Texto_Numero(txtSalario.Text)
 
                 ' Single quotes are doubled so that a quote typed in a field stays inside its SQL
                 ' string literal.
@@ -444,7 +443,7 @@ Public Class FrmFuncao
                 Gravacao_BANCODADOS(SQLTEXTO, "tabfuncao", "folhafix")
 
                 ZeroAntes(Acesso_TabFUN, 6)
-                Gravacao_LOG(wwTimer3x, 0, "Alteracao de Funcao Acesso:" + CampoNumero + " - " + RTrim(txtNome.Text))
+                Gravacao_LOG(wwTimer3x, 0, "Alteracao de Funcao Acesso:" + CampoZero + " - " + RTrim(txtNome.Text))
             End If
 
             Pausa(1)
@@ -540,7 +539,7 @@ Public Class FrmFuncao
             Exit Sub
         End If
         proc.StartInfo.FileName = local_video
-        proc.StartInfo.Arguments.Insert(0, "-Fullscreen")
+        proc.StartInfo.Arguments = proc.StartInfo.Arguments.Insert(0, "-Fullscreen")
         proc.Start()
     End Sub
 

@@ -792,7 +792,8 @@ Partial Public Class CadastroTestes
         Assert.Equal("0001", Declara.Empresa_Codigo)
     End Sub
     ' 1-7-4: the função chosen in Alterar's list comes to the screen and its change is written;
-    ' one ticked is deactivated, and Reativar's list (the deactivated ones) reactivates it.
+    ' one ticked is deactivated, and Reativar's list (the deactivated ones) reactivates it. One
+    ' included keeps the salary typed.
     <Fact>
     Public Sub Funcao_alterada_desativada_e_reativada_pelo_menu_1_7_4()
         Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_Funcao)
@@ -817,6 +818,15 @@ Partial Public Class CadastroTestes
             Clicar_na_Lista("000001")
         End Using
         Assert.Equal("A", Linha("SELECT * FROM tabfuncao WHERE acesso = 1", "folhafix")("situacao"))
+
+        wTela.Menu_Funcao_INC.PerformClick()
+        wTela.txtNome.Text = "CONFEITEIRO"
+        wTela.txtCBO.Text = "848310"
+        wTela.txtSalario.Text = "2.500,00"
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Assert.Equal(250000.0, CDbl(Linha("SELECT * FROM tabfuncao WHERE nome = 'CONFEITEIRO'", "folhafix")("salario")))
     End Sub
 
     ' 1-7-3: likewise for the cost centres, by their code.
