@@ -104,11 +104,7 @@ Public Class FrmGeraR
         mParaForm(12) = "Colunas para Gerador de Relatório"
         mParaForm(41) = "LISTSELE"
         mParaForm(80) = "*"
-        Call LOAD_FrmLIST()
-        FrmListx.Show()
-        FrmListx.Focus()
         w1s = "999999"
-        Call LOAD_FrmLIST()
         ELop = ELop + 1
         Opcao1(ELop) = "GERAR_NOVOSTOTAIS"
         Call LOAD_FrmLIST()
@@ -417,8 +413,7 @@ SAIDA:
                 Call ZeroAntes(ww1(183), 6)
                 Call Gravacao_TABTAB_EXCLUSAO(0, TabTab, CampoZero)
             End If
-            TabTab = 111
-            Call Leitura_TABTAB("", "acesso DESC")
+            Call Leitura_TABTAB("", "codigo DESC")
             If xTabTab.Rows.Count > 0 Then
                 xRow_TABTAB = xTabTab.Rows(0)
                 w1 = xRow_TABTAB("codigo") + 1
@@ -519,7 +514,8 @@ SAIDA:
         If Resposta = vbYes Then
             ' The form is hidden only when a record was deleted. Otherwise the screen stays open.
             If ww1(183) > 0 Then
-                Call Gravacao_TABTAB_EXCLUSAO(0, TabTab, wwsNew(183))
+                Call ZeroAntes(ww1(183), 6)
+                Call Gravacao_TABTAB_EXCLUSAO(0, TabTab, CampoZero)
                 FrmGeraRx.Hide()
                 Call Load_Frm200()
             End If
@@ -598,8 +594,7 @@ SAIDA:
                 Call ZeroAntes(ww1(183), 6)
                 Call Gravacao_TABTAB_EXCLUSAO(0, TabTab, CampoZero)
             End If
-            TabTab = 111
-            Call Leitura_TABTAB("", "acesso DESC")
+            Call Leitura_TABTAB("", "codigo DESC")
             If xTabTab.Rows.Count > 0 Then
                 xRow_TABTAB = xTabTab.Rows(0)
                 w1 = xRow_TABTAB("codigo") + 1
