@@ -185,8 +185,8 @@ Public Class FrmGrupoUSU
                     ' This pads the trimmed entry to exactly 12 characters so the blocks line up.
                     ' For example, a 5-character code gets 7 spaces.
                     wwsNew(11) = RTrim(wwsNew(11)) + Space(12 - Len(RTrim(wwsNew(11))))
-                    wwsNew(1) = wwsNew(1) + wwsNew(11)
                 End If
+                wwsNew(1) = wwsNew(1) + wwsNew(11)
                 '
             Next z
             '
