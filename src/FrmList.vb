@@ -257,11 +257,11 @@ Partial Class FrmList
                 If mParaForm(20) = "VINCULOS" Then
                     ELselVINC = 0
                     For z = 0 To ListSele.Items.Count - 1
-                        If ListSele.GetSelected(z) = True Then
+                        If ListSele.GetItemChecked(z) = True Then
                             ELselVINC = ELselVINC + 1
                             ' mselVINC is filled from index 1, each entry being the first two
                             ' characters of the item text.
-                            mselVINC(ELselVINC) = Mid(ListSele.Text, 1, 2)
+                            mselVINC(ELselVINC) = Mid(ListSele.GetItemText(ListSele.Items(z)), 1, 2)
                         End If
                     Next
                 End If
@@ -318,10 +318,10 @@ Partial Class FrmList
     ''' </summary>
     Private Sub ListSele_ItemCheck(sender As Object, e As ItemCheckEventArgs) Handles ListSele.ItemCheck
 
-        ' This works from the highlighted row, not e.Index, and row 0 never cascades because of
-        ' the test below.
+        ' This works from the highlighted row, not e.Index, and nothing cascades when no row is
+        ' highlighted.
         z = ListSele.SelectedIndex
-        If z > 0 Then
+        If z >= 0 Then
             If ListSele.GetItemCheckState(z) = System.Windows.Forms.CheckState.Unchecked Then
                 If chkCascata.Checked = True And p1 <> 1111 Then
                     p1 = 1111
