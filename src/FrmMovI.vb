@@ -92,7 +92,7 @@ Public Class FrmMovI
         ' FrmFun1x.
         If ChkMov_Chamar_RegSel.CheckState = CheckState.Checked Then
             FrmRegSel_Original()
-            FrmRegSelx.lblRegSel_Operacao.Text = "Seleção de Funcionários:  para ALTERAR FAIXAS SALARIAIS"
+            FrmRegSelx.lblRegSel_Operacao.Text = "Seleção de Funcionários:  para INFORMAR MOVIMENTO para esta FOLHA"
             FrmRegSel_Altera = 1S
             ' Clears these mParaForm slots before the selection form is filled.
             mParaForm(201) = ""
