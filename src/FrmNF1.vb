@@ -34,7 +34,7 @@ Public Class FrmNF1
             '--------------------------------------------------------------------------------------
 
             If xTabCli_NF.Rows.Count = 0 Then
-                MsgBox("Cliente " & Str(txtCliente.Text) & "NÃO encontrado na Base", MsgBoxStyle.Critical, "Mensagem 0001: Geração da NF - CANCELADA")
+                MsgBox("Cliente " & txtCliente.Text & "NÃO encontrado na Base", MsgBoxStyle.Critical, "Mensagem 0001: Geração da NF - CANCELADA")
                 Exit Sub
             End If
 
@@ -43,7 +43,7 @@ Public Class FrmNF1
             ' A CNPJ starting with 999 marks incomplete registration data, and the entry stops
             ' here.
             If Mid(xRow_Cli_NF("cnpj_cpf"), 1, 3) = "999" Then
-                MsgBox("Cliente " & Str(txtCliente.Text) & "com dados INCOMPLETO - CNPJ = 99999", MsgBoxStyle.Critical, "Mensagem 0001: Geração da NF - CANCELADA")
+                MsgBox("Cliente " & txtCliente.Text & "com dados INCOMPLETO - CNPJ = 99999", MsgBoxStyle.Critical, "Mensagem 0001: Geração da NF - CANCELADA")
                 Exit Sub
             End If
 
@@ -313,8 +313,13 @@ Public Class FrmNF1
             ' characters makes the count negative, and Space then throws.
             wwsNew(100) = wwsNew(100) & Space(20 - Len(wwsNew(100)))
 
-            ' The due day comes from the client row loaded by the last Enter in txtCliente, not
-            ' from the code typed now.
+            ' The due day comes from the client row of the code typed now.
+            SR_Leitura.Leitura_TABCLI_NF10(Val(txtCliente.Text))
+            If xTabCli_NF.Rows.Count = 0 Then
+                MsgBox("Cliente " & txtCliente.Text & "NÃO encontrado na Base", MsgBoxStyle.Critical, "Mensagem 0001: Geração da NF - CANCELADA")
+                Exit Sub
+            End If
+            xRow_Cli_NF = xTabCli_NF.Rows(0)
             If xRow_Cli_NF.IsNull("dia_vencimento") Then
                 ' A client with no due day gets 00.
                 CampoZero = "00"
@@ -367,7 +372,7 @@ Public Class FrmNF1
 
                 wwsNew(101) = "Pagamento pode ser feito com depósito no Banco do Brasil Agencia: 0000-0  Conta: 00000-0"
 
-                ListNF.Items.Add(wwsNew(100) & wwsNew(101) & wwsNew(102) & wwsNew(103))
+                ListNF.Items.Add(wwsNew(100) & wwsNew(101))
 
             End If
 
@@ -578,7 +583,8 @@ Public Class FrmNF1
                     wwsNew(101) = ""
                     wwsNew(100) = wwsNew(1) & Space(4)
                     wwsNew(100) = wwsNew(100) & wwsNew(2)
-                    wwsNew(100) = wwsNew(100) & Space(20 - Len(wwsNew(0)))
+                    ' The description starts at column 31, as in the lines typed through txtPeriodo.
+                    wwsNew(100) = wwsNew(100) & Space(30 - Len(wwsNew(100)))
                     wwsNew(100) = wwsNew(100) & RTrim("SERVIÇO DE PROCESSAMENTO DE DADOS DA FOLHA DE PAGAMENTO - PERÍODO: ") & wwsNew(120)
 
                     wwsNew(100) = RTrim(wwsNew(100)) & Space(240 - Len(wwsNew(100)))
