@@ -219,8 +219,8 @@ Public Class FrmPensao
         If e.KeyChar = Chr(Keys.Escape) Then
             txtPensao_CPF.Focus()
         ElseIf e.KeyChar = Chr(Keys.Enter) Then
-            ' Enter skips the bank fields and goes to the birth date.
-            txtPensao_DataNascimento.Focus()
+            ' Enter moves on to the bank list.
+            ListBancos.Focus()
         End If
     End Sub
 
@@ -395,7 +395,7 @@ Public Class FrmPensao
         Dim p As New Process
         With p
             .StartInfo.FileName = "C:\Lannelor\Magic Briefcase\Lannelor\Videos\F10N_VIDEO_MENU_1-4-6 = Pensão_Alimenticia Cadastramento das Fórmulas.mp4"
-            .StartInfo.Arguments.Insert(0, ("-Fullscreen"))
+            .StartInfo.Arguments = .StartInfo.Arguments.Insert(0, ("-Fullscreen"))
             .Start()
         End With
     End Sub
