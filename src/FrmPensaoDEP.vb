@@ -69,7 +69,7 @@ Public Class FrmPensaoDEP
     Private Sub cmdVoltar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdVoltar.Click
         Load_Frm200()
 
-        FrmPensaox.Hide()
+        FrmPensaoDEPx.Hide()
         Frm200x.Visible = True
         Frm200x.Focus()
 
