@@ -190,7 +190,7 @@ Partial Public Class FrmRegSel
                 End If
 
                 ' Para USAr FrmRegSel.ListRegs.SelectIndex NO FIM
-                If xRegistro = xAte Then
+                If xLigar = 1 Then
                     z2 = z
                 End If
 
@@ -212,9 +212,9 @@ Partial Public Class FrmRegSel
 
         ' With only "Até" filled, xDe stays 0 and the selection goes to the first item rather than
         ' to z2.
-        If xDe > 0 Then
+        If xDe > 0 And ListRegs.Items.Count > 0 Then
             ListRegs.SelectedIndex = z2 ' ÚLTIMO FUNCIONÁRIO SELECIONADO..
-        Else
+        ElseIf ListRegs.Items.Count > 0 Then
             ListRegs.SelectedIndex = 0
         End If
 
