@@ -134,7 +134,7 @@ Partial Public Class FrmRescisao
         Dim Ret As Integer = MsgBox("Rescisão 1 a 1:  Escolha um de cada vez na lista acima.  Após o Cálculo o Funcionário sai da Lista", MsgBoxStyle.Information, "Mensagem 10193 - Rescisão 1 a 1.  Na Lista fica apenas quem ainda não teve a rescisão gravada")
         Call Posicao_FrmResc(0)
         If Not ListREG.SelectedIndex = -1 Then
-            ListREG.Items.Remove(ListREG.SelectedIndex)
+            ListREG.Items.RemoveAt(ListREG.SelectedIndex)
         End If
         ListREG.BackColor = Color.White
         ListREG.Enabled = True
@@ -211,6 +211,7 @@ Partial Public Class FrmRescisao
                     lblLiquido2.Text = wwsNew(1)
                 Else
                     lblLiquido1.Text = "LIQUIDO NEGATIVO"
+                    Call PONTUA(TotalLiq, 2)
                     lblLiquido2.Text = "-" & wwsNew(1)
                 End If
                 '
@@ -250,6 +251,7 @@ Partial Public Class FrmRescisao
                 Call Rescisao_FLAG_Gravada(0) ' ******************* Posiciona Botões de Grava/Altera
             End If
         End If
+        ELLocal = ELLocal - 1
     End Sub
 
     ''' <summary>
@@ -303,6 +305,7 @@ Partial Public Class FrmRescisao
                     lblLiquido2.Text = wwsNew(1)
                 Else
                     lblLiquido1.Text = "LIQUIDO NEGATIVO"
+                    Call PONTUA(TotalLiq, 2)
                     lblLiquido2.Text = "-" & wwsNew(1)
                 End If
                 '
@@ -321,13 +324,16 @@ Partial Public Class FrmRescisao
                 '
                 ' *** CÁLCULO DA RESCISÃO DE NOVO
                 '
-                ListDescontos.Items.RemoveAt(ListDescontos.SelectedIndex)
+                ListProventos.Items.Clear()
+                ListDescontos.Items.Clear()
                 ListBases.Items.Clear()
                 Call Rescisao_Calculo_INSS_IRRF_FGTS() ' CALCULA DE NOVO O INSS, IRRF E FGTS
                 Call EvitaDUP_SalarioFamilia_Rescisao()
+                Call Rescisao_Calculo_Totais() ' REFAZ TOTAIS
                 Call Rescisao_FLAG_Gravada(0) ' ******************* Posiciona Botões de Grava/Altera
             End If
         End If
+        ELLocal = ELLocal - 1
     End Sub
 
     Private Sub cmdApagaProv_Click(sender As Object, e As EventArgs) Handles cmdApagaProv.Click
@@ -482,6 +488,7 @@ Partial Public Class FrmRescisao
                 End If
             End If
         End If
+        If ERRO = "E" Then Resposta = vbNo
         '
         ' 06/06/2019 - Retirar depois disso - segue as regras
         '

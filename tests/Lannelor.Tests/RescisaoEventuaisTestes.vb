@@ -110,26 +110,32 @@ Public Class RescisaoEventuaisTestes
         Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20240315', dataavisoprevio = '20240315', motivodemissao = 11 WHERE registro = 1", "tabcad", "FOLHAnnn")
     End Sub
 
-    ''' <summary>Menu 2-3-3: Enter on ANA (or wFuncionario) calculates the termination, Gravar
-    ''' records it.</summary>
-    Friend Shared Sub Calcular_Rescisao(wMenu As Frm200, Optional wFuncionario As String = "000001 - ANA SOUZA")
+    ''' <summary>Menu 2-3-3: Enter on ANA (or wFuncionario) calculates the termination, the verba
+    ''' wApagar is deleted from the discounts list, Gravar records it.</summary>
+    Friend Shared Sub Calcular_Rescisao(wMenu As Frm200, Optional wFuncionario As String = "000001 - ANA SOUZA", Optional wApagar As String = "")
         wMenu.Menu_Eventuais_Rescisao_Calcular.PerformClick()
         Dim wForm = Declara.FrmRescisaox
         Assert.Equal(wFuncionario, wForm.ListREG.Items(0))
         wForm.ListREG.SelectedIndex = 0
         Call Tecla(wForm, "ListREG", ChrW(13))
+        If wApagar <> "" Then
+            wForm.ListDescontos.SelectedIndex = wForm.ListDescontos.Items.Cast(Of String).ToList().FindIndex(Function(i) i.StartsWith(wApagar))
+            GetType(FrmRescisao).GetMethod("ListDescontos_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wForm, {wForm.ListDescontos, New System.Windows.Forms.KeyEventArgs(System.Windows.Forms.Keys.Delete)})
+        End If
         wForm.cmdGravar.PerformClick()
         wForm.Hide()
     End Sub
 
     ' 2-3-3 and 2-3-5: without a notice record (the notice date is the dismissal date: indemnified)
     ' the termination is calculated and its TRCT printed with the cause of table 508 (field 22).
+    ' The INSS line deleted on the screen before Gravar is calculated again, and the net recorded
+    ' is that of the totals.
     <Fact>
     Public Sub Rescisao_sem_registro_de_aviso_calculada_e_impressa()
         Call Ana_Demitida()
         Dim wMenu = Abrir_Menu_Principal()
         Using Responder("OK", "OK", "OK", "OK", "OK")
-            Call Calcular_Rescisao(wMenu)
+            Call Calcular_Rescisao(wMenu, wApagar:="0101")
             Assert.Contains(Mensagens, Function(m) m.Contains("FINAL DO CÁLCULO DA RESCISÃO"))
             wMenu.Menu_Eventuais_Rescisao_Imprimir.PerformClick()
             Call Clicar(Declara.Frm400x.chk402)
@@ -140,6 +146,9 @@ Public Class RescisaoEventuaisTestes
         Assert.Equal(250000L, wMov(10))
         Assert.Equal(500000L, wMov(61))
         Assert.Equal(200000L, wMov(69))
+        Assert.Equal(20382L, wMov(101))
+        Dim wTot = Total(1, "R")
+        Assert.Equal(CDbl(wTot("valor_proventos")) - CDbl(wTot("valor_descontos")), CDbl(wTot("valor_liquido")))
         Dim wTexto As String = Imprimir_em_PDF()
         For Each wEsperado In {"ANA SOUZA", "Despedida sem justa causa, pelo empregador", "2.500,00", "5.000,00", "2.000,00"}
             Assert.Contains(wEsperado, wTexto)
