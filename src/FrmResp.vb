@@ -22,7 +22,7 @@ Public Class FrmResp
         If FrmEnderecox.lblBairro1.Text = "" Then FrmEnderecox.lblBairro1.Text = "Clique AQUI para Escolher o Bairro"
         If FrmEnderecox.lblCidade1.Text = "" Then FrmEnderecox.lblCidade1.Text = "Clique AQUI para Escolher a Cidade"
         FrmEnderecox.txtEndereco.Focus()
-        FrmFilialx.Hide()
+        FrmRespx.Hide()
     End Sub
 
     Private Sub txtCNPJ_GotFocus(sender As System.Object, e As System.EventArgs) Handles txtCNPJ.GotFocus
