@@ -197,7 +197,7 @@ Public Class FrmTexto
                     ACCESS_DATASET(SQLTEXTO, "tabreg", "FOLHAnnn")
                     OK = 0
                 Else
-                    For z2 = 0 To xTabREG.Rows.Count - 1
+                    For z2 = xTabREG.Rows.Count - 1 To 0 Step -1
                         xRow_REG = xTabREG.Rows(z2)
                         Leitura_TabREG(Val(Mid(FrmFun1x.TxtRegistro.Text, 1, 8)), 190, 0, "", "", "", "", "", "", "", "", "", "acesso")
                         ERRO = ""
@@ -928,7 +928,7 @@ Public Class FrmTexto
             ELop = ELop - 1
         End If
 
-        If Opcao = "EVENTOS_ADVERTENCIAS_INFORMAR" Or Opcao = "EVENTOS_SUSPENSOES_INFORMAR" And Opcao1(ELop) <> "FRMFUN5_DATA2" Then
+        If (Opcao = "EVENTOS_ADVERTENCIAS_INFORMAR" Or Opcao = "EVENTOS_SUSPENSOES_INFORMAR") And Opcao1(ELop) <> "FRMFUN5_DATA2" Then
             FrmFun5x.lblTXTNova.Visible = True
             FrmFun5x.txtNovo.Visible = True
             Texto_Numero(txtTexto.Text)
@@ -1373,7 +1373,7 @@ Public Class FrmTexto
             w1 = F10CliN
             SQLTEXTO = "UPDATE tabclientes SET " & _
             "cliente_nome = '" & Replace(FrmTextox.txtTexto.Text, "'", "''") & "' " & _
-            "WHERE " & Str(w1)
+            "WHERE cliente_codigo = " & Str(w1)
             Gravacao_BANCODADOS(SQLTEXTO, "tabclientes", "lannelorx")
 
             SQLTEXTO = "SELECT * FROM tabclientes "
