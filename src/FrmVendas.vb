@@ -20,9 +20,9 @@ Public Class FrmVendas
     End Sub
 
     Private Sub txtPedido_GotFocus(sender As Object, e As EventArgs) Handles txtPedido.GotFocus
-        ' Every time the field gets focus, the order number resets to "9999" and overwrites
-        ' anything typed earlier.
-        txtPedido.Text = "9999"
+        ' When the field gets focus while empty, the order number starts as "9999"; anything
+        ' typed earlier is kept.
+        If txtPedido.Text = "" Then txtPedido.Text = "9999"
         txtPedido.BackColor = Color.White
     End Sub
 
@@ -95,7 +95,7 @@ Public Class FrmVendas
 
     Private Sub txtPedido_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtPedido.KeyPress
         If e.KeyChar = Chr(27) Then
-            txtCodCliente.Focus()
+            txtNome.Focus()
         ElseIf e.KeyChar = Chr(13) Then
             txtQtdEmpresas.Focus()
         End If
@@ -227,7 +227,7 @@ Public Class FrmVendas
             Else
                 ' Numeric columns go in unquoted through NumeroSql, so text that is not a number
                 ' is written as 0.
-                SQLTEXTO = "UPDATE TabCLI_Vendas SET Pedido = " & NumeroSql(wws(3)) & " , DataCompra = '" & HojeInvertido & "' , QtdEmpresas = " & NumeroSql(wws(4)) & " , QtdFuncionarios = " & NumeroSql(wws(5)) & " , Valor = " & NumeroSql(wws(6)) & " , Copia10 = '" & wws(8) & "' , MesAnoFinal = '" & TextoSql(wws(7)) & "'"
+                SQLTEXTO = "UPDATE TabCLI_Vendas SET Pedido = " & NumeroSql(wws(3)) & " , DataCompra = '" & HojeInvertido & "' , QtdEmpresas = " & NumeroSql(wws(4)) & " , QtdFuncionarios = " & NumeroSql(wws(5)) & " , Valor = " & Trim(Str(wvalor)) & " , Copia10 = '" & wws(8) & "' , MesAnoFinal = '" & TextoSql(wws(7)) & "'"
                 SQLTEXTO = SQLTEXTO & " , MesesComprados = " & NumeroSql(wws(9)) & " , Valor_Mes = " & NumeroSql(wws(10)) & " , ConsultasAno = " & NumeroSql(wws(11)) & " , ConsultasTotais = " & NumeroSql(wws(12))
                 SQLTEXTO = SQLTEXTO & " WHERE CodigoCliente = " & NumeroSql(wws(1))
                 Call Gravacao_BANCODADOS(SQLTEXTO, "TabCLI_Vendas", "VENDAS-COPIA10")
@@ -270,9 +270,9 @@ Public Class FrmVendas
     End Sub
 
     Private Sub txtNome_GotFocus(sender As Object, e As EventArgs) Handles txtNome.GotFocus
-        ' Every time the field gets focus, the name resets to "???" and overwrites anything typed
-        ' earlier.
-        txtNome.Text = "???"
+        ' When the field gets focus while empty, the name starts as "???"; anything typed earlier
+        ' is kept.
+        If txtNome.Text = "" Then txtNome.Text = "???"
         txtNome.BackColor = Color.White
     End Sub
 
