@@ -56,6 +56,7 @@ Partial Module SR_Imprimir
         '
         Dim lngLen As Long
         Dim IX1 As Integer
+        Dim IXM As Integer
         Dim WQ As Short
         ' Type codes sit at every second character, e.g. "N,F" yields N and F. ws_Dev holds them
         ' at indices 1 to 3.
@@ -160,6 +161,8 @@ Partial Module SR_Imprimir
             ' be popped before leaving.
             If xtabFuncao.Rows.Count = 0 Then
                 Call MSGBOX_ROTINA("0500", "TABELA DE FUNÇÕES")
+                If Frm400x.chk421.Checked = True Then Call Gravacao_TuneldoTempo_HOJE("")
+                Call Frm200_Mensagem2()
                 ELLocal = ELLocal - 1
                 If ELLocal < 0 Then
                     ELLocal = 0
@@ -173,6 +176,8 @@ Partial Module SR_Imprimir
             Call Leitura_TabCC("", "", "codigo")
             If xTabCC.Rows.Count = 0 Then
                 Call MSGBOX_ROTINA("0500", "TABELA DE CENTROS DE CUSTO")
+                If Frm400x.chk421.Checked = True Then Call Gravacao_TuneldoTempo_HOJE("")
+                Call Frm200_Mensagem2()
                 ELLocal = ELLocal - 1
                 If ELLocal < 0 Then
                     ELLocal = 0
@@ -242,6 +247,7 @@ Partial Module SR_Imprimir
             Next WI
         End If
         '
+        If KT > 0 Then Call Preenche_Matriz_TabVERBA()
         Cabec3 = "*"
         ELmLinhas = 0
         '
@@ -412,7 +418,7 @@ Partial Module SR_Imprimir
                         ' If no function matches, the loop leaves the last table row in
                         ' xRow_Funcao and that name is printed. Padding keeps the next column
                         ' aligned.
-                        mLinhas(ELmLinhas) = mLinhas(ELmLinhas) & RTrim(CStr(xRow_Funcao("nome"))) & Space(26 - Len(RTrim(CStr(xRow_Funcao("nome")))))
+                        mLinhas(ELmLinhas) = mLinhas(ELmLinhas) & RTrim(CStr(xRow_Funcao("nome"))) & Space(Math.Max(0, 26 - Len(RTrim(CStr(xRow_Funcao("nome"))))))
                     End If
                     '
                     If Frm400x.chk408.Checked = True Then
@@ -477,6 +483,7 @@ Partial Module SR_Imprimir
                                 End If
                             End If
                             If xTabMOV.Rows.Count > 0 Then
+                                IXM = -1
                                 For IX1 = 0 To xTabMOV.Rows.Count - 1
                                     xRow_MOV = xTabMOV.Rows.Item(IX1)
                                     '
@@ -484,6 +491,7 @@ Partial Module SR_Imprimir
                                         Exit For
                                     End If
                                     If xRow_MOV("registro") = xRow_CAD("registro") Then
+                                        IXM = IX1
                                         WL = 1
                                         ' With types selected, only movements whose folhatipo is
                                         ' among them are kept.
@@ -536,6 +544,7 @@ Partial Module SR_Imprimir
                                         End If
                                     End If
                                 Next IX1
+                                If IXM >= 0 Then xRow_MOV = xTabMOV.Rows.Item(IXM)
                                 '
                                 If Frm400x.chk413.Checked = True Then
                                     wwsNew(11) = ""
@@ -557,7 +566,7 @@ Partial Module SR_Imprimir
                                         ' The user field, zero-padded to four digits, splits into
                                         ' two pairs: 305 becomes "0305" and prints as "
                                         ' Par:03/05". A zero first pair keeps the quantity text.
-                                        If (xRow_MOV("origem") = "F" Or (xRow_MOV("origem") = "C" And xRow_MOV("folhatipo") = "F")) And xRow_MOV("usuario") > 0 Then
+                                        If IXM >= 0 AndAlso (xRow_MOV("origem") = "F" Or (xRow_MOV("origem") = "C" And xRow_MOV("folhatipo") = "F")) And xRow_MOV("usuario") > 0 Then
                                             Call ZeroAntes(xRow_MOV("usuario"), 4)
                                             If Val(Mid(CampoZero, 1, 2)) = 0 Then
                                                 '
