@@ -48,7 +48,7 @@ Partial Module SR_Calculo
             mLinhas(ELmLinhas) = Space(36) & "Quantidade de Dias de Atraso..... =" & Space(7 - Len(wwsNew(1))) & wwsNew(1)
 
             Nova_Linha()
-            mLinhas(ELmLinhas) = Space(36) & "A redução será feita na proporção de " & Str(QtdDiasBaseMes - QtdDiasFaltas - QtdDiasSuspensao - QtdDiasAtraso / 100) & "/" & Str(QtdDiasBaseMes)
+            mLinhas(ELmLinhas) = Space(36) & "A redução será feita na proporção de " & Str(QtdDiasBaseMes - QtdDiasFaltas - QtdDiasSuspensao - MMOVq(139, 0) - QtdDiasAtraso / 100) & "/" & Str(QtdDiasBaseMes)
 
             Nova_Linha()
             mLinhas(ELmLinhas) = Space(18) & wwsNew(82) & " = " & wwsNew(82) & " X (QtdDiasBaseMes-DiasFaltas-DiasSuspensão-Perda RR-DiasAtraso) / QtdDiasBaseMes)"
@@ -317,6 +317,10 @@ A_90:
                             End If
                         Else
                             If MMOVV(102, 0) > 0 Then
+                                If Memo > 0 Then
+                                    PONTUA(MMOVV(102, 0), 2)
+                                    wwsNew(12) = wwsNew(1)
+                                End If
                                 MMOVV(102, 0) = MMOVV(102, 0) - xRow_MOV2.Item("valor")
                                 If Memo > 0 Then
                                     PONTUA(MMOVV(102, 0), 2)
