@@ -209,7 +209,7 @@ Partial Module SR_Calculo
             GoTo Final
         End If
 
-        If Not (Val(Mid(xRow_Pensao("datainicial"), 1, 6)) = 0 Or Val(Mid(xRow_Pensao("datainicial"), 1, 6)) <= FolhaUSU) Then
+        If Not (Val(Mid(xRow_Pensao("datafinal"), 1, 6)) = 0 Or Val(Mid(xRow_Pensao("datafinal"), 1, 6)) >= FolhaUSU) Then
             If Memo > 0 Then
                 BarraData(xRow_Pensao("datafinal"), "I")
                 Nova_Linha()
