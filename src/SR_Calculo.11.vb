@@ -235,7 +235,7 @@ Partial Module SR_Calculo
                 QUAL_Faltas = QtdDiasFaltas
             End If
             If QtdDiasFaltas > 0 Then
-                Msgs_Mensagem = "FALTAS/"
+                Msgs_Mensagem = Msgs_Mensagem + "FALTAS/"
             End If
 
             Call Verifica_SUSPENSOES(FolhaUSU_DataI, FolhaUSU_DataF, "II")
@@ -243,7 +243,7 @@ Partial Module SR_Calculo
                 QUAL_Suspens = QtdDiasSuspensao
             End If
             If QtdDiasSuspensao > 0 Then
-                Msgs_Mensagem = "SUSP/"
+                Msgs_Mensagem = Msgs_Mensagem + "SUSP/"
             End If
         Else
             '-----------------------------------------------------------------
@@ -264,12 +264,12 @@ Partial Module SR_Calculo
             w1s = CampoZero
             Call ZeroAntes(Mes_P, 2)
             w1s = w1s + CampoZero + "01"
-            ' The range runs from the 1st to the last day of that month, with February taken as 28
-            ' days.
+            ' The range runs from the 1st to the last day of that month, with February taken as 29
+            ' days in a leap year and 28 otherwise.
             If Mes_P = 1 Or Mes_P = 3 Or Mes_P = 5 Or Mes_P = 7 Or Mes_P = 8 Or Mes_P = 10 Or Mes_P = 12 Then
                 w2s = Mid(w1s, 1, 6) + "31"
             ElseIf Mes_P = 2 Then
-                w2s = Mid(w1s, 1, 6) + "28"
+                w2s = Mid(w1s, 1, 6) + If(Date.IsLeapYear(Ano_P), "29", "28")
             Else
                 w2s = Mid(w1s, 1, 6) + "30"
             End If
@@ -437,7 +437,7 @@ REPETE:
                     wwsNew(151) = CampoZero
                     Call ZeroAntes(Mes, 2)
                     If (Mes = 4 Or Mes = 6 Or Mes = 9 Or Mes = 11) And Dia > 30 Then Dia = 99
-                    If Mes = 2 And Dia > 28 Then Dia = 99
+                    If Mes = 2 And Dia > If(Date.IsLeapYear(Ano), 29, 28) Then Dia = 99
                     wwsNew(151) = wwsNew(151) + CampoZero
                     Call ZeroAntes(Dia, 2)
                     wwsNew(151) = wwsNew(151) + CampoZero
@@ -459,8 +459,8 @@ REPETE:
                     QtdDiasUteisTrabMes = QtdDiasUteisTrabMes - 1
                 End If
 
-                If ELafasta > 0 Then
-                    Msgs_Mensagem = "AFAST" + "/"
+                If ELafasta > 0 And InStr(Msgs_Mensagem, "AFAST/") = 0 Then
+                    Msgs_Mensagem = Msgs_Mensagem + "AFAST" + "/"
                 End If
 
                 If QtdDiasSuspensao > 0 Then
