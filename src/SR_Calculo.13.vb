@@ -230,7 +230,7 @@ Partial Module SR_Calculo
                             ' 201-214 to equal wFiltro characters 3-16.
                             If Mid(wFiltro, 2, 1) = "1" Then
                                 _Ok_ = 0
-                                For im4 = 1 To ELselCC
+                                For im4 = 1 To ELww
                                     If Val(Mid(mWW(im4), 1, 6)) = xRow_MOV("registro") Then
                                         If RTrim(Mid(mWW(im4), 201, 14)) = RTrim(Mid(wFiltro, 3, 14)) Then
                                             _Ok_ = 1
@@ -241,7 +241,7 @@ Partial Module SR_Calculo
                             End If
                         End If
 
-                        If ELselFolhaTipo > 0 Then
+                        If _Ok_ = 1 And ELselFolhaTipo > 0 Then
                             _Ok_ = 0
                             For im4 = 1 To ELselFolhaTipo
                                 If Mid(mselFolhaTipo(im4), 1, 1) = xRow_MOV("folhatipo") Then
