@@ -20,11 +20,11 @@ Partial Module SR_Calculo
         Dim wtone As Integer, w3ons As Short, wQtdDiasBaseMes As Short
 
         ' FolhaUSU_DataI is read as yyyymm… (year in characters 1-4, month in 5-6). February uses
-        ' 28 days, or 29 only for the four years listed. Other months use QtdDiasBaseMes.
+        ' 28 days, or 29 in leap years. Other months use QtdDiasBaseMes.
         wQtdDiasBaseMes = Declara.QtdDiasBaseMes
         If VB.Mid(Declara.FolhaUSU_DataI, 5, 2) = "02" Then
             wQtdDiasBaseMes = 28
-            If VB.Mid(Declara.FolhaUSU_DataI, 1, 4) = "2020" Or VB.Mid(Declara.FolhaUSU_DataI, 1, 4) = "2024" Or VB.Mid(Declara.FolhaUSU_DataI, 1, 4) = "2028" Or VB.Mid(Declara.FolhaUSU_DataI, 1, 4) = "2032" Then wQtdDiasBaseMes = 29
+            If (Val(VB.Mid(Declara.FolhaUSU_DataI, 1, 4)) Mod 4 = 0 And Val(VB.Mid(Declara.FolhaUSU_DataI, 1, 4)) Mod 100 <> 0) Or Val(VB.Mid(Declara.FolhaUSU_DataI, 1, 4)) Mod 400 = 0 Then wQtdDiasBaseMes = 29
         End If
 
         If Declara.Memo > 0 Then
@@ -195,6 +195,7 @@ Partial Module SR_Calculo
             If wbase > 0 Then
                 If Declara.Memo > 0 Then
                     SR_Print.Nova_Linha() : Declara.mLinhas(Declara.ELmLinhas) = Space(36) & "Encontrando o Valor Hora das Incidencias"
+                    SubRot.PONTUA(wbase, 2) : Declara.wwsNew(31) = Declara.wwsNew(1)
                 End If
                 ' The employee's monthly hours (horastrabw) must be non-zero here.
                 wbase = wbase / Declara.xRow_CAD("horastrabw")
@@ -206,8 +207,10 @@ Partial Module SR_Calculo
             End If
             ' These capture the incidence per hour and the hour salary before they are summed, for
             ' the memo line below.
-            If Declara.Memo > 0 And wbase > 0 Then
-                SR_Print.Nova_Linha() : Declara.mLinhas(Declara.ELmLinhas) = Space(36) & "Somando as Incidencias no Salário Hora para encontrar a base de cálculo"
+            If Declara.Memo > 0 Then
+                If wbase > 0 Then
+                    SR_Print.Nova_Linha() : Declara.mLinhas(Declara.ELmLinhas) = Space(36) & "Somando as Incidencias no Salário Hora para encontrar a base de cálculo"
+                End If
                 SubRot.PONTUA((wbase * 100), 4) : Declara.wwsNew(32) = Declara.wwsNew(1)
                 SubRot.PONTUA(Int(Declara.Valor_Salario_Hora * 100), 4) : Declara.wwsNew(33) = Declara.wwsNew(1)
             End If

@@ -75,14 +75,14 @@ Module SR_Especiais_Clientes
             Mes = Val(Mid(FolhaUSU_DataF, 5, 2))
             Ano = Val(Mid(FolhaUSU_DataF, 1, 4))
             Dim wDiasTrab As Double = 0
-            ' Weeks in the month: 31/7, 30/7, 29/7 and 28/7. February gets 29 days only in the
-            ' three listed years. A month outside 1 to 12 leaves 0, which makes the value 0.
+            ' Weeks in the month: 31/7, 30/7, 29/7 and 28/7. February gets 29 days in leap
+            ' years. A month outside 1 to 12 leaves 0, which makes the value 0.
             If Mes = 1 Or Mes = 3 Or Mes = 5 Or Mes = 7 Or Mes = 8 Or Mes = 10 Or Mes = 12 Then
                 wDiasTrab = 4.4285
             ElseIf Mes = 4 Or Mes = 6 Or Mes = 9 Or Mes = 11 Then
                 wDiasTrab = 4.2857
             ElseIf Mes = 2 Then
-                If Ano = 2024 Or Ano = 2028 Or Ano = 2032 Then
+                If Date.IsLeapYear(Ano) Then
                     wDiasTrab = 4.1428
                 Else
                     wDiasTrab = 4.0
@@ -252,7 +252,7 @@ Module SR_Especiais_Clientes
                             Dim wDiasTrab As Short = 30
                             If Mes = 2 Then
                                 wDiasTrab = 28
-                                If Ano = 2024 Or Ano = 2028 Or Ano = 2032 Then wDiasTrab = 29
+                                If Date.IsLeapYear(Ano) Then wDiasTrab = 29
                             End If
                             ' A full month of vacation zeroes the shift days. Otherwise half the
                             ' vacation days are subtracted, with 0 as the floor. Example: 15 shift
@@ -277,7 +277,7 @@ Module SR_Especiais_Clientes
                             Dim wDiasTrab As Short = 30
                             If Mes = 2 Then
                                 wDiasTrab = 28
-                                If Ano = 2024 Or Ano = 2028 Or Ano = 2032 Then wDiasTrab = 29
+                                If Date.IsLeapYear(Ano) Then wDiasTrab = 29
                             End If
                             If QtdDiasAfastaTotal = wDiasTrab Then
                                 QtdDiasTrabMes1Horario = 0
