@@ -24,11 +24,11 @@ Partial Module SR_Calculo
         LocalPro(ELLocal) = "SR_Calculo = Calculo_Mov_Fixo"
 
         ' DiasFev is the divisor for vacation proration. It is 30 except for February payrolls,
-        ' which use 28, or 29 only for the three years listed. FolhaUSU_DataI is read as YYYYMMDD.
+        ' which use 28, or 29 in leap years. FolhaUSU_DataI is read as YYYYMMDD.
         DiasFev = 30 'Macete para resolver o Dia 29 quando for FEVEREIRO e for Tipo E
         If Mid$(FolhaUSU_DataI, 5, 2) = "02" Then
             DiasFev = 28
-            If Mid$(FolhaUSU_DataI, 1, 4) = "2024" Or Mid$(FolhaUSU_DataI, 1, 4) = "2028" Or Mid$(FolhaUSU_DataI, 1, 4) = "2032" Then
+            If Date.IsLeapYear(Val(Mid$(FolhaUSU_DataI, 1, 4))) Then
                 DiasFev = 29
             End If
         End If
@@ -212,6 +212,7 @@ Partial Module SR_Calculo
                             ' An ERRO of "E" leaves the routine at once. ELLocal must still be
                             ' popped here, just as at the normal exit.
                             If ERRO = "E" Then
+                                Memo = ww1(199)
                                 ELLocal = ELLocal - 1
                                 If ELLocal < 0 Then ELLocal = 0
                                 Exit Sub
@@ -342,17 +343,23 @@ Partial Module SR_Calculo
                                             ' is positive, otherwise the monthly salary.
                                             If MMOVV(2, 0) > 0 Then
                                                 MMOVV(xRow_FIX("verba"), 0) = Int(MMOVV(2, 0) * xRow_FIX("valor") / 10000)
+                                                Call PONTUA(MMOVV(xRow_FIX("verba"), 0), 2)
+                                                wwsNew(11) = wwsNew(1)
+                                                Call PONTUA(MMOVV(2, 0), 2)
+                                                wwsNew(12) = wwsNew(1)
+                                                Call PONTUA(xRow_FIX("valor"), 2)
+                                                wwsNew(13) = wwsNew(1)
                                                 wwsNew(39) = "% do (Salário Proporcional): " & wwsNew(11) & " = " & wwsNew(12) & " X " & wwsNew(13) & "%"
                                             Else
                                                 MMOVV(xRow_FIX("verba"), 0) = Int(Valor_Salario_Mes * xRow_FIX("valor") / 10000)
+                                                Call PONTUA(MMOVV(xRow_FIX("verba"), 0), 2)
+                                                wwsNew(11) = wwsNew(1)
                                                 Call PONTUA(Valor_Salario_Mes, 2)
                                                 wwsNew(12) = wwsNew(1)
+                                                Call PONTUA(xRow_FIX("valor"), 2)
+                                                wwsNew(13) = wwsNew(1)
                                                 wwsNew(39) = "% do (Salário Base+Insalubridade): " & wwsNew(11) & " = " & wwsNew(12) & " X " & wwsNew(13) & "%"
                                             End If
-                                            Call PONTUA(MMOVV(xRow_FIX("verba"), 0), 2)
-                                            wwsNew(11) = wwsNew(1)
-                                            Call PONTUA(xRow_FIX("valor"), 2)
-                                            wwsNew(13) = wwsNew(1)
                                         Else
                                             ' Any other lote takes valor as the amount itself.
                                             MMOVV(xRow_FIX("verba"), 0) = xRow_FIX("valor")
@@ -477,7 +484,7 @@ Partial Module SR_Calculo
                             wwsNew(1) = CampoZero
                             Call ZeroAntes(Val(xRow_FIX("temposervico2")), 2)
                             wwsNew(2) = CampoZero
-                            wwsNew(58) = " Tempo de Serviço entre " & wwsNew(1) & " a " & wwsNew(2)
+                            wwsNew(59) = " Tempo de Serviço entre " & wwsNew(1) & " a " & wwsNew(2)
                         End If
                     End If
 
@@ -680,7 +687,7 @@ Partial Module SR_Calculo
                                     End If
                                     If Mid$(mVerbas(Acesso_TabVerba), 65, 1) = "V" Then
                                         Call Nova_Linha()
-                                        mLinhas(ELmLinhas) = Space(36) & Space(16 - Len(wwsNew(34))) & wwsNew(34) & " = " & Space(16) & Space(16 - Len(wwsNew(32))) & wwsNew(32) & " X " & Str(QtdDiasAfastaTotal - QtdDiasAfastaAtestado) & " / " & Str(QtdDiasMes(Val(Mid$(FolhaUSU_DataF, 5, 2))))
+                                        mLinhas(ELmLinhas) = Space(36) & Space(16 - Len(wwsNew(34))) & wwsNew(34) & " = " & Space(16) & Space(16 - Len(wwsNew(32))) & wwsNew(32) & " X " & Str(wInd3) & " / " & Str(QtdDiasMes(Val(Mid$(FolhaUSU_DataF, 5, 2))))
                                     End If
                                 End If
                             End If
@@ -694,10 +701,12 @@ Partial Module SR_Calculo
                                 ' 50000. no_mes_admissao = "N" keeps the full value. FolhaUSU is
                                 ' compared as YYYYMM.
                                 If Mid$(xRow_CAD("dataadmissao"), 1, 6) = FolhaUSU Then 'Se o funcionario foi ADMITIDO Neste mesmo Mes, então, ver qtd de dias trabalhados
-                                    Call Nova_Linha()
-                                    mLinhas(ELmLinhas) = Space(18) & "Funcionário ADMITIDO no mes da Folha. Dias Trabalhados =" & Str(QtdDiasTrabMes)
+                                    If Memo > 0 Then
+                                        Call Nova_Linha()
+                                        mLinhas(ELmLinhas) = Space(18) & "Funcionário ADMITIDO no mes da Folha. Dias Trabalhados =" & Str(QtdDiasTrabMes)
+                                    End If
                                     If xRow_FIX("no_mes_admissao") = "N" Then
-                                        mLinhas(ELmLinhas) = mLinhas(ELmLinhas) & " mas foi programado para não olhar a Data da Admissão"
+                                        If Memo > 0 Then mLinhas(ELmLinhas) = mLinhas(ELmLinhas) & " mas foi programado para não olhar a Data da Admissão"
                                     Else
                                         If Mid$(mVerbas(Acesso_TabVerba), 65, 1) = "V" Then
                                             If Memo > 0 Then
@@ -848,20 +857,22 @@ Partial Module SR_Calculo
                                 End If
                                 MMOVV(xRow_FIX("verba"), 0) = MMOVV(xRow_FIX("verba"), 0) - wTemp
                                 If MMOVV(xRow_FIX("verba"), 0) > 0 Then
-                                    Call PONTUA(MMOVV(xRow_FIX("verba"), 0), 2)
-                                    wwsNew(11) = wwsNew(1)
-                                    Call PONTUA(wTemp, 2)
-                                    wwsNew(12) = wwsNew(1)
-                                    Call Nova_Linha()
-                                    mLinhas(ELmLinhas) = Space(36) & "Valor para Descontar =  Valor Total - Valor ja Descontado"
-                                    Call Nova_Linha()
-                                    mLinhas(ELmLinhas) = Space(36) & Space(20 - Len(wwsNew(11))) & wwsNew(11) & " = " & Space(12 - Len(wwsNew(10))) & wwsNew(10) & " - " & Space(12 - Len(wwsNew(12))) & wwsNew(12)
+                                    If Memo > 0 Then
+                                        Call PONTUA(MMOVV(xRow_FIX("verba"), 0), 2)
+                                        wwsNew(11) = wwsNew(1)
+                                        Call PONTUA(wTemp, 2)
+                                        wwsNew(12) = wwsNew(1)
+                                        Call Nova_Linha()
+                                        mLinhas(ELmLinhas) = Space(36) & "Valor para Descontar =  Valor Total - Valor ja Descontado"
+                                        Call Nova_Linha()
+                                        mLinhas(ELmLinhas) = Space(36) & Space(20 - Len(wwsNew(11))) & wwsNew(11) & " = " & Space(12 - Len(wwsNew(10))) & wwsNew(10) & " - " & Space(12 - Len(wwsNew(12))) & wwsNew(12)
+                                    End If
                                     MsgBox("Movimento Fixo de desconto com Parcelas a Descontar" & vbLf & vbLf & "TODAS as PARCELAS restantes serão descontadas neste cálculo", MsgBoxStyle.Information, "Mensagem 10460:  Verba: " & Str(xRow_FIX("verba")) & "-" & Mid$(mVerbas(xRow_FIX("verba")), 45, 20))
                                 Else
                                     ' Nothing is left to charge, so the log is rolled back to the
                                     ' line count saved in ww1(54), dropping the lines written for
                                     ' this verba.
-                                    ELmLinhas = ww1(54)
+                                    If Memo > 0 Then ELmLinhas = ww1(54)
                                 End If
                             End If
                         End If
