@@ -23,7 +23,7 @@ Partial Module SR_Calculo
         If mselMovAcesso(111, 0) > 0 Then
             ELCalc = ELCalc + 1 : mCALC(ELCalc) = 111
             PONTUA(MMOVV(111, 0), 2)
-            mLinhas(ELmLinhas) = mLinhas(ELmLinhas) & "Valor do Vale Transporte informado via Movimento = " & wwsNew(1)
+            If Memo > 0 Then mLinhas(ELmLinhas) = mLinhas(ELmLinhas) & "Valor do Vale Transporte informado via Movimento = " & wwsNew(1)
         Else
             ' The company percentage is the default; a non-zero union percentage replaces it
             ' further down.
@@ -52,8 +52,8 @@ Partial Module SR_Calculo
                         ' Fills wwsNew(54) with the employee's active vouchers for this payroll;
                         ' blank means none was found.
                         wwsNew(54) = "" : EvitaDup_ValeTransporte_Localiza_Atual()
-                        If RTrim(wwsNew(54)) = "" And Memo > 0 Then
-                            mLinhas(ELmLinhas) = mLinhas(ELmLinhas) & "Funcionário NÃO tem Vales Transporte ativo nesta Folha"
+                        If RTrim(wwsNew(54)) = "" Then
+                            If Memo > 0 Then mLinhas(ELmLinhas) = mLinhas(ELmLinhas) & "Funcionário NÃO tem Vales Transporte ativo nesta Folha"
                         Else
                             If Memo > 0 Then mLinhas(ELmLinhas) = mLinhas(ELmLinhas) & "Vales = " & wwsNew(54)
                             Leitura_TABSIND(xRow_CAD("sindicatow"), "")
@@ -149,7 +149,7 @@ Partial Module SR_Calculo
                                     wwsNew(11) = wwsNew(11) & ")" : PONTUA(MMOVV(111, 0), 2) : wwsNew(41) = wwsNew(1)
                                     Nova_Linha() : mLinhas(ELmLinhas) = Space(36) & "Redução no Vale Transporte devido a " & wwsNew(11)
                                     Nova_Linha() : mLinhas(ELmLinhas) = Space(36) & "Vale Transporte = Vale Transporte X  Dias Trab /  Dias Mes"
-                                    Nova_Linha() : mLinhas(ELmLinhas) = Space(36) & Space(13 - Len(wwsNew(41))) & wwsNew(41) & " = " & Space(12 - Len(wwsNew(31))) & wwsNew(31) & "      X     " & Str(QtdDiasBaseMes - QtdDiasFerias - QtdDiasAfastaTotal) & "    /  " & Str(QtdDiasMes(Val(Mid(FolhaUSU, 5, 2))))
+                                    Nova_Linha() : mLinhas(ELmLinhas) = Space(36) & Space(13 - Len(wwsNew(41))) & wwsNew(41) & " = " & Space(12 - Len(wwsNew(31))) & wwsNew(31) & "      X     " & Str(QtdDiasMes(Val(Mid(FolhaUSU, 5, 2))) - (QtdDiasFerias + QtdDiasAfastaTotal - QtdDiasAfastaAtestado)) & "    /  " & Str(QtdDiasMes(Val(Mid(FolhaUSU, 5, 2))))
                                 End If
                                 If xRow_CAD("situacao") = "D" Then QtdDiasFerias = z
                             End If
