@@ -77,6 +77,7 @@ Partial Module SR_Calculo
         Dim wCNPJ As Short
         Dim y As Short
         Dim w As Short
+        Dim wMemo As Integer
         w = 0
         y = 0
         If Tipo = "FUNCIONARIO" Then
@@ -195,22 +196,22 @@ Partial Module SR_Calculo
                         w1 = Val(Mid(xRow_TABTAB("textomemo"), 21, 4))    'codigo-----
                         If mselMovAcesso(w1, 0) = 0 Then      'obs: desconta pelo planao da titular e nao existir a rubrica no mov = desconto.
                             If w = 33 Then
+                                xRow_DEP = Nothing
                                 For y = 0 To xTabDEP.Rows.Count - 1
-                                    xRow_DEP = xTabDEP.Rows(y)
-                                    If xRow_DEP("acesso") = xRow_REG("ref1") Then
-                                        ' Memo is parked in ww1(86) and cleared so Calculo_Idade
-                                        ' writes no memo lines, then restored. This overwrites
-                                        ' ww1(86), which later holds the first dependant plan
-                                        ' code.
-                                        ww1(86) = Memo : Memo = 0
+                                    If xTabDEP.Rows(y)("acesso") = xRow_REG("ref1") Then
+                                        xRow_DEP = xTabDEP.Rows(y)
+                                        ' Memo is parked in wMemo and cleared so Calculo_Idade
+                                        ' writes no memo lines, then restored.
+                                        wMemo = Memo : Memo = 0
                                         Calculo_Idade("FOLHA", "DEPENDENTE")
-                                        Memo = ww1(86)
+                                        Memo = wMemo
                                         ' Calculo_Idade leaves the age in ww1(0). ww1(0) is reset
                                         ' below because it then carries the plan value.
                                         wIdade = ww1(0)
                                         Exit For
                                     End If
                                 Next
+                                If xRow_DEP Is Nothing Then GoTo NaoCalcula1
                             End If
                             w2 = 0
                             ww1(0) = 0
