@@ -364,6 +364,7 @@ Label7:     '------------------------------------------
                         ' and by 4 in 2021 payrolls.
                         If F10Cliente = 316 Then '--> Redução de Jornada e Salário
                             nTabMOV = 2
+                            If Mid(FolhaUSU_DataI, 1, 4) = "2020" Then
                             For z3 = 202001 To 202003
                                 Call Leitura_TABMOV(0, 0, xRow_CAD!registro, z3, z3, 1218, "N", 0, "", -1, "")
                                 If xTabMOV2.Rows.Count > 0 Then
@@ -371,7 +372,9 @@ Label7:     '------------------------------------------
                                     HaBase += xRow_MOV2!valor
                                 End If
                             Next
+                            End If
                             '-----------------------
+                            If Mid(FolhaUSU_DataI, 1, 4) = "2021" Then
                             For z3 = 202101 To 202104
                                 Call Leitura_TABMOV(0, 0, xRow_CAD!registro, z3, z3, 1218, "N", 0, "", -1, "")
                                 If xTabMOV2.Rows.Count > 0 Then
@@ -379,6 +382,7 @@ Label7:     '------------------------------------------
                                     HaBase += xRow_MOV2!valor
                                 End If
                             Next
+                            End If
                             nTabMOV = 0
                             If Mid(FolhaUSU_DataI, 1, 4) = "2020" Then HaBase = Int(HaBase / 3)
                             If Mid(FolhaUSU_DataI, 1, 4) = "2021" Then HaBase = Int(HaBase / 4)
@@ -389,11 +393,13 @@ Label7:     '------------------------------------------
                             ' record goes to the Else below.
                             If FolhaUSU >= Val(Mid(xRow_REG6!data1i, 1, 6)) And (Val(Mid(xRow_REG6!data1f, 1, 6)) > 0 And FolhaUSU <= Val(Mid(xRow_REG6!data1f, 1, 6))) Then
                                 If FolhaUSU = Val(Mid(xRow_REG6!data1i, 1, 6)) And FolhaUSU = Val(Mid(xRow_REG6!data1f, 1, 6)) Then
-                                    Dia = DiasDoMes - Val(Mid(xRow_REG6!data1i, 7, 2)) + 1
+                                    Dia = Val(Mid(xRow_REG6!data1f, 7, 2)) - Val(Mid(xRow_REG6!data1i, 7, 2))
                                 ElseIf FolhaUSU = Val(Mid(xRow_REG6!data1i, 1, 6)) And FolhaUSU <> Val(Mid(xRow_REG6!data1f, 1, 6)) Then
                                     Dia = DiasDoMes - Val(Mid(xRow_REG6!data1i, 7, 2)) + 1
                                 ElseIf FolhaUSU <> Val(Mid(xRow_REG6!data1i, 1, 6)) And FolhaUSU = Val(Mid(xRow_REG6!data1f, 1, 6)) Then
                                     Dia = Val(Mid(xRow_REG6!data1f, 7, 2)) - 1
+                                Else
+                                    Dia = DiasDoMes
                                 End If
                                 '------------------------------------
                                 MMOVV(519, 0) = Int((wSalarioClt + HaBase) * 0.3 * Dia / DiasDoMes)
@@ -413,7 +419,7 @@ Label7:     '------------------------------------------
                                     Call Nova_Linha()
                                     mLinhas(ELmLinhas) = Space(18) & "Ajuda Compensatoria =   Valor Base  X  30%  X  Dias Ajuda / Dias Totais"
                                     Call Nova_Linha()
-                                    mLinhas(ELmLinhas) = Space(18) & Space(19 - Len(wwsNew(121))) & wwsNew(121) & " = " & Space(12 - Len(wwsNew(122))) & wwsNew(122) & "  X  30%  X    " & Str(DiasDoMes - Dia) & "      /   " & Str(DiasDoMes)
+                                    mLinhas(ELmLinhas) = Space(18) & Space(19 - Len(wwsNew(121))) & wwsNew(121) & " = " & Space(12 - Len(wwsNew(122))) & wwsNew(122) & "  X  30%  X    " & Str(Dia) & "      /   " & Str(DiasDoMes)
                                 End If
                                 ELCalc += 1 : mCALC(ELCalc) = 519
                             Else
