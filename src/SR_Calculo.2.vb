@@ -49,6 +49,7 @@ Partial Module SR_Calculo
                         ' Items flagged "M" are not reduced and keep their full computed amount.
                         If MMOVo(Efe, 0) <> "M" Then
 
+                            If Memo > 0 Then
                             ZeroAntes(Efe, 4)
 
                             'VERBA:
@@ -63,10 +64,14 @@ Partial Module SR_Calculo
                             PONTUA(CLng(xRow_MOV2("valor")), 2)
                             mLinhas(ELmLinhas) = mLinhas(ELmLinhas) & Space(18 - Len(wwsNew(1))) & wwsNew(1)
 
+                            End If
+
                             'VALOR DA DIFERENÇA
                             MMOVV(Efe, 0) = CLng(MMOVV(Efe, 0) - xRow_MOV2("valor"))
+                            If Memo > 0 Then
                             PONTUA(MMOVV(Efe, 0), 2)
                             mLinhas(ELmLinhas) = mLinhas(ELmLinhas) & Space(18 - Len(wwsNew(1))) & wwsNew(1)
+                            End If
 
                             ' The memo line is written before this floor, so it can show a
                             ' negative difference while the amount paid becomes zero.
