@@ -264,21 +264,25 @@ Partial Module SR_Calculo
                         End If
                         ' Go by the code, not the variable names: wTipo 12 (flag at 212) feeds
                         ' wBaseHE, wTipo 4 (flag at 204) feeds wBaseCOM, and wTipo 80 (flag at
-                        ' 219) feeds wBaseFER. The report columns follow the same mapping. This
-                        ' line and the one for wTipo 80 are added whether or not Memo is set.
+                        ' 219) feeds wBaseFER. The report columns follow the same mapping. The
+                        ' report lines for wTipo 4 and wTipo 80 are added only when Memo is set.
                         If wTipo = 4 Then
                             wBaseCOM = wBaseCOM + MMOVV(i, j)
-                            Nova_Linha()
-                            mLinhas(ELmLinhas) = Space(18 + 18) & Mid(mVerbas(i), 1, 4) & " - " & RTrim(Mid(mVerbas(i), 45, 20)) _
-                                                & Space(26 - 4 - Len(RTrim(Mid(mVerbas(i), 45, 20)))) _
-                                                & Space(40 - 4 - Len(wwsNew(1))) & wwsNew(1)
+                            If Memo > 0 Then
+                                Nova_Linha()
+                                mLinhas(ELmLinhas) = Space(18 + 18) & Mid(mVerbas(i), 1, 4) & " - " & RTrim(Mid(mVerbas(i), 45, 20)) _
+                                                    & Space(26 - 4 - Len(RTrim(Mid(mVerbas(i), 45, 20)))) _
+                                                    & Space(40 - 4 - Len(wwsNew(1))) & wwsNew(1)
+                            End If
                         End If
                         If wTipo = 80 Then
                             wBaseFER = wBaseFER + MMOVV(i, j)
-                            Nova_Linha()
-                            mLinhas(ELmLinhas) = Space(18 + 18) & Mid(mVerbas(i), 1, 4) & " - " & RTrim(Mid(mVerbas(i), 45, 20)) _
-                                                & Space(26 - 4 - Len(RTrim(Mid(mVerbas(i), 45, 20)))) _
-                                                & Space(40 - 4 - Len(wwsNew(1))) & wwsNew(1)
+                            If Memo > 0 Then
+                                Nova_Linha()
+                                mLinhas(ELmLinhas) = Space(18 + 18) & Mid(mVerbas(i), 1, 4) & " - " & RTrim(Mid(mVerbas(i), 45, 20)) _
+                                                    & Space(26 - 4 - Len(RTrim(Mid(mVerbas(i), 45, 20)))) _
+                                                    & Space(40 - 4 - Len(wwsNew(1))) & wwsNew(1)
+                            End If
                         End If
                     End If
 
@@ -356,10 +360,12 @@ Partial Module SR_Calculo
                     Acesso_TabHORA = xRow_CAD.Item("horariow")
                     w4 = 4183
                     Leitura_TabHora()
-                    xRow_Hora = xTabHora.Rows(0)
+                    If xTabHora.Rows.Count > 0 Then
+                        xRow_Hora = xTabHora.Rows(0)
 
-                    If UCase(Mid(xRow_Hora.Item("horario"), 145, 5)) <> "FOLGA" Then
-                        QtdDiasDomingo = 0  'NÃO CALCULA
+                        If UCase(Mid(xRow_Hora.Item("horario"), 145, 5)) <> "FOLGA" Then
+                            QtdDiasDomingo = 0  'NÃO CALCULA
+                        End If
                     End If
                 End If
             End If
@@ -388,7 +394,7 @@ Partial Module SR_Calculo
                 If Mes = 1 Or Mes = 3 Or Mes = 5 Or Mes = 7 Or Mes = 8 Or Mes = 10 Or Mes = 12 Then Dia = 31
                 If Mes = 4 Or Mes = 6 Or Mes = 9 Or Mes = 11 Then Dia = 30
                 If Mes = 2 Then Dia = 28 'Verificar se eh Ano Bissexto
-                If Mes = 2 Then If Ano = 2012 Or Ano = 2016 Or Ano = 2020 Or Ano = 2024 Then Dia = 29
+                If Mes = 2 Then If Date.IsLeapYear(Ano) Then Dia = 29
 
                 If Opcao = "RESCISAO_CALCULAR" Then
 
@@ -397,12 +403,12 @@ Partial Module SR_Calculo
                         k = 30
                         If Mes = 1 Or Mes = 3 Or Mes = 5 _
                             Or Mes = 7 Or Mes = 8 Or Mes = 10 Or Mes = 12 Then k = 31
-                        If Mes = 2 Then k = 28
+                        If Mes = 2 Then k = If(Date.IsLeapYear(Ano), 29, 28)
 
                         ' The dismissal falls in a later month than the absence start. The day
                         ' count is the dismissal day plus the days from FolhaUSU_DataFalta2
                         ' through the end of that earlier month, where k is its length (31, 30, or
-                        ' 28 for February). Example: k = 31, FolhaUSU_DataFalta2 day 25 and
+                        ' 28 or 29 for February). Example: k = 31, FolhaUSU_DataFalta2 day 25 and
                         ' dismissal day 10 give 10 + (31 - 25 + 1) = 17.
                         Dia = Val(Mid(xRow_CAD.Item("datademissao"), 7, 2)) + (k - Val(Mid(FolhaUSU_DataFalta2, 7, 2)) + 1)
                     Else
@@ -1411,12 +1417,13 @@ Partial Module SR_Calculo
                         If wDiasTrab <= 0 And QtdDiasFerias = 0 Then p1 = 1010
                         If p1 <> 1010 Then
 
-                            ' The divisor here is wDiasTrab less vacation days and
-                            ' QtdDiasFerias_Extra31, while the report's divisor column shows
+                            ' The divisor here is wDiasTrab, less vacation days and
+                            ' QtdDiasFerias_Extra31 when wDiasTrab does not already exclude them,
+                            ' while the report's divisor column shows
                             ' wDiasTrab itself. Example: base 2200.00, 5 rest days, 26 working
                             ' days and no vacation give 2200 * 5 / 26 = 423.08, rounded half up to
                             ' 423.
-                            MMOVV(24, 0) = Int(wBasePAG * wDiasRepouso / (wDiasTrab - QtdDiasFerias - QtdDiasFerias_Extra31) + 0.5) '25/07/2024
+                            MMOVV(24, 0) = Int(wBasePAG * wDiasRepouso / (wDiasTrab - IIf(UCase(Mid(mHora(Acesso_TabHORA), 10, 6)) <> "ESCALA" And F10CliN <> 2251 And F10CliN <> 316 And F10CliN <> 802, 0, QtdDiasFerias + QtdDiasFerias_Extra31)) + 0.5) '25/07/2024
 
                             ' A negative result, which comes from a negative divisor, is zeroed.
                             ' Item 24 is still marked "C" and listed in mCALC.
@@ -1458,8 +1465,10 @@ Partial Module SR_Calculo
                                 MMOVq(24, 0) = Int((MMOVq(24, 0) * QtdDiasTrabMes) / QtdDiasBaseMes + 0.5)
                             End If
 
-                            ELCalc = ELCalc + 1
-                            mCALC(ELCalc) = 24
+                            If p1 = 1010 Then
+                                ELCalc = ELCalc + 1
+                                mCALC(ELCalc) = 24
+                            End If
                         End If
 
                         PONTUA(MMOVV(24, 0), 2)
@@ -1546,7 +1555,7 @@ Partial Module SR_Calculo
                 End If
             End If
 
-            If Memo > 0 Then 'Calculo do Repouso sobre Feriado - Absorver
+            If wBaseFER > 0 Then 'Calculo do Repouso sobre Feriado - Absorver
                 '25/03/2020
                 'NO ES, Está SendoUsado a MMOVV(28)
 
@@ -1625,7 +1634,7 @@ Partial Module SR_Calculo
                     End If
                 End If
 
-            End If 'If memo > 0
+            End If 'If wBaseFER > 0
 
         End If '-----(wBasePAG > 0 Or wBaseHE > 0 Or wBaseAN > 0 Or wBaseCOM > 0)--
 

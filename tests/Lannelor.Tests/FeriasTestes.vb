@@ -100,9 +100,13 @@ Public Class FeriasTestes
     ' The month calculated after the vacation (5-2): ANA works 10 days (1.666,67, verba 2); the INSS
     ' of the month is that of 1.666,67 + the vacation's base 4.444,44 = 6.111,11 (105,90 + 112,92
     ' + 160,00 + 2.111,08 x 14% = 674,37) less the 441,03 already withheld on the vacation.
+    ' BRUNO, paid by the hour (R$ 10,00 x 220 h), on vacation from 11/03 to 20/03: his weekly rest
+    ' (24) is 2.200,00 x 4 rest days / the 17 working days left outside the vacation = 517,65.
     <Fact>
     Public Sub Folha_do_mes_desconta_o_INSS_ja_retido_nas_ferias()
         Call Calcular_Ferias_da_Ana(Abrir_Menu_Principal())
+        Gravar("UPDATE tabcad SET tiposalw = 'H', salariow = 1000 WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (2, 202403, 3, 1, '20240311', '20240320', '20230801', '20240731')", "tabreg", "FOLHAnnn")
         Using Responder("OK", "OK", "OK")
             Call Calcular_Folha()
         End Using
@@ -110,6 +114,7 @@ Public Class FeriasTestes
         Assert.Equal(166667L, wAna(2))
         Assert.Equal(67437L - 44103L, wAna(101))
         Assert.False(wAna.ContainsKey(120))
+        Assert.Equal(51765L, Verbas(2, "N")(24))
         Fechar_Telas()
     End Sub
 
