@@ -40,6 +40,7 @@ Partial Module SR_Calculo
         ' The early exit repeats the closing ELLocal decrement so the routine stack stays
         ' balanced.
         If Valor_Base_INSS_semLimite = 0 Then
+            ww1(1) = 0
             ELLocal -= 1
             ' Clamping keeps the stack index from going negative if the entries are unbalanced.
             If ELLocal < 0 Then ELLocal = 0
@@ -104,6 +105,7 @@ Partial Module SR_Calculo
         End If
 
         If Valor_Base_INSS_semLimite = 0 Then
+            ww1(1) = 0
             ELLocal -= 1
             If ELLocal < 0 Then ELLocal = 0
             Exit Sub

@@ -247,7 +247,6 @@ Final_CALCULO_FOLHA:
                 ' EvitaDUP_RiscoVida_Proporcional and Calculo_Salario_Familia_2019_11 leave the
                 ' trace as they found it only through this copy.
                 wELLocal = ELLocal
-                ' Calculo_Salario_Familia leaves ww1(1) untouched when the INSS base is zero.
                 ww1(1) = 0
                 Call Calculo_Salario_Familia()
                 ELLocal = wELLocal
