@@ -279,6 +279,8 @@ Partial Module SR_Calculo
 
                                 End If
 
+                            End If
+
                                 '------------------------------------------------------------
                                 'VERIFICAR AFASTAMENTOS DENTRO DELE E A REGRA DO Parametro 44
                                 '------------------------------------------------------------
@@ -426,8 +428,6 @@ Partial Module SR_Calculo
                                     End If
                                 End If
 
-                            End If
-
                             ' Counts reason messages over all employees. The total decides at the
                             ' end whether the run is logged even when amounts are zero.
                             QTD_Adiantamento += iEL
@@ -563,11 +563,11 @@ Partial Module SR_Calculo
                     End If
                 End If
 
-                ' Adiantamento_CALC here is the last employee's value, so logging and the
-                ' tabempresas stamp also run when only messages were produced.
-                If Adiantamento_CALC > 0 Or QTD_Adiantamento > 0 Then
+                ' Logging and the tabempresas stamp run when any advance was recorded, and
+                ' also when only messages were produced.
+                If Verba_FAdiantamento > 0 Or QTD_Adiantamento > 0 Then
 
-                    PONTUA(Adiantamento_CALC, 2)
+                    PONTUA(CalculosExtras, 2)
                     Aviso = "Adiantamento(s) Calculado(s): " & Str(Verba_FAdiantamento) & " na verba " & Str(Tela_EL) & " no Valor Total de R$ " & wwsNew(1)
                     Gravacao_LOG(wwTimer3x, 0, Aviso)
 

@@ -165,8 +165,13 @@ Public Class MovimentoTestes
         Assert.Matches("00000002 +BRUNO LIMA +0032 - RISCO DE VIDA +200,00", wTexto)
     End Sub
     ' 5-1-2 through the menu (ANA 40% of R$ 5.000,00), then 5-1-1 tells the advance calculated.
+    ' BRUNO, 40% too but on vacation from 11/03, gets none (parameter 43 = 0), also when those
+    ' admitted in the month get it whole (parameter 42 = 1).
     <Fact>
     Public Sub Adiantamento_5_1_2_calculado_e_5_1_1_informado()
+        Gravar("UPDATE tabcad SET peradiantaw = 40 WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Gravar("UPDATE tabparat SET resposta = '1' WHERE codigo = 42", "tabparat", "folhafix")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (2, 202403, 3, 1, '20240311', '20240330', '20230801', '20240731')", "tabreg", "FOLHAnnn")
         Call Calcular_Adiantamento()
         Assert.Equal(200000L, Verbas(1, "N")(161))
         Assert.False(Verbas(2, "N").ContainsKey(161))
