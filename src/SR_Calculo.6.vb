@@ -160,7 +160,11 @@ Partial Module SR_Calculo
         End If
 
         If Memo > 0 Then
-            call BarraData(xRow_CAD("datanascimento"), "I")
+            If deQuem = "DEPENDENTE" Then
+                Call BarraData(xRow_DEP("datanasc"), "I")
+            Else
+                call BarraData(xRow_CAD("datanascimento"), "I")
+            End If
             Call Nova_Linha()
             mLinhas(ELmLinhas) = Space(36) & "Data Nascimento =  " & wd & "   Idade =" & Str(wAnos) & " anos"
             If Memo > 0 Then Call Nova_Linha() : mLinhas(ELmLinhas) = Linha_Tracos_Antes18Brancos
