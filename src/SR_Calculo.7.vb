@@ -34,7 +34,7 @@ Partial Module SR_Calculo
             mLinhas(ELmLinhas) = mLinhas(ELmLinhas) & " -  Valor Base = " & Declara.wwsNew(1)
         End If
 
-        ' Only an exact "N" or "I" in Tipo reaches a calculation below. Any other accepted value,
+        ' Only "N" or "I" in Tipo, in either case, reaches a calculation below. Any other accepted value,
         ' such as "T", leaves rINSSv and rINSSf at 0.
         If IE <> "N" And
             IE <> "I" And
@@ -80,7 +80,7 @@ Partial Module SR_Calculo
             Declara.Valor_Base_INSS_Limite = ValorCalculoINSS
         End If
 
-        If Tipo = "I" Then
+        If IE = "I" Then
             ' Tipo "I" applies the bracket-4 rate flat to the whole capped base. Rates are in
             ' hundredths of a percent: 300000 x 1400 / 10000 = 42000. Int drops any fraction.
             Declara.rINSSv = Int(ValorCalculoINSS * Declara.Tabela_Inss4Perc / 10000)
@@ -90,7 +90,7 @@ Partial Module SR_Calculo
         ' Progressive sum: each bracket taxes only its own slice, each slice is truncated on its
         ' own, and the slices add up. Take limits 100000, 200000 and 300000 at rates 750, 900 and
         ' 1200. A base of 250000 gives 7500 + 9000 + 6000 = 22500, with rINSSf = 3.
-        If Tipo = "N" Then
+        If IE = "N" Then
             Dim MarcaINSS As Int16
 
             ' MarcaINSS becomes 1 once the bracket holding the base is charged. Every later
