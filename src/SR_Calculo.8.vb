@@ -4,6 +4,8 @@ Partial Module SR_Calculo
 
         If F10CliN = 614 And Empresa_Numero = 1001 Then
             ValorBaseINSS = 0
+            ww1(1) = 0
+            ww1(2) = 0
             Exit Sub
         End If
 
@@ -82,7 +84,7 @@ Partial Module SR_Calculo
 
         End If
 
-        If Tipo = "I" Then
+        If x = "I" Then
             rINSSv = Int((k * Tabela_Inss3Perc) / 10000)
             rINSSf = 3
 
@@ -93,7 +95,7 @@ Partial Module SR_Calculo
             Return
         End If
 
-        If Tipo = "N" Then
+        If x = "N" Then
             ' Bands are tried in ascending order, and the first nonzero limit at or above the base
             ' applies its single rate to the whole base. A base of 150000 with limit 2 of 200000
             ' and rate 900 gives 13500.
