@@ -11,7 +11,9 @@ Partial Module SR_Calculo
         rIRRFf = 0
         '--------------------------------------------------------------
         Valor_IRRF_Red_DEP = 0
-        If F10CliN = 614 And Empresa_Numero = 1001 Then Exit Sub
+        ww1(1) = 0
+        ww1(2) = 0
+        If F10CliN = 614 And Empresa_Numero = 1001 Then ELLocal += -1 : Exit Sub
         '
         If Memo > 0 Then
            MemoID = 102024
@@ -53,8 +55,8 @@ Partial Module SR_Calculo
         '
         If FolhaUSU >= 202305 And F10CliN <> 999694 Then
             ' From payroll month 202305 on, the base becomes the smaller of the dependant-and-INSS
-            ' base and the base without deductions minus the fixed reduction. This choice is made
-            ' inside the Memo block.
+            ' base and the base without deductions minus the fixed reduction. This choice is also
+            ' shown in the Memo block.
             If Memo > 0 Then
                MemoID = 52523
                ZeroAntes(MemoID, 6)
@@ -92,6 +94,9 @@ Partial Module SR_Calculo
                If (Valor_Base_IRRF_sem_Deducao - Tabela_IRRF_Opcional_Deducao) < ValorBaseIR Then
                   ValorBaseIR = (Valor_Base_IRRF_sem_Deducao - Tabela_IRRF_Opcional_Deducao)
                End If
+            End If
+            If (Valor_Base_IRRF_sem_Deducao - Tabela_IRRF_Opcional_Deducao) < ValorBaseIR Then
+               ValorBaseIR = (Valor_Base_IRRF_sem_Deducao - Tabela_IRRF_Opcional_Deducao)
             End If
             '
         End If
@@ -162,7 +167,7 @@ Partial Module SR_Calculo
     ''' </summary>
     Public Sub Calculo_FGTS()
         'Memorias tem a ver com a exportacao
-        If F10CliN = 614 And Empresa_Numero = 1001 Then Exit Sub
+        If F10CliN = 614 And Empresa_Numero = 1001 Then ww1(1) = 0 : Exit Sub
         ELLocal += 1
         LocalPro(ELLocal) = "SR_Calculo = Calculo_FGTS"
         '
@@ -300,6 +305,7 @@ Partial Module SR_Calculo
                     ' base.
                     If Mid(mVerbas(z), 214, 1) = "S" And MMOVV(z, zC) > 0 Then
                         If Memo > 0 Then
+                           ZeroAntes(z, 4)
                            Nova_Linha() : mLinhas(ELmLinhas) = Space(36) & "Verba: " & CampoZero & " - " & RTrim(Mid(mVerbas(z), 5, 40)) & Space(40 - Len(RTrim(Mid(mVerbas(z), 5, 40)))) & " Férias na Rescisão NAO incide no FGTS"
                         End If
                         z1 = 0
@@ -320,7 +326,7 @@ Partial Module SR_Calculo
                             If Mid(mVerbas(z), 66, 1) = "+" Then Valor_Base_FGTS += MMOVV(z, zC)
                             If Mid(mVerbas(z), 66, 1) = "-" Then Valor_Base_FGTS -= MMOVV(z, zC)
                             If Memo > 0 Then
-                                PONTUA(MMOVV(z, 0), 2) : wwsNew(12) = wwsNew(1)
+                                PONTUA(MMOVV(z, zC), 2) : wwsNew(12) = wwsNew(1)
                                 ZeroAntes(z, 4)
                                 Nova_Linha() : mLinhas(ELmLinhas) = Space(36) & "Verba: " & CampoZero & " - " & RTrim(Mid(mVerbas(z), 5, 40)) & Space(40 - Len(RTrim(Mid(mVerbas(z), 5, 40)))) & Space(12 - Len(wwsNew(1))) & wwsNew(1) & Mid(mVerbas(z), 66, 1)
                             End If
@@ -335,7 +341,7 @@ Partial Module SR_Calculo
                                 If Mid(mVerbas(z), 66, 1) = "+" Then Valor_Base_FGTS_13R += MMOVV(z, zC)
                                 If Mid(mVerbas(z), 66, 1) = "-" Then Valor_Base_FGTS_13R -= MMOVV(z, zC)
                                 If Memo > 0 Then
-                                    PONTUA(MMOVV(z, 0), 2) : wwsNew(12) = wwsNew(1)
+                                    PONTUA(MMOVV(z, zC), 2) : wwsNew(12) = wwsNew(1)
                                     ZeroAntes(z, 4)
                                     Nova_Linha() : mLinhas(ELmLinhas) = Space(36) & "Verba: " & CampoZero & " - " & RTrim(Mid(mVerbas(z), 5, 40)) & Space(40 - Len(RTrim(Mid(mVerbas(z), 5, 40)))) & Space(12 - Len(wwsNew(1))) & wwsNew(1) & Mid(mVerbas(z), 66, 1) & "  13.Salário"
                                 End If

@@ -227,12 +227,14 @@ Public Class MovimentoTestes
         Assert.False(Verbas(1, "N").ContainsKey(161))
     End Sub
     ' 3-E-6 Mov CI: the file chosen (date, CPF, value, branch) gives the contributor's payment of
-    ' this payroll, recorded after the listing is confirmed.
+    ' this payroll, recorded after the listing is confirmed. R$ 5.000,00: INSS 11% = 550,00 and
+    ' IRRF on the simplified base 5.000,00 - 564,80 = 4.435,20 (below 5.000,00 - 550,00): x 22,5%
+    ' - 662,77 = 335,15.
     <Fact>
     Public Sub Importacao_especial_3_E_6_movimento_de_CI()
         Gravar("INSERT INTO tabci (situacao, nome, cpf, categoria, cbo, centrocusto, datanascimento) VALUES ('A', 'CARLOS PINTOR', '39053344705', 701, '716610', '1', '19800101')", "tabci", "folhafix")
         Dim wArquivo = IO.Path.Combine(Environment.CurrentDirectory, "MovCI.txt")
-        IO.File.WriteAllText(wArquivo, "20240315" & "00039053344705" & "0000150000" & Space(8) & "000140" & vbCrLf)
+        IO.File.WriteAllText(wArquivo, "20240315" & "00039053344705" & "0000500000" & Space(8) & "000140" & vbCrLf)
         Call Abrir_Menu_Principal()
         Declara.Frm200x.Menu_Mov_ImportarEspecial_Coral_CI_Lojas.PerformClick()
         Dim wTela = Declara.Frm400x
@@ -244,7 +246,8 @@ Public Class MovimentoTestes
         Call Fechar_Telas()
         Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcim", "tabcim", "FOLHAnnn")
         Dim wCim = Declara.xTabcim.Rows.Cast(Of DataRow).Single()
-        Assert.Equal(150000.0, CDbl(wCim("valor")))
+        Assert.Equal(500000.0, CDbl(wCim("valor")))
+        Assert.Equal(33515.0, CDbl(wCim("valorir")))
         Assert.Equal(202403L, CLng(wCim("folha")))
     End Sub
 
