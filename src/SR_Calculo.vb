@@ -307,7 +307,7 @@ Partial Module SR_Calculo
                 Gravacao_BANCODADOS(SQLTEXTO, "tabmov", "FOLHAnnn")
 
                 If FolhaUSU_Tipo = "N" Then
-                    SQLTEXTO = "DELETE FROM tabreg WHERE registro = " & Str(Acesso_TabCAD_Calculo1) & " And op1 = " & Str(1032) & " And folha = " & Str(FolhaUSU)
+                    SQLTEXTO = "DELETE FROM tabreg WHERE registro = " & Str(Acesso_TabCAD_Calculo1) & " And op1 = " & Str(1032) & " And folha = " & Str(FolhaUSU) & " And campotxt16 <> 'F'"
                     Gravacao_BANCODADOS(SQLTEXTO, "tabmov", "FOLHAnnn")
                 End If
 
