@@ -376,7 +376,7 @@ Module SR_ConfigForm
         If mParaForm(1) = "CENTRO" Then
             ' CENTRO is the only case where Left is set this late, after Width is final. A numeric
             ' mParaForm(1) was already applied at the top.
-            FrmTextox.Left = (900 - Len(Val(FrmTextox.Width)) / 2)
+            FrmTextox.Left = (900 - Val(FrmTextox.Width) / 2)
         End If
 
         ' Show comes before Focus because a control can take focus only once the form is visible.
