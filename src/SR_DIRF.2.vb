@@ -62,7 +62,7 @@ Partial Module SR_DIRF
         End If
         RescFlagGravada = 0
         ' Clears all duplicate marks. After the first pass, work1n = 1 is the earlier record and 2
-        ' the later record of a shared CPF; 0 is everything else.
+        ' the later record of a shared CPF, 3 a record that is both; 0 is everything else.
         SQLTEXTO = "UPDATE tabcad SET work1n = " & Str(0)
         Gravacao_BANCODADOS(SQLTEXTO, "tabcad", "FOLHAnnn")
         ' The cpf, dataadmissao order puts records with the same CPF next to each other, earlier
@@ -147,13 +147,14 @@ Partial Module SR_DIRF
                                 wwsNew(13) = "Registros = " & Str(Registro_Anterior) & " e " & Str(xRow_CAD("registro"))
                                 MsgBox(wwsNew(11) & vbLf & vbLf & wwsNew(12) & vbLf & vbLf & wwsNew(13), MsgBoxStyle.Information, "Mensagem 10243 - Gravação da DIRF CANCELADA")
                                 FileClose(30)
-                                ELL = ELL - 1
+                                ELLocal = ELLocal - 1
+                                If ELLocal < 0 Then ELLocal = 0
                                 Frm400x.Hide()
                                 Call Load_Frm200()
                                 Exit Sub
                             End If
                             One_Teto_zerado = 1
-                            SQLTEXTO = "UPDATE tabcad SET work1n = " & Str(1) & " where registro = " & Str(Registro_Anterior)
+                            SQLTEXTO = "UPDATE tabcad SET work1n = work1n + " & Str(1) & " where registro = " & Str(Registro_Anterior)
                             Gravacao_BANCODADOS(SQLTEXTO, "tabcad", "FOLHAnnn")
                             SQLTEXTO = "UPDATE tabcad SET work1n = " & Str(2) & " where registro = " & Str(xRow_CAD("registro"))
                             Gravacao_BANCODADOS(SQLTEXTO, "tabcad", "FOLHAnnn")
@@ -205,13 +206,13 @@ Partial Module SR_DIRF
                             Cabec3 = "OBSERVAÇÃO                    JAN     FEV     MAR     ABR     MAI     JUN     JUL     AGO     SET     OUT     NOV     DEZ     13S"
                         End If
                         Call Leitura_TABMOV(0, 0, Acesso_TabCAD, Val(ANO_01), Val(ANO_12), 0, "", 0, "", -1, "folha, verba")
-                        ' Totals are cleared only when work1n is not 2. A record marked 2 is the
+                        ' Totals are cleared only when work1n is not 2 or 3. A record marked 2 or 3 is the
                         ' later of two records with the same CPF and comes right after the earlier
                         ' one, so the monthly arrays keep the earlier record's amounts and both
                         ' are reported together under the later record. VlrPrevOFICIAL,
                         ' VlrPensaoALIM and VlrDepIRRF are reset for every row above and do not
                         ' carry over.
-                        If xRow_CAD("work1n") <> 2 Then
+                        If xRow_CAD("work1n") <> 2 And xRow_CAD("work1n") <> 3 Then
                             For X = 1 To 13
                                 ValorRENDTRIB(X) = 0
                                 ValorDEPENDENTE(X) = 0
@@ -629,11 +630,11 @@ Partial Module SR_DIRF
                                 If Um_Nulo = 0 Then OK = 0
                             End If
                         End If
-                        ' The earlier record of a shared CPF (work1n = 1) is never written; its
+                        ' The earlier record of a shared CPF (work1n = 1 or 3) is never written; its
                         ' amounts reach the file through the later record. A record is also
                         ' written when only month 13 has income, through
                         ' One_Rendtrib_Separada_Mes13, even if January to December sum to zero.
-                        If OK = 1 And (One_Rendtrib_Separada_Mes13 = 1 Or Total > 0) And xRow_CAD("work1n") <> 1 Then
+                        If OK = 1 And (One_Rendtrib_Separada_Mes13 = 1 Or Total > 0) And xRow_CAD("work1n") <> 1 And xRow_CAD("work1n") <> 3 Then
                             RescFlagGravada = 1
                             Qtd_Qtd = Qtd_Qtd + 1
                             Call Grava_DIRF_BPFDEC()
@@ -752,11 +753,11 @@ Partial Module SR_DIRF
                                 For y = 0 To xTabPensao.Rows.Count - 1
                                     xRow_Pensao = xTabPensao.Rows.Item(y)
                                     If xRow_Pensao("registro") = xRow_CAD("registro") Then
-                                        ' Pension rows with no end year or an end year up to
-                                        ' AnoDirf are written. Code 91 (characters 2-3 of Str)
+                                        ' Pension rows with no end year or an end year from
+                                        ' AnoBase on are written. Code 91 (characters 2-3 of Str)
                                         ' takes the verba 281 amounts, code 92 the verba 282
                                         ' amounts.
-                                        If Val(Mid(xRow_Pensao("datafinal"), 1, 4)) = 0 Or Mid(xRow_Pensao("datafinal"), 1, 4) <= AnoDirf Then
+                                        If Val(Mid(xRow_Pensao("datafinal"), 1, 4)) = 0 Or Mid(xRow_Pensao("datafinal"), 1, 4) >= AnoBase Then
                                             Call Grava_DIRF_PENSIONISTA()
                                             wwsNew(1) = "RTPA"
                                             If Mid(Str(xRow_Pensao("pensionista_codigo")), 2, 2) = "91" Then
@@ -823,6 +824,7 @@ Partial Module SR_DIRF
                                 ww1(X) = ValorDIARIAS(X)
                                 If ValorDIARIAS(X) > 0 Then One_Desconta_INSS_65anos = 1
                             Next
+                            If One_Desconta_INSS_65anos = 1 Then Call Grava_DIRF_VALORES()
 
 
                             ' Four-digit years compared as text. The convention bonus goes out as

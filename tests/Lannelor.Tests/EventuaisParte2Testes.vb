@@ -193,6 +193,17 @@ Public Class EventuaisParte2Testes
         Assert.StartsWith("Dirf|2025|2024|", wTexto)
         Assert.Contains("BPFDEC|52998224725|ANA SOUZA||N|N|" & vbLf & "RTRT|||500000|||||||||||" & vbLf & "RTPO|||51881|||||||||||" & vbLf & "RTIRF|||33515|", wTexto)
         Assert.Contains(Mensagens, Function(m) m.Contains("Quantidade de Funcionários Gravados = 2"))
+
+        ' ANA's two earlier registrations (same CPF and name, dismissed in 01/2024), the first with
+        ' January's pay: the three go out as one record, January included.
+        Gravar("INSERT INTO tabcad (situacao, registro, empresa, nome, dataadmissao, datademissao, cpf) VALUES ('D', 3, 1, 'ANA SOUZA', '20150105', '20240110', '52998224725')", "tabcad", "FOLHAnnn")
+        Gravar("INSERT INTO tabcad (situacao, registro, empresa, nome, dataadmissao, datademissao, cpf) VALUES ('D', 4, 1, 'ANA SOUZA', '20170105', '20240120', '52998224725')", "tabcad", "FOLHAnnn")
+        Gravar("INSERT INTO tabtotal (registro, folha, folhatipo, folhaseq, valor_proventos, valor_base_irrf) VALUES (3, 202401, 'N', 1, 100000, 100000)", "tabtotal", "FOLHAnnn")
+        wMenu.Menu_Eventuais_RotinasAnuais_DIRF.PerformClick()
+        Using Responder("OK", "OK", "OK", "Não", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Assert.Contains("BPFDEC|52998224725|ANA SOUZA||N|N|" & vbLf & "RTRT|100000||500000|||||||||||", IO.File.ReadAllText(wArquivo).Replace(vbCr, ""))
         Fechar_Telas()
     End Sub
     ' 2-G-1: BRUNO's labour lawsuit typed in FrmES2500 (a sentence, the court, the contract type
