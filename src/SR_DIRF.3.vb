@@ -94,16 +94,16 @@ Partial Module SR_DIRF
                             Next
                             If Exx = 1 Then Grava_DIRF_VALORES()
 
-                            If xRow_CI!cpf <> wCpfAnterior Then
-                                For u9 = 1 To 13
-                                    k(u9) = 0
-                                    r(u9) = 0
-                                    p(u9) = 0
-                                    s(u9) = 0
-                                    Marca(u9) = 0
-                                Next
-                            End If
+                        End If
 
+                        If xRow_CI!cpf <> wCpfAnterior Then
+                            For u9 = 1 To 13
+                                k(u9) = 0
+                                r(u9) = 0
+                                p(u9) = 0
+                                s(u9) = 0
+                                Marca(u9) = 0
+                            Next
                         End If
 
                     End If
@@ -128,6 +128,7 @@ Partial Module SR_DIRF
                     Next u9
                 End If
 
+                If xtabcim.Rows.Count > 0 Then
                 wCpfAnterior = CStr(xRow_CI!cpf)
                 wCategoria = CShort(xRow_CI!categoria)
                 ww1(26) = wCategoria
@@ -137,6 +138,7 @@ Partial Module SR_DIRF
                 ' Space receive a negative count, which throws.
                 wwsNew(2) = RTrim(xRow_CI!cpf) & Space(11 - Len(RTrim(xRow_CI!cpf)))
                 wwsNew(3) = RTrim(xRow_CI!nome)
+                End If
             Next u
 
             Total = 0
