@@ -104,7 +104,7 @@ Partial Module SR_DIRF
                 Next nMov
             Next z2
             ' The plan value is the 1140 total less the 1144 total.
-            ValorAnual_Plano = ValorAnual_Plano + MMOVV(1140, 0) - MMOVV(1144, 0)
+            ValorAnual_Plano = MMOVV(1140, 0) - MMOVV(1144, 0)
 
             ' Cleared for every holder so no share carries over to the next employee.
             ReDim MMOVV13(9999), MMOV13q(9999)
@@ -173,6 +173,7 @@ Partial Module SR_DIRF
             End If
         Next
         Frm400x.List400w.Sorted = False
+        ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
     End Sub
 
 
@@ -320,11 +321,12 @@ Partial Module SR_DIRF
                     For z3 = 0 To xTabREG.Rows.Count - 1
                         xRow_REG = xTabREG.Rows(z3)
                         ' Only registration rows whose folha is below 202401 count toward the
-                        ' divisor, but every row returned still receives a share below.
+                        ' divisor, and only those rows receive a share below while any counts.
                         If xRow_REG("folha") < 202401 Then Max = Max + 1
                     Next z3
                     ' With no counted registration row, the amount is split among the holder's
                     ' dependents whose situacao is not "D".
+                    Ocorre = Max
                     If Max = 0 Then Max = DepMma
 
                     For z3 = 0 To xTabREG.Rows.Count - 1
@@ -332,7 +334,7 @@ Partial Module SR_DIRF
                         ' Shares are stored by ref1 and later read back by the dependent's acesso,
                         ' so the two must carry the same key. For example, 300 in 1204 with 3
                         ' counted rows gives 100 to each ref1.
-                        MMOVV13(xRow_REG("ref1")) = MMOVV(1204, 0) / (Max)
+                        If xRow_REG("folha") < 202401 Or Ocorre = 0 Then MMOVV13(xRow_REG("ref1")) = MMOVV(1204, 0) / (Max)
                     Next z3
                     Leitura_TabREG(xRow_CAD("registro"), "33", 16808, "", "", "", "", "", "", "", "", "", "")
                     Max = 0
@@ -340,6 +342,7 @@ Partial Module SR_DIRF
                         xRow_REG = xTabREG.Rows(z3)
                         If xRow_REG("folha") < 202401 Then Max = Max + 1
                     Next z3
+                    Ocorre = Max
                     If Max = 0 Then Max = DepMma
 
                     For z3 = 0 To xTabREG.Rows.Count - 1
@@ -348,7 +351,7 @@ Partial Module SR_DIRF
                         ' dependent is active.
                         If Max = 0 Then
                             MsgBox("ERRO MATRICULA " + Str(xRow_CAD("registro")) + "  Verba 1209 sem Dependente")
-                        Else
+                        ElseIf xRow_REG("folha") < 202401 Or Ocorre = 0 Then
                             MMOV13q(xRow_REG("ref1")) = MMOVV(1209, 0) / (Max)
                         End If
                     Next z3
