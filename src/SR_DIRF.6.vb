@@ -49,6 +49,7 @@ Partial Module SR_DIRF
                     MsgBox("Dependentes = zero na Matricula " & Str(xRow_CAD("registro")), MsgBoxStyle.Information, "Mensagem 15482:  ERRO Plano Saude Dependente")
                 End If
                 If Qtd_DEPS > 0 Then
+                    Dim Resto_DEPS As Double = ValorAnual_Plano - Int(ValorAnual_Plano / Qtd_DEPS) * Qtd_DEPS
                     For z3 = 0 To xTabDEP.Rows.Count - 1
                         xRow_DEP = xTabDEP.Rows(z3)
                         ' This filter must match the counting loop, or the split would not fit the
@@ -62,9 +63,10 @@ Partial Module SR_DIRF
                             'Usar sempre a Data 10-DT Dependente, qdo do titular nunca pega
                             wwsNew(6) = "10"
                             'Valor Dividido
-                            ZeroAntes(Int(ValorAnual_Plano / Qtd_DEPS), 9)
+                            ZeroAntes(Int(ValorAnual_Plano / Qtd_DEPS) + Resto_DEPS, 9)
+                            Resto_DEPS = 0
                             ' Int truncates the split, so 1000 over 3 dependents writes 333 each
-                            ' and the remaining 1 is never reported.
+                            ' and the remaining 1 goes to the first dependent written.
                             wwsNew(7) = CampoZero
                             wwsNew(2) = "DTPSE"
                             wwsNew(1) = Acesso_PLANO + xRow_CAD("cpf") + "3"
