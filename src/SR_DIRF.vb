@@ -29,6 +29,7 @@ Partial Module SR_DIRF
         Dim wD1 As String = ""
         Dim wD2 As String = ""
         Dim wFlag_Erro As String = ""
+        Dim wErro_Geral As String = ""
         '
         If AnoDirf = "2024" Then
             SR_Leitura.Leitura_TabREG("0", "33", "", "", "", "", "", "", "", "", "", "", "acesso")
@@ -39,6 +40,7 @@ Partial Module SR_DIRF
                 ' Only rows whose campotxt24 is still zero are checked; a valid CPF is written
                 ' back into campotxt24 below, so that row is skipped on later runs.
                 If Val(xRow_REG.Item("campotxt24")) = 0 Then
+                    wFlag_Erro = ""
 
                     SR_Leitura.Leitura_TabDEP(xRow_REG.Item("ref1"), 0, "")
                     ' Set to 6 only while one dependent is checked and always put back to 0 before
@@ -73,6 +75,7 @@ Partial Module SR_DIRF
                         End If
 
                     End If
+                    If wFlag_Erro = "E" Then wErro_Geral = "E"
                     nTabREG = 0
 
                 End If
@@ -80,7 +83,7 @@ Partial Module SR_DIRF
             '
         End If
         '
-        If wFlag_Erro = "E" Then
+        If wErro_Geral = "E" Then
             End
         End If
         '
@@ -176,7 +179,7 @@ Partial Module SR_DIRF
             If RescFlagGravada = 0 And RescFlagGravada1 = 1 Then
                 MsgBox("DIRF gravada Apenas para CONTRIBUINTES INDIVIDUAIS pois NÃO encontrei FUNCIONÁRIOS", MsgBoxStyle.Information, "Mensagem 10299:  GRAVAÇÃO DA DIRF " + AnoDirf)
             End If
-            SubRot.MSGBOX_ROTINA("0090", "IMPORTE para DIRF o arquivo que gravamos na pasta  " + Frm400x.lbl414b.Text + vbCrLf + vbCrLf + "Nome do Arquivo:" + vbCrLf + vbCrLf + "DIRF_CNPJ_" + xRow_EMP.Item("cnpj") + "_" + RTrim(xRow_EMP.Item("nomefantasia")) + ".TXT")
+            SubRot.MSGBOX_ROTINA("0090", "IMPORTE para DIRF o arquivo que gravamos na pasta  " + Frm400x.lbl414b.Text + vbCrLf + vbCrLf + "Nome do Arquivo:" + vbCrLf + vbCrLf + If(RescFlagGravada = 0, "DIRF_CI_CNPJ_", "DIRF_CNPJ_") + xRow_EMP.Item("cnpj") + "_" + RTrim(xRow_EMP.Item("nomefantasia")) + ".TXT")
         End If
         '
         MsgBox("Quantidade de Funcionários Gravados =" + Str(Qtd_Qtd), MsgBoxStyle.Information, "Lannelor - DIRF - Final da Gravação")
@@ -209,6 +212,7 @@ Partial Module SR_DIRF
         Dim wD1 As String = ""
         Dim wD2 As String = ""
         Dim wFlag_Erro As String = ""
+        Dim wErro_Geral As String = ""
         '
         If AnoDirf = "2022" Then
             SR_Leitura.Leitura_TabREG("0", "33", "", "", "", "", "", "", "", "", "", "", "acesso")
@@ -217,6 +221,7 @@ Partial Module SR_DIRF
                 xRow_REG = xTabREG.Rows(z1)
                 Acesso_TabREG = xRow_REG.Item("acesso")
                 If Val(xRow_REG.Item("campotxt24")) = 0 Then
+                    wFlag_Erro = ""
 
                     SR_Leitura.Leitura_TabDEP(xRow_REG.Item("ref1"), 0, "")
                     nTabREG = 6
@@ -245,6 +250,7 @@ Partial Module SR_DIRF
                         End If
 
                     End If
+                    If wFlag_Erro = "E" Then wErro_Geral = "E"
                     nTabREG = 0
 
                 End If
@@ -252,7 +258,7 @@ Partial Module SR_DIRF
             '
         End If
         '
-        If wFlag_Erro = "E" Then
+        If wErro_Geral = "E" Then
             End
         End If
         '
@@ -330,8 +336,9 @@ Partial Module SR_DIRF
             If RescFlagGravada = 0 And RescFlagGravada1 = 1 Then
                 MsgBox("DIRF gravada Apenas para CONTRIBUINTES INDIVIDUAIS pois NÃO encontrei FUNCIONÁRIOS", MsgBoxStyle.Information, "Mensagem 10299:  GRAVAÇÃO DA DIRF " + AnoDirf)
             End If
-            ' w2s holds the last path opened by Grava_DIRF_DIRF, here the contributor file.
-            SubRot.MSGBOX_ROTINA("0090", w2s + "1 Arquivo para a DIRF foi gravado em " + Frm400x.lbl414b.Text)
+            ' w2s holds the last path opened by Grava_DIRF_DIRF, here the contributor file; it is
+            ' shown only when the employee file was deleted.
+            SubRot.MSGBOX_ROTINA("0090", If(RescFlagGravada = 0, w2s, Frm400x.lbl414b.Text + "DIRF_CNPJ_" + xRow_EMP.Item("cnpj") + "_" + RTrim(xRow_EMP.Item("nomefantasia")) + ".TXT") + "1 Arquivo para a DIRF foi gravado em " + Frm400x.lbl414b.Text)
         End If
         '
         MsgBox("Quantidade de Funcionários Gravados =" + Str(Qtd_Qtd), MsgBoxStyle.Information, "Lannelor - DIRF - Final da Gravação")
