@@ -500,7 +500,7 @@ Module SR_Especiais_Clientes
             Next
         Else
             wTabReg_OP2 = 8
-            wTabReg_Ref1 = ww1(wx)
+            wTabReg_Ref1 = ww1(8)
             Gravacao_TabREG()
         End If
         ' nTabREG is left at 0 on exit, not restored to the caller's value.
@@ -653,6 +653,10 @@ Module SR_Especiais_Clientes
             ' Random mode creates a missing file, so a length of 0 shows there was no data.
             If LOF(86) = 0 Then
                 MsgBox("Falta arquivo " & Arquivo & " com os HISTORICOS DAS TAREFAS", MsgBoxStyle.Critical, "Mensagem 0000: GRAVACAO DAS FALTAS NÃO SERÁ FEITO")
+                FileClose(86)
+                EvitaDUP_Aviso_em_Processamento(0, "")
+                ELLocal = ELLocal - 1
+                If ELLocal < 0 Then ELLocal = 0
                 Exit Sub
             End If
             Pbar1_Prepara(LOF(86) / Len(MeldetraIC))
@@ -702,6 +706,7 @@ Module SR_Especiais_Clientes
                     End If
                 End If
             Next
+            FileClose(86)
             ACCESS_DATABASE_ABRIR_FECHAR("FECHAR")
         End If
 
