@@ -126,7 +126,7 @@ Module SR_Especial_Clientes
                         k = QtdDiasFaltas + QtdDiasSuspensao + QtdDiasAfastaTotal
 
                         ' Lost days add leave, absences and suspensions. Thirty or more zero the
-                        ' fixed amount, and wwsNew(199) then stays empty.
+                        ' fixed amount and the daily part, and wwsNew(199) then stays empty.
                         If k < 30 Then
 
                             ' Scales the daily part by worked / (worked + lost) days. With 22
@@ -147,6 +147,7 @@ Module SR_Especial_Clientes
                             End If
                         Else
                             ww1(77) = 0
+                            ww1(100) = 0
                         End If
                     End If
 
@@ -194,7 +195,7 @@ Module SR_Especial_Clientes
 
                         If k < 30 Then
 
-                            ww1(77) = Int(s * QtdDiasUteisTrabMes)
+                            ww1(1) = Int(ww1(1) * (QtdDiasUteisTrabMes / (QtdDiasUteisTrabMes + k)))
 
                             If QtdDiasAfastaTotal > 0 Then
                                 wwsNew(199) = wwsNew(199) & "Afasta"
@@ -207,6 +208,7 @@ Module SR_Especial_Clientes
                             End If
                         Else
                             ww1(77) = 0
+                            ww1(1) = 0
                         End If
                     End If
 
@@ -427,6 +429,7 @@ Module SR_Especial_Clientes
             Call Verifica_FALTAS(wwsNew(11), wwsNew(12), "II")
             Call Verifica_SUSPENSOES(wwsNew(11), wwsNew(12), "II")
             wwsNew(199) = ""
+            k = 0
             If QtdDiasAfastaTotal > 0 Or QtdDiasFaltas > 0 Or QtdDiasSuspensao > 0 Then
                 k = QtdDiasFaltas + QtdDiasSuspensao + QtdDiasAfastaTotal
             End If
