@@ -55,12 +55,12 @@ Partial Module SR_EvitaDUP
                 If xRow_Pensao("perdesconto") > 0 Then
                     ' PONTUA leaves its formatted result in wwsNew(1), which the next line reads.
                     Call PONTUA(xRow_Pensao("perdesconto"), 2)
-                    wwsNew(22) = wwsNew(1) & "%   "
+                    wwsNew(22) = wwsNew(22) & wwsNew(1) & "%   "
                 ElseIf xRow_Pensao("valorfixo") > 0 Then
-                    wwsNew(22) = "Valor Fixo"
+                    wwsNew(22) = wwsNew(22) & "Valor Fixo"
                 ElseIf xRow_Pensao("qtdsm") > 0 Then
                     Call PONTUA(xRow_Pensao("qtdsm"), 2)
-                    wwsNew(22) = wwsNew(1) & " Sal.Minimo"
+                    wwsNew(22) = wwsNew(22) & wwsNew(1) & " Sal.Minimo"
                 End If
             Next
         Else
