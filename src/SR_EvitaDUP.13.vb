@@ -95,7 +95,7 @@ Partial Module SR_EvitaDUP
             nFolhaSituacao = 1
             nFrmPrintFechar = 1
         End If
-        If Opcao = "VALET_VALOR" Then
+        If Opcao = "VALET_VALOR_VALOR" Then
             nTextoSobre1 = "Gravação dos Novos Valores do VT"
             nFolhaSituacao = 0
             nFrmPrintFechar = 0
@@ -147,7 +147,7 @@ Partial Module SR_EvitaDUP
                 xRow_EMP = xTabEmpresas.Rows(0)
                 ' A company whose fax equals this marker value is skipped, unless it is the only
                 ' company in the list.
-                If RTrim(xRow_EMP!fax <> "550000000000") Or ELEmpresas = 1 Then
+                If RTrim(xRow_EMP!fax) <> "550000000000" Or ELEmpresas = 1 Then
 
                     ' Both counters are padded to 4 digits, e.g. company 3 of 12 shows
                     ' "0003/0012".
@@ -172,6 +172,7 @@ Partial Module SR_EvitaDUP
                     ' For a new month the target comes from the form. When several type boxes are
                     ' checked, the later check wins: A over 1 over N.
                     If Opcao = "CAD_FOLHA_NOVOMES" Then
+                        ERRO = ""
                         Call Texto_NumeroTotal(FrmFolhax.lblFolha2.Text)
                         If FrmFolhax.chkTipoN.Checked = True Then
                             w1s = "N"
@@ -376,6 +377,7 @@ Partial Module SR_EvitaDUP
         ' to scan.
         If Val(mPara1(41)) = 0 Then
             Call MSGBOX_ROTINA("6102", "")
+            ELLocal = ELLocal - 1
             Exit Sub
         End If
         Opcao = "CALC_ADIANTA_APAGAR"
@@ -385,6 +387,7 @@ Partial Module SR_EvitaDUP
         ' The permission check reports a refusal through ERRO.
         Call GrupoUsuario_Menu_Liberado()
         If ERRO = "E" Then
+            ELLocal = ELLocal - 1
             Exit Sub
         End If
 
@@ -406,11 +409,13 @@ Partial Module SR_EvitaDUP
 
         If nRetorno = 0 Or nRetorno = 160 Then
             Call MSGBOX_ROTINA("6101", "NADA PARA APAGAR")
+            ELLocal = ELLocal - 1
             Exit Sub
         End If
         ' An advance sealed by 5-1-4 is kept until 5-1-5 takes the seal off.
         If Calculo_Adiantamento_Lacre_Procura(True) = nRetorno Then
             Call MSGBOX_ROTINA("6101", "ADIANTAMENTO LACRADO - Deslacre pelo menu 5-1-5")
+            ELLocal = ELLocal - 1
             Exit Sub
         End If
 
@@ -421,6 +426,7 @@ Partial Module SR_EvitaDUP
         Frm400x.Show()
         Frm400x.Focus()
 
+        ELLocal = ELLocal - 1
 
     End Sub
 
