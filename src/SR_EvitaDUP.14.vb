@@ -281,7 +281,7 @@ Partial Module SR_EvitaDUP
                     mWW(EL) = wd + " ALTERAÇÃO:  " + xRow_eSocial("resultado")
                 End If
 
-                w1s = w1s + mWW(EL) + Chr(10)
+                If Mid(xRow_eSocial("resultado"), 1, 4) = "1.1." Or Mid(xRow_eSocial("resultado"), 1, 1) = "I" Or Mid(xRow_eSocial("resultado"), 1, 1) = "A" Then w1s = w1s + mWW(EL) + Chr(10)
             Next z3
 
             wwsNew(1) = ""
