@@ -34,7 +34,7 @@ Partial Module SR_EvitaDUP
                     wwsNew(1) = RTrim(xRow_TABTAB("codigo")) & Space(14 - Len(RTrim(xRow_TABTAB("codigo")))) & "  " & wd & "  " & Mid(xRow_TABTAB("nome"), 9, 4) & " Meses" & "  " & RTrim(xRow_TABTAB("textomemo"))
                     ' Padding to 200 characters pushes the zero-padded access code out of view at
                     ' the end of the list entry.
-                    wwsNew(1) = Trim(wwsNew(1)) & Space(200 - Len(Trim(wwsNew(1)))) & CampoZero
+                    wwsNew(1) = Mid(Trim(wwsNew(1)), 1, 200) & Space(Math.Max(0, 200 - Len(Trim(wwsNew(1))))) & CampoZero
                     FrmEPICadx.ListEPIs.Items.Add(wwsNew(1))
                 End If
             Next Registros
