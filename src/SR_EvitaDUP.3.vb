@@ -69,9 +69,10 @@ Partial Module SR_EvitaDUP
             Dim ws8 As Int16 = 1
             Dim vlr_inss_maternidade As Int32
 
-            ' This leaves before the processing notice is cleared at the end, so no report form is
+            ' This clears the processing notice and leaves, so no report form is
             ' opened.
             If ERRO = "E" Then
+                EvitaDUP_Aviso_em_Processamento(0, "")
                 Exit Sub
             End If
 
@@ -83,7 +84,7 @@ Partial Module SR_EvitaDUP
             Cabec2 = "*"
             Cabec3 = "*"
 
-            ' This label prefixes every detail line until the IRRF section replaces it.
+            ' This label prefixes the INSS base detail lines; each later section sets its own.
             wwsNew(101) = "Valor Base INSS no eSocial"
 
             ww3 = 0
@@ -158,6 +159,7 @@ Partial Module SR_EvitaDUP
             'SALARIO FAMILIA
 
             wwBaseINSS = 0
+            wwsNew(101) = "Valor Sal.Familia no eSocial"
 
             Call Nova_Linha()
             mLinhas(ELmLinhas) = Linha_Tracos_Duplos
@@ -214,6 +216,7 @@ Partial Module SR_EvitaDUP
             ' loop adds the same records again. With a type 3 sum of 500, skipping the reset would
             ' print 1000.
             ww3 = 0
+            wwsNew(101) = "Valor Sal.Matern. no eSocial"
 
             Call Nova_Linha()
             mLinhas(ELmLinhas) = Linha_Tracos_Duplos
@@ -306,6 +309,7 @@ Partial Module SR_EvitaDUP
             'BASE FGTS
 
             ww4 = 0
+            wwsNew(101) = "Valor Base FGTS no eSocial"
 
             Call Nova_Linha()
             mLinhas(ELmLinhas) = Linha_Tracos_Duplos
@@ -459,11 +463,13 @@ Partial Module SR_EvitaDUP
             End If
         End If
 
-        ' This runs on both branches, so the notice is cleared and the print form opens even when
-        ' no closing was found.
+        ' This runs on both branches, so the notice is cleared even when no closing was found;
+        ' the print form opens only when one was found.
         EvitaDUP_Aviso_em_Processamento(0, "")
-        Call Preenche_FrmPrint(0, 0, "", "", "", "", "")
-        FrmPRINTx.Text = Cabec1
+        If mFind = 1 Then
+            Call Preenche_FrmPrint(0, 0, "", "", "", "", "")
+            FrmPRINTx.Text = Cabec1
+        End If
     End Sub
 
 End Module
