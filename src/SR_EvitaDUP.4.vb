@@ -19,6 +19,7 @@ Partial Module SR_EvitaDUP
             If RTrim(mVerbas(1)) = "" Then Call Preenche_Matriz_TabVERBA()
             ' Character 65 of the pay code record picks the column to update. For code 1, a "V"
             ' entry is still stored in qtd, not in valor.
+            SQLTEXTO = ""
             If Mid(mVerbas(Acesso_TabVerba), 65, 1) = "V" And Not (Acesso_TabVerba = 1) Then
                 Call Texto_NumeroTotal(FrmMovIx.txtMOV_VALOR.Text)
                 SQLTEXTO = "UPDATE tabmov SET valor = " & CampoNumero & " , " & "os = " & Str(nOS) & " WHERE acesso = " & Str(Acesso_TabMOV)
@@ -32,7 +33,7 @@ Partial Module SR_EvitaDUP
                 Call Texto_NumeroTotal(FrmMovIx.txtMov_Dias.Text)
                 SQLTEXTO = "UPDATE tabmov SET qtd = " & CampoNumero & " , " & "os = " & Str(nOS) & " WHERE acesso = " & Str(Acesso_TabMOV)
             End If
-            Call Gravacao_BANCODADOS(SQLTEXTO, "tabmov", "FOLHAnnn")
+            If SQLTEXTO <> "" Then Call Gravacao_BANCODADOS(SQLTEXTO, "tabmov", "FOLHAnnn")
         End If
 
         FrmMovIx.ListMov.Items.Clear()
