@@ -161,7 +161,7 @@ EDPPB_Saida:
                     ' ListTipoConta is a checked list, so the stored type is shown by checking
                     ' item digit-1. Zero leaves nothing checked. Digit 4 has an item only for bank
                     ' 104.
-                    If z1 > 0 Then FrmBancox.ListTipoConta.SetItemChecked(z1 - 1, True)
+                    If z1 > 0 AndAlso z1 <= FrmBancox.ListTipoConta.Items.Count Then FrmBancox.ListTipoConta.SetItemChecked(z1 - 1, True)
                     FrmBancox.txtConta.Text = Mid(xRow_REG("campotxt24"), 3, 12)
                     FrmBancox.txtContaDAC.Text = Mid(xRow_REG("campotxt24"), 16, 1)
                     FrmBancox.txtContaC2.Text = Mid(xRow_REG("campotxt24"), 18, 1)
