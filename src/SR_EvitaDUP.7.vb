@@ -450,6 +450,11 @@ saida_do_msgbox:
         Call EvitaDUP_CMDVOLTAR_TEXTO_MENU_PRINCIPAL(0)
         FrmTABTABx.cmdVoltar.Text = wRS(1)
 
+        ELLocal = ELLocal - 1
+        If ELLocal < 0 Then
+            ELLocal = 0
+        End If
+
     End Sub
     Public Sub EvitaDUP_Menu_CC_INC()
         ELLocal = ELLocal + 1
