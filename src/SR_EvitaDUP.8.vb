@@ -125,7 +125,7 @@ Partial Module SR_EvitaDUP
                     Call PONTUA(MMOVV(30, 0), 2)
                     wwsNew(31) = wwsNew(1)
                     wwsNew(33) = Str(QtdDiasInsalubridade)
-                    wwsNew(34) = Str(QtdDiasTrabMes)
+                    wwsNew(34) = Str(QtdDiasBaseMes)
                     Call Nova_Linha()
                     mLinhas(ELmLinhas) = Space(36) + "Redução de Dias porque a Insalubridade NÃO foi no mes todo.  "
                     Call Nova_Linha()
@@ -157,7 +157,7 @@ Partial Module SR_EvitaDUP
                         mLinhas(ELmLinhas) = Space(36) + "Insalubridade = Insalubridade X  Dias Trab /  Dias Mes"
                         Call Nova_Linha()
                         mLinhas(ELmLinhas) = Space(36) + Space(13 - Len(wwsNew(41))) + wwsNew(41) + " = " + Space(12 - Len(wwsNew(31))) + wwsNew(31) + _
-                        "  X     " + Str((QtdDiasBaseMes - QtdDiasFerias) - (QtdDiasAfastaTotal - QtdDiasAfastaAtestado)) + "    /  " + Str(QtdDiasMes(Val(Mid(FolhaUSU, 5, 2))))
+                        "  X     " + Str(QtdDiasMes(Val(Mid(FolhaUSU, 5, 2))) - (QtdDiasFerias + (QtdDiasAfastaTotal - QtdDiasAfastaAtestado - QtdDiasAfastaMatX))) + "    /  " + Str(QtdDiasMes(Val(Mid(FolhaUSU, 5, 2))))
                     End If
                 End If
 
