@@ -69,7 +69,7 @@ Partial Module SR_EvitaDUP
                     PONTUA(MMOVV(32, 0), 2)
                     wwsNew(31) = wwsNew(1)
                     wwsNew(33) = Str(QtdDiasRiscoVida)
-                    wwsNew(34) = Str(QtdDiasTrabMes)
+                    wwsNew(34) = Str(QtdDiasBaseMes)
                     Nova_Linha()
                     mLinhas(ELmLinhas) = Space(36) + "Redução de Dias porque o Risco de Vida NÃO foi no mes todo.  "
                     Nova_Linha()
@@ -108,7 +108,7 @@ Partial Module SR_EvitaDUP
                     mLinhas(ELmLinhas) = Space(36) + "Risco de Vida = Risco de Vida X  Dias Trab /  Dias Mes"
                     Nova_Linha()
                     mLinhas(ELmLinhas) = Space(36) + Space(12 - Len(wwsNew(41))) + wwsNew(41) + " = " + Space(11 - Len(wwsNew(31))) + wwsNew(31) + "  X     " +
-                            Str(QtdDiasBaseMes - QtdDiasFerias - QtdDiasAfastaTotal) + "    /  " + Str(QtdDiasMes(Val(Mid(FolhaUSU, 5, 2))))
+                            Str(QtdDiasMes(Val(Mid(FolhaUSU, 5, 2))) - (QtdDiasFerias + (QtdDiasAfastaTotal - QtdDiasAfastaAtestado - QtdDiasAfastaMater))) + "    /  " + Str(QtdDiasMes(Val(Mid(FolhaUSU, 5, 2))))
 
                 End If
             End If
@@ -119,7 +119,7 @@ Partial Module SR_EvitaDUP
                 If QtdDiasTrabMes = 0 Or Opcao = "RESCISAO_CALCULAR" Then
                     Calculo_Qtd_Dias_Trabalhados_Mes()
                 End If
-                PONTUA(MMOVV(31, 0), 2)
+                PONTUA(MMOVV(32, 0), 2)
                 wwsNew(42) = wwsNew(1)
                 ' Like the earlier steps, this multiplies the already reduced amount.
                 MMOVV(32, 0) = Int(MMOVV(32, 0) * (QtdDiasTrabMes / QtdDiasBaseMes) + 0.5)
@@ -127,6 +127,7 @@ Partial Module SR_EvitaDUP
                 wwsNew(41) = wwsNew(1)
                 ' The reason lines test only the month. A day-01 admission in the dismissal month
                 ' still prints the admission line.
+                If Memo > 0 Then
                 If Mid(xRow_CAD("dataadmissao"), 1, 6) = Mid(FolhaUSU_DataI, 1, 6) Then
                     BarraData(xRow_CAD("dataadmissao"), "I")
                     Nova_Linha()
@@ -142,7 +143,8 @@ Partial Module SR_EvitaDUP
                 Nova_Linha()
                 mLinhas(ELmLinhas) = Space(36) + "Risco de Vida  = Risco de Vida  X  Dias Trab /  Dias Mes"
                 Nova_Linha()
-                mLinhas(ELmLinhas) = Space(36) + Space(14 - Len(wwsNew(41))) + wwsNew(41) + " = " + Space(13 - Len(wwsNew(42))) + wwsNew(42) + "  X     " + Str(QtdDiasTrabMes) + "    /  " + Str(QtdDiasMes(Val(Mid(FolhaUSU, 5, 2))))
+                mLinhas(ELmLinhas) = Space(36) + Space(14 - Len(wwsNew(41))) + wwsNew(41) + " = " + Space(13 - Len(wwsNew(42))) + wwsNew(42) + "  X     " + Str(QtdDiasTrabMes) + "    /  " + Str(QtdDiasBaseMes)
+                End If
 
             End If
 
