@@ -184,7 +184,7 @@ Partial Module SR_FGTS84
                 If wREC = 135 Or wREC = 150 Or wREC = 155 Then
                     Leitura_TABTOMA(0, "")
                     ' Cancels the whole run when these codes find no service-taker registered.
-                    If xTabTOMA.Rows.Count = 0 Then : MsgBox("Código de Recolhimento" & Str(wREC) & " exige Tomador de Serviço" & vbLf & vbLf & "Vá pelo Menu 1-7-T e cadastre o(s) Tomador(es)", MsgBoxStyle.Information, "Mensagem 10402: Gravação do SEFIP = CANCELADA") : Load_Frm200() : Exit Sub : End If
+                    If xTabTOMA.Rows.Count = 0 Then : MsgBox("Código de Recolhimento" & Str(wREC) & " exige Tomador de Serviço" & vbLf & vbLf & "Vá pelo Menu 1-7-T e cadastre o(s) Tomador(es)", MsgBoxStyle.Information, "Mensagem 10402: Gravação do SEFIP = CANCELADA") : FileClose(30) : EvitaDUP_Aviso_em_Processamento(0, "") : Load_Frm200() : ELLocal = ELLocal - 1 : If ELLocal < 0 Then : ELLocal = 0 : End If : Exit Sub : End If
                 End If
             End If
             Preenche_Matriz_TABCAD_Tomador()
@@ -342,7 +342,7 @@ Partial Module SR_FGTS84
                                 And (xRow_TOTAL("folhatipo") = "N" Or xRow_TOTAL("folhatipo") = "F" Or xRow_TOTAL("folhatipo") = "R") Then
                                     ValorBaseFGTS = ValorBaseFGTS + BASEFGTS
                                     ValorBaseFGTSAcidente = ValorBaseFGTSAcidente + xRow_TOTAL("valor_base_fgts_acidente")
-                                    ValorBaseFGTSMilitar = ValorBaseFGTSAcidente + xRow_TOTAL("valor09")
+                                    ValorBaseFGTSMilitar = ValorBaseFGTSMilitar + xRow_TOTAL("valor09")
                                 End If
                                 ' Se Rescisão Total (primeiro mês) entao Zera FSTS 13? Salário
                                 If xRow_TOTAL("folhatipo") = "A" Or xRow_TOTAL("folhatipo") = "1" Then
@@ -441,6 +441,7 @@ Partial Module SR_FGTS84
                                         Else
                                             ZeroAntes(xRow_CAD("registro"), 6)
                                             MsgBox("Filial NÃO encontrada.  Registro = " & CampoZero, MsgBoxStyle.Critical, "Mensagem 10353:  Gravação do SEFIP CANCELADA")
+                                            FileClose(30)
                                             ELLocal = ELLocal - 1 : If ELLocal < 0 Then : ELLocal = 0 : End If : Exit Sub
                                         End If
                                     End If
@@ -480,6 +481,7 @@ Partial Module SR_FGTS84
                                         Else
                                             ZeroAntes(xRow_CAD("registro"), 6)
                                             MsgBox("Filial NÃO encontrada.  Registro = " & CampoZero, MsgBoxStyle.Critical, "Mensagem 10353:  Gravação do SEFIP CANCELADA")
+                                            FileClose(30)
                                             ELLocal = ELLocal - 1 : If ELLocal < 0 Then : ELLocal = 0 : End If : Exit Sub
                                         End If
                                     End If
@@ -488,11 +490,11 @@ Partial Module SR_FGTS84
                             End If
                             ' An active worker whose trimmed PIS is not 11 or 12 characters is
                             ' left out and listed. mselREG is the same array read as the
-                            ' registro selection, and its entries 1 to kk are overwritten
-                            ' here.
+                            ' registro selection, so they are stored there only when no
+                            ' selection is active.
                             If xRow_CAD("situacao") <> "D" And Len(RTrim(xRow_CAD("pis"))) <> 11 And Len(RTrim(xRow_CAD("pis"))) <> 12 Then
                                 MsgBox("Registro: " + Str(xRow_CAD("registro")) + " - " + xRow_CAD("nome") + Space(20) + Chr(10) + Chr(10) + "NÚMERO DO PIS NÃO INFORMADO", MsgBoxStyle.Information, "Mensagem 10167:  Registro NÃO será incluido no SEFIP")
-                                kk = kk + 1 : mselREG(kk) = xRow_CAD("registro")
+                                kk = kk + 1 : If ELselREG = 0 Then : mselREG(kk) = xRow_CAD("registro") : End If
                             Else
                                 ' For competences other than "13" and vinculos other than 102,
                                 ' indicator-3 amounts move from the monthly base to the 13th
@@ -538,7 +540,7 @@ Partial Module SR_FGTS84
                                                     SQLTEXTO = SQLTEXTO & " or verba = " & Str(wVERBA13(n))
                                                 End If
                                             Next
-                                            SQLTEXTO = SQLTEXTO & ")"
+                                            If cont13 > 0 Then : SQLTEXTO = SQLTEXTO & ")" : End If
                                             ACCESS_DATASET(SQLTEXTO, "tabmov", "FOLHAnnn")
                                             For z4 = 0 To xTabMOV.Rows.Count - 1
                                                 xRow_MOV = xTabMOV.Rows(z4)
@@ -678,6 +680,7 @@ Partial Module SR_FGTS84
                         If xRow_CI.IsNull("centrocusto") Then
                             ZeroAntes(xRow_CI("acesso"), 6)
                             MsgBox("Contribuinte Individual SEM informação de Centro de Custo" + vbLf + vbLf + CampoZero + "-" + xRow_CI("nome") + Chr(10) + Chr(10) + "Gravação do SEFIP CANCELADA", vbInformation, "Mensagem 10570 - SEFIP: GRAVAÇÃO CANCELADA")
+                            FileClose(30)
                             ELLocal = ELLocal - 1 : If ELLocal < 0 Then : ELLocal = 0 : End If : Exit Sub
                         End If
                         If ELselCC > 0 Then
@@ -725,6 +728,18 @@ Partial Module SR_FGTS84
                                 wFilialAnt = ""
                                 For j = 0 To xtabcim.Rows.Count - 1
                                     xRow_CIm = xtabcim.Rows(j)
+                                    ' In branch mode a record is written when the movement's
+                                    ' branch changes, passing the previous branch in wwsNew(30).
+                                    ' Whatever remains after the loop is written below.
+                                    If ValorBaseFGTS > 0 And Mid(Frm400x.lbl412b.Text, 1, 1) = "2" And wFilialAnt <> xRow_CIm("filial") Then
+                                        ww1(100) = 100
+                                        If xRow_CI("categoria") = "15" Then
+                                            ValorBaseFGTS = Int(ValorBaseFGTS * 0.2) ' RET 
+                                        End If
+                                        wwsNew(30) = wFilialAnt
+                                        Gravacao_SEFIP_REG30_CI()
+                                        ValorBaseFGTS = 0
+                                    End If
                                     If xRow_CI("situacao") <> "D" And RTrim(xRow_CIm("cnpj")) = "0" Then
                                         If xRow_CI("acesso") = xRow_CIm("registro") Then
                                             ValorBaseFGTS = ValorBaseFGTS + xRow_CIm("valor")
@@ -735,18 +750,6 @@ Partial Module SR_FGTS84
                                             ww1(123) = ww1(123) + xRow_CIm("valor")
                                         End If
                                     End If
-                                    ' In branch mode a record is written when the movement's
-                                    ' branch changes, passing the branch in wwsNew(30).
-                                    ' Whatever remains after the loop is written below.
-                                    If ValorBaseFGTS > 0 And Mid(Frm400x.lbl412b.Text, 1, 1) = "2" And wFilialAnt <> xRow_CIm("filial") Then
-                                        ww1(100) = 100
-                                        If xRow_CI("categoria") = "15" Then
-                                            ValorBaseFGTS = Int(ValorBaseFGTS * 0.2) ' RET 
-                                        End If
-                                        wwsNew(30) = xRow_CIm("filial")
-                                        Gravacao_SEFIP_REG30_CI()
-                                        ValorBaseFGTS = 0
-                                    End If
                                     wFilialAnt = xRow_CIm("filial")
                                 Next
                             End If
@@ -755,6 +758,7 @@ Partial Module SR_FGTS84
                                 If xRow_CI("categoria") = "15" Then
                                     ValorBaseFGTS = Int(ValorBaseFGTS * 0.2) ' RET 
                                 End If
+                                wwsNew(30) = wFilialAnt
                                 Gravacao_SEFIP_REG30_CI()
                                 ValorBaseFGTS = 0
                             End If
