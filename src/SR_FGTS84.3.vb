@@ -31,6 +31,8 @@ Partial Module SR_FGTS84
 
         EL = 0
 
+        ReDim Reg(CInt(LOF(30) / 362))
+
         ' Records 1 and 2 are headers, copied unsorted before the sorted body.
         For z = 3 To (LOF(30) / 362)
             FileGet(30, FGTSCLA, z)
@@ -112,6 +114,8 @@ Partial Module SR_FGTS84
         FileOpen(31, nome_arquivo, OpenMode.Random, , , Len(FGTSCLA))
 
         EL = 0
+
+        ReDim Reg(CInt(LOF(30) / 362))
 
         For z = 1 To (LOF(30) / 362)
             FileGet(30, FGTSCLA, z)
