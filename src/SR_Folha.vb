@@ -191,6 +191,9 @@ Module SR_Folha
             End If
         End If
         '
+        ELLocal = ELLocal - 1 : If ELLocal < 0 Then : ELLocal = 0
+        End If
+        '
     End Sub
     '
     '
@@ -380,12 +383,12 @@ SaidaIF:
                 '
                 ZeroAntes(Mid(mselVINC(j), 1, 3), 3)
                 ' The padded code is read from CampoZero, which ZeroAntes fills.
-                SQLTEXTO = SQLTEXTO + "vinculo = " + CampoZero + " and "
-                ' aqui tiro os AND finais (p/ última vez)
+                SQLTEXTO = SQLTEXTO + "vinculo = " + CampoZero + " or "
+                ' aqui tiro os OR finais (p/ última vez)
                 If j = ELselVINC Then
-                    ' Drops the trailing " and" after RTrim and closes the group: "(vinculo = 001
-                    ' and " becomes "(vinculo = 001)".
-                    SQLTEXTO = Mid(RTrim(SQLTEXTO), 1, Len(RTrim(SQLTEXTO)) - 4) + ")"
+                    ' Drops the trailing " or" after RTrim and closes the group: "(vinculo = 001
+                    ' or " becomes "(vinculo = 001)".
+                    SQLTEXTO = Mid(RTrim(SQLTEXTO), 1, Len(RTrim(SQLTEXTO)) - 3) + ")"
                 End If
                 '
             Next
@@ -515,10 +518,10 @@ SaidaIF:
                     ' completo os dois primeiros
                     '
                     ZeroAntes(Mid(mselVINC(j), 1, 3), 3)
-                    SQLTEXTO = SQLTEXTO + "vinculo = " + CampoZero + " and "
-                    ' aqui tiro os AND finais (p/ última vez)
+                    SQLTEXTO = SQLTEXTO + "vinculo = " + CampoZero + " or "
+                    ' aqui tiro os OR finais (p/ última vez)
                     If j = ELselVINC Then
-                        SQLTEXTO = Mid(RTrim(SQLTEXTO), 1, Len(RTrim(SQLTEXTO)) - 4) + ")"
+                        SQLTEXTO = Mid(RTrim(SQLTEXTO), 1, Len(RTrim(SQLTEXTO)) - 3) + ")"
                     End If
                     '
                 Next
@@ -602,7 +605,7 @@ SaidaIF:
                         wOK = 0
                         For k = 1 To ELselFilial
                             '
-                            If RTrim(xRow!filialw) = RTrim(wFILIAL) Then
+                            If Val(xRow!filialw) = Val(Mid(mselFILIAL(k), 1, 6)) Then
                                 wOK = 1 : Exit For
                             End If
                         Next
@@ -611,8 +614,6 @@ SaidaIF:
                     If Not (RTrim(wcc) = "TODOS" Or RTrim(wcc) = "" Or RTrim(wcc) = "0") And wOK = 1 Then
                         wOK = 0
 
-                        mQtdRegs(0, L) = 0
-
                         If RTrim(xRow!centrocustow) = RTrim(wcc) Then
                             wOK = 1
                         End If
@@ -620,7 +621,6 @@ SaidaIF:
                     '
                     If Not (RTrim(wLT) = "TODOS" Or RTrim(wLT) = "" Or Val(wLT) = 0) And wOK = 1 Then
                         wOK = 0
-                        mQtdRegs(0, L) = 0
                         If xRow!localtrabalhow = Val(wLT) Then
                             wOK = 1
                         End If
@@ -739,7 +739,7 @@ SaidaIF:
                 For j = 0 To xTabCAD.Rows.Count - 1
                     xRow = xTabCAD.Rows(j)
                     If RTrim(xRow!centrocustow) = RTrim(wcc) Then
-                        mQtdRegs(1, 0) = mQtdRegs(1, 0) + 1 : Exit For
+                        mQtdRegs(1, 0) = mQtdRegs(1, 0) + 1
                     End If
                 Next
             End If
@@ -756,7 +756,7 @@ SaidaIF:
                 For j = 0 To xTabCAD.Rows.Count - 1
                     xRow = xTabCAD.Rows(j)
                     If xRow!localtrabalhow = Val(wLT) Then
-                        mQtdRegs(1, 0) = mQtdRegs(1, 0) + 1 : Exit For
+                        mQtdRegs(1, 0) = mQtdRegs(1, 0) + 1
                     End If
                 Next
             End If
@@ -806,7 +806,7 @@ SaidaIF:
                     For j = 0 To xTabCAD.Rows.Count - 1
                         xRow = xTabCAD.Rows(j)
                         If RTrim(xRow!centrocustow) = RTrim(wcc) Then
-                            mQtdRegs(1, o) = mQtdRegs(1, o) + 1 : Exit For
+                            mQtdRegs(1, o) = mQtdRegs(1, o) + 1
                         End If
                     Next
                 End If
@@ -822,7 +822,7 @@ SaidaIF:
                     For j = 0 To xTabCAD.Rows.Count - 1
                         xRow = xTabCAD.Rows(j)
                         If xRow!localtrabalhow = Val(wLT) Then
-                            mQtdRegs(1, o) = mQtdRegs(1, o) + 1 : Exit For
+                            mQtdRegs(1, o) = mQtdRegs(1, o) + 1
                         End If
                     Next
                 End If
@@ -855,6 +855,7 @@ SaidaIF:
 
                 wOK = 1
                 If ELselFilial > 0 Then
+                    wOK = 0
                     For j = 1 To ELselFilial
                         If Val(xRow_CAD!filialw) = Val(Mid$(mFilial(j), 1, 6)) Then
                             wOK = 1 : Exit For
@@ -918,12 +919,12 @@ SaidaIF:
                         End If
                         '
                         ' FIXOS ATINGIDOS E CONTINUAM
-                        If Mid(xRow!data1i, 1, 6) < wData1 And Mid(xRow!data1f, 1, 6) < wData1 Then
+                        If Mid(xRow!data1i, 1, 6) < wData1 And (Mid(xRow!data1f, 1, 6) > wData1 Or RTrim(Mid(xRow!data1f, 1, 6)) = "0") Then
                             mQtdRegs(4, 0) = mQtdRegs(4, 0) + 1
                             For j = 1 To ELVinc
                                 If xRow_CAD!vinculo = Val(Mid(mVinculos(j), 1, 3)) Then
                                     ' 07/06/2011 erro - 1xzero
-                                    mQtdRegs(4, j) = mQtdRegs(3, j) + 1
+                                    mQtdRegs(4, j) = mQtdRegs(4, j) + 1
                                 End If
                             Next
                         End If
@@ -1061,20 +1062,23 @@ SaidaIF:
         '
         If wSituacao = "X" And FolhaUSU_Situacao = "X" Then
             MSGBOX_ROTINA("xxxx", wMensagem)
-            Exit Sub
+            GoTo SaidaAviso
         End If
         If wSituacao = "1" And FolhaUSU_Situacao = "A" Then
             MSGBOX_ROTINA("xxxx", wMensagem)
-            Exit Sub
+            GoTo SaidaAviso
         End If
         If wSituacao = "C" And FolhaUSU_Situacao = "C" Then
             MSGBOX_ROTINA("xxxx", wMensagem)
-            Exit Sub
+            GoTo SaidaAviso
         End If
         If wSituacao = "L" And FolhaUSU_Situacao = "L" Then
             MSGBOX_ROTINA("xxxx", wMensagem)
-            Exit Sub
+            GoTo SaidaAviso
         End If
+SaidaAviso:
         '
+        ELLocal = ELLocal - 1 : If ELLocal < 0 Then : ELLocal = 0
+        End If
     End Sub
 End Module
