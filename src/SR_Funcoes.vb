@@ -570,6 +570,7 @@ Module SR_Funcoes
                         For Each recabase_evento In xmlDoc.SelectNodes(w1s)
                             lote = Val(Mid(layout_file_1200_path, Len(wfolderMesAno) + 33, 8))
                             nodeTAG3 = recabase_evento.SelectSingleNode(".//*[local-name()='cpfTrab']")
+                            If nodeTAG3 Is Nothing Then nodeTAG3 = recabase_evento.SelectSingleNode(XPATHcpf)
                             cpf_node = Funcao_CPF_Localizar(XML_SAIDA0, recabase_evento, nodeTAG3, "1200", layout_file_1200_path)
                             ' Three levels above the event is the node whose retornoEvento holds a
                             ' nested retornoEvento carrying the Id. A missing node or Id attribute
@@ -775,12 +776,13 @@ Module SR_Funcoes
     Public Function Funcao_CPF_Localizar(ByRef XML0 As System.Xml.XmlDocument, XML1E As System.Xml.XmlNode, XMLEX As System.Xml.XmlNode, onde As String, arquivo As String) As System.Xml.XmlNode
 
         Dim CPFemEVENTO As System.Xml.XmlElement
-        Dim cpf_text = XMLEX.InnerText
+        Dim cpf_text As String = ""
         '
         Dim file_id As String = "FILE-" & onde & "-ID"
         Dim file_name As String = "FILE-" & onde & "-NAME"
         '
         If XMLEX IsNot Nothing Then
+            cpf_text = XMLEX.InnerText
             ' Verify if there is already a CPF node with the corresponding CPF
             Funcao_CPF_Localizar = XML0.SelectSingleNode("//*[@CPF='" & cpf_text & "']")
             ' There is one CPF element per worker under the dados root. Later events for the same
@@ -802,19 +804,19 @@ Module SR_Funcoes
                 CPFemEVENTO = Funcao_CPF_Localizar
                 CPFemEVENTO.SetAttribute("found-" + onde, 1)
             End If
-        End If
-        ' The first event of a type sets the file Id and name; later ones replace them only under
-        ' the comparison below.
-        If CPFemEVENTO.Attributes.GetNamedItem(file_id) Is Nothing Then
-            CPFemEVENTO.SetAttribute(file_id, XML1E.Attributes.GetNamedItem("Id").Value)
-            CPFemEVENTO.SetAttribute(file_name, arquivo)
-        End If
-        ' Ids are compared as strings, not numbers, so the later event wins only while Ids sort as
-        ' text in issue order. The file name kept here is the only one whose values the totals
-        ' step in Funcao_CPF_Valores_Obter will accept for this event type.
-        If XML1E.Attributes.GetNamedItem("Id").Value > CPFemEVENTO.Attributes.GetNamedItem(file_id).Value Then
-            CPFemEVENTO.SetAttribute(file_id, XML1E.Attributes.GetNamedItem("Id").Value)
-            CPFemEVENTO.SetAttribute(file_name, arquivo)
+            ' The first event of a type sets the file Id and name; later ones replace them only
+            ' under the comparison below.
+            If CPFemEVENTO.Attributes.GetNamedItem(file_id) Is Nothing Then
+                CPFemEVENTO.SetAttribute(file_id, XML1E.Attributes.GetNamedItem("Id").Value)
+                CPFemEVENTO.SetAttribute(file_name, arquivo)
+            End If
+            ' Ids are compared as strings, not numbers, so the later event wins only while Ids sort
+            ' as text in issue order. The file name kept here is the only one whose values the
+            ' totals step in Funcao_CPF_Valores_Obter will accept for this event type.
+            If XML1E.Attributes.GetNamedItem("Id").Value > CPFemEVENTO.Attributes.GetNamedItem(file_id).Value Then
+                CPFemEVENTO.SetAttribute(file_id, XML1E.Attributes.GetNamedItem("Id").Value)
+                CPFemEVENTO.SetAttribute(file_name, arquivo)
+            End If
         End If
         '
     End Function
