@@ -46,6 +46,7 @@ Partial Module SR_Gravacao
         Dim wCPF As String
         Dim Vai As Integer = 0
         Dim wTitulo As String
+        Dim wIncluidos As Integer = 0
 
         If F10CliN = 690 Then wTitulo = "COMISSAO"
         If F10CliN = 801 Then wTitulo = "FARMACIA"
@@ -91,10 +92,12 @@ Partial Module SR_Gravacao
 
         Pbar1_Prepara(wTotReg)
 
+        ReDim wVai1(wTotRegx + 1)
+        ReDim wVai2(2 * CInt(wTotRegx) + 1)
+        wCarta1 = 0
+        wErro = 0
         For wW_N1 = 1 To wTotReg
             Pbar1_Rotina()
-            wCarta1 = 0
-            wErro = 0
 
             FileGet(38, ComissaoCPF, wW_N1)
 
@@ -117,6 +120,7 @@ Partial Module SR_Gravacao
             If xTabCAD.Rows.Count = 0 Then
                 Call ZeroAntes(wW_N1, 4)
                 wwsNew(12) = CampoZero
+                OK = 0
                 If OK = 0 Then
                     wErro = wErro + 1
                     wVai2(wErro) = "Linha = " & wwsNew(12) & ": MATRICULA DO FUNCIONÁRIO NÃO EXISTE"
@@ -125,6 +129,8 @@ Partial Module SR_Gravacao
                 ' Rows are sorted by registro descending, so with several registrations for one
                 ' CPF the highest registro is used.
                 xRow_CAD = xTabCAD.Rows(0)
+                Call ZeroAntes(wW_N1, 4)
+                wwsNew(12) = CampoZero
 
                 If F10CliN = 690 Then wVerba = "0015"
                 If F10CliN = 801 Then wVerba = "0310"
@@ -233,9 +239,9 @@ Partial Module SR_Gravacao
                         Call Leitura_TABCAD()
                         If xTabCAD.Rows.Count > 0 Then
                             xRow_CAD = xTabCAD.Rows(0)
-                            ' Any dismissed employee is skipped here regardless of date, while the
-                            ' first pass only warned when dismissal fell by the end date.
-                            If xRow_CAD("situacao") <> "D" Then
+                            ' A dismissed employee is skipped here only when dismissal fell by the
+                            ' end date, the case the first pass warned about.
+                            If xRow_CAD("situacao") <> "D" OrElse xRow_CAD("datademissao") > FolhaUSU_DataF Then
                                 Call Texto_NumeroTotal(I1) : I1 = CampoNumero
                                 wws(1) = Str(Empresa_Codigo)
                                 wws(2) = Str(xRow_CAD("registro"))
@@ -256,15 +262,16 @@ Partial Module SR_Gravacao
                                 ' internal or numeric values.
                                 SQLTEXTO = "INSERT INTO tabmov (empresa, situacao, registro, folha, verba, folhatipo, folhaseq, complemento, qtd, valor, lote, origem, usuario, os) VALUES ('" & wws(1) & "','A','" & wws(2) & "','" & wws(3) & "','" & wws(4) & "','" & wws(5) & "','" & wws(55) & "','" & wws(6) & "','" & wws(7) & "','" & Replace(wws(8), "'", "''") & "','" & wws(9) & "','" & wws(10) & "','" & wws(11) & "','" & Str(nOS) & "')"
                                 Call Gravacao_BANCODADOS(SQLTEXTO, "tabmov", "FOLHAnnn")
+                                wIncluidos = wIncluidos + 1
                                 I1 = 0
                             End If
                         Else
                             MsgBox("CPF = " & wCPF & " NÃO ENCONTRADO", vbOKOnly + MsgBoxStyle.Information, "Mensagem 12564:  Comissão NÃO importada")
                         End If
                     Next wW_N1
-                    ' The logged count is the number of records read, including those skipped
+                    ' The logged count is the number of records inserted, excluding those skipped
                     ' above.
-                    ww1s = "Importação da " & wTitulo & "  Registros Incluidos: " & Str(wTotReg)
+                    ww1s = "Importação da " & wTitulo & "  Registros Incluidos: " & Str(wIncluidos)
                     Call Gravacao_LOG(wwTimer3x, 0, ww1s)
                     Call MSGBOX_ROTINA("0090", "Importação do " & wTitulo)
                     Call Load_Frm200()
@@ -277,6 +284,7 @@ Partial Module SR_Gravacao
                 FrmPRINTx.Text = "Lannelor - Importação Especial da " & wTitulo
             End If
         End If
+        FileClose(38)
         FrmFilex.Hide()
 
         ELLocal = ELLocal - 1
