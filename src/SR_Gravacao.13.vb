@@ -70,6 +70,9 @@ Partial Module SR_Gravacao
         If xTabMOV.Rows.Count > 0 Then
             MsgBox("Verba Escolhida " & Mid(Frm400x.lbl405b.Text, 1, 4) & " JÁ existe nesta Folha" & Chr(10) & Chr(10) & "Geração da Diferença de Dissídio CANCELADA", MsgBoxStyle.Information, "Mensagem 10380: CÁLCULO DA DIFERENÇA DE DISSÍDIO")
             ' The trace counter must be lowered on every exit, or LocalPro entries would pile up.
+            db_Flag = 0
+            EvitaDUP_Aviso_em_Processamento(0, "")
+            ACCESS_DATABASE_ABRIR_FECHAR("FECHAR")
             ELLocal = ELLocal - 1 : If ELLocal < 0 Then ELLocal = 0
             Exit Sub
         End If
@@ -307,6 +310,7 @@ Partial Module SR_Gravacao
 
                         End If
                     Next t
+                    If Total <= 0 Then zTotal = zTotal - Total
                     ' Only a positive total is printed, recorded and counted. Employees with zero
                     ' or negative totals produce no line.
                     If Total > 0 Then
