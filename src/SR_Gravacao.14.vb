@@ -41,6 +41,8 @@ Partial Module SR_Gravacao
         Dim Msg_ErroX(9) As String
         Dim t2 As Integer = 0
         Dim t1 As Integer = 0
+        Dim NomeFunc As String = ""
+        Dim Incluidos As Integer = 0
 
         Arquivo = Frm400x.lbl405b.Text
         If System.IO.File.Exists(Arquivo) = True Then
@@ -48,6 +50,9 @@ Partial Module SR_Gravacao
             fi = My.Computer.FileSystem.GetFileInfo(Arquivo)
         Else
             MSGBOX_ROTINA("0033", Arquivo)
+            ELLocal = ELLocal - 1
+            If ELLocal < 0 Then ELLocal = 0
+            Exit Sub
         End If
 
         Cabec0 = 0
@@ -102,6 +107,7 @@ Partial Module SR_Gravacao
             End If
 
             FileOpen(38, Arquivo, OpenMode.Random, OpenAccess.Read, OpenShare.Shared, c)
+            Try
             u = FileLen(Arquivo) / c
             Pbar1_Prepara(u)
 
@@ -187,7 +193,7 @@ Partial Module SR_Gravacao
                     End If
 
                     If Val(Verba) = 409 Then
-                        Verba = "73"
+                        Verba = "1115"
                         k = 1
                     End If
 
@@ -247,6 +253,7 @@ Partial Module SR_Gravacao
                         Msg_ErroX(Qt) = "Linha = " & wwsNew(12) & ": ANO DO MOV IMPORTADO DIFERENTE DESTA FOLHA"
                     End If
 
+                    WWi = 0
                     If Qt = 0 Then
 
                         WWi = 0
@@ -336,7 +343,9 @@ Partial Module SR_Gravacao
                         End If
 
                         Nova_Linha()
-                        mLinhas(ELmLinhas) = Q1 & "      " & Empresa & "/" & Mes & "   " & Registro & "-" & RTrim(Mid(mRegCAD(t2), 7, 20)) & Space(23 - Len(RTrim(Mid(mRegCAD(t2), 7, 20)))) & Verba & "-" & RTrim(wwsNew(13)) & Space(23 - Len(RTrim(wwsNew(13)))) & Space(10 - Len(wwsNew(1))) & wwsNew(1) & "  " & wd
+                        NomeFunc = ""
+                        If WWi = 1 Then NomeFunc = RTrim(Mid(mRegCAD(t2), 7, 20))
+                        mLinhas(ELmLinhas) = Q1 & "      " & Empresa & "/" & Mes & "   " & Registro & "-" & NomeFunc & Space(23 - Len(NomeFunc)) & Verba & "-" & RTrim(wwsNew(13)) & Space(23 - Len(RTrim(wwsNew(13)))) & Space(10 - Len(wwsNew(1))) & wwsNew(1) & "  " & wd
                         If Qt > 0 Then
                             B = B + 1
                             For t2 = 1 To Qt
@@ -399,8 +408,9 @@ Partial Module SR_Gravacao
 
 
                             If F10CliN = 813 Then
-                                If Verba = "0100" Then OK = 0
-                                If Verba = "0101" Then OK = 0
+                                If Val(Verba) = 100 Then OK = 0
+                                If Val(Verba) = 101 Then OK = 0
+                                If Val(Verba) = 132 Then OK = 0
                             End If
 
                             If F10CliN = 430 Then
@@ -553,12 +563,12 @@ Partial Module SR_Gravacao
 
                                     Gravacao_BANCODADOS(SQLTEXTO, "tabmov", "FOLHAnnn")
 
-                                    u = u + 1
+                                    Incluidos = Incluidos + 1
                                 End If
                             End If
                         Next
 
-                        ww1s = "Importação de MOVIMENTO:  Registros Incluidos: " & Str(u)
+                        ww1s = "Importação de MOVIMENTO:  Registros Incluidos: " & Str(Incluidos)
                         Gravacao_LOG(wwTimer3x, 0, ww1s)
 
                         MSGBOX_ROTINA("0090", "Importação do Movimento do Ponto")
@@ -574,6 +584,9 @@ Partial Module SR_Gravacao
                 Preenche_FrmPrint(0, 0, "", "", "", "", "")
                 FrmPRINTx.Text = "Lannelor - Importação do Movimento"
             End If
+            Finally
+                FileClose(38)
+            End Try
         End If
         FrmFilex.Hide()
 
