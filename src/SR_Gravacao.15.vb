@@ -47,6 +47,9 @@ Partial Module SR_Gravacao
 
         Else
             Call MSGBOX_ROTINA("0033", Arq250)
+            ELLocal = ELLocal - 1
+            If ELLocal < 0 Then ELLocal = 0
+            Exit Sub
         End If
 
         ' Monte os Cabecalhos
@@ -94,6 +97,7 @@ Partial Module SR_Gravacao
             If PIS250.CNPJ <> xRow_EMP("cnpj") Then
                 MsgBox("CNPJ na Linha " & VB.Str(iL) & " está diferente do CNPJ desta Empresa", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Mensagem 10340:  IMPORTAÇÃO DO PIS CANCELADA")
                 ERRO = "E"
+                FileClose(38)
                 ELLocal = ELLocal - 1
                 If ELLocal < 0 Then ELLocal = 0
                 Exit Sub
@@ -162,7 +166,10 @@ Partial Module SR_Gravacao
                 If Val(Mid(mRegCAD(iC), 47, 8)) > 0 Then
                     If Mid(mRegCAD(iC), 47, 8) > FolhaUSU_DataF Then
                         ERRO = "E"
+                        MMOV13q(iL) = 0
                         wErrou = wErrou + 1
+                        Call ZeroAntes(iL, 4)
+                        wwsNew(12) = CampoZero
                         Call BarraData(Mid(mRegCAD(iC), 47, 8), "I")
                         wErro(wErrou) = "Linha = " & wwsNew(12) & ": FUNCIONÁRIO ADMITIDO EM " & wd & " - Após esta Folha"   ' Novo 16.08.2022
                     End If
@@ -175,6 +182,7 @@ Partial Module SR_Gravacao
                         xRow_MOV = xTabMOV.Rows(jC)
 
                         If xRow_MOV("verba") = wVerba And xRow_MOV("folhaseq") = FolhaUSU_SEQ Then
+                            MMOV13q(iL) = 0
                             wErrou = wErrou + 1
                             wErro(wErrou) = "Linha = " & wwsNew(12) & ": VERBA JÁ DIGITADA VIA MOVIMENTO - Funcionário: " & CampoZero & " - Verba: " & VB.Str(xRow_MOV("verba"))
                             Exit For
@@ -279,6 +287,8 @@ Partial Module SR_Gravacao
             Call Load_Frm200()
 
         End If
+
+        FileClose(38)
 
         FrmFilex.Hide()
 
