@@ -113,7 +113,7 @@ Partial Module SR_Gravacao
 			End If
 		Next i
 
-		q = Val(CampoNumero)
+		q = Val(Replace(CampoNumero, ",", "."))
 		If UCase(Mid(FrmMovTx.lblFolhaOrigem.Text, 8, 14)) = "13.SAL.ADIANTA" Then
 			Mes_Numero(Mid(FrmMovTx.lblFolhaOrigem.Text, 25, 11)) ' PEGA O MES PARA LER O MOVIMENTO
 		ElseIf UCase(Mid(FrmMovTx.lblFolhaOrigem.Text, 8, 10)) = "13.SALÁRIO" Then
@@ -223,6 +223,7 @@ Partial Module SR_Gravacao
 					Next z1
 				End If
 			End If
+		End If
 			FrmMovTx.ListMovT.SelectedIndex = ww1(98) - 1
 			ww1s = "Transferencia de MOV:  Registros Incluidos: " & Str(e) & "  Verba Origem: " & RTrim(FrmMovTx.lblVerbaOrigem.Text) & " Folha Origem: " & RTrim(FrmMovTx.lblFolhaOrigem.Text) & " Verba Destino: " & RTrim(FrmMovTx.lblVerbaDestino.Text) & "    " & RTrim(FrmMovTx.lblMovT.Text) & " - " & RTrim(FrmMovTx.ListMovT.Text)
 			If ww1(99) > 0 Then ww1s = ww1s & ": Assim antes foram excluídos " & Str(ww1(99)) & " movimentos."
@@ -235,7 +236,6 @@ Partial Module SR_Gravacao
 			End If
 			Limpa_FrmMovT()
 			FrmMovTx.Hide()
-		End If
 		SubRot.Frm200_Mensagem2()
 		ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
 	End Sub

@@ -327,10 +327,12 @@ Public Class MovimentoTestes
         Assert.Contains("ANA SOUZA", wTexto)
         Assert.DoesNotContain("BRUNO LIMA", wTexto)
     End Sub
-    ' 3-3: ANA's verba 32 of February (R$ 100,00) goes to verba 31 of March, lote 90001; Salvar
-    ' without the destination verba asks for it.
-    <Fact>
-    Public Sub Movimento_3_3_transferencia()
+    ' 3-3: ANA's verba 32 of February (R$ 100,00) goes to verba 31 of March, lote 90001, times the
+    ' factor (1,5 with a decimal comma); Salvar without the destination verba asks for it.
+    <Theory>
+    <InlineData("1", 10000L)>
+    <InlineData("1,5", 15000L)>
+    Public Sub Movimento_3_3_transferencia(wFator As String, wValor As Long)
         Gravar("INSERT INTO tabfolhas (folha, folhatipo, folhaseq, situacao) VALUES (202402, 'N', 1, 'L')", "tabfolhas", "FOLHAnnn")
         Gravar("INSERT INTO tabmov (empresa, situacao, registro, folha, verba, folhatipo, folhaseq, complemento, qtd, valor, lote, origem) VALUES (1, 'A', 1, 202402, 32, 'N', 1, 0, 0, 10000, 0, 'M')", "tabmov", "FOLHAnnn")
         Call Abrir_Menu_Principal()
@@ -342,6 +344,7 @@ Public Class MovimentoTestes
         wLista.SetItemChecked(wLista.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.ToString().StartsWith("02/2024")), True)
         Call Confirmar_Lista()
         Assert.Equal("2024 - Fevereiro", wTela.lblFolhaOrigem.Text)
+        wTela.lblFator.Text = wFator
         wTela.cmdVerbaOrigem.PerformClick()
         Call Teclar(Declara.FrmVerba0x, "TxtVerba", "32")
         wTela.ListMovT.SetItemChecked(0, True)
@@ -355,7 +358,7 @@ Public Class MovimentoTestes
             wTela.cmdGravar.PerformClick()
         End Using
         Call Fechar_Telas()
-        Assert.Equal(10000L, Verbas(1, "N")(31))
+        Assert.Equal(wValor, Verbas(1, "N")(31))
     End Sub
     ' 3-3 of a day verba after a value verba: ANA's 2 days of 0090 FALTAS of February go to March as
     ' 2 days (no value), not as the 100,00 of the verba 32 transferred just before.
