@@ -21,12 +21,13 @@ Partial Module SR_Gravacao
         Dim Salario_Minimo As Long
         Dim Salario_Maximo As Long
         Dim salario_new As Long
+        Dim salario_calc As Double
         Dim desconto As Integer
         Dim wDataAdmissao As String = ""
         Dim wMesProporcional As String = ""
         Dim ind As Integer
         Dim Salario_Integral As Integer
-        Dim salario_Desproporcional As Integer
+        Dim salario_Desproporcional As Double
         '
         ELLocal = ELLocal + 1
         LocalPro(ELLocal) = "Gravacao: Gravacao_Salarios_CBO"
@@ -149,7 +150,7 @@ Partial Module SR_Gravacao
             End If
             '
             '----------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------
-            If wDataAdmissao > wDataMes1 Then
+            If OK = 1 AndAlso wDataAdmissao > wDataMes1 Then
                 OK = 0
                 Call BarraData(wDataAdmissao, "I")
                 '
@@ -185,6 +186,9 @@ Partial Module SR_Gravacao
                             ' Admission in the previous year wraps around 12. For example,
                             ' admission in month 11 and a raise in month 3 gives 12+3-11+1 = 5.
                             desconto = 12 + Val(Mid(wDataMes1, 5, 2)) - Val(Mid(wDataAdmissao, 5, 2)) + 1
+                            If desconto > 12 Then
+                                desconto = 12
+                            End If
                             '
                         End If
                         If Mid(Frm400x.lbl409b.Text, 1, 1) = "2" Then
@@ -225,22 +229,24 @@ Partial Module SR_Gravacao
                 If desconto = 12 Then
                     '
                     'PARA ALTERACAO DE SALARIO DO TABCAD
-                    salario_new = CDbl(Old_Salario_1) * (1 + ((wAUMENTO_Percentual / 1000) / 100))
-                    ' Assigning a Double to an Integer rounds to the nearest even number. The
-                    ' rounding choice from lbl408b only affects salario_new.
+                    salario_calc = CDbl(Old_Salario_1) * (1 + ((wAUMENTO_Percentual / 1000) / 100))
+                    ' The rounding choice from lbl408b below applies to both amounts.
                     salario_Desproporcional = Salario_Integral * (1 + ((wAUMENTO_Percentual / 1000) / 100))
                 Else
                     '
                     'PARA ALTERACAO DE SALARIO DO TABCAD
-                    salario_new = CDbl(Old_Salario_1) * (1 + (((wAUMENTO_Percentual * (desconto / 12)) / 1000) / 100))
+                    salario_calc = CDbl(Old_Salario_1) * (1 + (((wAUMENTO_Percentual * (desconto / 12)) / 1000) / 100))
                     salario_Desproporcional = Salario_Integral * (1 + (((wAUMENTO_Percentual * (desconto / 12)) / 1000) / 100))
                 End If
                 '
                 If Mid(Frm400x.lbl408b.Text, 1, 1) = "S" Then
-                    ' "S" rounds half up; anything else truncates.
-                    salario_new = Int(salario_new + 0.5)
+                    ' "S" rounds half up; anything else truncates (after dropping the binary noise
+                    ' of the product, so 200000 * 1.15 gives 230000, not 229999).
+                    salario_new = Int(salario_calc + 0.5)
+                    salario_Desproporcional = Int(salario_Desproporcional + 0.5)
                 Else
-                    salario_new = Int(salario_new)
+                    salario_new = Int(Math.Round(salario_calc, 6))
+                    salario_Desproporcional = Int(Math.Round(salario_Desproporcional, 6))
                 End If
                 '
                 If Frm400x.chk414.CheckState = CheckState.Checked Then
