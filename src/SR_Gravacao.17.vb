@@ -290,7 +290,8 @@ Partial Module SR_Gravacao
                     wTabReg_Ref3 = 0
                     ' These positions assume Now renders as dd/mm/yyyy hh:mm:ss, which gives hhmm.
                     ' Another regional format shifts them.
-                    wTabReg_Hora = RTrim(Mid(CStr(Now), 12, 2) + Mid(CStr(Now), 15, 2))
+                    Dim wAgora As String = CStr(Now)
+                    wTabReg_Hora = RTrim(Mid(wAgora, 12, 2) + Mid(wAgora, 15, 2))
                     '
                     wTabReg_Registro = mselREG(z1)
                     '
@@ -351,7 +352,7 @@ Partial Module SR_Gravacao
                     wwsNew(12) = CampoZero
                     wwsNew(20) = "2206=" + wwsNew(12) + "=" + CStr(Now)
                     Call Preenche_eSocial_ID_Inicial("2206", wwsNew(12))
-                    Call Gravacao_TabeSocial(wwsNew(1), "0", "2206", xRow_CAD("registro"), Str(nOS), "I=" + DataEs + "=" + RTrim(Mid(CStr(Now), 12, 2) + Mid(CStr(Now), 15, 2)), "0")
+                    Call Gravacao_TabeSocial(wwsNew(1), "0", "2206", xRow_CAD("registro"), Str(nOS), "I=" + DataEs + "=" + RTrim(Mid(wAgora, 12, 2) + Mid(wAgora, 15, 2)), "0")
                 End If
                 ' PONTUA returns its text in wwsNew(1), so each result must be copied before the
                 ' next call.

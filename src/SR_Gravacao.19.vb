@@ -6,7 +6,8 @@ Partial Module SR_Gravacao
         ELLocal = ELLocal + 1
         LocalPro(ELLocal) = "Gravacao: Gravacao_TABREG"
 
-        wTabReg_Hora = RTrim(Mid(CStr(Now), 12, 2) + Mid(CStr(Now), 15, 2))
+        Dim wAgora As String = CStr(Now)
+        wTabReg_Hora = RTrim(Mid(wAgora, 12, 2) + Mid(wAgora, 15, 2))
 
         SQLTEXTO = "INSERT INTO tabreg (datagravacao, horagravacao, usuario, registro, folha, op1, op2, data1i, data1f, data2i, data2f, ref1, ref2, ref3, campotxt16, campotxt24, motivo, os, comentario, empresa, esocial_lote, esocial_recibo) VALUES "
 
@@ -222,7 +223,8 @@ Partial Module SR_Gravacao
         Registro_Info = Str(Acesso_TabREG)
         wxBanco = Val(Mid(FrmBancox.lblBanco2.Text, 1, 3))
 
-        wTabReg_Hora = RTrim(Mid(CStr(Now), 12, 2) + Mid(CStr(Now), 15, 2))
+        Dim wAgora As String = CStr(Now)
+        wTabReg_Hora = RTrim(Mid(wAgora, 12, 2) + Mid(wAgora, 15, 2))
 
         If Opcao = "BANCO_PAGADOR" Then
             wTabReg_Registro = 0
@@ -248,6 +250,7 @@ Partial Module SR_Gravacao
         wTabReg_campotxt16 = wTabReg_campotxt16 + " "
         wTabReg_campotxt16 = wTabReg_campotxt16 + Mid(wwsNew(1), 47, 1)
 
+        wTabReg_campotxt24 = Mid(wwsNew(1), 60, 1)
         If Mid(FrmFun2x.ListOutros.Text, 1, 3) = "237" Then
 
             If Mid(FrmFun2x.ListOutros.Text, 110, 5) = "07050" Then

@@ -3,6 +3,7 @@ Partial Module SR_Gravacao
         ELLocal = ELLocal + 1
         LocalPro(ELLocal) = "Gravacao: Gravacao_TabEMPRESAS_Inclusao"
         Dim Empresa_Texto As String
+        Dim wAgora As String
         Dim k1 As Integer
         Dim k2 As Integer
         Dim i7 As Short
@@ -629,7 +630,8 @@ Partial Module SR_Gravacao
                 wTabReg_Ref1 = 0
                 wTabReg_Ref2 = 0
                 wTabReg_Ref3 = 0
-                wTabReg_Hora = RTrim(Mid(Now, 12, 2) & Mid(Now, 15, 2))
+                wAgora = CStr(Now)
+                wTabReg_Hora = RTrim(Mid(wAgora, 12, 2) & Mid(wAgora, 15, 2))
                 wTabReg_Registro = "0"
                 wTabReg_data1i = "0"
                 wTabReg_data1f = "0"
@@ -649,7 +651,8 @@ Partial Module SR_Gravacao
             End If
         End If
         wTabReg_OP1 = 24   '/ EMPRESAS RESPONSÁVEIS
-        wTabReg_Hora = RTrim(Mid(Now, 12, 2) & Mid(Now, 15, 2))
+        wAgora = CStr(Now)
+        wTabReg_Hora = RTrim(Mid(wAgora, 12, 2) & Mid(wAgora, 15, 2))
         '/ DATA
         Texto_Numero(FrmEmpRespx.txtDataInicio.Text)
         wTabReg_data1i = Mid(CampoNumero, 5, 4) + Mid(CampoNumero, 3, 2) + Mid(CampoNumero, 1, 2)
@@ -1022,7 +1025,8 @@ Partial Module SR_Gravacao
         If Trim(FrmEmpDadosIniciaisx.txtDataAbertura.Text) <> "" Then
             wTabReg_OP1 = 39   '/ EMPRESA
             wTabReg_OP2 = 0
-            wTabReg_Hora = RTrim(Mid(Now, 12, 2) & Mid(Now, 15, 2))
+            wAgora = CStr(Now)
+            wTabReg_Hora = RTrim(Mid(wAgora, 12, 2) & Mid(wAgora, 15, 2))
             '/ DATA
             Texto_Numero(FrmEmpDadosIniciaisx.txtDataAbertura.Text)
             wTabReg_data1i = Mid(CampoNumero, 5, 4) + Mid(CampoNumero, 3, 2) + Mid(CampoNumero, 1, 2)
