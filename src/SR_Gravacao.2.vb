@@ -238,7 +238,7 @@ Partial Module SR_Gravacao
 		wTabReg_Comentario = wTabReg_Comentario & Space(3)
 		
 		wTabReg_Comentario = wTabReg_Comentario & Space(40)
-		wTabReg_Comentario = wTabReg_Comentario & RTrim(Mid(FrmAfastaAcidentex.lblEnderecoAcidente2.Text, 1, 160)) & Space(160 - Len(RTrim(Mid(FrmAfastaAcidentex.lblEnderecoAcidente2.Text, 1, 150))))
+		wTabReg_Comentario = wTabReg_Comentario & RTrim(Mid(FrmAfastaAcidentex.lblEnderecoAcidente2.Text, 1, 160)) & Space(160 - Len(RTrim(Mid(FrmAfastaAcidentex.lblEnderecoAcidente2.Text, 1, 160))))
 		wTabReg_Comentario = wTabReg_Comentario & RTrim(Mid(FrmAfastaAcidentex.lblEspecificaLocalAcidente.Text, 1, 80)) & Space(80 - Len(RTrim(Mid(FrmAfastaAcidentex.lblEspecificaLocalAcidente.Text, 1, 80))))
 		
 		' Ref3 is 1 when the accident happened on company premises and 4 otherwise.
