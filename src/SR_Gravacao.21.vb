@@ -84,8 +84,8 @@ Partial Module SR_Gravacao
         Dim wValorINSS As String = ""
         Dim wValorIRRF As String = ""
         Dim wCCusto As String = ""
-        ' Nothing is defaulted to "0" here, so each field must yield a number or the unquoted SQL
-        ' is malformed.
+        ' Blank fields are defaulted to "0" below, so the unquoted SQL never gets an empty
+        ' token.
         Texto_Numero(FrmCiOx.txtCNPJ.Text)
         wCCusto = CampoNumero
         Texto_Numero(FrmCiOx.txtValor.Text)
@@ -94,6 +94,10 @@ Partial Module SR_Gravacao
         wValorINSS = CampoNumero
         Texto_Numero(FrmCiOx.txtIRRF.Text)
         wValorIRRF = CampoNumero
+        If RTrim(wCCusto) = "" Then wCCusto = "0"
+        If RTrim(wData) = "" Then wData = "0"
+        If RTrim(wValorINSS) = "" Then wValorINSS = "0"
+        If RTrim(wValorIRRF) = "" Then wValorIRRF = "0"
         SQLTEXTO = "UPDATE tabcim SET CNPJ = " & wCCusto & ", "
         SQLTEXTO = SQLTEXTO & "VALOR = " & wData & ", "
         SQLTEXTO = SQLTEXTO & "VALORINSS = " & wValorINSS & ", "
