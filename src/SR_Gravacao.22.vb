@@ -59,7 +59,7 @@ Partial Module SR_Gravacao
         wwsNew(52) = FrmEmpRespx.txtRespEmp_Nome.Text
         wwsNew(53) = FrmEmpRespx.txtRespEmp_CPF.Text
         wwsNew(54) = FrmEmpRespx.txtRespRH_Nome.Text
-        wwsNew(55) = FrmEmpRespx.txtRespEmp_CPF.Text
+        wwsNew(55) = FrmEmpRespx.txtRespRH_CPF.Text
         wwsNew(56) = FrmEmpRespx.txtRespMedico_Nome.Text
         wwsNew(57) = FrmEmpRespx.txtRespMedico_CPF.Text
         wwsNew(58) = FrmEmpRespx.txtRespMedico_CRM.Text
@@ -152,7 +152,7 @@ Partial Module SR_Gravacao
                 SQLTEXTO = SQLTEXTO & wwsNew(k2) & "','"
             Next k2
             SQLTEXTO = SQLTEXTO & Replace(wwsNew(15), "'", "''") & "','" & wwsNew(90) & "','" & wwsNew(89) & "','"
-            SQLTEXTO = SQLTEXTO & wwsNew(101) & "','" & wwsNew(102) & "','" & wwsNew(103) & "','"
+            SQLTEXTO = SQLTEXTO & wwsNew(101) & "','" & wwsNew(103) & "','" & wwsNew(102) & "','"
             SQLTEXTO = SQLTEXTO & Replace(wwsNew(104), "'", "''") & "','" & wwsNew(108) & "','" & wwsNew(22) & "','"
             SQLTEXTO = SQLTEXTO & Replace(wwsNew(105), "'", "''") & "','" & wwsNew(17) & "','" & wwsNew(20) & "','0','" & wwsNew(107) & "','" & wwsNew(106) & "','"
             SQLTEXTO = SQLTEXTO & wwsNew(18) & "','" & wwsNew(16) & "','0')"
@@ -671,7 +671,7 @@ Partial Module SR_Gravacao
             OK = 1
         End If
         If Opcao = "CAD_EMPRESA_ALTERAR" Then
-            OK = 1
+            OK = 0
             If Trim(FrmEmpRespx.txtRespEmp_Nome.Text) <> "" Then
                 Leitura_TabREG(0, "24", "1", "", "", "", "", "", "", "", "", "0", "data1i DESC")
                 If xTabREG.Rows.Count > 0 Then
@@ -719,7 +719,7 @@ Partial Module SR_Gravacao
                 If Len(CampoNumero) < 14 Then
                     CampoNumero = CampoNumero + Space(14 - Len(CampoNumero))
                 End If
-                Empresa_Texto = RTrim(Empresa_Texto) + Space(100 - Len(RTrim(Empresa_Texto))) + RTrim(FrmEmpRespx.txtRespEmp_CAEPF.Text)
+                Empresa_Texto = RTrim(Empresa_Texto) + Space(100 - Len(RTrim(Empresa_Texto))) + CampoNumero
                 wTabReg_Comentario = Empresa_Texto
 
                 P1 = 1
@@ -996,12 +996,12 @@ Partial Module SR_Gravacao
         If Opcao = "CAD_EMPRESA_INCLUIR" Then
             Empresa_Texto = "Cadastro de Nova Empresa: " & Empresa_Codigo
             wwTimer3x = "1-E-2"
-            Empresa_Texto = Empresa_Texto & " - " & wwsNew(11)
+            Empresa_Texto = Empresa_Texto & " - " & FrmEmpDadosIniciaisx.txtNome.Text
             Gravacao_LOG(wwTimer3x, 0, Empresa_Texto)
         ElseIf Opcao = "CAD_EMPRESA_ALTERAR" And P1 = 1 Then
             Empresa_Texto = "Alteracao de Cadastro da Empresa: " & Empresa_Codigo
             wwTimer3x = "1-E-1"
-            Empresa_Texto = Empresa_Texto & " - " & wwsNew(2)
+            Empresa_Texto = Empresa_Texto & " - " & RTrim(FrmEmpDadosIniciaisx.txtNomeFantasia.Text)
             Empresa_Texto = Empresa_Texto & "   Campo Alterados = "
             For z = 1 To 99
                 If Campo_Alterado(z) = 1 Then

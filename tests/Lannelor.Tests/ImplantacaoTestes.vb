@@ -56,6 +56,8 @@ Public Class ImplantacaoTestes
             Declara.FrmEmpRespx.txtRespEmp_CPF.Text = "52998224725"
             Declara.FrmEmpINSS2x.txtCodigoFPAS.Text = "515"
             Declara.FrmEmpINSS2x.txtCodPag.Text = "2100"
+            Declara.FrmEmpINFOx.txtArredAdianta.Text = "1,00"
+            Declara.FrmEmpINFOx.txtArredFerias.Text = "5,00"
             Declara.FrmEmpx.cmdGravar.PerformClick()
         End Using
 
@@ -69,6 +71,7 @@ Public Class ImplantacaoTestes
         Assert.Equal(13, CInt(wEmp("cidade")))
         Assert.Equal(14, CInt(wEmp("bairro")))
         Assert.Equal(5, CInt(wEmp("dissidio_mes")))
+        Assert.Equal({100, 500}, {CInt(wEmp("valor_arredondar_adq")), CInt(wEmp("valor_arredondar_fer"))})
         Assert.True(IO.File.Exists("C:\Lannelor\Banco_de_Dados\F999999_0001.ACCDB"))
         ' The company base holds its eSocial record (classe 99, natureza 206-2) and the opening date.
         Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 101", "tabreg", "FOLHAnnn")
