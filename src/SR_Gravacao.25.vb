@@ -118,6 +118,7 @@ Partial Module SR_Gravacao
             ' The first letter of the leave label picks the two-digit reason code. "O" only counts
             ' as O1 or O2.
             ww1s = Mid(FrmAfastax.lblMotivo2.Text, 1, 2)
+            ww2s = Space(2)
             If ww1s = "O1" Or ww1s = "O2" Then ww2s = "73"
             If Mid(ww1s, 1, 1) = "P" Then ww2s = "33"
             If Mid(ww1s, 1, 1) = "Q" Then ww2s = "99"
@@ -158,8 +159,7 @@ Partial Module SR_Gravacao
         Else
 
             Leitura_TabCC("", w1s, "")
-            MeldetraC.Lotacao = Space(16)
-            MeldetraC.NomeLotacao = Space(30)
+            If Opcao <> "CAD_FUNCIONARIO_INC" And Opcao <> "CAD_FUNCIONARIO_ALT" Then MeldetraC.Lotacao = Space(16) : MeldetraC.NomeLotacao = Space(30)
             MeldetraC.DataInicial = Space(8)
             MeldetraC.DataFinal = Space(8)
             MeldetraC.MotivoAfasta = Space(2)
@@ -171,6 +171,7 @@ Partial Module SR_Gravacao
         MeldetraC.Final = vbNewLine
 
         FilePut(30, MeldetraC, FileLength2)
+        FileClose(30)
 
         ' The procedure-name stack never drops below zero.
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
