@@ -31,6 +31,7 @@ Partial Module SR_Gravacao
             Call Pbar1_Prepara(ELCAD)
             For ix = 1 To ELselREG
                 Call Pbar1_Rotina()
+                Call Leitura_TABCAD_1REG(mselREG(ix))
                 ' OK and Resposta are reset for every selected worker, so a No given for one
                 ' worker does not block the next.
                 OK = 1
@@ -118,9 +119,9 @@ Partial Module SR_Gravacao
                         End If
                         'Montando layout 2200 conforme a Categoria do Colaborador
                     End If
-                    ' A category above 700 switches this worker to layout 2300. The switch stays
-                    ' in xLayout, so later workers in this loop, the contractor loop and the 2300
-                    ' block after the branches all see 2300 rather than 2200.
+                    ' A category above 700 switches this worker to layout 2300. xLayout is set
+                    ' back to the selected layout at the end of each worker, so the switch
+                    ' applies only to this worker.
                     If xLayout = "2200" Then
                         If xRow_CAD("esocial_tab01_categoriaw") > 700 Then
                             xLayout = "2300"
@@ -162,10 +163,13 @@ Partial Module SR_Gravacao
                         Call Gravacao_TabeSocial(wwsNew(1), "0", xLayout, mselREG(ix), w1s, Mid(Frm400x.lbl407b.Text, 1, 1) + "=" + wHJ, w2s)
                     End If
                 End If
+                xLayout = Mid(Frm400x.lbl405b.Text, 1, 4)
             Next
 
-            ' Every contractor in mCI is queued under the layout xLayout holds at this point, with
-            ' flag C. No duplicate check or category check is made for them.
+            ' Except for 2306, which has its own block below, every contractor in mCI is queued
+            ' under the layout xLayout holds at this point, with flag C. No duplicate check or
+            ' category check is made for them.
+            If xLayout <> "2306" Then
             Call Pbar1_Prepara(ELCI)
             For ix = 1 To ELCI
                 Call Pbar1_Rotina()
@@ -175,6 +179,7 @@ Partial Module SR_Gravacao
                 Call Preenche_eSocial_ID_Inicial(xLayout, wwsNew(12))
                 Call Gravacao_TabeSocial(wwsNew(1), "0", xLayout, mCI(ix), "0", Mid(Frm400x.lbl407b.Text, 1, 1) + "=" + wHJ, "C")
             Next
+            End If
             Call EvitaDUP_Aviso_em_Processamento(0, "")
             '******************************************************************************************************************************************
             '******************************************************************************************************************************************
@@ -562,7 +567,6 @@ Partial Module SR_Gravacao
             MsgBox("Apenas ACIDENTES iniciando nesta Folha serão geradas", MsgBoxStyle.Information, "Aviso 12738:  CAT - ACIDENTES - Gerando Remessa(s)")
             For ix = 1 To ELselREG
                 Call Leitura_TabREG(mselREG(ix), "6", "1", "", "", "", "", "", "", "", "", "", "data1i DESC")
-                wtp = 0
                 If xTabREG.Rows.Count > 0 Then
                     For j = 0 To xTabREG.Rows.Count - 1
                         xRow_REG = xTabREG.Rows(j)
@@ -610,7 +614,7 @@ Partial Module SR_Gravacao
             Call Pbar1_Prepara(ELselREG)
             For ix = 1 To ELselREG
                 Call Leitura_TabREG(mselREG(ix), "106", "", "", "", "", "", "", "", "", "", "", "data1i DESC")
-                wtp = 0
+                Resposta = 0
                 If xTabREG.Rows.Count > 0 Then
                     For j = 0 To xTabREG.Rows.Count - 1
                         xRow_REG = xTabREG.Rows(j)
@@ -659,8 +663,8 @@ Partial Module SR_Gravacao
             '******************************************************************************************************************************************
             If Mid(Frm400x.lbl408b.Text, 1, 1) = "A" Then
                 For ix = 1 To ELselREG
+                    Call Leitura_TABCAD_1REG(mselREG(ix))
                     Call Leitura_TabREG(mselREG(ix), "6", "", "", "", "", "", "", "", "", "", "", "data1i DESC")
-                    wtp = 0
                     If xTabREG.Rows.Count > 0 Then
                         For j = 0 To xTabREG.Rows.Count - 1
                             xRow_REG = xTabREG.Rows(j)
@@ -720,7 +724,6 @@ Partial Module SR_Gravacao
                 MsgBox("Apenas FÉRIAS iniciando nesta Folha serão geradas", MsgBoxStyle.Information, "Aviso 12734:  FERIAS - Gerando Remessa(s)")
                 For ix = 1 To ELselREG
                     Call Leitura_TabREG(mselREG(ix), "3", "1", "", "", "", "", "", "", "", "", "", "data1i DESC")
-                    wtp = 0
                     If xTabREG.Rows.Count > 0 Then
                         For j = 0 To xTabREG.Rows.Count - 1
                             xRow_REG = xTabREG.Rows(j)
@@ -756,7 +759,7 @@ Partial Module SR_Gravacao
             Call Pbar1_Prepara(ELselREG)
             For ix = 1 To ELselREG
                 Call Leitura_TabREG(mselREG(ix), "301", "10", "", "", "", "", "", "", "", "", "", "data1i DESC")
-                wtp = 0
+                Resposta = 0
                 If xTabREG.Rows.Count > 0 Then
                     For j = 0 To xTabREG.Rows.Count - 1
                         xRow_REG = xTabREG.Rows(j)
