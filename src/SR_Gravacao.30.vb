@@ -202,17 +202,17 @@ Partial Module SR_Gravacao
                         For z3 = 0 To xTabMOV.Rows.Count - 1
                             xRow_MOV = xTabMOV.Rows(z3)
 
-                            z = xRow_MOV.Item("verba")
+                            Dim xVerbaPensao As Integer = xRow_MOV.Item("verba")
 
                             ' Only verbas 281 to 284 produce pension lines, one line per movement
                             ' row.
-                            If z >= 281 And z <= 284 Then
+                            If xVerbaPensao >= 281 And xVerbaPensao <= 284 Then
 
                                 Qua1.Identificador = w8_Descricao_Titulo
 
                                 ' When several pension rows share the registro, the last one
-                                ' supplies the CPF. When none matches, CPF keeps the value left in
-                                ' Qua1 by the previous record.
+                                ' supplies the CPF. When none matches, CPF is left blank.
+                                Qua1.CPF = ""
                                 For y = 0 To xTabPensao.Rows.Count - 1
                                     xRow_Pensao = xTabPensao.Rows(y)
                                     If xRow_Pensao.Item("registro") = xRow_CAD.Item("registro") Then
@@ -285,7 +285,7 @@ Partial Module SR_Gravacao
 
             ' The FGTS totals cover every employee of the run; the selection and bank filters are
             ' not applied.
-            Call Leitura_TabTotal(0, FolhaUSU, 0, "", "registro")
+            Call Leitura_TabTotal(0, FolhaUSU, 0, "", "centrocusto")
 
             Dim vBase As Integer = 0
             If xTabTOTAL.Rows.Count > 0 Then
@@ -304,8 +304,6 @@ Partial Module SR_Gravacao
                 For z2 = 0 To xTabTOTAL.Rows.Count - 1
 
                     xRow_TOTAL = xTabTOTAL.Rows(z2)
-                    ' Each row adds 8% of its FGTS base, rounded half up. A base of 1234 adds 99.
-                    w1 = w1 + (Int(((xRow_TOTAL.Item("valor_base_fgts") * 0.08) + 0.5)))
 
 
                     If z2 < xTabTOTAL.Rows.Count - 1 Then
@@ -322,11 +320,6 @@ Partial Module SR_Gravacao
                         ' Total lines carry this fixed CPF instead of an employee's.
                         Qua1.CPF = "12345678909"
                         Qua1.DataMOV = FolhaUSU_DataF
-
-                        If z2 = xTabTOTAL.Rows.Count - 1 Then
-                            w1 = vBase - vBase_Separa
-                            w1 = (Int((w1 * 0.08) + 0.5))
-                        End If
 
                         Call ZeroAntes(w1, 12)
                         Qua1.ValorPrincipal = CampoZero
@@ -345,6 +338,8 @@ Partial Module SR_Gravacao
                         FilePut(30, Qua1)
                         w1 = 0
                     End If
+                    ' Each row adds 8% of its FGTS base, rounded half up. A base of 1234 adds 99.
+                    w1 = w1 + (Int(((xRow_TOTAL.Item("valor_base_fgts") * 0.08) + 0.5)))
                     xCC = Trim(xRow_TOTAL.Item("centrocusto"))
                 Next
 
@@ -410,9 +405,7 @@ Partial Module SR_Gravacao
 
                             ' Verba 152 values accumulate in w1 and are written under the previous
                             ' cost center when the employee's cost center changes.
-                            w1 = w1 + xRow_MOV.Item("valor")
-
-                            If Trim(xCC_Sinop) <> Trim(xRow_CAD.Item("centrocusto")) And xCC_Sinop <> "" Then
+                            If Trim(xCC_Sinop) <> Trim(xRow_CAD.Item("centrocustow")) And xCC_Sinop <> "" Then
 
                                 Qua1.Identificador = w8_Descricao_Titulo
                                 Qua1.CPF = "12345678909"
@@ -435,6 +428,8 @@ Partial Module SR_Gravacao
                                 FilePut(30, Qua1)
                                 w1 = 0
                             End If
+
+                            w1 = w1 + xRow_MOV.Item("valor")
 
                             xCC_Sinop = Trim(xRow_CAD.Item("centrocustow"))
 
@@ -519,8 +514,8 @@ Partial Module SR_Gravacao
                             End If
                         Next
 
-                        ' When the total is zero or less, nothing is written and the accumulators
-                        ' are not reset, so their amounts carry into the next cost center.
+                        ' When the total is zero or less, nothing is written; the accumulators
+                        ' are reset either way.
                         If xINSS_Total > 0 Then
 
                             Qua1.Identificador = w8_Descricao_Titulo
@@ -544,13 +539,13 @@ Partial Module SR_Gravacao
                             Qua1.Final = vbCrLf
 
                             FilePut(30, Qua1)
-                            xADTO = 0
-                            xSalPrev = 0
-                            xINSS_Total = 0
-                            xINSS_Verba_TabPD = 0
 
 
                         End If
+                        xADTO = 0
+                        xSalPrev = 0
+                        xINSS_Total = 0
+                        xINSS_Verba_TabPD = 0
                     End If
 
                     ' The new cost center is recorded before this employee's movements are read,
@@ -688,6 +683,8 @@ Partial Module SR_Gravacao
             End If
 
         End If
+
+        FileClose(30)
 
         ' Pops the trace entry, clamped at zero so the count never goes negative.
         ELLocal = ELLocal - 1

@@ -221,9 +221,12 @@ Public Class ConexoesDiversosTestes
     End Sub
 
     ' 7-9-Q: the kind chosen in line 5 (here the FGTS, 8% of each base, one line a cost centre)
-    ' names the file and its lines.
-    <Fact>
-    Public Sub Quality_pelo_menu_grava_o_tipo_escolhido_na_linha_5()
+    ' names the file and its lines; with BRUNO in cost centre 1 and ANA in 2, a line each.
+    <Theory>
+    <InlineData("", "", "000000057067|")>
+    <InlineData("2", "1", "000000017067|1", "000000040000|2")>
+    Public Sub Quality_pelo_menu_grava_o_tipo_escolhido_na_linha_5(wCC_ANA As String, wCC_BRUNO As String, ParamArray wEsperadas() As String)
+        Call SR_BancoDados_2022.Gravacao_BANCODADOS("UPDATE tabtotal SET centrocusto = CASE registro WHEN 1 THEN ? ELSE ? END", "tabtotal", "FOLHAnnn", wCC_ANA, wCC_BRUNO)
         Using Responder("OK")
             Menu.Menu_Conexoes_ESPECIAIS_Quality.PerformClick()
         End Using
@@ -238,7 +241,7 @@ Public Class ConexoesDiversosTestes
         Dim wArquivo As String = Arquivo_Gravado("c:\QUALITY_LANNELOR\Q_F10_")
         Assert.EndsWith(" - FGTS.TXT", wArquivo)
         Dim wLinhas() As String = IO.File.ReadAllLines(wArquivo).Where(Function(l) l <> "").Select(Function(l) l.Replace(vbNullChar, " ")).ToArray()
-        Assert.Equal({"FGTS  1234567890920240331000000057067000000000000000000000000000000057067" & Space(9) & "001" & "FGTS".PadRight(60)}, wLinhas)
+        Assert.Equal(wEsperadas.Select(Function(e) "FGTS  1234567890920240331" & Split(e, "|")(0) & StrDup(24, "0") & Split(e, "|")(0) & Split(e, "|")(1).PadRight(9) & "001" & "FGTS".PadRight(60)), wLinhas)
     End Sub
 
     ' 7-3: BRUNO admitted in the month gets his C record (after the company's A and B), and line 9
