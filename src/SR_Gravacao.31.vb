@@ -128,10 +128,10 @@ Partial Module SR_Gravacao
                     wwsNew(111) = "'" & Mid(CampoNumero, 1, 2) & "/" & Mid(CampoNumero, 3, 2) & "/" & Mid(CampoNumero, 5, 4) & "'"
                     wwsNew(112) = Trim(Frm400x.lbl407b.Text)
                     If wwsNew(112) = "" Then wwsNew(112) = ""
+                    wwsNew(113) = Trim(Frm400x.lbl408b.Text)
                     If Frm400x.lbl408b.Text = "1" Then wwsNew(113) = "30"
                     If Frm400x.lbl408b.Text = "2" Then wwsNew(113) = "60"
                     If Frm400x.lbl408b.Text = "3" Then wwsNew(113) = "90"
-                    wwsNew(113) = Trim(Frm400x.lbl408b.Text)
 
                     ' Bank columns are filled only when the account is non-blank and not
                     ' numerically zero; otherwise all six stay blank.
@@ -170,6 +170,7 @@ Partial Module SR_Gravacao
                         x = 0
                         For Z1 = 0 To xTabTOTAL.Rows.Count - 1
                             xRow_TOTAL = xTabTOTAL.Rows(Z1)
+                            If xRow_TOTAL("folha") > 202103 Then Continue For
                             x = x + 1
                             If xRow_TOTAL("folha") = 202103 Then x = 1
                             If xRow_TOTAL("folha") = 202102 Then x = 2
