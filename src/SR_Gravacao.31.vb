@@ -45,6 +45,7 @@ Partial Module SR_Gravacao
         Arquivo = wwsNew(100) & wwsNew(1) & "Empresa_" & Empresa_Codigo & "_" & Trim(Mid(xRow_EMP("razaosocial"), 1, 15)) & "_" & HOJE & "_as_" & Mid(TimeOfDay, 1, 2) & Mid(TimeOfDay, 4, 2) & Mid(TimeOfDay, 7, 2) & ".CSV"
         ' Closing unit 30 first keeps a leftover open handle from blocking the reopen; Output mode
         ' truncates an existing file.
+        Try
         FileClose(30)
         FileOpen(30, Arquivo, OpenMode.Output)
         nTabCAD = 0
@@ -324,9 +325,11 @@ Partial Module SR_Gravacao
             Next A00
         End If
         ' The file is closed before the processing notice is cleared and the database is closed.
+        Finally
         db_Flag = 0
         FileClose(30)
         Call EvitaDUP_Aviso_em_Processamento(0, "")
+        End Try
         Call ACCESS_DATABASE_ABRIR_FECHAR("FECHAR")
 Saida2:
         ' A01 also counts the header, so the success message appears whenever the loop ran at

@@ -102,6 +102,7 @@ Partial Module SR_Gravacao
 
         ' Handle 30 is closed first so that a handle left open elsewhere does not make FileOpen
         ' fail.
+        Try
         FileClose(30)
         FileOpen(30, Arquivo, OpenMode.Output)
 
@@ -237,8 +238,9 @@ Partial Module SR_Gravacao
 
 
                     ' Totals are read newest first. March, February and January 2020 always land
-                    ' in columns 120, 121 and 122. Any other month takes its position in the
-                    ' sequence. The loop stops once column 122 is filled.
+                    ' in columns 120, 121 and 122. Months after March 2020 are skipped, and any
+                    ' other month takes its position in the sequence. The loop stops once column
+                    ' 122 is filled.
                     Leitura_TabTotal(xRow_CAD("registro"), 0, 0, "", "folha DESC")
 
                     If xTabTOTAL.Rows.Count > 0 Then
@@ -248,6 +250,8 @@ Partial Module SR_Gravacao
                         For z1 = 0 To xTabTOTAL.Rows.Count - 1
 
                             xRow_TOTAL = xTabTOTAL.Rows(z1)
+
+                            If xRow_TOTAL("folha") > 202003 Then Continue For
 
                             x += 1
 
@@ -401,9 +405,11 @@ Partial Module SR_Gravacao
 
         ' The processing flag and notice are cleared and the file is closed before the result
         ' message.
+        Finally
         db_Flag = 0
         FileClose(30)
         Call EvitaDUP_Aviso_em_Processamento(0, "")
+        End Try
         ACCESS_DATABASE_ABRIR_FECHAR("FECHAR")
 
         ' sg also counts the header row, so the success message appears whenever xTabCAD had rows,
