@@ -21,7 +21,7 @@ Partial Module SR_Gravacao
         CNAB240SegB.Lote = "0001"
         CNAB240SegB.TipoRegistro = "3"
 
-        ' NumSeq is shared by segments B and P, so the record sequence runs across both.
+        ' NumSeq is shared by segments B, P and Q, so the record sequence runs across them.
         NumSeq = NumSeq + 1
         ZeroAntes(NumSeq, 5)
         CNAB240SegB.NumSEQ = CampoZero
@@ -39,9 +39,8 @@ Partial Module SR_Gravacao
             nTabREG = 6 : Leitura_Unica_TABREG6 = 2 : Call Linha_Endereco_Tabreg(1) : nTabREG = 0
 
             CNAB240SegB.Rua = wwsNew(91)
-            ' CampoZero is refreshed here only for bank 104, where the house number is zero-padded
-            ' to 5 digits.
-            If nBanco = 104 Then ZeroAntes(Val(wwsNew(2)), 5)
+            ' For bank 104 the house number is zero-padded to 5 digits; other banks take it as read.
+            If nBanco = 104 Then ZeroAntes(Val(wwsNew(2)), 5) Else CampoZero = wwsNew(2)
             CNAB240SegB.Numero = CampoZero
             CNAB240SegB.Complemento = wwsNew(3)
             CNAB240SegB.Bairro = wwsNew(4)
@@ -53,7 +52,7 @@ Partial Module SR_Gravacao
             nTabREG = 6 : Leitura_Unica_TABREG6 = 2 : Call Linha_Endereco_Tabreg(1) : nTabREG = 0
 
             CNAB240SegB.Rua = wwsNew(91)
-            If nBanco = 104 Then ZeroAntes(Val(wwsNew(2)), 5)
+            If nBanco = 104 Then ZeroAntes(Val(wwsNew(2)), 5) Else CampoZero = wwsNew(2)
             CNAB240SegB.Numero = CampoZero
             CNAB240SegB.Complemento = wwsNew(3)
             CNAB240SegB.Bairro = wwsNew(4)
@@ -250,7 +249,7 @@ Gravacao_BANCO_Credito_FIM:
 
         ZeroAntes(nBanco, 3)
 
-        CNAB240SegB.Banco = CampoZero
+        CNAB240SegP.Banco = CampoZero
         CNAB240SegP.Lote = "0001"
         CNAB240SegP.TipoRegistro = "3"
 
@@ -351,10 +350,12 @@ Gravacao_BANCO_Credito_FIM:
 
         ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "Gravacao: Gravacao_BANCO_Arquivo_Credito_CNAB240_SegmentoP"
 
-        CNAB240SegB.Banco = "001"
+        CNAB240SegQ.Banco = "001"
         CNAB240SegQ.Lote = "0001"
         CNAB240SegQ.TipoRegistro = "3"
 
+        NumSeq = NumSeq + 1
+        ZeroAntes(NumSeq, 5)
         CNAB240SegQ.NumSEQ = CampoZero
         CNAB240SegQ.CodSegmento = "Q"
 

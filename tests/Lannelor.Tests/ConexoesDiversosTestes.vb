@@ -323,10 +323,12 @@ Public Class ConexoesDiversosTestes
     End Sub
 
     ' 7-1-1: the CNAB 240 file of the paying bank chosen in line 5, a credit (segment A) and the
-    ' address (B) of each employee with his account there, of the payroll's net pay.
+    ' address (B, ANA's street and house number) of each employee with his account there, of the
+    ' payroll's net pay.
     <Fact>
     Public Sub Credito_na_Conta_pelo_menu_grava_o_arquivo_CNAB240_do_banco()
         Gravar("INSERT INTO tabbanco (banco_nome, banco_numero) VALUES ('BANCO DO BRASIL', 1)", "tabbanco", "lannelorx")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, comentario) VALUES (1, 1, 61, 'RUA DAS FLORES                          123')", "tabreg", "FOLHAnnn")
         Gravar("INSERT INTO tabreg (registro, op1, op2, campotxt16, campotxt24, comentario) VALUES (0, 25, 1, '001 01234 5', '1 000000123456 7', '000123456')", "tabreg", "FOLHAnnn")
         Gravar("UPDATE tabcad SET banco_numerow = 1, banco_agenciaw = '4321', banco_agenciadvw = '0', banco_contaw = '98765', banco_contadacw = '1' WHERE registro = 1", "tabcad", "FOLHAnnn")
         Gravar("UPDATE tabcad SET banco_numerow = 1, banco_agenciaw = '4321', banco_agenciadvw = '0', banco_contaw = '55555', banco_contadacw = '2' WHERE registro = 2", "tabcad", "FOLHAnnn")
@@ -353,6 +355,7 @@ Public Class ConexoesDiversosTestes
         Assert.Equal("0010001300001A000000001" & "043210" & "000000098765" & "1 " & "ANA SOUZA".PadRight(30) & "000001".PadRight(20) & "05042024" & "BRL" & New String("0"c, 15) & "000000000414604", Campo(wLinhas(2), 1, 134))
         Assert.Equal("000000000196252", Campo(wLinhas(4), 120, 134))
         Assert.Equal("52998224725", Campo(wLinhas(3), 22, 32))
+        Assert.Equal("RUA DAS FLORES".PadRight(30) & "123", RTrim(Campo(wLinhas(3), 33, 67)))
         ' Lot trailer: 6 records (its header, 4 segments and itself) and the sum; file trailer: 8.
         Assert.Equal("00100015         000006" & "000000000000610856", Campo(wLinhas(6), 1, 41))
         Assert.Equal("00199999         000001000008", Campo(wLinhas(7), 1, 29))
