@@ -229,7 +229,7 @@ Partial Module SR_Gravacao
         End If
 
         ' Advance percentage. Values over 99 are divided by 100 and truncated, so 4000 becomes 40.
-        ' A union value of zero or less falls back to the employer's value without that reduction.
+        ' A union value of zero or less falls back to the employer's value with the same reduction.
         ' If a union row exists but ELselSIND is not positive, wwsNew(40) is not assigned here and
         ' keeps its earlier value.
         SR_Leitura.Leitura_Unica_Encontra_SINDICATO(Val(LE_SINDICATO_NUM))
@@ -248,7 +248,11 @@ Partial Module SR_Gravacao
                         Declara.wwsNew(40) = Str(Declara.xRow_SIND("peradianta"))
                     End If
                 Else
-                    Declara.wwsNew(40) = Str(Declara.xRow_EMP("peradianta"))
+                    If Declara.xRow_EMP("peradianta") > 99 Then
+                        Declara.wwsNew(40) = Str(Int(Declara.xRow_EMP("peradianta") / 100))
+                    Else
+                        Declara.wwsNew(40) = Str(Declara.xRow_EMP("peradianta"))
+                    End If
                 End If
             End If
         End If
