@@ -14,7 +14,7 @@ Partial Module SR_Gravacao
 
         Dim arq As String = ""
         Dim arquivo As System.IO.FileInfo
-        Dim count9 As Int16 = 0
+        Dim count9 As Integer = 0
         Dim Count1 As Int16 = 0
         Dim Registros_Avisos As Int16 = 0
         Dim Registros_Erros As Int16 = 0
@@ -102,6 +102,7 @@ Partial Module SR_Gravacao
                 wwsNew(100) = wwsNew(100) + Coral_CI_Imp.RegImporta
             End If
         Next
+        FileClose(38)
 
         ' A last line with no closing carriage return is kept only if it is longer than 20
         ' characters. A shorter remainder is discarded.
@@ -114,10 +115,10 @@ Partial Module SR_Gravacao
 
         Pbar1_Prepara(Count1)
         wDatamov = "000140"
+        Count3 = 0
+        Count4 = 0
         For count9 = 1 To Count1
             Pbar1_Rotina()
-            Count3 = 0
-            Count4 = 0
 
             ' Fixed layout: columns 1-8 go to wtrs, 9-22 hold the CPF/CNPJ, 23-32 the value and
             ' 41-46 wDatamov. Columns 33-40 are not read.
@@ -145,12 +146,17 @@ Partial Module SR_Gravacao
                 ' The line number is padded to four digits for the error text.
                 ZeroAntes(count9, 4)
                 wwsNew(12) = CampoZero
+                OK = 0
                 If OK = 0 Then
                     Count4 = Count4 + 1
+                    If Count4 > UBound(erro) Then
+                        ReDim Preserve erro(Count4)
+                    End If
                     erro(Count4) = "Linha = " & wwsNew(12) & ": Contribuinte NÃO encontrado"
                 End If
             Else
                 xRow_CI = xtabci.Rows(0)
+                Acesso_tabCI = xRow_CI("acesso")
                 OK = 1
                 ' Contributors with access codes 36, 505, 658 and 788 are left out of the listing.
                 ' The recording pass asks before importing 36 and never records the other three.
@@ -292,6 +298,7 @@ Partial Module SR_Gravacao
                                 ' asked again for later lines of this file.
                                 If Flag_OKNaoImportar = 1 Then
                                     Count6 = 0
+                                    OK = 0
                                 Else
                                     ZeroAntes(Acesso_tabCI, 6)
                                     Resposta = MsgBox("Contribuinte: " & CampoZero & "-" & Trim(xRow_CI("nome")), MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "DÚVIDA 12771:  Devo Importar?")
@@ -452,6 +459,7 @@ Partial Module SR_Gravacao
                 If OK = 1 Then
                     ' Faltas da FOLHA = 21
                     Leitura_TabREG(xRow_CAD("registro"), "21", "1", "", "", "", "", "", "", "", "", "", "")
+                    QtdDiasFaltas = 0
                     If xTabREG.Rows.Count = 0 Then
                         QtdDiasFaltas = 0
                     Else

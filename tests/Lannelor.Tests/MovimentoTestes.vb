@@ -664,11 +664,15 @@ Public Class MovimentoTestes
         Assert.Equal("21:1030/0 73:0/15000 132:2/0", wMov)
     End Sub
 
-    ' 3-E-8: the food basket (R$ 132,14, no absence last month) of the employees of union 2 (ANA),
-    ' written in verba 1036 with line 6.
+    ' 3-E-8: the food basket (R$ 132,14, no absence last month) of the employees of union 2 (ANA,
+    ' absent only this month; CARLA, absent one day last month, 75%), written in verba 1036 with
+    ' line 6.
     <Fact>
     Public Sub Importacao_especial_3_E_8_cesta_basica()
         Gravar("UPDATE tabcad SET sindicatow = 2 WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Gravar("INSERT INTO tabcad (situacao, registro, empresa, nome, funcao, funcaow, tiposalw, salariow, horastrabw, horariow, vinculo, datanascimento, dataadmissao, cpf, sindicatow) VALUES ('A', 3, 1, 'CARLA DIAS', 2, 2, 'M', 200000, 220, 1, 10, '19920101', '20230801', '39053344705', 2)", "tabcad", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f) VALUES (3, 202402, 21, 1, '20240215', '20240215')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f) VALUES (1, 202403, 21, 1, '20240305', '20240305')", "tabreg", "FOLHAnnn")
         Call Abrir_Menu_Principal()
         Declara.Frm200x.Menu_Mov_ImportarEspecial_PE_Cesta.PerformClick()
         Dim wTela = Declara.Frm400x
@@ -680,6 +684,7 @@ Public Class MovimentoTestes
         Call Fechar_Telas()
         Assert.Equal(New Dictionary(Of Integer, Long) From {{1036, 13214}}, Verbas(1, "N"))
         Assert.Empty(Verbas(2, "N"))
+        Assert.Equal(New Dictionary(Of Integer, Long) From {{1036, 9910}}, Verbas(3, "N"))
     End Sub
 End Class
 
