@@ -67,7 +67,7 @@ Partial Module SR_Gravacao
         wL = Len(ComissaoCPF)
         If F10CliN = 801 Then wL = 26
 
-        ' This estimate only sizes the progress bar and fills the log text.
+        ' This estimate only sizes the progress bar.
         wRegistros = CStr(FileLen(xArquivo) / wL - 1)
 
         Dim xEL As Short = FileLen(xArquivo) / wL - 1
@@ -117,9 +117,11 @@ Partial Module SR_Gravacao
             SQLTEXTO = "SELECT * FROM tabcad WHERE CPF = '" + Replace(wCPF, "'", "''") + "' order by registro DESC"
             Leitura_TABCAD()
 
+            wRegistro00 = wRegistro00 + 1
+            ZeroAntes(wRegistro00, 4)
+            wwsNew(12) = CampoZero
             If xTabCAD.Rows.Count = 0 Then
-                ZeroAntes(wRegistro00, 4)
-                wwsNew(12) = CampoZero
+                OK = 0
                 If OK = 0 Then
                     xsituacao = xsituacao + 1
                     ierros(xsituacao) = "Linha = " + wwsNew(12) + ": MATRICULA DO FUNCIONÁRIO NÃO EXISTE"
@@ -134,7 +136,7 @@ Partial Module SR_Gravacao
 
                 wImportados = "0"
                 ' A dismissal on or before the payroll end date is only a warning. The import pass
-                ' skips any "D" employee silently, whatever the date.
+                ' skips such an employee silently.
                 If xRow_CAD("situacao") = "D" Then
                     If xRow_CAD("datademissao") <= FolhaUSU_DataF Then
                         iaviso = iaviso + 1
@@ -178,25 +180,25 @@ Partial Module SR_Gravacao
                     RTrim(Mid(xRow_CAD("nome"), 1, 20)) + Space(22 - Len(RTrim(Mid(xRow_CAD("nome"), 1, 20)))) + Space(10 - Len(wwsNew(1))) + wwsNew(1)
 
             End If
+
+            If iaviso > 0 Then
+                ' Incremented once per line whatever the number of its warnings, so the message
+                ' counts the lines that have warnings.
+                wAvisos = wAvisos + 1
+                For xicont = 1 To iaviso
+                    Nova_Linha()
+                    mLinhas(ELmLinhas) = Space(10) + "AVISOS: " + iavisos(xicont)
+                Next
+            End If
+
+            If xsituacao > 0 Then
+                wErros = wErros + 1
+                For xicont = 1 To xsituacao
+                    Nova_Linha()
+                    mLinhas(ELmLinhas) = Space(10) + "ERRO: " + ierros(xicont)
+                Next
+            End If
         End While
-
-        If iaviso > 0 Then
-            ' Incremented once whatever the number of warnings, so the message only signals that
-            ' some exist.
-            wAvisos = wAvisos + 1
-            For xicont = 1 To iaviso
-                Nova_Linha()
-                mLinhas(ELmLinhas) = Space(10) + "AVISOS: " + iavisos(xicont)
-            Next
-        End If
-
-        If xsituacao > 0 Then
-            wErros = wErros + 1
-            For xicont = 1 To xsituacao
-                Nova_Linha()
-                mLinhas(ELmLinhas) = Space(10) + "ERRO: " + ierros(xicont)
-            Next
-        End If
 
         If wAvisos > 0 Then MsgBox("Localizamos " + Str(wAvisos) + " AVISO(S) neste Arquivo.  Verifique a Listagem", MsgBoxStyle.Information, "Mensagem 10334:  IMPORTANDO COMISSÃO PELO CPF")
 
@@ -224,6 +226,7 @@ Partial Module SR_Gravacao
 
                     wImportados = 0
                     FileClose(38)
+                    objReader.Close()
                     ' Reopened so that reading starts again from the first line.
                     objReader = My.Computer.FileSystem.OpenTextFileReader(xArquivo)
                     While objReader.EndOfStream = False
@@ -250,7 +253,7 @@ Partial Module SR_Gravacao
                         If Trim(wCPF) <> "" And Trim(wValor) <> "" Then
                             If xTabCAD.Rows.Count > 0 Then
                                 xRow_CAD = xTabCAD.Rows(0)
-                                If xRow_CAD("situacao") <> "D" Then
+                                If xRow_CAD("situacao") <> "D" OrElse xRow_CAD("datademissao") > FolhaUSU_DataF Then
                                     Call Texto_NumeroTotal(CStr(wImportados))
                                     wImportados = CampoNumero
                                     wws(1) = Str(Empresa_Codigo)
@@ -273,7 +276,7 @@ Partial Module SR_Gravacao
                                     SQLTEXTO = "INSERT INTO tabmov (empresa, situacao, registro, folha, verba, folhatipo, folhaseq, complemento, qtd, valor, lote, origem, usuario, os) VALUES ('" + wws(1) + "','A','" + wws(2) + "','" + wws(3) + "','" + wws(4) + "','" + wws(5) + "','" + wws(55) + "','" + wws(6) + "','" + wws(7) + "','" + wws(8) + "','" + wws(9) + "','" + wws(10) + "','" + wws(11) + "','" + Str(nOS) + "')"
 
                                     Gravacao_BANCODADOS(SQLTEXTO, "tabmov", "FOLHAnnn")
-                                    wImportados = 0
+                                    wImportados = wImportados + 1
                                 End If
                             Else
                                 ' Reported line by line during the write; the other lines still
@@ -283,8 +286,8 @@ Partial Module SR_Gravacao
                         End If
                     End While
 
-                    ' The count logged is the file-size estimate, not the number of rows inserted.
-                    ww1s = "Importação da " + xReg + "  Registros Incluidos: " + Str(wRegistros)
+                    ' The count logged is the number of rows inserted.
+                    ww1s = "Importação da " + xReg + "  Registros Incluidos: " + Str(wImportados)
                     Gravacao_LOG(wwTimer3x, 0, ww1s)
 
                     MSGBOX_ROTINA("0090", "Importação do " + xReg)
@@ -299,6 +302,8 @@ Partial Module SR_Gravacao
             End If
         End If
 
+        objReader.Close()
+        FileClose(38)
         FrmFilex.Hide()
 
 
