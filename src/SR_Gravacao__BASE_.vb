@@ -334,7 +334,7 @@ Partial Module SR_Gravacao
                                 Contas_a_Cadastrar = 1
                             Else
                                 xRow_REG = xTabREG.Rows(0)
-                                mWW(1) = RTrim(xRow_REG("campotxt16"))
+                                mWW(1) = RTrim(xRow_REG("campotxt24"))
                             End If
                         End If
                         If EL = 0 Then
@@ -712,7 +712,8 @@ Partial Module SR_Gravacao
                         End If
                         If OK = 1 And Frm400x.chk433.Checked = True Then
                             OK = 0
-                            If Trim(xRow_CAD("centrocustow")) = Trim(Mid(Frm400x.lbl433b.Text, 1, 16)) Then
+                            Call Leitura_TABCAD_1REG(xRow_TOTAL("registro"))
+                            If Trim(xRow_CAD("centrocustow")) = Trim(Mid(Frm400x.lbl433b.Text, 1, 6)) Then
                                 OK = 1
                             End If
                         End If
@@ -1221,11 +1222,15 @@ Partial Module SR_Gravacao
                            vbLf &
                            "Diferença =        " + wwsNew(13), vbInformation + vbOKOnly,
                            "Mensagem 10339:  ERRO - GRAVAÇÃO CANCELADA")
-                    ' Zeroing this skips the missing-account deletion below, so after this message
-                    ' the file stays on disk.
+                    ' Zeroing this skips the missing-account deletion below, because the file is
+                    ' closed and deleted right here.
                     Contas_a_Cadastrar = 0
 
                     FileClose(30)
+                    If Empresa = "VR" Or Empresa = "SIENGE" Then
+                        fileTXT.Close()
+                    End If
+                    Kill(Arquivo)
                 Else
                     wwsNew(1) = ""
                     If mPara1(1) = "S" And Trim(Frm400x.lbl432b.Text) <> "" Then
@@ -1234,12 +1239,12 @@ Partial Module SR_Gravacao
                         ' 000102 becomes 0001-02.
                         wwsNew(1) = " Filial = " + Mid(CampoZero, 1, 4) + "-" + Mid(CampoZero, 5, 2)
                     End If
-                    If TotalDEB <> TotalCRE Then
+                    If Int(TotalDEB) = Int(TotalCRE) Then
                         MsgBox("ARQUIVO CONTÁBIL:" + wwsNew(1) + Space(30) & vbLf &
                                vbLf &
                                "Total Débito =  " + wwsNew(11) & vbLf &
                                vbLf &
-                               "Total Crédito = " + wwsNew(11),
+                               "Total Crédito = " + wwsNew(12),
                                vbInformation + vbOKOnly, "Mensagem 10338: Arquivo pronto para Importar")
                         Call MSGBOX_ROTINA("0091", RTrim(Frm400x.lbl405b.Text))
                     End If
