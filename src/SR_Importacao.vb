@@ -1831,6 +1831,7 @@ Module SR_Importacao
                         wws(8) = "0"
                     End If
                     If RTrim(wws(8)) <> "0" Then
+                        If Len(RTrim(wws(7))) < 2 Then wws(7) = "0" & RTrim(wws(7))
                         wws(99) = Mid(RTrim(wws(7)), Len(RTrim(wws(7))) - 1, 2)
                         w1 = Val(wws(99))
                         w1 = Int(w1 * 60 / 100)
@@ -2245,7 +2246,7 @@ Module SR_Importacao
                             wwsNew(99) = wwsNew(99) & wwsNew(91)
                             wwsNew(99) = wwsNew(99) & wwsNew(92)
                             wwsNew(99) = wwsNew(99) & Mid(wwsNew(77), 1, 5) & Mid(wwsNew(77), 7, 3)
-                            wwsNew(99) = wwsNew(99) & wwsNew(76)
+                            wwsNew(99) = wwsNew(99) & wwsNew(74)
                             wwsNew(99) = wwsNew(99) & "  "
                             wwsNew(99) = wwsNew(99) & Space(116)
                             '
@@ -2333,7 +2334,7 @@ Module SR_Importacao
                         wTabReg_campotxt16 = wTabReg_campotxt16 & Mid(wwsNew(72), 5, 1)
                         wTabReg_campotxt24 = "1"
                         wTabReg_campotxt24 = wTabReg_campotxt24 & " "
-                        wTabReg_campotxt24 = wTabReg_campotxt24 & Mid(RTrim(wwsNew(73)), 1, Len(RTrim(wwsNew(73))) - 2) & Space(10 - Len(Len(RTrim(wwsNew(73)))))
+                        wTabReg_campotxt24 = wTabReg_campotxt24 & Mid(RTrim(wwsNew(73)), 1, Len(RTrim(wwsNew(73))) - 2) & Space(12 - (Len(RTrim(wwsNew(73))) - 2))
                         wTabReg_campotxt24 = wTabReg_campotxt24 & " "
                         wTabReg_campotxt24 = wTabReg_campotxt24 & Mid(wwsNew(73), Len(RTrim(wwsNew(73))) - 1, 1)
                         wTabReg_Motivo = 0
