@@ -142,7 +142,7 @@ Partial Module SR_Imprimir
                             WQuebraCC = 0
                         End If
                     ElseIf wTipo = "05" Or wTipo = "06" Then
-                        If uLT <> xRow_CAD("localtrabalhow") Then
+                        If uLT <> xRow_CAD("localtrabalhow") And WQuebraCC > 0 Then
                             Nova_Linha()
                             mLinhas(ELmLinhas) = "Quantidade = " & Str(WQuebraCC)
                             WQuebraCC = 0
@@ -297,7 +297,7 @@ Partial Module SR_Imprimir
                             WQuebraCC = 0
                         End If
                     ElseIf wTipo = "05" Or wTipo = "06" Then
-                        If uLT <> xRow_CAD("localtrabalhow") Then
+                        If uLT <> xRow_CAD("localtrabalhow") And WQuebraCC > 0 Then
                             Nova_Linha()
                             mLinhas(ELmLinhas) = "Quantidade = " & Str(WQuebraCC)
                             WQuebraCC = 0
@@ -350,9 +350,9 @@ Partial Module SR_Imprimir
                 PONTUA(ww1(0), 2)
                 mLinhas(ELmLinhas) &= Space(14 - Len(wwsNew(1))) & wwsNew(1)
 
-                ' Int drops the cents of the 8% deposit. For bases 1500.00 and 125.50, 1625.50 *
-                ' 0.08 = 130.04 gives 130. The total below uses the same truncated value, so it
-                ' equals the sum of the column.
+                ' The bases are in cents, so Int drops only the fraction of a cent of the 8%
+                ' deposit, as the payroll's FGTS does: 162550 * 0.08 = 13004 prints 130,04. The
+                ' total below uses the same value, so it equals the sum of the column.
                 PONTUA(Int((Valor_Base_FGTS + Valor_Base_FGTS_13R) * 0.08), 2)
                 Total(4) += Int((Valor_Base_FGTS + Valor_Base_FGTS_13R) * 0.08)
                 mLinhas(ELmLinhas) &= Space(14 - Len(wwsNew(1))) & wwsNew(1)
