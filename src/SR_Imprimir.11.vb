@@ -299,9 +299,9 @@ Partial Module SR_Imprimir
                 mPrtXY(Print_TXT, 2) = 122 + y
                 mPrtColor(Print_TXT) = "BLACK"
                 mPrtFonteTAM(Print_TXT) = 6
-                ' The function name is padded to 26 characters so the CBO lines up. Space needs a
-                ' count of zero or more, so names must fit in 26 characters after trimming.
-                mPrtTexto(Print_TXT) = RTrim(xRow_Funcao("nome")) & Space(26 - Len(RTrim(xRow_Funcao("nome")))) & RTrim(xRow_Funcao("cbo"))
+                ' The function name is padded to 26 characters so the CBO lines up. Names longer
+                ' than 26 characters after trimming get no padding.
+                mPrtTexto(Print_TXT) = RTrim(xRow_Funcao("nome")) & Space(Math.Max(0, 26 - Len(RTrim(xRow_Funcao("nome"))))) & RTrim(xRow_Funcao("cbo"))
             End If
 
             Print_TXT = Print_TXT + 1
@@ -812,13 +812,18 @@ Partial Module SR_Imprimir
                 If textoFaltas = "" Then
                     textoFaltas = Space(20)
                 Else
-                    Print_TXT = Print_TXT + 1
-                    mPrtSentido(Print_TXT) = "H"
-                    mPrtXY(Print_TXT, 1) = 50
-                    mPrtXY(Print_TXT, 2) = 430 + y + deslocamento
-                    mPrtColor(Print_TXT) = "BLACK"
-                    mPrtFonteTAM(Print_TXT) = 6
-                    mPrtTexto(Print_TXT) = textoFaltas
+                    y = 0
+                    For z3 = linhaInicial To linhaFinal
+                        If z3 = 2 Then y = 600
+                        Print_TXT = Print_TXT + 1
+                        mPrtSentido(Print_TXT) = "H"
+                        mPrtXY(Print_TXT, 1) = 50
+                        mPrtXY(Print_TXT, 2) = 430 + y + deslocamento
+                        mPrtColor(Print_TXT) = "BLACK"
+                        mPrtFonteTAM(Print_TXT) = 6
+                        mPrtTexto(Print_TXT) = textoFaltas
+                    Next z3
+                    deslocamento = deslocamento + 10
                 End If
             Else
                 deslocamento = 0

@@ -15,7 +15,7 @@ Partial Module SR_Imprimir
             Exit Sub
         End If
         If ContaL = 3 Then BarraData(xRow_CAD("dataadmissao"), "I") : mLinhas(ELmLinhas) = Space(16) & "Data da Admissao: " & wd & Space(7)
-        If ContaL = 4 Then mLinhas(ELmLinhas) = Space(16) & "Funcao: " & RTrim(xRow_Funcao("nome")) & Space(27 - Len(RTrim(xRow_Funcao("nome"))))
+        If ContaL = 4 Then mLinhas(ELmLinhas) = Space(16) & "Funcao: " & RTrim(xRow_Funcao("nome")) & Space(Math.Max(0, 27 - Len(RTrim(xRow_Funcao("nome")))))
         If ContaL = 5 Then
             PONTUA(ww1(175), 2)
             If xRow_CAD("tiposalw") = "H" And F10CliN = 99803 Then PONTUA(ww1(175), 3) : wwsNew(1) = wwsNew(1) & "/H"

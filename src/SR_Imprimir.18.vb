@@ -479,7 +479,7 @@ Partial Module SR_Imprimir
                                 Call Leitura_Unica_Encontra_FUNCAO()
                                 If RespTotais <> 6 Then
                                     mLinhas(ELmLinhas) = mLinhas(ELmLinhas) &
-                                     RTrim(xRow_Funcao("nome")) & Space(26 - Len(RTrim(xRow_Funcao("nome"))))
+                                     RTrim(xRow_Funcao("nome")) & Space(Math.Max(0, 26 - Len(RTrim(xRow_Funcao("nome")))))
                                 End If
                             End If
                             If Frm400x.chk408.Checked = True Then

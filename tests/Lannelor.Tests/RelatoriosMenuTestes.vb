@@ -201,9 +201,11 @@ Public Class RelatoriosMenuTestes
         Fechar_Telas()
     End Sub
 
-    ' 6-1-3 with line 10 (Modelo 2016): each slip drawn and sent to the printer; CARLOS has no função.
+    ' 6-1-3 with line 10 (Modelo 2016): each slip drawn and sent to the printer; CARLOS has no função,
+    ' ANA's is longer than the 26 characters before the CBO.
     <Fact>
     Public Sub Contracheques_modelo_2016_pelo_menu()
+        Gravar("UPDATE tabfuncao SET nome = 'GERENTE ADMINISTRATIVO FINANCEIRO' WHERE acesso = 1", "tabfuncao", "folhafix")
         Dim wMenu = Abrir_Menu_Principal()
         Dim wTexto = PDF_Impresso(Sub()
                                       Using Responder("OK", "OK", "OK")
@@ -212,7 +214,7 @@ Public Class RelatoriosMenuTestes
                                           Declara.Frm400x.cmdIniciar.PerformClick()
                                       End Using
                                   End Sub)
-        For Each wEsperado In {"RECIBO DE PAGAMENTO", "ANA SOUZA", "GERENTE", "5.000,00", "4.146,04", "BRUNO LIMA", "CARLOS NUNES", "1.386,18"}
+        For Each wEsperado In {"RECIBO DE PAGAMENTO", "ANA SOUZA", "GERENTE ADMINISTRATIVO FINANCEIRO", "5.000,00", "4.146,04", "BRUNO LIMA", "CARLOS NUNES", "1.386,18"}
             Assert.Contains(wEsperado, wTexto)
         Next
         Fechar_Telas()
