@@ -35,6 +35,8 @@ Partial Module SubRot
 
     Private Sub Barra_Avanca(wBarra As ProgressBar, wContador As Label)
         If wBarra.Value < wBarra.Maximum Then wBarra.Value += 1
+        ' Drawn again at each hundredth of the bar: a redraw a step made a pass over the 9605 verbas take minutes.
+        If wBarra.Value Mod Math.Max(1, wBarra.Maximum \ 100) <> 0 And wBarra.Value < wBarra.Maximum Then Exit Sub
         wContador.Text = CStr(wBarra.Value) & " de" & Str(wBarra.Maximum)
         wBarra.Refresh()
         wContador.Refresh()
