@@ -121,7 +121,7 @@ Partial Module SR_Imprimir
             ElseIf Mes = 1 Or Mes = 3 Or Mes = 5 Or Mes = 7 Or Mes = 8 Or Mes = 10 Or Mes = 12 Then
                 FolhaCALC_DataF = Mid(Str(FolhaCALC), 2, 6) & "31"
             ElseIf Mes = 2 Then
-                If xRow_Folha("folha") Mod 4 = 0 Then
+                If Val(Mid(Str(FolhaCALC), 2, 4)) Mod 4 = 0 Then
                     FolhaCALC_DataF = Mid(Str(FolhaCALC), 2, 6) & "29"
                 Else
                     FolhaCALC_DataF = Mid(Str(FolhaCALC), 2, 6) & "28"
@@ -372,6 +372,8 @@ Partial Module SR_Imprimir
                 End If
 
                 'SD583
+                ' -1 means the address record was not looked up for this employee.
+                wwTemCabec2 = -1
                 If ELIncluir = 1 Then
                     ' For these clients, lbl414b above "1" looks up an address record for the
                     ' employee ("***" means none). Mode "2" prints only employees without the
@@ -424,6 +426,7 @@ Partial Module SR_Imprimir
                     If Opcao = "RELATO_CONTRACHEQUE_FERIAS" Then
                         '
                         nTabREG = 0
+                        wAchouFerias = 0
                         Leitura_TabREG(xRow_CAD("registro"), 3, 0, "", "", "", "", "", "", "", "", "", "data1i DESC")
                         If xTabREG.Rows.Count > 0 Then
                             For n1 = 0 To xTabREG.Rows.Count - 1
@@ -432,6 +435,7 @@ Partial Module SR_Imprimir
                                 ' this period with a real start date is used. A nonzero campotxt16
                                 ' replaces the end date.
                                 If xRow_REG("folha") = FolhaCALC And xRow_REG("data1i") <> "99999999" Then
+                                    wAchouFerias = 1
                                     BarraData(xRow_REG("data1i"), "I")
                                     wwsNew(11) = wd
                                     BarraData(xRow_REG("data1f"), "I")
@@ -717,12 +721,12 @@ Partial Module SR_Imprimir
                         Next n2
 
                         'SD2943 - Reunir as verbas para emitir proventos, descontos e liquidos
-                        If wTemVerba = 1 Then
+                        If wTemVerba = 1 Or p1 = 1954 Then
 
                             ' Accumulators for this slip: 110 holiday net, 111 net of the run
                             ' type, 112 credits, 113 debits, 114 IRRF base, 115 FGTS base (type
                             ' "F" only), 116 FGTS, 120 rescission net. They are only reset when a
-                            ' verb was printed.
+                            ' verb was printed or no movement was found.
                             For n1 = 110 To 120
                                 ww1(n1) = 0
                             Next n1
@@ -880,8 +884,8 @@ Partial Module SR_Imprimir
                             Nova_Linha()
                             'SD751
                             Qtd_Linhas_Esta_Pagina += 1
-                            Linha_I_noFinal("S", 0, 128, "N")
                             mLinhas(ELmLinhas) = Space(14) & ">>>>> VALOR LIQUIDO: R$ " & wwsNew(12) & " <<<<<"
+                            Linha_I_noFinal("S", 0, 128, "N")
                             'SD3317
                             mLinhas(ELmLinhas) = RTrim(mLinhas(ELmLinhas)) & Space(200 - Len(RTrim(mLinhas(ELmLinhas)))) & "10"
                             mLinhas(ELmLinhas) = RTrim(mLinhas(ELmLinhas)) & Space(209 - Len(RTrim(mLinhas(ELmLinhas)))) & "B"
@@ -901,7 +905,7 @@ Partial Module SR_Imprimir
 
                     'SD2777 - Férias reduzida quando funcionário tem faltas no período aquisitivo
                     If Opcao = "RELATO_CONTRACHEQUE_FERIAS" Then
-                        If xRow_REG("ref1") > 0 Then
+                        If wAchouFerias = 1 AndAlso xRow_REG("ref1") > 0 Then
                             Nova_Linha()
                             mLinhas(ELmLinhas) = Space(13) & "FÉRIAS REDUZIDA EM " & Str(xRow_REG("ref1")) & " DIAS DEVIDO A FALTAS ENCONTRADAS NO PERÍODO AQUISITIVO"
                             Nova_Linha()
@@ -1070,7 +1074,7 @@ Partial Module SR_Imprimir
                                 w6 = w6 + 1
                                 k = 0
                                 'SD2152 Limitar em 3 mensagens 
-                                If w6 > 3 Then Exit For
+                                If w6 >= 3 Then Exit For
 
                             End If
                         Next n1
@@ -1168,7 +1172,7 @@ Partial Module SR_Imprimir
                                         Qtd_Linhas_Esta_Pagina = Qtd_Linhas_Esta_Pagina + 1
                                         w6 = w6 + 1
                                         'SD2152 Limitar em 3 mensagens 
-                                        If w6 > 3 Then Exit For
+                                        If w6 >= 3 Then Exit For
 
                                     End If
                                 End If
@@ -1348,12 +1352,12 @@ Partial Module SR_Imprimir
 
                     'SD4128 - Repete o contracheque na mesma folha
                     If Frm400x.chk408.Checked = True Then
-                        ' Repeats the slip on the same sheet by copying the 51 buffer lines from
+                        ' Repeats the slip on the same sheet by copying up to 51 buffer lines from
                         ' Linha1Reg onward. A slip longer than 51 lines is only partly repeated.
                         ' Linha_Atual_Pagina is reset first so the copy counts as a fresh page.
                         wLinhaInicio = ELmLinhas - ww1(39) + 1
                         Linha_Atual_Pagina = 0
-                        For ELx = Linha1Reg To Linha1Reg + 50
+                        For ELx = Linha1Reg To Math.Min(Linha1Reg + 50, ELmLinhas)
                             Nova_Linha()
                             mLinhas(ELmLinhas) = mLinhas(ELx)
                         Next ELx
@@ -1363,6 +1367,8 @@ Partial Module SR_Imprimir
                         mLinhas(ELmLinhas) = Space(120) & ". ."
                     End If
 
+                    ' Marks that this employee's slip was printed, for the mailing below.
+                    ELIncluir = 1
                 End If
 
                 'SD2153 - Email RH
@@ -1379,9 +1385,9 @@ Partial Module SR_Imprimir
                     ' both mean there is nothing to send to.
                     If wwsNew(11) <> "***" And wwsNew(11) <> "0" And Len(Trim(wwsNew(1))) > 6 Then
 
-                        ' Copies this employee's part of the buffer into mWW. The range starts at
-                        ' ELFim, which was taken before this employee's header was written.
-                        For z = ELFim To wUltimaLinha
+                        ' Copies this employee's part of the buffer into mWW. The range starts just
+                        ' after ELFim, which was taken before this employee's header was written.
+                        For z = ELFim + 1 To wUltimaLinha
                             EL = EL + 1
                             ' Only the first 130 characters of each line are mailed, which leaves
                             ' out the control tags written from column 201.
