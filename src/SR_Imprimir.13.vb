@@ -149,7 +149,7 @@ Partial Module SR_Imprimir
                                 'folhas 1 e A vao para as colunas proprias
                                 If (xRow_MOV("folhatipo") <> "1") And (xRow_MOV("folhatipo") <> "A") Then
                                     MMOVV(Mes, 0) = MMOVV(Mes, 0) + xRow_MOV("valor")
-                                    MMOVq(Mes, 0) = MMOVV(Mes, 0) +
+                                    MMOVq(Mes, 0) = MMOVq(Mes, 0) +
                                                     xRow_MOV("qtd")
 
                                     MMOVV1(Mes) = MMOVV1(Mes) + xRow_MOV("valor")
@@ -159,7 +159,7 @@ Partial Module SR_Imprimir
                                 ElseIf xRow_MOV("folhatipo") = "1" _
                                    Then 'totais de todas as folhas 13 (caso o programa receba a opção f-todas as folhas)
                                     MMOVV(13, 0) = MMOVV(13, 0) + xRow_MOV("valor")
-                                    MMOVq(13, 0) = MMOVV(13, 0) +
+                                    MMOVq(13, 0) = MMOVq(13, 0) +
                                                    xRow_MOV("qtd")
 
                                     MMOVV1(13) = MMOVV1(13) + xRow_MOV("valor")
@@ -170,7 +170,7 @@ Partial Module SR_Imprimir
 
                                 ElseIf xRow_MOV("folhatipo") = "A" Then
                                     MMOVV(14, 0) = MMOVV(14, 0) + xRow_MOV("valor")
-                                    MMOVq(14, 0) = MMOVV(14, 0) +
+                                    MMOVq(14, 0) = MMOVq(14, 0) +
                                                    xRow_MOV("qtd")
 
                                     MMOVV1(14) = MMOVV1(14) + xRow_MOV("valor")
