@@ -95,7 +95,7 @@ Partial Module SR_Imprimir
             Pbar1_Rotina()
             xRow_CAD = xTabCAD.Rows(YY)
             'zerar totais de cada trabalhador!!!!
-            For JJ = 1 To 13
+            For JJ = 1 To 14
                 MMOVV(JJ, 0) = 0
                 MMOVq(JJ, 0) = 0
             Next

@@ -66,7 +66,7 @@ Partial Module SR_Imprimir
 
             xRow_CAD = xTabCAD.Rows(zz2)
 
-            For aa = 1 To 13 : MMOVV(aa, 0) = 0 : MMOVq(aa, 0) = 0 : Next aa
+            For aa = 1 To 14 : MMOVV(aa, 0) = 0 : MMOVq(aa, 0) = 0 : Next aa
 
             TotalLinha = 0
             OK = 1
@@ -110,7 +110,7 @@ Partial Module SR_Imprimir
                             If xRow_MOV!folhatipo <> "1" And xRow_MOV!folhatipo <> "A" Then
 
                                 MMOVV(Mes, 0) = MMOVV(Mes, 0) + xRow_MOV!valor
-                                MMOVq(Mes, 0) = MMOVV(Mes, 0) + xRow_MOV!qtd
+                                MMOVq(Mes, 0) = MMOVq(Mes, 0) + xRow_MOV!qtd
 
                                 TotalBrutoIRRF(Mes) = TotalBrutoIRRF(Mes) + xRow_MOV!valor
                                 ValorIRRF(Mes) = ValorIRRF(Mes) + xRow_MOV!valor
@@ -120,7 +120,7 @@ Partial Module SR_Imprimir
                             ElseIf xRow_MOV!folhatipo = "1" Then
 
                                 MMOVV(13, 0) = MMOVV(13, 0) + xRow_MOV!valor
-                                MMOVq(13, 0) = MMOVV(13, 0) + xRow_MOV!qtd
+                                MMOVq(13, 0) = MMOVq(13, 0) + xRow_MOV!qtd
 
                                 TotalBrutoIRRF(13) = TotalBrutoIRRF(13) + xRow_MOV!valor
                                 ValorIRRF(13) = ValorIRRF(13) + xRow_MOV!valor
@@ -128,7 +128,7 @@ Partial Module SR_Imprimir
                             ElseIf xRow_MOV!folhatipo = "A" Then
 
                                 MMOVV(14, 0) = MMOVV(14, 0) + xRow_MOV!valor
-                                MMOVq(14, 0) = MMOVV(14, 0) + xRow_MOV!qtd
+                                MMOVq(14, 0) = MMOVq(14, 0) + xRow_MOV!qtd
 
                                 TotalBrutoIRRF(14) = TotalBrutoIRRF(14) + xRow_MOV!valor
                                 ValorIRRF(14) = ValorIRRF(14) + xRow_MOV!valor
@@ -388,8 +388,8 @@ Partial Module SR_Imprimir
                 ww4 = ww4 + ww1(aa)
                 PONTUA(ww1(aa), 2)
                 wws(aa) = wwsNew(1)
-                ww1(aa) = 0
             End If
+            ww1(aa) = 0
         Next aa
 
         Leitura_TABVERBA_1VERBA(WuVerba)
@@ -416,8 +416,8 @@ Partial Module SR_Imprimir
                         ww6(aa) = wwsNew(1)
                         ' Days are shown as a plain number; hours use the Pontua_Hora format.
                         If xRow_Verba!unidade = "D" Then ww6(aa) = Str(ww2(aa))
-                        ww2(aa) = 0
                     End If
+                    ww2(aa) = 0
                 Next aa
                 Nova_Linha()
                 mLinhas(ELmLinhas) = Space(26)

@@ -201,6 +201,18 @@ Public Class RelatoriosMenuTestes
         Fechar_Telas()
     End Sub
 
+    ' A reversal (negative) of verba 32 in February before ANA's INSS of that month (issue 80): the
+    ' INSS keeps its own 123,45, not less the reversal.
+    <Fact>
+    Public Sub Ficha_Financeira_com_estorno_nao_passa_para_a_verba_seguinte()
+        Gravar("INSERT INTO tabmov (empresa, situacao, registro, folha, verba, folhatipo, folhaseq, complemento, qtd, valor, lote, origem) VALUES (1, 'A', 1, 202402, 32, 'N', 1, 0, 0, -2000, 0, 'M')", "tabmov", "FOLHAnnn")
+        Gravar("INSERT INTO tabmov (empresa, situacao, registro, folha, verba, folhatipo, folhaseq, complemento, qtd, valor, lote, origem) VALUES (1, 'A', 1, 202402, 101, 'N', 1, 0, 0, 12345, 0, 'M')", "tabmov", "FOLHAnnn")
+        Dim wTexto = Relatorio(Abrir_Menu_Principal().Menu_Relatorios_FF, Sub() Um_Funcionario(1))
+        Assert.Contains("123,45", wTexto)
+        Assert.DoesNotContain("103,45", wTexto)
+        Fechar_Telas()
+    End Sub
+
     ' 6-1-3 with line 10 (Modelo 2016): each slip drawn and sent to the printer; CARLOS has no função,
     ' ANA's is longer than the 26 characters before the CBO.
     <Fact>
