@@ -245,6 +245,9 @@ Partial Module SR_Imprimir
                     IR_V1 = 0
                     IR_V2 = 0
                     Valor_Salario_Mes = 0
+                    Valor_Salario_Hora = 0
+                    Valor_Salario_Dia = 0
+                    Valor_IRRF_Red_DEP = 0
                     Liq_Normal = 0
                     Prov_Normal = 0
                     Desc_Normal = 0
@@ -502,10 +505,8 @@ Partial Module SR_Imprimir
                                     If xRow_MOV("registro") > xRow_CAD("registro") Then
                                         Exit For
                                     End If
-                                    ' Verbas above 9900 are not printed as entries: the first one
-                                    ' found is stored in mWW for the trailer after the net value,
-                                    ' and the scan ends there; with rows in verba order every
-                                    ' later row is also above 9900.
+                                    ' Verbas above 9900 are not printed as entries: each one
+                                    ' found is stored in mWW for the trailer after the net value.
                                     If xRow_MOV("verba") > 9900 Then
                                         If xRow_MOV("verba") > 9900 Then
                                             wRS(1) = Mid$(mVerbas(xRow_MOV("verba")), 5, 40)
@@ -516,7 +517,7 @@ Partial Module SR_Imprimir
                                             ' padded to 40, value right-aligned in 20 columns.
                                             mWW(ELww) = CampoZero + "-" + wRS(1) + Space(40 - Len(Mid$(wRS(1), 1, 40))) + Space(20 - Len(wwsNew(1))) + wwsNew(1)
                                         End If
-                                        Exit For
+                                        Continue For
                                     End If
                                     If xRow_MOV("registro") = xRow_CAD("registro") And xRow_MOV("valor") > 0 Then
                                         ok = 1
@@ -719,6 +720,7 @@ Partial Module SR_Imprimir
                                 ' code 9998, so the totals below balance against the normal net.
                                 If (IR_V3 = 1 Or IR_V6 = 1) And IR_V4 = 1 And (Prov_Ferias > 0 Or Desc_Ferias > 0) Then
                                     Nova_Linha()
+                                    mLinhas(ELmLinhas) = Space(51)
                                     xp1 += 1
                                     Imprimir_Relato_Folha_DadosFixos(xp1)
                                     CampoZero = "    "
@@ -727,15 +729,13 @@ Partial Module SR_Imprimir
                                     wwsNew(12) = ""
                                     wwsNew(13) = wwsNew(1)
                                     wwsNew(31) = "Desconto Liquido das Férias já Pagas"
-                                    If xp1 > 7 Then
-                                        mLinhas(ELmLinhas) = Space(51)
-                                    End If
                                     mLinhas(ELmLinhas) = mLinhas(ELmLinhas) & "9998" & "-" & Mid$(wwsNew(31), 1, 38) & Space(39 - Len(Mid$(wwsNew(31), 1, 38))) & Space(1) & Space(13 - Len(RTrim(wwsNew(12)))) & wwsNew(12) & Space(20 - Len(RTrim(wwsNew(13)))) & wwsNew(13)
 
                                 End If
                                 ' Rescisão already paid is shown the same way, under code 9999.
                                 If (IR_V3 = 1 Or IR_V6 = 1) And IR_V5 = 1 And (Prov_Rescisao > 0 Or Desc_Rescisao > 0) Then
                                     Nova_Linha()
+                                    mLinhas(ELmLinhas) = Space(51)
                                     xp1 += 1
                                     Imprimir_Relato_Folha_DadosFixos(xp1)
                                     CampoZero = "    "
@@ -744,7 +744,7 @@ Partial Module SR_Imprimir
                                     wwsNew(12) = ""
                                     wwsNew(13) = wwsNew(1)
                                     wwsNew(31) = "Desconto Liquido da Rescisão já Paga"
-                                    mLinhas(ELmLinhas) = Space(51) & "9999" & "-" & Mid$(wwsNew(31), 1, 38) & Space(39 - Len(Mid$(wwsNew(31), 1, 38))) & Space(1) & Space(13 - Len(RTrim(wwsNew(12)))) & wwsNew(12) & Space(20 - Len(RTrim(wwsNew(13)))) & wwsNew(13)
+                                    mLinhas(ELmLinhas) = mLinhas(ELmLinhas) & "9999" & "-" & Mid$(wwsNew(31), 1, 38) & Space(39 - Len(Mid$(wwsNew(31), 1, 38))) & Space(1) & Space(13 - Len(RTrim(wwsNew(12)))) & wwsNew(12) & Space(20 - Len(RTrim(wwsNew(13)))) & wwsNew(13)
                                 End If
 
                                 ' Without the normal section and with no férias or rescisão
@@ -775,7 +775,7 @@ Partial Module SR_Imprimir
                                     If IR_V1 = 1 Or IR_V2 = 1 Then
                                         PONTUA(Prov_Normal + Prov_Ferias + Prov_Rescisao, 2)
                                         wwsNew(12) = wwsNew(1)
-                                        PONTUA(Desc_Normal + Desc_Ferias + Liq_Ferias + Liq_Rescisao, 2)
+                                        PONTUA(Desc_Normal + Desc_Ferias + Liq_Ferias + Desc_Rescisao + Liq_Rescisao, 2)
                                         wwsNew(13) = wwsNew(1)
                                     Else
                                         PONTUA(Prov_Ferias + Prov_Rescisao, 2)

@@ -92,6 +92,21 @@ Public Class RelatoriosMenuTestes
         Fechar_Telas()
     End Sub
 
+    ' CARLOS with a rescisão total in the month beside his normal one (issue 80): the descontos
+    ' total adds the rescisão descontos to the net already paid, so the totals balance with the
+    ' normal net; the 9999 line keeps his admission date beside it.
+    <Fact>
+    Public Sub Folha_com_rescisao_soma_os_descontos_da_rescisao()
+        Dim wNormal = Total(3, "N")
+        Gravar("INSERT INTO tabtotal (registro, folha, folhatipo, folhaseq, vinculo, valor_proventos, valor_descontos, valor_liquido) VALUES (3, 202403, 'R', 1, 10, 100000, 20000, 80000)", "tabtotal", "FOLHAnnn")
+        Call SubRot.PONTUA(CLng(wNormal("valor_descontos")) + 20000 + 80000, 2)
+        Dim wDescontos As String = Declara.wwsNew(1)
+        Dim wTexto = Relatorio(Abrir_Menu_Principal().Menu_Relatorios_FolhaMes_Folha)
+        Assert.Contains(wDescontos, wTexto)
+        Assert.Contains(wTexto.Split({vbLf}, StringSplitOptions.None), Function(l) l.Contains("9999-Desconto Liquido da Rescis") And l.Contains("Data da Admissao: 01/03/2022"))
+        Fechar_Telas()
+    End Sub
+
     ' Line 1 (classificação) of the Folha: by função and name, CARLOS (no função) comes first.
     <Fact>
     Public Sub Folha_classificada_pela_linha_1()
