@@ -268,9 +268,9 @@ Partial Module SR_Imprimir
                                                 If Len(RTrim(wwsNew(1))) > 15 Then
                                                     wwsNew(10) = Mid(xRow_REG2("campotxt24"), 10, 9) '*** Esta Correto
                                                 Else
-                                                    If Mid(xRow_REG2("campotxt24"), 1, 1) = "1" Then wwsNew(10) = "0001-"
+                                                    If Mid(xRow_REG2("campotxt24"), 1, 1) = "1" Then wwsNew(10) = "0001-" Else wwsNew(10) = ""
                                                     If Mid(xRow_REG2("campotxt24"), 1, 1) = "3" Then wwsNew(10) = "0013-"
-                                                    wwsNew(10) = LTrim(Mid(xRow_REG2("campotxt24"), 2, 16))
+                                                    wwsNew(10) = wwsNew(10) & LTrim(Mid(xRow_REG2("campotxt24"), 2, 16))
                                                 End If
                                                 If RespTotais <> 6 Then
                                                     mLinhas(ELmLinhas) = mLinhas(ELmLinhas) & "   BANCO = " & Mid(xRow_REG2("campotxt16"), 1, 3) & "   Agencia: " & Mid(xRow_REG2("campotxt16"), 6, 4) & "    Conta: " & wwsNew(10)
@@ -582,6 +582,7 @@ Partial Module SR_Imprimir
                                     Contador_BA = Contador_BA + 1
                                     Contador_CC = Contador_CC + 1
                                     Contador_LT = Contador_LT + 1
+                                    Contador_FL = Contador_FL + 1
                                 End If
                             End If
 
@@ -723,7 +724,7 @@ Partial Module SR_Imprimir
         ' These flush the last open group, which no break inside the loop has printed. For 38/39
         ' the bank subtotal again comes before the cost centre one.
         If wTIPOFolha <> "01" And wTIPOFolha <> "02" Then
-            If wTIPOFolha = "38" Or wTIPOFolha = "39" Then
+            If wTIPOFolha = "36" Or wTIPOFolha = "37" Or wTIPOFolha = "38" Or wTIPOFolha = "39" Then
                 If wTotal_ba > 0 Then
                     '*** SubTotal Banco =============================
                     ww1(1) = wTotal_ba
@@ -731,7 +732,7 @@ Partial Module SR_Imprimir
                     Contador_BA = 0
                     Call Imprimir_Relato_Liquidos_SubTotal(ww, "BANCO")
                 End If
-                If wTotal_cc > 0 Then
+                If wTotal_cc > 0 And (wTIPOFolha = "38" Or wTIPOFolha = "39") Then
                     ww1(1) = wTotal_cc
                     ww1(2) = Contador_CC
                     Contador_CC = 0
