@@ -183,6 +183,7 @@ Partial Module SR_Imprimir
                         If Not Frm400x.chk432.Checked Then
                             Vez3 = 1
                         Else
+                            Vez3 = 0
                             For I = 1 To ELselFilial
                                 If RTrim(xRow_CIm("filial")) = RTrim(Mid(wFilial, 1, 6)) Then
                                     Vez3 = 1
@@ -456,6 +457,8 @@ Partial Module SR_Imprimir
                 mLinhas(ELmLinhas) = Space(50) & ">>>  RESUMO DO INSS  <<<"
                 Nova_Linha()
                 mLinhas(ELmLinhas) = Linha_Tracos_Duplos
+                PONTUA(INSS_Retido_Empregadores, 2)
+                wwsNew(12) = wwsNew(1)
                 Nova_Linha()
                 mLinhas(ELmLinhas) = Space(15) & "1.2 = INSS Retido Empregadores .................................= " & Space(16 - Len(wwsNew(12))) & wwsNew(12)
                 PONTUA(INSS_Retido_Contrib_Indiv, 2)
@@ -480,7 +483,7 @@ Partial Module SR_Imprimir
                 w1s = "(Base=R$" & Space(13 - Len(wwsNew(12))) & wwsNew(12) & " X " & Space(5 - Len(wwsNew(13))) & wwsNew(13) & "%)"
                 wParcela5 = "1.5 = SEST / SENAT (Retido)...." & w1s & Space(33 - Len(w1s)) & "= "
                 Nova_Linha()
-                mLinhas(ELmLinhas) = Space(15) & Space(16 - Len(wwsNew(14))) & wwsNew(14)
+                mLinhas(ELmLinhas) = Space(15) & wParcela5 & Space(16 - Len(wwsNew(14))) & wwsNew(14)
                 Total_INSS_Retido = INSS_Retido_Funcionarios + INSS_Retido_Empregadores + INSS_Retido_Contrib_Indiv + INSS_Retido_Transportador + w1
                 wwsNew(12) = "--------->"
                 wwsNew(12) = ""
@@ -506,7 +509,7 @@ Partial Module SR_Imprimir
                     Nova_Linha()
                     mLinhas(ELmLinhas) = Space(15) & wParcela5 & Space(16 - Len(wwsNew(14))) & wwsNew(14)
                 End If
-                If xRow_EMP("Simples") <> "9" And xRow_EMP("Simples") <> "9" Then
+                If xRow_EMP("Simples") <> "2" And xRow_EMP("Simples") <> "3" Then
                     PONTUA(Base_INSS_Empresa, 2)
                     wwsNew(12) = wwsNew(1)
                     PONTUA(xRow_EMP("gps_fpasper"), 2)
@@ -1165,8 +1168,11 @@ Partial Module SR_Imprimir
                                 ELmLinhas = 0
                                 Nova_Linha()
                                 mLinhas(ELmLinhas) = "RESUMO CANCELADO POIS NÃO FOI INFORMADO RISCO DA FILIAL " & wFilial & " - Vá pelo Menu 1-7-2-6"
+                                EvitaDUP_Aviso_em_Processamento(2, "")
                                 ACCESS_DATABASE_ABRIR_FECHAR("FECHAR")
                                 BANCODADOS_FECHAR_2022("S", "S", "N")
+                                Db_Flag = 0
+                                p1 = 0
                                 ELLocal -= 1
                                 If ELLocal < 0 Then ELLocal = 0
                                 Exit Sub
@@ -1233,7 +1239,7 @@ Partial Module SR_Imprimir
                         Texto_NumeroTotal(wTOTAIS(1))
                         ' wTOTAIS(1) is rebuilt from its own printed text with Texto_NumeroTotal,
                         ' so each step adds onto the figure already formatted.
-                        ww1(0) = Val(CampoNumero) + Base_INSS_Empregadores + Base_INSS_Contrib_Indiv - Val_Salario_Maternidade
+                        ww1(0) = Val(CampoNumero) + Base_INSS_Empregadores + Base_INSS_Contrib_Indiv - If(FolhaUSU >= 202011 And Not (F10Cliente = 338), 0, Val_Salario_Maternidade)
                         PONTUA(ww1(0), 2)
                         wTOTAIS(1) = wwsNew(1)
                         If Val_Transportador > 0 Then
