@@ -9,6 +9,9 @@ Partial Module SR_Imprimir
         Dim CONTADOR As Integer
         Dim k As Short
         '
+        ELLocal += 1
+        LocalPro(ELLocal) = "SR_Imprimir = Imprimir_Relato_Esocial_Condicao_Diferenciada_Listagem"
+
         Memo = 0
 
         ' The label holds the start date in characters 1-10 and the end date in characters 14-23.
@@ -300,8 +303,8 @@ Sair_Imprimir_Relato_Esocial_Condicao_Diferenciada_Listagem:
 
                 Call Nova_Linha()
                 ' The process number is padded to 28 columns, and wd comes from the BarraData call
-                ' above. Each 16-character label gets 9 spaces to fill 25 columns.
-                mLinhas(ELmLinhas) = RTrim(xRow_REG("campotxt24")) + Space(28 - Len(RTrim(xRow_REG("campotxt24")))) + wd + Space(2) + RTrim(wwsNew(21)) + Space(25 - Len(wwsNew(21))) + RTrim(wwsNew(22)) + Space(25 - Len(wwsNew(22))) + wwsNew(23)
+                ' above. Each label is trimmed and padded with spaces to fill 25 columns.
+                mLinhas(ELmLinhas) = RTrim(xRow_REG("campotxt24")) + Space(28 - Len(RTrim(xRow_REG("campotxt24")))) + wd + Space(2) + RTrim(wwsNew(21)) + Space(25 - Len(RTrim(wwsNew(21)))) + RTrim(wwsNew(22)) + Space(25 - Len(RTrim(wwsNew(22)))) + wwsNew(23)
 
                 k = k + 1
             End If
