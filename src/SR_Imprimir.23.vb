@@ -134,6 +134,8 @@ Partial Module SR_Imprimir
                             If xRow_REG("op2") = 1 Then
                                 '
                                 '++++++++++++++++++++++++++++++++++++++++++++++++++++++
+                                wwsNew(21) = ""
+                                wwsNew(22) = ""
                                 For z3 = 1 To ELeSocial(96)
                                     ' The exam type is matched on its first character only. The
                                     ' first table entry with that character wins.
@@ -197,6 +199,7 @@ Partial Module SR_Imprimir
                                 Next x
                                 '
                                 Qtd_Funcionarios = Qtd_Funcionarios + 1
+                                Qtd4 = 0
                             Else
                                 If xRow_REG("op2") > 1 Then
                                     wwsNew(100 + xRow_REG("op2")) = RTrim(Mid(xRow_REG("campotxt16"), 1, 4))
@@ -270,7 +273,7 @@ Partial Module SR_Imprimir
         Dim DataAfastFinal As String = ""
         Dim Contador As Integer = 0
         Dim MesesASO As Short = 0
-        Dim xx As Short = 0
+        Dim xx As Integer = 0
         Dim Contador_Tabela As Short = 0
         Dim Texto_ExameAdmissional As String = ""
         Dim DiasAfastamento As Integer = 0
@@ -432,8 +435,8 @@ Partial Module SR_Imprimir
                     Else
                         '
                         Call BarraData(Texto_ExameAdmissional, "I")
-                        ' Counted before the overdue filter at 416, so the total includes lines
-                        ' removed there.
+                        ' Counted here. The overdue filter below takes it back off when it
+                        ' removes the line.
                         Contador_Tabela = Contador_Tabela + 1
                         mLinhas(ELmLinhas) = mLinhas(ELmLinhas) + wd
                         If DiasAfastamento > 0 Then
@@ -468,13 +471,14 @@ Partial Module SR_Imprimir
                                 ' right.
                                 ELmLinhas = ELmLinhas - 1
                                 Linha_Atual_Pagina = Linha_Atual_Pagina - 1
+                                Contador_Tabela = Contador_Tabela - 1
                             End If
                         End If
-                        ' Linha de CC
-                        uCC = xRow_CAD("centrocustow")
-                        uLT = xRow_CAD("localtrabalhow")
-                        uFilial = xRow_CAD("filialw")
                     End If
+                    ' Linha de CC
+                    uCC = xRow_CAD("centrocustow")
+                    uLT = xRow_CAD("localtrabalhow")
+                    uFilial = xRow_CAD("filialw")
                 End If
             End If
         Next Contador
