@@ -178,8 +178,6 @@ Partial Module SR_Imprimir
             Nova_Linha()
             Nova_Linha()
             mLinhas(ELmLinhas) = "Aviso:  A remessa da Empresa é a primeira.  Os outros layouts serão listadas apenas quando a empresa foi remetida."
-            ELLocal -= 1
-            If ELLocal < 0 Then ELLocal = 0
         Else
             mLinhas(ELmLinhas) += eSocial_Recibo
             ' With a single layout chosen, the line counter steps back four lines (only when
@@ -363,6 +361,7 @@ Partial Module SR_Imprimir
             '1020 = CENTRO CUSTOS
             eTry = 8200
             If RTrim(wLayout) = "" Or RTrim(wLayout) = "1020" Then
+                wTodos_Layouts = 0
                 If wLayout = "" Then Pbar1_Rotina()
                 Nova_Linha()
                 mLinhas(ELmLinhas) = Linha_Tracos_Duplos
@@ -425,6 +424,7 @@ Partial Module SR_Imprimir
                                 End If
                                 Nova_Linha()
                                 mLinhas(ELmLinhas) = "1020 = Centro Custo   " & wd & Space(3) & w1s & Space(3) & CampoZero & Space(3) & RTrim(wwsNew(1)) & Space(48 - Len(RTrim(wwsNew(1)))) & LTrim(eSocial_Recibo)
+                                wTodos_Layouts = 1
                             End If
                         End If
                     Next
@@ -987,8 +987,9 @@ Partial Module SR_Imprimir
                 eTry = 8810
 
                 ' This query replaces xTabeSocial with today's 1299 rows only. In this mode
-                ' the sections after this one do not reload it, so they loop over the rows
-                ' fetched here.
+                ' today's rows of every layout are put back after this section for the
+                ' sections that follow.
+                Dim wTab_Hoje As System.Data.DataTable = xTabeSocial
                 If p1 = 2233 Then
                     w1s = "1299"
                     SQLTEXTO = "SELECT * FROM tabesocial WHERE datacad = '" & HojeInvertido & "'" &
@@ -1057,6 +1058,8 @@ Partial Module SR_Imprimir
                     Nova_Linha()
                     mLinhas(ELmLinhas) = "Quantidade do Layout " & wLayout & " = " & Str(wReg)
                 End If
+
+                If p1 = 2233 Then xTabeSocial = wTab_Hoje
 
                 If wP1 = 2233 And wTodos_Layouts = 0 Then
                     If ELmLinhas > 4 Then
@@ -1134,6 +1137,8 @@ Partial Module SR_Imprimir
                                     ZeroAntes(xRow_CAD("registro"), 6)
                                     wwsNew(11) = CampoZero & "-" & RTrim(xRow_CAD("nome"))
                                     wwsNew(1) = xRow_CAD("cpf")
+                                Else
+                                    wwsNew(11) = "?????????????"
                                 End If
 
                                 If xRow_eSocial.IsNull("lote") = True Then
@@ -1251,6 +1256,8 @@ Partial Module SR_Imprimir
                                     wwsNew(2) = Mid(wwsNew(2), 1, 29)
                                     wwsNew(11) = CampoZero & "-" & wwsNew(1) & "-" & RTrim(wwsNew(2)) & Space(30 - Len(RTrim(wwsNew(2))))
                                     wwsNew(1) = xRow_CAD("cpf")
+                                Else
+                                    wwsNew(11) = "?????????????"
                                 End If
                                 If xRow_eSocial.IsNull("lote") = True Then
                                     wwsNew(2) = " Lote:000000"
@@ -1284,7 +1291,7 @@ Partial Module SR_Imprimir
                 End If
             End If
 
-            If wLayout = "" Or "2205" Or "2206" Or "2220" Or "2230" Or "2240" Or "2250" Or "2298" Or "2299" Or "2300" Or "2306" Or "2399" Then
+            If wLayout = "" Or wLayout = "2205" Or wLayout = "2206" Or wLayout = "2210" Or wLayout = "2220" Or wLayout = "2230" Or wLayout = "2240" Or wLayout = "2250" Or wLayout = "2298" Or wLayout = "2299" Or wLayout = "2300" Or wLayout = "2306" Or wLayout = "2399" Then
 
                 ' wSel1..wSel2 pick which of the 13 table entries run. A chosen layout narrows
                 ' the range to its own entry, and 2230 gets entries 3 and 4. With no layout
@@ -1399,7 +1406,7 @@ Partial Module SR_Imprimir
                     End If
                     If wSel = 13 And (RTrim(wLayout) = "" Or RTrim(wLayout) = "2298") Then
                         wOpcao = 1
-                        wwsNew(200) = "2286"
+                        wwsNew(200) = "2298"
                     End If
 
                     If wOpcao = 1 Then
@@ -1409,8 +1416,8 @@ Partial Module SR_Imprimir
                         Nova_Linha()
                         If wSel = 1 And wLayout = "" Or wLayout = "2205" Then mLinhas(ELmLinhas) = "Layout 2205 = Alteração nos Dados Cadastrais do Funcionário"
                         If wSel = 2 And wLayout = "" Or wLayout = "2206" Then mLinhas(ELmLinhas) = "Layout 2206 = Alteração Contrato de Trabalho do Funcionário"
-                        If wSel = 3 And wLayout = "" Or wLayout = "2230" Then mLinhas(ELmLinhas) = "Layout 2230 = Afastamentos/Férias"
-                        If wSel = 4 And wLayout = "" Or wLayout = "2230" Then mLinhas(ELmLinhas) = "Layout 2230 = Férias/Afastamentos"
+                        If wSel = 3 And (wLayout = "" Or wLayout = "2230") Then mLinhas(ELmLinhas) = "Layout 2230 = Afastamentos/Férias"
+                        If wSel = 4 And (wLayout = "" Or wLayout = "2230") Then mLinhas(ELmLinhas) = "Layout 2230 = Férias/Afastamentos"
                         If wSel = 5 And wLayout = "" Or wLayout = "2250" Then mLinhas(ELmLinhas) = "Layout 2250 = Aviso Prévio"
                         If wSel = 6 And wLayout = "" Or wLayout = "2299" Then mLinhas(ELmLinhas) = "Layout 2299 = Desligamento"
                         If wSel = 7 And wLayout = "" Or wLayout = "2300" Then mLinhas(ELmLinhas) = "Layout 2300 = Trabalhador sem Vínculo Empregaticio"
@@ -1587,7 +1594,7 @@ Partial Module SR_Imprimir
                                                     End If
                                                     wwsNew(11) = RTrim(wwsNew(11)) & Space(24 - Len(RTrim(wwsNew(11)))) & "= " & wwsNew(2)
                                                 Else
-                                                    wwsNew(11) = CampoZero & "-" & wwsNew(1) & "-" & RTrim(Mid(xRow_CAD("nome"), 1, 30))
+                                                    wwsNew(11) = CampoZero & "-" & wwsNew(7) & "-" & RTrim(Mid(xRow_CAD("nome"), 1, 30))
                                                 End If
                                             End If
                                         Else
@@ -1726,8 +1733,7 @@ Partial Module SR_Imprimir
         FrmPRINTx.Focus()
 
         ELLocal -= 1
-        ' The clamp keeps ELLocal from going below zero when the gate branch above has already
-        ' popped it.
+        ' The clamp keeps ELLocal from going below zero.
         If ELLocal < 0 Then ELLocal = 0
 
     End Sub
