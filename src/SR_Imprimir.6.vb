@@ -115,6 +115,9 @@ Partial Module SR_Imprimir
                 If ELselREG_AFASTA = 0 Then
                     Call Nova_Linha()
                     mLinhas(ELmLinhas) = "    >>>>  Não encontramos AFASTADOS nas condições solicitadas"
+                    Call ACCESS_DATABASE_ABRIR_FECHAR("FECHAR")
+                    Call BANCODADOS_FECHAR_2022("S", "S", "N")
+                    Call EvitaDUP_Aviso_em_Processamento(2, "")
                     Call Preenche_FrmPrint(0, 0, "", "", "", "", "")
                     FrmPRINTx.Text = "Lannelor - Listagem dos Salários"
                     ELLocal -= 1
@@ -365,8 +368,8 @@ Partial Module SR_Imprimir
                                         Else
                                             xAfastaFIM = Space(13)
                                             ' The marker is shown only when an open leave has run
-                                            ' more than 150 days.
-                                            If w1 > 150 Then xAfastaFIM = " > 15 dias   "
+                                            ' more than 15 days.
+                                            If w1 > 15 Then xAfastaFIM = " > 15 dias   "
                                         End If
                                         '
                                         If ZWdias = 0 Then
