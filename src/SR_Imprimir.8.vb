@@ -249,9 +249,11 @@ Partial Module SR_Imprimir
                 End If
                 If F10Cliente = 801 Then
                     Call Leitura_TabCC("", xRow_CAD.Item("centrocusto"), "")
-                    ' Row(0) assumes the cost centre lookup returned a row.
-                    xRow_CC = xTabCC.Rows(0)
-                    mLinhas(ELmLinhas) = mLinhas(ELmLinhas) & "     " & Trim(xRow_CAD.Item("centrocusto")) & " - " + xRow_CC.Item("nome")
+                    ' Row(0) is read only when the cost centre lookup returned a row.
+                    If xTabCC.Rows.Count > 0 Then
+                        xRow_CC = xTabCC.Rows(0)
+                        mLinhas(ELmLinhas) = mLinhas(ELmLinhas) & "     " & Trim(xRow_CAD.Item("centrocusto")) & " - " + xRow_CC.Item("nome")
+                    End If
                 End If
                 Call Linhas_Entre_Registros(j)
                 ' xPagina counts every listed row for the grand total; xQuantidade counts only the

@@ -478,6 +478,19 @@ Public Class RelatoriosNovosTestes
         Fechar_Telas()
     End Sub
 
+    ' 6-4 for client 801 (cost centre column) with BRUNO's cost centre not in the table: listed.
+    <Fact>
+    Public Sub Listagem_Simples_do_cliente_801_sem_centro_de_custo()
+        Declara.F10Cliente = "000801"
+        Gravar("UPDATE tabcad SET centrocusto = 'XYZ' WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_ListaFuncionario)
+        For Each wEsperado In {"CENTRO DE CUSTO", "ANA SOUZA", "BRUNO LIMA"}
+            Assert.Contains(wEsperado, wTexto)
+        Next
+        Fechar_Telas()
+    End Sub
+
     ' 2-F-4 in the payroll's period (line 4): the process of 15/03/2024 as 2-F-1 writes it (UF and
     ' vara, author 1, type 2, suspension 01); the one of January left out.
     <Fact>
