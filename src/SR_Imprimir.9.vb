@@ -116,7 +116,7 @@ Partial Module SR_Imprimir
                                     Call ZeroAntes(xRow_CAD("registro"), 6)
                                     ' The widths add up to the blank prefix: 6-digit registro,
                                     ' plus " - " (3), plus the name padded to 41, gives 50.
-                                    wwsNew(80) = CampoZero & " - " & RTrim(xRow_CAD("nome")) & Space(41 - Len(RTrim(xRow_CAD("nome"))))
+                                    wwsNew(80) = CampoZero & " - " & Mid(RTrim(xRow_CAD("nome")) & Space(41), 1, 41)
                                     Flag = 1
                                 Else
                                     Flag = 1
@@ -155,7 +155,7 @@ Partial Module SR_Imprimir
                             If Resultado = "DENTRO" Then
                                 If Flag = 0 Then
                                     Call ZeroAntes(xRow_CAD("registro"), 6)
-                                    wwsNew(80) = CampoZero & " - " & RTrim(xRow_CAD("nome")) & Space(41 - Len(RTrim(xRow_CAD("nome"))))
+                                    wwsNew(80) = CampoZero & " - " & Mid(RTrim(xRow_CAD("nome")) & Space(41), 1, 41)
                                     Flag = 1
                                 Else
                                     Flag = 1
@@ -205,7 +205,7 @@ Partial Module SR_Imprimir
                                 If Resultado = "DENTRO" Then
                                     If Flag = 0 Then
                                         Call ZeroAntes(xRow_CAD("registro"), 6)
-                                        wwsNew(80) = CampoZero & " - " & RTrim(xRow_CAD("nome")) & Space(41 - Len(RTrim(xRow_CAD("nome"))))
+                                        wwsNew(80) = CampoZero & " - " & Mid(RTrim(xRow_CAD("nome")) & Space(41), 1, 41)
                                         Flag = 1
                                     Else
                                         Flag = 1
@@ -217,6 +217,7 @@ Partial Module SR_Imprimir
                                     ' Leitura_TABTAB is called with empty arguments, so the code
                                     ' to look up travels in Acesso_TABTAB. It is set before each
                                     ' of the two calls.
+                                    wwsNew(11) = Space(25)
                                     Acesso_TABTAB = xRow_REG("ref1")
                                     Call Leitura_TABTAB("", "")
                                     If xTabTab.Rows.Count > 0 Then
@@ -229,6 +230,7 @@ Partial Module SR_Imprimir
                                             wwsNew(11) = RTrim(wwsNew(11)) & Space(25 - Len(RTrim(wwsNew(11))))
                                         End If
                                     End If
+                                    wwsNew(12) = Space(25)
                                     Acesso_TABTAB = xRow_REG("ref2")
                                     Call Leitura_TABTAB("", "")
                                     If xTabTab.Rows.Count > 0 Then
@@ -257,7 +259,7 @@ Partial Module SR_Imprimir
                                 If Resultado = "DENTRO" Then
                                     If Flag = 0 Then
                                         Call ZeroAntes(xRow_CAD("registro"), 6)
-                                        wwsNew(80) = CampoZero & " - " & RTrim(xRow_CAD("nome")) & Space(41 - Len(RTrim(xRow_CAD("nome"))))
+                                        wwsNew(80) = CampoZero & " - " & Mid(RTrim(xRow_CAD("nome")) & Space(41), 1, 41)
                                         Flag = 1
                                     Else
                                         Flag = 1
@@ -266,6 +268,7 @@ Partial Module SR_Imprimir
                                     Call BarraData(xRow_REG("data1i"), "I")
                                     Call BarraData(xRow_REG("datagravacao"), "I")
 
+                                    wwsNew(11) = Space(25)
                                     Call Leitura_TabFuncao(xRow_REG("ref1"))
                                     If xtabFuncao.Rows.Count > 0 Then
                                         ' ZeroAntes pads the function code to 6 digits in
@@ -280,6 +283,7 @@ Partial Module SR_Imprimir
                                             wwsNew(11) = RTrim(wwsNew(11)) & Space(25 - Len(RTrim(wwsNew(11))))
                                         End If
                                     End If
+                                    wwsNew(12) = Space(25)
                                     Call Leitura_TabFuncao(xRow_REG("ref2"))
                                     If xtabFuncao.Rows.Count > 0 Then
                                         Call ZeroAntes(xRow_REG("ref2"), 6)

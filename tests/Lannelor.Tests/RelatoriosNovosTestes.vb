@@ -255,6 +255,18 @@ Public Class RelatoriosNovosTestes
         Fechar_Telas()
     End Sub
 
+    ' 6-1-G-2 with line 8 (functions) for a name longer than the 41 columns of its field: cut to 41.
+    <Fact>
+    Public Sub Movimentacao_Interna_com_nome_longo()
+        Gravar("UPDATE tabcad SET nome = 'BRUNO LIMA DE ALBUQUERQUE CAVALCANTI FERREIRA' WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, datagravacao, ref1, ref2) VALUES (2, 1, 1, '20240310', '20240311', 1, 2)", "tabreg", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Dim wTexto = Relatorio(wMenu.Menu_Relatorios_FolhaMes_Gerenciais_Movimentacao_Interna, Sub() Clicar(Declara.Frm400x.chk408))
+        Assert.Contains("000002 - BRUNO LIMA DE ALBUQUERQUE CAVALCANTI FERR", wTexto)
+        Assert.Contains("para 000002-PADEIRO", wTexto)
+        Fechar_Telas()
+    End Sub
+
     ' BRUNO's contract ended in 2023; CARLOS's extension ends on 20/03/2024, in this payroll.
     <Fact>
     Public Sub Contratos_de_Experiencia_pelo_menu()
