@@ -46,5 +46,6 @@ Module SR_LISTAGEM
         If RTrim(Frm400x.lbl435b.Text) <> "" Then Nova_Linha(): mLinhas(ELmLinhas) = RTrim(Frm400x.lbl435a.Text) & Space(40 - Len(RTrim(Frm400x.lbl435a.Text))) & RTrim(Mid(Frm400x.lbl435b.Text, 1, 85))
         If RTrim(Frm400x.lbl436b.Text) <> "" Then Nova_Linha(): mLinhas(ELmLinhas) = RTrim(Frm400x.lbl436a.Text) & Space(40 - Len(RTrim(Frm400x.lbl436a.Text))) & RTrim(Mid(Frm400x.lbl436b.Text, 1, 85))
         If RTrim(Frm400x.lbl437b.Text) <> "" Then Nova_Linha(): mLinhas(ELmLinhas) = RTrim(Frm400x.lbl437a.Text) & Space(40 - Len(RTrim(Frm400x.lbl437a.Text))) & RTrim(Mid(Frm400x.lbl437b.Text, 1, 85))
+        ELLocal = ELLocal - 1
     End Sub
 End Module
