@@ -350,6 +350,7 @@ Module SR_Leitura
                 Declara.p1 = 1
             ElseIf wSituacao = "D" Then
                 If Declara.p1 = 0 Then Declara.SQLTEXTO = Declara.SQLTEXTO & "WHERE situacao = 'D' " Else Declara.SQLTEXTO = Declara.SQLTEXTO & "AND situacao = 'D' "
+                Declara.p1 = 1
             End If
             If RTrim(wCC) <> "" Then
                 If Declara.p1 = 0 Then Declara.SQLTEXTO = Declara.SQLTEXTO & "WHERE centrocusto = '" & RTrim(wCC) & "' " Else Declara.SQLTEXTO = Declara.SQLTEXTO & "AND centrocusto = '" & RTrim(wCC) & "' "
@@ -642,7 +643,7 @@ Module SR_Leitura
         End If
         If RTrim(wSituacao <> "") Then
             wACESSO = RTrim(wSituacao)
-            Declara.SQLTEXTO = Declara.SQLTEXTO & " AND situacao = '" & wACESSO & "'"
+            If Declara.Acesso_TABTAB > 0 Or Declara.TabTab > 0 Then Declara.SQLTEXTO = Declara.SQLTEXTO & " AND situacao = '" & wACESSO & "'" Else Declara.SQLTEXTO = Declara.SQLTEXTO & " WHERE situacao = '" & wACESSO & "'"
         End If
 
         ' The neighbourhoods of the city chosen, when the table is listed (a row read by its acesso is
@@ -857,13 +858,14 @@ Module SR_Leitura
         SubRot.Pbar1_Prepara(wTotal)
         While Not StreamReaderx.EndOfStream
             SubRot.Pbar1_Rotina()
-            wAval = 0
-            wEr1 = 0
 
             '---------------------------------------------------------------------------------------------------------------------------------------------------
             '---------------------------------------------------------------------------------------------------------------------------------------------------
             '       LÊ 1 Linha do arquivo
             Declara.PontoMais.RegImporta = StreamReaderx.ReadLine()
+            wREGISTRO = wREGISTRO + 1
+            SubRot.ZeroAntes(wREGISTRO, 4)
+            Declara.wwsNew(12) = Declara.CampoZero
 
             '---------------------------------------------------------------------------------------------------------------------------------------------------
             '---------------------------------------------------------------------------------------------------------------------------------------------------
@@ -887,6 +889,7 @@ Module SR_Leitura
                     Declara.wwsNew(12) = Declara.CampoZero
                     If Declara.OK = 0 Then
                         wEr1 = wEr1 + 1
+                        If wEr1 > UBound(wErros) Then ReDim Preserve wErros(wEr1)
                         wErros(wEr1) = "Linha = " & Declara.wwsNew(12) & ": MATRICULA DO FUNCIONÁRIO NÃO EXISTE"
                     End If
                 Else
@@ -901,12 +904,14 @@ Module SR_Leitura
                     If Declara.xRow_CAD("situacao") = "D" Then
                         If Declara.xRow_CAD("datademissao") <= Declara.FolhaUSU_DataF Then
                             wAval = wAval + 1
+                            If wAval > UBound(wAvals) Then ReDim Preserve wAvals(wAval)
                             SubRot.BarraData(Declara.xRow_CAD("datademissao"), "I")
                             wAvals(wAval) = "Linha = " & Declara.wwsNew(12) & ": FUNCIONÁRIO DEMITIDO EM " & Declara.wd
                         End If
                     End If
                     If Declara.xRow_CAD("dataadmissao") >= Declara.FolhaUSU_DataF Then
                         wEr1 = wEr1 + 1
+                        If wEr1 > UBound(wErros) Then ReDim Preserve wErros(wEr1)
                         SubRot.BarraData(Declara.xRow_CAD("dataadmissao"), "I")
                         wErros(wEr1) = "Linha = " & Declara.wwsNew(12) & ": FUNCIONÁRIO ADMITIDO EM " & Declara.wd & " - Após esta Folha"
                     End If
@@ -916,6 +921,7 @@ Module SR_Leitura
 
                         If Declara.xRow_MOV("registro") = Declara.xRow_CAD("registro") And Declara.xRow_MOV("verba") = Val(wverba1) And Declara.xRow_MOV("folhaseq") = Declara.FolhaUSU_SEQ Then
                             wEr1 = wEr1 + 1
+                            If wEr1 > UBound(wErros) Then ReDim Preserve wErros(wEr1)
                             SubRot.ZeroAntes(Declara.xRow_MOV("registro"), 6)
                             wErros(wEr1) = "Linha = " & Declara.wwsNew(12) & ": VERBA JÁ DIGITADA VIA MOVIMENTO - Funcionário: " & Declara.CampoZero & " - Verba: " & Str(Declara.xRow_MOV("verba"))
                             Exit For
@@ -942,6 +948,7 @@ Module SR_Leitura
             End If
 
         End While
+        StreamReaderx.Close()
         '---------------------------------------------------------------------------------------------------------------------------------------------------
         '---------------------------------------------------------------------------------------------------------------------------------------------------
         '       AVISOS e ERROS --- DEPOIS DO processamento do arquivo
@@ -1048,6 +1055,7 @@ Module SR_Leitura
                         Gravacao_BANCODADOS(Declara.SQLTEXTO, "tabmov", "FOLHAnnn")
                         wIDENTIFICA = 0
                     End While
+                    StreamReaderx.Close()
 
                     Declara.ww1s = "Importação de PONTOMAIS:  Registros Incluidos: " & Str(wTotal)
                     SR_Gravacao.Gravacao_LOG(Declara.wwTimer3x, 0, Declara.ww1s)
@@ -1087,6 +1095,7 @@ Module SR_Leitura
         Dim wALFA As String = "ABCDEFGHIJKLMNOPQRSTUVYXWZ"
         Dim ELLI As Int32 = 0
         Dim ELCOL As Int32 = 0
+        Dim wSemCad As Boolean = False
 
         Declara.Cabec0 = 0
         Declara.Cabec1 = "Importando Movimento do Ponto PALAS - "
@@ -1124,6 +1133,9 @@ Module SR_Leitura
                 WKS1 = WBK1.Worksheets("Lannelor")
             Catch ex1 As Exception
                 MsgBox("A aba da Planilha deve ser WorkSheet ou Lannelor", vbInformation, "Mensagem 15722: ERRO - Importação Cancelada")
+                WBK1.Close()
+                XL.Quit()
+                XL = Nothing
                 Declara.ELLocal = Declara.ELLocal - 1
                 Exit Sub
             End Try
@@ -1160,6 +1172,7 @@ Module SR_Leitura
                         Exit For                         'SAIDA no FIM do ARQUIVO
                     End If
                     Leitura_TABCAD_1REG(Val(Declara.wwsNew(ELCOL)))
+                    wSemCad = (Declara.xTabCAD.Rows.Count = 0)
                     If Declara.xTabCAD.Rows.Count = 0 Then
                         MsgBox("Matricula " & Declara.wwsNew(ELCOL) & " PLANILHA NÃO SERÁ GRAVADA", vbInformation, "Mensagem 15666: ERRO na Linha " & Str(ELLI))
                     End If
@@ -1169,6 +1182,7 @@ Module SR_Leitura
             If Declara.ERRO = "FIM" Then
                 Exit For
             End If
+            If wSemCad Then Continue For
 
             If wLayout = 1 Then
                 If Declara.wwsNew(3) <> "" Or Declara.wwsNew(4) <> "" Or Declara.wwsNew(5) <> "" Or Declara.wwsNew(6) <> "" Then
@@ -2027,6 +2041,7 @@ Module SR_Leitura
 
 
         If Declara.ELtabtabx_514_Menu = 0 Then Preenche_Matriz_TabTabX(514)
+        Declara.ELselTABTABx_514_Menu = 0
 
         Dim x As Int16
         For x = 1 To Declara.ELtabtabx_514_Menu

@@ -640,6 +640,27 @@ Public Class MovimentoTestes
         Assert.Equal(If(wImportacao = "Palas", "132:2/0 202:0/5000", "80:1000/0"), wMov)
     End Sub
 
+    ' 3-E-4 Ponto Palas with a second row of a registration not in the register (9): that row is
+    ' not written, neither under ANA (the row read before it) nor at all.
+    <Fact>
+    Public Sub Importacao_especial_3_E_4_sem_a_linha_de_matricula_inexistente()
+        Dim wArquivo = IO.Path.Combine(Environment.CurrentDirectory, "Palas9.xml")
+        IO.File.WriteAllText(wArquivo, "<?xml version=""1.0""?><Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet""><Worksheet ss:Name=""WorkSheet""><Table>" &
+            "<Row ss:Index=""2""><Cell ss:Index=""1""><Data ss:Type=""String"">ANA SOUZA</Data></Cell><Cell ss:Index=""2""><Data ss:Type=""Number"">1</Data></Cell><Cell ss:Index=""5""><Data ss:Type=""String"">2</Data></Cell></Row>" &
+            "<Row ss:Index=""3""><Cell ss:Index=""1""><Data ss:Type=""String"">OUTRO</Data></Cell><Cell ss:Index=""2""><Data ss:Type=""Number"">9</Data></Cell><Cell ss:Index=""5""><Data ss:Type=""String"">3</Data></Cell></Row></Table></Worksheet></Workbook>")
+        Call Abrir_Menu_Principal()
+        Declara.Frm200x.Menu_Mov_ImportarEspecial_PontoPalas2021.PerformClick()
+        Dim wTela = Declara.Frm400x
+        Call Escolher_Arquivo(wTela, wArquivo)
+        Call Clicar(wTela.chk406)
+        Using Responder("OK", "Sim", "OK")
+            wTela.cmdIniciar.PerformClick()
+        End Using
+        Call Fechar_Telas()
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabmov ORDER BY registro, verba", "tabmov", "FOLHAnnn")
+        Assert.Equal("1:132:2", String.Join(" ", Declara.xTabMOV.Rows.Cast(Of DataRow).Select(Function(r) r("registro") & ":" & r("verba") & ":" & r("qtd"))))
+    End Sub
+
     ' 3-E-7 Mov HBR: the time records' workbook (layout 1: ANA with 2 absences, 10:30 night hours and
     ' a balance of R$ 150,00) listed in the print window and, with line 6, written in ANA's movement.
     <Fact>
