@@ -141,7 +141,7 @@ Module SR_LocalizaMatriz
         End If
 
         For h As Short = 1 To ELLT
-            If Acesso_TABTAB = Val(Mid(mLT(h), 1, 6)) Then
+            If wLT = Val(Mid(mLT(h), 1, 6)) Then
                 ELselLT = h
                 Exit For
             End If
