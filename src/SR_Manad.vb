@@ -4,8 +4,8 @@ Module SR_Manad
     'Contadores
     Dim ContaReg_Manad As Integer
     ''' <summary>
-    ''' Only ContaReg_Manad is reset (at 0000 and K001). These per-record counters keep their values
-    ''' for the life of the module and feed the 9900 lines.
+    ''' ContaReg_Manad is reset at 0000 and K001. These per-record counters are reset at 0000
+    ''' and feed the 9900 lines.
     ''' </summary>
     Dim ContaReg_Manad_K001 As Integer
     Dim ContaReg_Manad_K050 As Integer
@@ -93,6 +93,14 @@ Module SR_Manad
         ' Starts the running total at this line. K001 sets it back to 1, so the total that reaches
         ' K990 counts from the K001 line onwards.
         ContaReg_Manad = 1
+        ContaReg_Manad_K001 = 0
+        ContaReg_Manad_K050 = 0
+        ContaReg_Manad_K100 = 0
+        ContaReg_Manad_K150 = 0
+        ContaReg_Manad_K200 = 0
+        ContaReg_Manad_K250 = 0
+        ContaReg_Manad_K300 = 0
+        ContaReg_Manad_K990 = 0
         PrintLine(30, ImpLinha)
 
         ELLocal = ELLocal - 1
@@ -285,7 +293,7 @@ Module SR_Manad
 
                 'MES-ANO
                 w1s = "0101" & Mid(FolhaUSU_DataF, 1, 4)
-                ImpLinha = "0101" & Mid(FolhaUSU_DataF, 1, 4) & "|"
+                ImpLinha = ImpLinha & "0101" & Mid(FolhaUSU_DataF, 1, 4) & "|"
 
                 'REGISTRO - DEPARTAMENTO
                 ZeroAntes(xRow_CI("acesso"), 6)
@@ -559,9 +567,10 @@ Module SR_Manad
 
                                 xDias = "31"
                                 If z2 = 2 Then xDias = "28"
+                                If z2 = 2 And Date.IsLeapYear(CInt(Val(Mid(FolhaUSU_DataF, 1, 4)))) Then xDias = "29"
                                 If z2 = 4 Or z2 = 6 Or z2 = 9 Or z2 = 11 Then xDias = "30"
                                 ' The end date is the last day of the month in DDMMYYYY form, for
-                                ' example 31032023. February is fixed at 28 whatever the year.
+                                ' example 31032023. February is 29 in a leap year and 28 otherwise.
                                 ImpLin250 = ImpLin250 & xDias & CampoZero & Mid(FolhaUSU_DataF, 1, 4) & Chr(124)
 
                                 'CBO
@@ -884,7 +893,8 @@ Module SR_Manad
         ' All records go to file number 30, so this close must come after the last PrintLine.
         FileClose(30)
 
-        ELL = ELL - 1
+        ELLocal = ELLocal - 1
+        If ELLocal < 0 Then ELLocal = 0
 
     End Sub
 
@@ -1001,7 +1011,8 @@ Module SR_Manad
         ImpLinha = ImpLinha & CampoZero
         PrintLine(30, ImpLinha)
 
-        ELL = ELL - 1
+        ELLocal = ELLocal - 1
+        If ELLocal < 0 Then ELLocal = 0
 
     End Sub
 

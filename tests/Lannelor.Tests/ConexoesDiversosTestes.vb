@@ -289,6 +289,20 @@ Public Class ConexoesDiversosTestes
         Assert.Equal("K250|11222333000181|1|0001-|0001-000002|032024|31032024||0||0|0|00002133,33|00002133,33", wK250(1))
     End Sub
 
+    ' 7-M of 2024, a leap year: ANA's February master (a total of 202402) ends on the 29th.
+    <Fact>
+    Public Sub MANAD_pelo_menu_fecha_fevereiro_no_dia_29_do_ano_bissexto()
+        Gravar("INSERT INTO tabtotal (empresa, registro, folha, folhatipo, folhaseq, valor_proventos, valor_base_inss2, valor_base_irrf) VALUES (1, 1, 202402, 'N', 1, 500000, 500000, 500000)", "tabtotal", "FOLHAnnn")
+        Using Responder("OK")
+            Menu.Menu_Conexoes_MANAD.PerformClick()
+        End Using
+        Using Responder("OK", "OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wK250() As String = IO.File.ReadAllLines("C:\MANAD\Manad_CNPJ_11222333000181_Ano_2024.TXT").Where(Function(l) l.StartsWith("K250|11222333000181|1|0001-|0001-000001|022024|")).ToArray()
+        Assert.Equal("29022024", Split(Assert.Single(wK250), "|")(6))
+    End Sub
+
     ' 7-I (parameter 7 names the accounting system): a debit and a credit of each verba's total,
     ' with the accounts of its plan, in the file of line 5's folder.
     <Fact>
