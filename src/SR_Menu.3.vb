@@ -332,7 +332,7 @@ Partial Module SR_Menu
             wwTimer2x = "HORAS TRABALHADAS"
 
             Timer3x = 1
-            wwTimer3x = "1-2-1-4-T"
+            wwTimer3x = "1-2-1-4-S"
 
             GrupoUsuario_Menu_Liberado()
             If ERRO <> "E" Then
