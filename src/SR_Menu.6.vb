@@ -188,7 +188,7 @@ Partial Module SR_Menu
     End Sub
 
     Public Sub Rotina_Menu_Frm200_Relatorios_Cadastros_Enderecos_6CE()
-        ELLocal += 1 : LocalPro(ELLocal) = "SR_MENU: Rotina_Menu_Frm200_Eventuais_Rescisao_GRRF"
+        ELLocal += 1 : LocalPro(ELLocal) = "SR_MENU: Rotina_Menu_Frm200_Relatorios_Cadastros_Enderecos_6CE"
 
         Opcao = "LISTAGEM_FUNCIONARIOS_ENDERECOS"
         Timer2x = 1 : wwTimer2x = "Listagem dos Endereços"
@@ -372,7 +372,7 @@ Partial Module SR_Menu
     End Sub
 
     Public Sub Rotina_Menu_Frm200_Movimento_ImportarEspecial_Comissao()
-        ELLocal += 1 : LocalPro(ELLocal) = "SR_MENU: Rotina_Menu_Frm200_Movimento_ImportarEspecial_EscalaMP"
+        ELLocal += 1 : LocalPro(ELLocal) = "SR_MENU: Rotina_Menu_Frm200_Movimento_ImportarEspecial_Comissao"
 
         Timer1x = 0
         Timer2x = 1 : wwTimer2x = "MOV_IMP_COMISSAO"
