@@ -295,7 +295,7 @@ SaidaUnica:
     Public Sub Rotina_Menu_Frm200_Cadastro_Funcionarios_Mudancas_HorasTrabSemana_124R_Click()
         ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_MENU: Rotina_Menu_Frm200_Cadastro_Funcionarios_Mudancas_HorasTrabMes_124M_Click"
 
-        Timer3x = 1 : wwTimer3x = "1-2-4-M"
+        Timer3x = 1 : wwTimer3x = "1-2-4-R"
 
         GrupoUsuario_Menu_Liberado()
 
