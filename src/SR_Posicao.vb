@@ -741,7 +741,7 @@ Module SR_Posicao
     'Tabela de feriado: Rotinas
     Sub Posicao_FrmFeriado(Sentido As Integer)
 
-        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_Posicao: Posicao_FrmSind"
+        ELLocal = ELLocal + 1 : LocalPro(ELLocal) = "SR_Posicao: Posicao_FrmFeriado"
 
         If Sentido = 0 Then
             ' Unlike some other forms in this module, this form hides gbForm under 0 and disables
