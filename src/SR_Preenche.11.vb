@@ -211,9 +211,8 @@ Partial Module SR_Preenche
                     wDataPlano = ""
                     ' The health plan is looked up and appended only when p1 is 3268.
                     If p1 = 3268 Then
-                        k = nTabREG
                         nTabREG = 6
-                        Call Leitura_TabREG(xRow_CAD("registro"), "33", "", "", "", "", "", "", "", "", "", "", "acesso DESC")
+                        Call Leitura_TabREG(xRow_DEP("registro"), "33", "", "", "", "", "", "", "", "", "", "", "acesso DESC")
                         If xTabREG6.Rows.Count > 0 Then
                             For z2 = 0 To xTabREG6.Rows.Count - 1
                                 xRow_REG6 = xTabREG6.Rows(z2)
