@@ -49,6 +49,7 @@ Partial Module SR_Preenche
                         MsgBox("Corrigindo automaticamente a Incidencia para FÉRIAS para NÃO", vbInformation + vbOKOnly, "Aviso 10383: Verba - " & CampoZero & "-" & xRow_Verba("nomer"))
                         SQLTEXTO = "UPDATE tabverba set ferias = 'NAO' WHERE codigo = " & Str(xRow_Verba("codigo"))
                         Call ACCESS_DATASET(SQLTEXTO, "tabverba", "folhafix")
+                        xRow_Verba("ferias") = "NAO"
                     End If
 
                     If RTrim(xRow_Verba("rescisao")) <> "NAO" Then
@@ -56,6 +57,7 @@ Partial Module SR_Preenche
                         MsgBox("Corrigindo automaticamente a Incidencia para RESCISÃO para NÃO", vbInformation + vbOKOnly, "Aviso 10383: Verba - " & CampoZero & "-" & xRow_Verba("nomer"))
                         SQLTEXTO = "UPDATE tabverba set rescisao = 'NAO' WHERE codigo = " & Str(xRow_Verba("codigo"))
                         Call ACCESS_DATASET(SQLTEXTO, "tabverba", "folhafix")
+                        xRow_Verba("rescisao") = "NAO"
                     End If
 
                     If RTrim(xRow_Verba("13sal")) <> "NAO" Then
@@ -63,6 +65,7 @@ Partial Module SR_Preenche
                         MsgBox("Corrigindo automaticamente a Incidencia para 13.SALÁRIO para NÃO", vbInformation + vbOKOnly, "Aviso 10383: Verba - " & CampoZero & "-" & xRow_Verba("nomer"))
                         SQLTEXTO = "UPDATE tabverba set 13sal = 'NAO' WHERE codigo = " & Str(xRow_Verba("codigo"))
                         Call ACCESS_DATASET(SQLTEXTO, "tabverba", "folhafix")
+                        xRow_Verba("13sal") = "NAO"
                     End If
 
                     If RTrim(xRow_Verba("13sala")) <> "NAO" Then
@@ -70,6 +73,7 @@ Partial Module SR_Preenche
                         MsgBox("Corrigindo automaticamente a Incidencia para Adiantamento 13.SALÁRIO para NÃO", vbInformation + vbOKOnly, "Aviso 10383: Verba - " & CampoZero & "-" & xRow_Verba("nomer"))
                         SQLTEXTO = "UPDATE tabverba set 13sala = 'NAO' WHERE codigo = " & Str(xRow_Verba("codigo"))
                         Call ACCESS_DATASET(SQLTEXTO, "tabverba", "folhafix")
+                        xRow_Verba("13sala") = "NAO"
                     End If
 
                     nTABVERBA = 0
@@ -213,7 +217,7 @@ Partial Module SR_Preenche
                 xLinha = xLinha & CampoZero
 
 
-                If xRow_Verba("situacao") = "A" Then
+                If xRow_Verba.IsNull("situacao") = False AndAlso xRow_Verba("situacao") = "A" Then
                     ELselVerbasAtivas = ELselVerbasAtivas + 1
                 End If
 
