@@ -267,7 +267,7 @@ Partial Module SR_Preenche
                             End If
 
                             '' Alteracao para Acerto em 05/03/2019
-                            If Declara.xRow_Funcao.Item("acesso") = 165 Then
+                            If Declara.xtabFuncao.Rows.Count > 0 AndAlso Declara.xRow_Funcao.Item("acesso") = 165 Then
                                 Declara.wwsNew(54) = " " + Declara.Funcao50(165)
                             End If
                             Exit For
@@ -530,10 +530,10 @@ Partial Module SR_Preenche
                             Exit For
                         End If
                     Next
-                    If wCampo = "121" Then
+                    If wCampo = "121" And w <= Declara.ELLT Then
                         Declara.wwsNew(54) = RTrim$(Mid$(Declara.mLT(w), 14, 30))
                     End If
-                    If wCampo = "122" Then
+                    If wCampo = "122" And w <= Declara.ELLT Then
                         ' Code 122 returns the whole mLT entry, code and name together.
                         Declara.wwsNew(54) = Declara.mLT(w)
                     End If
@@ -553,7 +553,7 @@ Partial Module SR_Preenche
                                     Exit For
                                 End If
                             Next
-                            Declara.wwsNew(54) = RTrim$(Mid$(Declara.mLT(x), 14, 30))
+                            If x <= Declara.ELLT Then Declara.wwsNew(54) = RTrim$(Mid$(Declara.mLT(x), 14, 30))
                             k = 1
                             Exit For
                         End If
@@ -678,7 +678,7 @@ Partial Module SR_Preenche
                                 End If
 
                                 Exit For
-                            ElseIf Declara.xRow_REG.Item("campotxt24") > 0 Then
+                            ElseIf Declara.xRow_REG.Item("campotxt24") <> "" AndAlso Declara.xRow_REG.Item("campotxt24") > 0 Then
                                 Call SubRot.Valor_por_Extenso(Declara.xRow_REG.Item("campotxt24"))
                                 Declara.wwsNew(54) = "(" + Declara.ExtensoFinal + ")"
                                 k = 1
