@@ -58,7 +58,7 @@ Partial Module SR_Preenche
 
                 wwsNew(100) = ""
                 If ww1(100) = xRow_CAD("salario") Then
-                    wwsNew(1) = "  --> ATUAL"
+                    wwsNew(100) = "  --> ATUAL"
                 End If
 
                 mWW(ELww) = wDataI & " a " & wDataF & "  =  " & Space(11 - Len(RTrim(wwsNew(1)))) & wwsNew(1) & wwsNew(100)
