@@ -154,7 +154,7 @@ Partial Module SR_Preenche
                 If FolhaUSU_Situacao = "C" Then wDATAxx = "Calculada     "
                 If FolhaUSU_Situacao = "L" Then wDATAxx = "FECHADA       "
                 wwsNew(1) = Mid(Str(xRow_Folha("folha")), 2, 4) & " Mes " & MesesNomes(CInt(Val(Mid(Str(xRow_Folha("folha")), 6, 2))))
-                If FolhaUSU_SEQ > 1 Then wwsNew(1) = wwsNew(1) & " Complementar " & Str(FolhaUSU_SEQ)
+                If FolhaUSU_SEQ > 1 Then wwsNew(1) = wwsNew(1) & " Complementar " & Str(FolhaUSU_SEQ - 1)
                 Frm200x.LBLFolhaAtual.Text = "Folha Atual:  " & wwsNew(1)
                 Frm200x.LBLFolhaAtual_Situacao.Text = wDATAxx
                 Frm200x.LBLFolhaAtual.Refresh()
@@ -318,6 +318,26 @@ Partial Module SR_Preenche
             Frm200x.Menu_Cadastro_Empresas.Enabled = True
             Frm200x.Menu_Eventuais.Enabled = True
             Frm200x.Menu_MovFixo.Enabled = True
+            Frm200x.Menu_Eventuais_ASO.Enabled = True
+            Frm200x.Menu_Eventuais_Afasta.Enabled = True
+            Frm200x.Menu_Eventuais_Cipa.Enabled = True
+            Frm200x.Menu_Eventuais_CONDICOES.Enabled = True
+            Frm200x.Menu_Eventuais_Diversos.Enabled = True
+            Frm200x.Menu_Eventuais_Advertencias.Enabled = True
+            Frm200x.Menu_Eventuais_Esocial_Processos.Enabled = True
+            Frm200x.Menu_Eventuais_Estabilidade.Enabled = True
+            Frm200x.Menu_Eventuais_Faltas.Enabled = True
+            Frm200x.Menu_Eventuais_FERIAS.Enabled = True
+            Frm200x.Menu_Eventuais_NF_SEFIP.Enabled = True
+            Frm200x.Menu_Eventuais_Rescisao.Enabled = True
+            Frm200x.Menu_Eventuais_RotinasAnuais.Enabled = True
+            Frm200x.Menu_Eventuais_PPP.Enabled = True
+            Frm200x.Menu_Eventuais_Salarios.Enabled = True
+            Frm200x.Menu_Eventuais_Selecao.Enabled = True
+            Frm200x.Menu_Eventuais_Suspensoes.Enabled = True
+            Frm200x.Menu_Eventuais_Texto.Enabled = True
+            Frm200x.Menu_Eventuais_Trab_Intermitente.Enabled = True
+            Frm200x.Menu_Eventuais_Transferencia.Enabled = (QtdReg1_Empresas <> 1)
         End If
 
         ' Only the advance type A disables the FGTS/INSS connection menu.
