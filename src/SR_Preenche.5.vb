@@ -40,7 +40,8 @@ Partial Module SR_Preenche
         Next
 
         If ERRO = "E" Then
-            ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0 : Exit Sub
+            ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
+            Exit Sub
         End If
 
 
@@ -58,12 +59,14 @@ Partial Module SR_Preenche
         If xRow_Verba("unidade") = "V" Then
             Call Texto_Numero(FrmMFixox.txtValor.Text)
             Call PONTUA(Val(CampoNumero), 2)
+            ' A million or more loses its thousands dots, so it still fits the 10 columns.
+            If Len(wwsNew(1)) > 10 Then wwsNew(1) = Replace(wwsNew(1), ".", "")
             If FrmMFixox.chkPercentual.Checked = False Then
                 ' The formatted amount is right-aligned in 10 characters. Text longer than that
-                ' would give Space a negative count.
-                wws(5) = " R$ " + Space(10 - Len(wwsNew(1))) + wwsNew(1)
+                ' is kept whole, with no padding.
+                wws(5) = " R$ " + Space(Math.Max(0, 10 - Len(wwsNew(1)))) + wwsNew(1)
             Else
-                wws(5) = " %% " + Space(10 - Len(wwsNew(1))) + wwsNew(1)
+                wws(5) = " %% " + Space(Math.Max(0, 10 - Len(wwsNew(1)))) + wwsNew(1)
             End If
 
         Else
@@ -132,7 +135,7 @@ Partial Module SR_Preenche
         If ERRO <> "E" Then
             Call Texto_Numero(FrmMFixox.txtValor.Text)
             ' The default button is No. Any answer other than Yes cancels the entry.
-            If Val(FrmMFixox.txtValor.Text) = 0 Then
+            If Val(CampoNumero) = 0 Then
                 Resposta = MsgBox("Valor ou QTD = ZERO.    CONFIRME COM CUIDADO", vbQuestion + vbYesNo + vbDefaultButton2, "Mensagem 10219 - MOV FIXO - VALOR/QTD ZERADO")
                 If Resposta <> vbYes Then
                     ERRO = "E" : FrmMFixox.txtValor.Focus()
@@ -265,7 +268,7 @@ Partial Module SR_Preenche
             Else
                 ' On this path only one line is added. wws(10) and wws(21) to wws(27) are not set
                 ' here, so they keep the values already held in the shared wws array.
-                FrmMFixox.ListMovFixo.Items.Add(wws(2) + "  Periodo: " + wws(3) + wws(4) + wws(5) + wws(6) + wws(7) + wws(10) + RTrim(wws(11)) + Space(17 - Len(RTrim(wws(11)))) + RTrim(wws(12)) + Space(7 - Len(RTrim(wws(12)))) + RTrim(wws(13)) + Space(7 - Len(RTrim(wws(13)))) + RTrim(wws(14)) + Space(7 - Len(RTrim(wws(14)))) + RTrim(wws(15)) + Space(3 - Len(RTrim(wws(15)))) + " " + wws(21) + " " + wws(22) + " " + wws(23) + " " + wws(24) + "   " + wws(1) + "  " + wws(25) + "  " + wws(26) + "  " + wws(27) + "  " + wws(30) + "  " + wws(31) + "  " + wws(32))
+                FrmMFixox.ListMovFixo.Items.Add(wws(2) + "  Periodo: " + wws(3) + wws(4) + wws(5) + wws(6) + wws(7) + wws(10) + RTrim(wws(11)) + Space(17 - Len(RTrim(wws(11)))) + RTrim(wws(12)) + Space(7 - Len(RTrim(wws(12)))) + RTrim(wws(13)) + Space(7 - Len(RTrim(wws(13)))) + RTrim(wws(14)) + Space(7 - Len(RTrim(wws(14)))) + RTrim(wws(15)) + Space(3 - Len(RTrim(wws(15)))) + wws(21) + " " + wws(22) + " " + wws(23) + " " + wws(24) + "   " + wws(1) + "  " + wws(25) + "  " + wws(26) + "  " + wws(27) + "  " + wws(30) + "  " + wws(31) + "  " + wws(32))
             End If
 
         End If

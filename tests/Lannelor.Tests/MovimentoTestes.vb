@@ -88,6 +88,30 @@ Public Class MovimentoTestes
         Assert.Equal(15000L, Verbas(1, "N")(30))
     End Sub
 
+    ' 4-1: an amount of a million or more (twelve characters with its dots) is included and recorded whole.
+    <Fact>
+    Public Sub MovFixo_4_1_inclusao_de_um_milhao()
+        Call Abrir_Menu_Principal()
+        Declara.Frm200x.Menu_MovFixo_Inclusao.PerformClick()
+        Dim wTela = Declara.FrmMFixox
+        Call Clicar(wTela.lblVerba)
+        Call Teclar(Declara.FrmVerba0x, "TxtVerba", "30")
+        Call Clicar(wTela.ListREG)
+        Call Escolher_Funcionario(1)
+        wTela.txtValor.Text = "100000000"
+        wTela.ListMovFixo_FERIAS.SetItemChecked(1, True)
+        wTela.ListMovFixo_AFASTA.SetItemChecked(0, True)
+        wTela.cmdIncluir.PerformClick()
+        Using Responder("OK")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Call Fechar_Telas()
+
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabfix WHERE registro = 1", "tabfix", "FOLHAnnn")
+        Dim wFixo = Declara.xTabFIX.Rows(0)
+        Assert.Equal({"30", "100000000", "1", "5"}, {wFixo("verba"), wFixo("valor"), wFixo("nas_ferias"), wFixo("se_afastado")}.Select(Function(v) CStr(v)).ToArray())
+    End Sub
+
     ' 4-2: BRUNO chosen in FrmFun1 and verba 32 in FrmVerba0; his fixed movement marked and deleted.
     <Fact>
     Public Sub MovFixo_4_2_exclusao()
