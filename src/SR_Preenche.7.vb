@@ -139,6 +139,7 @@ Partial Module SR_Preenche
                     ZeroAntes(xRow_CAD("localtrabalhow"), 6)
                     FrmCalcVx.lblLT2.Text = CampoZero + " = " + xRow_TABTAB("nome")
                 Else
+                    ZeroAntes(xRow_CAD("localtrabalhow"), 6)
                     FrmCalcVx.lblLT2.Text = CampoZero + " = " + "NÃO ENCONTRADO"
                 End If
             End If
@@ -241,6 +242,7 @@ Partial Module SR_Preenche
 
         ' The totals are read for the user's sequence only when viewing the user's own payroll.
         ' For any other payroll, sequence 1 is used.
+        If FolhaCALC = 0 Then FolhaCALC = FolhaUSU
         ww1(1) = FolhaUSU_SEQ
         If FolhaCALC <> FolhaUSU Then ww1(1) = 1
 
@@ -386,8 +388,8 @@ Partial Module SR_Preenche
                             ' after a subtotal, asks for a separator before the next printed item.
                             If xRow_MOV("verba") = 161 And xRow_MOV("folhatipo") = "N" And Mid(xRow_CAD("datademissao"), 1, 6) = Mid(FolhaUSU_DataI, 1, 6) Then k = 161
 
-                            ' o = 1 marks a pending vacation subtotal. The first non-vacation row
-                            ' printed after it adds that subtotal once and clears o. p1 stays 1
+                            ' o = 1 marks a pending vacation subtotal. The close of pass 2 prints
+                            ' that subtotal and clears o. p1 stays 1
                             ' for the rest of the call.
                             If xRow_MOV("folhatipo") = "F" Then p1 = 1 : o = 1
 
@@ -632,6 +634,7 @@ Partial Module SR_Preenche
                         FrmCalcVx.ListCalc.Items.Add("****   Valor Liquido Férias = " + wwsNew(1))
                     End If
                 End If
+                If i = 2 Then o = 0
             Next
             ' The bases block appears only when there are regular or termination amounts, or an
             ' accident FGTS base.
