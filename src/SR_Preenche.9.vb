@@ -48,7 +48,7 @@ Partial Module SR_Preenche
             Tabela_IRRF1 = 225920
             Tabela_IRRF_Ded1 = 0
             Tabela_IRRF1Perc = 0
-            Tabela_IRRF2 = 282865
+            Tabela_IRRF2 = 282665
             Tabela_IRRF_Ded2 = 16944
             Tabela_IRRF2Perc = 750
             Tabela_IRRF3 = 375105

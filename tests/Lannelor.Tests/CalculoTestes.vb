@@ -115,9 +115,11 @@ Public Class CalculoTestes
     ' The brackets of the payroll's month, for ANA's salary: above the INSS ceiling of 7.786,02
     ' (the 14% slice stops there: 530,03) and IRRF 27,5% - 896,00 on 10.000,00 - 908,85; January
     ' 2024 (IRRF 22,5% - 651,73 and the simplified deduction of 528,00: 4.472,00); the minimum
-    ' wage, first INSS band only and no IRRF.
+    ' wage, first INSS band only and no IRRF. A base of 2.827,50 (3.392,30 - 564,80) is past the
+    ' 7,5% band's end of 2.826,65: 15% - 381,44 = 42,68.
     <Theory>
     <InlineData(202403, 1000000, 90885, 160406)>
+    <InlineData(202403, 339230, 30589, 4268)>
     <InlineData(202401, 500000, 51881, 35447)>
     <InlineData(202403, 141200, 10590, 0)>
     Public Sub INSS_e_IRRF_pelas_faixas_do_mes(wFolha As Integer, wSalario As Long, wINSS As Long, wIRRF As Long)
