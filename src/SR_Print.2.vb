@@ -101,15 +101,13 @@ Partial Module SR_Print
                                     xRow_TOMA = xTabTOMA.Rows(0)
                                     ww1(99) = 1
                                     Texto = xRow_TOMA("cnpj")
-
-                                    Texto = xRow_EMP("cnpj")
-                                    If xRow_EMP("cnpj_tipo") = "1" Then
+                                    If xRow_TOMA("cnpj_tipo") = "1" Then
                                         ww2s = "CNPJ"
                                     End If
-                                    If xRow_EMP("cnpj_tipo") = "2" Then
+                                    If xRow_TOMA("cnpj_tipo") = "2" Then
                                         ww2s = "CEI"
                                     End If
-                                    If xRow_EMP("cnpj_tipo") = "3" Then
+                                    If xRow_TOMA("cnpj_tipo") = "3" Then
                                         ww2s = "CPF"
                                     End If
                                     Call Pontua_CNPJ_CEI_CPF_PIS(Texto, ww2s)
@@ -187,6 +185,7 @@ Partial Module SR_Print
                                 Call Leitura_TABTOMA(0, xRow_CC("tomador"))
                                 If xTabTOMA.Rows.Count = 0 Then
                                 Else
+                                    xRow_TOMA = xTabTOMA.Rows(0)
                                     ww1(99) = 1
                                     Texto = xRow_TOMA("cnpj")
                                     If xRow_TOMA("cnpj_tipo") = "1" Then
@@ -265,6 +264,7 @@ Partial Module SR_Print
                                 Call Leitura_TABTOMA(0, xRow_CC("tomador"))
                                 If xTabTOMA.Rows.Count = 0 Then
                                 Else
+                                    xRow_TOMA = xTabTOMA.Rows(0)
                                     ww1(99) = 1
                                     Texto = xRow_TOMA("cnpj_tipo")
                                     If xRow_TOMA("cnpj_tipo") = "1" Then
@@ -386,9 +386,9 @@ Partial Module SR_Print
                         mLinhas(ELmLinhas) = Space(EspacoAntes) + Mid(Linha_Tracos, 1, PosicaoFinal - EspacoAntes)
                     End If
                 Else
-                    ' ELselFilial is not looked up in this block; it holds whatever the last
-                    ' Localiza_FILIAL call left, and the ID block makes that call only when
-                    ' mPara1(1) is S.
+                    ' ELselFilial is looked up here for the current employee's branch.
+                    Acesso_TabFilial = xRow_CAD("filialw")
+                    Call Localiza_FILIAL()
                     Acesso_Cidade1 = Val(RTrim(Mid(mFilial(ELselFilial), 112, 6)))
                     Texto = "??????"
                     Call Localiza_CIDADE()
@@ -548,9 +548,13 @@ Partial Module SR_Print
                         mLinhas(ELmLinhas) = Space(ww1(0) + 6) + "C.C.:NÃO CADASTRADO       Função: " + RTrim(xRow_Funcao("nome"))
                     Else
                         Call Leitura_TabCC("", xRow_CAD("centrocustow"), "")
-                        xRow_CC = xTabCC.Rows(0)
                         ELmLinhas = ELmLinhas + 1
-                        mLinhas(ELmLinhas) = Space(ww1(0) + 6) + "C.C.:" + RTrim(xRow_CC("codigo")) + "  " + RTrim(Mid(xRow_CC("nome"), 1, 30)) + "   Função: " + RTrim(xRow_Funcao("nome"))
+                        If xTabCC.Rows.Count = 0 Then
+                            mLinhas(ELmLinhas) = Space(ww1(0) + 6) + "C.C.:NÃO CADASTRADO       Função: " + RTrim(xRow_Funcao("nome"))
+                        Else
+                            xRow_CC = xTabCC.Rows(0)
+                            mLinhas(ELmLinhas) = Space(ww1(0) + 6) + "C.C.:" + RTrim(xRow_CC("codigo")) + "  " + RTrim(Mid(xRow_CC("nome"), 1, 30)) + "   Função: " + RTrim(xRow_Funcao("nome"))
+                        End If
                     End If
                     ' Lines are cut at 125 characters.
                     If Len(mLinhas(ELmLinhas)) > 125 Then
@@ -610,10 +614,14 @@ Partial Module SR_Print
                         mLinhas(ELmLinhas) = Space(EspacoAntes) + "Local Trabalho:  NÃO USA"
                     Else
                         Call Leitura_TABTAB("", "acesso")
-                        xRow_TABTAB = xTabTab.Rows(0)
                         ELmLinhas = ELmLinhas + 1
                         Linha_Atual_Pagina = Linha_Atual_Pagina + 1
-                        mLinhas(ELmLinhas) = Space(EspacoAntes) + "Local Trabalho:  " + RTrim(xRow_TABTAB("nome"))
+                        If xTabTab.Rows.Count = 0 Then
+                            mLinhas(ELmLinhas) = Space(EspacoAntes) + "Local Trabalho:  ??? - NAO LOCALIZADO"
+                        Else
+                            xRow_TABTAB = xTabTab.Rows(0)
+                            mLinhas(ELmLinhas) = Space(EspacoAntes) + "Local Trabalho:  " + RTrim(xRow_TABTAB("nome"))
+                        End If
                     End If
                     Call Linha_I_noFinal("S", 0, PosicaoFinal, "N")
                 End If
@@ -764,9 +772,8 @@ Partial Module SR_Print
 
         End If
 
-        ' OK is reset only inside the employee block, so without that block this test sees
-        ' whatever value OK already had.
-        If OK = 1 Then
+        ' OK is reset only inside the employee block, so this test also requires that block.
+        If OK = 1 And UCase(wComFuncionario) = "S" Then
             If PosicaoFinal = 132 Then
                 ELmLinhas = ELmLinhas + 1
                 Linha_Atual_Pagina = Linha_Atual_Pagina + 1

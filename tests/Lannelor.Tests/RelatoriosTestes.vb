@@ -32,6 +32,24 @@ Public Class RelatoriosTestes
         Call Fechar_Telas()
     End Sub
 
+    ' Menu 6-1-3 with line 9 (the service taker) ticked: ANA's cost centre has a taker, whose CNPJ
+    ' heads her slip in place of the company's.
+    <Fact>
+    Public Sub ContraCheque_com_o_CNPJ_do_tomador_da_linha_9()
+        Gravar("INSERT INTO tabcc (situacao, empresa, codigo, nome, tomador) VALUES ('A', 1, 'OBRA1', 'OBRA UM', '99888777000166')", "tabcc", "FOLHAnnn")
+        Gravar("INSERT INTO tabtoma (situacao, empresa, cnpj, cnpj_tipo, nome) VALUES ('A', 1, '99888777000166', '1', 'CONSTRUTORA TOMADORA')", "tabtoma", "folhafix")
+        Gravar("UPDATE tabcad SET centrocustow = 'OBRA1' WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        wMenu.Menu_Relatorios_FolhaMes_ContraCheque.PerformClick()
+        Clicar(Declara.Frm400x.chk409)
+        Using Responder("OK", "OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wTexto As String = Imprimir_em_PDF()
+        Assert.Contains("CNPJ: 99.888.777/0001-66", wTexto)
+        Call Fechar_Telas()
+    End Sub
+
     ' Menu 6-1-2, Frm400's Iniciar with the lines as offered; the company's RAT typed "2,00" on
     ' its screen (200) and FPAS 20,00%.
     <Fact>
