@@ -24,7 +24,7 @@ Partial Module SR_Print
 
         If FolhaUSU_Situacao = "L" Then
             BarraData(xRow_Folha.Item("lacre_data"), "I")
-            mTEXTO = "   >>> Folha FECHADA em " & wd & " as " & Mid(xRow_Folha.Item("lacre_hora"), 1, 2) & "h" & Mid(xRow_Folha.Item("lacre_hora"), 1, 2) & "   Numero do Calculo:" & Str(xRow_Folha.Item("calculo_qtd"))
+            mTEXTO = "   >>> Folha FECHADA em " & wd & " as " & Mid(xRow_Folha.Item("lacre_hora"), 1, 2) & "h" & Mid(xRow_Folha.Item("lacre_hora"), 3, 2) & "   Numero do Calculo:" & Str(xRow_Folha.Item("calculo_qtd"))
         End If
         If FolhaUSU_Situacao = "C" Then
             mTEXTO = "   >   Folha Calculada porém ainda nao FECHADA.    Numero do Calculo:" & Str(xRow_Folha.Item("calculo_qtd"))
@@ -46,7 +46,7 @@ Partial Module SR_Print
                 ' Regular payroll is named only when the payroll is closed ("L") or calculated
                 ' ("C").
                 If ww2s = "N" And (FolhaUSU_Situacao = "L" Or FolhaUSU_Situacao = "C") Then
-                    If ww3s = "" Then ww3s = " Folha" Else ww3s = ww3s + "-Folha"
+                    If ww3s = "" Then ww3s = "(Folha" Else ww3s = ww3s + "-Folha"
                 End If
                 If ww2s = "F" Then
                     If ww3s = "" Then ww3s = "(Ferias" Else ww3s = ww3s + "-Ferias"
@@ -55,14 +55,14 @@ Partial Module SR_Print
                     If ww3s = "" Then ww3s = "(Rescisao" Else ww3s = ww3s + "-Rescisao"
                 End If
                 If ww2s = "1" Then
-                    If ww3s = "" Then ww3s = "Rescisao do Mes " Else ww3s = ww3s + "-Rescisao do Mes"
+                    If ww3s = "" Then ww3s = "(Rescisao do Mes" Else ww3s = ww3s + "-Rescisao do Mes"
                 End If
                 If ww2s = "2" Then
-                    If ww3s = "" Then ww3s = "Rescisao Complementar" Else ww3s = ww3s + "-Rescisao Complementar"
+                    If ww3s = "" Then ww3s = "(Rescisao Complementar" Else ww3s = ww3s + "-Rescisao Complementar"
                 End If
                 z2 = z2 + 1
             Loop
-            ww3s += ")"
+            If ww3s <> "" Then ww3s += ")"
             Cabec1 = Cabec1 & "  " & ww3s
         Else
             If FolhaUSU_Situacao = "L" Or FolhaUSU_Situacao = "C" Then
