@@ -252,7 +252,9 @@ Partial Module SR_Rescisao
 470:            ELmLinhas = 0
                 ' Any answer but 6 (vbYes) drops every line built so far by resetting ELmLinhas,
                 ' and leaves without the preview.
-                ELL = ELL - 1
+                Call EvitaDUP_Aviso_em_Processamento(0, "")
+                db_Flag = 0
+                ELLocal = ELLocal - 1
                 Exit Sub
             End If
         End If
@@ -354,6 +356,7 @@ Partial Module SR_Rescisao
             xRow_TABTABx = xTabTabx.Rows(0)
             wwsNew(22) = (xRow_TABTABx.Item("textomemo"))
         Else
+            wwsNew(22) = ""
 950:        ERRO = "E"
         End If
         wwsNew(22) = "22-Causa do Afastamento:  " & wwsNew(22)
