@@ -315,13 +315,13 @@ Partial Module SR_Rescisao
                 Verifica_FERIAS(wData_Apos, "20540402", "II")
                 If QtdDiasFerias > 0 Then
                     ERRO = "E"
+                    If w = 1 Then mOK(4) = "ERRO"
+                    If w = 2 Then mOK(5) = "ERRO"
                     If Memo = 0 Then
                         MsgBox("Funcionário está com FERIAS Registradas Após a data" & wPerAqu, MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "Mensagem 10095 - ERRO no Data" & wPerAqu & ". Verifique as Férias - CONTINUAR TESTANDO?")
                     Else
                         Nova_Linha() : mLinhas(ELmLinhas) = Space(36) + "*** ERRO ***  Funcionário está com FERIAS Registradas Após a data" & wPerAqu & " - RESCISÕES NAO SERÃO PROCESSADAS."
                         Nova_Linha() : mLinhas(ELmLinhas) = Space(36) + "*** ERRO ***  RESCISÃO NAO SERÁ PROCESSADA."
-                        If w = 1 Then mOK(4) = "ERRO"
-                        If w = 2 Then mOK(5) = "ERRO"
                     End If
                 Else
                     If Memo > 0 Then
@@ -517,19 +517,19 @@ Partial Module SR_Rescisao
                                     ww1(99) = 0
                                     Calculo_Verba_em_Horas("60")
                                     wwsNew(12) = wwsNew(1)
-                                    mLinhas(ELmLinhas) = mLinhas(ELmLinhas) + " Hora:  " + Space(11 - Len(wwsNew(1))) + wwsNew(1) + "   R$ " + wwsNew(12)
+                                    mLinhas(ELmLinhas) = mLinhas(ELmLinhas) + " Hora:  " + Space(11 - Len(wwsNew(11))) + wwsNew(11) + "   R$ " + wwsNew(12)
                                 End If
                                 mLinhas(ELmLinhas) = mLinhas(ELmLinhas) + " NÃO será transferido para Rescisão. "
                             End If
-                        ElseIf xRow_MOV!folha > FolhaUSU And xRow_MOV!verba <> 42 And xRow_MOV!folha <> 202012 Then
+                        ElseIf xRow_MOV!folha > FolhaUSU And Not (xRow_MOV!verba = 42 And xRow_MOV!folha = 202012) Then
                             mOK(16) = "ERRO"
                             ZeroAntes(xRow_CAD!registro, 6)
                             If xRow_MOV!verba = 42 And xRow_MOV!folha = 202012 Then
                             Else
                                 MsgBox("Encontrei Movimento deste Funcionário lançado em Folha Seguinte" & vbLf & vbLf & "Verba: " + Mid(mVerbas(xRow_MOV!verba), 1, 4) + "-" + Mid(mVerbas(xRow_MOV!verba), 45, 20), MsgBoxStyle.Information, "Mensagem 10427: RESCISÃO NÃO PODE SER CALCULADA")
-                                ' These entries are added to ww1(91), so they also raise the
-                                ' current-month question below.
-                                ww1(91) = ww1(91) + 1
+                                ' These entries are added to ww1(92), so they raise the
+                                ' later-payroll error below.
+                                ww1(92) = ww1(92) + 1
                             End If
                         End If
                     End If
@@ -557,7 +557,7 @@ Partial Module SR_Rescisao
             End If
             If ww1(92) > 0 Then
                 If Memo = 0 Then
-                    MsgBox("Localizamos " + Str(ww1(91)) + " Movimento(s) em Folhas posteriores ao Mes da Rescisão.  Eles precisam ser apagados", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "Mensagem 10100 - ERRO - Movimento(s) Lançado(s) após o mes da Rescisão.")
+                    MsgBox("Localizamos " + Str(ww1(92)) + " Movimento(s) em Folhas posteriores ao Mes da Rescisão.  Eles precisam ser apagados", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "Mensagem 10100 - ERRO - Movimento(s) Lançado(s) após o mes da Rescisão.")
                 Else
                     Nova_Linha()
                     mLinhas(ELmLinhas) = "Memória: " + CampoZero + " = **** AVISO ****  Movimentos Lançados na Folha da Rescisão.  Serão convertidos para a Rescisão. CONTINUAR TESTANDO?"
