@@ -148,6 +148,9 @@ Partial Module SR_Rescisao
                 End If
             End If
         End If
+
+        ELLocal = ELLocal - 1
+        If ELLocal < 0 Then ELLocal = 0
     End Sub
 #End Region
 
