@@ -181,7 +181,7 @@ Processa_selecao_folhas:
 
 Sai_sem_encontrar_uitilmo_ou_calculo_mais_um_ano_retrasado:
 
-            If Total = 0 Then
+            If Total = 0 And TotalQtd = 0 Then
                 If Memo > 0 Then
                     mLinhas(ELmLinhas) = mLinhas(ELmLinhas) + " >>> VOLTEI 12 MESES E NÃO ENCONTREI."
                 End If
@@ -191,6 +191,8 @@ Sai_sem_encontrar_uitilmo_ou_calculo_mais_um_ano_retrasado:
             '== MEDIA DA VERBA - NORMAL VALORES * A * FALTAS
 
         ElseIf TipoPesquisa = "CAL" Then
+
+            Total = MMOVV(xRow_Verba("codigo"), 0)
 
             If Memo > 0 Then
 
@@ -392,10 +394,10 @@ Sai_sem_encontrar_uitilmo_ou_calculo_mais_um_ano_retrasado:
 
                                 If Mid(mselFOLHAS(i), 10, 1) = "N" Then
 
-                                    ' Here the memo only counts as written when a row has a
-                                    ' positive value or quantity, whereas the 12U branch counts
-                                    ' any matching row.
-                                    If xRow_MOV("valor") > 0 Or xRow_MOV("qtd") > 0 Then
+                                    ' Here the memo counts as written when a row has a positive
+                                    ' value or quantity or gets a detail line, whereas the 12U
+                                    ' branch counts any matching row.
+                                    If xRow_MOV("valor") > 0 Or xRow_MOV("qtd") > 0 Or xRow_Verba("unidade") = "V" Or xRow_Verba("unidade") = "H" Or xRow_Verba("unidade") = "D" Then
                                         escrevi_memoria = 1
                                     End If
 
