@@ -115,7 +115,7 @@ Partial Module SR_Verifica
                 ' Int(x + 0.5) rounds half up. Example: salariow 250000 and periculosidadew 3000
                 ' give 250000 * 3000 / 10000 = 75000.
                 MMOVV(31, 0) = Int(((xRow_CAD("salariow") * xRow_CAD("periculosidadew")) / 10000) + 0.5)
-                PONTUA(MMOVV(31, 0), 2) : Nova_Linha() : mLinhas(ELmLinhas) = Space(18) & "Memória: " & CampoZero & " = PERICULOSIDADE   = " & wwsNew(31)
+                If Memo > 0 Then PONTUA(MMOVV(31, 0), 2) : wwsNew(31) = wwsNew(1) : Nova_Linha() : mLinhas(ELmLinhas) = Space(18) & "Memória: " & CampoZero & " = PERICULOSIDADE   = " & wwsNew(31)
                 QtdDiasPericulosidade = 30
                 ww1(31) = -1
                 ww1(31) = xRow_CAD("periculosidadew")
@@ -135,10 +135,6 @@ Partial Module SR_Verifica
     Public Sub Verifica_Qtd_Filial_CC_LT_Sindicato_Horario()
 
         ELLocal += 1 : LocalPro(ELLocal) = "SR_Verifica: Verifica_Qtd_Filial_CC_LT_Sindicato_Horario"
-
-        ' QtdReg1_HorasSem is set further down, so a non-zero value means these counts were
-        ' already taken in this run.
-        If QtdReg1_HorasSem <> 0 Then ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0 : Exit Sub
 
         Acesso_TabFilial = 0 : Acesso_TABTAB = 0 : QtdReg1_Filial = 0
         BANCODADOS_CONEXAO_NNN_2022()
@@ -388,6 +384,10 @@ Partial Module SR_Verifica
                         ' The start is clipped to the window start.
                         Data_Juliana(wwsNew(171), "I") : ww1(1) = ww1(0)
                         Data_Juliana(xRow_REG("data1f"), "I") : ww1(2) = ww1(0)
+                        ww1(12) = ww1(12) + ww1(2) - ww1(1)
+                    ElseIf wsData1 = "FORA-ANTES" And wsData2 = "FORA-DEPOIS" Then
+                        Data_Juliana(wwsNew(171), "I") : ww1(1) = ww1(0)
+                        Data_Juliana(FolhaUSU_DataI, "I") : ww1(2) = ww1(0)
                         ww1(12) = ww1(12) + ww1(2) - ww1(1)
                     End If
                 End If
