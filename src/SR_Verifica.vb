@@ -159,7 +159,7 @@ Resposta_Verifica_Alterou:
         nTabREG = 6
 
         Call SR_Leitura.Leitura_TabREG("0", "34", nfilial, "", "", "", "", "", "", "", "", wAno, "acesso DESC")
-        If xTabREG.Rows.Count = 0 Then
+        If xTabREG6.Rows.Count = 0 Then
             ww1(0) = xRow_EMP("fap_codigo")
         Else
             xRow_REG6 = xTabREG6.Rows.Item(0)
