@@ -62,6 +62,7 @@ Module SR_eMail
         ' The attachment file is opened here, outside the Try, so a missing PDF raises an error
         ' instead of the warning box.
         attach = New Attachment(wwsNew(111))
+        Try
         'create the attachment
 
         mail.From = New MailAddress("<" + EmailDe + ">")
@@ -109,8 +110,11 @@ Module SR_eMail
 
         End Try
 
+        Finally
         ' Disposing the message also releases the attachment's file handle.
         mail.Dispose()
+        attach.Dispose()
+        End Try
         Pausa(2)
 
     End Sub
