@@ -2,7 +2,7 @@ Module SR_eS_Transmissao
 
     ''' <summary>
     ''' Queries the result of a batch already sent and writes the service reply to the file named in
-    ''' wwsNew(144). Nothing is caught here, so any exception goes to the caller.
+    ''' wwsNew(144). Any exception still goes to the caller.
     ''' </summary>
     Public Sub eSocial_Transmissao_2_Consulta(ByVal Nome_XML_Assinado As String)
 
@@ -113,6 +113,7 @@ Module SR_eS_Transmissao
         New System.Net.Security.RemoteCertificateValidationCallback(Function() True)
 
         '      ' Abre uma conexão com o webservice para validar acesso através do certificado digital
+        Try
         wsc0003.Open()
 
         ' a).3. Enviar o XML assinado do lote para o webservice do eSocial
@@ -124,6 +125,12 @@ Module SR_eS_Transmissao
 
         '      ' Encerra conexão com o webservice
         wsc0003.Close()
+        Catch
+            wsc0003.Abort()
+            Declara.ELLocal = Declara.ELLocal - 1
+            If Declara.ELLocal < 0 Then Declara.ELLocal = 0
+            Throw
+        End Try
 
 
         Declara.ELLocal = Declara.ELLocal - 1
@@ -161,6 +168,7 @@ Module SR_eS_Transmissao
         binding.Security.Transport.ClientCredentialType = System.ServiceModel.HttpClientCredentialType.Certificate
 
         ' declaração do endereço do webservice
+        Dim wse0002 As sr_eSocial_producao.ServicoEnviarLoteEventosClient = Nothing
 
         Try
 
@@ -185,7 +193,7 @@ Module SR_eS_Transmissao
 
             Dim address As New System.ServiceModel.EndpointAddress(wwsNew(1))
 
-            Dim wse0002 As New sr_eSocial_producao.ServicoEnviarLoteEventosClient(binding, address)
+            wse0002 = New sr_eSocial_producao.ServicoEnviarLoteEventosClient(binding, address)
 
             ' Buscar o certificado do storage local e anexar ao objeto wse0002
             wse0002.ClientCredentials.ClientCertificate.SetCertificate(System.Security.Cryptography.X509Certificates.StoreLocation.CurrentUser, System.Security.Cryptography.X509Certificates.StoreName.My, System.Security.Cryptography.X509Certificates.X509FindType.FindBySerialNumber, RTrim(Mid(Certificado_Digital, 101, 48)))
@@ -245,7 +253,10 @@ Module SR_eS_Transmissao
             If Declara.ELLocal < 0 Then Declara.ELLocal = 0
 
         Catch ex As Exception
+            If wse0002 IsNot Nothing Then wse0002.Abort()
             Call Mensagem_eTry("FIM", eTry)
+            Declara.ELLocal = Declara.ELLocal - 1
+            If Declara.ELLocal < 0 Then Declara.ELLocal = 0
             Exit Sub
         End Try
 
