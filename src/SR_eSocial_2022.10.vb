@@ -39,6 +39,7 @@ Partial Module SR_eSocial_2022
 
         'XML
         Dim writer As New XmlTextWriter(Arquivo, Nothing)
+        Try
 
         'Cabeçalho
         eSocial_XML_Cabecalho_EnviarLoteEventos(writer, "2")
@@ -267,9 +268,14 @@ Partial Module SR_eSocial_2022
                                 Next
 
 
+                                If z3 > ELtabtabx Then
+                                    ZeroAntes(xRow_CAD("registro"), 6)
+                                    MsgBox("Dependente: RELAÇÃO SEM TIPO eSocial - " + xRow_DEP("nome") + vbLf + vbLf + "Anote: " + CampoZero + "-" + xRow_CAD("nome"), MsgBoxStyle.Information, "Lannelor - eSocial")
+                                    Erro_s2205 = Erro_s2205 + 1
+                                End If
                                 writer.WriteStartElement("dependente")
                                 ZeroAntes(w1, 2)
-                                writer.WriteElementString("tpDep", Mid(mTABTABx(z3), 4, 2))
+                                writer.WriteElementString("tpDep", If(z3 > ELtabtabx, "", Mid(mTABTABx(z3), 4, 2)))
                                 wwsNew(90) = RTrim(xRow_DEP("nome"))
                                 Leitura_TabREG(xRow_DEP("acesso"), "1", "3", "", "", "", "", "", "", "", "", "", "")
                                 ' A stored comment for the dependent replaces the name from the
@@ -336,11 +342,14 @@ Partial Module SR_eSocial_2022
 
         ' Also closes the batch header elements still open.
         writer.WriteEndDocument()
-        writer.Close()
+        Finally
+            writer.Close()
+        End Try
 
         ' End stops the whole program, so with errors nothing after this runs.
         If Erro_s2205 > 0 Then
             MsgBox("XML S2205 - NÃO será Enviado", MsgBoxStyle.Critical, "Lannelor - eSocial")
+            Kill(Arquivo)
             End
             Contador_2205 = -1
         End If
