@@ -105,6 +105,7 @@ Partial Module SR_eSocial_2022
                 '
                 If K = 1 Then
                     If xRow_eSocial("flag1") <> "1" And xRow_eSocial("flag1") <> "2" And xRow_eSocial("flag1") <> "F" Then
+                        Call ZeroAntes(xRow_eSocial("acesso"), 8)
                         MsgBox("Problema no registro de Remessa:  FLAG1 <> 1/2/FAcesso = " & CampoZero & " ENTRE EM CONTATO COM SUPORTE", MsgBoxStyle.Information, "Mensagem 12784: eSocial s2300")
                         K = 0
                     End If
@@ -372,7 +373,7 @@ Partial Module SR_eSocial_2022
                                         w1s = RTrim$(Mid$(wsREG2, 39, 1))
                                     Else
                                         If RTrim(wsREG3) <> "" Then
-                                            w1s = RTrim$(Mid$(wsREG2, 44, 1))
+                                            w1s = RTrim$(Mid$(wsREG3, 44, 1))
                                         Else
                                             w1s = "N"
                                         End If
@@ -385,7 +386,7 @@ Partial Module SR_eSocial_2022
                                     w1s = RTrim$(Mid$(wsREG2, 39, 1))
                                 Else
                                     If RTrim(wsREG3) <> "" Then
-                                        w1s = RTrim$(Mid$(wsREG2, 44, 1))
+                                        w1s = RTrim$(Mid$(wsREG3, 44, 1))
                                     Else
                                         w1s = "N"
                                     End If
