@@ -210,11 +210,11 @@ Partial Module SR_eSocial_2022
 
                 wtexto1.WriteEndElement()  '  eSocial
                 wtexto1.WriteEndElement()  '  evento
-                wtexto1.WriteEndElement()
 
             End If
 
             '*** GRAVAÇAO NO MSWW de TODOS os Empregados do eSocial
+            If control1_s = 1 Then
 
             ELww = ELww + 1
 
@@ -231,6 +231,8 @@ Partial Module SR_eSocial_2022
             ZeroAntes(xRow_eSocial("acesso"), 8)
 
             mWW(ELww) = RTrim(mWW(ELww)) & Space(100 - Len(RTrim(mWW(ELww)))) & CampoZero
+
+            End If
 
         Next
 
@@ -253,7 +255,6 @@ Partial Module SR_eSocial_2022
         '*** LOCALIZAR POR: 2024-02-15
         If nao_confirmados > 0 Then
             MsgBox("XML S2298 - NÃO será Enviado", vbCritical, "Lannelor - eSocial")
-            End
             Contador_2298 = -1
         End If
 

@@ -651,6 +651,21 @@ Public Class ESocialRemessasTestes
         Call Com_Recibo(Remessas("2501"), Servidor)
         Call Fechar_Telas()
     End Sub
+    ' ANA's and BRUNO's reinstatements (S-2298) sent by K: each event stays in the batch's eventos.
+    <Fact>
+    Public Sub S2298_de_dois_funcionarios_no_mesmo_lote()
+        For wRegistro = 1 To 2
+            Call SR_Preenche.Preenche_eSocial_ID_Inicial("2298", Format(wRegistro, "000000"))
+            Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "0", "2298", wRegistro, "0", "I=" & Declara.HojeInvertido, "0")
+        Next
+
+        Call Remeter("Menu_F300_Remessa_s2298")
+
+        Dim wEventos = Eventos_Assinados("2298")
+        Assert.Equal({"52998224725", "11144477735"}, wEventos.Select(Function(e) Valor(e, "cpfTrab")))
+        Assert.All(wEventos, Sub(e) Assert.Equal("eventos", e.Parent.Name.LocalName))
+        Call Fechar_Telas()
+    End Sub
     ' ANA's admission (A, S-2200) and a change of her contract (C, S-2206): the working hours of
     ' her schedule (tabhorario) in dscJorn, and the number of her address in the admission.
     <Fact>
