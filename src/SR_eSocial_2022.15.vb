@@ -190,6 +190,8 @@ Partial Module SR_eSocial_2022
                 If xTabREG.Rows.Count = 0 Then
                     ERRO = "E"
                     MsgBox("Processo NÃO cadastrado", vbCritical, "Mensagem 12761:  Remessa Cancelada")
+                    xmlArq.Close()
+                    Kill(Arquivo)
                     ' ELLocal is unwound here because Exit Sub skips the unwinding at the end.
                     ELLocal = ELLocal - 1
                     If ELLocal < 0 Then ELLocal = 0
@@ -225,6 +227,8 @@ Partial Module SR_eSocial_2022
                     If xTabREG.Rows.Count = 0 Then
                         ERRO = "E"
                         MsgBox("Processo NÃO cadastrado", vbCritical, "Mensagem 12761:  Remessa Cancelada")
+                        xmlArq.Close()
+                        Kill(Arquivo)
                         ELLocal = ELLocal - 1
                         If ELLocal < 0 Then ELLocal = 0
                         Exit Sub
@@ -250,10 +254,12 @@ Partial Module SR_eSocial_2022
                     xmlArq.WriteElementString("tpInsc", "1")
                     xmlArq.WriteElementString("nrInsc", xRow_EMP("cnpj"))
                     Leitura_TabREG(xRow_CAD("registro"), 400, 100, "", "", "", "", "", "", "", "", "", "")
+                    Dim bInfoVlr As Boolean = False
                     '   -----   Analise
                     If xTabREG.Rows.Count > 0 Then
                         xRow_REG = xTabREG.Rows(0)
                         xmlArq.WriteStartElement("infoVlr")
+                        bInfoVlr = True
 
                         xmlArq.WriteElementString("compIni", Mid$(xRow_REG("data1i"), 1, 4) & "-" & Mid$(xRow_REG("data1i"), 5, 2))
                         xmlArq.WriteElementString("compFim", Mid$(xRow_REG("data1f"), 1, 4) & "-" & Mid$(xRow_REG("data1f"), 5, 2))
@@ -314,12 +320,11 @@ Partial Module SR_eSocial_2022
                     '------------------------------------------------------------------
 
                     '-------------
-                    xmlArq.WriteEndElement()
+                    If bInfoVlr Then xmlArq.WriteEndElement()
                     '-------------
                     xmlArq.WriteEndElement() '
-                    ' Together with the close above, these seven calls end infoVlr, ideEstab,
-                    ' infoContr, ideTrab, evtProcTrab, eSocial and evento. That count holds when
-                    ' infoVlr was opened.
+                    ' Together with the close above, these calls end infoVlr (only when it was
+                    ' opened), ideEstab, infoContr, ideTrab, evtProcTrab, eSocial and evento.
                     xmlArq.WriteEndElement() '
                     xmlArq.WriteEndElement() '
                     xmlArq.WriteEndElement() '

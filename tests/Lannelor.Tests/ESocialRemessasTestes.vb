@@ -651,6 +651,26 @@ Public Class ESocialRemessasTestes
         Call Com_Recibo(Remessas("2501"), Servidor)
         Call Fechar_Telas()
     End Sub
+    ' ANA's lawsuit without its values (TABREG 400/100, so no infoVlr) and BRUNO's with them, both
+    ' sent by Q (S-2500): each event stays in the batch's eventos.
+    <Fact>
+    Public Sub S2500_sem_infoVlr_nao_tira_o_proximo_evento_do_lote()
+        For wRegistro = 1 To 2
+            Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, campotxt16, campotxt24) VALUES (" & wRegistro & ", 400, 1, '20240220', '2SP35503080001', '0001234562024502000" & wRegistro & "')", "tabreg", "FOLHAnnn")
+            Gravar("INSERT INTO tabreg (registro, op1, op2, campotxt16) VALUES (" & wRegistro & ", 400, 10, '1SNNNN')", "tabreg", "FOLHAnnn")
+            Call SR_Preenche.Preenche_eSocial_ID_Inicial("2500", Format(wRegistro, "000000"))
+            Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "", "2500", wRegistro, "0", "I=" & Declara.HojeInvertido, "N")
+        Next
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f, ref1) VALUES (2, 400, 100, '20230101', '20231231', 1)", "tabreg", "FOLHAnnn")
+
+        Call Remeter("Menu_F300_Remessa_s2500")
+
+        Dim wEventos = Eventos_Assinados("2500")
+        Assert.Equal({"52998224725", "11144477735"}, wEventos.Select(Function(e) Valor(e, "cpfTrab")))
+        Assert.All(wEventos, Sub(e) Assert.Equal("eventos", e.Parent.Name.LocalName))
+        Call Com_Recibo(Remessas("2500"), Servidor)
+        Call Fechar_Telas()
+    End Sub
     ' ANA's and BRUNO's reinstatements (S-2298) sent by K: each event stays in the batch's eventos.
     <Fact>
     Public Sub S2298_de_dois_funcionarios_no_mesmo_lote()
