@@ -42,7 +42,7 @@ Partial Module SR_eSocial_2022
         Dim zDep As Integer
 
         ' Runs only when no layout filter is set or the filter is 1210.
-        If eSocial_Layout1 <> 0 And eSocial_Layout1 <> 1210 Then Exit Sub
+        If eSocial_Layout1 <> 0 And eSocial_Layout1 <> 1210 Then ELLocal = ELLocal - 1 : Exit Sub
         ' Counters are reset only on the first stage; later stages go on from the values left by
         ' earlier calls.
         If wEtapa = 1 Then Contador_1210 = 0 : Contador_9992 = 0 : Mat_eSocial_Etapas(52) = 0
@@ -96,7 +96,7 @@ Partial Module SR_eSocial_2022
                 Frm200x.LBLMENSAG.Text = Str(xRow_CAD("registro"))
                 If xRow_CAD.IsNull("datademissao") Then
                 Else
-                    If xRow_CAD("situacao") = "D" And xRow_CAD("datademissao") < "20180501" Then If ELselREG > 0 Then ZeroAntes(xRow_CAD("registro"), 6) : BarraData(xRow_CAD("datademissao"), "I") : MsgBox("Funcionário " & CampoZero & "-" & Trim(xRow_CAD("nome")) & " demitido em " & wd, MsgBoxStyle.Information, "Mensagem 12387: eSocial s1210 NÃO SERÁ ENVIADO")
+                    If xRow_CAD("situacao") = "D" And xRow_CAD("datademissao") < "20180501" Then k = 0 : If ELselREG > 0 Then ZeroAntes(xRow_CAD("registro"), 6) : BarraData(xRow_CAD("datademissao"), "I") : MsgBox("Funcionário " & CampoZero & "-" & Trim(xRow_CAD("nome")) & " demitido em " & wd, MsgBoxStyle.Information, "Mensagem 12387: eSocial s1210 NÃO SERÁ ENVIADO")
                 End If
                 ' Dates are yyyymmdd strings, so text comparison orders them by date.
                 If xRow_CAD("dataadmissao") > FolhaUSU_DataF Then
@@ -107,7 +107,7 @@ Partial Module SR_eSocial_2022
                 End If
             End If
 
-            u = 0
+            u = 0 : wDepPlanSaude = 0
             If k = 1 Then
                 nTabTOTAL = 0 : Call Leitura_TabTotal(xRow_eSocial("codigo1"), FolhaUSU, 0, "", "")
                 If xTabTOTAL.Rows.Count = 0 Then
@@ -183,6 +183,16 @@ Partial Module SR_eSocial_2022
                             ' Set only when the other registration has totals for this payroll.
                             If xTabTOTAL2.Rows.Count > 0 Then
                                 wDepPlanSaude = xRow_CAD2("registro")
+                                q = 0
+                                For z2 = 0 To xTabTOTAL2.Rows.Count - 1
+                                    xRow_TOTAL2 = xTabTOTAL2.Rows(z2)
+                                    If xRow_TOTAL2("folhatipo") <> "F" And xRow_TOTAL2("folhatipo") <> "A" Then
+                                        OK = 1
+                                        If FolhaUSU_Tipo = "1" And xRow_TOTAL2("folhatipo") <> "1" Then OK = 0
+                                        If FolhaUSU_Tipo <> "1" And xRow_TOTAL2("folhatipo") = "1" Then OK = 0
+                                        If OK = 1 Then q = q + xRow_TOTAL2("valor_liquido")
+                                    End If
+                                Next
                                 xRow_TOTAL2 = xTabTOTAL2.Rows(0)
                             End If
                         Else
@@ -684,7 +694,7 @@ Partial Module SR_eSocial_2022
 
                     x = 1
                     Do
-                        zTit = 0 : zDep = 0
+                        zTit = 0 : zDep = 0 : xPlanoSaude = 0 : xDep_CPF = 0
                         ww1(2) = 0
                         y = 1
                         Do
@@ -754,7 +764,6 @@ Partial Module SR_eSocial_2022
                                     xRow_REG = xTabREG.Rows(k1)
                                     If Val(xRow_REG("data1f")) = 0 Or Val(Mid(xRow_REG("data1f"), 1, 6)) < FolhaUSU Then
 
-                                        writer.WriteStartElement("infoDepSau")
                                         OK = 1
                                         Call Leitura_TabDEP(xRow_REG("ref1"), 0, "")
                                         If xTabDEP.Rows.Count = 0 Then
@@ -771,6 +780,7 @@ Partial Module SR_eSocial_2022
                                             If xRow_DEP("cpf") = vDepNoPlano(k4) Then OK = 0
                                         Next
                                         If OK = 1 Then
+                                            writer.WriteStartElement("infoDepSau")
                                             writer.WriteElementString("cpfDep", xRow_DEP("cpf"))
                                             ' 22/01/2016 corrigindo valor gravado no XML
                                             Total = 0
@@ -795,11 +805,9 @@ Partial Module SR_eSocial_2022
                     Loop While x <= 9
 
 
-                    writer.WriteEndElement()
-
-
                 End If
                 If ControleR2299 = 1 Then writer.WriteEndElement() ' fecha infoIRComplem
+                writer.WriteEndElement() ' fecha ideBenef
 
                 writer.WriteEndElement() ' fecha evtPgtos
                 writer.WriteEndElement() ' fecha eSocial
