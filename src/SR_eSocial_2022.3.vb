@@ -18,7 +18,10 @@ Partial Module SR_eSocial_2022
         LocalPro(ELLocal) = "SR_Gravacao_eSocial: Gravacao_eSocial_S1200_Remuneracao_Trabalhadior"
 
         ' Runs only when no layout filter is set (0) or the filter is 1200.
-        If eSocial_Layout1 <> 0 And eSocial_Layout1 <> 1200 Then Exit Sub
+        If eSocial_Layout1 <> 0 And eSocial_Layout1 <> 1200 Then
+            ELLocal -= 1
+            Exit Sub
+        End If
 
         Dim II As Short
         Dim J As Short
@@ -35,6 +38,7 @@ Partial Module SR_eSocial_2022
         Dim RespostaW As Short
         Dim wSemTotais As Short
         Dim wTotOutrEmpr As Integer
+        Dim wTemTotais As Boolean
 
 
 
@@ -64,6 +68,7 @@ Partial Module SR_eSocial_2022
         Dim xmlw1 As XmlTextWriter
         ' Passing Nothing as the encoding makes the writer use UTF-8.
         xmlw1 = New XmlTextWriter(Arquivo, Nothing)
+        Try
 
         Call eSocial_XML_Cabecalho_EnviarLoteEventos(xmlw1, "3")
 
@@ -412,7 +417,7 @@ Partial Module SR_eSocial_2022
                     If xTabTOTAL.Rows.Count = 0 Then
                         If FolhaUSU_Tipo <> "1" Then
                             Call ZeroAntes(xRow_CAD.Item("registro"), 6)
-                            MsgBox("Totalização Folha Tipo " & w1s & " NÃO encontrada - Avise ao SUPORTE" & vbLf & vbLf & "Anote: " & CampoZero & "-" & xRow_CAD.Item("nome"), vbInformation, "Mensagem 12678 - Lannelor - eSocial")
+                            MsgBox("Totalização Folha Tipo " & FolhaUSU_Tipo & " NÃO encontrada - Avise ao SUPORTE" & vbLf & vbLf & "Anote: " & CampoZero & "-" & xRow_CAD.Item("nome"), vbInformation, "Mensagem 12678 - Lannelor - eSocial")
                             Wcta01 = Wcta01 + 1
                         Else
                             ' For type "1" a worker without totals still gets the event, but
@@ -424,6 +429,8 @@ Partial Module SR_eSocial_2022
                     End If
 
                 End If
+
+                wTemTotais = xTabTOTAL.Rows.Count > 0
 
                 'Se alterar este bloco de programação tem que COPIAR para o S1200
 
@@ -475,6 +482,7 @@ Partial Module SR_eSocial_2022
                 If FolhaUSU_Tipo = "1" And xRow_CAD.Item("esocial_tab01_categoriaw") = 722 Then OK = 0                'Retirado em 03/06/2019
 
                 If OK = 1 Then
+                    xOK = 1
 
                     xmlw1.WriteStartElement("infoPerApur")
                     Call Gravacao_eSocial_S1200_ideEstabLot(xmlw1)
@@ -675,6 +683,7 @@ Partial Module SR_eSocial_2022
 
                 'Se Rescisão Complementar
                 If xRow_CAD.Item("situacao") = "D" And Val(Mid(xRow_CAD.Item("datademissao"), 1, 6)) < FolhaUSU Then
+                    xOK = 1
                     ' Switching nTabREG to 6 sends this read into xTabREG6; the previous value is
                     ' parked in Declara.k and must be restored before any other TabREG read.
                     Declara.k = nTabREG
@@ -706,9 +715,9 @@ Partial Module SR_eSocial_2022
                     'Rescisão
                     xmlw1.WriteStartElement("infoPerAnt")
                     xmlw1.WriteStartElement("ideADC")
-                    ' dtAcConv uses the first day of the termination month: datademissao 20210915
-                    ' gives 2021-09-01.
-                    xmlw1.WriteElementString("dtAcConv", Mid(xRow_CAD.Item("datademissao"), 1, 4) & "-" & Mid(xRow_CAD.Item("datademissao"), 5, 2) & "-01")
+                    ' dtAcConv uses the agreement date read and confirmed above: data1i 20210915
+                    ' gives 2021-09-15.
+                    xmlw1.WriteElementString("dtAcConv", wDtAssConv)
                     xmlw1.WriteElementString("tpAcConv", "D")
 
                     If F10Cliente = 716 Then
@@ -759,7 +768,7 @@ Partial Module SR_eSocial_2022
                     If w1 <> 721 And w1 <> 722 And w1 <> 723 And w1 <> 901 Then
                         xmlw1.WriteStartElement("infoAgNocivo")
 
-                        w1 = xRow_TOTAL.Item("agentenocivo")
+                        If wTemTotais Then w1 = xRow_TOTAL.Item("agentenocivo") Else w1 = Val(Preenche_Campo(xRow_CAD, "agentenocivow"))
                         'Texto Original: O valor do campo grauExp é determinado de acordo com a orientação contida no Perfil Profissiográfico Previdenciário(PPP)(grau de exposição ao agente nocivo).
                         'Códigos Válidos: 1 .. 3: constate no Perfil Profissiográfico Previdenciário(PPP).
                         'Obs.: De acordo com a informação da legislação de Segurança e Saúde no Trabalho sobre a classificação do estabelecimento quanto ao ramo de atividade, 
@@ -783,7 +792,9 @@ Partial Module SR_eSocial_2022
 
                 End If
 
-                xmlw1.WriteEndElement()
+                If xOK = 1 Then
+                    xmlw1.WriteEndElement()
+                End If
 
                 'Tem que ficar em  Outra parte
                 II = 0
@@ -833,6 +844,10 @@ Partial Module SR_eSocial_2022
 
             End If
         Next I
+        Catch
+            xmlw1.Close()
+            Throw
+        End Try
 
         ' The writer is closed before the error check, so the file is complete even when the
         ' program then ends.
