@@ -68,6 +68,7 @@ Partial Module SR_eSocial_2022
         wwsNew(1) = ""
         Call Evita_DUP_eSocial_Nome_XML(RTrim(RTrim(eSocial_Path)), eSocial_Lote, "1005", 1, "1")
         Dim wXML As New System.Xml.XmlTextWriter(Arquivo, Nothing)
+        Try
 
         eTry = 100 'Start
 
@@ -79,7 +80,7 @@ Partial Module SR_eSocial_2022
             eTry = 120
 
             eTry = 122
-            If ELselFilial > 0 Then
+            If ELselFilial > 0 And EL1st = 1 Then
                 EL1st = 0
                 For z2 = 1 To ELselFilial
                     If Trim(xRow_eSocial("codigo2")) = Trim(mselFILIAL(z2)) Then
@@ -102,11 +103,11 @@ Partial Module SR_eSocial_2022
                     Else
                         Leitura_TabFilial(RTrim(xRow_eSocial("codigo2")))
                     End If
-                    xRow_Filial = xTabFilial.Rows(0)
+                    If xTabFilial.Rows.Count > 0 Then xRow_Filial = xTabFilial.Rows(0) Else Continue For
                 End If
             ElseIf w1q = "T" Then
                 Leitura_TABTOMA(0, RTrim(xRow_eSocial("codigo2")))
-                If xTabTOMA.Rows.Count > 0 Then xRow_TOMA = xTabTOMA.Rows(0)
+                If xTabTOMA.Rows.Count > 0 Then xRow_TOMA = xTabTOMA.Rows(0) Else Continue For
             End If
 
             Contador_1005 = Contador_1005 + 1
@@ -187,7 +188,7 @@ Partial Module SR_eSocial_2022
             eSocial_DataIni_Ambiente1 = w1s
             wXML.WriteElementString("iniValid", eSocial_DataIni_Ambiente1)
             ' A future date only warns and sets Erro_S1020. The event is still written.
-            If Mid(CampoNumero, 3, 4) & "-" & Mid(CampoNumero, 1, 2) > Mid(HojeInvertido, 1, 6) Then
+            If Mid(CampoNumero, 3, 4) & Mid(CampoNumero, 1, 2) > Mid(HojeInvertido, 1, 6) Then
                 Erro_S1020 = 1
                 MsgBox("Mes/Ano da Remessa (" & Mid(FolhaUSU_DataI, 1, 4) + "-" + Mid(FolhaUSU_DataI, 5, 2) & " > ANO/MES ATUAL", vbInformation, "ERRO 14782: eSOCIAL NÃO VAI ACEITAR")
             End If
@@ -332,6 +333,10 @@ jSalta:
             mWW(ELww) = RTrim(mWW(ELww)) & Space(100 - Len(RTrim(mWW(ELww)))) & CampoZero
 
         Next
+        Catch
+            wXML.Close()
+            Throw
+        End Try
 
         wXML.WriteEndElement()
         wXML.WriteEndElement()
@@ -340,9 +345,10 @@ jSalta:
         wXML.Close()
 
         ' End terminates the whole application here. The XML file has already been closed and is
-        ' left on disk.
+        ' deleted first.
         If wtfilho > 0 Then
             MsgBox("XML S1005 - NÃO será Enviado", vbCritical + vbOKOnly, "Lannelor - eSocial")
+            Kill(Arquivo)
             End
             Contador_1005 = -1
         End If
