@@ -19,6 +19,8 @@ Partial Module SR_eSocial_2022
 
         ' Runs only when the layout filter is 0 or 1210.
         If eSocial_Layout1 <> 0 And eSocial_Layout1 <> 1210 Then
+            ELLocal -= 1
+            If ELLocal < 0 Then ELLocal = 0
             Exit Sub
         End If
         '-----------------------------------------------------------------------------------------------------------------------------------------

@@ -22,6 +22,8 @@ Partial Module SR_eSocial_2022
         ' A layout of 0 means all events are generated. Any layout other than 0 or 1280 skips
         ' S-1280.
         If Declara.eSocial_Layout1 <> 0 And Declara.eSocial_Layout1 <> 1280 Then
+            Declara.ELLocal = Declara.ELLocal - 1
+            If Declara.ELLocal < 0 Then Declara.ELLocal = 0
             Exit Sub
         End If
 
@@ -95,8 +97,8 @@ Partial Module SR_eSocial_2022
 
                 ' The default button is No, so pressing Enter keeps indRetif 1 (original) rather
                 ' than sending a rectification.
-                If Funcao_eSocial_Verifica_Se_Remessa_Foi_Apagada_Pelo_3000(Declara.eSocial_Layout1, 0, Declara.FolhaUSU, "") Then
-                    Declara.Resposta = MsgBox("Encontramos Recibo do s" & Trim(Str(Declara.eSocial_Layout1)) & vbLf & vbLf & "Você deseja enviar uma RETIFICAÇÃO do s" & Trim(Str(Declara.eSocial_Layout1)), vbQuestion + vbYesNo + vbDefaultButton2, "Mensagem 12919: Confirme com MUITO CUIDADO")
+                If Funcao_eSocial_Verifica_Se_Remessa_Foi_Apagada_Pelo_3000(1280, 0, Declara.FolhaUSU, "") Then
+                    Declara.Resposta = MsgBox("Encontramos Recibo do s" & "1280" & vbLf & vbLf & "Você deseja enviar uma RETIFICAÇÃO do s" & "1280", vbQuestion + vbYesNo + vbDefaultButton2, "Mensagem 12919: Confirme com MUITO CUIDADO")
 
                     If Declara.Resposta = vbYes Then vrecibo = 1
                 End If
@@ -230,6 +232,8 @@ Partial Module SR_eSocial_2022
         Dim m As Short = 0
 
         If Declara.eSocial_Layout1 <> 0 And Declara.eSocial_Layout1 <> 1298 Then
+            Declara.ELLocal = Declara.ELLocal - 1
+            If Declara.ELLocal < 0 Then Declara.ELLocal = 0
             Exit Sub
         End If
 
@@ -338,6 +342,8 @@ Partial Module SR_eSocial_2022
         Dim m As Short = 0
 
         If Declara.eSocial_Layout1 <> 0 And Declara.eSocial_Layout1 <> 1299 Then
+            Declara.ELLocal = Declara.ELLocal - 1
+            If Declara.ELLocal < 0 Then Declara.ELLocal = 0
             Exit Sub
         End If
 
