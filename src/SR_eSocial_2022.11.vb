@@ -92,7 +92,7 @@ Partial Module SR_eSocial_2022
                     ' Dates are compared as yyyymmdd text, so string order matches date order.
                     ' Conta_Entrada only counts when the user picked employees, and any count
                     ' blocks the file.
-                    If xRow_CAD("situacao") = "D" And xRow_CAD("datademissao") < "20171231" Then
+                    If xRow_CAD("situacao") = "D" And xRow_CAD("datademissao") < "20180101" Then
                         K = 0
                         '
                         If ELselREG > 0 Then

@@ -58,6 +58,7 @@ Partial Module SR_eSocial_2022
         ' employee passes the filters.
         Dim writer As New XmlTextWriter(Declara.Arquivo, Nothing)
 
+        Try
         eSocial_XML_Cabecalho_EnviarLoteEventos(writer, "2")
         '-------------------------------------------------------------------------------------------------------------------------------------------------
         For Contador = 0 To Declara.xTabeSocial.Rows.Count - 1 Step 1
@@ -73,7 +74,7 @@ Partial Module SR_eSocial_2022
             '---------------------------------------------------------------------------------------------------------------------------
             '== Seleciona somente 1 Códigos de Remessa
             '---------------------------------------------------------------------------------------------------------------------------
-            If Declara.ELselREG = 0 Then
+            If Declara.ELselREG = 0 And Contador = 0 Then
                 ' Mid(…, 4, 7) takes mm/yyyy from a dd/mm/yyyy date. For example, "01/03/2022"
                 ' gives "03/2022".
                 MsgBox("Somente serão enviados ADMISSÕES desta FOLHA " & Mid(Declara.FolhaUSU_DataI_Barras, 4, 7),
@@ -100,8 +101,8 @@ Partial Module SR_eSocial_2022
                 Leitura_TABCAD_1REG(xRow_eSocial.Item("codigo1"))
 
                 ' Dates are yyyymmdd strings, so the text comparison follows date order. A
-                ' dismissal dated exactly 20171231 is not less and is still sent.
-                If xRow_CAD("situacao") = "D" And xRow_CAD("datademissao") < "20171231" Then
+                ' dismissal dated 20171231 or earlier is not sent.
+                If xRow_CAD("situacao") = "D" And xRow_CAD("datademissao") < "20180101" Then
                     mValido = 0
                 End If
             End If
@@ -205,11 +206,9 @@ Partial Module SR_eSocial_2022
 
                 writer.WriteEndElement()
 
-                writer.WriteEndElement() '4
                 writer.WriteEndElement() '3
                 writer.WriteEndElement() '2
                 writer.WriteEndElement() '1
-                writer.WriteEndElement()
                 '-------------------------------------------------------------------------------------------------------
                 ' Montagem do Array para geração do arquivo de Controle Mestre
                 '-------------------------------------------------------------------------------------------------------
@@ -233,8 +232,10 @@ Partial Module SR_eSocial_2022
 
         '-------------------------------------------------------------------------------------------------------
         writer.WriteEndDocument()
+        Finally
         ' Close must run before Kill below, because Kill cannot delete a file that is still open.
         writer.Close()
+        End Try
 
         '---------------------------------------------------------------------------------------------------------------------------
         Frm200x.PBar1.Visible = False

@@ -600,6 +600,21 @@ Public Class ESocialRemessasTestes
         Call Fechar_Telas()
     End Sub
 
+    ' The preliminary admissions (S-2190, menu 9) of ANA and BRUNO go in one batch, one event each.
+    <Fact>
+    Public Sub Admissoes_preliminares_S2190_das_duas_admissoes()
+        For Each wRegistro In {1, 2}
+            Call SR_Preenche.Preenche_eSocial_ID_Inicial("2190", "00000" & wRegistro)
+            Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "0", "2190", wRegistro, "0", "I=" & Declara.HojeInvertido, "0")
+        Next
+
+        Call Remeter("Menu_F300_Remessa_s2190")
+
+        Assert.Equal({"11144477735", "52998224725"}, Eventos_Assinados("2190").Select(Function(e) Valor(e, "cpfTrab")))
+        Call Com_Recibo(Remessas("2190"), Servidor)
+        Call Fechar_Telas()
+    End Sub
+
     ' The workers without a contract: a contributor queued by its registration (S-2300, menu M)
     ' and BRUNO as a director dismissed on 15/03/2024 (S-2399, menu P).
     <Fact>
