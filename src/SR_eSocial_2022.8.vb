@@ -837,7 +837,9 @@ Partial Module SR_eSocial_2022
 
                         ' ref1 1 sends the training entity's CNPJ. ref1 2 sends an inscription
                         ' type and number instead. Any other value is an error.
-                        If xRow_REG("ref1") = 1 Then
+                        If xTabREG.Rows.Count = 0 Then
+                            ' No entity record: error 12177 was already reported above.
+                        ElseIf xRow_REG("ref1") = 1 Then
                             w.WriteElementString("indAprend", "1")
                             w.WriteElementString("cnpjEntQual", RTrim(xRow_REG("campotxt16")))
                         ElseIf xRow_REG("ref1") = 2 Then

@@ -243,7 +243,9 @@ Partial Module SR_eSocial_2022
 
                     Else
                         ' OK 180620
-                        If xRow_REG.Item("ref1") = 1 Then
+                        If xTabREG.Rows.Count = 0 Then
+                            ' No entity record: error 12177 was already reported above.
+                        ElseIf xRow_REG.Item("ref1") = 1 Then
                             ' 010121
                             x1.WriteElementString("indAprend", "1")
                             x1.WriteElementString("cnpjEntQual", RTrim(xRow_REG.Item("campotxt16")))
