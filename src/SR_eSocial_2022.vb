@@ -34,7 +34,11 @@ Partial Module SR_eSocial_2022
         Dim eSocial_Sem_Data_Nasc As Short
 
         ' The routine runs only when no layout is selected or when S-1200 is.
-        If eSocial_Layout1 <> 0 And eSocial_Layout1 <> 1200 Then Exit Sub
+        If eSocial_Layout1 <> 0 And eSocial_Layout1 <> 1200 Then
+            ELLocal = ELLocal - 1
+            If ELLocal < 0 Then ELLocal = 0
+            Exit Sub
+        End If
 
         Verifica_QTD_Filiais()
 
@@ -63,6 +67,7 @@ Partial Module SR_eSocial_2022
 
         '---------------------------------------------------------------------------------------
         Dim eSocial_xml_Antes_do_Cadastro As New XmlTextWriter(Arquivo, Nothing)
+        Try
         p1 = 0
         eSocial_XML_Cabecalho_EnviarLoteEventos(eSocial_xml_Antes_do_Cadastro, "3")
         '---------------------------------------------------------------------------------------
@@ -244,9 +249,14 @@ Partial Module SR_eSocial_2022
                     eSocial_xml_Antes_do_Cadastro.WriteStartElement("remunOutrEmpr")
                     eSocial_xml_Antes_do_Cadastro.WriteElementString("tpInsc", "1")
                     eSocial_xml_Antes_do_Cadastro.WriteElementString("nrInsc", z)
+                    w = ""
                     If xRow_CI.Item("categoria") = 11 Then w = "722"
                     If xRow_CI.Item("categoria") = 13 Then w = "701"
                     If xRow_CI.Item("categoria") = 15 Then w = "712"
+                    If w = "" Then
+                        ZeroAntes(xRow_CI.Item("categoria"), 3)
+                        w = CampoZero
+                    End If
                     eSocial_xml_Antes_do_Cadastro.WriteElementString("codCateg", w)
 
                     ' Amounts are integer cents padded to 8 digits, then split 6+2 around a point.
@@ -340,7 +350,7 @@ Partial Module SR_eSocial_2022
                 For z1 = 0 To xtabcim.Rows.Count - 1
                     xRow_CIm = xtabcim.Rows(z1)
 
-                    z2 = Val(Mid(xRow_CIm.Item("filial"), 1, 4))
+                    z2 = Val(Mid(Convert.ToString(xRow_CIm.Item("filial")), 1, 4))
                     If z2 = 0 Then z2 = Val(Mid(xRow_EMP.Item("cnpj"), 9, 4))
                     w1 = xRow_CIm.Item("valor")
                     If xRow_CI.Item("categoria") = 15 Then w1 = Int(w1 * 0.2 + 0.5)
@@ -361,7 +371,7 @@ Partial Module SR_eSocial_2022
 
                     ' The check digits come from filial characters 5-6, or from CNPJ digits 13-14
                     ' when those are zero. If several rows share a branch, the last row read wins.
-                    If Val(Mid(xRow_CIm.Item("filial"), 5, 2)) = 0 Then
+                    If Val(Mid(Convert.ToString(xRow_CIm.Item("filial")), 5, 2)) = 0 Then
                         mComp_dRem(z2) = Val(Mid(xRow_EMP.Item("cnpj"), 13, 2))
                     Else
                         mComp_dRem(z2) = Val(Mid(xRow_CIm.Item("filial"), 5, 2))
@@ -585,7 +595,9 @@ Partial Module SR_eSocial_2022
 
 
         eSocial_xml_Antes_do_Cadastro.WriteEndDocument()
+        Finally
         eSocial_xml_Antes_do_Cadastro.Close()
+        End Try
 
         EvitaDUP_Aviso_em_Processamento(0, "")
 

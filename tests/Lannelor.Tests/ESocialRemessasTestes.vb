@@ -158,11 +158,14 @@ Public Class ESocialRemessasTestes
         Call Fechar_Telas()
     End Sub
     ' A contributor (tabci) paid in March (tabcim), queued for the s1200 as the payment's
-    ' registration queues it (flag1 C); 2-2 of the panel sends the s1200 of the contributors.
-    <Fact>
-    Public Sub S1200_do_contribuinte_individual_enviado_com_recibo()
+    ' registration queues it (flag1 C); 2-2 of the panel sends the s1200 of the contributors. A
+    ' payment with no branch (NULL) counts under the company's own.
+    <Theory>
+    <InlineData("'0'")>
+    <InlineData("NULL")>
+    Public Sub S1200_do_contribuinte_individual_enviado_com_recibo(wFilial As String)
         Gravar("INSERT INTO tabci (acesso, situacao, nome, cpf, categoria, cbo, centrocusto, datanascimento) VALUES (5, 'A', 'CARLOS PINTOR', '39053344705', 701, '716610', '1', '19800101')", "tabci", "folhafix")
-        Gravar("INSERT INTO tabcim (situacao, empresa, registro, folha, datamov, valor, valoriss, valorpensao, valorinss, valorir, historico, cnpj, centrocusto, filial, cpf, os) VALUES ('A', 1, 5, 202403, '20240310', 150000, 0, 0, 16500, 0, 'SERVIÇO PRESTADO', '0', '1', '0', '39053344705', 1)", "tabcim", "FOLHAnnn")
+        Gravar("INSERT INTO tabcim (situacao, empresa, registro, folha, datamov, valor, valoriss, valorpensao, valorinss, valorir, historico, cnpj, centrocusto, filial, cpf, os) VALUES ('A', 1, 5, 202403, '20240310', 150000, 0, 0, 16500, 0, 'SERVIÇO PRESTADO', '0', '1', " & wFilial & ", '39053344705', 1)", "tabcim", "FOLHAnnn")
         Call SR_Preenche.Preenche_eSocial_ID_Inicial("1200", "000005")
         Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "0", "1200", 5, "0", "I=" & Declara.HojeInvertido, "C")
 
