@@ -34,7 +34,7 @@ Module SR_eSocial_2024
         Dim wZW As Int16 = 0
 
         ' Runs only when no single layout is chosen or when 1210 is chosen.
-        If eSocial_Layout1 <> 0 And eSocial_Layout1 <> 1210 Then Exit Sub
+        If eSocial_Layout1 <> 0 And eSocial_Layout1 <> 1210 Then ELLocal = ELLocal - 1 : Exit Sub
 
         ' Only step 1 resets the counters. Later steps keep numbering, so event IDs and the
         ' 50-per-file limit carry on across files.
@@ -76,6 +76,7 @@ Module SR_eSocial_2024
         Call Evita_DUP_eSocial_Nome_XML(RTrim(Frm400x.lbl405b.Text), eSocial_Lote, "1210", wEtapa, "1")
 
         Dim xmlEsocial1 As New XmlTextWriter(Arquivo, Nothing)
+        Try
 
         Call eSocial_XML_Cabecalho_EnviarLoteEventos(xmlEsocial1, "3")
 
@@ -139,6 +140,7 @@ Module SR_eSocial_2024
 
                     'Evitar demitido antes de 05/2018
                     If xRow_CAD("situacao") = "D" And xRow_CAD("datademissao") < "20180501" Then
+                        wK = 0
                         If ELselREG > 0 Then
                             Call ZeroAntes(xRow_CAD("registro"), 6)
                             Call BarraData(xRow_CAD("datademissao"), "I")
@@ -165,7 +167,7 @@ Module SR_eSocial_2024
 
             'Tabela do Total
             '<==========================================================================>
-            TotIrrf = 0
+            TotIrrf = 0 : wRegGenerico = 0
             If wK = 1 Then
                 nTabTOTAL = 0
                 Call Leitura_TabTotal(xRow_eSocial("codigo1"), FolhaUSU, 0, "", "")
@@ -367,9 +369,9 @@ Module SR_eSocial_2024
                     k = nTabREG
                     nTabREG = 8
                     Call Leitura_TabREG("0", 101, 1, "", "", "", "", "", "", "", "", "", "acesso DESC")
-                    If xTabREG.Rows.Count > 0 Then
+                    If xTabREG8.Rows.Count > 0 Then
                         xRow_REG8 = xTabREG8.Rows(0)
-                        If Mid(xRow_REG("campotxt16"), 1, 2) = "22" Then
+                        If Mid(xRow_REG8("campotxt16"), 1, 2) = "22" Then
                             xmlEsocial1.WriteElementString("indGuia", "1")
                         End If
                     End If
@@ -529,7 +531,7 @@ Module SR_eSocial_2024
                 ' With no 13th net pay, a 13th row with IRRF still produces an infoPgto so the
                 ' withheld tax is reported.
                 If ToTLiq13 = 0 Then
-                    Call Leitura_TabTotal(xRow_REG("registro"), FolhaUSU, 0, "1", "")
+                    Call Leitura_TabTotal(xRow_CAD("registro"), FolhaUSU, 0, "1", "")
                     If xTabTOTAL.Rows.Count = 0 Then
                     Else
                         xRow_TOTAL = xTabTOTAL.Rows(0)
@@ -680,6 +682,7 @@ Module SR_eSocial_2024
                                         If wDep(z4) = xRow_DEP("cpf") Then
                                             wp1 = 0
                                             wDepCPF(z3) = xRow_DEP("cpf")
+                                            If Mid(wp1s, z3, 1) = "S" Then wT1 = wT1 + 1
                                             Exit For
                                         End If
                                     End If
@@ -914,7 +917,7 @@ Module SR_eSocial_2024
                     Dim wTq(19) As Int32
                     For x = 1 To 9
                         'Com o Acesso do Funcionario pega o registro45
-                        T1 = 0 : T2 = 0 : ww1(2) = 0 : nCPF = 0
+                        T1 = 0 : T2 = 0 : ww1(2) = 0 : nCPF = 0 : Rk = 0
                         For y = 1 To 9
                             ' Total de despesas com plano de saúde por dependente = registro 45 / quantidade de CPF (pois cada uma conta como dependente incluso)
                             If Mid(wMatR(x, y), 12, 1) = "A" Then T1 = T1 + Val(Mid(wMatR(x, y), 39, 12)) : wDC2 = 1
@@ -925,7 +928,7 @@ Module SR_eSocial_2024
                                 ' / 6. The plan value is split evenly with half-up rounding; for
                                 ' example, 30000 over 3 refs gives 10000 each.
                                 wDC2 = Len(Trim(Mid(wMatR(x, y), 55, 60))) / 6
-                                Rk = Rk + wDC2
+                                Rk = Rk + 1
                                 wTq(Rk) = Val(Mid(wMatR(x, y), 14, 8)) 'reg
                                 For z = 1 To wDC2
                                     Acesso_TabDEP = Val(Mid(wMatR(x, y), 55 + (z - 1) * 6, 6))
@@ -998,7 +1001,7 @@ Module SR_eSocial_2024
                                         If OK = 1 Then
 
                                             Total = 0
-                                            For iw = 1 To 20
+                                            For iw = 1 To nCPF
                                                 If xRow_DEP("cpf") = Mid(wCPFs(iw), 1, 11) Then
                                                     Total = Total + Val(Mid(wCPFs(iw), 12, 12))
                                                 End If
@@ -1066,7 +1069,9 @@ Module SR_eSocial_2024
 
         '<====================================================================>
         xmlEsocial1.WriteEndDocument()
+        Finally
         xmlEsocial1.Close()
+        End Try
 
         ' End stops the application at once, so the steps below never run when any error was
         ' counted.
