@@ -173,6 +173,7 @@ Partial Module TestErro
                     If wd > HojeInvertido Then
                         MsgBox("Data da Fabricação SUPERIOR a HOJE", MsgBoxStyle.Information, "Mensagem 15662:  Erro na Data da Fabricação")
                         ERRO = "E"
+                        Exit For
                     Else
                         SubRot.Data_Teste(CampoNumero, "")
                     End If
@@ -613,6 +614,7 @@ Partial Module TestErro
                 Resultado = "NII"
                 SubRot.EntreDatas(CampoNumero, FolhaUSU_DataI, FolhaUSU_DataF)
                 If Resultado <> "DENTRO" Then
+                    ERRO = "E"
                     SubRot.MSGBOX_ROTINA("2224", "")
                     Exit For
                 End If
