@@ -32,6 +32,7 @@ Partial Module TestErro
                 wwsNew(11) = " "
 
                 Wminutos = 0
+                w1s = ""
                 ' Employees are checked when they have no dismissal date, are not dismissed, or
                 ' were dismissed on or after 20180701. Dates are yyyymmdd strings, so string order
                 ' matches date order.
@@ -168,7 +169,7 @@ Partial Module TestErro
             Call Pbar1_Prepara(xTabCAD.Rows.Count)
             For z1 = 0 To xTabCAD.Rows.Count - 1
                 xRow_CAD = xTabCAD.Rows(z1)
-                If xRow_CAD("situacao") <> "D" Or (xRow_CAD("situacao") = "D" And xRow_CAD("datademissao") >= "20180701") Then
+                If xRow_CAD.IsNull("datademissao") OrElse xRow_CAD("situacao") <> "D" OrElse (xRow_CAD("situacao") = "D" AndAlso xRow_CAD("datademissao") >= "20180701") Then
                     Call Pbar1_Rotina()
 
                     ' Val reads only the leading digits of the first 7 characters, so
@@ -215,7 +216,7 @@ Partial Module TestErro
                         ' z2 is the entry matched by either the code search or the name search.
                         ' The field is rewritten as code, hyphen and the first 12 characters of
                         ' the name, so 1234567 with CAMPINAS becomes "1234567-CAMPINAS".
-                        SQLTEXTO = "UPDATE tabcad SET cidadenasc = '" & RTrim(Mid(mCidades(z2), 41, 7)) & "-" & RTrim(Mid(mCidades(z2), 10, 12)) & "'"
+                        SQLTEXTO = "UPDATE tabcad SET cidadenasc = '" & RTrim(Mid(mCidades(z2), 41, 7)) & "-" & Replace(RTrim(Mid(mCidades(z2), 10, 12)), "'", "''") & "'"
                         SQLTEXTO = SQLTEXTO & " WHERE registro = " & Str(Acesso_TabCAD)
                         Call Gravacao_BANCODADOS(SQLTEXTO, "tabcad", "FOLHAnnn")
                         nTabCAD = 0
@@ -306,7 +307,7 @@ Partial Module TestErro
 
                 Call Leitura_TABCAD_1REG(xRow_REG("registro"))
 
-                If xRow_CAD("situacao") <> "D" Or (xRow_CAD("situacao") = "D" And xRow_CAD("datademissao") >= "20180701") Then
+                If xRow_CAD.IsNull("datademissao") OrElse xRow_CAD("situacao") <> "D" OrElse (xRow_CAD("situacao") = "D" AndAlso xRow_CAD("datademissao") >= "20180701") Then
 
                     ' Characters 67-72 of comentario hold the neighbourhood code. A zero value
                     ' means no neighbourhood was entered.
@@ -324,12 +325,6 @@ Partial Module TestErro
                             mLinhas(ELmLinhas) = Linha2
                             Call Nova_Linha()
                             mLinhas(ELmLinhas) = Linha_Tracos
-                        End If
-                        If ww1(33) = 1 And Erro_Lista_Avisa = "I" Then
-                            Call Nova_Linha()
-                            mLinhas(ELmLinhas) = Linha1
-                            Call Nova_Linha()
-                            mLinhas(ELmLinhas) = ""
                         End If
 
                         Call ZeroAntes(xRow_CAD("registro"), 6)

@@ -32,7 +32,7 @@ Partial Module TestErro
 
                 ' Checks active employees, plus those dismissed on or after 20180701. The
                 ' comparison is done as text, so it only holds for eight-digit yyyymmdd values.
-                If xRow_CAD("situacao") <> "D" Or (xRow_CAD("situacao") = "D" And xRow_CAD("datademissao") >= "20180701") Then
+                If xRow_CAD.IsNull("datademissao") OrElse xRow_CAD("situacao") <> "D" OrElse (xRow_CAD("situacao") = "D" AndAlso xRow_CAD("datademissao") >= "20180701") Then
 
                     ' Only records with category 901 are checked by this test.
                     If xRow_CAD("esocial_tab01_categoria") = 901 Then
@@ -130,7 +130,7 @@ Partial Module TestErro
                     Erros(z2) = 0
                 Next z2
 
-                If xRow_CAD("situacao") <> "D" Or (xRow_CAD("situacao") = "D" And xRow_CAD("datademissao") >= "20180701") Then
+                If xRow_CAD.IsNull("datademissao") OrElse xRow_CAD("situacao") <> "D" OrElse (xRow_CAD("situacao") = "D" AndAlso xRow_CAD("datademissao") >= "20180701") Then
                     Call Pbar1_Rotina()
 
                     ' OK stays 1 only if every check below passes.

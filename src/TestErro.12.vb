@@ -47,7 +47,7 @@ Partial Module TestErro
 
                     ' Dismissal dates compare as text. With 8-digit year-month-day strings, text
                     ' order equals date order, so a date equal to the cutoff still passes.
-                    If xRow_CAD("situacao") <> "D" Or (xRow_CAD("situacao") = "D" And xRow_CAD("datademissao") >= "20180701") Then
+                    If xRow_CAD.IsNull("datademissao") OrElse xRow_CAD("situacao") <> "D" OrElse (xRow_CAD("situacao") = "D" AndAlso xRow_CAD("datademissao") >= "20180701") Then
 
                         ' Val gives 0 for blank or non-numeric text, so an empty birth date is
                         ' caught here and the CPF check is skipped.

@@ -218,6 +218,16 @@ Partial Public Class ESocialGerenciaTestes
         Assert.Contains(">>> Certificado REGISTRADO no Lannelor para o eSocial", wTexto)
         Call Fechar_Telas()
     End Sub
+    ' E-X-Q with ANA's dismissal date empty (NULL): she is active, checked like the others.
+    <Fact>
+    Public Sub Qualificacao_com_data_de_demissao_vazia()
+        Gravar("UPDATE tabcad SET datademissao = NULL", "tabcad", "FOLHAnnn")
+        Using Responder("OK", "OK", "OK", "OK")
+            Abrir_Menu_Principal().Menu_eSocial_Testes_Anteriores_Qualificacao.PerformClick()
+        End Using
+        Assert.Matches("000001 - ANA SOUZA +BAIRRO do Endereço NÃO INFORMADO", String.Join(vbLf, Declara.mLinhas.Take(Declara.ELmLinhas + 1)))
+        Call Fechar_Telas()
+    End Sub
     ' The Resuminho (panel's button R): the summary of the calculated payroll, with the bases
     ' the eSocial receives, on the print window and the PDF printer.
     <Fact>
