@@ -306,7 +306,7 @@ Partial Module TestErro
 
                     ' The title is written only in "I" mode, and only once, because ww1(34)
                     ' becomes 2.
-                    If OK = 1 And ww1(34) = 1 And Erro_Lista_Avisa = "I" Then
+                    If OK = 0 And ww1(34) <> 2 And Erro_Lista_Avisa = "I" Then
                         ww1(34) = 2
                         Call Nova_Linha()
                         mLinhas(ELmLinhas) = Nome_Teste
