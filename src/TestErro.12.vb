@@ -57,7 +57,7 @@ Partial Module TestErro
                             ' alert mode.
                             If ww1(33) = 0 And Erro_Lista_Avisa <> "A" Then
                                 Call Nova_Linha()
-                                mLinhas(ELmLinhas) = ELinha2
+                                mLinhas(ELmLinhas) = Linha1
                                 Call Nova_Linha()
                                 mLinhas(ELmLinhas) = ""
                             End If
