@@ -132,7 +132,7 @@ Partial Module TestErro
                             If wd > wLinha Then
                                 wwsNew.Item(1) = "Funcionário: " + Str(xRow_CAD.Item("registro")) + "-" + xRow_CAD.Item("nome")
                                 wwsNew.Item(2) = "Tempo na Empresa = " & wwsNew.Item(91) & " implica em um Aviso Prévio de" & Str(w1) & " dias"
-                                wwsNew.Item(2) = "Observe que a Data do Aviso Prévio esta há mais de " & Str(w1) & " dias de HOJE"
+                                wwsNew.Item(3) = "Observe que a Data do Aviso Prévio esta há mais de " & Str(w1) & " dias de HOJE"
                                 ' 292 is Yes/No with a question icon and No as the default button.
                                 ' 6 is the Yes answer.
                                 Resposta = MsgBox(wwsNew.Item(1) & vbLf & wwsNew.Item(2) & vbLf & wwsNew.Item(3), 292, "Mensagem 10105:  Gravar o Aviso Prévio assim mesmo")
@@ -383,7 +383,7 @@ Partial Module TestErro
                     End If
 
                     If ERRO = "E" Then
-                        If ELselREG > 0 Then
+                        If Not Resposta = 6 Then
                             Exit For
                         End If
                     End If
