@@ -243,7 +243,7 @@ Partial Module TestErro
                             '
                             'Informações COMPLEMENTARES sobre o Acidente de Trabalho                --Ocorrencia|Outros
                             '
-                            If RTrim(FrmAfastaAcidentex.txtHoraAcidente.Text) = "" Or RTrim(FrmAfastaAcidentex.txtHorasTrabAntes.Text = "") Then
+                            If RTrim(FrmAfastaAcidentex.txtHoraAcidente.Text) = "" Or RTrim(FrmAfastaAcidentex.txtHorasTrabAntes.Text) = "" Then
                                 MsgBox("Informações do Acidente para o e-social NÃO Totalmente prenchidas" & vbCrLf &
                                     "Observe a Hora do Acidente e Horas Trabalhadas Antes",
                                     vbInformation,
@@ -277,9 +277,9 @@ Partial Module TestErro
                         'Informações Médica CID10                             --Ocorrencia|Doenças
                         '
                         If RTrim(FrmAfastaDoencax.txtDiasAfastado.Text) = "" Or
-                            RTrim(FrmAfastaDoencax.txtMedico_Nome.Text = "") Then
+                            RTrim(FrmAfastaDoencax.txtMedico_Nome.Text) = "" Then
                             MsgBox("Informações da DOENÇA para o e-social NÃO preenchidas", vbInformation, "Mensagem 10296: AFASTAMENTO POR DOENÇA")
-                            wwsNew(74) = "E"
+                            wwsNew(74) = "E" : ERRO = "E"
                         Else
                             Call TestErro.Teste_Erro_FrmAfastaDoenca(999)
                             If ERRO = "E" Then
