@@ -325,7 +325,7 @@ Partial Module TestErro
             '
             If z1 = 12 Then
                 ' Step 12 runs whether or not the company is exempt.
-                If Mid(FrmEmpESocialx.lblIndDesoneracao2.Text, 1, 6) = "Clique" Then
+                If Mid(FrmEmpESocialx.lblIndDesoneracao2.Text, 1, 1) <> "0" And Mid(FrmEmpESocialx.lblIndDesoneracao2.Text, 1, 1) <> "1" Then
                     wwsNew(1) = Mid(FrmEmpESocialx.lblIndDesoneracao2.Text, 1, 1)
                     MsgBox("Indice Desoneração da Folha deve ser apenas 0/1", vbOKOnly + vbInformation, "Mensagem 12001:  eSocial - REGRA DE VALIDAÇÃO")
                     ERRO = "E"
