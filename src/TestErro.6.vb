@@ -18,6 +18,7 @@ Partial Module TestErro
         Dim W2Inicio As Integer
         Dim W2Fim As Integer
         Dim W2 As Integer
+        Dim W2Erro As Integer = 0
 
         If TesteNumero = 999 Then
             W2Inicio = 1
@@ -329,10 +330,13 @@ Partial Module TestErro
                 End If
             End If
 
+            If ERRO = "E" And W2Erro = 0 Then W2Erro = W2
+
         Next
 
-        ' W2 holds the step that ran Exit For, or W2Fim + 1 when the loop finished (25 after a
-        ' full run).
+        ' W2 holds the step that ran Exit For or, when the loop finished, the first step that
+        ' failed.
+        If W2 > W2Fim Then W2 = W2Erro
         If ERRO = "E" Then
             If W2 = 20 Then FrmFunDOCx.txtdoc_CTPSData.Focus()
             If W2 = 21 Then FrmFunDOCx.txtdoc_IDData.Focus()
