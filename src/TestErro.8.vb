@@ -74,7 +74,7 @@ Partial Module TestErro
                     End If
 
                 Else
-                    If Opcao <> "EVENTOS_FALTAS_CANCELAR_APAGAR" Or Opcao <> "EVENTOS_FALTAS_CANCELAR_JUSTIFICAR" Then
+                    If Opcao <> "EVENTOS_FALTAS_CANCELAR_APAGAR" And Opcao <> "EVENTOS_FALTAS_CANCELAR_JUSTIFICAR" Then
                         For ii = 0 To FrmFun5x.ListDados.Items.Count - 1
                             FrmFun5x.ListDados.SelectedIndex = ii
                             Texto_Numero(Mid(FrmFun5x.ListDados.Text, 1, 10))
@@ -340,7 +340,7 @@ Partial Module TestErro
                             wwsNew(2) = "TIPO SALÁRIO"
                         End If
                         If Opcao = "CAD_FUN_ALT_CATEGORIA" Then
-                            wNova = Mid(FrmFun5x.lblNova2.Text, 201, 6)
+                            wNova = Mid(FrmFun5x.lblNova2.Text, 1, 3)
                             wwsNew(2) = "CATEGORIA"
                         End If
                         If Opcao = "EVENTOS_SALARIO_IND" Then
@@ -757,6 +757,7 @@ Partial Module TestErro
                     End If
                     If RTrim(FrmFun5x.txtNovo.Text) = "" Then
                         MSGBOX_ROTINA("2200", "Motivo da Suspensão")
+                        ERRO = "E"
                         Exit For
                     End If
                 End If

@@ -383,7 +383,7 @@ Public Class CadastroMudancasTestes
 
     ''' <summary>Both employees chosen in FrmRegSel; FrmFun5 waits for the new value (Gravar hidden),
     ''' cmdOutra's list gives it, Gravar writes it.</summary>
-    Private Sub Mudar(wMenu As System.Windows.Forms.MenuItem, wEscolha As String)
+    Private Sub Mudar(wMenu As System.Windows.Forms.MenuItem, wEscolha As String, ParamArray wRespostas() As String)
         wMenu.PerformClick()
         With Declara.FrmRegSelx
             For i = 0 To .ListRegs.Items.Count - 1
@@ -397,7 +397,7 @@ Public Class CadastroMudancasTestes
         wFun5.cmdOutra.PerformClick()
         Escolher(wEscolha)
         Assert.True(wFun5.cmdGravar.Visible)
-        Using Responder("OK", "OK", "OK")
+        Using Responder(If(wRespostas.Length > 0, wRespostas, {"OK", "OK", "OK"}))
             wFun5.cmdGravar.PerformClick()
         End Using
     End Sub
@@ -434,6 +434,15 @@ Public Class CadastroMudancasTestes
     Public Sub Categoria_mudada()
         Mudar(Declara.Frm200x.Menu_Cadastro_Funcionarios_Mudancas_eSocial_Tabela01_Categoria, "111 ")
         Assert.Equal(111, CInt(Cadastro(2)("esocial_tab01_categoria")))
+    End Sub
+
+    ' 1-2-4-W-1 to the category both already have (101): the whole change is cancelled.
+    <Fact>
+    Public Sub Categoria_igual_a_atual_cancelada()
+        Mudar(Declara.Frm200x.Menu_Cadastro_Funcionarios_Mudancas_eSocial_Tabela01_Categoria, "101 ", "Sim")
+        Assert.Contains(Mensagens, Function(m) m.Contains("IGUAL a ATUAL"))
+        Call SR_Leitura.Leitura_TabREG(1, 1, 189, "", "", "", "", "", "", "", "", "", "acesso")
+        Assert.Equal(0, Declara.xTabREG.Rows.Count)
     End Sub
 
     ' 1-2-4-F: one filial ticked is taken (no "Escolha APENAS UM"); its 6 digits are written.
