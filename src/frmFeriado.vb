@@ -438,7 +438,7 @@ Public Class FrmFeriado
         gbForm.Visible = False
         ' The first press on "Cancelar" only clears the operation and relabels the button. Only
         ' the relabelled button hides this form and returns to the main screen.
-        If Mid(cmdVoltar.Text, 1, 4) = "Canc" Then
+        If Mid(Replace(cmdVoltar.Text, "&", ""), 1, 4) = "Canc" Then
             wwTimer1x = ""
             Timer1x = 0
             Frm200x.LBLMENSAG.Text = ""
