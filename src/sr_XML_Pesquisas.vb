@@ -59,7 +59,8 @@ Module sr_XML_Pesquisas
                                 If xno2.InnerText = cpf_filename Then
                                     Id.status = 80
                                     ' The first attribute of evento is taken as the event ID.
-                                    IdEvento = xno1.Attributes.Item(0).Value
+                                    IdEvento = Nothing
+                                    If xno1.Attributes.Count > 0 Then IdEvento = xno1.Attributes.Item(0).Value
                                     If IdEvento Is Nothing Then
                                         Id.status = 99
                                     Else
