@@ -35,7 +35,7 @@ Partial Module SR_Gravacao
         Dim iv As Integer = 0
         Dim ix As Integer = 0
 
-        FileNamex = CStr(frm400x.lbl405b.Text)
+        FileNamex = frm400x.lbl405b.Text
 
         If System.IO.File.Exists(FileNamex) Then
             ' Closes handle 38 in case it was left open, so the FileOpen below can reuse it.
