@@ -2,7 +2,8 @@ Partial Module SR_Imprimir
 
     '==============================================================================================
     ' Listagens de funcionários e eventuais do menu 6 (6-5, 6-C-E, 6-C-V, 6-E-1 a 6-E-9, 6-L) que
-    ' o Frm400 prepara e o Iniciar imprime, com Relato_Inicio / Relato_Fim de SR_Imprimir.25.
+    ' o Frm400 prepara e o Iniciar imprime, com Relato_Inicio / Relato_Fim de
+    ' SR_Imprimir.RelatoriosFolha.
     '==============================================================================================
 
     ''' <summary>
