@@ -18,7 +18,7 @@ Partial Module SR_Imprimir
         Dim ESSECQtd As Short = 0
         Dim ELRegistro As Long
         Dim CHAVECPF As String = ""
-        Dim ESSECFilial As String = ""
+        Dim CHAVEFILIAL As String = ""
 
         Dim RgFilial As Short = 0
         Dim Flag_prim As Integer
@@ -252,7 +252,7 @@ Partial Module SR_Imprimir
                     ' keys compare as text, with a missing branch treated as "0".
                     If Mid(Declara.Frm400x.lbl407b.Text, 1, 1) = "F" Then
 
-                        If ELRegistro <> xRow_CIm.Item("registro") Or ESSECFilial <> w1s Then
+                        If ELRegistro <> xRow_CIm.Item("registro") Or CHAVEFILIAL <> w1s Then
                             ' ELRegistro stays 0 until a row has printed, so no subtotal is
                             ' written before the first group. A group whose gross total is 0 or
                             ' less prints no subtotal.
@@ -403,10 +403,10 @@ Partial Module SR_Imprimir
                     Else
                         If Mid(Declara.Frm400x.lbl407b.Text, 1, 1) = "F" Then
                             ' A row without a branch closes the running branch subtotal every time
-                            ' one appears. ESSECFilial is never empty after the first printed row,
+                            ' one appears. CHAVEFILIAL is never empty after the first printed row,
                             ' because a missing branch is stored as "0".
                             If xRow_CIm.IsNull("filial") Then
-                                If ESSECFilial <> "" Then
+                                If CHAVEFILIAL <> "" Then
                                     If FilValBru > 0 Then
                                         Call Nova_Linha()
                                         For IND_M = 1 To 6
@@ -435,8 +435,8 @@ Partial Module SR_Imprimir
                                 End If
                                 ESSECQtd = 0
                             Else
-                                If ESSECFilial <> xRow_CIm.Item("filial") Then
-                                    If ESSECFilial <> "" Then
+                                If CHAVEFILIAL <> xRow_CIm.Item("filial") Then
+                                    If CHAVEFILIAL <> "" Then
                                         If FilValBru > 0 Then
                                             Call Nova_Linha()
                                             For IND_M = 1 To 6
@@ -592,9 +592,9 @@ Partial Module SR_Imprimir
                         ELRegistro = xRow_CIm.Item("registro")
                         CHAVECPF = xRow_CIm.Item("cpf")
                         If xRow_CIm.IsNull("filial") Then
-                            ESSECFilial = "0"
+                            CHAVEFILIAL = "0"
                         Else
-                            ESSECFilial = xRow_CIm.Item("filial")
+                            CHAVEFILIAL = xRow_CIm.Item("filial")
                         End If
 
                         ' All six levels receive the same amounts. Only the point at which each
