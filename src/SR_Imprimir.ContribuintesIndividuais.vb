@@ -14,7 +14,7 @@ Partial Module SR_Imprimir
         Declara.LocalPro(Declara.ELLocal) = "SR_Imprimir = Imprimir_CI_MOV"
 
         Dim ELI As Integer
-        Dim ESSECI As Integer
+        Dim QtdMovimentos As Integer
         Dim ESSECQtd As Short = 0
         Dim ELRegistro As Long
         Dim CHAVECPF As String = ""
@@ -649,9 +649,9 @@ Partial Module SR_Imprimir
                             RegValLiq = RegValLiq - xRow_CIm.Item("valoriss")
                             CPFValLiq = CPFValLiq - xRow_CIm.Item("valoriss")
                         End If
-                        ' ESSECI counts printed detail lines only, and is shown as the quantity on
+                        ' QtdMovimentos counts printed detail lines only, and is shown as the quantity on
                         ' the last line.
-                        ESSECI = ESSECI + 1
+                        QtdMovimentos = QtdMovimentos + 1
 
                     End If
 
@@ -773,7 +773,7 @@ Partial Module SR_Imprimir
         Call Nova_Linha() : mLinhas(ELmLinhas) = ""
 
         ' Str adds a leading space before the count.
-        Call Nova_Linha() : mLinhas(ELmLinhas) = "Quantidade de Movimento Individuais: " & Str(ESSECI)
+        Call Nova_Linha() : mLinhas(ELmLinhas) = "Quantidade de Movimento Individuais: " & Str(QtdMovimentos)
 
         Call Preenche_FrmPrint(0, 0, "", "", "", "", "")
 
