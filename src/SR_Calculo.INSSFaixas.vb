@@ -8,7 +8,6 @@ Partial Module SR_Calculo
         Declara.LocalPro(Declara.ELLocal) = "SR_Calculo = Calculo_INSS"
         Dim IE As String
         Dim ValorCalculoINSS As Int64
-        Dim Aplica As Int32 = 0
         IE = UCase(Tipo)
 
         ' Results are cleared before validation, so a rejected Tipo yields 0 rather than a value
