@@ -10,8 +10,6 @@ Partial Module SR_Calculo
         LocalPro(ELLocal) = "SR_Calculo = Calculo_Qtd_Meses_Trabalhados_Ano"
 
         Dim w As Integer
-        Dim wsum9 As String = ""
-        Dim iii As Short = 0
 
         Mes = Val(Mid(FolhaUSU_DataF, 5, 2))
 
