@@ -74,7 +74,6 @@ Partial Module SR_Calculo
         ELLocal = ELLocal + 1
         LocalPro(ELLocal) = "SR_Calculo: Calculo_Plano_Saude"
 
-        Dim wCNPJ As Short
         Dim y As Short
         Dim w As Short
         Dim wMemo As Integer
