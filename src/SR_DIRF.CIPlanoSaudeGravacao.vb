@@ -6,7 +6,6 @@ Partial Module SR_DIRF
         Declara.ELLocal += 1
         Declara.LocalPro(Declara.ELLocal) = "SR_DIRF: Grava_DIRF_CI"
 
-        Dim xACESSO(999) As Integer
         Dim k(13) As Long
         Dim r(13) As Long
         Dim p(13) As Long
@@ -203,7 +202,6 @@ Partial Module SR_DIRF
     End Sub
 
     Sub Grava_DIRF_PlanoSaude_MontaGravacao()
-        Dim qtds As Short = 0
 
         'Registros TPSE, DTPSE, OPSE
 
