@@ -377,7 +377,6 @@ Partial Module SR_DIRF
                         Call Leitura_TabTotal(Acesso_TabCAD, 0, 0, "", "folha, folhatipo DESC")
                         Call Leitura_TabTotal(Acesso_TabCAD, 0, 0, "", "acesso DESC")
                         One_Rendtrib_Separada_Mes13 = 0
-                        Dim Aux_Total As Short = 0
                         For X = 0 To xTabTOTAL.Rows.Count - 1
                             Linha_Depois = ""
                             xRow_TOTAL = xTabTOTAL.Rows.Item(X)
