@@ -9,32 +9,23 @@ Partial Module SR_DIRF
         'Veterano 1 - Dependente - Despesas Pagas
         'Veterano 33 - Reembolso de Dependente - Despesas não pagas
 
-        Dim plano_dep(999) As Integer
-        Dim eee As Short
         Dim Achei As Short
 
-        Dim wTot_DEPS As Long
-        Dim wTot_PENSAO As Long
 
         Dim x_data1 As String
         Dim x_data2 As String
 
-        Dim wTem_PLANO(20) As Short
         Dim jj As Short
 
-        Dim wANS As String
 
-        Dim ww As Short
         Dim Ww_VALOR As Integer
 
-        Dim wVerba As Short
 
         Dim pPLANO As Short
 
         Dim Veterano1 As Short
         Dim VeteranoCodigo As Integer
 
-        Dim kPLANO As Short
 
         Dim wCALCULO1 As Short
 
@@ -76,7 +67,6 @@ Partial Module SR_DIRF
         Dim ttMARCA(99) As String
         Dim ProximaMARCA As Short
         Dim i01x As Short
-        Dim MTZ As Short
         Dim p7 As Short
         ProximaMARCA = 0
         For i01x = 0 To xTabTab.Rows.Count - 1
