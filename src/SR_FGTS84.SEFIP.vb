@@ -32,7 +32,6 @@ Partial Module SR_FGTS84
         Dim wTemTOMADOR As Short
         Dim wTemVerba As Short = 0
         Dim wTemVerba3 As Short = 0
-        Dim Total_FilialACC As Integer = 0
         Dim BASEFGTS As Long
         Dim VlDiaFerias As Long = 0
 
