@@ -6,10 +6,9 @@ Partial Module SR_Rescisao
         ELLocal = ELLocal + 1
         LocalPro(ELLocal) = "SR_Rescisao: Rescisao2017_Imprimir"
         Dim C1, C2, C3, C4 As String
-        Dim mVerba_Print(99), mVerba_Print2(99), mVerba_Print3(99) As String
+        Dim mVerba_Print(99), mVerba_Print2(99) As String
         Dim tEmpresa As String
         Dim i1 As Integer
-        Dim wImprimiRecibo As String = ""
         Dim x1, x2, x3, x4, x5 As Integer
         ' Cells are indexed by the printed field number, from 50 to 149. The second index, 1 to 3,
         ' holds up to three entries for the same field: the overtime slots of 56, and the pairs
