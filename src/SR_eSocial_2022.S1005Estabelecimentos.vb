@@ -56,7 +56,7 @@ Partial Module SR_eSocial_2022
 
         ' Selects 1005 records whose resultado does not yet contain ".<environment>.", newest
         ' access first. Single quotes in the environment are doubled.
-        SQLTEXTO = "SELECT * FROM tabesocial WHERE layout = '1005' and resultado not LIKE '%." & Replace(CStr(eSocial_Ambiente), "'", "''") & ".%' ORDER BY acesso DESC"
+        SQLTEXTO = "SELECT * FROM tabesocial WHERE layout = '1005' and resultado not LIKE '%." & Replace(eSocial_Ambiente, "'", "''") & ".%' ORDER BY acesso DESC"
         ACCESS_DATASET(SQLTEXTO, "tabesocial", "FOLHAnnn")
         If xTabeSocial.Rows.Count = 0 Then
             ELLocal = ELLocal - 1
