@@ -932,7 +932,7 @@ INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-P-2', 'Provisao do 13
 INSERT INTO tabhelpmenu (linha, menu, texto) VALUES (1, '6-R', 'Ficha de Registro do funcionario escolhido.');
 
 -- =================================================================================================
--- eSocial (issue 26): eSocial table 100 (the layouts, tabtabx 700) of the layout lists of Frm400
+-- eSocial: eSocial table 100 (the layouts, tabtabx 700) of the layout lists of Frm400
 -- and Frm300 (FrmList ESOCIAL_100_LAYOUT: the first 4 characters are the layout the routines
 -- read); table 121 (tabtabx 721, the situation of a remittance in the listing: R = with receipt);
 -- table 20 (tabtabx 620, the street types of the addresses of S-2200/S-2205, numeric codes:
@@ -989,7 +989,7 @@ INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 620, '97', 'VI
 -- BASE: folhafix
 INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, empresa, ferias, rescisao, [13sal], [13sala], receita, indicadort, alteracao, situacao, formula, verbasbase, percentual, familia, esocial_tab03, codigoantigo) VALUES (40, 'FERIAS NORMAIS', 'FERIAS', '+', 'D', 'SSSNS', 0, 'NAO', 'SIM', 'NAO', 'NAO', 'NNNNNNNNNN', 'NNNNNNNNNNNNNSNNNNN', '0', 'A', '*', '0001', 0, 0, '1016', 0);
 -- =================================================================================================
--- Reference data of issue 20 (i20): rows the screens read and no screen can make.
+-- Reference data: rows the screens read and no screen can make.
 -- tabparat (folhafix): the company parameters, mPara1(codigo) by Leitura_TabParaT, listed and changed in
 -- 9-1 (FrmPara); empresa 0 = every company, nivel 99 = also asked when a company is included.
 -- =================================================================================================
@@ -1504,7 +1504,7 @@ INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514
 INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000346', 'E-X-T', 'eSocial / Apenas com Suporte / Teste Dados para Caixa');
 INSERT INTO tabtabx (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 514, '000347', 'E-X-V', 'eSocial / Apenas com Suporte / Gerar S1010 exceto Recibo OK');
 -- =================================================================================================
--- Cadastro de funcionarios (i21): the lists of the employee's screens, tabtabx in lannelorx ("codigo - nome").
+-- Cadastro de funcionarios: the lists of the employee's screens, tabtabx in lannelorx ("codigo - nome").
 -- 504 nacionalidade and 505 grau de instrucao (2 digits, tabcad nacionalidade/grauinstrucao; 10 = brasileira,
 -- as the eSocial events read it); 509 vinculo (3 digits, tabcad vinculo; the codes EvitaDUP_Qual_Categoria
 -- knows, textomemo as SR_Folha reads it); 601 eSocial tabela 01, categoria do trabalhador (3 digits, tabcad
@@ -1657,7 +1657,7 @@ INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '30', 'SU
 INSERT INTO tabtabx (situacao, tabela, codigo, nome) VALUES ('A', 618, '33', 'LICENCA MATERNIDADE - 180 DIAS (LEI 13.301/2016)');
 
 -- =================================================================================================
--- Cadastro (issue 22): eSocial tabela 03 (tabtabx 603), the nature of the verbas' pay items that
+-- Cadastro: eSocial tabela 03 (tabtabx 603), the nature of the verbas' pay items that
 -- FrmVerba's yellow button lists (check 30 of Teste_Erro_FrmVerba asks for it): the codes the seeded
 -- verbas carry in esocial_tab03.
 -- =================================================================================================
