@@ -161,7 +161,7 @@ Partial Module SR_Preenche
         ELLocal = ELLocal - 1
         If ELLocal < 0 Then ELLocal = 0
     End Sub
-    Sub Preenche_Matriz_TabDEP(wRregistro As Long, wSituacao As String, wPensionista As Long, IncluirFuncionario As String)
+    Sub Preenche_Matriz_TabDEP(wRegistro As Long, wSituacao As String, wPensionista As Long, IncluirFuncionario As String)
         Dim wAcesso, wAcesso_Pensionista As String
         wAcesso = ""
         wAcesso_Pensionista = ""
