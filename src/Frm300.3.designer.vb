@@ -1,4 +1,0 @@
-Partial Class Frm300
-    Inherits System.Windows.Forms.Form
-
-End Class

@@ -1,4 +1,0 @@
-Partial Class Frm400
-    Inherits System.Windows.Forms.Form
-
-End Class

@@ -1,4 +1,0 @@
-Partial Class FrmRegSel
-    Inherits System.Windows.Forms.Form
-
-End Class
