@@ -1,7 +1,7 @@
 Partial Public Class Frm200
     Inherits Form
 
-#Region "Form Events"
+#Region "Itens do menu e botões dos meses"
     Private Sub Menu_Diversos_Limpeza_Eventos_LT_Click(sender As Object, e As EventArgs) Handles Menu_Diversos_Limpeza_Eventos_LT.Click
 
         ' Opcao is set before Ordem_Servico, which takes no arguments.

@@ -4,7 +4,7 @@ Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Partial Public Class Frm200
     Inherits System.Windows.Forms.Form
-#Region "Windows Form Designer generated code "
+#Region "Dependentes, mudanças do funcionário e tabelas auxiliares"
     Private Sub Menu_Cadastro_Dependentes_INCLUIR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_Cadastro_Dependentes_INCLUIR.Click
         Opcao = "CAD_DEP"
         ' Preenche_Help_MENU is called before the permission check here, so the help is filled
