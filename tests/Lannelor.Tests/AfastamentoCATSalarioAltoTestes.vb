@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 47 (second part): the leave's Gravar checks the CAT (part of ESocialRemessasTestes) and
+''' The leave's Gravar checks the CAT (part of ESocialRemessasTestes) and
 ''' 2-4-1 keeps an old salary of 10.000,00 or more whole (part of SalariosTestes).
 ''' </summary>
 Partial Public Class ESocialRemessasTestes

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 62 (item c): a leave given up by the leave screen's "Cancelar e Fazer Nova Seleção de
+''' A leave given up by the leave screen's "Cancelar e Fazer Nova Seleção de
 ''' Funcionários" box leaves nothing to the next employee. Part of AfastamentosTestes.
 ''' </summary>
 Partial Public Class AfastamentosTestes

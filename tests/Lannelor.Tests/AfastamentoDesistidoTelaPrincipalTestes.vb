@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 58 (item e): a leave given up by the leave screen's Tela Principal leaves nothing to the
+''' A leave given up by the leave screen's Tela Principal leaves nothing to the
 ''' next employee. Part of AfastamentosTestes.
 ''' </summary>
 Partial Public Class AfastamentosTestes

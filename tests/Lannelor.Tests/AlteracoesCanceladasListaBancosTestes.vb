@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 49 (first part), from the main menu behind the start's checks: a table screen's Alterar
+''' From the main menu behind the start's checks: a table screen's Alterar
 ''' after a cancelled alteration, 1-7-8's Salvar after a cancelled city list, 1-7-P's bank list.
 ''' </summary>
 Partial Public Class CadastroTestes

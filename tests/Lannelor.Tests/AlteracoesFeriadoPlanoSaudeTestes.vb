@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 43 (second part), from the main menu behind the start's checks: 1-7-8's Alterar after a
+''' From the main menu behind the start's checks: 1-7-8's Alterar after a
 ''' city list cancelled, 1-7-S's Alterar and Cancelar, and 2-4-1 for two employees in a row.
 ''' </summary>
 Partial Public Class CadastroTestes

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 69 (the company's eSocial environment): 1-E-1 with its "e-Social" screen opened keeps the
+''' The company's eSocial environment: 1-E-1 with its "e-Social" screen opened keeps the
 ''' environment of the company's eSocial row.
 ''' </summary>
 Partial Public Class CadastroTestes

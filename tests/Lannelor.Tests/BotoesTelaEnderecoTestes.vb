@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 75 (the address screen): after a 1-2-4-E, 1-7-T's address offers its OK, not the
+''' The address screen: after a 1-2-4-E, 1-7-T's address offers its OK, not the
 ''' employee's Salvar; 1-5-1's Inclusão leaves the address screen by Cancelar.
 ''' </summary>
 Partial Public Class CadastroTestes

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 58 (first part): a report's page 1 carries its own title and column heading, never those
+''' A report's page 1 carries its own title and column heading, never those
 ''' of the report printed before.
 ''' </summary>
 Partial Public Class RelatoriosMenuTestes

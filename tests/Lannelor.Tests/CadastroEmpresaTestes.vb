@@ -1,5 +1,5 @@
 ''' <summary>
-''' Menu 1 (Cadastro) behind the start's checks, issue 32: the payroll in use on this computer
+''' Menu 1 (Cadastro) behind the start's checks: the payroll in use on this computer
 ''' only, a verba's incidence, the company's calculation data, the union's advance percentage, a
 ''' health plan's single value and the verbas' accounts of the accounting export.
 ''' </summary>

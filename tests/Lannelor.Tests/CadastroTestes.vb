@@ -412,7 +412,7 @@ Partial Public Class CadastroTestes
     ' 1-7-2: a branch included with its address (the Endereço button opens the address screen, its
     ' Voltar brings it back); the CNPJ is the termination after the company's root, a wrong check
     ' digit refused; its FAP record (tabreg 34) and the eSocial S-1005 are recorded. It is done
-    ' on a second opening of 1-7-2, after its "Voltar para Menu Principal" (issue 75).
+    ' on a second opening of 1-7-2, after its "Voltar para Menu Principal".
     <Fact>
     Public Sub Filial_incluida_com_endereco_pelo_menu_1_7_2()
         Gravar("INSERT INTO tabtab (acesso, tabela, situacao, codigo, nome) VALUES (901, 1, 'A', '3550308', 'SAO PAULO')", "tabtab", "folhafix")
@@ -525,7 +525,7 @@ Partial Public Class CadastroTestes
     ' and while the neighbourhood is not chosen; the company is written as 0002, its matriz in its own
     ' base, and the company open in the menu stays 0001 (1-E-1 then alters that one). Its Dados
     ' Iniciais not yet opened, Gravar asks for them (2200), not taking 0001's that 1-E-1 filled; a
-    ' 1-E-2 cancelled leaves the session on 0001 (issue 75).
+    ' 1-E-2 cancelled leaves the session on 0001.
     <Fact>
     Public Sub Empresa_nova_com_cidade_e_bairro_novos_pelo_menu_1_E_2()
         Call Parametros(0, "")

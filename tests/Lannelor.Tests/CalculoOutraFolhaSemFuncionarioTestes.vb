@@ -1,11 +1,11 @@
 ''' <summary>
-''' Issue 62 (second part): 5-3 with no employee on line 2 goes through the payroll picked on line 5.
+''' 5-3 with no employee on line 2 goes through the payroll picked on line 5.
 ''' </summary>
 Partial Public Class RelatoriosTestes
 
     ' 5-3 with April open (not calculated), March picked on line 5 and no employee on line 2: OK
     ' shows March's first employee, ANA (not April's empty list, 0500); "Nova Seleção" and OK show ANA again,
-    ' and Próximo goes to BRUNO (not a list cut after the ANA last shown, issue 65).
+    ' and Próximo goes to BRUNO (not a list cut after the ANA last shown).
     <Fact>
     Public Sub Calculo_5_3_sem_funcionario_percorre_a_folha_da_linha_5()
         Call Abril_aberta_Marco_na_linha_5(Function(m) m.Menu_Calculo_Visualiza)

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 58 (third part): 5-3's calculation of another payroll, picked on line 5.
+''' 5-3's calculation of another payroll, picked on line 5.
 ''' </summary>
 Partial Public Class RelatoriosTestes
 

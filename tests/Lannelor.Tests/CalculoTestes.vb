@@ -1,6 +1,6 @@
 ''' <summary>
 ''' A small company with the open payroll of March 2024 and two employees, as the login and the
-''' main menu leave it (issues 12 and 13 use it): ANA, a monthly salary of R$ 5.000,00; BRUNO,
+''' main menu leave it: ANA, a monthly salary of R$ 5.000,00; BRUNO,
 ''' R$ 2.000,00 with a fixed entry of R$ 200,00 (verba 32) and one absence on 12/03/2024.
 ''' </summary>
 Public Module Folha_de_Teste

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 52 (third part): Cancelar on 1-1-3's / 1-1-4's payroll list and on 1-7-P's bank list.
+''' Cancelar on 1-1-3's / 1-1-4's payroll list and on 1-7-P's bank list.
 ''' </summary>
 Partial Public Class EstadoTestes
 

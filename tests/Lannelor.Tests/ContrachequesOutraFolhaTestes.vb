@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 55 (second part): 6-1-3's pay slips of another payroll, picked on line 5.
+''' 6-1-3's pay slips of another payroll, picked on line 5.
 ''' </summary>
 Partial Public Class RelatoriosTestes
 

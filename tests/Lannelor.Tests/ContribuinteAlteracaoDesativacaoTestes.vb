@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 48 (1-5-1): the contributor picked in Alteração, Desativar and Reativar comes to FrmCI.
+''' 1-5-1: the contributor picked in Alteração, Desativar and Reativar comes to FrmCI.
 ''' </summary>
 Partial Public Class ContribuintesIndividuaisTestes
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 48, behind the start's checks: 1-5-2 and 1-5-3 Alterar and Excluir act on the movement
+''' Behind the start's checks: 1-5-2 and 1-5-3 Alterar and Excluir act on the movement
 ''' chosen (its tablog line written), and 1-5-3's Tela Principal leaves the main menu.
 ''' </summary>
 Partial Public Class ContribuintesIndividuaisTestes

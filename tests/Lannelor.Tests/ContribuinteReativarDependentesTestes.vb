@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 52 (1-5-1): Reativar lists the deactivated contributors only.
+''' 1-5-1: Reativar lists the deactivated contributors only.
 ''' </summary>
 Partial Public Class ContribuintesIndividuaisTestes
 
@@ -17,7 +17,7 @@ Partial Public Class ContribuintesIndividuaisTestes
 End Class
 
 ''' <summary>
-''' Issue 52 (1-3-1): the exclusion's S-2205 carries its own date, not one another change left.
+''' 1-3-1: the exclusion's S-2205 carries its own date, not one another change left.
 ''' </summary>
 Partial Public Class CadastroDependentesTestes
 

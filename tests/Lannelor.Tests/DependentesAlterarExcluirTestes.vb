@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 48 (1-3-1): FrmDEP's "2- Alterar" and "3- Excluir", the dependant clicked in its list
+''' 1-3-1: FrmDEP's "2- Alterar" and "3- Excluir", the dependant clicked in its list
 ''' filling the screen for Gravar.
 ''' </summary>
 Partial Public Class CadastroDependentesTestes

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 55 (item f): the illness row (tabreg 6/203) of a leave typed in 2-2-1 after "eSocial: Novos
+''' The illness row (tabreg 6/203) of a leave typed in 2-2-1 after "eSocial: Novos
 ''' Motivos" carries the leave's own start date. Part of AfastamentosTestes.
 ''' </summary>
 Partial Public Class AfastamentosTestes

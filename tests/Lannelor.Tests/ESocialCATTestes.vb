@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 40, the S-2210 of the CAT screen: what the screen saves (the place's description, the
+''' The S-2210 of the CAT screen: what the screen saves (the place's description, the
 ''' diagnosis, the street and number of the address, its UF, a death CAT) is sent, and the screen
 ''' starts empty for each employee. Part of ESocialRemessasTestes (its company of Empresa_no_eSocial).
 ''' </summary>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The eSocial panel's management (G-), support (S-) and test (E-X) items of issue 26: receipts
+''' The eSocial panel's management (G-), support (S-) and test (E-X) items: receipts
 ''' typed, recovered from the answers kept in the XML folder, the exclusion of an event (S-3000),
 ''' the listings of one layout and of the XML files, the generators of the waiting list and the
 ''' cleaning of the test environment, against the stand-in of the eSocial server.

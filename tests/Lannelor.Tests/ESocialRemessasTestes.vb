@@ -1,5 +1,5 @@
 ''' <summary>
-''' The eSocial jobs of issue 26 from the main menu: the eSocial panel (Frm300) and the E- menu,
+''' The eSocial jobs from the main menu: the eSocial panel (Frm300) and the E- menu,
 ''' through Frm400's Iniciar, the writer of each layout, the signature, the stand-in of the
 ''' government server (stubs/esocial) and the receipts recorded in tabesocial. The company and its
 ''' two employees are those of Folha_de_Teste (CalculoTestes.vb).
@@ -14,7 +14,7 @@ Public Module eSocial_de_Teste
     Public Sub Empresa_no_eSocial(wServidor As Servidor_eSocial, Optional wAmbiente As String = "2")
         Call Empresa_com_Dois_Funcionarios()
         Declara.ELCidades = 0 : Declara.ELeSocial(20) = 0 : Declara.ELeSocial(100) = 0 : Declara.ELselREG = 0 : Declara.ELselCI = 0
-        ' Frm200's focus sets Flag(2) once the company has employees (issue 20's part).
+        ' Frm200's focus sets Flag(2) once the company has employees.
         Declara.Flag(2) = 1
         Gravar("INSERT INTO tabreg (registro, op1, op2, campotxt16) VALUES (0, 101, 1, '" & "99".PadRight(15, "0"c) & wAmbiente & "')", "tabreg", "FOLHAnnn")
         Gravar("INSERT INTO tabreg (registro, op1, op2, comentario) VALUES (0, 101, 2, '" & wServidor.Certificado & "')", "tabreg", "FOLHAnnn")

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issues 43 and 44: the S-1000 after G-S-1 in the same session (part of ESocialGerenciaTestes)
+''' The S-1000 after G-S-1 in the same session (part of ESocialGerenciaTestes)
 ''' and the CAT screen's picks shown with their prompts and checked (part of ESocialRemessasTestes);
 ''' both with the company of Empresa_no_eSocial.
 ''' </summary>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The eSocial admission (S-2200) of issue 14, from the menu E-1-T of Frm300 and Frm400's Iniciar
+''' The eSocial admission (S-2200), from the menu E-1-T of Frm300 and Frm400's Iniciar
 ''' through the writer, the signature with the employer's certificate, the sending and the query
 ''' to the stand-in of the government server (stubs/esocial), to the receipt or the error recorded
 ''' in tabesocial. The company and ANA are those of Folha_de_Teste (CalculoTestes.vb).

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 39 (Cadastro and lists), behind the start's checks: a Simples or MEI company kept by
+''' Cadastro and lists, behind the start's checks: a Simples or MEI company kept by
 ''' 1-E-1's Gravar, and 2-R-2's course list given up on.
 ''' </summary>
 Partial Public Class CadastroTestes

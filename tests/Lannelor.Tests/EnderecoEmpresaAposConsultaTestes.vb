@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 65 (company screens after an employee's address was shown): 1-E-1 keeps the company's own
+''' Company screens after an employee's address was shown: 1-E-1 keeps the company's own
 ''' e-mail, 1-E-2 opens a new company's address screen empty.
 ''' </summary>
 Partial Public Class CadastroTestes
@@ -7,7 +7,7 @@ Partial Public Class CadastroTestes
     ' 1-2-5 Consulta of ANA (mobile and e-mail in her address), then 1-E-1 changing only the Nome
     ' Fantasia: its address screen shows the company's e-mail (tabreg 0/29/1) and no mobile, and
     ' Gravar keeps that e-mail. On "2- Endereço" an e-mail without "@" is refused first (ALERTA
-    ' 2200, screen kept; issue 69).
+    ' 2200, screen kept).
     <Fact>
     Public Sub Email_da_empresa_mantido_pelo_menu_1_E_1_apos_consulta_1_2_5()
         Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, comentario) VALUES (0, 29, 1, '0', 'rh@testes.com.br')", "tabreg", "FOLHAnnn")

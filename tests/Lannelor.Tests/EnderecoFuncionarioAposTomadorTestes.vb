@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 72 (the address screen after 1-7-T): 1-2-4-E shows its phones and e-mail again.
+''' The address screen after 1-7-T: 1-2-4-E shows its phones and e-mail again.
 ''' </summary>
 Partial Public Class CadastroTestes
 

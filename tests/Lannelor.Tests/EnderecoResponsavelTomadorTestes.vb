@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 69 (1-7-R and 1-7-T after an employee's address was shown): the responsible and the
+''' 1-7-R and 1-7-T after an employee's address was shown: the responsible and the
 ''' tomador keep their own address when only their contact or name is changed.
 ''' </summary>
 Partial Public Class CadastroTestes

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The state every job rests on (issue 20): the payroll month and the company's parameters the
+''' The state every job rests on: the payroll month and the company's parameters the
 ''' login loads, HOJE, the employee flag of the main menu, the print window, the calculation's
 ''' open mark, the payroll month switched, the reference seeds.
 ''' </summary>

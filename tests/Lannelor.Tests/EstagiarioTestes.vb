@@ -1,6 +1,6 @@
 ''' <summary>
-''' Issue 72 (the intern): the internship screen is saved with the intern (tabreg 1/212), shown
-''' again by 1-2-2 and read by his S-2300 and S-2306 (issue 75).
+''' The intern: the internship screen is saved with the intern (tabreg 1/212), shown
+''' again by 1-2-2 and read by his S-2300 and S-2306.
 ''' </summary>
 Partial Public Class CadastroFuncionariosTestes
 

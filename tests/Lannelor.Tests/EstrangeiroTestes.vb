@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 72 (the foreigner's data): the dados iniciais of a foreigner bring up FrmEstrang, whose
+''' The foreigner's data: the dados iniciais of a foreigner bring up FrmEstrang, whose
 ''' country and condition of entry Gravar keeps (tabreg 1/223) and his S-2200 sends. Part of
 ''' ESocialRemessasTestes (its company of Empresa_no_eSocial).
 ''' </summary>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 39 (second part), from the main menu behind the start's checks: a holiday linked to a
+''' From the main menu behind the start's checks: a holiday linked to a
 ''' city (1-7-8) and a health plan's discount verba (1-7-S > 6) that the payroll then discounts.
 ''' </summary>
 Partial Public Class CadastroTestes

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 40 (a): 2-1-7-3 with 20-day vacations, the termination of the open month without the
+''' 2-1-7-3 with 20-day vacations, the termination of the open month without the
 ''' questions of the payrolls not closed, and the Gerador de Arquivo's separated columns.
 ''' </summary>
 Public Class FeriasRescisaoGeradorArquivoTestes

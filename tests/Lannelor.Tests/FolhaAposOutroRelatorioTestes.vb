@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 55 (6-1-1 after another report): the payroll starts on its own first page, with its heading.
+''' 6-1-1 after another report: the payroll starts on its own first page, with its heading.
 ''' </summary>
 Partial Public Class RelatoriosMenuTestes
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 39 from the main menu behind the start's checks: the temporary payroll of 1-1-3 through
+''' From the main menu behind the start's checks: the temporary payroll of 1-1-3 through
 ''' 1-1-7 and the next login, and 2-4-1 on a base as the first-time setup makes it.
 ''' </summary>
 Public Class FolhaTemporariaBaseNovaTestes

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Listings built for the print window (FrmPRINT) reach it shown, and the PDF printer, through
-''' their menus (issue 20, item 4).
+''' their menus.
 ''' </summary>
 Public Class ImpressaoTestes
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 40: 1-7-I-6's verbas with both accounts and 7-I balanced, S-2 (admissions without
+''' 1-7-I-6's verbas with both accounts and 7-I balanced, S-2 (admissions without
 ''' receipt) beside a contributor's S-2300, E-X-C-E on the address changed in its own month.
 ''' </summary>
 Public Class IntegracaoContabilESocialTestes

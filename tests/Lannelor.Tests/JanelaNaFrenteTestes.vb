@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 44: a window shown again is the one in front (Mono's X11 driver, no window manager).
+''' A window shown again is the one in front (Mono's X11 driver, no window manager).
 ''' Part of MovimentoTestes (its company of Empresa_com_Dois_Funcionarios).
 ''' </summary>
 Partial Public Class MovimentoTestes

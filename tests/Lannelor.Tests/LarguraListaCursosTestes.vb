@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 44 (FrmList's width), behind the start's checks: 2-R-2's course list shows Cancelar (2-2-1's
+''' FrmList's width, behind the start's checks: 2-R-2's course list shows Cancelar (2-2-1's
 ''' eSocial motive list, whose rows can be read, is checked in AfastamentosTestes' Motivo_e_Datas).
 ''' </summary>
 Partial Public Class CadastroTestes

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 52 (1-5-2-4): the contributors' listing after another report of the session.
+''' 1-5-2-4: the contributors' listing after another report of the session.
 ''' </summary>
 Partial Public Class ContribuintesIndividuaisTestes
 

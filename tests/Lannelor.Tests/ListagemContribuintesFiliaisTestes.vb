@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 55 (1-5-2-4): the contributors' listing of a company with branches.
+''' 1-5-2-4: the contributors' listing of a company with branches.
 ''' </summary>
 Partial Public Class ContribuintesIndividuaisTestes
 

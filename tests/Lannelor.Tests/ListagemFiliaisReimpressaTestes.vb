@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 58 (1-7-2's branch listing printed again): the listing starts on its own first page.
+''' 1-7-2's branch listing printed again: the listing starts on its own first page.
 ''' </summary>
 Partial Public Class CadastroTestes
 

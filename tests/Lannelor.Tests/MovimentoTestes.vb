@@ -16,7 +16,7 @@ Public Class MovimentoTestes
     <Fact>
     Public Sub IRRF_desconto_simplificado_sobre_o_salario_com_faltas()
         Gravar("UPDATE tabcad SET salariow = 480000 WHERE registro = 1", "tabcad", "FOLHAnnn")
-        ' The day verbas' base (i20's seed fix): the day's salary alone.
+        ' The day verbas' base (as in the seed): the day's salary alone.
         Gravar("UPDATE tabverba SET verbasbase = '*' WHERE codigo = 90", "tabverba", "folhafix")
         Call SR_Preenche.Preenche_Matriz_TabVERBA()
         Gravar("INSERT INTO tabmov (empresa, situacao, registro, folha, verba, folhatipo, folhaseq, complemento, qtd, valor, lote, origem) VALUES (1, 'A', 1, 202403, 90, 'N', 1, 0, 2, 0, 0, 'M')", "tabmov", "FOLHAnnn")

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 49: "Outra Empresa" after a month button, and 6-L's second run of the session.
+''' "Outra Empresa" after a month button, and 6-L's second run of the session.
 ''' </summary>
 Partial Public Class EstadoTestes
 

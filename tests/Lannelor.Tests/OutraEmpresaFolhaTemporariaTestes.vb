@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 43 from the main menu behind the start's checks: the first payroll of a company that
+''' From the main menu behind the start's checks: the first payroll of a company that
 ''' "Outra Empresa" opens without one, and the temporary payroll of 1-1-3 on a month without payroll.
 ''' </summary>
 Partial Public Class EstadoTestes

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The jobs that hand work to outside programs and services, through their stand-ins (issue 17):
+''' The jobs that hand work to outside programs and services, through their stand-ins:
 ''' the pay slips by e-mail (SMTP receiver of stubs/smtp), the spreadsheet written through
 ''' CreateObject("Excel.Application") (Stub.Excel.vb) and the backups (WinRAR and aws of stubs/,
 ''' laid out in the working folder by scripts/layout.sh). The stand-ins are found from the test
@@ -25,7 +25,7 @@ Public Class ProgramasExternosTestes
         Dim wServidor As Process = Servidor_SMTP(wPasta)
         Try
             ' 6-1-E from the main menu: the pay slips of 6-1-3 with Frm400's eMail button, inside the
-            ' window (issue 72), which turns line 11 on and runs the slips.
+            ' window, which turns line 11 on and runs the slips.
             Dim wMenu = Abrir_Menu_Principal()
             wMenu.Menu_Relatorios_FolhaMes_ContraCheque_Email.PerformClick()
             Dim wBotao = Declara.Frm400x.cmdeMail

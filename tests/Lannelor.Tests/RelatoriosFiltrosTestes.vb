@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 44, the Frm400 filter lines not joined: 6-L's users (line 6) and payrolls (line 8), and
+''' The Frm400 filter lines not joined: 6-L's users (line 6) and payrolls (line 8), and
 ''' 6-4's links (line 7). Part of RelatoriosNovosTestes (ANA, BRUNO and CARLOS, March 2024).
 ''' </summary>
 Partial Public Class RelatoriosNovosTestes

@@ -92,7 +92,7 @@ Public Class RelatoriosMenuTestes
         Fechar_Telas()
     End Sub
 
-    ' CARLOS with a rescisão total in the month beside his normal one (issue 80): the descontos
+    ' CARLOS with a rescisão total in the month beside his normal one: the descontos
     ' total adds the rescisão descontos to the net already paid, so the totals balance with the
     ' normal net; the 9999 line keeps his admission date beside it.
     <Fact>
@@ -216,7 +216,7 @@ Public Class RelatoriosMenuTestes
         Fechar_Telas()
     End Sub
 
-    ' A reversal (negative) of verba 32 in February before ANA's INSS of that month (issue 80): the
+    ' A reversal (negative) of verba 32 in February before ANA's INSS of that month: the
     ' INSS keeps its own 123,45, not less the reversal.
     <Fact>
     Public Sub Ficha_Financeira_com_estorno_nao_passa_para_a_verba_seguinte()

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 52 (first part): 2-4-1's second change in a month keeps the whole old salary (part of
+''' 2-4-1's second change in a month keeps the whole old salary (part of
 ''' SalariosTestes) and the test mail says "enviado" only when it went (part of
 ''' ConexoesDiversosTestes).
 ''' </summary>

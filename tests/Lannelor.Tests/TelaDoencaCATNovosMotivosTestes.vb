@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 52 (second part): the illness screen (FrmAfastaDoenca) of 2-2-1 after a CAT checked in the
+''' The illness screen (FrmAfastaDoenca) of 2-2-1 after a CAT checked in the
 ''' session, and as "eSocial: Novos Motivos" shows it. Part of AfastamentosTestes.
 ''' </summary>
 Partial Public Class AfastamentosTestes

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 47: the illness screen (FrmAfastaDoenca) of 2-2-1 / 2-2-2, left by its Cancelar and OK for
+''' The illness screen (FrmAfastaDoenca) of 2-2-1 / 2-2-2, left by its Cancelar and OK for
 ''' the leave screen, and its own eSocial motive list. Part of AfastamentosTestes.
 ''' </summary>
 Partial Public Class AfastamentosTestes

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 55 (S-2200 / S-2205): each dependant goes with its eSocial type (tpDep), looked up by its
+''' S-2200 / S-2205: each dependant goes with its eSocial type (tpDep), looked up by its
 ''' kinship in tabtabx 501.
 ''' </summary>
 Partial Public Class ESocialGerenciaTestes

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 55 (fifth part): FrmFun2's "B- Vale Transporte" brings the voucher chosen back to its line.
+''' FrmFun2's "B- Vale Transporte" brings the voucher chosen back to its line.
 ''' </summary>
 Partial Public Class CadastroFuncionariosTestes
 
