@@ -61,8 +61,8 @@ Public Class FeriasRescisaoGeradorArquivoTestes
         Using Responder("Sim")
             wGera.cmdGravar.PerformClick()
         End Using
-        Digitar("ISSUE40A.TXT", "OK")
-        Assert.Contains("ANA SOUZA;5.000,00;;MARIA SOUZA;06/01/2020", IO.File.ReadAllLines("ISSUE40A.TXT"))
+        Digitar("COLUNAS.TXT", "OK")
+        Assert.Contains("ANA SOUZA;5.000,00;;MARIA SOUZA;06/01/2020", IO.File.ReadAllLines("COLUNAS.TXT"))
         Using Responder("OK", "OK")
             wGera.cmdVoltar.PerformClick()
             wMenu.Menu_Relatorios_GeraR_Relatorio.PerformClick()
