@@ -25,7 +25,7 @@ Partial Module Declara
 
     '##########################################
     '##### AREAS DE TRABALHO ##################
-    ' wwsNew is a List so that TestErro.2.vb's wwsNew.Item(n) binds as well as wwsNew(n) and wwsNew$(n).
+    ' wwsNew is a List so that TestErro.AvisoPrevio.vb's wwsNew.Item(n) binds as well as wwsNew(n) and wwsNew$(n).
     Public wwsNew As New List(Of String)(New String(300) {})
     Public wws(200) As String
     Public wRS(300) As String

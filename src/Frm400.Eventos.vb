@@ -461,7 +461,7 @@ Partial Public Class Frm400
             Case Opcao = "CALC_ADIANTA_LACRAR", Opcao = "CALC_ADIANTA_DESLACRAR" : Call Calculo_Adiantamento_Lacrar()
             Case Opcao = "MOV_IMP_NF_PREFEITURA" : Call Gravacao_NF_Prefeitura_ComERRO_VERNOVO()
 
-            '----- Relatórios (menu 6): the report routines of SR_Imprimir.25 to 27
+            '----- Relatórios (menu 6): the report routines of SR_Imprimir.RelatoriosFolha, .Listagens and .Formularios
             Case Opcao = "RELATO_DARF_PIS", Opcao = "RELATO_DARF_SALARIO" : Call Imprimir_Relato_DARF()
             Case Opcao = "RELATO_GERENCIAL_MAPA_CUSTO" : Call Imprimir_Relato_Mapa_Custo()
             Case Opcao = "RELATO_PROVISAO_FERIAS", Opcao = "RELATO_PROVISAO_13SAL" : Call Imprimir_Relato_Provisao()

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Informações da empresa para o cálculo (arredondamentos e percentuais), lidas pela gravação
-''' da empresa (SR_Gravacao.22); aberta do menu 6 da tela da empresa (FrmEmp), Voltar volta a
+''' da empresa (SR_Gravacao.Empresas); aberta do menu 6 da tela da empresa (FrmEmp), Voltar volta a
 ''' ela. Enter passa ao campo seguinte.
 ''' </summary>
 Public Class FrmEmpINFO

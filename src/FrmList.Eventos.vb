@@ -305,7 +305,7 @@ Partial Public Class FrmList
                 Call EvitaDUP_Todas_Empresas()
                 GoTo SAI_Rotina
 
-            ' ----- Folha em uso (i20): 1-1-3 neste computador, 1-1-4 em todos
+            ' ----- Folha em uso: 1-1-3 neste computador, 1-1-4 em todos
             Case "FOLHA_TEMPO", "FOLHA_ATIVA"
                 ' The payroll chosen (its key at column 201) becomes the one in use, and the main
                 ' menu shows it.
@@ -623,7 +623,7 @@ Partial Public Class FrmList
             GoTo SAI_Rotina
         End If
 
-        '----- Cadastro de funcionários (i21): the choice goes to its line of FrmFun2's lists, in the
+        '----- Cadastro de funcionários: the choice goes to its line of FrmFun2's lists, in the
         ' positions Gravacao_Funcionario_Inclusao reads (code first; hours at 24-26 and 28-29).
         If Mid(wPasso, 1, 8) = "FRMFUN2_" Then
             Dim wEscolha As String = RTrim(Mid(wItens(0), 1, 200))
@@ -1331,7 +1331,7 @@ SAI_Rotina:
                 For Each wItem As String In wItens : n += 1 : mselCI(n) = Mid(wItem, 1, 6) : Next
                 ELselCI = n
             Case "DEPENDENTES"
-                ' Cadastro (i21): the dependants of line 5 of 1-3-5-1 (acesso in columns 1-6).
+                ' Cadastro: the dependants of line 5 of 1-3-5-1 (acesso in columns 1-6).
                 For Each wItem As String In wItens : n += 1 : mselDEP(n) = wItem : Next
                 ELselDEP = n
             Case "USUARIOS"

@@ -777,7 +777,7 @@ INSERT INTO tabreg (registro, op1, op2, datagravacao, horagravacao) VALUES (0, 9
 --   ferias/rescisao/13sal/13sala: SIM, NAO or 12U (average of the last 12 months)
 --   percentual  hour verbas: % over the hour (mVerbas 67-69); verbasbase: 4-digit codes (0001 = salary)
 -- The INSS, IRRF and salario-familia brackets and the minimum wage are in Preenche_INSS_IRRF
--- (SR_Preenche.9.vb) by month, so tabtab needs no rows for them.
+-- (SR_Preenche.INSS_IRRF.vb) by month, so tabtab needs no rows for them.
 -- =================================================================================================
 
 -- BASE: folhafix
