@@ -195,9 +195,9 @@ Partial Module SubRot
                         d = 1
                         ' Milhao is singular only for a unit of 1 with no higher digit.
                         If A > 1 Or wTamanho > 9 Then
-                            ExtensoFinal = Extenso + " Milhoes de Reais e " + ExtensoFinal
+                            ExtensoFinal = Extenso + " Milhoes de Reais" + ExtensoFinal
                         Else
-                            ExtensoFinal = Extenso + " Milhao de Reais e " + ExtensoFinal
+                            ExtensoFinal = Extenso + " Milhao de Reais" + ExtensoFinal
                         End If
                     Else
                         d = 1

@@ -48,6 +48,17 @@ Public Class SubRotTestes
         Assert.Equal("1.234,56", Declara.wwsNew(1))
     End Sub
 
+    ' Amounts in words as the contract texts print them (fields 145 and 148), whole millions too.
+    <Theory>
+    <InlineData(500000, "Cinco Mil Reais ")>
+    <InlineData(100000000, "Um Milhao de Reais")>
+    <InlineData(100000050, "Um Milhao de Reais e Cinquenta Centavos")>
+    <InlineData(300000000, "Tres Milhoes de Reais")>
+    Public Sub Valor_por_extenso(wValor As Integer, wTexto As String)
+        Call SubRot.Valor_por_Extenso(wValor)
+        Assert.Equal(wTexto, Declara.ExtensoFinal)
+    End Sub
+
     <Theory>
     <InlineData("Sim", 6)>
     <InlineData("Não", 7)>
