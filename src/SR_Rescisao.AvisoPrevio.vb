@@ -341,7 +341,7 @@ Rescisao_AvisoPrevio_Adicional_ss:
         Data_Juliana_Inversa(ww1(0))
 
         RescData = Mid(wd, 5, 4) & Mid(wd, 3, 2) & Mid(wd, 1, 2)
-        BarraData(RescDataFinalAP)
+        BarraData(RescData)
 
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0
 
