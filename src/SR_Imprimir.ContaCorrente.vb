@@ -262,7 +262,7 @@ Partial Module SR_Imprimir
                     Continue For
                 End If
 
-                ZeroAntes(xRow_REG("folha"), 6)
+                ZeroAntes(xRow_MOV("folha"), 6)
                 wd = Mid(CampoZero, 5, 2) & "/" & Mid(CampoZero, 1, 4)
 
                 PONTUA(xRow_MOV("valor"), 2)
@@ -440,7 +440,7 @@ Partial Module SR_Imprimir
                         End If
                     End If
 
-                    ZeroAntes(xRow_REG("folha"), 6)
+                    ZeroAntes(xRow_MOV("folha"), 6)
                     wd = Mid(CampoZero, 5, 2) & "/" & Mid(CampoZero, 1, 4)
 
                     PONTUA(xRow_MOV("valor"), 2)
@@ -550,12 +550,12 @@ Partial Module SR_Imprimir
                     End If
                     If xRow_REG("folha") = FolhaUSU Then
                         wTot13 = wTot13 + xRow_REG("ref2")
-                        wMyTot(2) = wMyTot(2) + xRow_REG("ref2")
+                        wMyTot(3) = wMyTot(3) + xRow_REG("ref2")
                         wMyTot(4) = wMyTot(4) + xRow_REG("ref2")
                     End If
                     If xRow_REG("ref1") = FolhaUSU Then
                         WTOTAL3 = WTOTAL3 + xRow_REG("ref2")
-                        wMyTot(3) = wMyTot(3) + xRow_REG("ref2")
+                        wMyTot(2) = wMyTot(2) + xRow_REG("ref2")
                         wMyTot(4) = wMyTot(4) - xRow_REG("ref2")
                     End If
 

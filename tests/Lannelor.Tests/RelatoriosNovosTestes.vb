@@ -464,6 +464,20 @@ Public Class RelatoriosNovosTestes
         Fechar_Telas()
     End Sub
 
+    ' 6-1-9-1-1 with CARLOS's vacation loans (tabreg 201): 300,00 from 02/2024 deducted in
+    ' 03/2024, 500,00 granted in 03/2024. Totals: opening 300,00, deductions 300,00, new loans
+    ' 500,00, closing 500,00.
+    <Fact>
+    Public Sub Conta_Corrente_Mapa_com_emprestimo_de_ferias()
+        Gravar("INSERT INTO tabverba (codigo, nomec, nomer, sinal, unidade, incidencia, receita, indicadort, situacao, formula, verbasbase) VALUES (450, 'EMPRESTIMO INTERNO', 'EMPRESTIMO', '-', 'V', 'NNNNN', 'NNNNNNNNNN', 'NNNNNNNNNNNNNNNNNSN', 'A', '*', '*')", "tabverba", "folhafix")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, ref1, ref2) VALUES (3, 202402, 201, 202403, 30000)", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, ref1, ref2) VALUES (3, 202403, 201, 0, 50000)", "tabreg", "FOLHAnnn")
+        Call SR_Preenche.Preenche_Matriz_TabVERBA()
+        Dim wTexto = Relatorio(Abrir_Menu_Principal().Menu_Relatorios_FolhaMes_Outros_ContaCorrente_Mapa)
+        Assert.Matches("Quantidade Total.* 300,00 +300,00 +500,00 +500,00 *(\n|$)", wTexto)
+        Fechar_Telas()
+    End Sub
+
     ' 6-1-1 Folha de Pagamento with no vínculo chosen: ANA and CARLOS women, BRUNO a man.
     <Fact>
     Public Sub Folha_de_Pagamento_conta_por_sexo()
