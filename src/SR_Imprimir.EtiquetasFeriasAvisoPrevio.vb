@@ -242,6 +242,7 @@ Partial Module SR_Imprimir
                     ' The sheet is full, so it is printed and the line buffer is emptied
                     ' (ELmLinhas = 0). The next sheet starts again at vertical 10.
                     FolhaColunaAtual = 0
+                    PaginaEtiquetaAtual = 0
                     LinhasHextra = 0
                     LinhaEstaPaginaI = 0 : LinhaEstaPaginaF = 100
                     FrmPRINTx.Text = "Lannelor - Etiqueta para Cartão de Ponto"
@@ -294,6 +295,7 @@ Prox_CAD:
 
         Dim ImpLinhaAtual As Short = 10
         Dim mImpLinhaAtual As Short = 0
+        Dim ImpLinhaTopo As Short = 0
         Dim FolhaColunaAtual As Short = 0
         Dim FolhaLinhaAtual As Short = 25
 
@@ -382,8 +384,9 @@ Prox_CAD:
                 wwsNew(100) = CampoZero & "-" & VB.RTrim(xRow_CAD("nome"))
 
                 mImpLinhaAtual = ImpLinhaAtual
+                ImpLinhaTopo = ImpLinhaAtual
                 ' Notice lines are 15 apart. mImpLinhaAtual is overwritten before each line, so it
-                ' holds the position taken before the latest step, not the label's top.
+                ' holds the position taken before the latest step. ImpLinhaTopo keeps the top.
                 ImpLinhaAtual = ImpLinhaAtual + 15
                 ZeroAntes(ImpLinhaAtual, 5)
                 wwsNew(71) = CampoZero
@@ -513,15 +516,16 @@ Prox_CAD:
                         wwsNew(72) = CampoZero
                         ImpLinhaAtual = mImpLinhaAtual + 100
                     Else
-                        ' Notice labels sit 260 apart across the row.
+                        ' Notice labels sit 260 apart across the row, at the same top.
                         FolhaLinhaAtual = FolhaLinhaAtual + 260
-                        ImpLinhaAtual = mImpLinhaAtual
+                        ImpLinhaAtual = ImpLinhaTopo
                         PaginaEtiquetaAtual = PaginaEtiquetaAtual + 1
                         ZeroAntes(FolhaLinhaAtual, 5)
                         wwsNew(72) = CampoZero
                     End If
                 Else
                     FolhaColunaAtual = 0
+                    PaginaEtiquetaAtual = 0
                     LinhasHextra = 0
                     LinhaEstaPaginaI = 0 : LinhaEstaPaginaF = 100
                     FrmPRINTx.Text = "Lannelor - Etiqueta para Cartão de Ponto"

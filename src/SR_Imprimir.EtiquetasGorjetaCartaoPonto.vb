@@ -87,8 +87,9 @@ Partial Module SR_Imprimir
 
                     ZeroAntes(xRow_CAD.Item("registro"), 6)
                     wwsNew(100) = CampoZero & "-" & RTrim(xRow_CAD.Item("nome"))
-                    ' ROT keeps the position before each 10-unit step. The row and column moves at
-                    ' the end of the label are computed from it.
+                    HorizontalA = Horizontal
+                    ' ROT keeps the position before each 10-unit step. The move to the next row at
+                    ' the end of the label is computed from it; HorizontalA keeps the label's top.
                     ROT = Horizontal
                     Horizontal = Horizontal + 10
                     ZeroAntes(Horizontal, 5)
@@ -297,6 +298,7 @@ Partial Module SR_Imprimir
                     If Ii >= HorizontalD * VerticalD Then
 
                         Ii = 0
+                        ColunaEtiqueta = 0
                         LinhasHextra = 0
                         LinhaEstaPaginaI = 0
                         LinhaEstaPaginaF = 100
@@ -320,9 +322,9 @@ Partial Module SR_Imprimir
                             Horizontal = ROT + 100
                         Else
                             ' Each further label in a row sits 260 units right of the previous
-                            ' one, giving offsets base, base + 260 and base + 520.
+                            ' one, at the same top, giving offsets base, base + 260 and base + 520.
                             VerticalA = VerticalA + 260
-                            Horizontal = ROT
+                            Horizontal = HorizontalA
                             ColunaEtiqueta = ColunaEtiqueta + 1
                             ZeroAntes(VerticalA, 5)
                             wwsNew(72) = CampoZero

@@ -279,6 +279,47 @@ Public Class RelatoriosMenuTestes
         Fechar_Telas()
     End Sub
 
+    ' 6-F-E-C-A, 6-F-E-C-G and 6-F-E-C-F for wTotal employees (the three and more, admitted and
+    ' with a vacation in 03/2024): the position (across, down) of the first line of each label
+    ' on the last sheet.
+    Private Function Etiquetas(wItem As System.Windows.Forms.MenuItem, wTotal As Integer, wLinhasEtiqueta As Integer) As String()
+        For wReg = 4 To wTotal
+            Gravar("INSERT INTO tabcad (situacao, registro, empresa, nome, funcao, funcaow, tiposalw, salariow, horastrabw, horariow, vinculo, datanascimento, dataadmissao, cpf) VALUES ('A', " & wReg & ", 1, 'FUNCIONARIO " & wReg & "', 0, 0, 'M', 150000, 220, 1, 10, '19800101', '20220301', '39053344705')", "tabcad", "FOLHAnnn")
+        Next
+        Gravar("UPDATE tabcad SET datademissao = '20240315'", "tabcad", "FOLHAnnn")
+        For wReg = 1 To wTotal
+            Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f) VALUES (" & wReg & ", 202403, 3, 1, '20240301', '20240330', '20230301', '20240229')", "tabreg", "FOLHAnnn")
+        Next
+        Using Responder("OK", "OK", "OK")
+            wItem.PerformClick()
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Fechar_Telas()
+        Dim wLinhas = Declara.FrmPRINTx.Linhas_Impressao
+        Return Enumerable.Range(0, wLinhas.Count \ wLinhasEtiqueta).Select(Function(i) Mid(wLinhas(i * wLinhasEtiqueta), 231, 10)).ToArray()
+    End Function
+
+    ' The notice labels of one row start at the same height, 260 apart.
+    <Fact>
+    Public Sub Etiquetas_de_Aviso_Previo_de_uma_linha_na_mesma_altura()
+        Assert.Equal({"0002500025", "0028500025", "0054500025"}, Etiquetas(Abrir_Menu_Principal().Menu_Relatorios_Etiquetas_CTPS_AvisoPrevio, 3, 8))
+    End Sub
+
+    ' Past a full sheet of 21 tip or notice labels, the next sheet's first row holds three labels
+    ' again, at the same height.
+    <Fact>
+    Public Sub Etiquetas_apos_a_primeira_folha_completam_a_linha()
+        Assert.Equal({"0002500020", "0028500020"}, Etiquetas(Abrir_Menu_Principal().Menu_Relatorios_Etiquetas_CTPS_Gorjeta, 23, 11))
+        Call SR_LOAD.Load_Frm200()
+        Assert.Equal({"0002500025", "0028500025"}, Etiquetas(Abrir_Menu_Principal().Menu_Relatorios_Etiquetas_CTPS_AvisoPrevio, 0, 8))
+    End Sub
+
+    ' Past a full sheet of 63 vacation labels, the next row holds three labels again.
+    <Fact>
+    Public Sub Etiquetas_de_Ferias_apos_a_primeira_folha_completam_a_linha()
+        Assert.Equal({"0002500010", "0029500010"}, Etiquetas(Abrir_Menu_Principal().Menu_Relatorios_Etiquetas_CartaoPonto_Ferias, 65, 5))
+    End Sub
+
     ' 2-Q-2-5 with two employees: ANA's and BRUNO's EPI receipts, each on a page of its own.
     <Fact>
     Public Sub Recibos_de_EPI_de_dois_funcionarios_cada_um_na_sua_pagina()
