@@ -94,7 +94,7 @@ Partial Module SR_Print
             For Each fiCurrent In aryFi
                 zContaFile = 1
                 For z1 = 1 To Len(fiCurrent.Name)
-                    If Asc(Mid(fiCurrent.Name, z1, 1)) < 48 And Asc(Mid(fiCurrent.Name, z1, 1)) > 57 Then
+                    If Asc(Mid(fiCurrent.Name, z1, 1)) < 48 Or Asc(Mid(fiCurrent.Name, z1, 1)) > 57 Then
                         zContaFile = 0
                     End If
                 Next

@@ -26,4 +26,20 @@ Public Class ImpressaoTestes
         Assert.Contains(wEsperado, wTexto)
         Call Fechar_Telas()
     End Sub
+    ' The payslip's PDF button (Impressora_Nova_PDF) with LEIAME.TXT in the printer's folder and in
+    ' WORK: not a numbered PDF of the printer, so it is not renamed. (No program here opens the
+    ' PDF at the end.)
+    <Fact>
+    Public Sub PDF_do_contracheque_nao_renomeia_arquivo_com_letras()
+        IO.File.WriteAllText(IO.Path.Combine(IO.Directory.CreateDirectory("C:\IMPRESSORA\").FullName, "LEIAME.TXT"), "")
+        IO.File.WriteAllText("C:\Lannelor-Relatorios-emPDF\Work\LEIAME.TXT", "")
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Declara.xRow_CAD = Declara.xTabCAD.Rows(0)
+        Declara.ELmLinhas = 1 : Declara.mLinhas(1) = "ANA SOUZA"
+        Try
+            Call SR_Print.Impressora_Nova_PDF()
+        Catch ex As System.ComponentModel.Win32Exception
+        End Try
+        Assert.True(IO.File.Exists("C:\Lannelor-Relatorios-emPDF\Work\LEIAME.TXT"))
+    End Sub
 End Class
