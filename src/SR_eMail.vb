@@ -23,16 +23,17 @@ Module SR_eMail
         Dim GMUsu As String = ""
         Dim GMSenha As String = ""
         Dim GMDestino As String = ""
-        Dim GMPorta As Short = 0
+        Dim GMPorta As Integer = 0
 
         GMDestino = wwsNew(11)
 
         Dim EnvBB As String = ""
         If F10CliN = 698 Then
-            EnvBB = "587"
+            GMPorta = 587
         End If
-        ' The setting eMail_Servidor (app.config) names the server when present.
+        ' The settings eMail_Servidor and eMail_Porta (app.config) name the server and its port when present.
         EnvBB = If(System.Configuration.ConfigurationManager.AppSettings("eMail_Servidor"), EnvBB)
+        GMPorta = Val(If(System.Configuration.ConfigurationManager.AppSettings("eMail_Porta"), CStr(GMPorta)))
 
         ' The subject stays empty unless FolhaUSU_Tipo is N, A or 1.
         Dim GMAssunto As String = ""
@@ -86,13 +87,13 @@ Module SR_eMail
         mail.BodyEncoding = System.Text.Encoding.GetEncoding("ISO-8859-1")
 
         'create the SMTP client and provide it with credentials
-        Dim smtp As New SmtpClient(EnvBB, 2575)
+        Dim smtp As New SmtpClient(EnvBB, GMPorta)
 
         smtp.Credentials = New System.Net.NetworkCredential(EmailDe, EmailSen)
 
         smtp.Host = EnvBB
 
-        smtp.Port = 2575
+        smtp.Port = GMPorta
 
         ' With SmtpClient this starts TLS after connecting, not on connect.
         smtp.EnableSsl = True

@@ -54,6 +54,32 @@ Public Class ProgramasExternosTestes
         Fechar_Telas()
     End Sub
 
+    ' Client 698's pay slip by e-mail (SR_eMail.Page_Load) goes to the mail server and port of the
+    ' settings, over TLS (the stand-in's certificate is its own, accepted here), with the slip attached.
+    <Fact>
+    Public Sub ContraCheque_por_eMail_do_cliente_698_chega_ao_servidor_das_configuracoes()
+        Gravar("INSERT INTO tabcad (situacao, registro, nome, dataadmissao, salario) VALUES ('A', 1, 'ANA SOUZA', '20200106', 500000)", "tabcad", "FOLHAnnn")
+        Call SR_Leitura.Leitura_TABCAD_1REG(1)
+        IO.File.WriteAllText("contracheque.pdf", "%PDF-1.4")
+        Declara.F10CliN = 698 : Declara.FolhaUSU_Tipo = "N" : Declara.FolhaUSU_DataI_Barras = "01/03/2024"
+        Declara.wwsNew(11) = "ana@padaria.example" : Declara.wwsNew(111) = IO.Path.GetFullPath("contracheque.pdf")
+        Dim wPasta As String = IO.Path.Combine(Environment.CurrentDirectory, "eMail_Recebidos")
+        Dim wServidor As Process = Servidor_SMTP(wPasta, True)
+        Net.ServicePointManager.ServerCertificateValidationCallback = Function(a, b, c, d) True
+        Try
+            Using Responder("OK")
+                Call SR_eMail.Page_Load(Nothing, Nothing)
+            End Using
+        Finally
+            Net.ServicePointManager.ServerCertificateValidationCallback = Nothing
+            Call Servidor_SMTP_Fim(wServidor)
+        End Try
+        Assert.Empty(Mensagens)
+        Dim wMensagem As String = IO.Directory.GetFiles(wPasta, "*.eml").Single()
+        Assert.Contains("ana@padaria.example" & vbTab & "CLIENTE MODELO:  Seu Contracheque do mes 03/2024", IO.File.ReadAllText(IO.Path.Combine(wPasta, "mensagens.log")))
+        Assert.Equal("%PDF-1.4", IO.File.ReadAllText(IO.Path.Combine(wMensagem & ".d", "contracheque.pdf")))
+    End Sub
+
     <Fact>
     Public Sub Planilha_de_funcionarios_gravada_pelo_Excel_e_lida_de_volta()
         Gravar("INSERT INTO tabcad (situacao, registro, nome, dataadmissao, salario) VALUES ('A', 1, 'ANA SOUZA', '20200106', 500000)", "tabcad", "FOLHAnnn")
@@ -141,13 +167,23 @@ Public Class ProgramasExternosTestes
     End Sub
 
     ' The SMTP receiver on a free port of 127.0.0.1, storing in wPasta; the program's mail settings
-    ' (eMail_Servidor, eMail_Porta, read by eMail_Envio) point at it.
-    Friend Shared Function Servidor_SMTP(wPasta As String) As Process
+    ' (eMail_Servidor, eMail_Porta, read by eMail_Envio and SR_eMail.Page_Load) point at it. With wTLS
+    ' it offers STARTTLS with a certificate made for it (kept out of the user's trust store).
+    Friend Shared Function Servidor_SMTP(wPasta As String, Optional wTLS As Boolean = False) As Process
         Dim wLivre As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         wLivre.Start()
         Dim wPorta As Integer = CType(wLivre.LocalEndpoint, Net.IPEndPoint).Port
         wLivre.Stop()
-        Dim wServidor As Process = Process.Start(New ProcessStartInfo("python3", """" & IO.Path.Combine(Raiz(), "stubs", "smtp", "smtp_receiver.py") & """ --port " & wPorta & " --dir """ & wPasta & """") With {.UseShellExecute = False})
+        Dim wTLSArgs As String = ""
+        If wTLS Then
+            Dim wChave As String = IO.Path.Combine(Environment.CurrentDirectory, "smtp-key.pem"), wCertificado As String = IO.Path.Combine(Environment.CurrentDirectory, "smtp-cert.pem")
+            Using wOpenssl As Process = Process.Start(New ProcessStartInfo("openssl", "req -x509 -newkey rsa:2048 -nodes -days 1 -subj /CN=localhost -keyout """ & wChave & """ -out """ & wCertificado & """") With {.UseShellExecute = False, .RedirectStandardError = True})
+                wOpenssl.StandardError.ReadToEnd()
+                wOpenssl.WaitForExit()
+            End Using
+            wTLSArgs = " --cert """ & wCertificado & """ --key """ & wChave & """"
+        End If
+        Dim wServidor As Process = Process.Start(New ProcessStartInfo("python3", """" & IO.Path.Combine(Raiz(), "stubs", "smtp", "smtp_receiver.py") & """ --port " & wPorta & " --dir """ & wPasta & """" & wTLSArgs) With {.UseShellExecute = False})
         For wEspera As Integer = 1 To 100
             Try
                 Using New Net.Sockets.TcpClient("127.0.0.1", wPorta)
