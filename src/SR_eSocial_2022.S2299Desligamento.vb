@@ -339,10 +339,10 @@ Partial Module SR_eSocial_2022
                             If ww1(0) > 0 Then contAPI += 1
                         End If
 
+                        '    *****************************************************
+                        writer.WriteEndElement()
+                        writer.WriteEndElement()
                     End If
-                    '    *****************************************************
-                    writer.WriteEndElement()
-                    writer.WriteEndElement()
 
                     '    *****************************************************
                     If Mid(xRow_CAD("datademissao"), 1, 6) <> FolhaUSU Then
@@ -376,6 +376,7 @@ Partial Module SR_eSocial_2022
                         writer.WriteEndElement()
 
                         '      *************************************************
+                        writer.WriteEndElement()
                         writer.WriteEndElement()
                         writer.WriteEndElement()
                     End If

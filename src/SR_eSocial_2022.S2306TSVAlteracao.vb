@@ -150,7 +150,7 @@ DesligadoSemData2:
                     If F10CliN = 139 And Empresa_Numero = 1 Then
                         xmlRemessa.WriteElementString("codCateg", "722")
                     Else
-                        ZeroAntes(xRow_CAD.Item("registro"), 6)
+                        ZeroAntes(xRow_CI.Item("acesso"), 6)
                         xmlRemessa.WriteElementString("matricula", CampoZero)
                     End If
                 End If
@@ -201,7 +201,7 @@ DesligadoSemData2:
                     End If
                     xmlRemessa.WriteEndElement()
                     '
-                    If xRow_CAD.Item("esocial_tab01_categoriaw") = 901 Then
+                    If wTipo = 1 AndAlso xRow_CAD.Item("esocial_tab01_categoriaw") = 901 Then
                         nTabREG = 2
                         Leitura_TabREG(Str(xRow_CAD.Item("registro")), "1", "212", "", "", "", "", "", "", "", "", "", "acesso DESC")
                         If xTabREG2.Rows.Count = 0 Then

@@ -762,6 +762,44 @@ Public Class ESocialRemessasTestes
         Call Com_Recibo(Remessas("2299"), Servidor)
         Call Fechar_Telas()
     End Sub
+    ' ANA dismissed on 15/02/2024, her termination of February sent by L in the payroll of March:
+    ' the verbas go in infoPerAnt inside dmDev, and the event closes inside the batch's eventos.
+    <Fact>
+    Public Sub Desligamento_S2299_de_mes_anterior_com_infoPerAnt_no_dmDev()
+        Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20240215', dataavisoprevio = '20240215', motivodemissao = 11 WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, campotxt16) VALUES (1, 202402, 9, 1, '20240215', 'I')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabmov (situacao, registro, folha, verba, folhatipo, folhaseq, valor) VALUES ('A', 1, 202402, 1, 'R', 1, 250000)", "tabmov", "FOLHAnnn")
+        Call SR_Preenche.Preenche_eSocial_ID_Inicial("2299", "000001")
+        Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "0", "2299", 1, "202403", "I=" & Declara.HojeInvertido, "R")
+        Call Remeter("Menu_F300_Remessa_s2299")
+        Dim wDesligamento = Eventos_Assinados("2299").Single()
+        Assert.Equal("eventos", wDesligamento.Parent.Name.LocalName)
+        Dim wAnterior = wDesligamento.Descendants().Single(Function(x) x.Name.LocalName = "infoPerAnt")
+        Assert.Equal("dmDev", wAnterior.Parent.Name.LocalName)
+        Assert.Equal("0001-RES", Valor(wAnterior, "codRubr"))
+        Call Com_Recibo(Remessas("2299"), Servidor)
+        Call Fechar_Telas()
+    End Sub
+
+    ' A contributor (flag C) changed (S-2306, N) after BRUNO, an intern (901): its event carries
+    ' its own registration, not BRUNO's, nor his internship.
+    <Fact>
+    Public Sub Alteracao_S2306_do_contribuinte_com_a_sua_matricula()
+        Gravar("INSERT INTO tabci (acesso, situacao, nome, cpf, categoria, cbo, centrocusto, datanascimento, datacadastro, sexo, grauinstrucao) VALUES (5, 'A', 'CARLOS PINTOR', '39053344705', 13, '848305', '1', '19800101', '20240301', 'M', '07')", "tabci", "folhafix")
+        Gravar("UPDATE tabcad SET esocial_tab01_categoriaw = 901 WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1f, campotxt16, campotxt24, comentario) VALUES (2, 1, 212, '20251231', '12345678000195', 'SNNNNSNN', 'UNIVERSIDADE EXEMPLO')", "tabreg", "FOLHAnnn")
+        For Each wCodigo In {2, 5}
+            Call SR_Preenche.Preenche_eSocial_ID_Inicial("2306", Format(wCodigo, "000000"))
+            Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "0", "2306", wCodigo, "0", "I=" & Declara.HojeInvertido, If(wCodigo = 5, "C", "0"))
+        Next
+        Call Remeter("Menu_F300_Remessa_s2306")
+        Dim wEventos = Eventos_Assinados("2306")
+        Assert.Equal({"11144477735", "39053344705"}, wEventos.Select(Function(e) Valor(e, "cpfTrab")))
+        Assert.Equal({"000002", "000005"}, wEventos.Select(Function(e) Valor(e, "matricula")))
+        Assert.Equal({"12345678000195", Nothing}, wEventos.Select(Function(e) Valor(e, "cnpjInstEnsino")))
+        Call Com_Recibo(Remessas("2306"), Servidor)
+        Call Fechar_Telas()
+    End Sub
     ' The payroll of March calculated and sent: the S-1010 of its verbas (1-2), the s1200 waiting
     ' list (S-3) and the s1200 (2-1).
     Private Function Folha_Enviada_ao_eSocial() As Frm300
