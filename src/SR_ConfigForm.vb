@@ -264,7 +264,7 @@ Module SR_ConfigForm
             End If
 
 
-            If wConfig = 105 Then
+            If wConfig = 106 Then
                 mParaForm(11) = "DATA Efetiva da Convenção"
                 mParaForm(101) = mParaForm(11)
             End If

@@ -156,4 +156,13 @@ Public Class FormulariosTestes
         Assert.Empty(wTela.ListIRRF.Items)
         Assert.False(wTela.chkTipoN.Checked)
     End Sub
+    ' The date box of FrmTexto set up for config 105 (DATA1) carries the daily CAGED date's caption.
+    <Fact>
+    Public Sub Caixa_de_data_105_mostra_a_data_do_CAGED_diario()
+        For wParam As Integer = 1 To 4 : Declara.mParaForm(wParam) = "*" : Next
+        Declara.mParaForm(20) = "DATA1"
+        Call SR_ConfigForm.Configura_FrmTexto(105)
+        Assert.Equal("DATA para CAGED DIÁRIO", Declara.FrmTextox.Text)
+        Assert.Equal("DATA para CAGED DIÁRIO", Declara.FrmTextox.lblTexto.Text)
+    End Sub
 End Class
