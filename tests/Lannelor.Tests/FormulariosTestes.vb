@@ -156,6 +156,7 @@ Public Class FormulariosTestes
         Assert.Empty(wTela.ListIRRF.Items)
         Assert.False(wTela.chkTipoN.Checked)
     End Sub
+
     ' The date box of FrmTexto set up for config 105 (DATA1) carries the daily CAGED date's caption.
     <Fact>
     Public Sub Caixa_de_data_105_mostra_a_data_do_CAGED_diario()
