@@ -173,8 +173,13 @@ DesligadoSemData2:
                 ' discards the whole file at the end.
                 If xtabFuncao.Rows.Count = 0 Then
                     j += 1
-                    ZeroAntes(xRow_CI.Item("acesso"), 6)
-                    MsgBox("Função para CBO = " + xRow_CI.Item("cbo") + " NÃO ENCONTRADA" + vbLf + vbLf + "Arquivo NÃO será enviado para o eSocial" + vbLf + vbLf + "Anote: CI=" + CampoZero + "-" + xRow_CI.Item("nome") + vbLf + vbLf + "Faça o Cadastro no Cadastro de Funções", MsgBoxStyle.Information, "Mensagem 12331: Lannelor - eSocial")
+                    If wTipo = 1 Then
+                        ZeroAntes(xRow_CAD.Item("registro"), 6)
+                        MsgBox("Função =" + Str(xRow_CAD.Item("funcaow")) + " NÃO ENCONTRADA" + vbLf + vbLf + "Arquivo NÃO será enviado para o eSocial" + vbLf + vbLf + "Anote: " + CampoZero + "-" + xRow_CAD.Item("nome") + vbLf + vbLf + "Faça o Cadastro no Cadastro de Funções", MsgBoxStyle.Information, "Mensagem 12331: Lannelor - eSocial")
+                    Else
+                        ZeroAntes(xRow_CI.Item("acesso"), 6)
+                        MsgBox("Função para CBO = " + xRow_CI.Item("cbo") + " NÃO ENCONTRADA" + vbLf + vbLf + "Arquivo NÃO será enviado para o eSocial" + vbLf + vbLf + "Anote: CI=" + CampoZero + "-" + xRow_CI.Item("nome") + vbLf + vbLf + "Faça o Cadastro no Cadastro de Funções", MsgBoxStyle.Information, "Mensagem 12331: Lannelor - eSocial")
+                    End If
                 Else
                     xRow_Funcao = xtabFuncao.Rows.Item(0)
                     ZeroAntes(xRow_Funcao.Item("acesso"), 6)

@@ -800,6 +800,20 @@ Public Class ESocialRemessasTestes
         Call Com_Recibo(Remessas("2306"), Servidor)
         Call Fechar_Telas()
     End Sub
+    ' BRUNO, a director (721) whose function is not registered, changed (S-2306, N) before any
+    ' contributor was read: Mensagem 12331 names him and the batch is not sent.
+    <Fact>
+    Public Sub Alteracao_S2306_com_funcao_nao_cadastrada_avisa_o_funcionario()
+        Gravar("UPDATE tabcad SET esocial_tab01_categoriaw = 721, funcaow = 9 WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Call SR_Preenche.Preenche_eSocial_ID_Inicial("2306", "000002")
+        Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "0", "2306", 2, "0", "I=" & Declara.HojeInvertido, "0")
+        Declara.xRow_CI = Nothing
+        Call Remeter("Menu_F300_Remessa_s2306")
+        Assert.Contains(Mensagens, Function(m) m.Contains("Mensagem 12331") And m.Contains("000002-BRUNO LIMA"))
+        Assert.Contains(Mensagens, Function(m) m.Contains("XML S2306 - NÃO será Enviado"))
+        Call Fechar_Telas()
+    End Sub
+
     ' The payroll of March calculated and sent: the S-1010 of its verbas (1-2), the s1200 waiting
     ' list (S-3) and the s1200 (2-1).
     Private Function Folha_Enviada_ao_eSocial() As Frm300
