@@ -257,8 +257,8 @@ Partial Public Class FrmES2500
         wTabReg_data1i = Mid(CampoNumero, 3, 4) + Mid(CampoNumero, 1, 2)
         Texto_NumeroTotal(txtMesAnoF.Text)
         wTabReg_data1f = Mid(CampoNumero, 3, 4) + Mid(CampoNumero, 1, 2)
-        If chkNAOes_RepercussaoCom.Checked Then wTabReg_campotxt16 = "1"
-        If chkNAOes_RepercussaoSEM.Checked Then wTabReg_campotxt16 = "2"
+        If chkNAOes_RepercussaoCom.Checked Then wTabReg_data2f = "1"
+        If chkNAOes_RepercussaoSEM.Checked Then wTabReg_data2f = "2"
 
         Texto_NumeroTotal(txtTotal_vrRemuneratoria.Text)
         wTabReg_Ref1 = Val(CampoNumero)

@@ -557,9 +557,9 @@ Public Class ESocialRemessasTestes
         Call Fechar_Telas()
     End Sub
 
-    ' 2-E-1: ANA's labour lawsuit with a payment of March 2024 (FrmES2500v): the contribution's
-    ' receita code chosen in table 29 and the income tax's in table 30 (the 13th's values left
-    ' empty); Gravar queues the S-2500 and S-2501, sent by Q and R.
+    ' 2-E-1: ANA's labour lawsuit (repercussion 1 ticked) with a payment of March 2024
+    ' (FrmES2500v): the contribution's receita code chosen in table 29 and the income tax's in
+    ' table 30 (the 13th's values left empty); Gravar queues the S-2500 and S-2501, sent by Q and R.
     <Fact>
     Public Sub S2501_com_os_codigos_de_receita_escolhidos()
         Dim wMenu = Abrir_Menu_Principal()
@@ -576,6 +576,7 @@ Public Class ESocialRemessasTestes
             wProcesso.txtVaraID.Text = "1"
             wProcesso.txtMesAnoI.Text = "012023"
             wProcesso.txtMesAnoF.Text = "122023"
+            wProcesso.chkNAOes_RepercussaoCom.Checked = True
             wProcesso.cmdValoresPagar.PerformClick()
             Dim wValores = Declara.FrmES2500vX
             wValores.txtMesAno.Text = "03/2024"
@@ -593,6 +594,9 @@ Public Class ESocialRemessasTestes
         Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 400 AND op2 = 2001", "tabreg", "FOLHAnnn")
         Dim wPagamento As DataRow = Declara.xTabREG.Rows.Cast(Of DataRow).Single()
         Assert.Equal({"108251", "593656"}, {RTrim(wPagamento("data2i")), RTrim(wPagamento("data2f"))})
+        ' The repercussion ticked (1 = with) is kept beside the totals.
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 400 AND op2 = 100", "tabreg", "FOLHAnnn")
+        Assert.Equal("1", RTrim(Declara.xTabREG.Rows.Cast(Of DataRow).Single()("data2f")))
 
         Call Remeter("Menu_F300_Remessa_s2500", "Menu_F300_Remessa_s2510")
         Dim wTributos = Eventos_Assinados("2501").Single()
