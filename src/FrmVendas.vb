@@ -197,7 +197,8 @@ Public Class FrmVendas
         Call Texto_NumeroTotal(txtValor.Text)
 
         ' Monthly value is the number left in CampoNumero divided by the months bought, with the
-        ' fraction dropped: 1000 over 3 months gives 333.
+        ' fraction dropped: 1000 over 3 months gives 333. Without months bought nothing is saved.
+        If Val(wws(9)) = 0 Then MsgBox("Informe os Meses Comprados", vbCritical, "COMPRA - Meses Comprados") : txtMesesComprados.Focus() : Exit Sub
         w1 = Int(Val(CampoNumero) / Val(wws(9)))
         wws(10) = Str(w1)
         wws(11) = txtConsultaAno.Text

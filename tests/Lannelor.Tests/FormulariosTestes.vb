@@ -91,6 +91,21 @@ Public Class FormulariosTestes
         Assert.Equal({"ADM              - Administração", "OBRA1            - Obra Centro"}, wTela.ListCC.Items.Cast(Of String).ToArray())
     End Sub
 
+    ' The sale's button on the main menu: with the months bought left empty no monthly value is
+    ' worked out and nothing is written.
+    <Fact>
+    Public Sub Venda_sem_meses_comprados_nao_e_gravada()
+        Dim wTela = Declara.FrmVendasx
+        wTela.Show()
+        wTela.txtCodCliente.Text = "12" : wTela.txtNome.Text = "CLIENTE" : wTela.txtValor.Text = "1.000,00" : wTela.txtMesAno.Text = "122024"
+        wTela.txtMesesComprados.Text = ""
+        Using Responder("OK", "Sim")
+            wTela.cmdGravar.PerformClick()
+        End Using
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM TabCLI_Vendas", "TabCLI_Vendas", "VENDAS-COPIA10")
+        Assert.Equal(0, Declara.xTabCli_Vendas.Rows.Count)
+    End Sub
+
     <Theory>
     <InlineData(1)>
     <InlineData(3)>
