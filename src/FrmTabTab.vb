@@ -570,7 +570,7 @@ Public Class FrmTabTab
         End If
         If ERRO <> "E" Then
             If TabTab = 8 Then
-                Leitura_TABTAB("", "codigo")
+                Leitura_TABTAB("", "codigo DESC")
                 If xTabTab.Rows.Count = 0 Then
                     w7 = 10  'primeiro codigo do complemento
                 Else

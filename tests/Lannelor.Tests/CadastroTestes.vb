@@ -738,6 +738,22 @@ Partial Public Class CadastroTestes
         Assert.Equal("NOTURNO", Linha("SELECT * FROM tabtab WHERE tabela = 8 AND codigo = '000002'", "folhafix")("nome"))
         Assert.Equal("RESERVADO", Linha("SELECT * FROM tabtab WHERE tabela = 8 AND codigo = '000001'", "folhafix")("nome"))
     End Sub
+    ' A complement included past the ten pre-recorded (the screen as Incluir leaves it for the
+    ' other tables) takes the code after the highest, one each.
+    <Fact>
+    Public Sub Complementos_de_verba_incluidos_tomam_codigos_seguidos()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_Verbas_Complemento)
+        Dim wTela = Declara.FrmTABTABx
+        wTela.cmdGravar.Visible = True
+        For Each wNome In {"NOTURNO", "EXTRA"}
+            Declara.Opcao = "TABTAB_INC" : Declara.Acesso_TABTAB = 0
+            wTela.txtTAB2.Text = wNome
+            Using Responder("OK")
+                wTela.cmdGravar.PerformClick()
+            End Using
+        Next
+        Assert.Equal({"000011", "000012"}, Ler("SELECT * FROM tabtab WHERE tabela = 8 AND codigo > '000010' ORDER BY acesso", "folhafix").Select(Function(r) RTrim(CStr(r("codigo")))).ToArray())
+    End Sub
     ' 1-9-2: a group with the menus chosen in the list of menus (tabtabx 514) is written; a user of
     ' that group opens those menus and is refused the others (GrupoUsuario_Menu_Liberado). The
     ' group is then deactivated.
