@@ -63,9 +63,10 @@ Public Class FrmFaixaSal
     Private Sub txtFaixaSal_Valor_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFaixaSal_Valor.LostFocus
         If RTrim(txtFaixaSal_Valor.Text) <> "" Then
             Texto_Numero(txtFaixaSal_Valor.Text)
+        Else
+            CampoNumero = "0"
         End If
-        ' When the box is blank, Texto_Numero is skipped and the amount is formatted from whatever
-        ' CampoNumero already held.
+        ' A blank box becomes 0,00, not the amount of whatever CampoNumero last held.
         PONTUA(CLng(Val(CampoNumero)), 2)
         txtFaixaSal_Valor.Text = wwsNew(1)
         txtFaixaSal_Valor.BackColor = Color.Gainsboro

@@ -1031,6 +1031,18 @@ Partial Public Class CadastroTestes
         wTela.Menu_FrmFaixaSal_Listagem.PerformClick()
         Assert.Contains(Declara.FrmPRINTx.ListPrint.Items.Cast(Of String), Function(l) l.StartsWith("F01") And l.EndsWith("Desativada"))
     End Sub
+    ' 1-7-F Incluir: the value box left blank shows no amount of the band written before.
+    <Fact>
+    Public Sub Faixa_salarial_com_valor_em_branco_nao_toma_o_valor_anterior()
+        Call Abrir_Menu(Declara.Frm200x.Menu_Cadastro_TabAuxiliares_FaixasSalariais)
+        Dim wTela = Declara.FrmFaixaSalx
+        wTela.Menu_FrmFaixaSal_Incluir.PerformClick()
+        wTela.txtFaixaSal_Codigo.Text = "F03" : wTela.txtFaixaSal_Nome.Text = "FAIXA TRES" : wTela.txtFaixaSal_Valor.Text = "1.500,00"
+        wTela.cmdGravar.PerformClick()
+        wTela.txtFaixaSal_Codigo.Text = "F04" : wTela.txtFaixaSal_Nome.Text = "FAIXA QUATRO"
+        GetType(System.Windows.Forms.Control).GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(wTela.txtFaixaSal_Valor, {EventArgs.Empty})
+        Assert.Equal("0,00", wTela.txtFaixaSal_Valor.Text)
+    End Sub
 
     ' 1-7-I from the start (no list left chosen): the account chosen in Alterar's list comes to the
     ' screen (its specific kind ticked) and is written back changed, still the net pay's account.
