@@ -104,8 +104,8 @@ Partial Module SR_Gravacao
         LocalPro(ELLocal) = "Gravacao: Gravacao_TabCalculo"
 
 
-        Dim wwHora As String = ""
-        Dim wwData As String = ""
+        Dim wwHora As String = Format(Now, "HHmm")
+        Dim wwData As String = HojeInvertido
 
         wwsNew(1) = Str(Empresa_Codigo)
         wwsNew(2) = Str(FolhaUSU)
@@ -114,8 +114,8 @@ Partial Module SR_Gravacao
 
         SQLTEXTO = "INSERT INTO tabcalculo (empresa, folha, situacao, datalacre, horalacre, datacalculo, horacalculo, qtdcalculo)"
 
-        SQLTEXTO = SQLTEXTO & " VALUES ('" & CampoZero & "','" & wwsNew(1) & "','" & wwsNew(2) & "','" & wwsNew(3) & "')"
-        Call Gravacao_BANCODADOS(SQLTEXTO, "TABCALCULO", "folhafix")
+        SQLTEXTO = SQLTEXTO & " VALUES (?, ?, 'A', '0', '0', ?, ?, 1)"
+        Call Gravacao_BANCODADOS(SQLTEXTO, "TABCALCULO", "folhafix", wwsNew(1), wwsNew(2), wwData, wwsNew(3))
 
         ELLocal = ELLocal - 1
         If ELLocal < 0 Then ELLocal = 0

@@ -1,4 +1,4 @@
-''' <summary>The files and records the jobs write: SEFIP, DIRF and the SEFIP/DIRF responsible.</summary>
+''' <summary>The files and records the jobs write: SEFIP, DIRF, the SEFIP/DIRF responsible and the calculation's row.</summary>
 Public Class GravacoesTestes
     Implements IDisposable
 
@@ -226,5 +226,17 @@ Public Class GravacoesTestes
         Assert.Equal("CARLOS", r("contato"))
         Assert.Equal("AV PAULISTA|1000|SALA 5|CENTRO|SÃO PAULO|SP|01310100|11|32221111|alfa@contabil.com.br",
                      String.Join("|", {"endereco", "numero", "complemento", "bairro", "cidade", "estado", "cep", "ddd", "fone", "email"}.Select(Function(c) CStr(r(c)))))
+    End Sub
+
+    ' The calculation's row in tabcalculo: company, payroll, active, no seal, the day and hour, one calculation.
+    <Fact>
+    Public Sub Calculo_gravado_na_tabcalculo_com_empresa_folha_dia_e_hora()
+        Call Empresa()
+        Call SR_Gravacao.Gravacao_TabCalculo()
+        Assert.NotEqual("E", Declara.ERRO)
+        Dim wConexao = GetType(SR_BancoDados_2022).GetMethod("BANCODADOS_Conexao", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, {"folhafix"})
+        Using wComando As New Mono.Data.Sqlite.SqliteCommand("SELECT empresa || '|' || folha || '|' || situacao || '|' || datalacre || '|' || horalacre || '|' || datacalculo || '|' || horacalculo || '|' || qtdcalculo FROM tabcalculo", wConexao)
+            Assert.Matches("^1\|202403\|A\|0\|0\|" & Declara.HojeInvertido & "\|\d{4}\|1$", CStr(wComando.ExecuteScalar()))
+        End Using
     End Sub
 End Class
