@@ -321,6 +321,7 @@ Partial Module SR_Gravacao
             If wTipoRemessa = "SALARIO" Then
                 Leitura_TabREG(xRow_CAD("registro"), "5", "", "", "", "", "", "", "", "", "", "", "data1i DESC")
                 If xTabREG.Rows.Count > 0 Then
+                    xRow_REG = xTabREG.Rows(0)
                     BarraData(xRow_REG("data1i"), "I")    'trocado em 08/11/2022
                     w1 = 10
                     w1s = RTrim(wd)
