@@ -277,13 +277,15 @@ Partial Module SR_Gravacao
         End If
 
 
-        ' The selector goes back to 0 so that the type 5 read below fills xTabREG and xRow_REG
+        ' The selector goes back to 0 so that the type 6 and type 5 reads below fill xTabREG
         ' rather than xTabREG4.
         nTabREG = 0
 
         ' Only the exact value "AFASTA" takes this branch. "AFASTAMENTO" gets the 20 blanks.
         If wTipoRemessa = "AFASTA" Then
-
+            ' The leave just recorded is the newest type 6 entry.
+            Leitura_TabREG(xRow_CAD("registro"), "6", "", "", "", "", "", "", "", "", "", "", "acesso DESC")
+            xRow_REG = xTabREG.Rows(0)
             BarraData(xRow_REG("data1i"), "I")    'trocado em 08/11/2022
 
             w1 = 10

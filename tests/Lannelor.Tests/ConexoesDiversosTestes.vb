@@ -176,20 +176,23 @@ Public Class ConexoesDiversosTestes
         Assert.Equal("01/08/2023  /  /    05/03/202420/03/2024", Campo(wLinha, 300, 339))
     End Sub
 
-    ' The salary kind (no menu sends it): ANA's newest salary change (type 5), not a row read before.
-    <Fact>
-    Public Sub MEGA_Salario_exporta_a_data_da_ultima_alteracao_de_salario()
-        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i) VALUES (1, 6, 1, '20240305')", "tabreg", "FOLHAnnn")
-        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i) VALUES (1, 5, 1, '20240201')", "tabreg", "FOLHAnnn")
-        Call SR_Leitura.Leitura_TabREG(1, "6")
+    ' The salary kind (no menu sends it) and the leave just recorded (FrmAfasta sends it for this
+    ' client): ANA's newest salary change (type 5) or leave (type 6), not the row read before.
+    <Theory>
+    <InlineData("SALARIO", 5, 380, "M01/02/2024")>
+    <InlineData("AFASTA", 6, 360, "01/02/202410/02/2024")>
+    Public Sub MEGA_exporta_o_registro_mais_novo_do_tipo(wTipo As String, wOp1 As Integer, wInicio As Integer, wEsperado As String)
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f) VALUES (1, 6, 1, '20231002', '20231005')", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f) VALUES (1, " & wOp1 & ", 1, '20240201', '20240210')", "tabreg", "FOLHAnnn")
+        Call SR_Leitura.Leitura_TabREG(1, "6", "", "", "", "", "", "", "", "", "", "", "acesso")
         Declara.xRow_REG = Declara.xTabREG.Rows(0)
         Call SR_Leitura.Leitura_TABCAD_1REG(1)
         Declara.k = 0
         Using Responder("OK", "OK")
-            Call SR_Gravacao.Gravacao_MELDETRA_MEGA_2018("SALARIO")
+            Call SR_Gravacao.Gravacao_MELDETRA_MEGA_2018(wTipo)
         End Using
         Dim wLinha As String = IO.File.ReadAllLines(Arquivo_Gravado("\Lannelor_Mega\MELDETRA_MEGA_LANNELOR_CADASTRO_"))(0)
-        Assert.Equal("M01/02/2024", Campo(wLinha, 380, 390))
+        Assert.Equal(wEsperado, Campo(wLinha, wInicio, wInicio + Len(wEsperado) - 1))
     End Sub
 
     ' 7-9-7: those dismissed in this payroll, with the dismissal date.
