@@ -36,7 +36,7 @@ Partial Public Class CadastroTestes
         Return wDados.Rows.Cast(Of DataRow).ToArray()
     End Function
 
-    Private Shared Function Linha(wSQL As String, wBase As String, ParamArray wValores() As Object) As DataRow
+    Friend Shared Function Linha(wSQL As String, wBase As String, ParamArray wValores() As Object) As DataRow
         Dim wLinhas = Ler(wSQL, wBase, wValores)
         Assert.Single(wLinhas)
         Return wLinhas(0)

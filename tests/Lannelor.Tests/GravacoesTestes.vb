@@ -234,9 +234,7 @@ Public Class GravacoesTestes
         Call Empresa()
         Call SR_Gravacao.Gravacao_TabCalculo()
         Assert.NotEqual("E", Declara.ERRO)
-        Dim wConexao = GetType(SR_BancoDados_2022).GetMethod("BANCODADOS_Conexao", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, {"folhafix"})
-        Using wComando As New Mono.Data.Sqlite.SqliteCommand("SELECT empresa || '|' || folha || '|' || situacao || '|' || datalacre || '|' || horalacre || '|' || datacalculo || '|' || horacalculo || '|' || qtdcalculo FROM tabcalculo", wConexao)
-            Assert.Matches("^1\|202403\|A\|0\|0\|" & Declara.HojeInvertido & "\|\d{4}\|1$", CStr(wComando.ExecuteScalar()))
-        End Using
+        Dim wLinha = CadastroTestes.Linha("SELECT empresa || '|' || folha || '|' || situacao || '|' || datalacre || '|' || horalacre || '|' || datacalculo || '|' || horacalculo || '|' || qtdcalculo AS texto FROM tabcalculo", "folhafix")
+        Assert.Matches("^1\|202403\|A\|0\|0\|" & Declara.HojeInvertido & "\|\d{4}\|1$", CStr(wLinha("texto")))
     End Sub
 End Class
