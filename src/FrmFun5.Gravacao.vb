@@ -710,7 +710,7 @@ Segue_Teste_Final:
 
                                 Acesso_TabREG = 0
 
-                                wwsNew(91) = "5"
+                                wwsNew(91) = "1"
                                 If Opcao = "CAD_FUN_ALT_FUNCAO" Then wwsNew(92) = "1"
                                 If Opcao = "CAD_FUN_ALT_CC" Then wwsNew(92) = "11"
                                 If Opcao = "CAD_FUN_ALT_CONTRATOEXPERIENCIA" Then
@@ -720,7 +720,7 @@ Segue_Teste_Final:
                                     wTabReg_OP2 = "167"
                                 End If
                                 If Opcao = "CAD_FUN_ALT_LT" Then wwsNew(92) = "21"
-                                If Opcao = "EVENTOS_SALARIO_IND" Then wwsNew(92) = "1"
+                                If Opcao = "EVENTOS_SALARIO_IND" Then wwsNew(91) = "5" : wwsNew(92) = "1"
                                 ' Only the first row with data1f 0 is closed, and with none found
                                 ' nothing is updated.
                                 Leitura_TabREG(Acesso_TabCAD, wwsNew(91), wwsNew(92), "", "", "", "", "", "", "", "", "", "data1i DESC")

@@ -414,6 +414,19 @@ Public Class CadastroMudancasTestes
         Assert.Equal("PROD", RTrim(Declara.xTabREG.Rows(0)("campotxt24")))
     End Sub
 
+    ' 1-2-4-1: BRUNO's open job row (tabreg 1/1) closed on the change date; his open salary row
+    ' (5/1) stays open.
+    <Fact>
+    Public Sub Funcao_mudada_fecha_a_funcao_aberta()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, ref2) VALUES (2, 1, 1, '20230801', 2)", "tabreg", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, ref2) VALUES (2, 5, 1, '20230801', 200000)", "tabreg", "FOLHAnnn")
+        Mudar(Declara.Frm200x.Menu_Cadastro_Funcionarios_Mudancas_Funcoes, "GERENTE")
+        Call SR_Leitura.Leitura_TabREG(2, 1, 1, "", "", "", "", "", "", "", "", "", "acesso")
+        Assert.Equal("20240301", RTrim(Declara.xTabREG.Rows(0)("data1f")))
+        Call SR_Leitura.Leitura_TabREG(2, 5, 1, "", "", "", "", "", "", "", "", "", "acesso")
+        Assert.Equal("0", RTrim(Declara.xTabREG.Rows(0)("data1f")))
+    End Sub
+
     ' 1-2-4-7: the band's code (up to 6 columns) in faixasal and faixasalw.
     <Fact>
     Public Sub Faixa_salarial_mudada()
