@@ -235,7 +235,7 @@ Partial Module SR_Gravacao
 
         ElseIf wTipoRemessa = "AFASTAMENTO" Then
             nTabREG = 4
-            Leitura_TabREG(xRow_CAD("registro"), "6", "", "", "", "", "", "", "", "", "", "", "acesso DESC")
+            ACCESS_DATASET("SELECT * FROM tabreg WHERE registro = ? AND op1 = 6 AND op2 < 100 ORDER BY acesso DESC", "tabreg", "FOLHAnnn", xRow_CAD("registro"))
             If xTabREG4.Rows.Count = 0 Then GoTo Gravacao_MELDETRA_MEGA_2018_SEM_REGISTRO
             xRow_REG4 = xTabREG4.Rows(0)
             If xRow_REG4("op2") < 100 Then
@@ -283,8 +283,9 @@ Partial Module SR_Gravacao
 
         ' Only the exact value "AFASTA" takes this branch. "AFASTAMENTO" gets the 20 blanks.
         If wTipoRemessa = "AFASTA" Then
-            ' The leave just recorded is the newest type 6 entry.
-            Leitura_TabREG(xRow_CAD("registro"), "6", "", "", "", "", "", "", "", "", "", "", "acesso DESC")
+            ' The leave just recorded is the newest type 6 entry below op2 100 (the accident and
+            ' illness rows recorded with it are 101 and over).
+            ACCESS_DATASET("SELECT * FROM tabreg WHERE registro = ? AND op1 = 6 AND op2 < 100 ORDER BY acesso DESC", "tabreg", "FOLHAnnn", xRow_CAD("registro"))
             xRow_REG = xTabREG.Rows(0)
             BarraData(xRow_REG("data1i"), "I")    'trocado em 08/11/2022
 

@@ -159,10 +159,14 @@ Public Class ConexoesDiversosTestes
         Assert.Equal("06/01/2020  /  /    " & "06/01/202205/01/202301/01/202430/01/2024", Campo(wLinhas(0), 300, 359))
     End Sub
 
-    ' 7-9-8: BRUNO's last leave, its start and end.
-    <Fact>
-    Public Sub MEGA_Afastamentos_pelo_menu_exporta_o_ultimo_afastamento()
+    ' 7-9-8: BRUNO's last leave, its start and end; the accident row (6/102) recorded after it is
+    ' not a leave.
+    <Theory>
+    <InlineData(0)>
+    <InlineData(102)>
+    Public Sub MEGA_Afastamentos_pelo_menu_exporta_o_ultimo_afastamento(wOp2Depois As Integer)
         Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f) VALUES (2, 6, 1, '20240305', '20240320')", "tabreg", "FOLHAnnn")
+        If wOp2Depois > 0 Then Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f) VALUES (2, 6, " & wOp2Depois & ", '20240305', '0')", "tabreg", "FOLHAnnn")
         Using Responder("OK")
             Menu.Menu_Conexoes_ESPECIAIS_MEGA_Afastamentos.PerformClick()
         End Using
@@ -177,13 +181,16 @@ Public Class ConexoesDiversosTestes
     End Sub
 
     ' The salary kind (no menu sends it) and the leave just recorded (FrmAfasta sends it for this
-    ' client): ANA's newest salary change (type 5) or leave (type 6), not the row read before.
+    ' client): ANA's newest salary change (type 5) or leave (type 6), not the row read before nor
+    ' the illness row (6/203) recorded with the leave before its return.
     <Theory>
     <InlineData("SALARIO", 5, 380, "M01/02/2024")>
     <InlineData("AFASTA", 6, 360, "01/02/202410/02/2024")>
-    Public Sub MEGA_exporta_o_registro_mais_novo_do_tipo(wTipo As String, wOp1 As Integer, wInicio As Integer, wEsperado As String)
+    <InlineData("AFASTA", 6, 360, "01/02/202410/02/2024", 203)>
+    Public Sub MEGA_exporta_o_registro_mais_novo_do_tipo(wTipo As String, wOp1 As Integer, wInicio As Integer, wEsperado As String, Optional wOp2Depois As Integer = 0)
         Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f) VALUES (1, 6, 1, '20231002', '20231005')", "tabreg", "FOLHAnnn")
         Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f) VALUES (1, " & wOp1 & ", 1, '20240201', '20240210')", "tabreg", "FOLHAnnn")
+        If wOp2Depois > 0 Then Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f) VALUES (1, 6, " & wOp2Depois & ", '20240201', '0')", "tabreg", "FOLHAnnn")
         Call SR_Leitura.Leitura_TabREG(1, "6", "", "", "", "", "", "", "", "", "", "", "acesso")
         Declara.xRow_REG = Declara.xTabREG.Rows(0)
         Call SR_Leitura.Leitura_TABCAD_1REG(1)
