@@ -125,7 +125,7 @@ Partial Module SR_Gravacao
 
         wLinha = wLinha & " "
 
-        wLinha = wLinha & RTrim(xRow_CAD("nomemae")) & Space(40 - Len(RTrim(xRow_CAD("nomemae"))))
+        wLinha = wLinha & RTrim(Mid(xRow_CAD("nomemae"), 1, 40)) & Space(40 - Len(RTrim(Mid(xRow_CAD("nomemae"), 1, 40))))
 
         Leitura_TabDEP(0, xRow_CAD("registro"), "")
 

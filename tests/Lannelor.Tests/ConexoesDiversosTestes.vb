@@ -202,10 +202,11 @@ Public Class ConexoesDiversosTestes
         Assert.Equal(wEsperado, Campo(wLinha, wInicio, wInicio + Len(wEsperado) - 1))
     End Sub
 
-    ' 7-9-7: those dismissed in this payroll, with the dismissal date.
+    ' 7-9-7: those dismissed in this payroll, with the dismissal date; the mother's name (kept
+    ' whole by the register screen) in its 40 characters.
     <Fact>
     Public Sub MEGA_Rescisoes_pelo_menu_exporta_os_demitidos_do_mes()
-        Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20240315' WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20240315', nomemae = 'MARIA APARECIDA DOS SANTOS FERREIRA DA SILVA' WHERE registro = 2", "tabcad", "FOLHAnnn")
         Using Responder("OK")
             Menu.Menu_Conexoes_ESPECIAIS_MEGA_Demissoes.PerformClick()
         End Using
@@ -215,6 +216,7 @@ Public Class ConexoesDiversosTestes
         End Using
         Dim wLinha As String = IO.File.ReadAllLines(Arquivo_Gravado("\Lannelor_Mega\MELDETRA_MEGA_LANNELOR_CADASTRO_"))(0)
         Assert.Equal("0000020000000200000002" & "BRUNO LIMA".PadRight(40), Campo(wLinha, 1, 62))
+        Assert.Equal("MARIA APARECIDA DOS SANTOS FERREIRA DA S0", Campo(wLinha, 175, 215))
         Assert.Equal("01/08/202315/03/2024" & "01/08/202331/07/2024", Campo(wLinha, 300, 339))
     End Sub
 
