@@ -114,6 +114,9 @@ Partial Module SR_Gravacao
                 OK_Avisos = 0
                 ' Both counters restart per line; message arrays are filled from index 1.
                 OK_Erro = 0
+                ' Entry 0 of mRegCAD is never filled: a line whose employee is not found lists
+                ' no name.
+                pRegCAD = 0
                 '
                 FileSystem.FileGet(38, MovImp, i)
                 '
@@ -161,6 +164,7 @@ Partial Module SR_Gravacao
                     Next
                     '
                     If OKC = 0 Then
+                        pRegCAD = 0
                         OK_Erro = OK_Erro + 1
                         wwErros2(OK_Erro) = "Linha = " & wwsNew(12) & ": MATRICULA DO FUNCIONÁRIO NÃO EXISTE"
                     End If

@@ -617,6 +617,23 @@ Public Class MovimentoTestes
             Assert.Equal({"2", "20240301", "1.01", "1.02"}, {CStr(Declara.xTabREG.Rows(0)("registro")), CStr(Declara.xTabREG.Rows(0)("data1i")), CStr(Declara.xTabREG.Rows(0)("campotxt16")), CStr(Declara.xTabREG.Rows(0)("campotxt24"))})
         End If
     End Sub
+    ' 3-E-1 listing only: a line of another company (registration 1) after BRUNO's is listed
+    ' without a name, not with BRUNO's.
+    <Fact>
+    Public Sub Importacao_especial_3_E_1_linha_de_outra_empresa_sem_nome()
+        Dim wArquivo = IO.Path.Combine(Environment.CurrentDirectory, "Madis2.txt")
+        IO.File.WriteAllText(wArquivo, "01" & "0000000000000002" & Space(6) & "01" & vbCrLf & "02" & "0000000000000001" & Space(6) & "01" & vbCrLf & "01" & New String("9"c, 24) & vbCrLf)
+        Call Abrir_Menu_Principal()
+        Declara.Frm200x.Menu_Mov_ImportarEspecial_MadisRefeitorio.PerformClick()
+        Call Escolher_Arquivo(Declara.Frm400x, wArquivo)
+        Using Responder("Não")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Call Fechar_Telas()
+        Dim wTexto As String = String.Join(vbLf, Declara.mLinhas.Take(Declara.ELmLinhas + 1))
+        Assert.Matches("0000000000000002-BRUNO", wTexto)
+        Assert.Matches("0000000000000001- {23}0341", wTexto)
+    End Sub
     ' 3-E-3: the file of commissions by CPF chosen in FrmFile (ANA, R$ 123,45), Gravação; the
     ' commission (verba 15) is written to ANA.
     <Fact>
