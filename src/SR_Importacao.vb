@@ -1608,9 +1608,8 @@ Module SR_Importacao
                     '
                     wws(10) = "M"
                     wws(11) = Str(AcessoFixo_TabUSU)
-                    SQLTEXTO = "INSERT INTO tabmov (empresa, situacao, registro, folha, verba, folhatipo, folhaseq, complemento, qtd, valor, lote, origem, usuario) VALUES ('"
-                    SQLTEXTO = SQLTEXTO & wws(1) & "','" & "A" & "','" & TextoSQL(wws(2)) & "','" & wws(3) & "','" & TextoSQL(wws(4)) & "','" & wws(5) & "','" & wws(55) & "','" & TextoSQL(wws(6)) & "','" & wws(7) & "','" & wws(8) & "','" & wws(9) & "','" & wws(10) & "','" & wws(11) & "')"
-                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabmov", "FOLHAnnn")
+                    SQLTEXTO = "UPDATE tabcad SET sexo = ? WHERE registro = ?"
+                    Call Gravacao_BANCODADOS(SQLTEXTO, "tabcad", "FOLHAnnn", Trim(wwsNew(71)), Val(wwsNew(70)))
 
                 End If
                 LastMatricula = ""
