@@ -211,7 +211,7 @@ Partial Module SR_eSocial_2022
                     If w1 = 901 Or xRow_CAD("motivodemissao") = 31 Then
                         writer.WriteElementString("indPagtoAPI", "N")
                     Else
-                        If Mid(xRow_REG("campotxt16"), 1, 1) = "T" Then
+                        If xTabREG.Rows.Count > 0 AndAlso Mid(xRow_REG("campotxt16"), 1, 1) = "T" Then
                             writer.WriteElementString("indPagtoAPI", "N")
                         Else
                             If xRow_CAD("datademissao") < xRow_CAD("dataavisoprevio") Then

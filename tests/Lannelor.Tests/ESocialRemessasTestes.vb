@@ -785,6 +785,26 @@ Public Class ESocialRemessasTestes
         Call Fechar_Telas()
     End Sub
 
+    ' ANA, whose notice was worked (T in her notice record), and BRUNO, who has no notice record,
+    ' both dismissed on 15/03/2024 and sent by L (S-2299): BRUNO's notice is paid (S), not
+    ' decided by ANA's record.
+    <Fact>
+    Public Sub Desligamento_S2299_sem_aviso_previo_depois_de_um_com_aviso()
+        Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20240315', dataavisoprevio = '20240315', motivodemissao = 11 WHERE registro IN (1, 2)", "tabcad", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, campotxt16) VALUES (1, 202403, 9, 1, '20240315', 'T')", "tabreg", "FOLHAnnn")
+        For wRegistro = 1 To 2
+            Gravar("INSERT INTO tabmov (situacao, registro, folha, verba, folhatipo, folhaseq, valor) VALUES ('A', " & wRegistro & ", 202403, 1, 'R', 1, 250000)", "tabmov", "FOLHAnnn")
+            Call SR_Preenche.Preenche_eSocial_ID_Inicial("2299", Format(wRegistro, "000000"))
+            Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "0", "2299", wRegistro, "202403", "I=" & Declara.HojeInvertido, "R")
+        Next
+        Dim wPainel As Frm300 = Painel_eSocial()
+        wPainel.Menu_F300_Remessa_s2299.PerformClick()
+        Call Iniciar("Não", "Não", "OK", "OK", "OK", "OK", "OK")
+        Assert.Equal({"N", "S"}, Eventos_Assinados("2299").Select(Function(e) Valor(e, "indPagtoAPI")))
+        Call Com_Recibo(Remessas("2299"), Servidor)
+        Call Fechar_Telas()
+    End Sub
+
     ' A contributor (flag C) changed (S-2306, N) after BRUNO, an intern (901): its event carries
     ' its own registration, not BRUNO's, nor his internship.
     <Fact>
