@@ -210,11 +210,13 @@ Partial Module SR_eSocial_2022
                 'Verifica se há processo trabalhista 
                 '   SR_Leitura.Leitura_TabREG(rec, layout, op1, op2, grupo, tabela, campo, codigo1, codigo2, data1, data2, data3, order)
                 SR_Leitura.Leitura_TabREG(xRow_CAD.Item("registro"), "400", "2001", "", "", "", "", "", "", "", "", "", "acesso DESC")
-                ' A missing process stops the whole run, not just this employee. ERRO is set and
-                ' the ELLocal level is dropped before leaving.
+                ' A missing process stops the whole run, not just this employee. ERRO is set, the
+                ' file is closed and deleted, and the ELLocal level is dropped before leaving.
                 If xTabREG.Rows.Count = 0 Then
                     ERRO = "E"
                     MsgBox("Processo NÃO cadastrado - Registro 1001", vbCritical, "Mensagem 12762:  Remessa Cancelada")
+                    writer.Close()
+                    Kill(Arquivo)
                     ELLocal = ELLocal - 1
                     If ELLocal < 0 Then ELLocal = 0
                     Exit Sub
@@ -227,6 +229,8 @@ Partial Module SR_eSocial_2022
                 If xTabREG.Rows.Count = 0 Then
                     ERRO = "E"
                     MsgBox("Processo NÃO cadastrado - Registro 1001", vbCritical, "Mensagem 12762:  Remessa Cancelada")
+                    writer.Close()
+                    Kill(Arquivo)
                     ELLocal = ELLocal - 1
                     If ELLocal < 0 Then ELLocal = 0
                     Exit Sub
@@ -246,6 +250,8 @@ Partial Module SR_eSocial_2022
                 If xTabREG.Rows.Count = 0 Then
                     ERRO = "E"
                     MsgBox("Processo NÃO cadastrado - Registro 2001", vbCritical, "Mensagem 12762:  Remessa Cancelada")
+                    writer.Close()
+                    Kill(Arquivo)
 
                     ELLocal = ELLocal - 1
                     If ELLocal < 0 Then ELLocal = 0

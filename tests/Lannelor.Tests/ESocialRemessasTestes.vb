@@ -673,6 +673,24 @@ Public Class ESocialRemessasTestes
         Call Com_Recibo(Remessas("2501"), Servidor)
         Call Fechar_Telas()
     End Sub
+    ' ANA's S-2501 with her lawsuit's taxes (TABREG 400/2001) and BRUNO's queued without any, sent
+    ' by R: Mensagem 12762 cancels the batch, and its half-written file is closed and deleted,
+    ' neither signed nor sent.
+    <Fact>
+    Public Sub S2501_sem_processo_cancela_a_remessa_e_apaga_o_arquivo()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, ref1, ref2, ref3, campotxt16, campotxt24) VALUES (1, 400, 2001, '20240301', 100000, 0, 100000, '0', '00012345620245020001')", "tabreg", "FOLHAnnn")
+        For wRegistro = 1 To 2
+            Call SR_Preenche.Preenche_eSocial_ID_Inicial("2501", Format(wRegistro, "000000"))
+            Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "", "2501", wRegistro, "0", "I=" & Declara.HojeInvertido, "N")
+        Next
+
+        Call Remeter("Menu_F300_Remessa_s2510")
+
+        Assert.Contains(Mensagens, Function(m) m.Contains("Mensagem 12762"))
+        Assert.Empty(IO.Directory.GetFiles(Environment.CurrentDirectory, "*Layout=S-2501*"))
+        Assert.All(Remessas("2501"), Sub(r) Assert.StartsWith("I=", CStr(r("resultado"))))
+        Call Fechar_Telas()
+    End Sub
     ' ANA's lawsuit without its values (TABREG 400/100, so no infoVlr) and BRUNO's with them, both
     ' sent by Q (S-2500): each event stays in the batch's eventos.
     <Fact>
