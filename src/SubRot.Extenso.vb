@@ -81,6 +81,7 @@ Partial Module SubRot
 
                     If wDezena = "1" Then
                         ExtensoFinal = Extenso + ExtensoFinal
+                        Flag = 1
                     Else
                         If Flag = 0 Then
                             ExtensoFinal = Extenso + ExtensoFinal

@@ -54,6 +54,7 @@ Public Class SubRotTestes
     <InlineData(100000000, "Um Milhao de Reais")>
     <InlineData(100000050, "Um Milhao de Reais e Cinquenta Centavos")>
     <InlineData(300000000, "Tres Milhoes de Reais")>
+    <InlineData(111, "Um Real  e Onze Centavos")>
     Public Sub Valor_por_extenso(wValor As Integer, wTexto As String)
         Call SubRot.Valor_por_Extenso(wValor)
         Assert.Equal(wTexto, Declara.ExtensoFinal)
