@@ -12,6 +12,7 @@ Partial Module SR_Rescisao
 
         Leitura_TabREG(xRow_CAD("registro"), "009", "001")
 
+        wwsNew(97) = ""
         If xTabREG.Rows.Count > 0 Then
 
             xRow_REG = xTabREG.Rows(0)
@@ -67,7 +68,7 @@ Partial Module SR_Rescisao
 
         w1 = 30
 
-        If xRow_CAD("motivodemissao") = 20 AndAlso Mid(xRow_REG("campotxt16"), 1, 1) <> "T" Then
+        If xRow_CAD("motivodemissao") = 20 AndAlso Mid(wwsNew(97), 1, 1) <> "T" Then
 
             w1 = 15
         Else
@@ -89,7 +90,7 @@ Partial Module SR_Rescisao
         ' for 21 as well.
         If xRow_CAD("motivodemissao") = 21 Then
 
-            If Mid(xRow_REG("campotxt16"), 9, 1) = "N" Then
+            If Mid(wwsNew(97), 9, 1) = "N" Then
 
                 w1 = 0
             End If

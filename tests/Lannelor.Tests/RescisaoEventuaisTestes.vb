@@ -156,6 +156,20 @@ Public Class RescisaoEventuaisTestes
         Fechar_Telas()
     End Sub
 
+    ' 2-3-3: ANA resigns (motive 20) on 15/03/2024 with no notice record: the termination is
+    ' calculated.
+    <Fact>
+    Public Sub Rescisao_a_pedido_sem_registro_de_aviso_calculada()
+        Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20240315', dataavisoprevio = '20240315', motivodemissao = 20 WHERE registro = 1", "tabcad", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK", "OK", "OK")
+            Call Calcular_Rescisao(wMenu)
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("FINAL DO CÁLCULO DA RESCISÃO"))
+        Assert.Equal(250000L, Verbas(1, "R")(10))
+        Fechar_Telas()
+    End Sub
+
     ''' <summary>The payroll of 12/2026 (the tables of 2024; March 2024 closed), the company's INSS 20%: ANA earns
     ''' 2.500,00, BRUNO 4.800,00 (without his fixed verba) and CARLA DIAS (3), admitted on
     ''' 01/09/2026, 12.000,00.</summary>
