@@ -271,6 +271,7 @@ Rescisao_AvisoPrevio_Adicional_ss:
 
                 ZeroAntes(xRow_CAD("registro"), 6)
                 MsgBox("Registro do Aviso Prévio NÃO Encontrado" + vbLf + vbLf + CampoZero + "-" + xRow_CAD("nome"), MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "Aviso 14321 - Lannelor - eSocial")
+                GoTo Rescisao_Localiza_DataRescisao_pelo_AvisoPrevio_Final
             Else
 
                 xRow_REG = xTabREG.Rows(0)
@@ -342,6 +343,10 @@ Rescisao_AvisoPrevio_Adicional_ss:
         Data_Juliana_Inversa(ww1(0))
 
         RescData = Mid(wd, 5, 4) & Mid(wd, 3, 2) & Mid(wd, 1, 2)
+
+' Without a notice record RescData keeps the dismissal date the caller put in it.
+Rescisao_Localiza_DataRescisao_pelo_AvisoPrevio_Final:
+
         BarraData(RescData)
 
         ELLocal -= 1 : If ELLocal < 0 Then ELLocal = 0

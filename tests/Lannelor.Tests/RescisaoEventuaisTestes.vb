@@ -110,6 +110,24 @@ Public Class RescisaoEventuaisTestes
         Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20240315', dataavisoprevio = '20240315', motivodemissao = 11 WHERE registro = 1", "tabcad", "FOLHAnnn")
     End Sub
 
+    ' The S-2299's projected end of the notice for ANA, dismissed on 15/03/2024 with no notice
+    ' record, after BRUNO's notice record was read for the employee before her: the message, and
+    ' the dismissal date the S-2299 put in RescData stays.
+    <Fact>
+    Public Sub Fim_projetado_sem_registro_de_aviso_na_data_da_demissao()
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, campotxt16) VALUES (2, 202403, 9, 1, '20240301', '20240330', 'IE9')", "tabreg", "FOLHAnnn")
+        Call Ana_Demitida()
+        Call SR_Leitura.Leitura_TabREG(2, "9")
+        Declara.xRow_REG = Declara.xTabREG.Rows(0)
+        Call SR_Leitura.Leitura_TABCAD_1REG(1)
+        Declara.RescData = "20240315"
+        Using Responder("Não")
+            Call SR_Rescisao.Rescisao_Localiza_DataRescisao_pelo_AvisoPrevio("20240315")
+        End Using
+        Assert.Contains(Mensagens, Function(m) m.Contains("Registro do Aviso Prévio NÃO Encontrado"))
+        Assert.Equal("20240315", Declara.RescData)
+    End Sub
+
     ''' <summary>Menu 2-3-3: Enter on ANA (or wFuncionario) calculates the termination, the verba
     ''' wApagar is deleted from the discounts list, Gravar records it.</summary>
     Friend Shared Sub Calcular_Rescisao(wMenu As Frm200, Optional wFuncionario As String = "000001 - ANA SOUZA", Optional wApagar As String = "")
