@@ -117,9 +117,10 @@ Partial Module SR_DIRF
 
                     For z3 = 0 To xTabREG.Rows.Count - 1
                         xRow_REG = xTabREG.Rows(z3)
-                        ' Each registration row gets an equal part of the 1204 total, split by the
-                        ' count of rows. With no rows, the split uses the active-dependent count.
-                        MMOVV13(xRow_REG("ref1")) = MMOVV(1204, 0) / (Max)
+                        ' Each registration row gets an equal part of the 1140 total, split by the
+                        ' count of rows; the 16808 rows below take an equal part of 1144 off. With
+                        ' no rows, the split uses the active-dependent count.
+                        MMOVV13(xRow_REG("ref1")) = MMOVV(1140, 0) / (Max)
                     Next z3
                     Leitura_TabREG(xRow_CAD("registro"), "33", 16808, "", "", "", "", "", "", "", "", "", "")
                     Max = xTabREG.Rows.Count
@@ -127,7 +128,7 @@ Partial Module SR_DIRF
 
                     For z3 = 0 To xTabREG.Rows.Count - 1
                         xRow_REG = xTabREG.Rows(z3)
-                        MMOV13q(xRow_REG("ref1")) = MMOVV(1209, 0) / (Max)
+                        MMOV13q(xRow_REG("ref1")) = -MMOVV(1144, 0) / (Max)
                     Next z3
                 Next z2
             End If
