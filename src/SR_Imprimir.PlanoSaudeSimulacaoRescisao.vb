@@ -37,11 +37,7 @@ Partial Module SR_Imprimir
         SQLTEXTO = "SELECT * FROM tabreg where (op1 = " & Str(32) & " or op1 = " & Str(33) & ") ORDER BY registro, data1i"
         ACCESS_DATASET(SQLTEXTO, "tabreg", "FOLHAnnn")
 
-        If ELselREG = 0 Then
-            SQLTexto_Frm400_TabCAD()
-        Else
-            Leitura_TABCAD_1REG(mselREG(1))
-        End If
+        SQLTexto_Frm400_TabCAD()
 
         wTipo = Microsoft.VisualBasic.Mid(Frm400x.lbl401b.Text, 1, 2)
         xNumero = "A"
@@ -54,11 +50,13 @@ Partial Module SR_Imprimir
             xRow_CAD = xTabCAD.Rows(cFunc)
 
             ' xNumero is set to "A" just above, so only employees whose situacao is not "D" reach
-            ' the plan lookup and the listing.
+            ' the plan lookup and the listing; with employees chosen (ELselREG > 0), only those in
+            ' mselREG(1..ELselREG).
             wOK = 0
             If xNumero = "T" Then wOK = 1
             If xNumero = "A" And xRow_CAD("situacao") <> "D" Then wOK = 1
             If xNumero = "D" And xRow_CAD("situacao") = "D" Then wOK = 1
+            If ELselREG > 0 And Array.IndexOf(mselREG, CLng(xRow_CAD("registro")), 1, ELselREG) < 1 Then wOK = 0
 
             EL = 0
             If wOK = 1 Then

@@ -530,6 +530,28 @@ Public Class RelatoriosNovosTestes
         Fechar_Telas()
     End Sub
 
+    ' 1-2-4-P-9 with ANA and BRUNO chosen in line 3: both listed, CARLOS not.
+    <Fact>
+    Public Sub Planos_de_Saude_dos_funcionarios_escolhidos()
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK")
+            wMenu.Menu_Cadastro_Funcionarios_Mudancas_PlanoSaude_Listagem.PerformClick()
+            Clicar(Declara.Frm400x.chk403)
+            With Declara.FrmRegSelx
+                For i = 0 To .ListRegs.Items.Count - 1
+                    .ListRegs.SetItemChecked(i, Not .ListRegs.Items(i).ToString().Contains("CARLOS"))
+                Next
+                .cmdSelecao.PerformClick()
+            End With
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wTexto = String.Join(vbLf, Declara.FrmPRINTx.ListPrint.Items.Cast(Of String))
+        Assert.Contains("ANA SOUZA", wTexto)
+        Assert.Contains("BRUNO LIMA", wTexto)
+        Assert.DoesNotContain("CARLOS NUNES", wTexto)
+        Fechar_Telas()
+    End Sub
+
     ' 2-1-5 with the PDF box (offered on this screen, not on 6-1-2): ANA's vacation receipt printed
     ' on the PDF printer (its folder: Impressora_PDF_Pasta) and saved under the report's title in
     ' C:\Lannelor-Relatorios-emPDF, in the company's folder of the month.
