@@ -688,6 +688,33 @@ Partial Module SR_Imprimir
             Call Nova_Linha() : mLinhas(ELmLinhas) = Linha_Tracos_Duplos
         End If
 
+        ' Closes the last month, which no change of month ever triggered.
+        If Declara.Frm400x.chk408.Checked = True And CHAVEMES <> "" Then
+            Call Nova_Linha()
+            For IND_M = 1 To 6
+                If IND_M = 1 Then
+                    Call PONTUA(MesValBru, 2) : RQ_Linha1 = 12 : mLinhas(ELmLinhas) = Space(30) & "TOTAL MES"
+                End If
+                If IND_M = 2 Then
+                    Call PONTUA(MesValISS, 2) : RQ_Linha1 = 12
+                End If
+                If IND_M = 3 Then
+                    Call PONTUA(MesValPens, 2) : RQ_Linha1 = 12
+                End If
+                If IND_M = 4 Then
+                    Call PONTUA(MesValINSS, 2) : RQ_Linha1 = 12
+                End If
+                If IND_M = 5 Then
+                    Call PONTUA(MesValIR, 2) : RQ_Linha1 = 12
+                End If
+                If IND_M = 6 Then
+                    Call PONTUA(MesValLiq, 2) : RQ_Linha1 = 13
+                End If
+                mLinhas(ELmLinhas) = mLinhas(ELmLinhas) & Space(RQ_Linha1 - Len(wwsNew(1))) & wwsNew(1)
+            Next
+            Call Nova_Linha() : mLinhas(ELmLinhas) = Linha_Tracos
+        End If
+
         ' The final registro or branch subtotal is always printed, even when zero, and its
         ' counters are not cleared because they are not used again.
         If QtdReg1_Filial <= 1 Then

@@ -3,8 +3,9 @@
 ''' </summary>
 Partial Public Class ContribuintesIndividuaisTestes
 
-    ' 6-1-1 of the calculated payroll, then 1-5-2-4: CARLOS's service (no branch) shows its ISS,
-    ' and the net takes it off: 3.000,00 - 150,00 - 375,00.
+    ' 6-1-1 of the calculated payroll, then 1-5-2-4 with the month's totals (line 8): CARLOS's
+    ' service (no branch) shows its ISS, and the net takes it off: 3.000,00 - 150,00 - 375,00; the
+    ' month, the last one listed, closes with those amounts.
     <Fact>
     Public Sub Listagem_do_1_5_2_4_depois_da_folha_mostra_o_ISS()
         Gravar("INSERT INTO tabcim (situacao, registro, folha, datamov, valor, valoriss, valorinss, historico, cnpj, centrocusto, filial, cpf) VALUES ('A', 5, 202403, '20240315', 300000, 15000, 37500, 'PINTURA', '0', 'ADM', '0', '39053344705')", "tabcim", "FOLHAnnn")
@@ -16,10 +17,12 @@ Partial Public Class ContribuintesIndividuaisTestes
         Declara.Frm200x.Menu_Cadastro_CI_Movimento.PerformClick()
         Using Responder("OK", "OK", "OK")
             Declara.FrmCImx.Menu_FrmCIm_Listagem.PerformClick()
+            Clicar(Declara.Frm400x.chk408)
             Declara.Frm400x.cmdIniciar.PerformClick()
         End Using
         Dim wLinha = Declara.FrmPRINTx.ListPrint.Items.Cast(Of String).FirstOrDefault(Function(l) l.Contains("CARLOS PINTOR"))
         Assert.Matches("3\.000,00 +150,00 +0,00 +375,00 +0,00 +2\.475,00", wLinha)
+        Assert.Contains(Declara.FrmPRINTx.ListPrint.Items.Cast(Of String), Function(l) l.Contains("TOTAL MES") And l.Contains("2.475,00"))
     End Sub
 
 End Class
