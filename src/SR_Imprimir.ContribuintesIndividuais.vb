@@ -195,7 +195,7 @@ Partial Module SR_Imprimir
                     Next
                 End If
 
-                If OK = 1 Then
+                If ELI = 1 Then
 
                     ' ISS is counted by default. RgFilial drops to 0 only when both lookups below
                     ' produced a code and the two codes differ.

@@ -25,4 +25,25 @@ Partial Public Class ContribuintesIndividuaisTestes
         Assert.Contains(Declara.FrmPRINTx.ListPrint.Items.Cast(Of String), Function(l) l.Contains("TOTAL MES") And l.Contains("2.475,00"))
     End Sub
 
+    ' 1-2-4-P-9 by cost centre (line 1 = 03), then 1-5-2-4: CARLOS's service still shows its ISS.
+    <Fact>
+    Public Sub Listagem_do_1_5_2_4_depois_dos_planos_por_centro_de_custo_mostra_o_ISS()
+        Gravar("INSERT INTO tabcim (situacao, registro, folha, datamov, valor, valoriss, valorinss, historico, cnpj, centrocusto, filial, cpf) VALUES ('A', 5, 202403, '20240315', 300000, 15000, 37500, 'PINTURA', '0', 'ADM', '0', '39053344705')", "tabcim", "FOLHAnnn")
+        Using Responder("OK", "OK", "OK")
+            Declara.Frm200x.Menu_Cadastro_Funcionarios_Mudancas_PlanoSaude_Listagem.PerformClick()
+            Clicar(Declara.Frm400x.chk401)
+            Escolher_na_Lista("03")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Declara.FrmPRINTx.Hide()
+        Call SR_LOAD.Load_Frm200()
+        Declara.Frm200x.Menu_Cadastro_CI_Movimento.PerformClick()
+        Using Responder("OK", "OK", "OK")
+            Declara.FrmCImx.Menu_FrmCIm_Listagem.PerformClick()
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinha = Declara.FrmPRINTx.ListPrint.Items.Cast(Of String).FirstOrDefault(Function(l) l.Contains("CARLOS PINTOR"))
+        Assert.Matches("3\.000,00 +150,00 +0,00 +375,00 +0,00 +2\.475,00", wLinha)
+    End Sub
+
 End Class
