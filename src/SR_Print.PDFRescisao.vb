@@ -69,7 +69,7 @@ Partial Module SR_Print
         If Dir("C:\Lannelor-Relatorios-emPDF\WORK\*.TXT") <> "" Then Kill("C:\Lannelor-Relatorios-emPDF\WORK\*.TXT")
 
         ' Pasta IMPRESSORA_PDF, a partir do PrintToFile
-        Dim oDir As New IO.DirectoryInfo("C:\IMPRESSORA\")
+        Dim oDir As New IO.DirectoryInfo("C:\Lannelor-Relatorios-emPDF\WORK\")
         If Not oDir.Exists Then oDir.Create()
         ' The listing is taken once here, so files that arrive later are not seen by the loop
         ' below.
@@ -99,7 +99,7 @@ Partial Module SR_Print
                     End If
                 Next
                 If zContaFile = 1 Then
-                    wwsNew(1) = "C:\Lannelor-Relatorios-emPDF\Work\" & fiCurrent.Name
+                    wwsNew(1) = fiCurrent.FullName
                     Rename(wwsNew(1), wwsNew(2))
                     ' Only one file is renamed per call.
                     Exit For

@@ -26,13 +26,15 @@ Public Class ImpressaoTestes
         Assert.Contains(wEsperado, wTexto)
         Call Fechar_Telas()
     End Sub
-    ' The payslip's PDF button (Impressora_Nova_PDF) with LEIAME.TXT in the printer's folder and in
-    ' WORK: not a numbered PDF of the printer, so it is not renamed. (No program here opens the
+    ' The payslip's PDF button (Impressora_Nova_PDF) with a numbered file of the printer and
+    ' LEIAME in WORK, the PrintToFile folder: the numbered one is renamed after ANA's registro and
+    ' the payroll; LEIAME, not a numbered PDF of the printer, stays. (No program here opens the
     ' PDF at the end.)
     <Fact>
-    Public Sub PDF_do_contracheque_nao_renomeia_arquivo_com_letras()
-        IO.File.WriteAllText(IO.Path.Combine(IO.Directory.CreateDirectory("C:\IMPRESSORA\").FullName, "LEIAME.TXT"), "")
-        IO.File.WriteAllText("C:\Lannelor-Relatorios-emPDF\Work\LEIAME.TXT", "")
+    Public Sub PDF_do_contracheque_renomeia_so_o_arquivo_numerado()
+        Dim wPasta As String = IO.Directory.CreateDirectory("C:\Lannelor-Relatorios-emPDF\WORK\").FullName
+        IO.File.WriteAllText(IO.Path.Combine(wPasta, "LEIAME"), "")
+        IO.File.WriteAllText(IO.Path.Combine(wPasta, "20240315"), "")
         Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabcad WHERE registro = 1", "tabcad", "FOLHAnnn")
         Declara.xRow_CAD = Declara.xTabCAD.Rows(0)
         Declara.ELmLinhas = 1 : Declara.mLinhas(1) = "ANA SOUZA"
@@ -40,6 +42,9 @@ Public Class ImpressaoTestes
             Call SR_Print.Impressora_Nova_PDF()
         Catch ex As System.ComponentModel.Win32Exception
         End Try
-        Assert.True(IO.File.Exists("C:\Lannelor-Relatorios-emPDF\Work\LEIAME.TXT"))
+        Assert.True(IO.File.Exists(IO.Path.Combine(wPasta, "LEIAME")))
+        Assert.False(IO.File.Exists(IO.Path.Combine(wPasta, "20240315")))
+        Assert.StartsWith("C:\Lannelor-Relatorios-emTXT\Work\000001_202403_N_001", Declara.wwsNew(2))
+        Assert.True(IO.File.Exists(Declara.wwsNew(2)))
     End Sub
 End Class
