@@ -125,7 +125,8 @@ Partial Module SR_Gravacao
 
         wLinha = wLinha & " "
 
-        wLinha = wLinha & RTrim(Mid(xRow_CAD("nomemae"), 1, 40)) & Space(40 - Len(RTrim(Mid(xRow_CAD("nomemae"), 1, 40))))
+        w1s = Mid(xRow_CAD("nomemae"), 1, 40)
+        wLinha = wLinha & RTrim(w1s) & Space(40 - Len(RTrim(w1s)))
 
         Leitura_TabDEP(0, xRow_CAD("registro"), "")
 
