@@ -224,10 +224,11 @@ Segue_Teste_Final:
                         Pbar1_Rotina()
                         ListREG.SelectedIndex = z1
                         Acesso_TabREG = Val(Mid(ListREG.Text, 108, 8))
-                        ' With P-8, a plan row from the payroll now open (folha = FolhaUSU) is
-                        ' deleted instead of ended, as the confirmation at 181 warns. Rows from
-                        ' earlier payrolls get an end date.
-                        If wwTimer3x = "1-2-4-P-8" And xRow_REG("folha") = FolhaUSU Then
+                        ' With P-8, the listed plan row (read by its acesso) from the payroll now
+                        ' open (folha = FolhaUSU) is deleted instead of ended, as the confirmation
+                        ' above warns. Rows from earlier payrolls get an end date.
+                        If wwTimer3x = "1-2-4-P-8" Then ACCESS_DATASET("SELECT * FROM tabreg WHERE acesso = ?", "tabreg", "FOLHAnnn", Acesso_TabREG) : xRow_REG = xTabREG.Rows(0)
+                        If wwTimer3x = "1-2-4-P-8" AndAlso xRow_REG("folha") = FolhaUSU Then
                             SQLTEXTO = "DELETE FROM tabreg WHERE acesso = " & Str(Acesso_TabREG)
                             ACCESS_DATASET(SQLTEXTO, "tabreg", "FOLHAnnn")
                         Else

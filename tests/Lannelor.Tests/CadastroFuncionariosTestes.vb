@@ -480,6 +480,24 @@ Public Class CadastroMudancasTestes
         Assert.Equal(wPlano, CInt(Declara.xTabREG.Rows(1)("op2")))
     End Sub
 
+    ' 1-2-4-P-8 for both: ANA's plan from an earlier payroll is ended, BRUNO's from the payroll
+    ' now open (202403) is deleted, each as its own row says.
+    <Fact>
+    Public Sub Planos_de_saude_parados()
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f) VALUES (1, 202401, 32, 1, '20240101', '0'), (2, 202403, 32, 1, '20240301', '0')", "tabreg", "FOLHAnnn")
+        Declara.Frm200x.Menu_Cadastro_Funcionarios_Mudancas_PlanoSaude_Parar.PerformClick()
+        With Declara.FrmRegSelx
+            .ListRegs.SetItemChecked(0, True) : .ListRegs.SetItemChecked(1, True)
+            .cmdSelecao.PerformClick()
+        End With
+        Using Responder("Sim", "OK", "OK")
+            Declara.FrmFun5x.cmdGravar.PerformClick()
+        End Using
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabreg WHERE op1 = 32", "tabreg", "FOLHAnnn")
+        Assert.Equal("1", String.Join(";", Declara.xTabREG.Rows.Cast(Of DataRow).Select(Function(r) r("registro"))))
+        Assert.NotEqual("0", CStr(Declara.xTabREG.Rows(0)("data1f")))
+    End Sub
+
 
     ' 1-2-4-B: BRUNO's new account (bank chosen in the list, agency, type and account typed) is
     ' written to his register.
