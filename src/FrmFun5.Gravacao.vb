@@ -622,6 +622,9 @@ Segue_Teste_Final:
                     If xTabCAD.Rows.Count > 0 Then
 
                         xRow = xTabCAD.Rows(0)
+                        ' The rescission's vinculo and the eSocial step below read this employee
+                        ' as xRow_CAD.
+                        xRow_CAD = xRow
 
                         ' Maps the dismissal reason to codigosaque: 11 and 13 give 1, 12 gives 4,
                         ' 17 gives 2, 60 to 69 give 23, 70 and above give 5, and anything else
@@ -974,8 +977,7 @@ Segue_Teste_Final:
                     End If
 
                     ' These OP1/OP2 pairs (job, salary, workplace, schedule, union, cost centre)
-                    ' raise the 2206 flag. eSocial_Flag1 is not reset per employee, so once set it
-                    ' stays set for the rest of the loop.
+                    ' raise the 2206 flag for each employee, as it is cleared once queued.
                     If wTabReg_OP1 = 1 And wTabReg_OP2 = 1 Then eSocial_Flag1 = "2206"
                     If wTabReg_OP1 = 5 Then eSocial_Flag1 = "2206"
                     If wTabReg_OP1 = 1 And wTabReg_OP2 = 21 Then eSocial_Flag1 = "2206"

@@ -415,7 +415,7 @@ Public Class CadastroMudancasTestes
     End Sub
 
     ' 1-2-4-1: BRUNO's open job row (tabreg 1/1) closed on the change date; his open salary row
-    ' (5/1) stays open.
+    ' (5/1) stays open; a contract change (S-2206) is queued for each of the two.
     <Fact>
     Public Sub Funcao_mudada_fecha_a_funcao_aberta()
         Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, ref2) VALUES (2, 1, 1, '20230801', 2)", "tabreg", "FOLHAnnn")
@@ -425,7 +425,14 @@ Public Class CadastroMudancasTestes
         Assert.Equal("20240301", RTrim(Declara.xTabREG.Rows(0)("data1f")))
         Call SR_Leitura.Leitura_TabREG(2, 5, 1, "", "", "", "", "", "", "", "", "", "acesso")
         Assert.Equal("0", RTrim(Declara.xTabREG.Rows(0)("data1f")))
+        Assert.Equal("2206:1;2206:2", Na_Fila_eSocial())
     End Sub
+
+    ''' <summary>The eSocial events queued, as layout:registro.</summary>
+    Private Function Na_Fila_eSocial() As String
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabesocial ORDER BY codigo1", "tabesocial", "FOLHAnnn")
+        Return String.Join(";", Declara.xTabeSocial.Rows.Cast(Of DataRow).Select(Function(r) r("layout") & ":" & r("codigo1")))
+    End Function
 
     ' 1-2-4-7: the band's code (up to 6 columns) in faixasal and faixasalw.
     <Fact>
