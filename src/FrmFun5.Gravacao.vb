@@ -976,14 +976,15 @@ Segue_Teste_Final:
                         MsgBox("ERRO AVISAR A SUPORTEX", vbCritical, "suporte@empresa.example")
                     End If
 
-                    ' These OP1/OP2 pairs (job, salary, workplace, schedule, union, cost centre)
-                    ' raise the 2206 flag for each employee, as it is cleared once queued.
+                    ' These OP1/OP2 pairs (job, salary, workplace, schedule, union, cost centre,
+                    ' branch) raise the 2206 flag for each employee, as it is cleared once queued.
                     If wTabReg_OP1 = 1 And wTabReg_OP2 = 1 Then eSocial_Flag1 = "2206"
                     If wTabReg_OP1 = 5 Then eSocial_Flag1 = "2206"
                     If wTabReg_OP1 = 1 And wTabReg_OP2 = 21 Then eSocial_Flag1 = "2206"
                     If wTabReg_OP1 = 1 And wTabReg_OP2 = 101 Then eSocial_Flag1 = "2206"
                     If wTabReg_OP1 = 1 And wTabReg_OP2 = 71 Then eSocial_Flag1 = "2206"
                     If wTabReg_OP1 = 1 And wTabReg_OP2 = 11 Then eSocial_Flag1 = "2206"
+                    If wTabReg_OP1 = 1 And wTabReg_OP2 = 111 Then eSocial_Flag1 = "2206"
 
                     ' para esocial
 

@@ -474,6 +474,8 @@ Public Class CadastroMudancasTestes
         Mudar(Declara.Frm200x.Menu_Cadastro_Funcionarios_Mudancas_Filial, "FILIAL CENTRO")
         Assert.DoesNotContain(Mensagens, Function(m) m.Contains("APENAS UM"))
         Assert.Equal("000262", RTrim(Cadastro(1)("filialw")))
+        ' A contract change (S-2206) queued for each of the two.
+        Assert.Equal("2206:1;2206:2", Na_Fila_eSocial())
     End Sub
 
     ' 1-2-4-P-1: the plan chosen linked to each employee (tabreg 32, op2 = the plan).
