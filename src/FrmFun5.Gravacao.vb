@@ -718,6 +718,8 @@ Segue_Teste_Final:
                                 If Opcao = "CAD_FUN_ALT_FUNCAO" Then wwsNew(92) = "1"
                                 If Opcao = "CAD_FUN_ALT_CC" Then wwsNew(92) = "11"
                                 If Opcao = "CAD_FUN_ALT_CONTRATOEXPERIENCIA" Then
+                                    ' p1's 1217, set below for an earlier employee's contract, is not his.
+                                    p1 = 0
                                     wwsNew(91) = "1"
                                     wwsNew(92) = "167"
                                     wTabReg_OP1 = "1"
@@ -746,10 +748,10 @@ Segue_Teste_Final:
                                 If Acesso_TabREG > 0 Then
                                     ' For a probation contract, a day count of 0 deletes the
                                     ' contract row; any other count changes its dates and queues a
-                                    ' 2206 (2306 for categories above 700) right here. p1 is then
-                                    ' set to 1217 so the general eSocial step at 842 does not
-                                    ' queue the same event again. p1 is only cleared at 929, so it
-                                    ' stays set for the remaining employees of this batch.
+                                    ' 2206 (2306 for categories above 700) right here. The flag is
+                                    ' then cleared and p1 set to 1217, so the general eSocial step
+                                    ' below does not queue the same event again; both are for this
+                                    ' employee only.
                                     If Opcao = "CAD_FUN_ALT_CONTRATOEXPERIENCIA" Then
                                         If Val(txtNovo.Text) = 0 Then
                                             SQLTEXTO = "DELETE FROM tabreg WHERE acesso = " & Str(Acesso_TabREG)
@@ -768,6 +770,7 @@ Segue_Teste_Final:
                                             wwsNew(20) = eSocial_Flag1 & "=" & wwsNew(12) & "=" & Date.Now
                                             Preenche_eSocial_ID_Inicial("2206", wwsNew(12))
                                             Gravacao_TabeSocial(wwsNew(1), "0", eSocial_Flag1, xRow_CAD("registro"), Str(nOS), "I=" & DataEs & "=" & RTrim(Mid(Date.Now, 12, 2) & Mid(Date.Now, 15, 2)), "0")
+                                            eSocial_Flag1 = ""
                                             p1 = 1217
 
                                             ' With ref2 = 0 there is no second period yet, so the

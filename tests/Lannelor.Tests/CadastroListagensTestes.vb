@@ -171,6 +171,26 @@ Public Class CadastroListagensTestes
         Assert.Contains("Contrato Experiencia:45 dias até 14/09/2023", Log_do_Funcionario(2))
     End Sub
 
+    ' 1-2-4-C for ANA, whose contract is extended (S-2206 queued), and BRUNO, without one: his new
+    ' contract row is no record-only row (ref3 1217) and gets no S-2206 of hers.
+    <Fact>
+    Public Sub Contratos_de_experiencia_de_dois_funcionarios()
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i, data1f, ref1, ref2) VALUES (1, 1, 167, '20200106', '20200219', 45, 0)", "tabreg", "FOLHAnnn")
+        Declara.Frm200x.Menu_Cadastro_Funcionarios_Mudancas_ContratoExperiencia.PerformClick()
+        With Declara.FrmRegSelx
+            .ListRegs.SetItemChecked(0, True) : .ListRegs.SetItemChecked(1, True)
+            .cmdSelecao.PerformClick()
+        End With
+        Declara.FrmFun5x.txtNovo.Text = "45"
+        Using Responder("OK", "OK", "OK")
+            Declara.FrmFun5x.cmdGravar.PerformClick()
+        End Using
+        Call SR_Leitura.Leitura_TabREG(2, 1, 167, "", "", "", "", "", "", "", "", "", "acesso")
+        Assert.Equal("20230914|0", Declara.xTabREG.Rows(0)("data1f") & "|" & Declara.xTabREG.Rows(0)("ref3"))
+        Call SR_Leitura.ACCESS_DATASET("SELECT * FROM tabesocial ORDER BY codigo1", "tabesocial", "FOLHAnnn")
+        Assert.Equal("2206:1", String.Join(";", Declara.xTabeSocial.Rows.Cast(Of DataRow).Select(Function(r) r("layout") & ":" & r("codigo1"))))
+    End Sub
+
     ' 1-2-4-D: the special admission date written for ANA is logged under her registration.
     <Fact>
     Public Sub Data_admissao_especial_registrada_no_log()
