@@ -159,9 +159,6 @@ Partial Module TestErro
                     Call Leitura_TabREG(mselREG(j), 9, 1, "0", "0", "0", "0", "0", "0", "0", "0", "", "data1i")
                     'LEITURA TabREG 
                     If xTabREG.Rows.Count > 0 Then
-                        ' ERRO is set before asking, so answering Yes only lets the remaining
-                        ' registrations be reported. The notice is still not saved.
-                        ERRO = "E"
                         ' Resposta stays 0 when no question is asked, so the last registration
                         ' ends the loop at the Resposta test.
                         Resposta = 0
@@ -172,6 +169,9 @@ Partial Module TestErro
                         Call BarraData(xRow_REG.Item("data1i"), "I")
 
                         If ELselREG > j Then
+                            ' ERRO is set before asking, so answering Yes only lets the remaining
+                            ' registrations be reported. The notice is still not saved.
+                            ERRO = "E"
                             ' 36 is Yes/No with a question icon. Only Yes (6) moves on to the next
                             ' registration.
                             Resposta = MsgBox("AVISO PREVIO GRAVADO EM " & wd & " PARA O REGISTRO = " & CampoZero, 36,

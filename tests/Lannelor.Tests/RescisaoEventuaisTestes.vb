@@ -67,6 +67,21 @@ Public Class RescisaoEventuaisTestes
         Fechar_Telas()
     End Sub
 
+    ' Client 694's registration 2065 (BRUNO here) is exempt from the check of an earlier notice:
+    ' his second notice is recorded too.
+    <Fact>
+    Public Sub Aviso_previo_novo_do_registro_isento()
+        Gravar("UPDATE tabcad SET registro = 2065 WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Declara.F10CliN = 694
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK", "OK")
+            Call Registrar_Aviso(wMenu, 2065, "15032024", "E", "9", False)
+            Call Registrar_Aviso(wMenu, 2065, "18032024", "E", "9", False)
+        End Using
+        Assert.Equal({"20240315-20240414 IE9", "20240318-20240417 IE9", "20240318"}, Avisos(2065))
+        Fechar_Telas()
+    End Sub
+
     ''' <summary>ANA's notice of 15/03/2024, indemnified by the company, as 2-3-1-1 records it.</summary>
     Friend Shared Sub Aviso_da_Ana()
         Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, campotxt16) VALUES (1, 202403, 9, 1, '20240315', '20240426', 'IE9')", "tabreg", "FOLHAnnn")
