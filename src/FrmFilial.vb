@@ -122,9 +122,9 @@ Public Class FrmFilial
                 Exit For
             Next
             Nova_Linha()
-            ' Record type 34 is the one written by both save paths below. Ordering campotxt16 DESC
-            ' puts the latest FAP year in row 0.
-            Leitura_TabREG("", "34", "", "", "", "", "", "", "", "", "", "", "campotxt16 DESC")
+            ' Record type 34 is the one written by both save paths below, with the branch's CNPJ in
+            ' op2. Ordering campotxt16 DESC puts this branch's latest FAP year in row 0.
+            Leitura_TabREG("", "34", xRow_Filial.Item("cnpj"), "", "", "", "", "", "", "", "", "", "campotxt16 DESC")
             wwsNew(1) = "FAP  = ?????"
             If xTabREG.Rows.Count > 0 Then
                 xRow_REG = xTabREG.Rows(0)
