@@ -805,7 +805,7 @@ Public Class FrmFUN1
                 mParaForm(4) = "600"
                 CampoZero = Mid(FrmFun1x.TxtRegistro.Text, 1, 8)
                 Acesso_TabCAD = Val(CampoZero)
-                mParaForm(11) = "Matricula: " & CampoZero & " - Listagem para ALTERAR a data do RETORNO de um Afastamento"
+                mParaForm(11) = "Matricula: " & CampoZero & " - Listagem para ALTERAR Afastamento de P3 para P1"
                 mParaForm(12) = mParaForm(11)
                 mParaForm(20) = ""                          ' nenhum campo preliminar tem que ser selecionado
                 mParaForm(41) = "LISTSELE"                  ' ListBox
@@ -869,6 +869,9 @@ Public Class FrmFUN1
                     Call MsgBox("NENHUM AFASTAMENTO ENCONTRADO" + vbNewLine + vbNewLine + CampoZero + " - " + xRow_CAD("nome"), vbInformation, "Mensagem 14555: NENHUM AFASTAMENTO ENCONTRADO")
 
                 End If
+                ' The list, or the message, is shown once: the section below, for the same option,
+                ' is not run again.
+                Exit Sub
             End If
             '--------------------------------------------------------------------------------------------------------------
             '   EVENTOS ESPECIAIS        EVENTOS ESPECIAIS           EVENTOS ESPECIAIS       EVENTOS ESPECIAIS

@@ -112,13 +112,17 @@ Public Class AfastamentosTestes
         Fechar_Telas()
     End Sub
 
-    ' 2-2-7: the leave P3 that went past 15 days becomes P1.
+    ' 2-2-7: BRUNO, without leaves, is told so once; ANA's leave P3 that went past 15 days becomes
+    ' P1.
     <Fact>
     Public Sub Afastamento_P3_trocado_para_P1()
         Call Afastamento("P3", "20240304", "20240325", 31)
         Dim wMenu = Abrir_Menu_Principal()
         wMenu.Menu_Eventuais_Afasta_Trocar_P3_P1.PerformClick()
+        Call Escolher_Funcionario(2, "OK", "OK")
+        Assert.Single(Mensagens, Function(m) m.Contains("NENHUM AFASTAMENTO"))
         Call Escolher_Funcionario(1)
+        Assert.EndsWith("ALTERAR Afastamento de P3 para P1", Declara.FrmListx.Text)
         Using Responder("OK")
             Call Marcar_e_Confirmar("04/03/2024")
         End Using
