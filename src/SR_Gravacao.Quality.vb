@@ -553,7 +553,7 @@ Partial Module SR_Gravacao
                     ' center changes or after the loop.
                     xCC_Matriz = Trim(xRow_CAD.Item("centrocustoW"))
 
-                    Call Leitura_TABMOV(xRow_CAD.Item("registro"), 0, 0, FolhaUSU, FolhaUSU, 4, "", 0, "", -1, "")
+                    Call Leitura_TABMOV(0, 0, xRow_CAD.Item("registro"), FolhaUSU, FolhaUSU, 4, "", 0, "", -1, "")
                     If xTabMOV.Rows.Count > 0 Then
                         For z1 = 0 To xTabMOV.Rows.Count - 1
                             xRow_MOV = xTabMOV.Rows(z1)
@@ -562,7 +562,7 @@ Partial Module SR_Gravacao
                     End If
 
                     'snp SALDO PREVIDENCIÁRIO
-                    Call Leitura_TABMOV(xRow_CAD.Item("registro"), 0, xRow_CAD.Item("registro"), FolhaUSU, FolhaUSU, 91, "", 0, "", -1, "")
+                    Call Leitura_TABMOV(0, 0, xRow_CAD.Item("registro"), FolhaUSU, FolhaUSU, 91, "", 0, "", -1, "")
                     If xTabMOV.Rows.Count > 0 Then
                         For z1 = 0 To xTabMOV.Rows.Count - 1
                             xRow_MOV = xTabMOV.Rows(z1)

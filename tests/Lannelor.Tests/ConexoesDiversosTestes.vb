@@ -272,6 +272,22 @@ Public Class ConexoesDiversosTestes
         Assert.Equal(wEsperadas.Select(Function(e) "FGTS  1234567890920240331" & Split(e, "|")(0) & StrDup(24, "0") & Split(e, "|")(0) & Split(e, "|")(1).PadRight(9) & "001" & "FGTS".PadRight(60)), wLinhas)
     End Sub
 
+    ' 7-9-Q, kind I: one line with the employer's 20% of each base (ANA 100000, BRUNO 42667) plus
+    ' the employees' INSS (verba 101), less the advances (verba 4) and saldo (91) they have none of.
+    <Fact>
+    Public Sub Quality_INSS_soma_a_parte_da_empresa_e_o_INSS_dos_funcionarios()
+        Using Responder("OK")
+            Menu.Menu_Conexoes_ESPECIAIS_Quality.PerformClick()
+        End Using
+        Linha(405)
+        Escolher_na_Lista("I - ")
+        Using Responder("OK", "OK")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinhas() As String = IO.File.ReadAllLines(Arquivo_Gravado("c:\QUALITY_LANNELOR\Q_F10_")).Where(Function(l) l <> "").ToArray()
+        Assert.Equal({"INSS  1234567890920240331" & "000000211629" & StrDup(24, "0") & "000000211629"}, wLinhas.Select(Function(l) Campo(l, 1, 73)))
+    End Sub
+
     ' 7-3: BRUNO admitted in the month gets his C record (after the company's A and B), and line 9
     ' asks for the listing for checking.
     <Fact>
