@@ -575,6 +575,9 @@ Partial Module SR_Gravacao
                     'Verba 103-EMPRESA
                     'Verba 104-LEI COMPLEMENTAR
                     Call Leitura_TABMOV(0, 0, xRow_CAD.Item("registro"), FolhaUSU, FolhaUSU, 0, "", 0, "", -1, "")
+                    ' The employer's share goes in once for each of the employee's payroll types,
+                    ' however many of his rows carry verbas 101 to 104.
+                    Dim wTiposINSS As String = "|"
                     If xTabMOV.Rows.Count > 0 Then
                         For z3 = 0 To xTabMOV.Rows.Count - 1
                             xRow_MOV = xTabMOV.Rows(z3)
@@ -587,8 +590,8 @@ Partial Module SR_Gravacao
 
                                 Call Leitura_TabTotal(xRow_CAD.Item("registro"), FolhaUSU, 0, xRow_MOV.Item("folhatipo"), "")
 
-                                If xTabTOTAL.Rows.Count > 0 Then
-
+                                If xTabTOTAL.Rows.Count > 0 And InStr(wTiposINSS, "|" & xRow_MOV.Item("folhatipo") & "|") = 0 Then
+                                    wTiposINSS = wTiposINSS & xRow_MOV.Item("folhatipo") & "|"
                                     xRow_TOTAL = xTabTOTAL.Rows(0)
                                     ' Totals of vacation runs ("F") add nothing to the INSS
                                     ' amount.

@@ -273,9 +273,13 @@ Public Class ConexoesDiversosTestes
     End Sub
 
     ' 7-9-Q, kind I: one line with the employer's 20% of each base (ANA 100000, BRUNO 42667) plus
-    ' the employees' INSS (verba 101), less the advances (verba 4) and saldo (91) they have none of.
-    <Fact>
-    Public Sub Quality_INSS_soma_a_parte_da_empresa_e_o_INSS_dos_funcionarios()
+    ' the employees' INSS (verba 101), less the advances (verba 4) and saldo (91) they have none of;
+    ' BRUNO's second INSS row (verba 103) adds its value, not his 20% once more.
+    <Theory>
+    <InlineData(0, "000000211629")>
+    <InlineData(1000, "000000212629")>
+    Public Sub Quality_INSS_soma_a_parte_da_empresa_e_o_INSS_dos_funcionarios(wVerba103 As Integer, wEsperado As String)
+        If wVerba103 > 0 Then Gravar("INSERT INTO tabmov (situacao, registro, folha, verba, folhatipo, folhaseq, valor) VALUES ('A', 2, 202403, 103, 'N', 1, " & wVerba103 & ")", "tabmov", "FOLHAnnn")
         Using Responder("OK")
             Menu.Menu_Conexoes_ESPECIAIS_Quality.PerformClick()
         End Using
@@ -285,7 +289,7 @@ Public Class ConexoesDiversosTestes
             Declara.Frm400x.cmdIniciar.PerformClick()
         End Using
         Dim wLinhas() As String = IO.File.ReadAllLines(Arquivo_Gravado("c:\QUALITY_LANNELOR\Q_F10_")).Where(Function(l) l <> "").ToArray()
-        Assert.Equal({"INSS  1234567890920240331" & "000000211629" & StrDup(24, "0") & "000000211629"}, wLinhas.Select(Function(l) Campo(l, 1, 73)))
+        Assert.Equal({"INSS  1234567890920240331" & wEsperado & StrDup(24, "0") & wEsperado}, wLinhas.Select(Function(l) Campo(l, 1, 73)))
     End Sub
 
     ' 7-3: BRUNO admitted in the month gets his C record (after the company's A and B), and line 9
