@@ -95,12 +95,12 @@ Partial Module SR_Gravacao
             x_Folha = 25
             x_Verbas = 2
 
-            ' REGLidos is the record count minus one, e.g. 3100 bytes with 31-byte records gives
-            ' 99 lines processed.
+            ' REGLidos is the record count, e.g. 2800 bytes with 28-byte records gives 100 lines
+            ' processed.
             FileSystem.FileOpen(38, NomeArq, OpenMode.Random, OpenAccess.Read, OpenShare.Shared, pQTD)
             'CALCULA TOTAL DE REGISTROS DO ARQUIVO
 
-            REGLidos = FileSystem.FileLen(NomeArq) / pQTD - 1
+            REGLidos = FileSystem.FileLen(NomeArq) / pQTD
             '
             '  PREPARA BARRA DE PROGRESSO
             '

@@ -587,15 +587,15 @@ Public Class MovimentoTestes
         Assert.Equal({"0"}, Declara.xTabMOV.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("lote"))).ToArray())
     End Sub
     ' 3-E-1 and 3-E-2: the file chosen in FrmFile, Gravação; Madis writes the meals (verba 341)
-    ' of each employee, Escala MP the change of cost centre (tabreg 1/11) of its second record
-    ' (each file ends with a trailer record that is not read).
+    ' of each employee, its last line too, Escala MP the change of cost centre (tabreg 1/11) of its
+    ' second record (its file ends with a trailer record that is not read).
     <Theory>
     <InlineData("Madis")>
     <InlineData("EscalaMP")>
     Public Sub Importacao_especial_3_E_1_e_3_E_2(wImportacao As String)
         Dim wArquivo = IO.Path.Combine(Environment.CurrentDirectory, wImportacao & ".txt")
         If wImportacao = "Madis" Then
-            IO.File.WriteAllText(wArquivo, String.Join("", {"01", "01"}.Select(Function(q) "01" & "0000000000000002" & Space(6) & q & vbCrLf)) & "01" & New String("9"c, 24) & vbCrLf)
+            IO.File.WriteAllText(wArquivo, String.Join("", {"01", "01"}.Select(Function(q) "01" & "0000000000000002" & Space(6) & q & vbCrLf)))
         Else
             Dim wLinha = Function(r As String) "001" & "01032024" & "0800" & r & "001001" & "01032024" & "31032024" & "001" & "1.01".PadRight(16) & "1.02".PadRight(16) & Space(48) & vbCrLf
             IO.File.WriteAllText(wArquivo, wLinha("00000001") & wLinha("00000002") & wLinha("00000002"))
@@ -622,7 +622,7 @@ Public Class MovimentoTestes
     <Fact>
     Public Sub Importacao_especial_3_E_1_linha_de_outra_empresa_sem_nome()
         Dim wArquivo = IO.Path.Combine(Environment.CurrentDirectory, "Madis2.txt")
-        IO.File.WriteAllText(wArquivo, "01" & "0000000000000002" & Space(6) & "01" & vbCrLf & "02" & "0000000000000001" & Space(6) & "01" & vbCrLf & "01" & New String("9"c, 24) & vbCrLf)
+        IO.File.WriteAllText(wArquivo, "01" & "0000000000000002" & Space(6) & "01" & vbCrLf & "02" & "0000000000000001" & Space(6) & "01" & vbCrLf)
         Call Abrir_Menu_Principal()
         Declara.Frm200x.Menu_Mov_ImportarEspecial_MadisRefeitorio.PerformClick()
         Call Escolher_Arquivo(Declara.Frm400x, wArquivo)
