@@ -527,8 +527,8 @@ Module SR_BancoMentore
         If y = 5 Then wRS(4) = "01"
         If y = 6 Then wRS(4) = "09"
         ' The payroll type overrides the choice made from y, because these assignments run last.
-        If FolhaUSU_Tipo = "A" Then wRS(4) = "2"
-        If FolhaUSU_Tipo = "1" Then wRS(4) = "3"
+        If FolhaUSU_Tipo = "A" Then wRS(4) = "02"
+        If FolhaUSU_Tipo = "1" Then wRS(4) = "03"
         Texto_Numero(Trim(Frm400x.lbl405b.Text))
 
         wRS(5) = HOJE

@@ -248,6 +248,21 @@ Public Class ConexoesDiversosTestes
         Assert.Equal("29" & "00000" & "00001" & "J11222333000181" & "00001" & "00002" & "00002" & "00002", Campo(wLinhas(8), 1, 47))
     End Sub
 
+    ' The Mentore credit file's header for an advance (payroll type A): its payroll code takes its
+    ' two columns, so the date starts at column 22.
+    <Fact>
+    Public Sub Mentore_Credito_cabecalho_do_adiantamento()
+        Using Responder("OK")
+            Menu.Menu_Conexoes_ESPECIAIS_Mentore_Cadastro.PerformClick()
+        End Using
+        Declara.Frm400x.lbl407b.Text = "C:\MENTORE\"
+        Declara.FolhaUSU_Tipo = "A"
+        Call SR_BancoMentore.Gravacao_BancoMentore_Credito_Header()
+        Declara.file.Close()
+        Dim wLinha As String = IO.File.ReadAllLines(Arquivo_Gravado("C:\MENTORE\BancoMentore_CREDITO_"))(0)
+        Assert.Equal("11" & "002" & "11222333000181" & "02" & Declara.HOJE, Campo(wLinha, 1, 29))
+    End Sub
+
     ' 7-9-Q: the kind chosen in line 5 (here the FGTS, 8% of each base, one line a cost centre)
     ' names the file and its lines; with BRUNO in cost centre 1 and ANA in 2, a line each.
     <Theory>
