@@ -37,7 +37,7 @@ Partial Module SR_Gravacao
         ' The hour, minute and second are taken from characters 1-2, 4-5 and 7-8 of the time text,
         ' so 14:05:09 gives "_as_140509". Two runs in the same second share a name, and Output
         ' mode overwrites that file.
-        Arquivo = "c:\INDEXMED_LANNELOR\INDEXMED_F10_" & HOJE & "_as_" & VB.Mid$(TimeOfDay, 1, 2) & VB.Mid$(TimeOfDay, 4, 2) & VB.Mid$(TimeOfDay, 7, 2) & ".xlsx"
+        Arquivo = "c:\INDEXMED_LANNELOR\INDEXMED_F10_" & HOJE & "_as_" & VB.Mid$(TimeOfDay, 1, 2) & VB.Mid$(TimeOfDay, 4, 2) & VB.Mid$(TimeOfDay, 7, 2) & ".csv"
         ' Channel 30 is closed first in case an earlier run left it open, because FileOpen fails
         ' on a channel already in use.
         FileClose(30)

@@ -110,7 +110,7 @@ Public Class ConexoesDiversosTestes
     Private Shared ReadOnly Endereco_ANA As String = "RUA DO SOL".PadRight(40) & "101".PadRight(6) & "APTO 2".PadRight(20) & "000901" & "000902" & "51020000" & "PE" & "81" & "33334444" & "987654321" & "ana@exemplo.com.br"
 
     ' 7-9-I: an employee whose cost centre is not registered goes with the name blank; the line
-    ' ends with the e-mail as typed.
+    ' ends with the e-mail as typed; the semicolon text is named .csv.
     <Fact>
     Public Sub IndexMed_pelo_menu_grava_o_funcionario_sem_centro_de_custo()
         Gravar("UPDATE tabcad SET centrocustow = 'XYZ', sexo = 'F' WHERE registro = 1", "tabcad", "FOLHAnnn")
@@ -122,6 +122,7 @@ Public Class ConexoesDiversosTestes
         Using Responder("OK", "OK")
             Declara.Frm400x.cmdIniciar.PerformClick()
         End Using
+        Assert.EndsWith(".csv", Arquivo_Gravado("c:\INDEXMED_LANNELOR\INDEXMED_F10_"))
         Dim wLinhas() As String = IO.File.ReadAllLines(Arquivo_Gravado("c:\INDEXMED_LANNELOR\INDEXMED_F10_")).Where(Function(l) l <> "").ToArray()
         Assert.Equal(2, wLinhas.Length)
         Assert.Equal(Space(40) & ";142105    ;" & "GERENTE".PadRight(40) & ";10/05/1990;06/01/2020;" & Space(10) & ";F;000001;52998224725;A;ana@exemplo.com.br", wLinhas(0))
