@@ -1399,7 +1399,7 @@ Module SR_Importacao
                     wTabReg_Motivo = 0
                     wTabReg_Ref1 = "2"
                     wTabReg_campotxt16 = "A"
-                    wTabReg_campotxt24 = wwsNew(71)
+                    wTabReg_campotxt24 = "0"
                     wTabReg_OP1 = 1
                     wTabReg_OP2 = 145
                     wTabReg_Comentario = "0"
