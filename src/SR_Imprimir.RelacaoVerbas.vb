@@ -234,6 +234,10 @@ Partial Module SR_Imprimir
                 If WVerba = 7 Then wwsNew(1) = "Valor FGTS"
                 If WVerba = 8 Then wwsNew(1) = "Maior Remuner."
                 If WVerba = 9 Then wwsNew(1) = "Maior Rem.13"
+                If WVerba = 10 Then wwsNew(1) = "Base FGTS Acid"
+                If WVerba = 11 Then wwsNew(1) = "Valor Líq"
+                If WVerba = 20 Then wwsNew(1) = "Salário"
+                If WVerba = 21 Then wwsNew(1) = "Base IRRF"
                 ' Totals share the column counter X with the pay items, so X ends as the full
                 ' column count while KT counts only the totals. TCONT is read over 1 to X - KT and
                 ' SQTVB over 1 to KT.
@@ -652,10 +656,10 @@ Partial Module SR_Imprimir
                                         If SQTVB(WI) = 4 Then wTOTAL_VALOR = xRow_TOTAL("valor_base_inss1")
                                         If SQTVB(WI) = 5 Then wTOTAL_VALOR = xRow_TOTAL("valor_base_inss2")
                                         If SQTVB(WI) = 6 Then wTOTAL_VALOR = xRow_TOTAL("valor_base_fgts")
-                                        If SQTVB(WI) = 7 Then wTOTAL_VALOR = xRow_TOTAL("valor_base_fgts_acidente")
-                                        If SQTVB(WI) = 8 Then wTOTAL_VALOR = xRow_TOTAL("valor_fgts")
-                                        If SQTVB(WI) = 9 Then wTOTAL_VALOR = xRow_TOTAL("valor01")
-                                        If SQTVB(WI) = 10 Then wTOTAL_VALOR = xRow_TOTAL("valor02")
+                                        If SQTVB(WI) = 7 Then wTOTAL_VALOR = xRow_TOTAL("valor_fgts")
+                                        If SQTVB(WI) = 8 Then wTOTAL_VALOR = xRow_TOTAL("valor01")
+                                        If SQTVB(WI) = 9 Then wTOTAL_VALOR = xRow_TOTAL("valor02")
+                                        If SQTVB(WI) = 10 Then wTOTAL_VALOR = xRow_TOTAL("valor_base_fgts_acidente")
                                         If SQTVB(WI) = 11 Then wTOTAL_VALOR = xRow_TOTAL("valor_liquido")
                                         If SQTVB(WI) = 20 Then wTOTAL_VALOR = xRow_TOTAL("valor_salario")
                                         If SQTVB(WI) = 21 Then wTOTAL_VALOR = xRow_TOTAL("valor_base_irrf")

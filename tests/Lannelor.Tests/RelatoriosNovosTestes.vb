@@ -71,6 +71,23 @@ Public Class RelatoriosNovosTestes
         Fechar_Telas()
     End Sub
 
+    ' 6-1-5 with the totals 07 and 20 (line 12): ANA's FGTS (8% of 5.000,00) under "Valor FGTS",
+    ' her salary under "Salário".
+    <Fact>
+    Public Sub Relacao_de_n_Verbas_com_totais()
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK")
+            wMenu.Menu_Relatorios_FolhaMes_nVerba.PerformClick()
+            Clicar(Declara.Frm400x.chk412)
+            Digitar("07 20")
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinhas = Declara.FrmPRINTx.ListPrint.Items.Cast(Of String).ToList()
+        Assert.Contains(wLinhas, Function(l) l.TrimEnd().EndsWith("Valor FGTS        Salário"))
+        Assert.Contains(wLinhas, Function(l) l.Contains("ANA SOUZA") And l.TrimEnd().EndsWith("400,00       5.000,00"))
+        Fechar_Telas()
+    End Sub
+
     ' A loan to ANA of 5 x 1.000,00 from 02/2024 (verba 17, a loan verba: indicator 18), discounted
     ' in 02/2024 and 03/2024: 3.000,00 left.
     <Fact>
