@@ -101,9 +101,9 @@ Partial Module SR_Imprimir
 				
 				wwsNew(2) = ""
 				If xTabREG.Rows.Count = 0 Then
-					' A line longer than 90 characters is cut to 60 so the notice can start at
+					' A line longer than 60 characters is cut to 60 so the notice can start at
 					' column 60.
-					If Len(Trim(mLinhas(ELmLinhas))) > 90 Then
+					If Len(Trim(mLinhas(ELmLinhas))) > 60 Then
 						mLinhas(ELmLinhas) = Trim(Mid(mLinhas(ELmLinhas), 1, 60))
 					End If
 					mLinhas(ELmLinhas) = Trim(mLinhas(ELmLinhas)) & Space(60 - Len(Trim(mLinhas(ELmLinhas)))) & "NENHUM EPI REGISTRADO"
@@ -161,11 +161,12 @@ Partial Module SR_Imprimir
 							'                                                                10                                               26
 							
 							x1 = x1 + 1
-							' The first item goes on the employee's own line, padded to column 50.
+							' The first item goes on the employee's own line, padded to column 50 (a
+							' line already past it, a name of 40 characters, takes the item right after).
 							' Later items start on a new line with 50 spaces, so all items share
 							' the same columns.
 							If x1 = 1 Then
-								mLinhas(ELmLinhas) = Trim(mLinhas(ELmLinhas)) & Space(50 - Len(Trim(mLinhas(ELmLinhas)))) & wwsNew(1)
+								mLinhas(ELmLinhas) = Trim(mLinhas(ELmLinhas)) & Space(Math.Max(0, 50 - Len(Trim(mLinhas(ELmLinhas))))) & wwsNew(1)
 							Else
 								Nova_Linha()
 								mLinhas(ELmLinhas) = Space(50) & wwsNew(1)

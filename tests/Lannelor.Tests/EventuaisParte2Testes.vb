@@ -334,6 +334,25 @@ Public Class EventuaisParte2Testes
         Fechar_Telas()
     End Sub
 
+    ' 2-Q-3-1: BRUNO, with a name of 40 characters (as long as the register keeps), is listed with
+    ' his EPI beside him; ANA, without one, with the notice.
+    <Fact>
+    Public Sub EPI_por_funcionario_com_nome_longo()
+        Gravar("UPDATE tabcad SET nome = 'BRUNO LIMA DE ALBUQUERQUE SOUZA CARVALHO' WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Gravar("INSERT INTO tabtab (situacao, tabela, codigo, nome, textomemo) VALUES ('A', 444, '12345', '202601010060', 'LUVA DE RASPA')", "tabtab", "folhafix")
+        Call SR_Leitura.ACCESS_DATASET("SELECT acesso FROM tabtab WHERE tabela = 444", "tabtab", "folhafix")
+        Gravar("INSERT INTO tabreg (registro, folha, op1, op2, data1i, data1f, data2i, data2f, ref1) VALUES (2, 202403, 250, 1, '20240305', '20240101', '20260101', '0', " & Declara.xTabTab.Rows(0)("acesso") & ")", "tabreg", "FOLHAnnn")
+        Dim wMenu = Abrir_Menu_Principal()
+        Using Responder("OK", "OK", "OK")
+            wMenu.Menu_Eventuais_EPI_Relatorios_EPI_por_Funcionário.PerformClick()
+            Declara.Frm400x.cmdIniciar.PerformClick()
+        End Using
+        Dim wLinhas = Declara.FrmPRINTx.ListPrint.Items.Cast(Of String).ToList()
+        Assert.Contains(wLinhas, Function(l) l.Contains("SOUZA CARVALHO") And l.Contains("05/03/2024") And l.Contains("LUVA DE RASPA"))
+        Assert.Contains(wLinhas, Function(l) l.Contains("ANA SOUZA") And l.Contains("NENHUM EPI REGISTRADO"))
+        Fechar_Telas()
+    End Sub
+
     ' 2-Q-2-2: of the two deliveries of March, the one ticked is cancelled.
     <Fact>
     Public Sub EPI_entrega_cancelada()
