@@ -195,6 +195,17 @@ Partial Module SR_Imprimir
                     Next
                 End If
 
+                ' When chk406 is unchecked, only rows whose cnpj trims to "0" stay selected, so
+                ' the others reach no group or month break. When it is checked, the earlier
+                ' selection stands.
+                If Declara.Frm400x.chk406.Checked = True Then
+                ElseIf ELI = 1 Then
+                    ELI = 0
+                    If RTrim(xRow_CIm.Item("cnpj")) = "0" Then
+                        ELI = 1
+                    End If
+                End If
+
                 If ELI = 1 Then
 
                     ' ISS is counted by default. RgFilial drops to 0 only when both lookups below
@@ -497,16 +508,6 @@ Partial Module SR_Imprimir
                                 End If
                                 ESSECQtd = 0
                             End If
-                        End If
-                    End If
-
-                    ' When chk406 is unchecked, only rows whose cnpj trims to "0" are printed.
-                    ' When it is checked, the earlier selection stands.
-                    If Declara.Frm400x.chk406.Checked = True Then
-                    Else
-                        ELI = 0
-                        If RTrim(xRow_CIm.Item("cnpj")) = "0" Then
-                            ELI = 1
                         End If
                     End If
 
