@@ -531,20 +531,21 @@ Partial Module SubRot
                 End If
 
                 ' Suponhamos que você deseja encontrar o índice de uma fatia em uma string
-                xPosi = wRS(1).IndexOf(xCampo1)
+                xPosi = wRS(1).IndexOf("""" + xCampo1 + """")
 
-                ' The first occurrence of the bare key name anywhere in the response is used. When
-                ' a key is missing (the service's {"erro": "true"}), its slot stays empty.
+                ' The first occurrence of the key in its quotes is used, so a value holding the
+                ' name ("uf" in "Rufino") is not taken for it. When a key is missing (the
+                ' service's {"erro": "true"}), its slot stays empty.
                 If xPosi <> -1 Then
-                    ' This skips the key, its closing quote, the colon, one space and the opening
-                    ' quote. With "cep" found at zero-based index 4, the value starts at Mid
-                    ' position 4 + 3 + 5 = 12, and at most 50 characters are taken.
-                    wRS(y + 10) = Mid(wRS(1), xPosi + Len(xCampo1) + 5, 50)
+                    ' This skips the key in its quotes, the colon, one space and the opening quote.
+                    ' With "cep" found at zero-based index 4, the value starts at Mid position 4 +
+                    ' 3 + 6 = 13, and at most 50 characters are taken.
+                    wRS(y + 10) = Mid(wRS(1), xPosi + Len(xCampo1) + 6, 50)
                     w1s = wRS(y + 10)
-                    ' This is the zero-based index of the comma after the value. Mid(..., 1, w1 -
-                    ' 1) then keeps the text before the closing quote, which is 9 characters for
-                    ' 01001-000. This relies on a comma appearing within the 50 characters.
-                    w1 = wRS(y + 10).IndexOf(",")
+                    ' This is the position (from 1) of the closing quote after the value, so Mid(...,
+                    ' 1, w1 - 1) keeps the 9 characters of 01001-000. A value with no closing quote
+                    ' within the 50 characters finds the one added here and is kept whole.
+                    w1 = InStr(wRS(y + 10) + """", """")
 
                     If Len(Trim(wRS(y + 10))) - 2 > 0 Then  ' tem resultado no Campo , menos 2 de aspas.
                         wRS(y + 10) = Mid(wRS(y + 10), 1, w1 - 1)

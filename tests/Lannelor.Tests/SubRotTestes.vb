@@ -60,6 +60,35 @@ Public Class SubRotTestes
         Assert.Equal(wTexto, Declara.ExtensoFinal)
     End Sub
 
+    ' The CEP look-up (CEP_Servidor pointed at a one-answer stand-in of ViaCEP): a street longer
+    ' than the 50 characters kept, with "uf" inside it, and ddd the reply's last key. The street
+    ' comes cut to 50, UF and DDD from their own keys.
+    <Fact>
+    Public Sub CEP_com_logradouro_longo_e_ddd_por_ultimo()
+        Dim wLivre As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        wLivre.Start()
+        Dim wPorta As Integer = CType(wLivre.LocalEndpoint, Net.IPEndPoint).Port
+        wLivre.Stop()
+        Using wServico As New Net.HttpListener()
+            wServico.Prefixes.Add("http://localhost:" & wPorta & "/")
+            wServico.Start()
+            wServico.BeginGetContext(Sub(r)
+                                         Dim wPedido = wServico.EndGetContext(r)
+                                         Dim wCorpo = Text.Encoding.UTF8.GetBytes("{" & vbLf & "  ""cep"": ""60000-000""," & vbLf & "  ""logradouro"": ""Rua Doutor Rufino de Alencar Araripe Cavalcanti de Albuquerque""," & vbLf & "  ""uf"": ""CE""," & vbLf & "  ""ddd"": ""85""" & vbLf & "}")
+                                         wPedido.Response.OutputStream.Write(wCorpo, 0, wCorpo.Length)
+                                         wPedido.Response.Close()
+                                     End Sub, Nothing)
+            Configuracao().AppSettings.Settings.Remove("CEP_Servidor")
+            Configuracao().AppSettings.Settings.Add("CEP_Servidor", "http://localhost:" & wPorta & "/")
+            Try
+                Call SubRot.CEP_Consulta("60000000")
+            Finally
+                Configuracao().AppSettings.Settings.Remove("CEP_Servidor")
+            End Try
+        End Using
+        Assert.Equal({"60000-000", "Rua Doutor Rufino de Alencar Araripe Cavalcanti de", "CE", "85"}, {Declara.wRS(11), Declara.wRS(12), Declara.wRS(16), Declara.wRS(18)})
+    End Sub
+
     <Theory>
     <InlineData("Sim", 6)>
     <InlineData("Não", 7)>
