@@ -228,9 +228,11 @@ Partial Module SR_Verifica
 
     End Sub
 
-    Public Sub Verifica_Relato_QTD_Estagio_Deficiente()
+    ' The counts Verifica_Relato_QTD_Estagio_Deficiente leaves for its caller: from row 1 a row
+    ' for each branch (in the order of mFilial), column 1 interns and column 2 disabled employees.
+    Public sQtd(,) As Short
 
-        Dim sQtd(,) As Short
+    Public Sub Verifica_Relato_QTD_Estagio_Deficiente()
 
         ELLocal += 1 : LocalPro(ELLocal) = "SR_Verifica: Verifica_Relato_QTD_Estagio_Deficiente"
 
