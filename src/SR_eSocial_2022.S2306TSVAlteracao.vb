@@ -72,6 +72,8 @@ Partial Module SR_eSocial_2022
 DesligadoSemData2:
                         End If
                         w1 = xRow_CAD.Item("esocial_tab01_categoriaw")
+                    Else
+                        Rsp = 0
                     End If
                     ' Only categories 721, 722, 723 and 901 are sent in this layout.
                     If w1 <> 721 And w1 <> 722 And w1 <> 723 And w1 <> 901 Then Rsp = 0

@@ -824,13 +824,14 @@ Public Class ESocialRemessasTestes
     End Sub
 
     ' A contributor (flag C) changed (S-2306, N) after BRUNO, an intern (901): its event carries
-    ' its own registration, not BRUNO's, nor his internship.
+    ' its own registration, not BRUNO's, nor his internship; a row of registration 9, who has no
+    ' register, is not sent as BRUNO again.
     <Fact>
     Public Sub Alteracao_S2306_do_contribuinte_com_a_sua_matricula()
         Gravar("INSERT INTO tabci (acesso, situacao, nome, cpf, categoria, cbo, centrocusto, datanascimento, datacadastro, sexo, grauinstrucao) VALUES (5, 'A', 'CARLOS PINTOR', '39053344705', 13, '848305', '1', '19800101', '20240301', 'M', '07')", "tabci", "folhafix")
         Gravar("UPDATE tabcad SET esocial_tab01_categoriaw = 901 WHERE registro = 2", "tabcad", "FOLHAnnn")
         Gravar("INSERT INTO tabreg (registro, op1, op2, data1f, campotxt16, campotxt24, comentario) VALUES (2, 1, 212, '20251231', '12345678000195', 'SNNNNSNN', 'UNIVERSIDADE EXEMPLO')", "tabreg", "FOLHAnnn")
-        For Each wCodigo In {2, 5}
+        For Each wCodigo In {2, 5, 9}
             Call SR_Preenche.Preenche_eSocial_ID_Inicial("2306", Format(wCodigo, "000000"))
             Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "0", "2306", wCodigo, "0", "I=" & Declara.HojeInvertido, If(wCodigo = 5, "C", "0"))
         Next
@@ -839,7 +840,7 @@ Public Class ESocialRemessasTestes
         Assert.Equal({"11144477735", "39053344705"}, wEventos.Select(Function(e) Valor(e, "cpfTrab")))
         Assert.Equal({"000002", "000005"}, wEventos.Select(Function(e) Valor(e, "matricula")))
         Assert.Equal({"12345678000195", Nothing}, wEventos.Select(Function(e) Valor(e, "cnpjInstEnsino")))
-        Call Com_Recibo(Remessas("2306"), Servidor)
+        Call Com_Recibo(Remessas("2306").Take(2), Servidor)
         Call Fechar_Telas()
     End Sub
     ' BRUNO, a director (721) whose function is not registered, changed (S-2306, N) before any
