@@ -755,8 +755,8 @@ Partial Module SR_eSocial_2022
                         Call Cliente_999999_Codigo_Especial()
                         xmlw1.WriteElementString("matricula", CampoZero)
 
-                        If xRow_EMP.Item("simples") = "2" And eSocial_ClassTrib = "3" Then
-                            xmlw1.WriteElementString("indSimples", "1")
+                        If xRow_EMP.Item("simples") = "2" And Val(eSocial_ClassTrib) = 3 Then
+                            xmlw1.WriteElementString("indSimples", "3")
                         End If
 
                     End If

@@ -157,6 +157,32 @@ Public Class ESocialRemessasTestes
         Assert.Matches("Quantidade de Eventos Localizados: +2", wTexto)
         Call Fechar_Telas()
     End Sub
+    ' A Simples employer with substituted and not substituted contribution (classTrib 03): the
+    ' s1200 (2-1) of ANA and that of BRUNO, dismissed in February (a complementary termination,
+    ' its agreement date confirmed), carry indSimples 3, in remunPerApur and remunPerAnt alike.
+    <Fact>
+    Public Sub S1200_do_Simples_concomitante_com_o_mesmo_indSimples_na_rescisao_complementar()
+        Using Responder("OK", "OK", "OK")
+            Call Calcular_Folha()
+        End Using
+        Gravar("UPDATE tabempresas SET simples = '2'", "tabempresas", "folhafix")
+        Gravar("UPDATE tabreg SET campotxt16 = '" & "03".PadRight(15, "0"c) & "2' WHERE op1 = 101 AND op2 = 1", "tabreg", "FOLHAnnn")
+        Call SR_Leitura.Leitura_TabEmpresas(1, "codigo")
+        Declara.xRow_EMP = Declara.xTabEmpresas.Rows(0)
+        Call SR_eSocial_2022.eSocial_Leitura_Tabreg_op1_101()
+        Gravar("UPDATE tabcad SET situacao = 'D', datademissao = '20240215' WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Gravar("INSERT INTO tabreg (registro, op1, op2, data1i) VALUES (0, 35, 2024, '20240110')", "tabreg", "FOLHAnnn")
+        For wRegistro = 1 To 2
+            Call SR_Preenche.Preenche_eSocial_ID_Inicial("1200", Format(wRegistro, "000000"))
+            Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "0", "1200", wRegistro, "0", "I=" & Declara.HojeInvertido, "0")
+        Next
+        Painel_eSocial().Menu_F300_Remessa_s1200_Funcionario.PerformClick()
+        Call Iniciar("Sim", "OK", "OK", "OK", "OK", "OK")
+        Dim wEventos = Eventos_Assinados("1200")
+        Assert.Equal({"remunPerApur", "remunPerAnt"}, wEventos.Select(Function(e) e.Descendants().Single(Function(x) x.Name.LocalName = "indSimples").Parent.Name.LocalName))
+        Assert.Equal({"3", "3"}, wEventos.Select(Function(e) Valor(e, "indSimples")))
+        Call Fechar_Telas()
+    End Sub
     ' A contributor (tabci) paid in March (tabcim), queued for the s1200 as the payment's
     ' registration queues it (flag1 C); 2-2 of the panel sends the s1200 of the contributors. A
     ' payment with no branch (NULL) counts under the company's own.
