@@ -213,6 +213,7 @@ DesligadoSemData2:
                         Leitura_TabREG(Str(xRow_CAD.Item("registro")), "1", "212", "", "", "", "", "", "", "", "", "", "acesso DESC")
                         If xTabREG2.Rows.Count = 0 Then
                             j += 1
+                            nTabREG = 0
                             ZeroAntes(xRow_CAD.Item("registro"), 6)
                             RespostaMsg = MsgBox("Falta as Informações do Estágio -  Faça Correção Menu 1-2-2" + vbLf + vbLf + "Arquivo NÃO será enviado para o eSocial?" + vbLf + vbLf + "Anote: " & CampoZero & "-" + xRow_CAD.Item("nome"), MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Mensagem 12010 - Lannelor - eSocial")
                         Else

@@ -869,6 +869,20 @@ Public Class ESocialRemessasTestes
         Call Com_Recibo(Remessas("2306").Take(2), Servidor)
         Call Fechar_Telas()
     End Sub
+    ' BRUNO, an intern (901) without his internship screen (1/212), changed (S-2306, N): Mensagem
+    ' 12010 holds the batch back, and the next tabreg read (ANA's address) fills xTabREG again.
+    <Fact>
+    Public Sub Alteracao_S2306_do_estagiario_sem_estagio_nao_prende_as_leituras_da_tabreg()
+        Gravar("UPDATE tabcad SET esocial_tab01_categoriaw = 901 WHERE registro = 2", "tabcad", "FOLHAnnn")
+        Call SR_Preenche.Preenche_eSocial_ID_Inicial("2306", "000002")
+        Call SR_Gravacao.Gravacao_TabeSocial(Declara.wwsNew(1), "0", "2306", 2, "0", "I=" & Declara.HojeInvertido, "0")
+        Painel_eSocial().Menu_F300_Remessa_s2306.PerformClick()
+        Call Iniciar("Não", "OK", "Não", "OK", "OK", "OK", "OK", "OK")
+        Assert.Contains(Mensagens, Function(m) m.Contains("Mensagem 12010"))
+        Call SR_Leitura.Leitura_TabREG(1, 1, 61)
+        Assert.Equal("1|61", String.Join("|", Declara.xTabREG.Rows.Cast(Of DataRow).Select(Function(r) r("registro") & "|" & r("op2"))))
+        Call Fechar_Telas()
+    End Sub
     ' BRUNO, a director (721) whose function is not registered, changed (S-2306, N) before any
     ' contributor was read: Mensagem 12331 names him and the batch is not sent.
     <Fact>
